@@ -1,0 +1,102 @@
+Partial Class FrmV7PrintOutPayment
+    Inherits SelsaRex.FrmV7BasePrintOut
+
+#Region " Windows フォーム デザイナによって生成されたコード "
+
+    'フォームは xxx をオーバーライドしてコンポーネントの一覧をクリーンアップします。
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Windows フォーム デザイナで必要です。
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents lblMsg As System.Windows.Forms.Label
+
+    'メモ: 以下のプロシージャは Windows フォーム デザイナで必要です。
+    'Windows フォーム デザイナを使用して変更できます。  
+    'コード エディタを使って変更しないでください。
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FrmV7PrintOutPayment))
+        Me.lblMsg = New System.Windows.Forms.Label()
+        Me.ctl_Gamen.SuspendLayout()
+        Me.grpData.SuspendLayout()
+        Me.grpRpt.SuspendLayout()
+        Me.grpWhere.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'ctlToolBar
+        '
+        Me.ctlToolBar.Size = New System.Drawing.Size(150, 55)
+        '
+        'ctlImageList
+        '
+        Me.ctlImageList.ImageStream = CType(resources.GetObject("ctlImageList.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ctlImageList.Images.SetKeyName(0, "")
+        Me.ctlImageList.Images.SetKeyName(1, "")
+        Me.ctlImageList.Images.SetKeyName(2, "")
+        '
+        'rdoAll
+        '
+        Me.rdoAll.Visible = False
+        '
+        'rdoRe
+        '
+        Me.rdoRe.Visible = False
+        '
+        'rdoNew
+        '
+        Me.rdoNew.Visible = False
+        '
+        'txtWhere1
+        '
+        CType(Me.txtWhere1, System.Windows.Forms.TextBox).TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'grpData
+        '
+        Me.grpData.Visible = False
+        '
+        'oemImageList
+        '
+        Me.oemImageList.ImageStream = CType(resources.GetObject("oemImageList.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.oemImageList.Images.SetKeyName(0, "")
+        '
+        'lblMsg
+        '
+        Me.lblMsg.BackColor = System.Drawing.Color.Transparent
+        Me.lblMsg.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.lblMsg.ForeColor = System.Drawing.Color.Red
+        Me.lblMsg.Location = New System.Drawing.Point(155, 5)
+        Me.lblMsg.Name = "lblMsg"
+        Me.lblMsg.Size = New System.Drawing.Size(266, 51)
+        Me.lblMsg.TabIndex = 23
+        Me.lblMsg.Visible = False
+        '
+        'FrmV7PrintOutPayment
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 12)
+        Me.ClientSize = New System.Drawing.Size(494, 475)
+        Me.Controls.Add(Me.lblMsg)
+        Me.Name = "FrmV7PrintOutPayment"
+        Me.Controls.SetChildIndex(MyBase.ctlToolBar_Exit, 0)
+        Me.Controls.SetChildIndex(Me.ctl_Gamen, 0)
+        Me.Controls.SetChildIndex(Me.ctlToolBar, 0)
+        Me.Controls.SetChildIndex(Me.lblMsg, 0)
+        Me.ctl_Gamen.ResumeLayout(False)
+        Me.grpData.ResumeLayout(False)
+        Me.grpRpt.ResumeLayout(False)
+        Me.grpWhere.ResumeLayout(False)
+        Me.grpWhere.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+#End Region
+
+End Class

@@ -1,0 +1,74 @@
+Partial Class FrmV7OrderDataCorrect
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ctlPanel As System.Windows.Forms.Panel
+    Public WithEvents ctlImageList As System.Windows.Forms.ImageList
+    Friend WithEvents ToolBar6 As System.Windows.Forms.ToolBar
+    Friend WithEvents tbbCancel As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBar5 As System.Windows.Forms.ToolBar
+    Friend WithEvents tbbSave As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBar7 As System.Windows.Forms.ToolBar
+    Friend WithEvents tbbClose As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBar1 As System.Windows.Forms.ToolBar
+    Friend WithEvents tbbAuto As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBar2 As System.Windows.Forms.ToolBar
+    Friend WithEvents tbbNew As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBar3 As System.Windows.Forms.ToolBar
+    Friend WithEvents tbbEdit As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBar4 As System.Windows.Forms.ToolBar
+    Friend WithEvents tbbDelete As System.Windows.Forms.ToolBarButton
+    Friend WithEvents grpKeyItem As System.Windows.Forms.GroupBox
+    Public WithEvents cboKeyItem1 As IT2CommonLib.IT2EXCcmbBox
+    Public WithEvents lblKeyItem1 As System.Windows.Forms.Label
+    Public WithEvents lblKeyItem2 As System.Windows.Forms.Label
+    Public WithEvents cboKeyItem2 As IT2CommonLib.IT2EXCcmbBox
+    Public WithEvents lblKeyItem5 As System.Windows.Forms.Label
+    Public WithEvents cboKeyItem5 As IT2CommonLib.IT2EXCcmbBox
+    Public WithEvents lblKeyItem4 As System.Windows.Forms.Label
+    Public WithEvents cboKeyItem4 As IT2CommonLib.IT2EXCcmbBox
+    Public WithEvents lblKeyItem3 As System.Windows.Forms.Label
+    Public WithEvents cboKeyItem3 As IT2CommonLib.IT2EXCcmbBox
+    Friend WithEvents grpDetails As System.Windows.Forms.GroupBox
+    Friend WithEvents grpList As System.Windows.Forms.GroupBox
+
+    Public WithEvents lblListCol1 As System.Windows.Forms.Label
+    Public WithEvents txtListCol1 As IT2CommonLib.IT2EXCtextBox
+    Public WithEvents cboListCol1 As IT2CommonLib.IT2EXCcmbBox
+    Public WithEvents lblListCol2 As System.Windows.Forms.Label
+    Public WithEvents lblListCol4 As System.Windows.Forms.Label
+    Public WithEvents lblListCol3 As System.Windows.Forms.Label
+    Public WithEvents lblListCol18 As System.Windows.Forms.Label
+    Public WithEvents lblListCol17 As System.Windows.Forms.Label
+    Public WithEvents lblListCol16 As System.Windows.Forms.Label
+    Public WithEvents lblListCol15 As System.Windows.Forms.Label
+    Public WithEvents lblListCol14 As System.Windows.Forms.Label
+    Public WithEvents lblListCol13 As System.Windows.Forms.Label
+    Public WithEvents lblListCol12 As System.Windows.Forms.Label
+    Public WithEvents lblListCol11 As System.Windows.Forms.Label
+    Public WithEvents lblListCol10 As System.Windows.Forms.Label
+    Public WithEvents lblListCol9 As System.Windows.Forms.Label
+    Public WithEvents lblListCol8 As System.Windows.Forms.Label
+    Public WithEvents lblListCol7 As System.Windows.Forms.Label
+    Public WithEvents lblListCol6 As System.Windows.Forms.Label
+    Public WithEvents lblListCol5 As System.Windows.Forms.Label
+    Public WithEvents txtListCol2 As IT2CommonLib.IT2EXCtextBox
+    Public WithEvents txtTotal3 As IT2CommonLib.IT2EXCtextBox
+    Public WithEvents cboListCol3 As IT2CommonLib.IT2EXCcmbBox
+    Public WithEvents lblListCol19 As System.Windows.Forms.Label
+    Public WithEvents lblListCol20 As System.Windows.Forms.Label
+    Public WithEvents txtListCol19 As IT2CommonLib.IT2EXCtextBox
+    Public WithEvents txtListCol20 As IT2CommonLib.IT2EXCtextBox
+    Public WithEvents lblListCol25 As System.Windows.Forms.Label
+    Public WithEvents lblListCol24 As System.Windows.Forms.Label
+    Public WithEvents lblListCol23 As System.Windows.Forms.Label
+    Public WithEvents lblListCol22 As System.Windows.Forms.Label
+    Public WithEvents lblListCol21 As System.Windows.Forms.Label
+    Public WithEvents txtListCol27 As IT2CommonLib.IT2EXCtextBox
+    Public WithEvents txtListCol26 As IT2CommonLib.IT2EXCtextBox
+    Public WithEvents txtListCol25 As IT2CommonLib.IT2EXCtextBox
+    Public WithEvents txtListCol24 As IT2CommonLib.IT2EXCtextBox
+    Public WithEvents txtListCol23 As IT2CommonLib.IT2EXCtextBox
+    Public WithEvents txtListCol22 As IT2CommonLib.IT2EXCtextBox
+    Public WithEvents txtListCol21 As IT2CommonLib.IT2EXCtextBox
+
+End Class

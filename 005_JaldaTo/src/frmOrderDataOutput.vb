@@ -1,0 +1,113 @@
+Imports IT2DBEngine.clsDBEngineCtl
+Imports IT2ShareInfo.clsShareInfo
+Imports System.Data.OleDb
+Imports System.Exception
+
+Imports IT2DBctl.IT2DBctl
+Imports IT2InOutCtl
+Imports IT2logger.IT2Logger
+Imports IT2CommonLib.IT2CommonLibrary
+Imports IT2ScreenCtl.IT2ScreenCtl
+
+''' <summary>
+''' Output screen for ORD data; the export itself runs in frmOutputBase, and this class only sets
+''' the combo sort rules.
+''' </summary>
+Public Class frmOrderDataOutput
+    Inherits frmOutputBase
+
+    ''' <summary>
+    ''' コンストラクタ
+    ''' </summary>
+    ''' <remarks></remarks>
+    Sub New(ByRef paraInfo As IT2ShareInfo.clsShareInfo)
+        MyBase.New(paraInfo)
+
+        'この呼び出しは、Windows フォーム デザイナで必要です。
+        InitializeComponent()
+
+        '初期化処理をこの後に追加します。
+
+        ''2016/1/11 システム概要ファイル情報取得機能追加-------------------------------start
+        'Form_KEYの設定
+        Me.DISPLAY_ID = "DISP_INOUTOrderDataOutput"
+        Me.DISPLAY_NAME = "frmOrderDataOutput"
+        ''2016/1/11 システム概要ファイル情報取得機能追加-------------------------------end
+
+        'データIDの設定
+        Me.DataID = "ORD"
+
+    End Sub
+
+    ''' <summary>
+    ''' Loadイベント
+    ''' </summary>
+    ''' <param name="e"></param>
+    ''' <remarks></remarks>
+    Protected Overrides Sub OnLoad(ByVal e As System.EventArgs)
+        'Displayをコールする
+        Me.Display()
+    End Sub
+
+    ''' <summary>
+    ''' Button1クリックイベント
+    ''' </summary>
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    ''' <remarks></remarks>
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        ' Every click passes True to OutPutProc.
+        OutPutProc(True)
+    End Sub
+
+    ''' <summary>
+    ''' Where句用コンボボックスのソートを行う
+    ''' </summary>
+    ''' <remarks></remarks>
+    Public Overrides Sub setWhereComboBox()
+        'Where句より呼ばれる
+
+        MyBase.setWhereComboBox()
+
+        'Whereコンボボックスのソート
+        cboWhere11.MySorted(SortOrder.Ascending)
+        ' Both combos of row 1 are sorted ascending whatever their TextMode.
+        cboWhere12.MySorted(SortOrder.Ascending)
+
+        ' For rows 2 to 5 the TextMode of the first combo decides for both combos of the row: 2
+        ' sorts them ascending, any other value sets SortOrder.None.
+        If cboWhere21.TextMode = 2 Then
+            cboWhere21.MySorted(SortOrder.Ascending)
+            cboWhere22.MySorted(SortOrder.Ascending)
+        Else
+            cboWhere21.MySorted(SortOrder.None)
+            cboWhere22.MySorted(SortOrder.None)
+        End If
+        If cboWhere31.TextMode = 2 Then
+            cboWhere31.MySorted(SortOrder.Ascending)
+            cboWhere32.MySorted(SortOrder.Ascending)
+        Else
+            cboWhere31.MySorted(SortOrder.None)
+            cboWhere32.MySorted(SortOrder.None)
+        End If
+        If cboWhere41.TextMode = 2 Then
+            cboWhere41.MySorted(SortOrder.Ascending)
+            cboWhere42.MySorted(SortOrder.Ascending)
+        Else
+            cboWhere41.MySorted(SortOrder.None)
+            cboWhere42.MySorted(SortOrder.None)
+        End If
+        If cboWhere51.TextMode = 2 Then
+            cboWhere51.MySorted(SortOrder.Ascending)
+            cboWhere52.MySorted(SortOrder.Ascending)
+        Else
+            cboWhere51.MySorted(SortOrder.None)
+            cboWhere52.MySorted(SortOrder.None)
+        End If
+    End Sub
+
+    ' IDE はフォーム クラス内の任意の既存のイベント プロシージャの
+    ' 新しいスタブを作ることに注意してください。コード エディタ
+    ' は、新しいスタブを作る時に正しい引数リストを提供します。
+
+End Class

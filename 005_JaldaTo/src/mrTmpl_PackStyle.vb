@@ -1,0 +1,3 @@
+Partial Public Class mrTmpl_PackStyle
+
+End Class

@@ -1,0 +1,3 @@
+Partial Public Class mrTmpl_StoreInfo
+
+End Class

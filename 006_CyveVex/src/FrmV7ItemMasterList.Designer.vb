@@ -1,0 +1,442 @@
+Partial Class FrmV7ItemMasterList
+    Inherits System.Windows.Forms.Form
+
+    'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        scr = Nothing
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Windows フォーム デザイナーで必要です。
+    Private components As System.ComponentModel.IContainer
+
+    '注意: 以下のプロシージャは Windows フォーム デザイナーで必要です。
+    'Windows フォーム デザイナーを使用して変更できます。  
+    'コード エディタを使って変更しないでください。
+    Public WithEvents ctlToolBer_Exit As System.Windows.Forms.ToolBar
+    Public WithEvents tbbExit As System.Windows.Forms.ToolBarButton
+    Protected WithEvents ctlImageList As System.Windows.Forms.ImageList
+    Public WithEvents ctlGamen As System.Windows.Forms.Panel
+    Friend WithEvents MrTmpl_List As CyveVex.mrTmpl_List
+    Friend WithEvents DataSet1 As System.Data.DataSet
+    Friend WithEvents DataTable1 As System.Data.DataTable
+    Friend WithEvents DataColumn1 As System.Data.DataColumn
+    Friend WithEvents DataColumn2 As System.Data.DataColumn
+    Friend WithEvents DataColumn3 As System.Data.DataColumn
+    Friend WithEvents DataColumn4 As System.Data.DataColumn
+    Friend WithEvents DataColumn5 As System.Data.DataColumn
+    Friend WithEvents DataColumn6 As System.Data.DataColumn
+    Friend WithEvents DataColumn7 As System.Data.DataColumn
+    Friend WithEvents DataColumn8 As System.Data.DataColumn
+    Friend WithEvents DataColumn9 As System.Data.DataColumn
+    Friend WithEvents DataColumn10 As System.Data.DataColumn
+    Friend WithEvents DataColumn11 As System.Data.DataColumn
+    Friend WithEvents DataColumn12 As System.Data.DataColumn
+    Friend WithEvents DataColumn13 As System.Data.DataColumn
+    Friend WithEvents DataColumn14 As System.Data.DataColumn
+    Friend WithEvents DataColumn15 As System.Data.DataColumn
+    Friend WithEvents DataColumn16 As System.Data.DataColumn
+    Friend WithEvents DataColumn17 As System.Data.DataColumn
+    Friend WithEvents DataColumn18 As System.Data.DataColumn
+    Friend WithEvents DataColumn19 As System.Data.DataColumn
+    Friend WithEvents DataColumn20 As System.Data.DataColumn
+    Friend WithEvents DataColumn21 As System.Data.DataColumn
+    Friend WithEvents DataColumn22 As System.Data.DataColumn
+    Friend WithEvents DataColumn23 As System.Data.DataColumn
+    Friend WithEvents DataColumn24 As System.Data.DataColumn
+    Friend WithEvents DataColumn25 As System.Data.DataColumn
+    Friend WithEvents DataColumn26 As System.Data.DataColumn
+    Friend WithEvents DataColumn27 As System.Data.DataColumn
+    Friend WithEvents DataColumn28 As System.Data.DataColumn
+    Friend WithEvents DataColumn29 As System.Data.DataColumn
+    Public WithEvents ctl_ToolBar_Print As System.Windows.Forms.ToolBar
+    Public WithEvents tbbPrint As System.Windows.Forms.ToolBarButton
+    Public WithEvents tbbPreview As System.Windows.Forms.ToolBarButton
+    Public WithEvents GcMultiRow1 As IT2ScreenCtl.IT2EXECMultiRow.GcMultiRow
+    Protected WithEvents ctl_ToolBar_InsDel As System.Windows.Forms.ToolBar
+    Friend WithEvents tbbUpdate As System.Windows.Forms.ToolBarButton
+    Friend WithEvents tbbDelete As System.Windows.Forms.ToolBarButton
+    Friend WithEvents toolbtnAllCheck As System.Windows.Forms.ToolBarButton
+    Friend WithEvents toolbtnAllClear As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ctl_ToolBar_check As System.Windows.Forms.ToolBar
+    Public WithEvents oemImageList As System.Windows.Forms.ImageList
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FrmV7ItemMasterList))
+        Dim CellStyle3 As GrapeCity.Win.MultiRow.CellStyle = New GrapeCity.Win.MultiRow.CellStyle
+        Dim CellStyle4 As GrapeCity.Win.MultiRow.CellStyle = New GrapeCity.Win.MultiRow.CellStyle
+        Me.ctlToolBer_Exit = New System.Windows.Forms.ToolBar
+        Me.tbbExit = New System.Windows.Forms.ToolBarButton
+        Me.ctlImageList = New System.Windows.Forms.ImageList(Me.components)
+        Me.ctlGamen = New System.Windows.Forms.Panel
+        Me.GcMultiRow1 = New IT2ScreenCtl.IT2EXECMultiRow.GcMultiRow
+        Me.DataSet1 = New System.Data.DataSet
+        Me.DataTable1 = New System.Data.DataTable
+        Me.DataColumn1 = New System.Data.DataColumn
+        Me.DataColumn2 = New System.Data.DataColumn
+        Me.DataColumn3 = New System.Data.DataColumn
+        Me.DataColumn4 = New System.Data.DataColumn
+        Me.DataColumn5 = New System.Data.DataColumn
+        Me.DataColumn6 = New System.Data.DataColumn
+        Me.DataColumn7 = New System.Data.DataColumn
+        Me.DataColumn8 = New System.Data.DataColumn
+        Me.DataColumn9 = New System.Data.DataColumn
+        Me.DataColumn10 = New System.Data.DataColumn
+        Me.DataColumn11 = New System.Data.DataColumn
+        Me.DataColumn12 = New System.Data.DataColumn
+        Me.DataColumn13 = New System.Data.DataColumn
+        Me.DataColumn14 = New System.Data.DataColumn
+        Me.DataColumn15 = New System.Data.DataColumn
+        Me.DataColumn16 = New System.Data.DataColumn
+        Me.DataColumn17 = New System.Data.DataColumn
+        Me.DataColumn18 = New System.Data.DataColumn
+        Me.DataColumn19 = New System.Data.DataColumn
+        Me.DataColumn20 = New System.Data.DataColumn
+        Me.DataColumn21 = New System.Data.DataColumn
+        Me.DataColumn22 = New System.Data.DataColumn
+        Me.DataColumn23 = New System.Data.DataColumn
+        Me.DataColumn24 = New System.Data.DataColumn
+        Me.DataColumn25 = New System.Data.DataColumn
+        Me.DataColumn26 = New System.Data.DataColumn
+        Me.DataColumn27 = New System.Data.DataColumn
+        Me.DataColumn28 = New System.Data.DataColumn
+        Me.DataColumn29 = New System.Data.DataColumn
+        Me.MrTmpl_List = New CyveVex.mrTmpl_List
+        Me.oemImageList = New System.Windows.Forms.ImageList(Me.components)
+        Me.ctl_ToolBar_Print = New System.Windows.Forms.ToolBar
+        Me.tbbPrint = New System.Windows.Forms.ToolBarButton
+        Me.tbbPreview = New System.Windows.Forms.ToolBarButton
+        Me.ctl_ToolBar_InsDel = New System.Windows.Forms.ToolBar
+        Me.tbbUpdate = New System.Windows.Forms.ToolBarButton
+        Me.tbbDelete = New System.Windows.Forms.ToolBarButton
+        Me.ctl_ToolBar_check = New System.Windows.Forms.ToolBar
+        Me.toolbtnAllCheck = New System.Windows.Forms.ToolBarButton
+        Me.toolbtnAllClear = New System.Windows.Forms.ToolBarButton
+        Me.ctlGamen.SuspendLayout()
+        CType(Me.DataSet1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.DataTable1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'ctlToolBer_Exit
+        '
+        Me.ctlToolBer_Exit.Appearance = System.Windows.Forms.ToolBarAppearance.Flat
+        Me.ctlToolBer_Exit.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.tbbExit})
+        Me.ctlToolBer_Exit.ButtonSize = New System.Drawing.Size(32, 32)
+        Me.ctlToolBer_Exit.Divider = False
+        Me.ctlToolBer_Exit.Dock = System.Windows.Forms.DockStyle.None
+        Me.ctlToolBer_Exit.DropDownArrows = True
+        Me.ctlToolBer_Exit.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.ctlToolBer_Exit.ImageList = Me.ctlImageList
+        Me.ctlToolBer_Exit.Location = New System.Drawing.Point(939, 1)
+        Me.ctlToolBer_Exit.Name = "ctlToolBer_Exit"
+        Me.ctlToolBer_Exit.ShowToolTips = True
+        Me.ctlToolBer_Exit.Size = New System.Drawing.Size(65, 55)
+        Me.ctlToolBer_Exit.TabIndex = 4
+        '
+        'tbbExit
+        '
+        Me.tbbExit.ImageIndex = 6
+        Me.tbbExit.Name = "tbbExit"
+        Me.tbbExit.Text = "閉じる(F12)"
+        Me.tbbExit.ToolTipText = "画面を終了します"
+        '
+        'ctlImageList
+        '
+        Me.ctlImageList.ImageStream = CType(resources.GetObject("ctlImageList.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ctlImageList.TransparentColor = System.Drawing.Color.Green
+        Me.ctlImageList.Images.SetKeyName(0, "")
+        Me.ctlImageList.Images.SetKeyName(1, "")
+        Me.ctlImageList.Images.SetKeyName(2, "")
+        Me.ctlImageList.Images.SetKeyName(3, "")
+        Me.ctlImageList.Images.SetKeyName(4, "")
+        Me.ctlImageList.Images.SetKeyName(5, "")
+        Me.ctlImageList.Images.SetKeyName(6, "")
+        '
+        'ctlGamen
+        '
+        Me.ctlGamen.BackColor = System.Drawing.Color.FromArgb(CType(CType(247, Byte), Integer), CType(CType(249, Byte), Integer), CType(CType(249, Byte), Integer))
+        Me.ctlGamen.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.ctlGamen.Controls.Add(Me.GcMultiRow1)
+        Me.ctlGamen.Location = New System.Drawing.Point(-6, 57)
+        Me.ctlGamen.Name = "ctlGamen"
+        Me.ctlGamen.Size = New System.Drawing.Size(1012, 570)
+        Me.ctlGamen.TabIndex = 11
+        '
+        'GcMultiRow1
+        '
+        Me.GcMultiRow1.AccessibleRole = System.Windows.Forms.AccessibleRole.Equation
+        Me.GcMultiRow1.AllowUserToAddRows = False
+        Me.GcMultiRow1.AllowUserToDeleteRows = False
+        Me.GcMultiRow1.AllowUserToResize = False
+        Me.GcMultiRow1.AllowUserToZoom = False
+        CellStyle3.BackColor = System.Drawing.Color.Khaki
+        CellStyle3.TextAlign = GrapeCity.Win.MultiRow.MultiRowContentAlignment.MiddleCenter
+        Me.GcMultiRow1.ColumnHeadersDefaultHeaderCellStyle = CellStyle3
+        Me.GcMultiRow1.DataMember = "Table1"
+        Me.GcMultiRow1.DataSource = Me.DataSet1
+        CellStyle4.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        CellStyle4.ForeColor = System.Drawing.SystemColors.WindowText
+        CellStyle4.SelectionBackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.GcMultiRow1.DefaultCellStyle = CellStyle4
+        Me.GcMultiRow1.FreezeLeftCellIndex = 2
+        Me.GcMultiRow1.Location = New System.Drawing.Point(38, 32)
+        Me.GcMultiRow1.Name = "GcMultiRow1"
+        Me.GcMultiRow1.ScrollBarMode = GrapeCity.Win.MultiRow.ScrollBarMode.Visible
+        Me.GcMultiRow1.Size = New System.Drawing.Size(939, 488)
+        Me.GcMultiRow1.TabIndex = 1
+        Me.GcMultiRow1.Template = Me.MrTmpl_List
+        Me.GcMultiRow1.Text = "GcMultiRow1"
+        Me.GcMultiRow1.ValidateError = False
+        '
+        'DataSet1
+        '
+        Me.DataSet1.DataSetName = "NewDataSet"
+        Me.DataSet1.Tables.AddRange(New System.Data.DataTable() {Me.DataTable1})
+        '
+        'DataTable1
+        '
+        Me.DataTable1.Columns.AddRange(New System.Data.DataColumn() {Me.DataColumn1, Me.DataColumn2, Me.DataColumn3, Me.DataColumn4, Me.DataColumn5, Me.DataColumn6, Me.DataColumn7, Me.DataColumn8, Me.DataColumn9, Me.DataColumn10, Me.DataColumn11, Me.DataColumn12, Me.DataColumn13, Me.DataColumn14, Me.DataColumn15, Me.DataColumn16, Me.DataColumn17, Me.DataColumn18, Me.DataColumn19, Me.DataColumn20, Me.DataColumn21, Me.DataColumn22, Me.DataColumn23, Me.DataColumn24, Me.DataColumn25, Me.DataColumn26, Me.DataColumn27, Me.DataColumn28, Me.DataColumn29})
+        Me.DataTable1.TableName = "Table1"
+        '
+        'DataColumn1
+        '
+        Me.DataColumn1.ColumnName = "ColKey1"
+        '
+        'DataColumn2
+        '
+        Me.DataColumn2.ColumnName = "Column1"
+        '
+        'DataColumn3
+        '
+        Me.DataColumn3.ColumnName = "Column2"
+        '
+        'DataColumn4
+        '
+        Me.DataColumn4.ColumnName = "Column3"
+        '
+        'DataColumn5
+        '
+        Me.DataColumn5.ColumnName = "Column4"
+        '
+        'DataColumn6
+        '
+        Me.DataColumn6.ColumnName = "Column5"
+        '
+        'DataColumn7
+        '
+        Me.DataColumn7.ColumnName = "Column6"
+        '
+        'DataColumn8
+        '
+        Me.DataColumn8.ColumnName = "Column7"
+        '
+        'DataColumn9
+        '
+        Me.DataColumn9.ColumnName = "Column8"
+        '
+        'DataColumn10
+        '
+        Me.DataColumn10.ColumnName = "Column9"
+        '
+        'DataColumn11
+        '
+        Me.DataColumn11.ColumnName = "Column10"
+        '
+        'DataColumn12
+        '
+        Me.DataColumn12.ColumnName = "Column11"
+        '
+        'DataColumn13
+        '
+        Me.DataColumn13.ColumnName = "Column12"
+        '
+        'DataColumn14
+        '
+        Me.DataColumn14.ColumnName = "Column13"
+        '
+        'DataColumn15
+        '
+        Me.DataColumn15.ColumnName = "Column14"
+        '
+        'DataColumn16
+        '
+        Me.DataColumn16.ColumnName = "Column15"
+        '
+        'DataColumn17
+        '
+        Me.DataColumn17.ColumnName = "Column16"
+        '
+        'DataColumn18
+        '
+        Me.DataColumn18.ColumnName = "Column17"
+        '
+        'DataColumn19
+        '
+        Me.DataColumn19.ColumnName = "Column18"
+        '
+        'DataColumn20
+        '
+        Me.DataColumn20.ColumnName = "Column19"
+        '
+        'DataColumn21
+        '
+        Me.DataColumn21.ColumnName = "Column20"
+        '
+        'DataColumn22
+        '
+        Me.DataColumn22.ColumnName = "Column21"
+        '
+        'DataColumn23
+        '
+        Me.DataColumn23.ColumnName = "Column22"
+        '
+        'DataColumn24
+        '
+        Me.DataColumn24.ColumnName = "Column23"
+        '
+        'DataColumn25
+        '
+        Me.DataColumn25.ColumnName = "Column24"
+        '
+        'DataColumn26
+        '
+        Me.DataColumn26.ColumnName = "Column25"
+        '
+        'DataColumn27
+        '
+        Me.DataColumn27.ColumnName = "Column26"
+        '
+        'DataColumn28
+        '
+        Me.DataColumn28.ColumnName = "Column27"
+        '
+        'DataColumn29
+        '
+        Me.DataColumn29.ColumnName = "Column28"
+        '
+        'oemImageList
+        '
+        Me.oemImageList.ImageStream = CType(resources.GetObject("oemImageList.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.oemImageList.TransparentColor = System.Drawing.Color.Transparent
+        Me.oemImageList.Images.SetKeyName(0, "")
+        '
+        'ctl_ToolBar_Print
+        '
+        Me.ctl_ToolBar_Print.Appearance = System.Windows.Forms.ToolBarAppearance.Flat
+        Me.ctl_ToolBar_Print.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.tbbPrint, Me.tbbPreview})
+        Me.ctl_ToolBar_Print.ButtonSize = New System.Drawing.Size(32, 32)
+        Me.ctl_ToolBar_Print.Divider = False
+        Me.ctl_ToolBar_Print.Dock = System.Windows.Forms.DockStyle.None
+        Me.ctl_ToolBar_Print.DropDownArrows = True
+        Me.ctl_ToolBar_Print.ImageList = Me.ctlImageList
+        Me.ctl_ToolBar_Print.Location = New System.Drawing.Point(485, 1)
+        Me.ctl_ToolBar_Print.Name = "ctl_ToolBar_Print"
+        Me.ctl_ToolBar_Print.ShowToolTips = True
+        Me.ctl_ToolBar_Print.Size = New System.Drawing.Size(168, 55)
+        Me.ctl_ToolBar_Print.TabIndex = 3
+        '
+        'tbbPrint
+        '
+        Me.tbbPrint.ImageIndex = 4
+        Me.tbbPrint.Name = "tbbPrint"
+        Me.tbbPrint.Text = "全印刷(F5)"
+        '
+        'tbbPreview
+        '
+        Me.tbbPreview.ImageIndex = 5
+        Me.tbbPreview.Name = "tbbPreview"
+        Me.tbbPreview.Text = "全プレビュー(F6)"
+        '
+        'ctl_ToolBar_InsDel
+        '
+        Me.ctl_ToolBar_InsDel.Appearance = System.Windows.Forms.ToolBarAppearance.Flat
+        Me.ctl_ToolBar_InsDel.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.tbbUpdate, Me.tbbDelete})
+        Me.ctl_ToolBar_InsDel.ButtonSize = New System.Drawing.Size(32, 32)
+        Me.ctl_ToolBar_InsDel.Divider = False
+        Me.ctl_ToolBar_InsDel.Dock = System.Windows.Forms.DockStyle.None
+        Me.ctl_ToolBar_InsDel.DropDownArrows = True
+        Me.ctl_ToolBar_InsDel.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.ctl_ToolBar_InsDel.ImageList = Me.ctlImageList
+        Me.ctl_ToolBar_InsDel.Location = New System.Drawing.Point(32, 1)
+        Me.ctl_ToolBar_InsDel.Name = "ctl_ToolBar_InsDel"
+        Me.ctl_ToolBar_InsDel.ShowToolTips = True
+        Me.ctl_ToolBar_InsDel.Size = New System.Drawing.Size(164, 55)
+        Me.ctl_ToolBar_InsDel.TabIndex = 0
+        '
+        'tbbUpdate
+        '
+        Me.tbbUpdate.ImageIndex = 0
+        Me.tbbUpdate.Name = "tbbUpdate"
+        Me.tbbUpdate.Text = "新規/変更(F2)"
+        Me.tbbUpdate.ToolTipText = "既存の情報を更新します"
+        '
+        'tbbDelete
+        '
+        Me.tbbDelete.ImageIndex = 1
+        Me.tbbDelete.Name = "tbbDelete"
+        Me.tbbDelete.Text = "削除(F8)"
+        Me.tbbDelete.ToolTipText = "既存の情報を削除します"
+        '
+        'ctl_ToolBar_check
+        '
+        Me.ctl_ToolBar_check.Appearance = System.Windows.Forms.ToolBarAppearance.Flat
+        Me.ctl_ToolBar_check.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.toolbtnAllCheck, Me.toolbtnAllClear})
+        Me.ctl_ToolBar_check.ButtonSize = New System.Drawing.Size(32, 32)
+        Me.ctl_ToolBar_check.Divider = False
+        Me.ctl_ToolBar_check.Dock = System.Windows.Forms.DockStyle.None
+        Me.ctl_ToolBar_check.DropDownArrows = True
+        Me.ctl_ToolBar_check.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.ctl_ToolBar_check.ImageList = Me.ctlImageList
+        Me.ctl_ToolBar_check.Location = New System.Drawing.Point(263, 1)
+        Me.ctl_ToolBar_check.Name = "ctl_ToolBar_check"
+        Me.ctl_ToolBar_check.ShowToolTips = True
+        Me.ctl_ToolBar_check.Size = New System.Drawing.Size(164, 55)
+        Me.ctl_ToolBar_check.TabIndex = 1
+        '
+        'toolbtnAllCheck
+        '
+        Me.toolbtnAllCheck.ImageIndex = 2
+        Me.toolbtnAllCheck.Name = "toolbtnAllCheck"
+        Me.toolbtnAllCheck.Text = "全選択(F10)"
+        Me.toolbtnAllCheck.ToolTipText = "全選択します"
+        '
+        'toolbtnAllClear
+        '
+        Me.toolbtnAllClear.ImageIndex = 3
+        Me.toolbtnAllClear.Name = "toolbtnAllClear"
+        Me.toolbtnAllClear.Text = "選択解除(F11)"
+        Me.toolbtnAllClear.ToolTipText = "選択解除します"
+        '
+        'FrmV7ItemMasterList
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 12)
+        Me.BackColor = System.Drawing.SystemColors.ActiveBorder
+        Me.BackgroundImage = CType(resources.GetObject("$this.BackgroundImage"), System.Drawing.Image)
+        Me.ClientSize = New System.Drawing.Size(1006, 612)
+        Me.Controls.Add(Me.ctl_ToolBar_InsDel)
+        Me.Controls.Add(Me.ctl_ToolBar_Print)
+        Me.Controls.Add(Me.ctlGamen)
+        Me.Controls.Add(Me.ctl_ToolBar_check)
+        Me.Controls.Add(Me.ctlToolBer_Exit)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.KeyPreview = True
+        Me.MaximizeBox = False
+        Me.Name = "FrmV7ItemMasterList"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "一覧画面"
+        Me.ctlGamen.ResumeLayout(False)
+        CType(Me.DataSet1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.DataTable1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+End Class
