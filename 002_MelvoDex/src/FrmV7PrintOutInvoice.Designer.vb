@@ -1,5 +1,6 @@
 Partial Class FrmV7PrintOutInvoice
     Inherits SelsaRex.FrmV7BasePrintOut
+    Private components As System.ComponentModel.IContainer
 
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         If disposing AndAlso Not (components Is Nothing) Then

@@ -1,6 +1,7 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class FrmV7PrintOutInvoiceOption
     Inherits SelsaRex.FrmV7BasePrintOut
+    Private components As System.ComponentModel.IContainer
 
     'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
     <System.Diagnostics.DebuggerNonUserCode()> _

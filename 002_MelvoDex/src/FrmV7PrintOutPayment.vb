@@ -16,6 +16,8 @@ Public Class FrmV7PrintOutPayment
     Dim i As Integer = 0
     Public FuncDs As New IT2CommonLib.ClsFuncDataSet
     Dim dcWK As DataColumn
+    Dim InvDs, PayDs, PrintDataSet As DataSet, CodeListFile As String
+    Dim InputRow As DataRow, InvDrKeyAry(), PayDrKeyAry(), PayDrAry() As DataRow
 
     ''' <summary>
     ''' Loads and matches invoice and payment lines into the report dataset. Each invoice becomes

@@ -1,4 +1,5 @@
 Partial Class frmPrintOutInvoice
+    Private components As System.ComponentModel.IContainer
 #Region "Windows Form Designer generated code"
 
     Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)

@@ -1,5 +1,6 @@
 Partial Class frmPrintOutPayment
     Inherits SelsaRex.FrmBasePrintOut
+    Private components As System.ComponentModel.IContainer
 
 #Region "デストラクタ"
 

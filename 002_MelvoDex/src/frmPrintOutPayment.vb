@@ -10,6 +10,8 @@ Public Class frmPrintOutPayment
     Dim i As Integer = 0
     '共通関数Class宣言
     Dim FuncDs As New IT2CommonLib.ClsFuncDataSet
+    Dim InvDs, PayDs, PrintDataSet As DataSet, CodeListFile As String, dcWK As DataColumn
+    Dim InputRow As DataRow, InvDrKeyAry(), PayDrKeyAry(), PayDrAry() As DataRow
 #End Region
 
 #Region "コンストラクタ"

@@ -151,7 +151,7 @@ Public Class clsPrintOutProc
     ''' </summary>
     Public Function getDBdata(ByRef Ds As DataSet, _
                          ByVal ChainCodeUsed As Boolean, _
-                         ByVal UserCodeUsed As Boolean, _
+                         Optional ByVal UserCodeUsed As Boolean = False, _
                          Optional ByVal whereHash As IT2EXHashTable = Nothing) As Boolean
         Try
             Return getDBdata(Ds, ChainCodeUsed, UserCodeUsed, whereHash, "")
@@ -515,7 +515,7 @@ Public Class clsPrintOutProc
     ''' the setXsdDs methods.
     ''' </summary>
     Public Function startPrintOut(ByVal blnPreview As Boolean, _
-                                  ByVal blnUpdate As Boolean) As Boolean
+                                  Optional ByVal blnUpdate As Boolean = True) As Boolean
         Dim CReportCtl As clsPrint
         Dim V7ReportCtl As clsV7Print
         Try

@@ -8,7 +8,7 @@ Imports IT2ShareInfo
 Imports System.Data.SqlClient
 
 
-Public Class FrmTradeTelephone
+Partial Public Class FrmTradeTelephone
     Inherits frmBaseDetails
 
     Public Overrides Sub DisplayInit()

@@ -7,7 +7,7 @@ Imports IT2Com
 Imports IT2CommonLib
 Imports IT2Log.logging
 
-Public Class FrmTradeTelephone
+Partial Public Class FrmTradeTelephone
     Inherits IT2ScreenCtl.frmBaseDetails
 
     Private cllDetail As New Collection

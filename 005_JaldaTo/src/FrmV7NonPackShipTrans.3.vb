@@ -66,7 +66,7 @@ Partial Public Class FrmV7NonPackShipTrans
                     basePackNoLaw = info.USER_CODE + GetStringItem(row("OL_SELLER_BRANCH")) + GetStringItem(row("OL_FINL_DELV_CD"))
                     ' Only the last character of the service code is used, and an empty code adds
                     ' nothing.
-                    basePackNoLaw &= GetStringItem(row("OL_DISP_SPACE_CD")) & Right(GetStringItem(row("OL_DELV_SERVICE_CD")), 1)
+                    basePackNoLaw &= GetStringItem(row("OL_DISP_SPACE_CD")) & Strings.Right(GetStringItem(row("OL_DELV_SERVICE_CD")), 1)
                     '梱包NO連番データを取得
                     getPackNoSerial()
             End Select
@@ -194,13 +194,13 @@ Partial Public Class FrmV7NonPackShipTrans
                         ' Example: base "X" with serial 7 gives "X" + "0007" + "0". Every
                         ' normal-temperature number ends in a fixed "0" after the four-digit
                         ' serial. The low-temperature number below has no trailing digit.
-                        dr.Item("Column2") = basePackNoNomal + Left("0000", 4 - Len(PackNoNomal.ToString)) + PackNoNomal.ToString + "0"
+                        dr.Item("Column2") = basePackNoNomal + Strings.Left("0000", 4 - Len(PackNoNomal.ToString)) + PackNoNomal.ToString + "0"
                         PackNoNomal += 1
                     Else
                         If PackNoLaw > 9999 Then
                             PackNoLaw = 1
                         End If
-                        dr.Item("Column2") = basePackNoLaw + Left("0000", 4 - Len(PackNoLaw.ToString)) + PackNoLaw.ToString
+                        dr.Item("Column2") = basePackNoLaw + Strings.Left("0000", 4 - Len(PackNoLaw.ToString)) + PackNoLaw.ToString
                         PackNoLaw += 1
                     End If
                     dr = Nothing

@@ -7,14 +7,6 @@ Imports IT2Logger
 Partial Public Class FrmV7OrderDataCorrect
     Inherits System.Windows.Forms.Form
 
-    'DataSet1.xsd から生成される仮想テーブルに対する参照
-    Private ds As DataSet = New DataSet
-    'データに変更があった場合にTrueになる
-    Private EditIndexAry As New ArrayList
-
-    Private editColAry As New ArrayList()
-
-    Private KeyItemCollection As New ArrayList
 
 #Region "初期処理"
     '***********************************************************

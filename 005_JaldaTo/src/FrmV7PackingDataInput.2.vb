@@ -10,7 +10,7 @@ Imports CyveVex
 Imports GrapeCity.Win.MultiRow
 
 
-Public Class FrmV7PackingDataInput
+Partial Public Class FrmV7PackingDataInput
     Inherits IT2InOutCtl.FrmV7InputBase
 
 

@@ -64,7 +64,7 @@ Partial Public Class FrmV7PackingDataInput
             ' Each key adds " AND " after its condition, so the last five characters are cut. For
             ' example "A = '1' AND B = '2' AND " becomes "A = '1' AND B = '2'". This assumes
             ' DtDelPackingDetailKey holds at least one row.
-            strWhere = Left(strWhere, Len(strWhere) - 5)
+            strWhere = Strings.Left(strWhere, Len(strWhere) - 5)
 
             Return strWhere
 
@@ -115,7 +115,7 @@ Partial Public Class FrmV7PackingDataInput
             Next
             ' This cuts the trailing " AND " the same way, so DtDelPackingInfoKey is assumed to
             ' hold at least one row.
-            strWhere = Left(strWhere, Len(strWhere) - 5)
+            strWhere = Strings.Left(strWhere, Len(strWhere) - 5)
 
             Return strWhere
 

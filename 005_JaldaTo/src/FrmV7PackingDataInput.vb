@@ -7,7 +7,7 @@ Imports System.IO.File
 Imports IT2DBEngine.clsDBConnect
 Imports IT2DBEngine.clsDBErrorCheck
 Imports IT2DBEngine.clsDBException
-Public Class FrmV7PackingDataInput
+Partial Public Class FrmV7PackingDataInput
     Private calc As New IT2CommonLib.ClsFuncCalculation
     Private INPUT_ROW As String = "INPUT_ROW_NO"
     Private ParentInsertFlg As Boolean = True

@@ -1,6 +1,7 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class FrmV7PellelioDataInput
     Inherits JaldaTo.FrmV7PackingDataInput
+    Private components As System.ComponentModel.IContainer
 
     'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -37,7 +37,7 @@ Partial Public Class FrmV7PickPackingDataInput
                                                   pSpace & pAnd & pSpace
                     Next
                 Next
-                flagWhere = Left(flagWhere, Len(flagWhere) - 5)
+                flagWhere = Strings.Left(flagWhere, Len(flagWhere) - 5)
 
                 For Each dr1 As DataRow In DtShipQuantInfo.Select(c_REC_CODE & pEqual & pSQ & recCode & pSQ)
                     Dim vItemname As String = GetStringItem(dr1(c_ITEM_NAME))

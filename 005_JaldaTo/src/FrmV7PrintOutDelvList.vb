@@ -6,6 +6,9 @@ Imports IT2DBEngine
 Imports System.IO
 Public Class FrmV7PrintOutDelvList
     Inherits FrmV7BasePrintOut
+    Private GnSetFile As String
+    Private GnXml As clsGeneralXml
+    Private Const c_CHECKED As String = "CHECKED"
 
     '****************************************************************************
 

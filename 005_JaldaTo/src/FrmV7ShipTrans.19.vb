@@ -5,6 +5,7 @@ Imports System.IO
 Imports System.Runtime.InteropServices
 Imports System.Data.SqlClient
 Imports GrapeCity.Win.MultiRow
+Imports IT2CommonLib
 
 Imports IT2Communication.ClsIT2Conect
 Imports IT2ConstDefine.ClsIT2ConstDefine

@@ -328,7 +328,7 @@ Partial Public Class FrmV7ShipTrans
                     ' Chain 17001 chooses its update routine by chain code; any other code falls
                     ' through to the default routine for that chain.
                     If info.CHAIN_CODE = "7000000000002" Then
-                        If setTransUpdate_YorkMart() = False Then
+                        If setTransUpdate_NorreMex() = False Then
                             Return False
                         End If
                     ElseIf info.CHAIN_CODE = "7000000000003" Then
@@ -336,7 +336,7 @@ Partial Public Class FrmV7ShipTrans
                             Return False
                         End If
                     Else
-                        If setTransUpdate_7andi() = False Then
+                        If setTransUpdate_YB() = False Then
                             Return False
                         End If
                     End If

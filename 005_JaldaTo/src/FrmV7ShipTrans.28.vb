@@ -316,7 +316,7 @@ Partial Public Class FrmV7ShipTrans
                     End If
 
                     'Keyの列を全て取得
-                    HashIndex = GetIndexList_YorkMart(ditem, drp)          '2014/04/18 修正欄追加
+                    HashIndex = GetIndexList_NorreMex(ditem, drp)          '2014/04/18 修正欄追加
 
                     If Not AryCreateIndex.Contains(key) Then
 
@@ -324,8 +324,8 @@ Partial Public Class FrmV7ShipTrans
                         CreateCDRecord_YorkMart(swCSVWriter, HashIndex)
 
                         'EF行の出力
-                        CreateEFRecord_YorkMart("E", swCSVWriter, HashIndex)
-                        CreateEFRecord_YorkMart("F", swCSVWriter, HashIndex)
+                        CreateEFRecord_NorreMex("E", swCSVWriter, HashIndex)
+                        CreateEFRecord_NorreMex("F", swCSVWriter, HashIndex)
 
                     End If
 

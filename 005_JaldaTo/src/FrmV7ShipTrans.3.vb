@@ -177,7 +177,7 @@ Partial Public Class FrmV7ShipTrans
                                         Exit Function
                                     End If
                                 Else
-                                    If OutputDS2CSV_Packing_7andi(OutDs, OutPackingDs, info.DIR_WK & OutFilePackingName) = False Then
+                                    If OutputDS2CSV_Packing_YB(OutDs, OutPackingDs, info.DIR_WK & OutFilePackingName) = False Then
                                         MsgBox("送信ファイル出力処理にてエラーが発生しました", MsgBoxStyle.Exclamation, Me.Text)
                                         CreateCSVFile = False
                                         Exit Function
@@ -810,7 +810,7 @@ Partial Public Class FrmV7ShipTrans
                                 ' These are the same exact chain code comparisons as in the
                                 ' packing branch. Other codes under 17001 use the Else writer.
                                 If info.CHAIN_CODE = "7000000000002" Then
-                                    If OutputDS2CSV_Shipment_Yorkmart(OutDs, info.DIR_WK & OutFileShipmentName) = False Then
+                                    If OutputDS2CSV_Shipment_Norremex(OutDs, info.DIR_WK & OutFileShipmentName) = False Then
                                         MsgBox("送信ファイル出力処理にてエラーが発生しました", MsgBoxStyle.Exclamation, Me.Text)
                                         CreateCSVFile = False
                                         Exit Function

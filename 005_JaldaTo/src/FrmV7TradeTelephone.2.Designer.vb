@@ -1,4 +1,3 @@
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class FrmV7TradeTelephone
     Inherits IT2ScreenCtl.frmBaseDetailsMR
     Friend WithEvents ToolBar1 As System.Windows.Forms.ToolBar

@@ -8,7 +8,6 @@ Imports SelsaRex
 Imports CyveVex
 Imports IT2History
 
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class FrmV7TradeTelephone
     Inherits IT2ScreenCtl.frmBaseDetailsMR
 #Region "初期データ設定"

@@ -6,8 +6,7 @@ Imports IT2ScreenCtl
 Imports System.Drawing.Printing
 Imports IT2ShareInfo
 
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
-Public Class FrmV7TradeTelephone
+Partial Public Class FrmV7TradeTelephone
     Inherits frmBaseDetailsMR
 
 

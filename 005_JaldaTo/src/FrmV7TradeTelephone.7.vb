@@ -11,7 +11,7 @@ Imports IT2InOutCtl
 Imports JaldaTo.gltV7EnumTypeOrd
 Imports IT2PrintOut.frmIT2ReportViewer
 
-Public Class FrmV7TradeTelephone
+Partial Public Class FrmV7TradeTelephone
     Inherits IT2ScreenCtl.frmBaseDetailsMR
 
 

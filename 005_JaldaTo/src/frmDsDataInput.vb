@@ -95,7 +95,7 @@ Public Class frmDsDataInput
             End If
 
             Me.Enabled = False
-            pThreadDisplay = New clsThreadDisplay()
+            pThreadDisplay = New IT2InOutCtl.clsThreadDisplay()
             pThreadDisplay.DisplayStartProc()
 
             '固定長ファイルの入力を実行（実行中にエラーが発生すればCatchし、メッセージをだしてreturn） 

@@ -2,6 +2,7 @@ Option Explicit On
 
 Partial Class frmPrintOutOrderPick
     Inherits SelsaRex.FrmBasePrintOut
+    Private components As System.ComponentModel.IContainer
 
     'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)

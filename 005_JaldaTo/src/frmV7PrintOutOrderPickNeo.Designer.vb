@@ -3,6 +3,7 @@ Option Explicit On
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class FrmV7PrintOutOrderPickNeo
     Inherits SelsaRex.FrmV7BasePrintOut
+    Private components As System.ComponentModel.IContainer
 
     'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -1,6 +1,7 @@
 Imports System.Data.OleDb
 Imports System.Windows.Forms
 Imports GrapeCity.Win.MultiRow
+Imports IT2CommonLib
 
 Imports System.IO
 Imports System.Runtime.InteropServices
@@ -62,7 +63,7 @@ Partial Public Class FrmV7ShipTrans
                 ' count unchanged.
                 If wPackingList.Length > 0 Then
                     For Each wwDr As DataRow In wPackingList
-                        SendRecord = SetPackingRecord_NorreMex(RecIndent, wOutDr1, wwDr)
+                        SendRecord = SetPackingRecord_YorkMart(RecIndent, wOutDr1, wwDr)
                         'データの書き込み
                         outf.WriteLine(removeC(SendRecord))
                         ' This method never resets SendRecordCount, so the count carries across

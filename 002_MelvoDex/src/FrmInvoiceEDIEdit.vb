@@ -1,0 +1,246 @@
+Option Strict Off
+Option Explicit On
+
+''' <summary>
+''' EDI外請求データ編集：請求修正で選んだ明細キー（KEY_COLUMNS）・期間のEDI外データを一覧で追加・修正・削除する。
+''' SQL・項目は画面定義 DISP_FrmInvoiceEDIEdit の拡張値による
+''' </summary>
+Public Class FrmInvoiceEDIEdit
+
+#Region "変数"
+    Private info As IT2ShareInfo.clsShareInfo
+    Private scr As IT2ScreenCtl.clsScreenCtl
+    Private keyListDataRow() As DataRow
+    Private keyStart As String
+    Private keyEnd As String
+    Private editDs As DataSet
+    Private BeforeIndexNo As String
+
+    Private Const DISPLAY_ID As String = "DISP_FrmInvoiceEDIEdit"
+    Private Const c_TABLE As String = "CREDITSALE_LIST"
+    Private Const c_INDEX As String = "CL_INDEX"
+    Private Const c_EDI_OUT As String = "1"    'オンライン区分：EDI外
+#End Region
+
+#Region "コンストラクタ"
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
+    Public Sub New(ByRef paraInfo As IT2ShareInfo.clsShareInfo, _
+                   ByVal paraKeyListDataRow() As DataRow, _
+                   ByVal paraStart As String, _
+                   ByVal paraEnd As String)
+        MyBase.New()
+        InitializeComponent()
+        info = paraInfo
+        keyListDataRow = paraKeyListDataRow
+        keyStart = paraStart
+        keyEnd = paraEnd
+    End Sub
+#End Region
+
+#Region "Form制御"
+    Protected Overrides Sub OnLoad(ByVal e As System.EventArgs)
+        MyBase.OnLoad(e)
+        Try
+            scr = New IT2ScreenCtl.clsScreenCtl(info.DBECTL, info.CHAIN_CODE, info.USER_CODE)
+            scr.initScreen(System.IO.Path.Combine(info.DIR_CHAIN_XML, DISPLAY_ID & ".xml"))
+            Me.Text = scr.getMyTitle()
+
+            txtStart.Text = keyStart
+            txtEnd.Text = keyEnd
+            For Each col As String In getList("KEY_COLUMNS")
+                lblKey.Text &= keyListDataRow(0)(col) & " "
+            Next
+
+            GetEditData()
+        Catch ex As Exception
+            MsgBox("画面の作成に失敗しました" & vbCrLf & ex.Message & vbCrLf & ex.StackTrace, MsgBoxStyle.Exclamation, Me.Text)
+            Me.Close()
+        End Try
+    End Sub
+
+    Protected Overrides Sub OnClosing(ByVal e As System.ComponentModel.CancelEventArgs)
+        If Not IsNothing(editDs) Then
+            grdEdit.EndEdit()
+            If Not IsNothing(editDs.GetChanges) Then
+                If MsgBox("変更が保存されていません。閉じてもよろしいですか？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.No Then
+                    e.Cancel = True
+                End If
+            End If
+        End If
+        MyBase.OnClosing(e)
+    End Sub
+#End Region
+
+#Region "データ取得"
+    ''' <summary>
+    ''' 明細キー・EDI外のデータを取得し、期間内のものを一覧に表示する
+    ''' </summary>
+    Private Sub GetEditData()
+        Dim engine As IT2DBEngine.clsBaseEngine = GetEngine()
+        Dim whereHash As New IT2CommonLib.IT2EXHashTable
+        Dim dateCol As String = scr.getExtraValue("DATE_COLUMN")
+        Dim strDate As String
+
+        scr.setDBWhereHashChainCode(c_TABLE, whereHash)
+        scr.setDBWhereHashUserCode(c_TABLE, whereHash)
+        For Each col As String In getList("KEY_COLUMNS")
+            whereHash.Add(col, keyListDataRow(0)(col))
+        Next
+        whereHash.Add(scr.getExtraValue("ONLINE_TYPE_COLUMN"), c_EDI_OUT)
+
+        editDs = New DataSet
+        If engine.getDataDataSet(editDs, scr.getExtraValue("SQLID"), whereHash, New IT2CommonLib.IT2EXHashTable) = False Then
+            Throw New Exception("EDI外データの取得に失敗しました" & vbCrLf & engine.ERR_MSG)
+        End If
+
+        '期間外のデータを除く
+        For Each dr As DataRow In editDs.Tables(0).Select()
+            If IsDate(dr(dateCol)) Then
+                strDate = Format(CDate(dr(dateCol)), "yyyyMMdd")
+            Else
+                strDate = dr(dateCol) & ""
+            End If
+            If strDate < keyStart OrElse strDate > keyEnd Then editDs.Tables(0).Rows.Remove(dr)
+        Next
+        editDs.AcceptChanges()
+
+        '編集項目のみ表示
+        Dim editCols As ArrayList = getList("EDIT_COLUMNS")
+        Dim titles As ArrayList = getList("EDIT_TITLES")
+        grdEdit.DataSource = editDs.Tables(0)
+        For Each c As DataGridViewColumn In grdEdit.Columns
+            c.Visible = editCols.Contains(c.DataPropertyName)
+            If c.Visible AndAlso editCols.IndexOf(c.DataPropertyName) < titles.Count Then
+                c.HeaderText = titles(editCols.IndexOf(c.DataPropertyName))
+            End If
+        Next
+    End Sub
+#End Region
+
+#Region "ToolBar処理"
+    Private Sub ToolBar1_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar1.ButtonClick
+        Try
+            Select Case Me.ToolBar1.Buttons.IndexOf(e.Button)
+                Case 0
+                    If MsgBox("保存してもよろしいですか？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.No Then
+                        Exit Sub
+                    End If
+                    If UpdateData() = False Then
+                        MsgBox("更新処理に失敗しました", MsgBoxStyle.Exclamation, Me.Text)
+                        Exit Sub
+                    End If
+                    MsgBox("保存が完了しました", MsgBoxStyle.Information, Me.Text)
+                    GetEditData()
+                Case 1
+                    For Each r As DataGridViewRow In grdEdit.SelectedRows
+                        If Not r.IsNewRow Then grdEdit.Rows.Remove(r)
+                    Next
+                Case 2
+                    Me.Close()
+            End Select
+        Catch ex As Exception
+            MsgBox("更新処理に失敗しました" & vbCrLf & ex.Message & vbCrLf & ex.StackTrace, MsgBoxStyle.Exclamation, Me.Text)
+        End Try
+    End Sub
+#End Region
+
+#Region "データ更新"
+    ''' <summary>
+    ''' 追加・修正・削除された行を１トランザクションで反映する
+    ''' </summary>
+    Private Function UpdateData() As Boolean
+        Dim engine As IT2DBEngine.clsBaseEngine = GetEngine()
+        Dim sqlEdit As New IT2DBEngine.clsSQLEdit
+        Dim dbRow As DataRow = Nothing
+        Dim sql As String
+        Dim valueHash As IT2CommonLib.IT2EXHashTable
+        Dim keyHash As IT2CommonLib.IT2EXHashTable
+        Dim updCol As String = scr.getExtraValue("UPDATE")
+
+        grdEdit.EndEdit()
+        engine.engineTransStart()
+        Try
+            For Each dr As DataRow In editDs.Tables(0).Select("", "", DataViewRowState.Added Or DataViewRowState.ModifiedCurrent Or DataViewRowState.Deleted)
+                valueHash = New IT2CommonLib.IT2EXHashTable
+                keyHash = New IT2CommonLib.IT2EXHashTable
+                Select Case dr.RowState
+                    Case DataRowState.Added
+                        '明細キー・EDI外区分・キー番号は請求修正の対象から設定
+                        dr(engine.getChainCodeDBColumn(c_TABLE)) = info.CHAIN_CODE
+                        dr(engine.getUserCodeDBColumn(c_TABLE)) = info.USER_CODE
+                        For Each col As String In getList("KEY_COLUMNS")
+                            dr(col) = keyListDataRow(0)(col)
+                        Next
+                        dr(scr.getExtraValue("ONLINE_TYPE_COLUMN")) = c_EDI_OUT
+                        dr(c_INDEX) = getIndexNo()
+                        dr(updCol) = Now
+                        For Each c As DataColumn In dr.Table.Columns
+                            If Not IsDBNull(dr(c)) Then valueHash.Add(c.ColumnName, dr(c))
+                        Next
+                        engine.makeDataRowInsert(dbRow, scr.getExtraValue("INSERT_SQL_ID"))
+                        sql = sqlEdit.makeSQLInsert(dbRow, valueHash)
+                    Case DataRowState.Modified
+                        For Each col As String In getList("EDIT_COLUMNS")
+                            valueHash.Add(col, dr(col))
+                        Next
+                        valueHash.Add(updCol, Now)
+                        keyHash.Add(c_INDEX, dr(c_INDEX))
+                        engine.makeDataRowUpdate(dbRow, scr.getExtraValue("UPDATE_SQL_ID"))
+                        sql = sqlEdit.makeSQLUpdate(dbRow, valueHash, keyHash, New IT2CommonLib.IT2EXHashTable, "")
+                    Case Else
+                        keyHash.Add(c_INDEX, dr(c_INDEX, DataRowVersion.Original))
+                        sql = "DELETE FROM " & c_TABLE & " " & sqlEdit.makeSQLWhere(keyHash, "")
+                End Select
+
+                If engine.executeSQL(sql) <> 0 Then
+                    engine.engineTransRollBack()
+                    Return False
+                End If
+            Next
+            engine.engineTransCommit()
+            editDs.AcceptChanges()
+            Return True
+        Catch ex As Exception
+            engine.engineTransRollBack()
+            Throw
+        End Try
+    End Function
+#End Region
+
+#Region "共通"
+    Private Function GetEngine() As IT2DBEngine.clsBaseEngine
+        Dim engine As IT2DBEngine.clsBaseEngine = info.DBECTL.getEngine(scr.getExtraValue("ENGINE"))
+        If engine.engineStatus = False Then engine.engineStart(True)
+        Return engine
+    End Function
+
+    ''' <summary>
+    ''' カンマ区切りの拡張値を一覧にする
+    ''' </summary>
+    Private Function getList(ByVal strExtraName As String) As ArrayList
+        Dim ary As New ArrayList
+        For Each s As String In (scr.getExtraValue(strExtraName) & "").Split(","c)
+            If s.Trim <> String.Empty Then ary.Add(s.Trim)
+        Next
+        Return ary
+    End Function
+
+    ''' <summary>
+    ''' 新規行のキー番号（FrmInvoiceFixDataInput と同じ yyMMddHHmmssfff）
+    ''' </summary>
+    Private Function getIndexNo() As String
+        Dim indexNo As String = Format(Now, "yyMMddHHmmssfff")
+        Do While BeforeIndexNo = indexNo
+            System.Threading.Thread.Sleep(1)
+            indexNo = Format(Now, "yyMMddHHmmssfff")
+        Loop
+        BeforeIndexNo = indexNo
+        Return indexNo
+    End Function
+#End Region
+
+End Class

@@ -1,0 +1,30 @@
+Namespace IT2CommonLib
+
+    ''' <summary>DB の値と DataRow の受け渡し</summary>
+    Public Class ClsFuncDataSet
+
+        ''' <summary>DB の値を文字列にする(DBNull・Nothing は空文字)</summary>
+        Public Function DB2String(ByVal obj As Object) As String
+            Return GetStringItem(obj)
+        End Function
+
+        ''' <summary>列の型区分。1 = 数値、0 = それ以外</summary>
+        Public Function getColType(ByVal dr As DataRow, ByVal columnName As String) As Integer
+            Select Case Type.GetTypeCode(dr.Table.Columns(columnName).DataType)
+                Case TypeCode.Byte, TypeCode.SByte, TypeCode.Int16, TypeCode.UInt16, TypeCode.Int32, TypeCode.UInt32,
+                     TypeCode.Int64, TypeCode.UInt64, TypeCode.Single, TypeCode.Double, TypeCode.Decimal
+                    Return 1
+                Case Else
+                    Return 0
+            End Select
+        End Function
+
+        ''' <summary>値を DataRow の列に入れる。値が DBNull・Nothing のときは入れない</summary>
+        Public Sub setObj2DrNoNull(ByVal dr As DataRow, ByVal columnName As String, ByVal obj As Object)
+            If obj Is Nothing OrElse IsDBNull(obj) Then Exit Sub
+            dr(columnName) = obj
+        End Sub
+
+    End Class
+
+End Namespace

@@ -1,0 +1,7 @@
+Namespace IT2ShareInfo
+
+    Public Enum IT2ScreenID
+        ClaimTransIDasV7 = 2
+    End Enum
+
+End Namespace

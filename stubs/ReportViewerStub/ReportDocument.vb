@@ -1,0 +1,170 @@
+' 代替: 帳票レイアウトエンジン (.rpt を描く外部の帳票レンダラ)。IT2PrintCtl から呼ばれる簡易版で、
+' 印刷データ (DataSet の最初の表) を題名つきの 1 つの表として見せ、System.Drawing.Printing で印刷する。
+' レイアウト (.rpt) は描かない (題名が空ならそのファイル名を題名にする)。
+'
+' API:
+'   New ReportDocument(title As String, data As DataSet, layoutFile As String)
+'   ShowPreview(owner As IWin32Window) As Boolean   プレビュー画面 (表、[印刷] [プリンタ設定] [閉じる])。印刷したら True
+'   Print(printerName As String, copies As Integer) As Boolean   すぐ印刷 (printerName が空なら PrinterSettings / 既定のプリンタ)。印刷したら True
+'   ShowPrinterSettings(owner As IWin32Window) As Boolean   プリンタ選択画面。OK なら PrinterSettings を置き換えて True
+'   PrinterSettings As PrinterSettings   次の印刷に使う設定
+'   Printed As Boolean   一度でも印刷したか (呼び出し側の PrintOutFlg)
+'   ErrorMessage As String   印刷できなかった理由
+Imports System.Drawing.Printing
+
+Namespace ReportViewerStub
+    Public Class ReportDocument
+        Implements IDisposable
+
+        Friend ReadOnly Property Title As String
+        Friend ReadOnly Property Table As DataTable
+        Public Property PrinterSettings As New PrinterSettings
+        Public ReadOnly Property Printed As Boolean
+        Public ReadOnly Property ErrorMessage As String = ""
+        Private _rowPos As Integer
+        Private _page As Integer
+
+        Public Sub New(title As String, data As DataSet, layoutFile As String)
+            If String.IsNullOrEmpty(title) AndAlso Not String.IsNullOrEmpty(layoutFile) Then title = IO.Path.GetFileNameWithoutExtension(layoutFile)
+            Me.Title = If(title, "")
+            Table = If(data IsNot Nothing AndAlso data.Tables.Count > 0, data.Tables(0), New DataTable)
+        End Sub
+
+        Public Function ShowPrinterSettings(owner As IWin32Window) As Boolean
+            Using dlg As New PrintDialog With {.PrinterSettings = PrinterSettings.Clone(), .UseEXDialog = True, .AllowSomePages = False}
+                If dlg.ShowDialog(owner) <> DialogResult.OK Then Return False
+                PrinterSettings = dlg.PrinterSettings
+                Return True
+            End Using
+        End Function
+
+        Public Function Print(printerName As String, copies As Integer) As Boolean
+            Dim ps = PrinterSettings.Clone()
+            If Not String.IsNullOrEmpty(printerName) Then ps.PrinterName = printerName
+            If copies > 0 Then ps.Copies = CShort(copies)
+            Return PrintWith(ps)
+        End Function
+
+        Private Function PrintWith(ps As PrinterSettings) As Boolean
+            Try
+                If Not ps.IsValid Then Throw New InvalidPrinterException(ps)
+                Using doc = CreateDocument()
+                    doc.PrinterSettings = ps
+                    doc.Print()
+                End Using
+                _Printed = True
+                Return True
+            Catch ex As Exception
+                _ErrorMessage = ex.Message
+                Return False
+            End Try
+        End Function
+
+        ' 表を行ごとに描く文書 (列幅は内容の幅の比で用紙幅に収める)
+        Friend Function CreateDocument() As PrintDocument
+            Dim doc As New PrintDocument With {.DocumentName = Title}
+            AddHandler doc.BeginPrint, Sub()
+                                           _rowPos = 0 : _page = 0
+                                       End Sub
+            AddHandler doc.PrintPage, AddressOf PrintPage
+            Return doc
+        End Function
+
+        Private Sub PrintPage(sender As Object, e As PrintPageEventArgs)
+            Dim g = e.Graphics, m = e.MarginBounds
+            _page += 1
+            Using tf As New Font(Control.DefaultFont.FontFamily, 14, FontStyle.Bold), f As New Font(Control.DefaultFont.FontFamily, 8)
+                g.DrawString(Title, tf, Brushes.Black, m.Left, m.Top)
+                g.DrawString(Now.ToString("yyyy/MM/dd HH:mm") & "  P." & _page, f, Brushes.Black, m.Right - 150, m.Top)
+                Dim y = m.Top + tf.GetHeight(g) + 8
+                Dim lh = f.GetHeight(g) + 4
+                Dim widths = ColumnWidths(g, f, m.Width)
+                Dim x As Single = m.Left
+                For i = 0 To Table.Columns.Count - 1
+                    g.FillRectangle(Brushes.Gainsboro, x, y, widths(i), lh)
+                    DrawCell(g, Table.Columns(i).Caption, f, x, y, widths(i), lh)
+                    x += widths(i)
+                Next
+                y += lh
+                While _rowPos < Table.Rows.Count AndAlso y + lh <= m.Bottom
+                    Dim r = Table.Rows(_rowPos)
+                    x = m.Left
+                    For i = 0 To Table.Columns.Count - 1
+                        DrawCell(g, If(r.RowState = DataRowState.Deleted, "", r(i).ToString()), f, x, y, widths(i), lh)
+                        x += widths(i)
+                    Next
+                    y += lh
+                    _rowPos += 1
+                End While
+            End Using
+            e.HasMorePages = _rowPos < Table.Rows.Count
+        End Sub
+
+        Private Shared Sub DrawCell(g As Graphics, s As String, f As Font, x As Single, y As Single, w As Single, h As Single)
+            g.DrawRectangle(Pens.Gray, x, y, w, h)
+            Using sf As New StringFormat With {.Trimming = StringTrimming.EllipsisCharacter, .FormatFlags = StringFormatFlags.NoWrap, .LineAlignment = StringAlignment.Center}
+                g.DrawString(s, f, Brushes.Black, New RectangleF(x + 2, y, w - 4, h), sf)
+            End Using
+        End Sub
+
+        Private Function ColumnWidths(g As Graphics, f As Font, total As Single) As Single()
+            Dim n = Table.Columns.Count
+            Dim w(Math.Max(0, n - 1)) As Single
+            If n = 0 Then Return w
+            For i = 0 To n - 1
+                w(i) = g.MeasureString(Table.Columns(i).Caption, f).Width
+                For Each r As DataRow In Table.Rows.Cast(Of DataRow).Take(50)
+                    If r.RowState <> DataRowState.Deleted Then w(i) = Math.Max(w(i), g.MeasureString(r(i).ToString(), f).Width)
+                Next
+                w(i) = Math.Min(w(i) + 6, 300)
+            Next
+            Dim sum = w.Sum()
+            For i = 0 To n - 1
+                w(i) = w(i) * total / sum
+            Next
+            Return w
+        End Function
+
+        Public Function ShowPreview(owner As IWin32Window) As Boolean
+            Using frm As New PreviewForm(Me)
+                frm.ShowDialog(owner)
+            End Using
+            Return Printed
+        End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
+
+        ' プレビュー画面: 題名、表、[印刷] [プリンタ設定] [閉じる]
+        Private Class PreviewForm
+            Inherits Form
+            Private ReadOnly _doc As ReportDocument
+
+            Public Sub New(doc As ReportDocument)
+                _doc = doc
+                Text = "印刷プレビュー - " & doc.Title
+                Size = New Size(900, 600)
+                StartPosition = FormStartPosition.CenterParent
+                Dim bar As New FlowLayoutPanel With {.Dock = DockStyle.Top, .Height = 34}
+                Dim btnPrint As New Button With {.Text = "印刷", .Name = "btnPrint"}
+                Dim btnSet As New Button With {.Text = "プリンタ設定", .Name = "btnPrinter", .Width = 100}
+                Dim btnClose As New Button With {.Text = "閉じる", .Name = "btnClose"}
+                bar.Controls.AddRange(New Control() {btnPrint, btnSet, btnClose})
+                Dim lbl As New Label With {.Text = doc.Title, .Dock = DockStyle.Top, .Height = 28, .Font = New Font(Font.FontFamily, 12, FontStyle.Bold), .TextAlign = ContentAlignment.MiddleLeft}
+                Dim grid As New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False, .AllowUserToDeleteRows = False,
+                    .DataSource = doc.Table, .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.DisplayedCells, .RowHeadersVisible = False}
+                Controls.AddRange(New Control() {grid, lbl, bar})
+                AddHandler btnClose.Click, Sub() Close()
+                AddHandler btnSet.Click, Sub() _doc.ShowPrinterSettings(Me)
+                AddHandler btnPrint.Click, Sub()
+                                               If _doc.PrintWith(_doc.PrinterSettings) Then
+                                                   Close()
+                                               Else
+                                                   MessageBox.Show(Me, "印刷できませんでした" & vbCrLf & _doc.ErrorMessage, Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                                               End If
+                                           End Sub
+                CancelButton = btnClose
+            End Sub
+        End Class
+    End Class
+End Namespace
