@@ -7,6 +7,8 @@ top=$(cd "$(dirname "$0")/.." && pwd)
 root=${1:-${AE_RUN_DIR:-$top/out/run}}
 mkdir -p "$root/bin"
 cp -r "$top/runtime/." "$root/"
-cp -r "$top/004_quateRen/src/bin/Debug/." "$root/bin/"
+bin="$top/004_quateRen/src/bin/Debug"
+[ -n "$AE_BUILD_DIR" ] && bin="$AE_BUILD_DIR/bin/quateRen/Debug"
+cp -r "$bin/." "$root/bin/"
 mkdir -p "$root/wk"
 echo "$root"

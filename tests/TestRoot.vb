@@ -1,0 +1,54 @@
+Imports System.IO
+
+''' <summary>
+''' テストの実行環境：runtime\ の写し（R\conf, R\xml ...）と、テスト用データベース quateren_test
+''' （scripts/test.sh が作る）を指す conf\IT2DBConf.xml。
+''' </summary>
+Public Module TestRoot
+
+    Public ReadOnly Property Top As String
+        Get
+            Dim env As String = Environment.GetEnvironmentVariable("AE_TOP")
+            If Not String.IsNullOrEmpty(env) Then Return env
+            Return Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", ".."))
+        End Get
+    End Property
+
+    ''' <summary>runtime\ を新しいフォルダに写し、そのルートを返す</summary>
+    Public Function Lay(ByVal name As String) As String
+        Dim root As String = Path.Combine(Path.GetTempPath(), "ae-test", name)
+        If Directory.Exists(root) Then Directory.Delete(root, True)
+        CopyTree(Path.Combine(Top, "runtime"), root)
+        Directory.CreateDirectory(Path.Combine(root, "bin"))
+        Directory.CreateDirectory(Path.Combine(root, "wk"))
+        Dim conf As String = Path.Combine(root, "conf", "IT2DBConf.xml")
+        File.WriteAllText(conf, System.Text.RegularExpressions.Regex.Replace(File.ReadAllText(conf), "<DATABASE>.*</DATABASE>", "<DATABASE>quateren_test</DATABASE>"))
+        Return root
+    End Function
+
+    Private Sub CopyTree(ByVal src As String, ByVal dst As String)
+        Directory.CreateDirectory(dst)
+        For Each f As String In Directory.GetFiles(src)
+            File.Copy(f, Path.Combine(dst, Path.GetFileName(f)), True)
+        Next
+        For Each d As String In Directory.GetDirectories(src)
+            CopyTree(d, Path.Combine(dst, Path.GetFileName(d)))
+        Next
+    End Sub
+
+    ''' <summary>テスト用データベースで SQL を実行し、SELECT なら結果を返す（準備と確かめ用）</summary>
+    Public Function Sql(ByVal root As String, ByVal text As String) As DataTable
+        Dim conf As New DataSet
+        conf.ReadXml(Path.Combine(root, "conf", "IT2DBConf.xml"))
+        Dim r As DataRow = conf.Tables("DB").Rows(0)
+        Using cn As New MySqlConnector.MySqlConnection(String.Format("Server={0};Port={1};Database={2};User ID={3};Password={4};AllowUserVariables=true", r("SERVER"), r("PORT"), r("DATABASE"), r("USER"), r("PASSWORD")))
+            cn.Open()
+            Dim dt As New DataTable
+            Using cmd As New MySqlConnector.MySqlCommand(text, cn), rd = cmd.ExecuteReader()
+                dt.Load(rd)
+            End Using
+            Return dt
+        End Using
+    End Function
+
+End Module
