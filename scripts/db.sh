@@ -17,7 +17,7 @@ start)
       mariadb-install-db --datadir="$data" --user=root --auth-root-authentication-method=normal >/dev/null
     fi
     (mariadbd --no-defaults --datadir="$data" --socket="$sock" --port="$port" --bind-address=127.0.0.1 \
-      --lower-case-table-names=1 --character-set-server=utf8mb4 --collation-server=utf8mb4_general_ci \
+      --lower-case-table-names=1 --max-connections=1000 --character-set-server=utf8mb4 --collation-server=utf8mb4_general_ci \
       --user=root --pid-file="$data/mysqld.pid" --log-error="$data/error.log" >/dev/null 2>&1 &)
     for i in $(seq 1 60); do sql -e 'select 1' >/dev/null 2>&1 && break; sleep 0.5; done
   fi

@@ -16,7 +16,7 @@ Public Module TestRoot
 
     ''' <summary>runtime\ を新しいフォルダに写し、そのルートを返す</summary>
     Public Function Lay(ByVal name As String) As String
-        Dim root As String = Path.Combine(Path.GetTempPath(), "ae-test", name)
+        Dim root As String = Path.Combine(Path.GetTempPath(), "ae-test-" & Process.GetCurrentProcess.Id, name)
         If Directory.Exists(root) Then Directory.Delete(root, True)
         CopyTree(Path.Combine(Top, "runtime"), root)
         Directory.CreateDirectory(Path.Combine(root, "bin"))

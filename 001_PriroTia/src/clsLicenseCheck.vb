@@ -74,6 +74,29 @@ Public Class clsLicenseCheck
     End Function
 
     ''' <summary>
+    ''' BMS対応ライセンス・大車輪連携ライセンスが登録済み（保存したキーが照合に通る）ならTrue
+    ''' </summary>
+    Public Function checkBmsLicense() As Boolean
+        Dim strKey As String = GetValue("BMS", String.Empty)
+        Return strKey <> String.Empty AndAlso ValidateBmsPassword(strKey)
+    End Function
+
+    Public Function checkPellelioLicense() As Boolean
+        Dim strKey As String = GetValue("PELLELIO", String.Empty)
+        Return strKey <> String.Empty AndAlso ValidatePellelioPassword(strKey)
+    End Function
+
+    ''' <summary>
+    ''' 軽減税率対応ライセンス：チェーンフォルダの ReducedTaxRateLicense.xml のキーが照合に通るならTrue
+    ''' </summary>
+    Public Function checkReducedTaxRateLicense(ByVal strChainCode As String, ByVal strChainMode As String, ByVal strChainDir As String) As Boolean
+        Dim strFile As String = Path.Combine(strChainDir, "ReducedTaxRateLicense.xml")
+        If Not File.Exists(strFile) Then Return False
+        Dim strKey As String = CStr(XDocument.Load(strFile).Root.Element("LicenseKey"))
+        Return strKey <> String.Empty AndAlso ValidatePassword(strChainCode & strChainMode, strKey)
+    End Function
+
+    ''' <summary>
     ''' 試用期限（初回確認日から c_TRIAL_DAYS 日）を datLimit に返し、期限内ならTrue
     ''' </summary>
     Public Function checkChainTrialLimit(ByVal strChainCode As String, ByRef datLimit As Date) As Boolean

@@ -92,7 +92,7 @@ Partial Public Class FrmV7SubMenuPay
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim frmLst As New FrmV7PaymentList(Info)
 
-        frmLst.ShowDialog()
+        frmLst.ShowDialog() : Me.Enabled = True
         ' A form shown with ShowDialog is not disposed when it closes, so it is disposed here.
         frmLst.Dispose()
     End Sub
@@ -100,14 +100,14 @@ Partial Public Class FrmV7SubMenuPay
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim frmOut As New FrmV7PaymentDataOutput(Info)
 
-        frmOut.ShowDialog()
+        frmOut.ShowDialog() : Me.Enabled = True
         frmOut.Dispose()
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim frmDsp As New FrmV7PrintOutPayment(Info)
 
-        frmDsp.ShowDialog()
+        frmDsp.ShowDialog() : Me.Enabled = True
         frmDsp.Dispose()
     End Sub
 

@@ -215,6 +215,7 @@ Partial Public Class frmV7InvoiceListGeneral
             strRowFilter = objSqlEdit.makeSQLWhere(strWhere, String.Concat("(", _
                                                                            scr.getExtraValue("TRANS_OWNERSHIP_DATE"), " IS NULL AND NEWFLG = 1 AND DELFLG = 0) OR ", _
                                                                            " DELFLG = 0 "))
+            strRowFilter = strRowFilter.Replace(" WHERE ", "")
             strTargetDataWhere = strRowFilter
 
             ' Newest transfer dates come first; ties are ordered by trade number, payer, ship

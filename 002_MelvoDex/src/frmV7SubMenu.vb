@@ -183,7 +183,7 @@ Partial Public Class FrmV7SubMenu
         frm = New frmV7InvoiceListGeneral(Info)
         ' ShowDialog blocks until the child screen closes. A form shown modally is not disposed on
         ' close, so Dispose is called explicitly.
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 
@@ -196,7 +196,7 @@ Partial Public Class FrmV7SubMenu
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim frm As FrmV7InvoiceDataInput
         frm = New FrmV7InvoiceDataInput(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 
@@ -209,7 +209,7 @@ Partial Public Class FrmV7SubMenu
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim frm As FrmV7InvoiceFixSend
         frm = New FrmV7InvoiceFixSend(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 
@@ -222,7 +222,7 @@ Partial Public Class FrmV7SubMenu
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim frm As FrmV7PrintOutInvoice
         frm = New FrmV7PrintOutInvoice(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 
@@ -235,7 +235,7 @@ Partial Public Class FrmV7SubMenu
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         Dim frm As FrmV7InvoiceDataOutput
         frm = New FrmV7InvoiceDataOutput(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 
@@ -248,7 +248,7 @@ Partial Public Class FrmV7SubMenu
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         Dim frm As FrmV7PaymentList
         frm = New FrmV7PaymentList(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 
@@ -261,7 +261,7 @@ Partial Public Class FrmV7SubMenu
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         Dim frm As FrmV7PrintOutPayment
         frm = New FrmV7PrintOutPayment(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 
@@ -274,7 +274,7 @@ Partial Public Class FrmV7SubMenu
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         Dim frm As FrmV7PaymentDataOutput
         frm = New FrmV7PaymentDataOutput(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 
@@ -286,7 +286,7 @@ Partial Public Class FrmV7SubMenu
     ''' <remarks></remarks>
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
         Dim frm As New FrmV7CamtDataOutput(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 
@@ -299,7 +299,7 @@ Partial Public Class FrmV7SubMenu
     Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
         Dim frm As FrmV7PainDataSend
         frm = New FrmV7PainDataSend(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 
@@ -312,7 +312,7 @@ Partial Public Class FrmV7SubMenu
     Private Sub Button11_Click(sender As Object, e As EventArgs) Handles Button11.Click
         Dim frm As FrmV7InvoiceDataOutputForNorritro
         frm = New FrmV7InvoiceDataOutputForNorritro(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 
@@ -381,21 +381,21 @@ Partial Public Class FrmV7SubMenu
     Private Sub Button12_Click(sender As Object, e As EventArgs) Handles Button12.Click
         Dim frm As FrmV7InvoiceOptionFixSend
         frm = New FrmV7InvoiceOptionFixSend(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 
     Private Sub Button13_Click(sender As Object, e As EventArgs) Handles Button13.Click
         Dim frm As FrmV7PrintOutInvoiceOption
         frm = New FrmV7PrintOutInvoiceOption(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 
     Private Sub Button14_Click(sender As Object, e As EventArgs) Handles Button14.Click
         Dim frm As FrmV7InvoiceOptionDataOutput
         frm = New FrmV7InvoiceOptionDataOutput(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 End Class

@@ -399,23 +399,23 @@ Public Class clsPrintOutProc
                 Dim tmpParentDR As DataRow = paraParentDs.Tables(0).Rows(intParentRow_Cnt)
 
                 For intParentCol_Cnt = 0 To paraParentDs.Tables(0).Columns.Count - 1
-                    tmpDRNew.Item(paraParentDs.Tables(0).Columns(intParentCol_Cnt)) = tmpParentDR.Item(paraParentDs.Tables(0).Columns(intParentCol_Cnt))
-                    tmpDRNotHit.Item(paraParentDs.Tables(0).Columns(intParentCol_Cnt)) = tmpParentDR.Item(paraParentDs.Tables(0).Columns(intParentCol_Cnt))
+                    tmpDRNew.Item(paraParentDs.Tables(0).Columns(intParentCol_Cnt).ColumnName) = tmpParentDR.Item(paraParentDs.Tables(0).Columns(intParentCol_Cnt))
+                    tmpDRNotHit.Item(paraParentDs.Tables(0).Columns(intParentCol_Cnt).ColumnName) = tmpParentDR.Item(paraParentDs.Tables(0).Columns(intParentCol_Cnt))
                 Next
 
                 ' The key is compared as a quoted string literal, so both sides match on their
                 ' text form.
                 tmpDataRowAry = paraChildDs.Tables(0).Select(paraChildKeyColumn & "='" & tmpParentDR.Item(paraParentKeyColumn) & "' ")
 
-                If tmpDataRowAry.Length < 0 Then
+                If tmpDataRowAry.Length > 0 Then
                     For intChildRow_Cnt = 0 To tmpDataRowAry.Length - 1 '求めたい親子データがある（親子データをなんらかの形で登録）
 
                         For intChildCol_Cnt = 0 To paraChildDs.Tables(0).Columns.Count - 1
-                            tmpDRNew.Item(paraChildDs.Tables(0).Columns(intChildCol_Cnt)) = tmpDataRowAry(intChildRow_Cnt).Item(paraChildDs.Tables(0).Columns(intChildCol_Cnt))
-
-                            relationDt.Rows.Add(tmpDRNew)
-                            tmpDRNew = tmpDRNotHit
+                            tmpDRNew.Item(paraChildDs.Tables(0).Columns(intChildCol_Cnt).ColumnName) = tmpDataRowAry(intChildRow_Cnt).Item(paraChildDs.Tables(0).Columns(intChildCol_Cnt))
                         Next
+                        relationDt.Rows.Add(tmpDRNew)
+                        tmpDRNew = relationDt.NewRow
+                        tmpDRNew.ItemArray = tmpDRNotHit.ItemArray
 
                     Next
                 Else '親データのみ登録する
@@ -425,7 +425,7 @@ Public Class clsPrintOutProc
 
             Next
 
-            printDs = New DataSet
+            relationDs.Tables.Add(relationDt)
 
             Return convDS2XSD(relationDs)
 

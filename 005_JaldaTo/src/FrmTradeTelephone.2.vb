@@ -97,7 +97,7 @@ Partial Public Class FrmTradeTelephone
     ''' <param name="sender">send元オブジェクト</param>
     ''' <param name="e">イベントデータ</param>
     ''' <remarks>ツールバーボタンクリック時の処理を行う</remarks>
-    Private Sub ToolBar1_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs)
+    Private Sub ToolBar1_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar1.ButtonClick
 
         Try
             Dim KeyNo As String = String.Empty

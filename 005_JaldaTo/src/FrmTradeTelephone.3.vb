@@ -136,7 +136,7 @@ Partial Public Class FrmTradeTelephone
     End Sub
 
     '取消ボタン処理
-    Private Sub toolbtnCancel_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs)
+    Private Sub toolbtnCancel_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles toolbtnCancel.ButtonClick
 
         DispClear()
     End Sub

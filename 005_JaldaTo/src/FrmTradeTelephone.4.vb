@@ -144,7 +144,7 @@ Partial Public Class FrmTradeTelephone
         End Try
     End Sub
 
-    Private Sub cboListColA_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboListColA_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboListColA.SelectedIndexChanged
 
         Try
             ' Both handlers stay detached while C and D are cleared and refilled. Detaching before
@@ -201,7 +201,7 @@ Partial Public Class FrmTradeTelephone
     End Sub
 
 
-    Private Sub cboListColE_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboListColE_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboListColE.SelectedIndexChanged
         Try
             Dim intInd As Integer = cboListColE.Text.ToString.IndexOf(":")
             If intInd <> -1 Then 'DBセットデータの場合
@@ -215,7 +215,7 @@ Partial Public Class FrmTradeTelephone
         End Try
     End Sub
 
-    Private Sub cboListColK_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboListColK_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboListColK.SelectedIndexChanged
         Try
             Dim intInd As Integer = cboListColK.Text.ToString.IndexOf(":")
             If intInd <> -1 Then 'DBセットデータの場合
@@ -229,7 +229,7 @@ Partial Public Class FrmTradeTelephone
         End Try
     End Sub
 
-    Private Sub cboListColM_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboListColM_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboListColM.SelectedIndexChanged
         Try
             ' Index 0 is the blank choice and clears the key box.
             If cboListColM.SelectedIndex = 0 Then
@@ -248,7 +248,7 @@ Partial Public Class FrmTradeTelephone
         End Try
     End Sub
 
-    Private Sub cboListColO_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboListColO_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboListColO.SelectedIndexChanged
         Try
             Dim intInd As Integer = cboListColO.Text.ToString.IndexOf(":")
             If intInd <> -1 Then 'DBセットデータの場合

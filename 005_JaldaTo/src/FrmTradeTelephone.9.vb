@@ -152,7 +152,7 @@ Partial Public Class FrmTradeTelephone
         End Try
     End Function
 
-    Private Sub ToolBar3_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs)
+    Private Sub ToolBar3_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar3.ButtonClick
         ItemMaster = New CyveVex.FrmItemMaster(Info)
         ItemMaster.ShowDialog()
         ' The detail combo lists are rebuilt only after the modal item master returns.

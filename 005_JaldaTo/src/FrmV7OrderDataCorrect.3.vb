@@ -308,7 +308,7 @@ Partial Public Class FrmV7OrderDataCorrect
 
             '変更があるためここからー
             'コレクション登録
-            ListObjCollection.Add(txtDetailKey, txtDetailKey.Name)
+            If Not ListObjCollection.Contains(txtDetailKey.Name) Then ListObjCollection.Add(txtDetailKey, txtDetailKey.Name)
             ListObjCollection.Add(txtTotal1, txtTotal1.Name)
             ListObjCollection.Add(txtTotal2, txtTotal2.Name)
             ListObjCollection.Add(txtTotal3, txtTotal3.Name)

@@ -821,6 +821,8 @@ Partial Public Class FrmV7PackingDataInput
 
                                     Dim dmValue As Decimal = Me.GetDecimalItem(sValue)
                                     drPack(colDB) = dmValue
+                                Case System.Type.GetType("System.DateTime").ToString
+                                    drPack(colDB) = Date.ParseExact(sValue, "yyyyMMdd", Nothing)
 
                             End Select
 

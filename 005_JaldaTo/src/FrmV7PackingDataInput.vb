@@ -63,7 +63,7 @@ Partial Public Class FrmV7PackingDataInput
         Display()
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         PackingInpuProc()
     End Sub
 

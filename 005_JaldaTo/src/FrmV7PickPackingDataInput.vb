@@ -53,7 +53,7 @@ Partial Public Class FrmV7PickPackingDataInput : Inherits IT2InOutCtl.FrmV7Input
 
 #Region "共通イベント"
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
         Call PackingInpuProc()
 

@@ -1666,7 +1666,7 @@ NextLine:
             End If
 
             detailDr(CHILD_INDEX_COL) = headerDBIndex
-            detailDr(CHILD_INDEX_CHILD_COL) = GetStringItem(detailDr(CHILD_INDEX_CHILD_COL)).PadLeft(5, "0"c)
+            detailDr(CHILD_INDEX_CHILD_COL) = strDetailDBIndex
 
             Return True
         Catch ex As Exception

@@ -34,6 +34,7 @@ Partial Class FrmV7TradeCorrect
         Me.grpDetails.SuspendLayout()
         CType(Me.picBefore, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.picNext, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GcMultiRow1.Template = New mrTmpl_OrderCorrect
         Me.SuspendLayout()
         '
         'ctlPanel

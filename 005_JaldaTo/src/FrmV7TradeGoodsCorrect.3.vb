@@ -96,7 +96,7 @@ Partial Public Class FrmV7TradeGoodsCorrect
                 If Not keyAry.Contains(GetStringItem(Row(Me.scr.getExtraValue(ex_LIST_INDEX)))) Then keyAry.Add(GetStringItem(Row(Me.scr.getExtraValue(ex_LIST_INDEX))))
             Next
 
-            Me.tmpDBEngine.getNullDataset(tmpDs, DetailTable, INDEX)
+            Me.tmpDBEngine.getNullDataset(tmpDs, DetailTable, INDEX & "," & Me.scr.getExtraValue(ex_DETAIL_INDEX))
 
             Dim intCtrl As Integer
 

@@ -18,7 +18,7 @@ Partial Public Class FrmV7TradeTelephone
             Dim DBCol As String = String.Empty
             Dim MaxLen As Integer = 0
             'List画面に選択されている明細画面の行のデータを取る
-            Dim drdc As DataRow = DetailsDataDataRowAry.Item(RowIndex)
+            Dim drdc As DataRow = DetailsDataDataRowAry(RowIndex)
             ' Both rows are looked up by the same grid row index, so the two collections must stay
             ' in the same order.
             Dim drds As DataRow = DataSet1.Tables(0).Rows(RowIndex)

@@ -104,6 +104,7 @@ Partial Class FrmV7TradeTelephoneForNorritro
         Me.grpCenterInfo.SuspendLayout()
         CType(Me.DataSet1, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.DataTable1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GcMultiRow1.Template = New mrTmpl_TradeTelForNorritro
         Me.SuspendLayout()
         'ctlImageList
         Me.ctlImageList.ImageStream = CType(resources.GetObject("ctlImageList.ImageStream"), System.Windows.Forms.ImageListStreamer)

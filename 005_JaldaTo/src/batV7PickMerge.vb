@@ -110,9 +110,7 @@ Public Class batV7PickMerge
       Call ObjectDispose()
 
       If NoDisplayFlag = True Then
-        If DispFlag = True Then
-          Call DispEnd(NewDispFlag)
-        End If
+        Call DispEnd(NewDispFlag)
       End If
     End Try
 

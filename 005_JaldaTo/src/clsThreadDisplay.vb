@@ -51,9 +51,9 @@ Public Class clsThreadDisplay
 
     Public Sub DisplayEndProc()
 
-        If Not IsNothing(DispFrm) Then
-            DispFrm.Enabled = False
-            DispFrm.Hide()
+        Dim f As frmProcDisp = DispFrm      ' 画面は表示スレッドのもの。そのスレッドで閉じさせる
+        If Not IsNothing(f) AndAlso f.IsHandleCreated Then
+            f.Invoke(New MethodInvoker(AddressOf f.Close))
         End If
 
         If Not IsNothing(Disp_Thread) Then

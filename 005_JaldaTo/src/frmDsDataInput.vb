@@ -102,6 +102,8 @@ Public Class frmDsDataInput
             Try
                 Dim InputClass As IT2InOutCtl.clsFixedFileInput
                 InputClass = New IT2InOutCtl.clsFixedFileInput(info.DBECTL, info.CHAIN_CODE, info.USER_CODE, info.DIR_CHAIN_XML, info.HISTORY_OBJECT)
+                InputMain = InputClass
+                InputClass.DataInput(DataID, DefineFile(InputType), txtInFile.Text, InputType = 2)
             Catch ExceptionEx As System.Exception
                 ' This Return leaves ending the progress display and re-enabling the form to the
                 ' Finally block.

@@ -266,6 +266,12 @@ Partial Public Class FrmV7TradeTelephone
         End Try
     End Sub
 
+    '発注者変更ボタン: 明細編集でロックした発注者コンボを選び直せるようにする (選び直すと cboListColK_TextChanged が明細を消す)
+    Private Sub btnBuyerChange_Click(ByVal sender As Object, ByVal e As EventArgs)
+        cboListColK.Enabled = True
+        cboListColK.Focus()
+    End Sub
+
     ''' <summary>
     ''' 売上管理項目コンボタイトルO（）（仕入先コード）用自動入力関数
     ''' </summary>

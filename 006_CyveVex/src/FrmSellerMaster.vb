@@ -856,7 +856,7 @@ QUIT_CONT:
 
             scr.setComboBoxItemFromDataRow(DR1, cmbClaimCd, False)
             If cmbClaimCd.Items.Count > 0 Then
-                cmbClaimCd.SelectedIndex = 1
+                cmbClaimCd.SelectedIndex = 0
             End If
 
         Else
@@ -964,7 +964,7 @@ QUIT_CONT:
             scr.initInputMustBe(grpTargetData.Controls)
 
             If cmbClaimCd.Items.Count > 0 Then
-                cmbClaimCd.SelectedIndex = 1
+                cmbClaimCd.SelectedIndex = 0
             End If
             cmbChain_Issue.SelectedIndex = -1
             txtChain_SBDH.Text = ""

@@ -1,5 +1,6 @@
 Imports GrapeCity.Win.MultiRow
 
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 <System.ComponentModel.ToolboxItem(True)> _
 Partial Public Class mrTmpl_CoopStoreList
     Inherits GrapeCity.Win.MultiRow.Template

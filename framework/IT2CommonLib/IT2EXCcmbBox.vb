@@ -167,10 +167,12 @@ Namespace IT2CommonLib
             Return If(p < 0, Me.Text, Me.Text.Substring(0, p))
         End Function
 
-        ' 表示文字列の SplitChr より後（名称）
+        ' 表示文字列の SplitChr より後（名称）。表示がコードだけに置き換えられていれば選択項目の名称
         Public Function getSplitStringAf() As String
-            Dim p As Integer = SplitPos(Me.Text)
-            Return If(p < 0, "", Me.Text.Substring(p + SplitChr.Length))
+            Dim s As String = Me.Text
+            If SplitPos(s) < 0 AndAlso SelectedIndex >= 0 AndAlso CStr(SelectedItem).StartsWith(s & SplitChr, StringComparison.Ordinal) Then s = CStr(SelectedItem)
+            Dim p As Integer = SplitPos(s)
+            Return If(p < 0, "", s.Substring(p + SplitChr.Length))
         End Function
 
         Private Function SplitPos(ByVal s As String) As Integer
@@ -231,6 +233,23 @@ Namespace IT2CommonLib
         ' フォーカス移動時の処理の有効・無効
         Public Sub setLeaveEvent(ByVal blnUse As Boolean)
             m_LeaveEvent = blnUse
+        End Sub
+
+        ' Items.Clear は Windows では入力部の文字も消す (Mono の Items.Clear は消さず、その後この Refresh を呼ぶ)
+        Public Overrides Sub Refresh()
+            If Not m_EnabledChanging AndAlso Me.Items.Count = 0 AndAlso Me.IsHandleCreated AndAlso Me.DropDownStyle <> ComboBoxStyle.DropDownList Then Me.Text = ""
+            MyBase.Refresh()
+        End Sub
+
+        ' Mono は Enabled の変更 (親パネルの無効化を含む) でも Refresh を呼ぶ: そのときは消さない
+        Private m_EnabledChanging As Boolean
+        Protected Overrides Sub OnEnabledChanged(ByVal e As EventArgs)
+            m_EnabledChanging = True
+            Try
+                MyBase.OnEnabledChanged(e)
+            Finally
+                m_EnabledChanging = False
+            End Try
         End Sub
 
         Protected Overrides Sub OnKeyPress(ByVal e As KeyPressEventArgs)

@@ -100,12 +100,16 @@ Namespace IT2Communication
             End Try
         End Function
 
-        ''' <summary>待っているファイルをすべて受け取り RECV_DIR に置く（名前の先頭はデータID）</summary>
+        ''' <summary>待っているファイルをすべて受け取り RECV_DIR に置く（名前の先頭はデータID）。RECV_DIR に残っていたファイルも渡す</summary>
         Public Function RecvCommunication(ByVal blnResultDisp As Boolean) As clsCommunicationInfo
             If kind <> "RCV" OrElse setting Is Nothing Then Return commInfo.Fail("受信の初期処理が行われていません")
             Try
                 Dim list As String = Encoding.UTF8.GetString(Request("GET", BaseUrl & "recv"))
                 Directory.CreateDirectory(RecvDir)
+                ' 前回受け取って取り込めなかったファイル（受信フォルダに残ったもの）から渡す
+                For Each f As String In Directory.GetFiles(RecvDir).Where(Function(x) Not x.EndsWith(".part")).OrderBy(Function(x) File.GetLastWriteTimeUtc(x))
+                    commInfo.Results.Add(New clsCommunicationResult With {.FILE_PATH = f, .FILE_DATA_KIND = IT2InOutCtl.clsInputProcMain.OnlineDataID(f), .FILE_SIZE = New FileInfo(f).Length})
+                Next
                 For Each line As String In list.Split(New Char() {ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
                     Dim entry As String = line.Split(ControlChars.Tab)(0).Trim
                     If entry = String.Empty Then Continue For
@@ -119,13 +123,24 @@ Namespace IT2Communication
                     System.IO.File.WriteAllBytes(dest & ".part", body)
                     If System.IO.File.Exists(dest) Then System.IO.File.Delete(dest)
                     System.IO.File.Move(dest & ".part", dest)
+                    commInfo.Results.RemoveAll(Function(r) r.FILE_PATH = dest)
                     commInfo.Results.Add(New clsCommunicationResult With {.FILE_PATH = dest, .FILE_DATA_KIND = dk, .FILE_SIZE = body.Length})
                 Next
+                If System.IO.File.Exists(CommErrFile) Then System.IO.File.Delete(CommErrFile)
                 Return commInfo
             Catch ex As Exception
-                Return commInfo.Fail(CommErrMessage(ex))
+                commInfo.Fail(CommErrMessage(ex))
+                System.IO.File.WriteAllText(CommErrFile, commInfo.R_PROC_ERR_MSG, Encoding.GetEncoding("shift_jis"))
+                Return commInfo
             End Try
         End Function
+
+        ''' <summary>受信の通信異常の印 conf\COMM_ERR.err（メインメニューのエラー表示が見る）。次に受信できれば消す</summary>
+        Private ReadOnly Property CommErrFile() As String
+            Get
+                Return Path.GetFullPath(Path.Combine(dirXml, "..", "..", "conf", "COMM_ERR.err"))
+            End Get
+        End Property
 
         ''' <summary>通信異常の後始末：受信途中のファイルを消す</summary>
         Public Sub CommErrProc()

@@ -92,7 +92,7 @@ Namespace IT2DBEngine
         Friend Function execute(ByVal sql As String, ByVal params As List(Of MySqlParameter)) As Integer
             If Not engineStatus() AndAlso Not engineStart() Then Return 1
             Try
-                Using cmd As MySqlCommand = command(sql, params)
+                Using cmd As MySqlCommand = command(fewValues(sql), params)
                     cmd.ExecuteNonQuery()
                 End Using
                 Return 0
@@ -100,6 +100,28 @@ Namespace IT2DBEngine
                 m_err = ex.Message & vbCrLf & sql
                 Return 2
             End Try
+        End Function
+
+        ' 列名なしの INSERT ... VALUES(...) で値が列より少ないとき、先頭の列から順に入れる（同じ表を列の少ない版の画面も使う）
+        Private Function fewValues(ByVal sql As String) As String
+            Dim m As RegularExpressions.Match = RegularExpressions.Regex.Match(sql, "^\s*INSERT\s+INTO\s+(\w+)\s+VALUES\s*\(", RegularExpressions.RegexOptions.IgnoreCase)
+            If Not m.Success Then Return sql
+            Dim n As Integer = 1, depth As Integer = 0, inStr As Boolean = False
+            For i As Integer = m.Length To sql.Length - 1
+                If sql(i) = "'"c Then inStr = Not inStr
+                If inStr Then Continue For
+                If sql(i) = "("c Then depth += 1
+                If sql(i) = ")"c Then depth -= 1
+                If depth < 0 Then Exit For
+                If sql(i) = ","c AndAlso depth = 0 Then n += 1
+            Next
+            Dim ds As New DataSet
+            If Not fill(ds, "C", "SELECT COLUMN_NAME FROM information_schema.COLUMNS WHERE TABLE_SCHEMA = DATABASE() AND LOWER(TABLE_NAME) = LOWER(@t) " & _
+                        "AND EXTRA NOT LIKE '%INVISIBLE%' ORDER BY ORDINAL_POSITION", New List(Of MySqlParameter) From {New MySqlParameter("@t", m.Groups(1).Value)}) Then Return sql
+            Dim cols As List(Of String) = ds.Tables("C").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToList()
+            If n >= cols.Count Then Return sql
+            Dim p As Integer = m.Groups(1).Index + m.Groups(1).Length
+            Return sql.Substring(0, p) & " (" & String.Join(", ", cols.Take(n)) & ")" & sql.Substring(p)
         End Function
 
         ' 行を DataTable 名のテーブルへ登録する（全列、値はパラメータ）
@@ -145,17 +167,8 @@ Namespace IT2DBEngine
 
         ' 列だけの空テーブル（keyColumns：カンマ区切りの主キー）
         Public Function getNullDataset(ByVal ds As DataSet, ByVal tableName As String, ByVal keyColumns As String) As Boolean
-            If Not fill(ds, tableName, "SELECT * FROM " & tableName & " WHERE 1 = 0", Nothing) Then Return False
-            Try
-                Dim dt As DataTable = ds.Tables(tableName)
-                If Not String.IsNullOrEmpty(keyColumns) Then
-                    dt.PrimaryKey = keyColumns.Split(","c).Select(Function(c) dt.Columns(c.Trim())).ToArray()
-                End If
-                Return True
-            Catch ex As Exception
-                m_err = ex.Message
-                Return False
-            End Try
+            ' keyColumns は一意の制約にしない（集計表マージは同じ伝票索引の明細を幾行も入れる）
+            Return fill(ds, tableName, "SELECT * FROM " & tableName & " WHERE 1 = 0", Nothing)
         End Function
 
         Public Sub makeDataRowInsert(ByRef dr As DataRow, ByVal sqlId As String)
@@ -207,9 +220,9 @@ Namespace IT2DBEngine
             If Not engineStatus() AndAlso Not engineStart() Then Throw New Exception(m_err)
             Dim cmd As New MySqlCommand(jetDate(sql), m_conn, m_tran)
             If params IsNot Nothing AndAlso params.Count > 0 Then
-                ' サーバー側で準備する（\ を文字として扱うセッションで値を正しく渡すため）
+                ' \ を含む値はサーバー側で準備して渡す（\ を文字として扱うセッション）。準備した文の再実行は列名の読込みで落ちることがあるので、それ以外は準備しない
                 cmd.Parameters.AddRange(params.ToArray())
-                cmd.Prepare()
+                If params.Exists(Function(p) TypeOf p.Value Is String AndAlso CStr(p.Value).Contains("\")) Then cmd.Prepare()
             End If
             Return cmd
         End Function

@@ -93,6 +93,7 @@ Namespace IT2DBEngine
         Private Function value(ByVal v As Object) As String
             If v Is Nothing OrElse IsDBNull(v) Then Return "NULL"
             If Params Is Nothing Then Return literal(v)
+            If TypeOf v Is DateTime Then v = New DateTime(CDate(v).Ticks - CDate(v).Ticks Mod TimeSpan.TicksPerSecond) ' DATETIME 列は秒まで
             Dim p As New MySqlParameter("@p" & Params.Count, v)
             Params.Add(p)
             Return p.ParameterName

@@ -213,7 +213,7 @@ Namespace IT2InOutCtl
             Dim parents As New Dictionary(Of String, Object)
             Dim lineNo As New Dictionary(Of String, Integer)
             Dim seq As Integer = 0
-            Dim idxBase As String = Now.ToString("yyyyMMddHHmmss")
+            Dim idxBase As String = Now.ToString("yyyyMMddHHmmssfff")
             For Each csv As String() In lines
                 Dim p As New Dictionary(Of String, Object), c As New Dictionary(Of String, Object)
                 For Each r As DataRow In items

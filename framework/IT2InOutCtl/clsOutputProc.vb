@@ -76,7 +76,7 @@ Namespace IT2InOutCtl
         Private Shared Function FormatValue(ByVal o As Object) As String
             If o Is Nothing OrElse IsDBNull(o) Then Return String.Empty
             If TypeOf o Is Date Then Return CDate(o).ToString("yyyyMMdd")
-            If TypeOf o Is Decimal OrElse TypeOf o Is Double OrElse TypeOf o Is Single Then Return CDec(o).ToString(Globalization.CultureInfo.InvariantCulture)
+            If TypeOf o Is Decimal OrElse TypeOf o Is Double OrElse TypeOf o Is Single Then Return CDec(o).ToString("0.##########", Globalization.CultureInfo.InvariantCulture)
             Return o.ToString
         End Function
 

@@ -127,7 +127,7 @@ Namespace IT2ScreenCtl
             Return Date.ParseExact(s, "yyyyMMdd", Globalization.CultureInfo.InvariantCulture)
         End Function
 
-        ''' 締日 target の締め期間 (前の締日の翌日〜target) を "yyyy/MM/dd" で返す
+        ''' 締日 target の締め期間 (前の締日の翌日〜target) を "yyyyMMdd" で返す (請求の期間列と同じ形)
         Protected Sub GetComboSearchDate(ByVal target As Date, ByRef startCode As String, ByRef endCode As String)
             Dim prev As Date = Date.MinValue
             For i As Integer = 0 To cutOffDayAry.Count - 1
@@ -137,8 +137,8 @@ Namespace IT2ScreenCtl
                     If c < target AndAlso c > prev Then prev = c
                 Next
             Next
-            startCode = prev.AddDays(1).ToString("yyyy/MM/dd")
-            endCode = target.ToString("yyyy/MM/dd")
+            startCode = prev.AddDays(1).ToString("yyyyMMdd")
+            endCode = target.ToString("yyyyMMdd")
         End Sub
 
         ''' 過去1年分の締め期間を開始・終了コンボに入れる

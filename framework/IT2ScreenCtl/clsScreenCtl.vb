@@ -5,17 +5,18 @@
 '   <OBJECT NAME="lblCode" [KEY="ラジオ名等"] TEXT="見出し" VISIBLE= ENABLED= READONLY= MUST= JPNAME="必須メッセージ名" MAXLENGTH= />
 '   <PROPERTY OBJECT="論理名" NAME="DB列名" VALUE="値" />                 … getObjectPropertyAry
 '   <EXTRA KEY="TABLE_NAME" VALUE="RECEIVER_MASTER" />                      … getExtraValue
-'   <SINGLE NAME="GRP1" ENGINE="MASTER" SQLID="SELECT_STORE" TABLE="RECEIVER_MASTER">   … 単一(クエリ)グループ
+'   <SINGLE NAME="GRP1" ENGINE="MASTER" SQLID="SELECT_STORE" TABLE="RECEIVER_MASTER" [CHAIN="TRUE"] [USER="TRUE"]>   … 単一(クエリ)グループ。CHAIN/USER: 読込にチェーン/ユーザコードの条件を付ける
 '     <BIND OBJECT="cmbStoreCd" COLUMN="RM_DELV_CD" TYPE="0" [KEY="TRUE"] [TEXT="名称列"] />  … KEY: setSingleBindDBWhere のキー列、TEXT: コンボ項目を「値:名称」にする列
 '   </SINGLE>
 '   <GROUP NAME="grpList" ENGINE= SQLID= TABLE=>                            … GroupBox 単位。OBJECT は部品名か行番号を除いた接頭辞(txtColA → txtColA1..)
 '     <BIND OBJECT="txtColA" COLUMN="OL_TRADE_NUMBER" TYPE="0" />
 '   </GROUP>
-'   <GRID NAME="MrTmpl_List2" ENGINE= SQLID= TABLE= VIEWS="1">              … MultiRow。列NOは表示DataTableの "Column"&NO
+'   <GRID NAME="MrTmpl_List2" ENGINE= SQLID= TABLE= VIEWS="1" [KEY="行キー列"]>              … MultiRow。列NOは表示DataTableの "Column"&NO
 '     <COLUMN NO="2" NAME="RM_DELV_CD" TYPE="0" [VIEW="0"] [READONLY] [MUST] [JPNAME] [INPUT="0,1"] [CODELIST]
-'             [COMBO_LINK COMBO_CD COMBO_NAME COMBO_KANA COMBO_GLN COMBO_FILE] />
+'             [COMBO_LINK COMBO_CD COMBO_NAME COMBO_KANA COMBO_GLN COMBO_FILE]
+'             [WIDTH="90"] [BUTTON="明細"] [CELL="Txt|Cbo|Btn|Chk"] />                                    … WIDTH/BUTTON: テンプレートの無い一覧の列幅・ボタン列
 '   </GRID>
-'   <COMBO OBJECT="cmbTypeCd" [ENGINE= SQLID= VALUE= TEXT=] [SPLIT=":"]><ITEM VALUE="0" TEXT="店舗" /></COMBO>
+'   <COMBO OBJECT="cmbTypeCd" [KEY=] [ENGINE= SQLID= VALUE= TEXT= TABLE= CHAIN= USER=] [SPLIT=":"]><ITEM VALUE="0" TEXT="店舗" /></COMBO>
 '   <CODELIST NAME="STATUS_CODE_LIST"><CODE VALUE="0" NAME="未送信" /></CODELIST>
 ' </SCREEN>
 Imports System.IO
@@ -185,7 +186,8 @@ Namespace IT2ScreenCtl
             Next
         End Sub
 
-        Public Sub setCollectionInGroupBox(ByVal col As Microsoft.VisualBasic.Collection, ByVal grp As GroupBox)
+        Public Sub setCollectionInGroupBox(ByRef col As Microsoft.VisualBasic.Collection, ByVal grp As GroupBox)
+            If col Is Nothing Then col = New Microsoft.VisualBasic.Collection
             For Each c As Control In grp.Controls
                 registCtl(grp.Name, c)
                 If findBind("SINGLE", c.Name) IsNot Nothing OrElse findBind("GROUP", c.Name) IsNot Nothing Then
@@ -256,7 +258,10 @@ Namespace IT2ScreenCtl
             For Each c As XElement In gridCols(gridName, Nothing)
                 If Not isTrue(A(c, "MUST")) Then Continue For
                 For r As Integer = 0 To grid.RowCount - 1
-                    Dim v As Object = grid(r, "Column" & A(c, "NO")).Value
+                    '列 NO を表示している (DataField が Column&NO の見えている) セルの値
+                    Dim cell As GrapeCity.Win.MultiRow.Cell = grid.Rows(r).Cells.Cast(Of GrapeCity.Win.MultiRow.Cell).FirstOrDefault(Function(x) x.Visible AndAlso x.DataField = "Column" & A(c, "NO"))
+                    If cell Is Nothing Then Continue For
+                    Dim v As Object = cell.Value
                     If v Is Nothing OrElse IsDBNull(v) OrElse CStr(v).Trim = "" Then
                         msg.Add((r + 1).ToString & "行目 " & If(A(c, "JPNAME") = "", A(c, "NAME"), A(c, "JPNAME")) & "は必須入力です")
                     End If
@@ -299,8 +304,9 @@ Namespace IT2ScreenCtl
             Return If(b Is Nothing OrElse A(b, "TYPE") = "", 0, CInt(A(b, "TYPE")))
         End Function
 
-        Public Function getGroupBindDBColumnName(ByVal objName As String) As String
-            Dim b As XElement = findBind("GROUP", objName)
+        Public Function getGroupBindDBColumnName(ByVal objName As String, Optional ByVal grp As String = Nothing) As String
+            ' grp を渡すとそのグループのバインドだけを見る（同じ部品が検索条件と明細の両方にバインドされているとき）
+            Dim b As XElement = If(grp Is Nothing, findBind("GROUP", objName), block(grp, "GROUP").Elements("BIND").FirstOrDefault(Function(x) String.Compare(A(x, "OBJECT"), objName, True) = 0))
             If b Is Nothing Then Throw New Exception("画面定義に部品[" & objName & "]のバインドがありません (" & xmlPath & ")")
             Return A(b, "COLUMN")
         End Function
@@ -335,7 +341,7 @@ Namespace IT2ScreenCtl
             For Each c As XElement In gridCols(grid, CStr(view))
                 If String.Compare(A(c, "NAME"), colName, True) = 0 Then Return CInt(A(c, "NO"))
             Next
-            Return -1
+            Return 0   '無い列は 0 (呼び出し元は 0 を「欄なし」とみる)
         End Function
 
         Private Function comboAttr(ByVal grid As String, ByVal colName As String, ByVal view As String, ByVal attr As String) As String
@@ -440,6 +446,14 @@ Namespace IT2ScreenCtl
             Return A(b, "COLUMN")
         End Function
 
+        ' キー (帳票種別など) の部品の列: キーと同名の SINGLE/GROUP の BIND、無ければ部品のバインド、それも無ければキーを列名とする
+        Private Function bindCol(ByVal name As String, ByVal key As String) As String
+            Dim g As XElement = els("SINGLE").Concat(els("GROUP")).FirstOrDefault(Function(e) String.Compare(A(e, "NAME"), key, True) = 0)
+            Dim b As XElement = If(g Is Nothing, Nothing, g.Elements("BIND").FirstOrDefault(Function(e) String.Compare(A(e, "OBJECT"), name, True) = 0))
+            If b Is Nothing Then b = If(findBind("SINGLE", name), findBind("GROUP", name))
+            Return If(b Is Nothing, key, A(b, "COLUMN"))
+        End Function
+
         Private Function comboValue(ByVal cbo As IT2CommonLib.IT2EXCcmbBox) As String
             Dim s As String = CStr(cbo.getSplitStringBf())
             Return If(s Is Nothing OrElse s = "", cbo.Text, s)
@@ -449,7 +463,7 @@ Namespace IT2ScreenCtl
         Public Sub setDBWhereHashWithComboBox(ByVal cbo As IT2CommonLib.IT2EXCcmbBox, ByVal p2 As Object, Optional ByVal p3 As Object = Nothing, Optional ByVal p4 As String = "")
             Dim col As String, hash As IT2CommonLib.IT2EXHashTable, op As String
             If TypeOf p2 Is String Then
-                col = CStr(p2) : hash = CType(p3, IT2CommonLib.IT2EXHashTable) : op = p4
+                col = bindCol(cbo.Name, CStr(p2)) : hash = CType(p3, IT2CommonLib.IT2EXHashTable) : op = p4
             Else
                 col = bindCol(cbo.Name) : hash = CType(p2, IT2CommonLib.IT2EXHashTable) : op = If(p3 Is Nothing, "", CStr(p3))
             End If
@@ -465,7 +479,7 @@ Namespace IT2ScreenCtl
         Public Sub setDBWhereHashWithTextBox(ByVal txt As IT2CommonLib.IT2EXCtextBox, ByVal p2 As Object, Optional ByVal p3 As Object = Nothing, Optional ByVal p4 As String = "")
             Dim col As String, hash As IT2CommonLib.IT2EXHashTable, op As String
             If TypeOf p2 Is String Then
-                col = CStr(p2) : hash = CType(p3, IT2CommonLib.IT2EXHashTable) : op = p4
+                col = bindCol(txt.Name, CStr(p2)) : hash = CType(p3, IT2CommonLib.IT2EXHashTable) : op = p4
             Else
                 col = bindCol(txt.Name) : hash = CType(p2, IT2CommonLib.IT2EXHashTable) : op = If(p3 Is Nothing, "", CStr(p3))
             End If
@@ -480,17 +494,17 @@ Namespace IT2ScreenCtl
         Public Sub setDBWhereHashWithComboBoxFromTo(ByVal cFrom As IT2CommonLib.IT2EXCcmbBox, ByVal p2 As Object, ByVal p3 As Object, Optional ByVal p4 As Object = Nothing, Optional ByVal p5 As IT2CommonLib.IT2EXHashTable = Nothing)
             Dim cTo As IT2CommonLib.IT2EXCcmbBox = If(TypeOf p2 Is IT2CommonLib.IT2EXCcmbBox, p2, p3)
             Dim hash As IT2CommonLib.IT2EXHashTable = If(p5, If(TypeOf p3 Is IT2CommonLib.IT2EXHashTable, p3, p4))
-            fromTo(cFrom.Name, comboValue(cFrom), cTo.Name, comboValue(cTo), hash)
+            fromTo(cFrom.Name, comboValue(cFrom), cTo.Name, comboValue(cTo), hash, If(TypeOf p2 Is String, CStr(p2), ""))
         End Sub
 
         Public Sub setDBWhereHashWithTextBoxFromTo(ByVal tFrom As IT2CommonLib.IT2EXCtextBox, ByVal p2 As Object, ByVal p3 As Object, Optional ByVal p4 As Object = Nothing, Optional ByVal p5 As IT2CommonLib.IT2EXHashTable = Nothing)
             Dim tTo As IT2CommonLib.IT2EXCtextBox = If(TypeOf p2 Is IT2CommonLib.IT2EXCtextBox, p2, p3)
             Dim hash As IT2CommonLib.IT2EXHashTable = If(p5, If(TypeOf p3 Is IT2CommonLib.IT2EXHashTable, p3, p4))
-            fromTo(tFrom.Name, tFrom.Text, tTo.Name, tTo.Text, hash)
+            fromTo(tFrom.Name, tFrom.Text, tTo.Name, tTo.Text, hash, If(TypeOf p2 Is String, CStr(p2), ""))
         End Sub
 
-        Private Sub fromTo(ByVal nFrom As String, ByVal vFrom As String, ByVal nTo As String, ByVal vTo As String, ByVal hash As IT2CommonLib.IT2EXHashTable)
-            Dim cFrom As String = bindCol(nFrom), cTo As String = bindCol(nTo)
+        Private Sub fromTo(ByVal nFrom As String, ByVal vFrom As String, ByVal nTo As String, ByVal vTo As String, ByVal hash As IT2CommonLib.IT2EXHashTable, Optional ByVal key As String = "")
+            Dim cFrom As String = If(key = "", bindCol(nFrom), bindCol(nFrom, key)), cTo As String = If(key = "", bindCol(nTo), bindCol(nTo, key))
             If vFrom.Trim <> "" Then hash.Add(cFrom, vFrom, ">=")
             If vTo.Trim <> "" Then
                 If cFrom = cTo AndAlso hash.ContainsKey(cTo) Then
@@ -544,6 +558,8 @@ Namespace IT2ScreenCtl
             Dim ds As New DataSet
             Dim eng As IT2DBEngine.clsBaseEngine = engine(A(b, "ENGINE"))
             If where Is Nothing Then where = New IT2CommonLib.IT2EXHashTable
+            If isTrue(A(b, "CHAIN")) Then setDBWhereHashChainCode(A(b, "TABLE"), where)
+            If isTrue(A(b, "USER")) Then setDBWhereHashUserCode(A(b, "TABLE"), where)
             If Not eng.getDataDataSet(ds, A(b, "SQLID"), where, Nothing) Then Throw New Exception("データの取得に失敗しました[" & name & "]" & vbCrLf & eng.ERR_MSG)
             If ds.Tables.Count = 0 Then ds.Tables.Add(New DataTable)
             If A(b, "TABLE") <> "" Then ds.Tables(0).TableName = A(b, "TABLE")
@@ -591,20 +607,21 @@ Namespace IT2ScreenCtl
             Return stored(name).Tables(0).Rows.Count
         End Function
 
-        Public Sub getSingleDBDataSet(ByVal ds As DataSet, ByVal name As String)
+        Public Sub getSingleDBDataSet(ByRef ds As DataSet, ByVal name As String)
             copyInto(ds, stored(name))
         End Sub
 
-        Public Sub getGroupDBDataSet(ByVal ds As DataSet, ByVal name As String)
+        Public Sub getGroupDBDataSet(ByRef ds As DataSet, ByVal name As String)
             copyInto(ds, stored(name))
         End Sub
 
-        Public Sub getGridDBDataSet(ByVal ds As DataSet, ByVal name As String, ByVal copy As Boolean)
+        Public Sub getGridDBDataSet(ByRef ds As DataSet, ByVal name As String, ByVal copy As Boolean)
             copyInto(ds, stored(name))
         End Sub
 
-        Private Sub copyInto(ByVal ds As DataSet, ByVal src As DataSet)
-            If ds Is Nothing Then Throw New ArgumentNullException("ds")
+        ''' 受け取る DataSet が未作成 (Nothing) なら作る
+        Private Sub copyInto(ByRef ds As DataSet, ByVal src As DataSet)
+            If ds Is Nothing Then ds = New DataSet
             ds.Tables.Clear()
             For Each t As DataTable In src.Tables
                 ds.Tables.Add(t.Copy)
@@ -734,15 +751,21 @@ Namespace IT2ScreenCtl
         End Sub
 
         ''' グループの部品値とDB行を比べ、変わった列を更新ハッシュに入れる
-        Public Sub setSingleUpdateSet(ByVal dr As DataRow, ByVal grp As GroupBox, ByVal hash As IT2CommonLib.IT2EXHashTable)
+        ''' グループの部品にバインドされた列の値で UPDATE の SET ハッシュを作る (値は行 dr、行に無い列は部品の値)
+        Public Sub setSingleUpdateSet(ByVal dr As DataRow, ByVal grp As GroupBox, ByRef hash As IT2CommonLib.IT2EXHashTable)
+            If hash Is Nothing Then hash = New IT2CommonLib.IT2EXHashTable
             For Each c As Control In grp.Controls
                 Dim b As XElement = findBind("GROUP", c.Name)
                 If b Is Nothing Then b = findBind("SINGLE", c.Name)
                 If b Is Nothing OrElse String.Compare(A(b, "OBJECT"), c.Name, True) <> 0 Then Continue For
                 Dim col As String = A(b, "COLUMN")
-                Dim v As String = If(TypeOf c Is IT2CommonLib.IT2EXCcmbBox, comboValue(CType(c, IT2CommonLib.IT2EXCcmbBox)), If(TypeOf c Is CheckBox, If(CType(c, CheckBox).Checked, "1", "0"), c.Text))
-                Dim old As String = If(dr Is Nothing OrElse Not dr.Table.Columns.Contains(col) OrElse IsDBNull(dr(col)), "", CStr(dr(col)))
-                If v <> old Then addHash(hash, col, If(v = "", CObj(DBNull.Value), v))
+                Dim v As Object
+                If dr IsNot Nothing AndAlso dr.Table.Columns.Contains(col) Then
+                    v = dr(col)
+                Else
+                    v = If(TypeOf c Is IT2CommonLib.IT2EXCcmbBox, comboValue(CType(c, IT2CommonLib.IT2EXCcmbBox)), If(TypeOf c Is CheckBox, If(CType(c, CheckBox).Checked, "1", "0"), c.Text))
+                End If
+                addHash(hash, col, If(v Is Nothing OrElse CStr(If(IsDBNull(v), "", v)) = "", CObj(DBNull.Value), v))
             Next
         End Sub
 #End Region
@@ -757,19 +780,19 @@ Namespace IT2ScreenCtl
             End Try
         End Function
 
-        Private Function comboDef(ByVal name As String) As XElement
-            Return els("COMBO").FirstOrDefault(Function(e) String.Compare(A(e, "OBJECT"), name, True) = 0)
+        Private Function comboDef(ByVal name As String, Optional ByVal key As String = "") As XElement
+            Return els("COMBO").FirstOrDefault(Function(e) String.Compare(A(e, "OBJECT"), name, True) = 0 AndAlso (key = "" OrElse A(e, "KEY") = "" OrElse A(e, "KEY") = key))
         End Function
 
-        ''' (cbo[, where]) / (部品名, cbo[, where]): 定義の固定項目かSQLの結果を「値:名称」で入れる
+        ''' (cbo[, where]) / (キー, cbo[, where]): 定義 (キーは COMBO の KEY、帳票種別など) の固定項目かSQLの結果を「値:名称」で入れる
         Public Sub setComboBoxItem(ByVal p1 As Object, Optional ByVal p2 As Object = Nothing, Optional ByVal p3 As Object = Nothing)
-            Dim cb As ComboBox, name As String, where As IT2CommonLib.IT2EXHashTable
+            Dim cb As ComboBox, key As String = "", where As IT2CommonLib.IT2EXHashTable
             If TypeOf p1 Is String Then
-                name = CStr(p1) : cb = p2 : where = TryCast(p3, IT2CommonLib.IT2EXHashTable)
+                key = CStr(p1) : cb = p2 : where = TryCast(p3, IT2CommonLib.IT2EXHashTable)
             Else
-                cb = p1 : name = cb.Name : where = TryCast(p2, IT2CommonLib.IT2EXHashTable)
+                cb = p1 : where = TryCast(p2, IT2CommonLib.IT2EXHashTable)
             End If
-            Dim d As XElement = comboDef(name)
+            Dim d As XElement = comboDef(cb.Name, key)
             cb.Items.Clear()
             If d Is Nothing Then Exit Sub
             Dim sp As String = If(A(d, "SPLIT") <> "", A(d, "SPLIT"), splitOf(cb))
@@ -779,7 +802,10 @@ Namespace IT2ScreenCtl
             If A(d, "SQLID") <> "" Then
                 Dim ds As New DataSet
                 Dim eng As IT2DBEngine.clsBaseEngine = engine(A(d, "ENGINE"))
-                If Not eng.getDataDataSet(ds, A(d, "SQLID"), If(where, New IT2CommonLib.IT2EXHashTable), Nothing) Then Throw New Exception(eng.ERR_MSG)
+                If where Is Nothing Then where = New IT2CommonLib.IT2EXHashTable
+                If isTrue(A(d, "CHAIN")) Then setDBWhereHashChainCode(A(d, "TABLE"), where)
+                If isTrue(A(d, "USER")) Then setDBWhereHashUserCode(A(d, "TABLE"), where)
+                If Not eng.getDataDataSet(ds, A(d, "SQLID"), where, Nothing) Then Throw New Exception(eng.ERR_MSG)
                 For Each r As DataRow In ds.Tables(0).Rows
                     Dim v As String = CStr(If(IsDBNull(r(A(d, "VALUE"))), "", r(A(d, "VALUE"))))
                     If A(d, "TEXT") = "" Then
@@ -803,7 +829,7 @@ Namespace IT2ScreenCtl
             For Each r As DataRow In If(rows, New DataRow() {})
                 If Not r.Table.Columns.Contains(col) OrElse IsDBNull(r(col)) Then Continue For
                 Dim v As String = CStr(r(col))
-                If txt <> "" AndAlso r.Table.Columns.Contains(txt) Then v &= sp & CStr(If(IsDBNull(r(txt)), "", r(txt)))
+                If txt <> "" AndAlso v <> "" AndAlso r.Table.Columns.Contains(txt) Then v &= sp & CStr(If(IsDBNull(r(txt)), "", r(txt)))
                 If Not cbo.Items.Contains(v) Then cbo.Items.Add(v)
             Next
         End Sub
@@ -813,7 +839,7 @@ Namespace IT2ScreenCtl
             For Each cb As IT2CommonLib.IT2EXCcmbBox In whereCombos(grp)
                 Dim keep As String = cb.Text
                 setComboBoxItemFromDataRow(rows, cb, True)
-                cb.Text = keep
+                If cb.Items.Contains(keep) Then cb.Text = keep
             Next
         End Sub
 
@@ -830,17 +856,79 @@ Namespace IT2ScreenCtl
             For Each c As XElement In gridCols(gridName, view)
                 Dim n As String = "Column" & A(c, "NO")
                 If Not dt.Columns.Contains(n) Then dt.Columns.Add(n)
+                '見出し: HeaderCell&NO に JPNAME
+                If tmpl IsNot Nothing AndAlso tmpl.ColumnHeaders.Count > 0 AndAlso A(c, "JPNAME") <> "" Then
+                    For Each h As GrapeCity.Win.MultiRow.Cell In tmpl.ColumnHeaders(0).Cells
+                        If String.Compare(h.Name, "HeaderCell" & A(c, "NO"), True) = 0 Then h.Value = A(c, "JPNAME")
+                    Next
+                End If
             Next
-            If tmpl IsNot Nothing Then grid.Template = tmpl
+            If tmpl IsNot Nothing Then
+                bindTemplateCells(tmpl, gridName, view)
+                grid.Template = tmpl
+            ElseIf grid.Template Is Nothing Then
+                grid.Template = listTemplate(gridName, view)
+            End If
             grid.DataSource = dt
         End Sub
+
+        ''' テンプレートのセル Txt_/Cbo_/Btn_/Chk_CellN を列 N に結ぶ。同じ N に種類が重なれば定義の CELL (既定 Txt) の種類だけを出し、
+        ''' 定義の無い N は隠す。READONLY は定義どおり
+        Private Sub bindTemplateCells(ByVal tmpl As GrapeCity.Win.MultiRow.Template, ByVal gridName As String, ByVal view As String)
+            Dim cells As New List(Of KeyValuePair(Of Integer, GrapeCity.Win.MultiRow.Cell)), kinds As New Dictionary(Of Integer, Integer)
+            For Each cell As GrapeCity.Win.MultiRow.Cell In tmpl.Row.Cells
+                Dim m As System.Text.RegularExpressions.Match = System.Text.RegularExpressions.Regex.Match(cell.Name, "^(Txt|Cbo|Btn|Chk)_Cell(\d+)$")
+                If Not m.Success Then Continue For
+                Dim n As Integer = CInt(m.Groups(2).Value)
+                cell.DataField = "Column" & n
+                kinds(n) = If(kinds.ContainsKey(n), kinds(n), 0) + 1
+                cells.Add(New KeyValuePair(Of Integer, GrapeCity.Win.MultiRow.Cell)(n, cell))
+            Next
+            For Each p As KeyValuePair(Of Integer, GrapeCity.Win.MultiRow.Cell) In cells
+                Dim c As XElement = gridCol(gridName, p.Key, view)
+                If kinds(p.Key) > 1 Then p.Value.Visible = c IsNot Nothing AndAlso p.Value.Name.StartsWith(If(A(c, "CELL") = "", "Txt", A(c, "CELL")) & "_", StringComparison.OrdinalIgnoreCase)
+                If c IsNot Nothing AndAlso c.Attribute("READONLY") IsNot Nothing Then p.Value.ReadOnly = isTrue(A(c, "READONLY"))
+                'コードリスト列のコンボは「コード:名称」を項目にする
+                If c IsNot Nothing AndAlso A(c, "CODELIST") <> "" AndAlso TypeOf p.Value Is GrapeCity.Win.MultiRow.ComboBoxCell Then
+                    Dim items As List(Of Object) = CType(p.Value, GrapeCity.Win.MultiRow.ComboBoxCell).Items
+                    items.Clear() : items.Add("")
+                    For Each l As XElement In els("CODELIST").Where(Function(e) A(e, "NAME") = A(c, "CODELIST"))
+                        items.AddRange(l.Elements("CODE").Select(Function(e) CObj(A(e, "VALUE") & ":" & A(e, "NAME"))))
+                    Next
+                End If
+            Next
+        End Sub
+
+        ''' テンプレートの無い一覧のテンプレート: 定義の列を横に並べる (見出し JPNAME、幅 WIDTH、BUTTON="文字" はボタン、CHECK="TRUE" はチェック Chk_Cell&NO)
+        Private Function listTemplate(ByVal gridName As String, ByVal view As String) As GrapeCity.Win.MultiRow.Template
+            Dim t As New GrapeCity.Win.MultiRow.Template, head As New GrapeCity.Win.MultiRow.ColumnHeaderSection, x As Integer = 0
+            For Each c As XElement In gridCols(gridName, view)
+                Dim w As Integer = If(A(c, "WIDTH") = "", 90, CInt(A(c, "WIDTH")))
+                Dim cell As GrapeCity.Win.MultiRow.Cell = New GrapeCity.Win.MultiRow.TextBoxCell
+                If A(c, "BUTTON") <> "" Then cell = New GrapeCity.Win.MultiRow.ButtonCell : cell.Value = A(c, "BUTTON")
+                If isTrue(A(c, "CHECK")) Then cell = New GrapeCity.Win.MultiRow.CheckBoxCell
+                cell.Name = If(TypeOf cell Is GrapeCity.Win.MultiRow.CheckBoxCell, "Chk_Cell", "Txt_Cell") & A(c, "NO") : cell.DataField = "Column" & A(c, "NO") : cell.ReadOnly = Not TypeOf cell Is GrapeCity.Win.MultiRow.CheckBoxCell
+                cell.Location = New Point(x, 0) : cell.Size = New Size(w, 21)
+                t.Row.Cells.Add(cell)
+                head.Cells.Add(New GrapeCity.Win.MultiRow.HeaderCell With {.Value = A(c, "JPNAME"), .Location = New Point(x, 0), .Size = New Size(w, 21)})
+                x += w
+            Next
+            head.Height = 21 : t.ColumnHeaders.Add(head)
+            t.Row.Height = 21 : t.Width = x : t.Height = 21
+            Return t
+        End Function
 
         ''' rows を表示用DataTableに移す (DB列 → Column&NO、コードリスト列は名称にする)
         Public Sub setGirdDataBind(ByVal gridName As String, ByVal dt As DataTable, ByVal rows() As DataRow, Optional ByVal view As String = "")
             Dim cols As List(Of XElement) = gridCols(gridName, view)
+            Dim key As String = A(block(gridName, "GRID"), "KEY")
             dt.Rows.Clear()
             For Each r As DataRow In If(rows, New DataRow() {})
                 Dim nr As DataRow = dt.NewRow
+                '行キー: 定義の KEY 列の値を ColKey へ (明細画面が編集行をこれで覚える)
+                For Each kc As String In New String() {"ColKey", "ColKey1"}
+                    If key <> "" AndAlso dt.Columns.Contains(kc) AndAlso r.Table.Columns.Contains(key) Then nr(kc) = r(key)
+                Next
                 For Each c As XElement In cols
                     Dim n As String = "Column" & A(c, "NO"), src As String = A(c, "NAME")
                     If Not dt.Columns.Contains(n) OrElse Not r.Table.Columns.Contains(src) Then Continue For

@@ -1,1275 +1,388 @@
 Namespace IT2ScreenCtl
+
     Partial Public Class frmBaseDetails
         Inherits System.Windows.Forms.Form
 
         Protected components As System.ComponentModel.IContainer
-        Protected Friend WithEvents grpDetails As GroupBox
-        Protected Friend WithEvents tbbExit As ToolBarButton
-        Protected Friend WithEvents grpList As GroupBox
-        Protected Friend WithEvents grpWhere As GroupBox
-        Protected Friend WithEvents txtDetailB1 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailB2 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailB3 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailB4 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailB5 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailB6 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailC1 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailC2 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailC3 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailC4 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailC5 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailC6 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailD1 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailD2 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailD3 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailD4 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailD5 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailD6 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailE1 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailE2 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailE3 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailE4 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailE5 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailE6 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailF1 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailF2 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailF3 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailF4 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailF5 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailF6 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailI1 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailI2 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailI3 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailI4 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailI5 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailI6 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailJ1 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailJ2 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailJ3 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailJ4 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailJ5 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailJ6 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailK1 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailK2 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailK3 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailK4 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailK5 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailK6 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailL1 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailL2 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailL3 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailL4 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailL5 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailL6 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailM1 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailM2 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailM3 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailM4 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailM5 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailM6 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailN1 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailN2 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailN3 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailN4 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailN5 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailN6 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailT1 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailT2 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailT3 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailT4 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailT5 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailT6 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailKey As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListCol2 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListColB As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListColF As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtPageMax As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtPageNow As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtTotal1 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtTotal2 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtTotal3 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents cboDetailC1 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailC2 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailC3 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailC4 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailC5 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailC6 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailE1 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailE2 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailE3 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailE4 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailE5 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailE6 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailF1 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailF2 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailF3 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailF4 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailF5 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailF6 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailG1 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailG2 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailG3 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailG4 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailG5 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailG6 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailH1 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailH2 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailH3 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailH4 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailH5 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailH6 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailQ1 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailQ2 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailQ3 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailQ4 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailQ5 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailQ6 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailR1 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailR2 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailR3 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailR4 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailR5 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailR6 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailT1 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailT2 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailT3 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailT4 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailT5 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailT6 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboListColW As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboListColX As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboListColY As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboListColZ As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents lblDetailA As Label
-        Protected Friend WithEvents lblDetailB As Label
-        Protected Friend WithEvents lblDetailC As Label
-        Protected Friend WithEvents lblDetailD As Label
-        Protected Friend WithEvents lblDetailE As Label
-        Protected Friend WithEvents lblDetailF As Label
-        Protected Friend WithEvents lblDetailG As Label
-        Protected Friend WithEvents lblDetailH As Label
-        Protected Friend WithEvents lblDetailI As Label
-        Protected Friend WithEvents lblDetailJ As Label
-        Protected Friend WithEvents lblDetailK As Label
-        Protected Friend WithEvents lblDetailL As Label
-        Protected Friend WithEvents lblDetailM As Label
-        Protected Friend WithEvents lblDetailN As Label
-        Protected Friend WithEvents lblDetailO As Label
-        Protected Friend WithEvents lblDetailP As Label
-        Protected Friend WithEvents lblDetailQ As Label
-        Protected Friend WithEvents lblDetailR As Label
-        Protected Friend WithEvents lblDetailS As Label
-        Protected Friend WithEvents lblDetailT As Label
-        Protected Friend WithEvents lblListColJ As Label
-        Protected Friend WithEvents lblListColK As Label
-        Protected Friend WithEvents lblListColL As Label
-        Protected Friend WithEvents lblListColM As Label
-        Protected Friend WithEvents lblListColN As Label
-        Protected Friend WithEvents lblListColO As Label
-        Protected Friend WithEvents lblListColP As Label
-        Protected Friend WithEvents lblListColQ As Label
-        Protected Friend WithEvents lblListColR As Label
-        Protected Friend WithEvents lblListColS As Label
-        Protected Friend WithEvents lblListColT As Label
-        Protected Friend WithEvents lblListColU As Label
-        Protected Friend WithEvents lblListColV As Label
-        Protected Friend WithEvents lblListColW As Label
-        Protected Friend WithEvents lblListColX As Label
-        Protected Friend WithEvents lblListColY As Label
-        Protected Friend WithEvents lblListColZ As Label
-        Protected Friend WithEvents lblNo As Label
-        Protected Friend WithEvents Pfix5 As PictureBox
-        Protected Friend WithEvents Pfix6 As PictureBox
-        Protected Friend WithEvents toolBtn1 As ToolBar
-        Protected Friend WithEvents txtDetailA1 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailA2 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailA3 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailA4 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailA5 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailA6 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailG1 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailG2 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailG3 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailG4 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailG5 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailG6 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailH1 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailH2 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailH3 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailH4 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailH5 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailH6 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailO1 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailO2 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailO3 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailO4 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailO5 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailO6 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailP1 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailP2 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailP3 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailP4 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailP5 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailP6 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailQ1 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailQ2 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailQ3 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailQ4 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailQ5 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailQ6 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailR1 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailR2 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailR3 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailR4 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailR5 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailR6 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailS1 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailS2 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailS3 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailS4 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailS5 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtDetailS6 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListColJ As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListColK As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListColL As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListColM As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListColN As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListColO As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListColP As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListColQ As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListColR As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListColS As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListColT As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListColU As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListColV As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListColW As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListColX As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListColY As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListColZ As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtNo1 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtNo2 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtNo3 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtNo4 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtNo5 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtNo6 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents cboDetailS1 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailS2 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailS3 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailS4 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailS5 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboDetailS6 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboKeyNo As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboListCol1 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboListCol2 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboListCol3 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboListCol4 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboListCol5 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboListCol6 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboListCol7 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboListCol8 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboWhere1 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboWhere2 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboWhere3 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents cboWhere4 As IT2CommonLib.IT2EXCcmbBox
-        Protected Friend WithEvents Pfix1 As PictureBox
-        Protected Friend WithEvents Pfix2 As PictureBox
-        Protected Friend WithEvents Pfix3 As PictureBox
-        Protected Friend WithEvents Pfix4 As PictureBox
-        Protected Friend WithEvents picBefore As PictureBox
-        Protected Friend WithEvents picNext As PictureBox
-        Protected Friend WithEvents ctlImageList As ImageList
-        Protected Friend WithEvents oemImageList As ImageList
-        Protected Friend WithEvents lblKeyNo As Label
-        Protected Friend WithEvents lblListCol1 As Label
-        Protected Friend WithEvents lblListCol2 As Label
-        Protected Friend WithEvents lblListCol3 As Label
-        Protected Friend WithEvents lblListCol4 As Label
-        Protected Friend WithEvents lblListCol5 As Label
-        Protected Friend WithEvents lblListCol6 As Label
-        Protected Friend WithEvents lblListCol7 As Label
-        Protected Friend WithEvents lblListCol8 As Label
-        Protected Friend WithEvents lblListColA As Label
-        Protected Friend WithEvents lblListColB As Label
-        Protected Friend WithEvents lblListColC As Label
-        Protected Friend WithEvents lblListColD As Label
-        Protected Friend WithEvents lblListColE As Label
-        Protected Friend WithEvents lblListColF As Label
-        Protected Friend WithEvents lblListColG As Label
-        Protected Friend WithEvents lblListColH As Label
-        Protected Friend WithEvents lblListColI As Label
-        Protected Friend WithEvents lblPaging As Label
-        Protected Friend WithEvents lblTotal1 As Label
-        Protected Friend WithEvents lblTotal2 As Label
-        Protected Friend WithEvents lblTotal3 As Label
+        Protected Friend WithEvents grpDetails, grpList, grpWhere As GroupBox
+        Protected Friend WithEvents txtDetailB1, txtDetailB2, txtDetailB3, txtDetailB4, txtDetailB5, txtDetailB6, txtDetailC1, txtDetailC2 As IT2CommonLib.IT2EXCtextBox
+        Protected Friend WithEvents txtDetailC3, txtDetailC4, txtDetailC5, txtDetailC6, txtDetailD1, txtDetailD2, txtDetailD3, txtDetailD4 As IT2CommonLib.IT2EXCtextBox
+        Protected Friend WithEvents txtDetailD5, txtDetailD6, txtDetailE1, txtDetailE2, txtDetailE3, txtDetailE4, txtDetailE5, txtDetailE6 As IT2CommonLib.IT2EXCtextBox
+        Protected Friend WithEvents txtDetailF1, txtDetailF2, txtDetailF3, txtDetailF4, txtDetailF5, txtDetailF6, txtDetailI1, txtDetailI2 As IT2CommonLib.IT2EXCtextBox
+        Protected Friend WithEvents txtDetailI3, txtDetailI4, txtDetailI5, txtDetailI6, txtDetailJ1, txtDetailJ2, txtDetailJ3, txtDetailJ4 As IT2CommonLib.IT2EXCtextBox
+        Protected Friend WithEvents txtDetailJ5, txtDetailJ6, txtDetailK1, txtDetailK2, txtDetailK3, txtDetailK4, txtDetailK5, txtDetailK6 As IT2CommonLib.IT2EXCtextBox
+        Protected Friend WithEvents txtDetailL1, txtDetailL2, txtDetailL3, txtDetailL4, txtDetailL5, txtDetailL6, txtDetailM1, txtDetailM2 As IT2CommonLib.IT2EXCtextBox
+        Protected Friend WithEvents txtDetailM3, txtDetailM4, txtDetailM5, txtDetailM6, txtDetailN1, txtDetailN2, txtDetailN3, txtDetailN4 As IT2CommonLib.IT2EXCtextBox
+        Protected Friend WithEvents txtDetailN5, txtDetailN6, txtDetailT1, txtDetailT2, txtDetailT3, txtDetailT4, txtDetailT5, txtDetailT6 As IT2CommonLib.IT2EXCtextBox
+        Protected Friend WithEvents txtDetailKey, txtListCol2, txtListColB, txtListColF, txtPageMax, txtPageNow, txtTotal1, txtTotal2 As IT2CommonLib.IT2EXCtextBox
+        Protected Friend WithEvents txtTotal3, txtDetailA1, txtDetailA2, txtDetailA3, txtDetailA4, txtDetailA5, txtDetailA6, txtDetailG1 As IT2CommonLib.IT2EXCtextBox
+        Protected Friend WithEvents txtDetailG2, txtDetailG3, txtDetailG4, txtDetailG5, txtDetailG6, txtDetailH1, txtDetailH2, txtDetailH3 As IT2CommonLib.IT2EXCtextBox
+        Protected Friend WithEvents txtDetailH4, txtDetailH5, txtDetailH6, txtDetailO1, txtDetailO2, txtDetailO3, txtDetailO4, txtDetailO5 As IT2CommonLib.IT2EXCtextBox
+        Protected Friend WithEvents txtDetailO6, txtDetailP1, txtDetailP2, txtDetailP3, txtDetailP4, txtDetailP5, txtDetailP6, txtDetailQ1 As IT2CommonLib.IT2EXCtextBox
+        Protected Friend WithEvents txtDetailQ2, txtDetailQ3, txtDetailQ4, txtDetailQ5, txtDetailQ6, txtDetailR1, txtDetailR2, txtDetailR3 As IT2CommonLib.IT2EXCtextBox
+        Protected Friend WithEvents txtDetailR4, txtDetailR5, txtDetailR6, txtDetailS1, txtDetailS2, txtDetailS3, txtDetailS4, txtDetailS5 As IT2CommonLib.IT2EXCtextBox
+        Protected Friend WithEvents txtDetailS6, txtListColJ, txtListColK, txtListColL, txtListColM, txtListColN, txtListColO, txtListColP As IT2CommonLib.IT2EXCtextBox
+        Protected Friend WithEvents txtListColQ, txtListColR, txtListColS, txtListColT, txtListColU, txtListColV, txtListColW, txtListColX As IT2CommonLib.IT2EXCtextBox
+        Protected Friend WithEvents txtListColY, txtListColZ, txtNo1, txtNo2, txtNo3, txtNo4, txtNo5, txtNo6 As IT2CommonLib.IT2EXCtextBox
+        Protected Friend WithEvents txtListCol1, txtListCol3, txtListCol4, txtListCol5, txtListCol6, txtListCol7, txtListCol8, txtListColA As IT2CommonLib.IT2EXCtextBox
+        Protected Friend WithEvents txtListColC, txtListColD, txtListColE, txtListColG, txtListColH, txtListColI As IT2CommonLib.IT2EXCtextBox
+        Protected Friend WithEvents cboDetailC1, cboDetailC2, cboDetailC3, cboDetailC4, cboDetailC5, cboDetailC6, cboDetailE1, cboDetailE2 As IT2CommonLib.IT2EXCcmbBox
+        Protected Friend WithEvents cboDetailE3, cboDetailE4, cboDetailE5, cboDetailE6, cboDetailF1, cboDetailF2, cboDetailF3, cboDetailF4 As IT2CommonLib.IT2EXCcmbBox
+        Protected Friend WithEvents cboDetailF5, cboDetailF6, cboDetailG1, cboDetailG2, cboDetailG3, cboDetailG4, cboDetailG5, cboDetailG6 As IT2CommonLib.IT2EXCcmbBox
+        Protected Friend WithEvents cboDetailH1, cboDetailH2, cboDetailH3, cboDetailH4, cboDetailH5, cboDetailH6, cboDetailQ1, cboDetailQ2 As IT2CommonLib.IT2EXCcmbBox
+        Protected Friend WithEvents cboDetailQ3, cboDetailQ4, cboDetailQ5, cboDetailQ6, cboDetailR1, cboDetailR2, cboDetailR3, cboDetailR4 As IT2CommonLib.IT2EXCcmbBox
+        Protected Friend WithEvents cboDetailR5, cboDetailR6, cboDetailT1, cboDetailT2, cboDetailT3, cboDetailT4, cboDetailT5, cboDetailT6 As IT2CommonLib.IT2EXCcmbBox
+        Protected Friend WithEvents cboListColW, cboListColX, cboListColY, cboListColZ, cboDetailS1, cboDetailS2, cboDetailS3, cboDetailS4 As IT2CommonLib.IT2EXCcmbBox
+        Protected Friend WithEvents cboDetailS5, cboDetailS6, cboKeyNo, cboListCol1, cboListCol2, cboListCol3, cboListCol4, cboListCol5 As IT2CommonLib.IT2EXCcmbBox
+        Protected Friend WithEvents cboListCol6, cboListCol7, cboListCol8, cboWhere1, cboWhere2, cboWhere3, cboWhere4 As IT2CommonLib.IT2EXCcmbBox
+        Protected Friend WithEvents lblDetailA, lblDetailB, lblDetailC, lblDetailD, lblDetailE, lblDetailF, lblDetailG, lblDetailH As Label
+        Protected Friend WithEvents lblDetailI, lblDetailJ, lblDetailK, lblDetailL, lblDetailM, lblDetailN, lblDetailO, lblDetailP As Label
+        Protected Friend WithEvents lblDetailQ, lblDetailR, lblDetailS, lblDetailT, lblListColJ, lblListColK, lblListColL, lblListColM As Label
+        Protected Friend WithEvents lblListColN, lblListColO, lblListColP, lblListColQ, lblListColR, lblListColS, lblListColT, lblListColU As Label
+        Protected Friend WithEvents lblListColV, lblListColW, lblListColX, lblListColY, lblListColZ, lblNo, lblKeyNo, lblListCol1 As Label
+        Protected Friend WithEvents lblListCol2, lblListCol3, lblListCol4, lblListCol5, lblListCol6, lblListCol7, lblListCol8, lblListColA As Label
+        Protected Friend WithEvents lblListColB, lblListColC, lblListColD, lblListColE, lblListColF, lblListColG, lblListColH, lblListColI As Label
+        Protected Friend WithEvents lblPaging, lblTotal1, lblTotal2, lblTotal3 As Label
+        Protected Friend WithEvents Pfix5, Pfix6, Pfix1, Pfix2, Pfix3, Pfix4, picBefore, picNext As PictureBox
+        Protected Friend WithEvents toolBtn1, toolbtnB, toolbtnRec As ToolBar
+        Protected Friend WithEvents ctlImageList, oemImageList As ImageList
         Protected Friend WithEvents ctlPanel As Panel
         Protected Friend WithEvents ScrollBar As VScrollBar
-        Protected Friend WithEvents txtListCol1 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListCol3 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListCol4 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListCol5 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListCol6 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListCol7 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListCol8 As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListColA As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListColC As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListColD As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListColE As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListColG As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListColH As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents txtListColI As IT2CommonLib.IT2EXCtextBox
-        Protected Friend WithEvents toolbtnB As ToolBar
-        Protected Friend WithEvents ToolBarButton2 As ToolBarButton
-        Protected Friend WithEvents toolbtnRec As ToolBar
+        Protected Friend WithEvents tbbExit, ToolBarButton2 As ToolBarButton
+
+        Private Function Put(Of T As Control)(ByVal c As T, ByVal name As String, ByVal parent As Control, ByVal x As Integer, ByVal y As Integer, ByVal w As Integer, ByVal h As Integer) As T
+            c.Name = name : c.SetBounds(x, y, w, h) : parent.Controls.Add(c)
+            ' 明細の行部品 (txtDetailL3 など) は列名 (txtDetailL) を Tag に持つ。画面はこの Tag で列のバインドを引く
+            If parent Is grpDetails AndAlso name Like "???Detail?#*" Then c.Tag = name.TrimEnd("0123456789".ToCharArray)
+            Return c
+        End Function
+
+        Private Function Bar(ByVal name As String, ByVal x As Integer) As ToolBar
+            Dim b As New ToolBar With {.Dock = DockStyle.None, .Appearance = ToolBarAppearance.Flat, .ButtonSize = New Size(60, 50), .ShowToolTips = True}
+            Return Put(b, name, Me, x, 0, 70, 55)
+        End Function
 
         '部品の生成と配置 (派生画面のデザイナーが名前・位置・表示を上書きする)
         Private Sub InitializeComponent()
             components = New System.ComponentModel.Container()
-            grpDetails = New GroupBox() : grpDetails.Name = "grpDetails"
-            grpList = New GroupBox() : grpList.Name = "grpList"
-            grpWhere = New GroupBox() : grpWhere.Name = "grpWhere"
-            txtDetailB1 = New IT2CommonLib.IT2EXCtextBox() : txtDetailB1.Name = "txtDetailB1"
-            txtDetailB2 = New IT2CommonLib.IT2EXCtextBox() : txtDetailB2.Name = "txtDetailB2"
-            txtDetailB3 = New IT2CommonLib.IT2EXCtextBox() : txtDetailB3.Name = "txtDetailB3"
-            txtDetailB4 = New IT2CommonLib.IT2EXCtextBox() : txtDetailB4.Name = "txtDetailB4"
-            txtDetailB5 = New IT2CommonLib.IT2EXCtextBox() : txtDetailB5.Name = "txtDetailB5"
-            txtDetailB6 = New IT2CommonLib.IT2EXCtextBox() : txtDetailB6.Name = "txtDetailB6"
-            txtDetailC1 = New IT2CommonLib.IT2EXCtextBox() : txtDetailC1.Name = "txtDetailC1"
-            txtDetailC2 = New IT2CommonLib.IT2EXCtextBox() : txtDetailC2.Name = "txtDetailC2"
-            txtDetailC3 = New IT2CommonLib.IT2EXCtextBox() : txtDetailC3.Name = "txtDetailC3"
-            txtDetailC4 = New IT2CommonLib.IT2EXCtextBox() : txtDetailC4.Name = "txtDetailC4"
-            txtDetailC5 = New IT2CommonLib.IT2EXCtextBox() : txtDetailC5.Name = "txtDetailC5"
-            txtDetailC6 = New IT2CommonLib.IT2EXCtextBox() : txtDetailC6.Name = "txtDetailC6"
-            txtDetailD1 = New IT2CommonLib.IT2EXCtextBox() : txtDetailD1.Name = "txtDetailD1"
-            txtDetailD2 = New IT2CommonLib.IT2EXCtextBox() : txtDetailD2.Name = "txtDetailD2"
-            txtDetailD3 = New IT2CommonLib.IT2EXCtextBox() : txtDetailD3.Name = "txtDetailD3"
-            txtDetailD4 = New IT2CommonLib.IT2EXCtextBox() : txtDetailD4.Name = "txtDetailD4"
-            txtDetailD5 = New IT2CommonLib.IT2EXCtextBox() : txtDetailD5.Name = "txtDetailD5"
-            txtDetailD6 = New IT2CommonLib.IT2EXCtextBox() : txtDetailD6.Name = "txtDetailD6"
-            txtDetailE1 = New IT2CommonLib.IT2EXCtextBox() : txtDetailE1.Name = "txtDetailE1"
-            txtDetailE2 = New IT2CommonLib.IT2EXCtextBox() : txtDetailE2.Name = "txtDetailE2"
-            txtDetailE3 = New IT2CommonLib.IT2EXCtextBox() : txtDetailE3.Name = "txtDetailE3"
-            txtDetailE4 = New IT2CommonLib.IT2EXCtextBox() : txtDetailE4.Name = "txtDetailE4"
-            txtDetailE5 = New IT2CommonLib.IT2EXCtextBox() : txtDetailE5.Name = "txtDetailE5"
-            txtDetailE6 = New IT2CommonLib.IT2EXCtextBox() : txtDetailE6.Name = "txtDetailE6"
-            txtDetailF1 = New IT2CommonLib.IT2EXCtextBox() : txtDetailF1.Name = "txtDetailF1"
-            txtDetailF2 = New IT2CommonLib.IT2EXCtextBox() : txtDetailF2.Name = "txtDetailF2"
-            txtDetailF3 = New IT2CommonLib.IT2EXCtextBox() : txtDetailF3.Name = "txtDetailF3"
-            txtDetailF4 = New IT2CommonLib.IT2EXCtextBox() : txtDetailF4.Name = "txtDetailF4"
-            txtDetailF5 = New IT2CommonLib.IT2EXCtextBox() : txtDetailF5.Name = "txtDetailF5"
-            txtDetailF6 = New IT2CommonLib.IT2EXCtextBox() : txtDetailF6.Name = "txtDetailF6"
-            txtDetailI1 = New IT2CommonLib.IT2EXCtextBox() : txtDetailI1.Name = "txtDetailI1"
-            txtDetailI2 = New IT2CommonLib.IT2EXCtextBox() : txtDetailI2.Name = "txtDetailI2"
-            txtDetailI3 = New IT2CommonLib.IT2EXCtextBox() : txtDetailI3.Name = "txtDetailI3"
-            txtDetailI4 = New IT2CommonLib.IT2EXCtextBox() : txtDetailI4.Name = "txtDetailI4"
-            txtDetailI5 = New IT2CommonLib.IT2EXCtextBox() : txtDetailI5.Name = "txtDetailI5"
-            txtDetailI6 = New IT2CommonLib.IT2EXCtextBox() : txtDetailI6.Name = "txtDetailI6"
-            txtDetailJ1 = New IT2CommonLib.IT2EXCtextBox() : txtDetailJ1.Name = "txtDetailJ1"
-            txtDetailJ2 = New IT2CommonLib.IT2EXCtextBox() : txtDetailJ2.Name = "txtDetailJ2"
-            txtDetailJ3 = New IT2CommonLib.IT2EXCtextBox() : txtDetailJ3.Name = "txtDetailJ3"
-            txtDetailJ4 = New IT2CommonLib.IT2EXCtextBox() : txtDetailJ4.Name = "txtDetailJ4"
-            txtDetailJ5 = New IT2CommonLib.IT2EXCtextBox() : txtDetailJ5.Name = "txtDetailJ5"
-            txtDetailJ6 = New IT2CommonLib.IT2EXCtextBox() : txtDetailJ6.Name = "txtDetailJ6"
-            txtDetailK1 = New IT2CommonLib.IT2EXCtextBox() : txtDetailK1.Name = "txtDetailK1"
-            txtDetailK2 = New IT2CommonLib.IT2EXCtextBox() : txtDetailK2.Name = "txtDetailK2"
-            txtDetailK3 = New IT2CommonLib.IT2EXCtextBox() : txtDetailK3.Name = "txtDetailK3"
-            txtDetailK4 = New IT2CommonLib.IT2EXCtextBox() : txtDetailK4.Name = "txtDetailK4"
-            txtDetailK5 = New IT2CommonLib.IT2EXCtextBox() : txtDetailK5.Name = "txtDetailK5"
-            txtDetailK6 = New IT2CommonLib.IT2EXCtextBox() : txtDetailK6.Name = "txtDetailK6"
-            txtDetailL1 = New IT2CommonLib.IT2EXCtextBox() : txtDetailL1.Name = "txtDetailL1"
-            txtDetailL2 = New IT2CommonLib.IT2EXCtextBox() : txtDetailL2.Name = "txtDetailL2"
-            txtDetailL3 = New IT2CommonLib.IT2EXCtextBox() : txtDetailL3.Name = "txtDetailL3"
-            txtDetailL4 = New IT2CommonLib.IT2EXCtextBox() : txtDetailL4.Name = "txtDetailL4"
-            txtDetailL5 = New IT2CommonLib.IT2EXCtextBox() : txtDetailL5.Name = "txtDetailL5"
-            txtDetailL6 = New IT2CommonLib.IT2EXCtextBox() : txtDetailL6.Name = "txtDetailL6"
-            txtDetailM1 = New IT2CommonLib.IT2EXCtextBox() : txtDetailM1.Name = "txtDetailM1"
-            txtDetailM2 = New IT2CommonLib.IT2EXCtextBox() : txtDetailM2.Name = "txtDetailM2"
-            txtDetailM3 = New IT2CommonLib.IT2EXCtextBox() : txtDetailM3.Name = "txtDetailM3"
-            txtDetailM4 = New IT2CommonLib.IT2EXCtextBox() : txtDetailM4.Name = "txtDetailM4"
-            txtDetailM5 = New IT2CommonLib.IT2EXCtextBox() : txtDetailM5.Name = "txtDetailM5"
-            txtDetailM6 = New IT2CommonLib.IT2EXCtextBox() : txtDetailM6.Name = "txtDetailM6"
-            txtDetailN1 = New IT2CommonLib.IT2EXCtextBox() : txtDetailN1.Name = "txtDetailN1"
-            txtDetailN2 = New IT2CommonLib.IT2EXCtextBox() : txtDetailN2.Name = "txtDetailN2"
-            txtDetailN3 = New IT2CommonLib.IT2EXCtextBox() : txtDetailN3.Name = "txtDetailN3"
-            txtDetailN4 = New IT2CommonLib.IT2EXCtextBox() : txtDetailN4.Name = "txtDetailN4"
-            txtDetailN5 = New IT2CommonLib.IT2EXCtextBox() : txtDetailN5.Name = "txtDetailN5"
-            txtDetailN6 = New IT2CommonLib.IT2EXCtextBox() : txtDetailN6.Name = "txtDetailN6"
-            txtDetailT1 = New IT2CommonLib.IT2EXCtextBox() : txtDetailT1.Name = "txtDetailT1"
-            txtDetailT2 = New IT2CommonLib.IT2EXCtextBox() : txtDetailT2.Name = "txtDetailT2"
-            txtDetailT3 = New IT2CommonLib.IT2EXCtextBox() : txtDetailT3.Name = "txtDetailT3"
-            txtDetailT4 = New IT2CommonLib.IT2EXCtextBox() : txtDetailT4.Name = "txtDetailT4"
-            txtDetailT5 = New IT2CommonLib.IT2EXCtextBox() : txtDetailT5.Name = "txtDetailT5"
-            txtDetailT6 = New IT2CommonLib.IT2EXCtextBox() : txtDetailT6.Name = "txtDetailT6"
-            txtDetailKey = New IT2CommonLib.IT2EXCtextBox() : txtDetailKey.Name = "txtDetailKey"
-            txtListCol2 = New IT2CommonLib.IT2EXCtextBox() : txtListCol2.Name = "txtListCol2"
-            txtListColB = New IT2CommonLib.IT2EXCtextBox() : txtListColB.Name = "txtListColB"
-            txtListColF = New IT2CommonLib.IT2EXCtextBox() : txtListColF.Name = "txtListColF"
-            txtPageMax = New IT2CommonLib.IT2EXCtextBox() : txtPageMax.Name = "txtPageMax"
-            txtPageNow = New IT2CommonLib.IT2EXCtextBox() : txtPageNow.Name = "txtPageNow"
-            txtTotal1 = New IT2CommonLib.IT2EXCtextBox() : txtTotal1.Name = "txtTotal1"
-            txtTotal2 = New IT2CommonLib.IT2EXCtextBox() : txtTotal2.Name = "txtTotal2"
-            txtTotal3 = New IT2CommonLib.IT2EXCtextBox() : txtTotal3.Name = "txtTotal3"
-            cboDetailC1 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailC1.Name = "cboDetailC1"
-            cboDetailC2 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailC2.Name = "cboDetailC2"
-            cboDetailC3 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailC3.Name = "cboDetailC3"
-            cboDetailC4 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailC4.Name = "cboDetailC4"
-            cboDetailC5 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailC5.Name = "cboDetailC5"
-            cboDetailC6 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailC6.Name = "cboDetailC6"
-            cboDetailE1 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailE1.Name = "cboDetailE1"
-            cboDetailE2 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailE2.Name = "cboDetailE2"
-            cboDetailE3 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailE3.Name = "cboDetailE3"
-            cboDetailE4 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailE4.Name = "cboDetailE4"
-            cboDetailE5 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailE5.Name = "cboDetailE5"
-            cboDetailE6 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailE6.Name = "cboDetailE6"
-            cboDetailF1 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailF1.Name = "cboDetailF1"
-            cboDetailF2 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailF2.Name = "cboDetailF2"
-            cboDetailF3 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailF3.Name = "cboDetailF3"
-            cboDetailF4 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailF4.Name = "cboDetailF4"
-            cboDetailF5 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailF5.Name = "cboDetailF5"
-            cboDetailF6 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailF6.Name = "cboDetailF6"
-            cboDetailG1 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailG1.Name = "cboDetailG1"
-            cboDetailG2 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailG2.Name = "cboDetailG2"
-            cboDetailG3 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailG3.Name = "cboDetailG3"
-            cboDetailG4 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailG4.Name = "cboDetailG4"
-            cboDetailG5 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailG5.Name = "cboDetailG5"
-            cboDetailG6 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailG6.Name = "cboDetailG6"
-            cboDetailH1 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailH1.Name = "cboDetailH1"
-            cboDetailH2 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailH2.Name = "cboDetailH2"
-            cboDetailH3 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailH3.Name = "cboDetailH3"
-            cboDetailH4 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailH4.Name = "cboDetailH4"
-            cboDetailH5 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailH5.Name = "cboDetailH5"
-            cboDetailH6 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailH6.Name = "cboDetailH6"
-            cboDetailQ1 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailQ1.Name = "cboDetailQ1"
-            cboDetailQ2 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailQ2.Name = "cboDetailQ2"
-            cboDetailQ3 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailQ3.Name = "cboDetailQ3"
-            cboDetailQ4 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailQ4.Name = "cboDetailQ4"
-            cboDetailQ5 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailQ5.Name = "cboDetailQ5"
-            cboDetailQ6 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailQ6.Name = "cboDetailQ6"
-            cboDetailR1 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailR1.Name = "cboDetailR1"
-            cboDetailR2 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailR2.Name = "cboDetailR2"
-            cboDetailR3 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailR3.Name = "cboDetailR3"
-            cboDetailR4 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailR4.Name = "cboDetailR4"
-            cboDetailR5 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailR5.Name = "cboDetailR5"
-            cboDetailR6 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailR6.Name = "cboDetailR6"
-            cboDetailT1 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailT1.Name = "cboDetailT1"
-            cboDetailT2 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailT2.Name = "cboDetailT2"
-            cboDetailT3 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailT3.Name = "cboDetailT3"
-            cboDetailT4 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailT4.Name = "cboDetailT4"
-            cboDetailT5 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailT5.Name = "cboDetailT5"
-            cboDetailT6 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailT6.Name = "cboDetailT6"
-            cboListColW = New IT2CommonLib.IT2EXCcmbBox() : cboListColW.Name = "cboListColW"
-            cboListColX = New IT2CommonLib.IT2EXCcmbBox() : cboListColX.Name = "cboListColX"
-            cboListColY = New IT2CommonLib.IT2EXCcmbBox() : cboListColY.Name = "cboListColY"
-            cboListColZ = New IT2CommonLib.IT2EXCcmbBox() : cboListColZ.Name = "cboListColZ"
-            lblDetailA = New Label() : lblDetailA.Name = "lblDetailA"
-            lblDetailB = New Label() : lblDetailB.Name = "lblDetailB"
-            lblDetailC = New Label() : lblDetailC.Name = "lblDetailC"
-            lblDetailD = New Label() : lblDetailD.Name = "lblDetailD"
-            lblDetailE = New Label() : lblDetailE.Name = "lblDetailE"
-            lblDetailF = New Label() : lblDetailF.Name = "lblDetailF"
-            lblDetailG = New Label() : lblDetailG.Name = "lblDetailG"
-            lblDetailH = New Label() : lblDetailH.Name = "lblDetailH"
-            lblDetailI = New Label() : lblDetailI.Name = "lblDetailI"
-            lblDetailJ = New Label() : lblDetailJ.Name = "lblDetailJ"
-            lblDetailK = New Label() : lblDetailK.Name = "lblDetailK"
-            lblDetailL = New Label() : lblDetailL.Name = "lblDetailL"
-            lblDetailM = New Label() : lblDetailM.Name = "lblDetailM"
-            lblDetailN = New Label() : lblDetailN.Name = "lblDetailN"
-            lblDetailO = New Label() : lblDetailO.Name = "lblDetailO"
-            lblDetailP = New Label() : lblDetailP.Name = "lblDetailP"
-            lblDetailQ = New Label() : lblDetailQ.Name = "lblDetailQ"
-            lblDetailR = New Label() : lblDetailR.Name = "lblDetailR"
-            lblDetailS = New Label() : lblDetailS.Name = "lblDetailS"
-            lblDetailT = New Label() : lblDetailT.Name = "lblDetailT"
-            lblListColJ = New Label() : lblListColJ.Name = "lblListColJ"
-            lblListColK = New Label() : lblListColK.Name = "lblListColK"
-            lblListColL = New Label() : lblListColL.Name = "lblListColL"
-            lblListColM = New Label() : lblListColM.Name = "lblListColM"
-            lblListColN = New Label() : lblListColN.Name = "lblListColN"
-            lblListColO = New Label() : lblListColO.Name = "lblListColO"
-            lblListColP = New Label() : lblListColP.Name = "lblListColP"
-            lblListColQ = New Label() : lblListColQ.Name = "lblListColQ"
-            lblListColR = New Label() : lblListColR.Name = "lblListColR"
-            lblListColS = New Label() : lblListColS.Name = "lblListColS"
-            lblListColT = New Label() : lblListColT.Name = "lblListColT"
-            lblListColU = New Label() : lblListColU.Name = "lblListColU"
-            lblListColV = New Label() : lblListColV.Name = "lblListColV"
-            lblListColW = New Label() : lblListColW.Name = "lblListColW"
-            lblListColX = New Label() : lblListColX.Name = "lblListColX"
-            lblListColY = New Label() : lblListColY.Name = "lblListColY"
-            lblListColZ = New Label() : lblListColZ.Name = "lblListColZ"
-            lblNo = New Label() : lblNo.Name = "lblNo"
-            Pfix5 = New PictureBox() : Pfix5.Name = "Pfix5"
-            Pfix6 = New PictureBox() : Pfix6.Name = "Pfix6"
-            toolBtn1 = New ToolBar() : toolBtn1.Name = "toolBtn1"
-            txtDetailA1 = New IT2CommonLib.IT2EXCtextBox() : txtDetailA1.Name = "txtDetailA1"
-            txtDetailA2 = New IT2CommonLib.IT2EXCtextBox() : txtDetailA2.Name = "txtDetailA2"
-            txtDetailA3 = New IT2CommonLib.IT2EXCtextBox() : txtDetailA3.Name = "txtDetailA3"
-            txtDetailA4 = New IT2CommonLib.IT2EXCtextBox() : txtDetailA4.Name = "txtDetailA4"
-            txtDetailA5 = New IT2CommonLib.IT2EXCtextBox() : txtDetailA5.Name = "txtDetailA5"
-            txtDetailA6 = New IT2CommonLib.IT2EXCtextBox() : txtDetailA6.Name = "txtDetailA6"
-            txtDetailG1 = New IT2CommonLib.IT2EXCtextBox() : txtDetailG1.Name = "txtDetailG1"
-            txtDetailG2 = New IT2CommonLib.IT2EXCtextBox() : txtDetailG2.Name = "txtDetailG2"
-            txtDetailG3 = New IT2CommonLib.IT2EXCtextBox() : txtDetailG3.Name = "txtDetailG3"
-            txtDetailG4 = New IT2CommonLib.IT2EXCtextBox() : txtDetailG4.Name = "txtDetailG4"
-            txtDetailG5 = New IT2CommonLib.IT2EXCtextBox() : txtDetailG5.Name = "txtDetailG5"
-            txtDetailG6 = New IT2CommonLib.IT2EXCtextBox() : txtDetailG6.Name = "txtDetailG6"
-            txtDetailH1 = New IT2CommonLib.IT2EXCtextBox() : txtDetailH1.Name = "txtDetailH1"
-            txtDetailH2 = New IT2CommonLib.IT2EXCtextBox() : txtDetailH2.Name = "txtDetailH2"
-            txtDetailH3 = New IT2CommonLib.IT2EXCtextBox() : txtDetailH3.Name = "txtDetailH3"
-            txtDetailH4 = New IT2CommonLib.IT2EXCtextBox() : txtDetailH4.Name = "txtDetailH4"
-            txtDetailH5 = New IT2CommonLib.IT2EXCtextBox() : txtDetailH5.Name = "txtDetailH5"
-            txtDetailH6 = New IT2CommonLib.IT2EXCtextBox() : txtDetailH6.Name = "txtDetailH6"
-            txtDetailO1 = New IT2CommonLib.IT2EXCtextBox() : txtDetailO1.Name = "txtDetailO1"
-            txtDetailO2 = New IT2CommonLib.IT2EXCtextBox() : txtDetailO2.Name = "txtDetailO2"
-            txtDetailO3 = New IT2CommonLib.IT2EXCtextBox() : txtDetailO3.Name = "txtDetailO3"
-            txtDetailO4 = New IT2CommonLib.IT2EXCtextBox() : txtDetailO4.Name = "txtDetailO4"
-            txtDetailO5 = New IT2CommonLib.IT2EXCtextBox() : txtDetailO5.Name = "txtDetailO5"
-            txtDetailO6 = New IT2CommonLib.IT2EXCtextBox() : txtDetailO6.Name = "txtDetailO6"
-            txtDetailP1 = New IT2CommonLib.IT2EXCtextBox() : txtDetailP1.Name = "txtDetailP1"
-            txtDetailP2 = New IT2CommonLib.IT2EXCtextBox() : txtDetailP2.Name = "txtDetailP2"
-            txtDetailP3 = New IT2CommonLib.IT2EXCtextBox() : txtDetailP3.Name = "txtDetailP3"
-            txtDetailP4 = New IT2CommonLib.IT2EXCtextBox() : txtDetailP4.Name = "txtDetailP4"
-            txtDetailP5 = New IT2CommonLib.IT2EXCtextBox() : txtDetailP5.Name = "txtDetailP5"
-            txtDetailP6 = New IT2CommonLib.IT2EXCtextBox() : txtDetailP6.Name = "txtDetailP6"
-            txtDetailQ1 = New IT2CommonLib.IT2EXCtextBox() : txtDetailQ1.Name = "txtDetailQ1"
-            txtDetailQ2 = New IT2CommonLib.IT2EXCtextBox() : txtDetailQ2.Name = "txtDetailQ2"
-            txtDetailQ3 = New IT2CommonLib.IT2EXCtextBox() : txtDetailQ3.Name = "txtDetailQ3"
-            txtDetailQ4 = New IT2CommonLib.IT2EXCtextBox() : txtDetailQ4.Name = "txtDetailQ4"
-            txtDetailQ5 = New IT2CommonLib.IT2EXCtextBox() : txtDetailQ5.Name = "txtDetailQ5"
-            txtDetailQ6 = New IT2CommonLib.IT2EXCtextBox() : txtDetailQ6.Name = "txtDetailQ6"
-            txtDetailR1 = New IT2CommonLib.IT2EXCtextBox() : txtDetailR1.Name = "txtDetailR1"
-            txtDetailR2 = New IT2CommonLib.IT2EXCtextBox() : txtDetailR2.Name = "txtDetailR2"
-            txtDetailR3 = New IT2CommonLib.IT2EXCtextBox() : txtDetailR3.Name = "txtDetailR3"
-            txtDetailR4 = New IT2CommonLib.IT2EXCtextBox() : txtDetailR4.Name = "txtDetailR4"
-            txtDetailR5 = New IT2CommonLib.IT2EXCtextBox() : txtDetailR5.Name = "txtDetailR5"
-            txtDetailR6 = New IT2CommonLib.IT2EXCtextBox() : txtDetailR6.Name = "txtDetailR6"
-            txtDetailS1 = New IT2CommonLib.IT2EXCtextBox() : txtDetailS1.Name = "txtDetailS1"
-            txtDetailS2 = New IT2CommonLib.IT2EXCtextBox() : txtDetailS2.Name = "txtDetailS2"
-            txtDetailS3 = New IT2CommonLib.IT2EXCtextBox() : txtDetailS3.Name = "txtDetailS3"
-            txtDetailS4 = New IT2CommonLib.IT2EXCtextBox() : txtDetailS4.Name = "txtDetailS4"
-            txtDetailS5 = New IT2CommonLib.IT2EXCtextBox() : txtDetailS5.Name = "txtDetailS5"
-            txtDetailS6 = New IT2CommonLib.IT2EXCtextBox() : txtDetailS6.Name = "txtDetailS6"
-            txtListColJ = New IT2CommonLib.IT2EXCtextBox() : txtListColJ.Name = "txtListColJ"
-            txtListColK = New IT2CommonLib.IT2EXCtextBox() : txtListColK.Name = "txtListColK"
-            txtListColL = New IT2CommonLib.IT2EXCtextBox() : txtListColL.Name = "txtListColL"
-            txtListColM = New IT2CommonLib.IT2EXCtextBox() : txtListColM.Name = "txtListColM"
-            txtListColN = New IT2CommonLib.IT2EXCtextBox() : txtListColN.Name = "txtListColN"
-            txtListColO = New IT2CommonLib.IT2EXCtextBox() : txtListColO.Name = "txtListColO"
-            txtListColP = New IT2CommonLib.IT2EXCtextBox() : txtListColP.Name = "txtListColP"
-            txtListColQ = New IT2CommonLib.IT2EXCtextBox() : txtListColQ.Name = "txtListColQ"
-            txtListColR = New IT2CommonLib.IT2EXCtextBox() : txtListColR.Name = "txtListColR"
-            txtListColS = New IT2CommonLib.IT2EXCtextBox() : txtListColS.Name = "txtListColS"
-            txtListColT = New IT2CommonLib.IT2EXCtextBox() : txtListColT.Name = "txtListColT"
-            txtListColU = New IT2CommonLib.IT2EXCtextBox() : txtListColU.Name = "txtListColU"
-            txtListColV = New IT2CommonLib.IT2EXCtextBox() : txtListColV.Name = "txtListColV"
-            txtListColW = New IT2CommonLib.IT2EXCtextBox() : txtListColW.Name = "txtListColW"
-            txtListColX = New IT2CommonLib.IT2EXCtextBox() : txtListColX.Name = "txtListColX"
-            txtListColY = New IT2CommonLib.IT2EXCtextBox() : txtListColY.Name = "txtListColY"
-            txtListColZ = New IT2CommonLib.IT2EXCtextBox() : txtListColZ.Name = "txtListColZ"
-            txtNo1 = New IT2CommonLib.IT2EXCtextBox() : txtNo1.Name = "txtNo1"
-            txtNo2 = New IT2CommonLib.IT2EXCtextBox() : txtNo2.Name = "txtNo2"
-            txtNo3 = New IT2CommonLib.IT2EXCtextBox() : txtNo3.Name = "txtNo3"
-            txtNo4 = New IT2CommonLib.IT2EXCtextBox() : txtNo4.Name = "txtNo4"
-            txtNo5 = New IT2CommonLib.IT2EXCtextBox() : txtNo5.Name = "txtNo5"
-            txtNo6 = New IT2CommonLib.IT2EXCtextBox() : txtNo6.Name = "txtNo6"
-            cboDetailS1 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailS1.Name = "cboDetailS1"
-            cboDetailS2 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailS2.Name = "cboDetailS2"
-            cboDetailS3 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailS3.Name = "cboDetailS3"
-            cboDetailS4 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailS4.Name = "cboDetailS4"
-            cboDetailS5 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailS5.Name = "cboDetailS5"
-            cboDetailS6 = New IT2CommonLib.IT2EXCcmbBox() : cboDetailS6.Name = "cboDetailS6"
-            cboKeyNo = New IT2CommonLib.IT2EXCcmbBox() : cboKeyNo.Name = "cboKeyNo"
-            cboListCol1 = New IT2CommonLib.IT2EXCcmbBox() : cboListCol1.Name = "cboListCol1"
-            cboListCol2 = New IT2CommonLib.IT2EXCcmbBox() : cboListCol2.Name = "cboListCol2"
-            cboListCol3 = New IT2CommonLib.IT2EXCcmbBox() : cboListCol3.Name = "cboListCol3"
-            cboListCol4 = New IT2CommonLib.IT2EXCcmbBox() : cboListCol4.Name = "cboListCol4"
-            cboListCol5 = New IT2CommonLib.IT2EXCcmbBox() : cboListCol5.Name = "cboListCol5"
-            cboListCol6 = New IT2CommonLib.IT2EXCcmbBox() : cboListCol6.Name = "cboListCol6"
-            cboListCol7 = New IT2CommonLib.IT2EXCcmbBox() : cboListCol7.Name = "cboListCol7"
-            cboListCol8 = New IT2CommonLib.IT2EXCcmbBox() : cboListCol8.Name = "cboListCol8"
-            cboWhere1 = New IT2CommonLib.IT2EXCcmbBox() : cboWhere1.Name = "cboWhere1"
-            cboWhere2 = New IT2CommonLib.IT2EXCcmbBox() : cboWhere2.Name = "cboWhere2"
-            cboWhere3 = New IT2CommonLib.IT2EXCcmbBox() : cboWhere3.Name = "cboWhere3"
-            cboWhere4 = New IT2CommonLib.IT2EXCcmbBox() : cboWhere4.Name = "cboWhere4"
-            Pfix1 = New PictureBox() : Pfix1.Name = "Pfix1"
-            Pfix2 = New PictureBox() : Pfix2.Name = "Pfix2"
-            Pfix3 = New PictureBox() : Pfix3.Name = "Pfix3"
-            Pfix4 = New PictureBox() : Pfix4.Name = "Pfix4"
-            picBefore = New PictureBox() : picBefore.Name = "picBefore"
-            picNext = New PictureBox() : picNext.Name = "picNext"
+            ctlPanel = Put(New Panel, "ctlPanel", Me, 0, 56, 1000, 600)
+            grpDetails = Put(New GroupBox, "grpDetails", ctlPanel, 8, 260, 980, 290)
+            grpList = Put(New GroupBox, "grpList", ctlPanel, 8, 66, 980, 190)
+            grpWhere = Put(New GroupBox, "grpWhere", ctlPanel, 8, 4, 600, 60)
+            txtDetailB1 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailB1", grpDetails, 87, 36, 45, 20)
+            txtDetailB2 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailB2", grpDetails, 87, 56, 45, 20)
+            txtDetailB3 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailB3", grpDetails, 87, 76, 45, 20)
+            txtDetailB4 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailB4", grpDetails, 87, 96, 45, 20)
+            txtDetailB5 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailB5", grpDetails, 87, 116, 45, 20)
+            txtDetailB6 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailB6", grpDetails, 87, 136, 45, 20)
+            txtDetailC1 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailC1", grpDetails, 134, 36, 45, 20)
+            txtDetailC2 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailC2", grpDetails, 134, 56, 45, 20)
+            txtDetailC3 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailC3", grpDetails, 134, 76, 45, 20)
+            txtDetailC4 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailC4", grpDetails, 134, 96, 45, 20)
+            txtDetailC5 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailC5", grpDetails, 134, 116, 45, 20)
+            txtDetailC6 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailC6", grpDetails, 134, 136, 45, 20)
+            txtDetailD1 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailD1", grpDetails, 181, 36, 45, 20)
+            txtDetailD2 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailD2", grpDetails, 181, 56, 45, 20)
+            txtDetailD3 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailD3", grpDetails, 181, 76, 45, 20)
+            txtDetailD4 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailD4", grpDetails, 181, 96, 45, 20)
+            txtDetailD5 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailD5", grpDetails, 181, 116, 45, 20)
+            txtDetailD6 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailD6", grpDetails, 181, 136, 45, 20)
+            txtDetailE1 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailE1", grpDetails, 228, 36, 45, 20)
+            txtDetailE2 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailE2", grpDetails, 228, 56, 45, 20)
+            txtDetailE3 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailE3", grpDetails, 228, 76, 45, 20)
+            txtDetailE4 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailE4", grpDetails, 228, 96, 45, 20)
+            txtDetailE5 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailE5", grpDetails, 228, 116, 45, 20)
+            txtDetailE6 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailE6", grpDetails, 228, 136, 45, 20)
+            txtDetailF1 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailF1", grpDetails, 275, 36, 45, 20)
+            txtDetailF2 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailF2", grpDetails, 275, 56, 45, 20)
+            txtDetailF3 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailF3", grpDetails, 275, 76, 45, 20)
+            txtDetailF4 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailF4", grpDetails, 275, 96, 45, 20)
+            txtDetailF5 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailF5", grpDetails, 275, 116, 45, 20)
+            txtDetailF6 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailF6", grpDetails, 275, 136, 45, 20)
+            txtDetailI1 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailI1", grpDetails, 416, 36, 45, 20)
+            txtDetailI2 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailI2", grpDetails, 416, 56, 45, 20)
+            txtDetailI3 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailI3", grpDetails, 416, 76, 45, 20)
+            txtDetailI4 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailI4", grpDetails, 416, 96, 45, 20)
+            txtDetailI5 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailI5", grpDetails, 416, 116, 45, 20)
+            txtDetailI6 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailI6", grpDetails, 416, 136, 45, 20)
+            txtDetailJ1 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailJ1", grpDetails, 463, 36, 45, 20)
+            txtDetailJ2 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailJ2", grpDetails, 463, 56, 45, 20)
+            txtDetailJ3 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailJ3", grpDetails, 463, 76, 45, 20)
+            txtDetailJ4 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailJ4", grpDetails, 463, 96, 45, 20)
+            txtDetailJ5 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailJ5", grpDetails, 463, 116, 45, 20)
+            txtDetailJ6 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailJ6", grpDetails, 463, 136, 45, 20)
+            txtDetailK1 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailK1", grpDetails, 510, 36, 45, 20)
+            txtDetailK2 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailK2", grpDetails, 510, 56, 45, 20)
+            txtDetailK3 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailK3", grpDetails, 510, 76, 45, 20)
+            txtDetailK4 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailK4", grpDetails, 510, 96, 45, 20)
+            txtDetailK5 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailK5", grpDetails, 510, 116, 45, 20)
+            txtDetailK6 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailK6", grpDetails, 510, 136, 45, 20)
+            txtDetailL1 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailL1", grpDetails, 557, 36, 45, 20)
+            txtDetailL2 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailL2", grpDetails, 557, 56, 45, 20)
+            txtDetailL3 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailL3", grpDetails, 557, 76, 45, 20)
+            txtDetailL4 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailL4", grpDetails, 557, 96, 45, 20)
+            txtDetailL5 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailL5", grpDetails, 557, 116, 45, 20)
+            txtDetailL6 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailL6", grpDetails, 557, 136, 45, 20)
+            txtDetailM1 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailM1", grpDetails, 604, 36, 45, 20)
+            txtDetailM2 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailM2", grpDetails, 604, 56, 45, 20)
+            txtDetailM3 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailM3", grpDetails, 604, 76, 45, 20)
+            txtDetailM4 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailM4", grpDetails, 604, 96, 45, 20)
+            txtDetailM5 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailM5", grpDetails, 604, 116, 45, 20)
+            txtDetailM6 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailM6", grpDetails, 604, 136, 45, 20)
+            txtDetailN1 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailN1", grpDetails, 651, 36, 45, 20)
+            txtDetailN2 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailN2", grpDetails, 651, 56, 45, 20)
+            txtDetailN3 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailN3", grpDetails, 651, 76, 45, 20)
+            txtDetailN4 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailN4", grpDetails, 651, 96, 45, 20)
+            txtDetailN5 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailN5", grpDetails, 651, 116, 45, 20)
+            txtDetailN6 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailN6", grpDetails, 651, 136, 45, 20)
+            txtDetailT1 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailT1", grpDetails, 933, 36, 45, 20)
+            txtDetailT2 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailT2", grpDetails, 933, 56, 45, 20)
+            txtDetailT3 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailT3", grpDetails, 933, 76, 45, 20)
+            txtDetailT4 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailT4", grpDetails, 933, 96, 45, 20)
+            txtDetailT5 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailT5", grpDetails, 933, 116, 45, 20)
+            txtDetailT6 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailT6", grpDetails, 933, 136, 45, 20)
+            txtDetailKey = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailKey", grpList, 8, 16, 110, 20)
+            txtListCol2 = Put(New IT2CommonLib.IT2EXCtextBox, "txtListCol2", grpList, 282, 16, 108, 20)
+            txtListColB = Put(New IT2CommonLib.IT2EXCtextBox, "txtListColB", grpList, 864, 38, 108, 20)
+            txtListColF = Put(New IT2CommonLib.IT2EXCtextBox, "txtListColF", grpList, 670, 60, 108, 20)
+            txtPageMax = Put(New IT2CommonLib.IT2EXCtextBox, "txtPageMax", ctlPanel, 8, 560, 110, 20)
+            txtPageNow = Put(New IT2CommonLib.IT2EXCtextBox, "txtPageNow", ctlPanel, 128, 560, 110, 20)
+            txtTotal1 = Put(New IT2CommonLib.IT2EXCtextBox, "txtTotal1", grpDetails, 400, 262, 110, 20)
+            txtTotal2 = Put(New IT2CommonLib.IT2EXCtextBox, "txtTotal2", grpDetails, 620, 262, 110, 20)
+            txtTotal3 = Put(New IT2CommonLib.IT2EXCtextBox, "txtTotal3", grpDetails, 840, 262, 110, 20)
+            cboDetailC1 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailC1", grpDetails, 134, 36, 45, 20)
+            cboDetailC2 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailC2", grpDetails, 134, 56, 45, 20)
+            cboDetailC3 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailC3", grpDetails, 134, 76, 45, 20)
+            cboDetailC4 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailC4", grpDetails, 134, 96, 45, 20)
+            cboDetailC5 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailC5", grpDetails, 134, 116, 45, 20)
+            cboDetailC6 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailC6", grpDetails, 134, 136, 45, 20)
+            cboDetailE1 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailE1", grpDetails, 228, 36, 45, 20)
+            cboDetailE2 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailE2", grpDetails, 228, 56, 45, 20)
+            cboDetailE3 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailE3", grpDetails, 228, 76, 45, 20)
+            cboDetailE4 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailE4", grpDetails, 228, 96, 45, 20)
+            cboDetailE5 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailE5", grpDetails, 228, 116, 45, 20)
+            cboDetailE6 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailE6", grpDetails, 228, 136, 45, 20)
+            cboDetailF1 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailF1", grpDetails, 275, 36, 45, 20)
+            cboDetailF2 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailF2", grpDetails, 275, 56, 45, 20)
+            cboDetailF3 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailF3", grpDetails, 275, 76, 45, 20)
+            cboDetailF4 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailF4", grpDetails, 275, 96, 45, 20)
+            cboDetailF5 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailF5", grpDetails, 275, 116, 45, 20)
+            cboDetailF6 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailF6", grpDetails, 275, 136, 45, 20)
+            cboDetailG1 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailG1", grpDetails, 322, 36, 45, 20)
+            cboDetailG2 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailG2", grpDetails, 322, 56, 45, 20)
+            cboDetailG3 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailG3", grpDetails, 322, 76, 45, 20)
+            cboDetailG4 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailG4", grpDetails, 322, 96, 45, 20)
+            cboDetailG5 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailG5", grpDetails, 322, 116, 45, 20)
+            cboDetailG6 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailG6", grpDetails, 322, 136, 45, 20)
+            cboDetailH1 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailH1", grpDetails, 369, 36, 45, 20)
+            cboDetailH2 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailH2", grpDetails, 369, 56, 45, 20)
+            cboDetailH3 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailH3", grpDetails, 369, 76, 45, 20)
+            cboDetailH4 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailH4", grpDetails, 369, 96, 45, 20)
+            cboDetailH5 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailH5", grpDetails, 369, 116, 45, 20)
+            cboDetailH6 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailH6", grpDetails, 369, 136, 45, 20)
+            cboDetailQ1 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailQ1", grpDetails, 792, 36, 45, 20)
+            cboDetailQ2 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailQ2", grpDetails, 792, 56, 45, 20)
+            cboDetailQ3 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailQ3", grpDetails, 792, 76, 45, 20)
+            cboDetailQ4 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailQ4", grpDetails, 792, 96, 45, 20)
+            cboDetailQ5 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailQ5", grpDetails, 792, 116, 45, 20)
+            cboDetailQ6 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailQ6", grpDetails, 792, 136, 45, 20)
+            cboDetailR1 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailR1", grpDetails, 839, 36, 45, 20)
+            cboDetailR2 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailR2", grpDetails, 839, 56, 45, 20)
+            cboDetailR3 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailR3", grpDetails, 839, 76, 45, 20)
+            cboDetailR4 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailR4", grpDetails, 839, 96, 45, 20)
+            cboDetailR5 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailR5", grpDetails, 839, 116, 45, 20)
+            cboDetailR6 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailR6", grpDetails, 839, 136, 45, 20)
+            cboDetailT1 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailT1", grpDetails, 933, 36, 45, 20)
+            cboDetailT2 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailT2", grpDetails, 933, 56, 45, 20)
+            cboDetailT3 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailT3", grpDetails, 933, 76, 45, 20)
+            cboDetailT4 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailT4", grpDetails, 933, 96, 45, 20)
+            cboDetailT5 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailT5", grpDetails, 933, 116, 45, 20)
+            cboDetailT6 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailT6", grpDetails, 933, 136, 45, 20)
+            cboListColW = Put(New IT2CommonLib.IT2EXCcmbBox, "cboListColW", grpList, 88, 148, 108, 20)
+            cboListColX = Put(New IT2CommonLib.IT2EXCcmbBox, "cboListColX", grpList, 282, 148, 108, 20)
+            cboListColY = Put(New IT2CommonLib.IT2EXCcmbBox, "cboListColY", grpList, 476, 148, 108, 20)
+            cboListColZ = Put(New IT2CommonLib.IT2EXCcmbBox, "cboListColZ", grpList, 670, 148, 108, 20)
+            lblDetailA = Put(New Label, "lblDetailA", grpDetails, 40, 16, 45, 20)
+            lblDetailB = Put(New Label, "lblDetailB", grpDetails, 87, 16, 45, 20)
+            lblDetailC = Put(New Label, "lblDetailC", grpDetails, 134, 16, 45, 20)
+            lblDetailD = Put(New Label, "lblDetailD", grpDetails, 181, 16, 45, 20)
+            lblDetailE = Put(New Label, "lblDetailE", grpDetails, 228, 16, 45, 20)
+            lblDetailF = Put(New Label, "lblDetailF", grpDetails, 275, 16, 45, 20)
+            lblDetailG = Put(New Label, "lblDetailG", grpDetails, 322, 16, 45, 20)
+            lblDetailH = Put(New Label, "lblDetailH", grpDetails, 369, 16, 45, 20)
+            lblDetailI = Put(New Label, "lblDetailI", grpDetails, 416, 16, 45, 20)
+            lblDetailJ = Put(New Label, "lblDetailJ", grpDetails, 463, 16, 45, 20)
+            lblDetailK = Put(New Label, "lblDetailK", grpDetails, 510, 16, 45, 20)
+            lblDetailL = Put(New Label, "lblDetailL", grpDetails, 557, 16, 45, 20)
+            lblDetailM = Put(New Label, "lblDetailM", grpDetails, 604, 16, 45, 20)
+            lblDetailN = Put(New Label, "lblDetailN", grpDetails, 651, 16, 45, 20)
+            lblDetailO = Put(New Label, "lblDetailO", grpDetails, 698, 16, 45, 20)
+            lblDetailP = Put(New Label, "lblDetailP", grpDetails, 745, 16, 45, 20)
+            lblDetailQ = Put(New Label, "lblDetailQ", grpDetails, 792, 16, 45, 20)
+            lblDetailR = Put(New Label, "lblDetailR", grpDetails, 839, 16, 45, 20)
+            lblDetailS = Put(New Label, "lblDetailS", grpDetails, 886, 16, 45, 20)
+            lblDetailT = Put(New Label, "lblDetailT", grpDetails, 933, 16, 45, 20)
+            lblListColJ = Put(New Label, "lblListColJ", grpList, 396, 82, 80, 20)
+            lblListColK = Put(New Label, "lblListColK", grpList, 590, 82, 80, 20)
+            lblListColL = Put(New Label, "lblListColL", grpList, 784, 82, 80, 20)
+            lblListColM = Put(New Label, "lblListColM", grpList, 8, 104, 80, 20)
+            lblListColN = Put(New Label, "lblListColN", grpList, 202, 104, 80, 20)
+            lblListColO = Put(New Label, "lblListColO", grpList, 396, 104, 80, 20)
+            lblListColP = Put(New Label, "lblListColP", grpList, 590, 104, 80, 20)
+            lblListColQ = Put(New Label, "lblListColQ", grpList, 784, 104, 80, 20)
+            lblListColR = Put(New Label, "lblListColR", grpList, 8, 126, 80, 20)
+            lblListColS = Put(New Label, "lblListColS", grpList, 202, 126, 80, 20)
+            lblListColT = Put(New Label, "lblListColT", grpList, 396, 126, 80, 20)
+            lblListColU = Put(New Label, "lblListColU", grpList, 590, 126, 80, 20)
+            lblListColV = Put(New Label, "lblListColV", grpList, 784, 126, 80, 20)
+            lblListColW = Put(New Label, "lblListColW", grpList, 8, 148, 80, 20)
+            lblListColX = Put(New Label, "lblListColX", grpList, 202, 148, 80, 20)
+            lblListColY = Put(New Label, "lblListColY", grpList, 396, 148, 80, 20)
+            lblListColZ = Put(New Label, "lblListColZ", grpList, 590, 148, 80, 20)
+            lblNo = Put(New Label, "lblNo", grpDetails, 128, 16, 110, 20)
+            Pfix5 = Put(New PictureBox, "Pfix5", grpDetails, 248, 16, 24, 20)
+            Pfix6 = Put(New PictureBox, "Pfix6", grpDetails, 368, 16, 24, 20)
+            toolBtn1 = Bar("toolBtn1", 8)
+            txtDetailA1 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailA1", grpDetails, 40, 36, 45, 20)
+            txtDetailA2 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailA2", grpDetails, 40, 56, 45, 20)
+            txtDetailA3 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailA3", grpDetails, 40, 76, 45, 20)
+            txtDetailA4 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailA4", grpDetails, 40, 96, 45, 20)
+            txtDetailA5 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailA5", grpDetails, 40, 116, 45, 20)
+            txtDetailA6 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailA6", grpDetails, 40, 136, 45, 20)
+            txtDetailG1 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailG1", grpDetails, 322, 36, 45, 20)
+            txtDetailG2 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailG2", grpDetails, 322, 56, 45, 20)
+            txtDetailG3 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailG3", grpDetails, 322, 76, 45, 20)
+            txtDetailG4 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailG4", grpDetails, 322, 96, 45, 20)
+            txtDetailG5 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailG5", grpDetails, 322, 116, 45, 20)
+            txtDetailG6 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailG6", grpDetails, 322, 136, 45, 20)
+            txtDetailH1 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailH1", grpDetails, 369, 36, 45, 20)
+            txtDetailH2 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailH2", grpDetails, 369, 56, 45, 20)
+            txtDetailH3 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailH3", grpDetails, 369, 76, 45, 20)
+            txtDetailH4 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailH4", grpDetails, 369, 96, 45, 20)
+            txtDetailH5 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailH5", grpDetails, 369, 116, 45, 20)
+            txtDetailH6 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailH6", grpDetails, 369, 136, 45, 20)
+            txtDetailO1 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailO1", grpDetails, 698, 36, 45, 20)
+            txtDetailO2 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailO2", grpDetails, 698, 56, 45, 20)
+            txtDetailO3 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailO3", grpDetails, 698, 76, 45, 20)
+            txtDetailO4 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailO4", grpDetails, 698, 96, 45, 20)
+            txtDetailO5 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailO5", grpDetails, 698, 116, 45, 20)
+            txtDetailO6 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailO6", grpDetails, 698, 136, 45, 20)
+            txtDetailP1 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailP1", grpDetails, 745, 36, 45, 20)
+            txtDetailP2 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailP2", grpDetails, 745, 56, 45, 20)
+            txtDetailP3 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailP3", grpDetails, 745, 76, 45, 20)
+            txtDetailP4 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailP4", grpDetails, 745, 96, 45, 20)
+            txtDetailP5 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailP5", grpDetails, 745, 116, 45, 20)
+            txtDetailP6 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailP6", grpDetails, 745, 136, 45, 20)
+            txtDetailQ1 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailQ1", grpDetails, 792, 36, 45, 20)
+            txtDetailQ2 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailQ2", grpDetails, 792, 56, 45, 20)
+            txtDetailQ3 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailQ3", grpDetails, 792, 76, 45, 20)
+            txtDetailQ4 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailQ4", grpDetails, 792, 96, 45, 20)
+            txtDetailQ5 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailQ5", grpDetails, 792, 116, 45, 20)
+            txtDetailQ6 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailQ6", grpDetails, 792, 136, 45, 20)
+            txtDetailR1 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailR1", grpDetails, 839, 36, 45, 20)
+            txtDetailR2 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailR2", grpDetails, 839, 56, 45, 20)
+            txtDetailR3 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailR3", grpDetails, 839, 76, 45, 20)
+            txtDetailR4 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailR4", grpDetails, 839, 96, 45, 20)
+            txtDetailR5 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailR5", grpDetails, 839, 116, 45, 20)
+            txtDetailR6 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailR6", grpDetails, 839, 136, 45, 20)
+            txtDetailS1 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailS1", grpDetails, 886, 36, 45, 20)
+            txtDetailS2 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailS2", grpDetails, 886, 56, 45, 20)
+            txtDetailS3 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailS3", grpDetails, 886, 76, 45, 20)
+            txtDetailS4 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailS4", grpDetails, 886, 96, 45, 20)
+            txtDetailS5 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailS5", grpDetails, 886, 116, 45, 20)
+            txtDetailS6 = Put(New IT2CommonLib.IT2EXCtextBox, "txtDetailS6", grpDetails, 886, 136, 45, 20)
+            txtListColJ = Put(New IT2CommonLib.IT2EXCtextBox, "txtListColJ", grpList, 476, 82, 108, 20)
+            txtListColK = Put(New IT2CommonLib.IT2EXCtextBox, "txtListColK", grpList, 670, 82, 108, 20)
+            txtListColL = Put(New IT2CommonLib.IT2EXCtextBox, "txtListColL", grpList, 864, 82, 108, 20)
+            txtListColM = Put(New IT2CommonLib.IT2EXCtextBox, "txtListColM", grpList, 88, 104, 108, 20)
+            txtListColN = Put(New IT2CommonLib.IT2EXCtextBox, "txtListColN", grpList, 282, 104, 108, 20)
+            txtListColO = Put(New IT2CommonLib.IT2EXCtextBox, "txtListColO", grpList, 476, 104, 108, 20)
+            txtListColP = Put(New IT2CommonLib.IT2EXCtextBox, "txtListColP", grpList, 670, 104, 108, 20)
+            txtListColQ = Put(New IT2CommonLib.IT2EXCtextBox, "txtListColQ", grpList, 864, 104, 108, 20)
+            txtListColR = Put(New IT2CommonLib.IT2EXCtextBox, "txtListColR", grpList, 88, 126, 108, 20)
+            txtListColS = Put(New IT2CommonLib.IT2EXCtextBox, "txtListColS", grpList, 282, 126, 108, 20)
+            txtListColT = Put(New IT2CommonLib.IT2EXCtextBox, "txtListColT", grpList, 476, 126, 108, 20)
+            txtListColU = Put(New IT2CommonLib.IT2EXCtextBox, "txtListColU", grpList, 670, 126, 108, 20)
+            txtListColV = Put(New IT2CommonLib.IT2EXCtextBox, "txtListColV", grpList, 864, 126, 108, 20)
+            txtListColW = Put(New IT2CommonLib.IT2EXCtextBox, "txtListColW", grpList, 88, 148, 108, 20)
+            txtListColX = Put(New IT2CommonLib.IT2EXCtextBox, "txtListColX", grpList, 282, 148, 108, 20)
+            txtListColY = Put(New IT2CommonLib.IT2EXCtextBox, "txtListColY", grpList, 476, 148, 108, 20)
+            txtListColZ = Put(New IT2CommonLib.IT2EXCtextBox, "txtListColZ", grpList, 670, 148, 108, 20)
+            txtNo1 = Put(New IT2CommonLib.IT2EXCtextBox, "txtNo1", grpDetails, 8, 36, 30, 20)
+            txtNo2 = Put(New IT2CommonLib.IT2EXCtextBox, "txtNo2", grpDetails, 8, 56, 30, 20)
+            txtNo3 = Put(New IT2CommonLib.IT2EXCtextBox, "txtNo3", grpDetails, 8, 76, 30, 20)
+            txtNo4 = Put(New IT2CommonLib.IT2EXCtextBox, "txtNo4", grpDetails, 8, 96, 30, 20)
+            txtNo5 = Put(New IT2CommonLib.IT2EXCtextBox, "txtNo5", grpDetails, 8, 116, 30, 20)
+            txtNo6 = Put(New IT2CommonLib.IT2EXCtextBox, "txtNo6", grpDetails, 8, 136, 30, 20)
+            cboDetailS1 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailS1", grpDetails, 886, 36, 45, 20)
+            cboDetailS2 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailS2", grpDetails, 886, 56, 45, 20)
+            cboDetailS3 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailS3", grpDetails, 886, 76, 45, 20)
+            cboDetailS4 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailS4", grpDetails, 886, 96, 45, 20)
+            cboDetailS5 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailS5", grpDetails, 886, 116, 45, 20)
+            cboDetailS6 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboDetailS6", grpDetails, 886, 136, 45, 20)
+            cboKeyNo = Put(New IT2CommonLib.IT2EXCcmbBox, "cboKeyNo", ctlPanel, 700, 22, 140, 20)
+            cboListCol1 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboListCol1", grpList, 88, 16, 108, 20)
+            cboListCol2 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboListCol2", grpList, 282, 16, 108, 20)
+            cboListCol3 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboListCol3", grpList, 476, 16, 108, 20)
+            cboListCol4 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboListCol4", grpList, 670, 16, 108, 20)
+            cboListCol5 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboListCol5", grpList, 864, 16, 108, 20)
+            cboListCol6 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboListCol6", grpList, 88, 38, 108, 20)
+            cboListCol7 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboListCol7", grpList, 282, 38, 108, 20)
+            cboListCol8 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboListCol8", grpList, 476, 38, 108, 20)
+            cboWhere1 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboWhere1", grpWhere, 8, 24, 110, 20)
+            cboWhere2 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboWhere2", grpWhere, 128, 24, 110, 20)
+            cboWhere3 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboWhere3", grpWhere, 248, 24, 110, 20)
+            cboWhere4 = Put(New IT2CommonLib.IT2EXCcmbBox, "cboWhere4", grpWhere, 368, 24, 110, 20)
+            Pfix1 = Put(New PictureBox, "Pfix1", grpDetails, 488, 16, 24, 20)
+            Pfix2 = Put(New PictureBox, "Pfix2", grpDetails, 608, 16, 24, 20)
+            Pfix3 = Put(New PictureBox, "Pfix3", grpDetails, 728, 16, 24, 20)
+            Pfix4 = Put(New PictureBox, "Pfix4", grpDetails, 848, 16, 24, 20)
+            picBefore = Put(New PictureBox, "picBefore", ctlPanel, 608, 560, 24, 20)
+            picNext = Put(New PictureBox, "picNext", ctlPanel, 728, 560, 24, 20)
             ctlImageList = New ImageList(components)
             oemImageList = New ImageList(components)
-            lblKeyNo = New Label() : lblKeyNo.Name = "lblKeyNo"
-            lblListCol1 = New Label() : lblListCol1.Name = "lblListCol1"
-            lblListCol2 = New Label() : lblListCol2.Name = "lblListCol2"
-            lblListCol3 = New Label() : lblListCol3.Name = "lblListCol3"
-            lblListCol4 = New Label() : lblListCol4.Name = "lblListCol4"
-            lblListCol5 = New Label() : lblListCol5.Name = "lblListCol5"
-            lblListCol6 = New Label() : lblListCol6.Name = "lblListCol6"
-            lblListCol7 = New Label() : lblListCol7.Name = "lblListCol7"
-            lblListCol8 = New Label() : lblListCol8.Name = "lblListCol8"
-            lblListColA = New Label() : lblListColA.Name = "lblListColA"
-            lblListColB = New Label() : lblListColB.Name = "lblListColB"
-            lblListColC = New Label() : lblListColC.Name = "lblListColC"
-            lblListColD = New Label() : lblListColD.Name = "lblListColD"
-            lblListColE = New Label() : lblListColE.Name = "lblListColE"
-            lblListColF = New Label() : lblListColF.Name = "lblListColF"
-            lblListColG = New Label() : lblListColG.Name = "lblListColG"
-            lblListColH = New Label() : lblListColH.Name = "lblListColH"
-            lblListColI = New Label() : lblListColI.Name = "lblListColI"
-            lblPaging = New Label() : lblPaging.Name = "lblPaging"
-            lblTotal1 = New Label() : lblTotal1.Name = "lblTotal1"
-            lblTotal2 = New Label() : lblTotal2.Name = "lblTotal2"
-            lblTotal3 = New Label() : lblTotal3.Name = "lblTotal3"
-            ctlPanel = New Panel() : ctlPanel.Name = "ctlPanel"
-            ScrollBar = New VScrollBar() : ScrollBar.Name = "ScrollBar"
-            txtListCol1 = New IT2CommonLib.IT2EXCtextBox() : txtListCol1.Name = "txtListCol1"
-            txtListCol3 = New IT2CommonLib.IT2EXCtextBox() : txtListCol3.Name = "txtListCol3"
-            txtListCol4 = New IT2CommonLib.IT2EXCtextBox() : txtListCol4.Name = "txtListCol4"
-            txtListCol5 = New IT2CommonLib.IT2EXCtextBox() : txtListCol5.Name = "txtListCol5"
-            txtListCol6 = New IT2CommonLib.IT2EXCtextBox() : txtListCol6.Name = "txtListCol6"
-            txtListCol7 = New IT2CommonLib.IT2EXCtextBox() : txtListCol7.Name = "txtListCol7"
-            txtListCol8 = New IT2CommonLib.IT2EXCtextBox() : txtListCol8.Name = "txtListCol8"
-            txtListColA = New IT2CommonLib.IT2EXCtextBox() : txtListColA.Name = "txtListColA"
-            txtListColC = New IT2CommonLib.IT2EXCtextBox() : txtListColC.Name = "txtListColC"
-            txtListColD = New IT2CommonLib.IT2EXCtextBox() : txtListColD.Name = "txtListColD"
-            txtListColE = New IT2CommonLib.IT2EXCtextBox() : txtListColE.Name = "txtListColE"
-            txtListColG = New IT2CommonLib.IT2EXCtextBox() : txtListColG.Name = "txtListColG"
-            txtListColH = New IT2CommonLib.IT2EXCtextBox() : txtListColH.Name = "txtListColH"
-            txtListColI = New IT2CommonLib.IT2EXCtextBox() : txtListColI.Name = "txtListColI"
-            toolbtnB = New ToolBar() : toolbtnB.Name = "toolbtnB"
-            ToolBarButton2 = New ToolBarButton() : ToolBarButton2.Name = "ToolBarButton2"
-            toolbtnRec = New ToolBar() : toolbtnRec.Name = "toolbtnRec"
-            grpDetails.Location = New Point(8, 300) : grpDetails.Size = New Size(980, 260)
-            ctlPanel.Controls.Add(grpDetails)
-            grpList.Location = New Point(8, 90) : grpList.Size = New Size(980, 300)
-            ctlPanel.Controls.Add(grpList)
-            grpWhere.Location = New Point(8, 4) : grpWhere.Size = New Size(980, 80)
-            ctlPanel.Controls.Add(grpWhere)
-            txtDetailB1.Location = New Point(94, 36) : txtDetailB1.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailB1)
-            txtDetailB2.Location = New Point(94, 56) : txtDetailB2.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailB2)
-            txtDetailB3.Location = New Point(94, 76) : txtDetailB3.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailB3)
-            txtDetailB4.Location = New Point(94, 96) : txtDetailB4.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailB4)
-            txtDetailB5.Location = New Point(94, 116) : txtDetailB5.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailB5)
-            txtDetailB6.Location = New Point(94, 136) : txtDetailB6.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailB6)
-            txtDetailC1.Location = New Point(180, 36) : txtDetailC1.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailC1)
-            txtDetailC2.Location = New Point(180, 56) : txtDetailC2.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailC2)
-            txtDetailC3.Location = New Point(180, 76) : txtDetailC3.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailC3)
-            txtDetailC4.Location = New Point(180, 96) : txtDetailC4.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailC4)
-            txtDetailC5.Location = New Point(180, 116) : txtDetailC5.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailC5)
-            txtDetailC6.Location = New Point(180, 136) : txtDetailC6.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailC6)
-            txtDetailD1.Location = New Point(266, 36) : txtDetailD1.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailD1)
-            txtDetailD2.Location = New Point(266, 56) : txtDetailD2.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailD2)
-            txtDetailD3.Location = New Point(266, 76) : txtDetailD3.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailD3)
-            txtDetailD4.Location = New Point(266, 96) : txtDetailD4.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailD4)
-            txtDetailD5.Location = New Point(266, 116) : txtDetailD5.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailD5)
-            txtDetailD6.Location = New Point(266, 136) : txtDetailD6.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailD6)
-            txtDetailE1.Location = New Point(352, 36) : txtDetailE1.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailE1)
-            txtDetailE2.Location = New Point(352, 56) : txtDetailE2.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailE2)
-            txtDetailE3.Location = New Point(352, 76) : txtDetailE3.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailE3)
-            txtDetailE4.Location = New Point(352, 96) : txtDetailE4.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailE4)
-            txtDetailE5.Location = New Point(352, 116) : txtDetailE5.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailE5)
-            txtDetailE6.Location = New Point(352, 136) : txtDetailE6.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailE6)
-            txtDetailF1.Location = New Point(438, 36) : txtDetailF1.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailF1)
-            txtDetailF2.Location = New Point(438, 56) : txtDetailF2.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailF2)
-            txtDetailF3.Location = New Point(438, 76) : txtDetailF3.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailF3)
-            txtDetailF4.Location = New Point(438, 96) : txtDetailF4.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailF4)
-            txtDetailF5.Location = New Point(438, 116) : txtDetailF5.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailF5)
-            txtDetailF6.Location = New Point(438, 136) : txtDetailF6.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailF6)
-            txtDetailI1.Location = New Point(696, 36) : txtDetailI1.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailI1)
-            txtDetailI2.Location = New Point(696, 56) : txtDetailI2.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailI2)
-            txtDetailI3.Location = New Point(696, 76) : txtDetailI3.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailI3)
-            txtDetailI4.Location = New Point(696, 96) : txtDetailI4.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailI4)
-            txtDetailI5.Location = New Point(696, 116) : txtDetailI5.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailI5)
-            txtDetailI6.Location = New Point(696, 136) : txtDetailI6.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailI6)
-            txtDetailJ1.Location = New Point(782, 36) : txtDetailJ1.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailJ1)
-            txtDetailJ2.Location = New Point(782, 56) : txtDetailJ2.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailJ2)
-            txtDetailJ3.Location = New Point(782, 76) : txtDetailJ3.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailJ3)
-            txtDetailJ4.Location = New Point(782, 96) : txtDetailJ4.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailJ4)
-            txtDetailJ5.Location = New Point(782, 116) : txtDetailJ5.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailJ5)
-            txtDetailJ6.Location = New Point(782, 136) : txtDetailJ6.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailJ6)
-            txtDetailK1.Location = New Point(868, 36) : txtDetailK1.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailK1)
-            txtDetailK2.Location = New Point(868, 56) : txtDetailK2.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailK2)
-            txtDetailK3.Location = New Point(868, 76) : txtDetailK3.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailK3)
-            txtDetailK4.Location = New Point(868, 96) : txtDetailK4.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailK4)
-            txtDetailK5.Location = New Point(868, 116) : txtDetailK5.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailK5)
-            txtDetailK6.Location = New Point(868, 136) : txtDetailK6.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailK6)
-            txtDetailL1.Location = New Point(954, 36) : txtDetailL1.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailL1)
-            txtDetailL2.Location = New Point(954, 56) : txtDetailL2.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailL2)
-            txtDetailL3.Location = New Point(954, 76) : txtDetailL3.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailL3)
-            txtDetailL4.Location = New Point(954, 96) : txtDetailL4.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailL4)
-            txtDetailL5.Location = New Point(954, 116) : txtDetailL5.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailL5)
-            txtDetailL6.Location = New Point(954, 136) : txtDetailL6.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailL6)
-            txtDetailM1.Location = New Point(1040, 36) : txtDetailM1.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailM1)
-            txtDetailM2.Location = New Point(1040, 56) : txtDetailM2.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailM2)
-            txtDetailM3.Location = New Point(1040, 76) : txtDetailM3.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailM3)
-            txtDetailM4.Location = New Point(1040, 96) : txtDetailM4.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailM4)
-            txtDetailM5.Location = New Point(1040, 116) : txtDetailM5.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailM5)
-            txtDetailM6.Location = New Point(1040, 136) : txtDetailM6.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailM6)
-            txtDetailN1.Location = New Point(1126, 36) : txtDetailN1.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailN1)
-            txtDetailN2.Location = New Point(1126, 56) : txtDetailN2.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailN2)
-            txtDetailN3.Location = New Point(1126, 76) : txtDetailN3.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailN3)
-            txtDetailN4.Location = New Point(1126, 96) : txtDetailN4.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailN4)
-            txtDetailN5.Location = New Point(1126, 116) : txtDetailN5.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailN5)
-            txtDetailN6.Location = New Point(1126, 136) : txtDetailN6.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailN6)
-            txtDetailT1.Location = New Point(1642, 36) : txtDetailT1.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailT1)
-            txtDetailT2.Location = New Point(1642, 56) : txtDetailT2.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailT2)
-            txtDetailT3.Location = New Point(1642, 76) : txtDetailT3.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailT3)
-            txtDetailT4.Location = New Point(1642, 96) : txtDetailT4.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailT4)
-            txtDetailT5.Location = New Point(1642, 116) : txtDetailT5.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailT5)
-            txtDetailT6.Location = New Point(1642, 136) : txtDetailT6.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailT6)
-            txtDetailKey.Location = New Point(8, 16) : txtDetailKey.Size = New Size(110, 20)
-            grpDetails.Controls.Add(txtDetailKey)
-            txtListCol2.Location = New Point(8, 16) : txtListCol2.Size = New Size(110, 20)
-            grpList.Controls.Add(txtListCol2)
-            txtListColB.Location = New Point(338, 16) : txtListColB.Size = New Size(84, 20)
-            grpList.Controls.Add(txtListColB)
-            txtListColF.Location = New Point(338, 38) : txtListColF.Size = New Size(84, 20)
-            grpList.Controls.Add(txtListColF)
-            txtPageMax.Location = New Point(8, 560) : txtPageMax.Size = New Size(110, 20)
-            ctlPanel.Controls.Add(txtPageMax)
-            txtPageNow.Location = New Point(128, 560) : txtPageNow.Size = New Size(110, 20)
-            ctlPanel.Controls.Add(txtPageNow)
-            txtTotal1.Location = New Point(248, 560) : txtTotal1.Size = New Size(110, 20)
-            ctlPanel.Controls.Add(txtTotal1)
-            txtTotal2.Location = New Point(368, 560) : txtTotal2.Size = New Size(110, 20)
-            ctlPanel.Controls.Add(txtTotal2)
-            txtTotal3.Location = New Point(488, 560) : txtTotal3.Size = New Size(110, 20)
-            ctlPanel.Controls.Add(txtTotal3)
-            cboDetailC1.Location = New Point(180, 36) : cboDetailC1.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailC1)
-            cboDetailC2.Location = New Point(180, 56) : cboDetailC2.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailC2)
-            cboDetailC3.Location = New Point(180, 76) : cboDetailC3.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailC3)
-            cboDetailC4.Location = New Point(180, 96) : cboDetailC4.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailC4)
-            cboDetailC5.Location = New Point(180, 116) : cboDetailC5.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailC5)
-            cboDetailC6.Location = New Point(180, 136) : cboDetailC6.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailC6)
-            cboDetailE1.Location = New Point(352, 36) : cboDetailE1.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailE1)
-            cboDetailE2.Location = New Point(352, 56) : cboDetailE2.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailE2)
-            cboDetailE3.Location = New Point(352, 76) : cboDetailE3.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailE3)
-            cboDetailE4.Location = New Point(352, 96) : cboDetailE4.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailE4)
-            cboDetailE5.Location = New Point(352, 116) : cboDetailE5.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailE5)
-            cboDetailE6.Location = New Point(352, 136) : cboDetailE6.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailE6)
-            cboDetailF1.Location = New Point(438, 36) : cboDetailF1.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailF1)
-            cboDetailF2.Location = New Point(438, 56) : cboDetailF2.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailF2)
-            cboDetailF3.Location = New Point(438, 76) : cboDetailF3.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailF3)
-            cboDetailF4.Location = New Point(438, 96) : cboDetailF4.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailF4)
-            cboDetailF5.Location = New Point(438, 116) : cboDetailF5.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailF5)
-            cboDetailF6.Location = New Point(438, 136) : cboDetailF6.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailF6)
-            cboDetailG1.Location = New Point(524, 36) : cboDetailG1.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailG1)
-            cboDetailG2.Location = New Point(524, 56) : cboDetailG2.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailG2)
-            cboDetailG3.Location = New Point(524, 76) : cboDetailG3.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailG3)
-            cboDetailG4.Location = New Point(524, 96) : cboDetailG4.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailG4)
-            cboDetailG5.Location = New Point(524, 116) : cboDetailG5.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailG5)
-            cboDetailG6.Location = New Point(524, 136) : cboDetailG6.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailG6)
-            cboDetailH1.Location = New Point(610, 36) : cboDetailH1.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailH1)
-            cboDetailH2.Location = New Point(610, 56) : cboDetailH2.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailH2)
-            cboDetailH3.Location = New Point(610, 76) : cboDetailH3.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailH3)
-            cboDetailH4.Location = New Point(610, 96) : cboDetailH4.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailH4)
-            cboDetailH5.Location = New Point(610, 116) : cboDetailH5.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailH5)
-            cboDetailH6.Location = New Point(610, 136) : cboDetailH6.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailH6)
-            cboDetailQ1.Location = New Point(1384, 36) : cboDetailQ1.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailQ1)
-            cboDetailQ2.Location = New Point(1384, 56) : cboDetailQ2.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailQ2)
-            cboDetailQ3.Location = New Point(1384, 76) : cboDetailQ3.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailQ3)
-            cboDetailQ4.Location = New Point(1384, 96) : cboDetailQ4.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailQ4)
-            cboDetailQ5.Location = New Point(1384, 116) : cboDetailQ5.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailQ5)
-            cboDetailQ6.Location = New Point(1384, 136) : cboDetailQ6.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailQ6)
-            cboDetailR1.Location = New Point(1470, 36) : cboDetailR1.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailR1)
-            cboDetailR2.Location = New Point(1470, 56) : cboDetailR2.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailR2)
-            cboDetailR3.Location = New Point(1470, 76) : cboDetailR3.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailR3)
-            cboDetailR4.Location = New Point(1470, 96) : cboDetailR4.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailR4)
-            cboDetailR5.Location = New Point(1470, 116) : cboDetailR5.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailR5)
-            cboDetailR6.Location = New Point(1470, 136) : cboDetailR6.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailR6)
-            cboDetailT1.Location = New Point(1642, 36) : cboDetailT1.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailT1)
-            cboDetailT2.Location = New Point(1642, 56) : cboDetailT2.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailT2)
-            cboDetailT3.Location = New Point(1642, 76) : cboDetailT3.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailT3)
-            cboDetailT4.Location = New Point(1642, 96) : cboDetailT4.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailT4)
-            cboDetailT5.Location = New Point(1642, 116) : cboDetailT5.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailT5)
-            cboDetailT6.Location = New Point(1642, 136) : cboDetailT6.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailT6)
-            cboListColW.Location = New Point(578, 126) : cboListColW.Size = New Size(84, 20)
-            grpList.Controls.Add(cboListColW)
-            cboListColX.Location = New Point(818, 126) : cboListColX.Size = New Size(84, 20)
-            grpList.Controls.Add(cboListColX)
-            cboListColY.Location = New Point(98, 148) : cboListColY.Size = New Size(84, 20)
-            grpList.Controls.Add(cboListColY)
-            cboListColZ.Location = New Point(338, 148) : cboListColZ.Size = New Size(84, 20)
-            grpList.Controls.Add(cboListColZ)
-            lblDetailA.Location = New Point(8, 16) : lblDetailA.Size = New Size(84, 20)
-            grpDetails.Controls.Add(lblDetailA)
-            lblDetailB.Location = New Point(94, 16) : lblDetailB.Size = New Size(84, 20)
-            grpDetails.Controls.Add(lblDetailB)
-            lblDetailC.Location = New Point(180, 16) : lblDetailC.Size = New Size(84, 20)
-            grpDetails.Controls.Add(lblDetailC)
-            lblDetailD.Location = New Point(266, 16) : lblDetailD.Size = New Size(84, 20)
-            grpDetails.Controls.Add(lblDetailD)
-            lblDetailE.Location = New Point(352, 16) : lblDetailE.Size = New Size(84, 20)
-            grpDetails.Controls.Add(lblDetailE)
-            lblDetailF.Location = New Point(438, 16) : lblDetailF.Size = New Size(84, 20)
-            grpDetails.Controls.Add(lblDetailF)
-            lblDetailG.Location = New Point(524, 16) : lblDetailG.Size = New Size(84, 20)
-            grpDetails.Controls.Add(lblDetailG)
-            lblDetailH.Location = New Point(610, 16) : lblDetailH.Size = New Size(84, 20)
-            grpDetails.Controls.Add(lblDetailH)
-            lblDetailI.Location = New Point(696, 16) : lblDetailI.Size = New Size(84, 20)
-            grpDetails.Controls.Add(lblDetailI)
-            lblDetailJ.Location = New Point(782, 16) : lblDetailJ.Size = New Size(84, 20)
-            grpDetails.Controls.Add(lblDetailJ)
-            lblDetailK.Location = New Point(868, 16) : lblDetailK.Size = New Size(84, 20)
-            grpDetails.Controls.Add(lblDetailK)
-            lblDetailL.Location = New Point(954, 16) : lblDetailL.Size = New Size(84, 20)
-            grpDetails.Controls.Add(lblDetailL)
-            lblDetailM.Location = New Point(1040, 16) : lblDetailM.Size = New Size(84, 20)
-            grpDetails.Controls.Add(lblDetailM)
-            lblDetailN.Location = New Point(1126, 16) : lblDetailN.Size = New Size(84, 20)
-            grpDetails.Controls.Add(lblDetailN)
-            lblDetailO.Location = New Point(1212, 16) : lblDetailO.Size = New Size(84, 20)
-            grpDetails.Controls.Add(lblDetailO)
-            lblDetailP.Location = New Point(1298, 16) : lblDetailP.Size = New Size(84, 20)
-            grpDetails.Controls.Add(lblDetailP)
-            lblDetailQ.Location = New Point(1384, 16) : lblDetailQ.Size = New Size(84, 20)
-            grpDetails.Controls.Add(lblDetailQ)
-            lblDetailR.Location = New Point(1470, 16) : lblDetailR.Size = New Size(84, 20)
-            grpDetails.Controls.Add(lblDetailR)
-            lblDetailS.Location = New Point(1556, 16) : lblDetailS.Size = New Size(84, 20)
-            grpDetails.Controls.Add(lblDetailS)
-            lblDetailT.Location = New Point(1642, 16) : lblDetailT.Size = New Size(84, 20)
-            grpDetails.Controls.Add(lblDetailT)
-            lblListColJ.Location = New Point(248, 60) : lblListColJ.Size = New Size(84, 20)
-            grpList.Controls.Add(lblListColJ)
-            lblListColK.Location = New Point(488, 60) : lblListColK.Size = New Size(84, 20)
-            grpList.Controls.Add(lblListColK)
-            lblListColL.Location = New Point(728, 60) : lblListColL.Size = New Size(84, 20)
-            grpList.Controls.Add(lblListColL)
-            lblListColM.Location = New Point(8, 82) : lblListColM.Size = New Size(84, 20)
-            grpList.Controls.Add(lblListColM)
-            lblListColN.Location = New Point(248, 82) : lblListColN.Size = New Size(84, 20)
-            grpList.Controls.Add(lblListColN)
-            lblListColO.Location = New Point(488, 82) : lblListColO.Size = New Size(84, 20)
-            grpList.Controls.Add(lblListColO)
-            lblListColP.Location = New Point(728, 82) : lblListColP.Size = New Size(84, 20)
-            grpList.Controls.Add(lblListColP)
-            lblListColQ.Location = New Point(8, 104) : lblListColQ.Size = New Size(84, 20)
-            grpList.Controls.Add(lblListColQ)
-            lblListColR.Location = New Point(248, 104) : lblListColR.Size = New Size(84, 20)
-            grpList.Controls.Add(lblListColR)
-            lblListColS.Location = New Point(488, 104) : lblListColS.Size = New Size(84, 20)
-            grpList.Controls.Add(lblListColS)
-            lblListColT.Location = New Point(728, 104) : lblListColT.Size = New Size(84, 20)
-            grpList.Controls.Add(lblListColT)
-            lblListColU.Location = New Point(8, 126) : lblListColU.Size = New Size(84, 20)
-            grpList.Controls.Add(lblListColU)
-            lblListColV.Location = New Point(248, 126) : lblListColV.Size = New Size(84, 20)
-            grpList.Controls.Add(lblListColV)
-            lblListColW.Location = New Point(488, 126) : lblListColW.Size = New Size(84, 20)
-            grpList.Controls.Add(lblListColW)
-            lblListColX.Location = New Point(728, 126) : lblListColX.Size = New Size(84, 20)
-            grpList.Controls.Add(lblListColX)
-            lblListColY.Location = New Point(8, 148) : lblListColY.Size = New Size(84, 20)
-            grpList.Controls.Add(lblListColY)
-            lblListColZ.Location = New Point(248, 148) : lblListColZ.Size = New Size(84, 20)
-            grpList.Controls.Add(lblListColZ)
-            lblNo.Location = New Point(128, 16) : lblNo.Size = New Size(110, 20)
-            grpDetails.Controls.Add(lblNo)
-            Pfix5.Location = New Point(248, 16) : Pfix5.Size = New Size(24, 20)
-            grpDetails.Controls.Add(Pfix5)
-            Pfix6.Location = New Point(368, 16) : Pfix6.Size = New Size(24, 20)
-            grpDetails.Controls.Add(Pfix6)
-            toolBtn1.Dock = DockStyle.None : toolBtn1.Appearance = ToolBarAppearance.Flat : toolBtn1.ButtonSize = New Size(60, 50) : toolBtn1.Location = New Point(8, 0) : toolBtn1.Size = New Size(70, 55)
-            Me.Controls.Add(toolBtn1)
-            txtDetailA1.Location = New Point(8, 36) : txtDetailA1.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailA1)
-            txtDetailA2.Location = New Point(8, 56) : txtDetailA2.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailA2)
-            txtDetailA3.Location = New Point(8, 76) : txtDetailA3.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailA3)
-            txtDetailA4.Location = New Point(8, 96) : txtDetailA4.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailA4)
-            txtDetailA5.Location = New Point(8, 116) : txtDetailA5.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailA5)
-            txtDetailA6.Location = New Point(8, 136) : txtDetailA6.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailA6)
-            txtDetailG1.Location = New Point(524, 36) : txtDetailG1.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailG1)
-            txtDetailG2.Location = New Point(524, 56) : txtDetailG2.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailG2)
-            txtDetailG3.Location = New Point(524, 76) : txtDetailG3.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailG3)
-            txtDetailG4.Location = New Point(524, 96) : txtDetailG4.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailG4)
-            txtDetailG5.Location = New Point(524, 116) : txtDetailG5.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailG5)
-            txtDetailG6.Location = New Point(524, 136) : txtDetailG6.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailG6)
-            txtDetailH1.Location = New Point(610, 36) : txtDetailH1.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailH1)
-            txtDetailH2.Location = New Point(610, 56) : txtDetailH2.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailH2)
-            txtDetailH3.Location = New Point(610, 76) : txtDetailH3.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailH3)
-            txtDetailH4.Location = New Point(610, 96) : txtDetailH4.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailH4)
-            txtDetailH5.Location = New Point(610, 116) : txtDetailH5.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailH5)
-            txtDetailH6.Location = New Point(610, 136) : txtDetailH6.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailH6)
-            txtDetailO1.Location = New Point(1212, 36) : txtDetailO1.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailO1)
-            txtDetailO2.Location = New Point(1212, 56) : txtDetailO2.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailO2)
-            txtDetailO3.Location = New Point(1212, 76) : txtDetailO3.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailO3)
-            txtDetailO4.Location = New Point(1212, 96) : txtDetailO4.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailO4)
-            txtDetailO5.Location = New Point(1212, 116) : txtDetailO5.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailO5)
-            txtDetailO6.Location = New Point(1212, 136) : txtDetailO6.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailO6)
-            txtDetailP1.Location = New Point(1298, 36) : txtDetailP1.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailP1)
-            txtDetailP2.Location = New Point(1298, 56) : txtDetailP2.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailP2)
-            txtDetailP3.Location = New Point(1298, 76) : txtDetailP3.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailP3)
-            txtDetailP4.Location = New Point(1298, 96) : txtDetailP4.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailP4)
-            txtDetailP5.Location = New Point(1298, 116) : txtDetailP5.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailP5)
-            txtDetailP6.Location = New Point(1298, 136) : txtDetailP6.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailP6)
-            txtDetailQ1.Location = New Point(1384, 36) : txtDetailQ1.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailQ1)
-            txtDetailQ2.Location = New Point(1384, 56) : txtDetailQ2.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailQ2)
-            txtDetailQ3.Location = New Point(1384, 76) : txtDetailQ3.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailQ3)
-            txtDetailQ4.Location = New Point(1384, 96) : txtDetailQ4.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailQ4)
-            txtDetailQ5.Location = New Point(1384, 116) : txtDetailQ5.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailQ5)
-            txtDetailQ6.Location = New Point(1384, 136) : txtDetailQ6.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailQ6)
-            txtDetailR1.Location = New Point(1470, 36) : txtDetailR1.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailR1)
-            txtDetailR2.Location = New Point(1470, 56) : txtDetailR2.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailR2)
-            txtDetailR3.Location = New Point(1470, 76) : txtDetailR3.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailR3)
-            txtDetailR4.Location = New Point(1470, 96) : txtDetailR4.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailR4)
-            txtDetailR5.Location = New Point(1470, 116) : txtDetailR5.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailR5)
-            txtDetailR6.Location = New Point(1470, 136) : txtDetailR6.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailR6)
-            txtDetailS1.Location = New Point(1556, 36) : txtDetailS1.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailS1)
-            txtDetailS2.Location = New Point(1556, 56) : txtDetailS2.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailS2)
-            txtDetailS3.Location = New Point(1556, 76) : txtDetailS3.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailS3)
-            txtDetailS4.Location = New Point(1556, 96) : txtDetailS4.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailS4)
-            txtDetailS5.Location = New Point(1556, 116) : txtDetailS5.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailS5)
-            txtDetailS6.Location = New Point(1556, 136) : txtDetailS6.Size = New Size(84, 20)
-            grpDetails.Controls.Add(txtDetailS6)
-            txtListColJ.Location = New Point(338, 60) : txtListColJ.Size = New Size(84, 20)
-            grpList.Controls.Add(txtListColJ)
-            txtListColK.Location = New Point(578, 60) : txtListColK.Size = New Size(84, 20)
-            grpList.Controls.Add(txtListColK)
-            txtListColL.Location = New Point(818, 60) : txtListColL.Size = New Size(84, 20)
-            grpList.Controls.Add(txtListColL)
-            txtListColM.Location = New Point(98, 82) : txtListColM.Size = New Size(84, 20)
-            grpList.Controls.Add(txtListColM)
-            txtListColN.Location = New Point(338, 82) : txtListColN.Size = New Size(84, 20)
-            grpList.Controls.Add(txtListColN)
-            txtListColO.Location = New Point(578, 82) : txtListColO.Size = New Size(84, 20)
-            grpList.Controls.Add(txtListColO)
-            txtListColP.Location = New Point(818, 82) : txtListColP.Size = New Size(84, 20)
-            grpList.Controls.Add(txtListColP)
-            txtListColQ.Location = New Point(98, 104) : txtListColQ.Size = New Size(84, 20)
-            grpList.Controls.Add(txtListColQ)
-            txtListColR.Location = New Point(338, 104) : txtListColR.Size = New Size(84, 20)
-            grpList.Controls.Add(txtListColR)
-            txtListColS.Location = New Point(578, 104) : txtListColS.Size = New Size(84, 20)
-            grpList.Controls.Add(txtListColS)
-            txtListColT.Location = New Point(818, 104) : txtListColT.Size = New Size(84, 20)
-            grpList.Controls.Add(txtListColT)
-            txtListColU.Location = New Point(98, 126) : txtListColU.Size = New Size(84, 20)
-            grpList.Controls.Add(txtListColU)
-            txtListColV.Location = New Point(338, 126) : txtListColV.Size = New Size(84, 20)
-            grpList.Controls.Add(txtListColV)
-            txtListColW.Location = New Point(578, 126) : txtListColW.Size = New Size(84, 20)
-            grpList.Controls.Add(txtListColW)
-            txtListColX.Location = New Point(818, 126) : txtListColX.Size = New Size(84, 20)
-            grpList.Controls.Add(txtListColX)
-            txtListColY.Location = New Point(98, 148) : txtListColY.Size = New Size(84, 20)
-            grpList.Controls.Add(txtListColY)
-            txtListColZ.Location = New Point(338, 148) : txtListColZ.Size = New Size(84, 20)
-            grpList.Controls.Add(txtListColZ)
-            txtNo1.Location = New Point(488, 16) : txtNo1.Size = New Size(110, 20)
-            grpDetails.Controls.Add(txtNo1)
-            txtNo2.Location = New Point(608, 16) : txtNo2.Size = New Size(110, 20)
-            grpDetails.Controls.Add(txtNo2)
-            txtNo3.Location = New Point(728, 16) : txtNo3.Size = New Size(110, 20)
-            grpDetails.Controls.Add(txtNo3)
-            txtNo4.Location = New Point(848, 16) : txtNo4.Size = New Size(110, 20)
-            grpDetails.Controls.Add(txtNo4)
-            txtNo5.Location = New Point(8, 38) : txtNo5.Size = New Size(110, 20)
-            grpDetails.Controls.Add(txtNo5)
-            txtNo6.Location = New Point(128, 38) : txtNo6.Size = New Size(110, 20)
-            grpDetails.Controls.Add(txtNo6)
-            cboDetailS1.Location = New Point(1556, 36) : cboDetailS1.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailS1)
-            cboDetailS2.Location = New Point(1556, 56) : cboDetailS2.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailS2)
-            cboDetailS3.Location = New Point(1556, 76) : cboDetailS3.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailS3)
-            cboDetailS4.Location = New Point(1556, 96) : cboDetailS4.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailS4)
-            cboDetailS5.Location = New Point(1556, 116) : cboDetailS5.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailS5)
-            cboDetailS6.Location = New Point(1556, 136) : cboDetailS6.Size = New Size(84, 20)
-            grpDetails.Controls.Add(cboDetailS6)
-            cboKeyNo.Location = New Point(8, 16) : cboKeyNo.Size = New Size(110, 20)
-            grpWhere.Controls.Add(cboKeyNo)
-            cboListCol1.Location = New Point(128, 16) : cboListCol1.Size = New Size(110, 20)
-            grpList.Controls.Add(cboListCol1)
-            cboListCol2.Location = New Point(248, 16) : cboListCol2.Size = New Size(110, 20)
-            grpList.Controls.Add(cboListCol2)
-            cboListCol3.Location = New Point(368, 16) : cboListCol3.Size = New Size(110, 20)
-            grpList.Controls.Add(cboListCol3)
-            cboListCol4.Location = New Point(488, 16) : cboListCol4.Size = New Size(110, 20)
-            grpList.Controls.Add(cboListCol4)
-            cboListCol5.Location = New Point(608, 16) : cboListCol5.Size = New Size(110, 20)
-            grpList.Controls.Add(cboListCol5)
-            cboListCol6.Location = New Point(728, 16) : cboListCol6.Size = New Size(110, 20)
-            grpList.Controls.Add(cboListCol6)
-            cboListCol7.Location = New Point(848, 16) : cboListCol7.Size = New Size(110, 20)
-            grpList.Controls.Add(cboListCol7)
-            cboListCol8.Location = New Point(8, 38) : cboListCol8.Size = New Size(110, 20)
-            grpList.Controls.Add(cboListCol8)
-            cboWhere1.Location = New Point(128, 16) : cboWhere1.Size = New Size(110, 20)
-            grpWhere.Controls.Add(cboWhere1)
-            cboWhere2.Location = New Point(248, 16) : cboWhere2.Size = New Size(110, 20)
-            grpWhere.Controls.Add(cboWhere2)
-            cboWhere3.Location = New Point(368, 16) : cboWhere3.Size = New Size(110, 20)
-            grpWhere.Controls.Add(cboWhere3)
-            cboWhere4.Location = New Point(488, 16) : cboWhere4.Size = New Size(110, 20)
-            grpWhere.Controls.Add(cboWhere4)
-            Pfix1.Location = New Point(248, 38) : Pfix1.Size = New Size(24, 20)
-            grpDetails.Controls.Add(Pfix1)
-            Pfix2.Location = New Point(368, 38) : Pfix2.Size = New Size(24, 20)
-            grpDetails.Controls.Add(Pfix2)
-            Pfix3.Location = New Point(488, 38) : Pfix3.Size = New Size(24, 20)
-            grpDetails.Controls.Add(Pfix3)
-            Pfix4.Location = New Point(608, 38) : Pfix4.Size = New Size(24, 20)
-            grpDetails.Controls.Add(Pfix4)
-            picBefore.Location = New Point(608, 560) : picBefore.Size = New Size(24, 20)
-            ctlPanel.Controls.Add(picBefore)
-            picNext.Location = New Point(728, 560) : picNext.Size = New Size(24, 20)
-            ctlPanel.Controls.Add(picNext)
-            lblKeyNo.Location = New Point(608, 16) : lblKeyNo.Size = New Size(110, 20)
-            grpWhere.Controls.Add(lblKeyNo)
-            lblListCol1.Location = New Point(128, 38) : lblListCol1.Size = New Size(110, 20)
-            grpList.Controls.Add(lblListCol1)
-            lblListCol2.Location = New Point(248, 38) : lblListCol2.Size = New Size(110, 20)
-            grpList.Controls.Add(lblListCol2)
-            lblListCol3.Location = New Point(368, 38) : lblListCol3.Size = New Size(110, 20)
-            grpList.Controls.Add(lblListCol3)
-            lblListCol4.Location = New Point(488, 38) : lblListCol4.Size = New Size(110, 20)
-            grpList.Controls.Add(lblListCol4)
-            lblListCol5.Location = New Point(608, 38) : lblListCol5.Size = New Size(110, 20)
-            grpList.Controls.Add(lblListCol5)
-            lblListCol6.Location = New Point(728, 38) : lblListCol6.Size = New Size(110, 20)
-            grpList.Controls.Add(lblListCol6)
-            lblListCol7.Location = New Point(848, 38) : lblListCol7.Size = New Size(110, 20)
-            grpList.Controls.Add(lblListCol7)
-            lblListCol8.Location = New Point(8, 60) : lblListCol8.Size = New Size(110, 20)
-            grpList.Controls.Add(lblListCol8)
-            lblListColA.Location = New Point(8, 16) : lblListColA.Size = New Size(84, 20)
-            grpList.Controls.Add(lblListColA)
-            lblListColB.Location = New Point(248, 16) : lblListColB.Size = New Size(84, 20)
-            grpList.Controls.Add(lblListColB)
-            lblListColC.Location = New Point(488, 16) : lblListColC.Size = New Size(84, 20)
-            grpList.Controls.Add(lblListColC)
-            lblListColD.Location = New Point(728, 16) : lblListColD.Size = New Size(84, 20)
-            grpList.Controls.Add(lblListColD)
-            lblListColE.Location = New Point(8, 38) : lblListColE.Size = New Size(84, 20)
-            grpList.Controls.Add(lblListColE)
-            lblListColF.Location = New Point(248, 38) : lblListColF.Size = New Size(84, 20)
-            grpList.Controls.Add(lblListColF)
-            lblListColG.Location = New Point(488, 38) : lblListColG.Size = New Size(84, 20)
-            grpList.Controls.Add(lblListColG)
-            lblListColH.Location = New Point(728, 38) : lblListColH.Size = New Size(84, 20)
-            grpList.Controls.Add(lblListColH)
-            lblListColI.Location = New Point(8, 60) : lblListColI.Size = New Size(84, 20)
-            grpList.Controls.Add(lblListColI)
-            lblPaging.Location = New Point(848, 560) : lblPaging.Size = New Size(110, 20)
-            ctlPanel.Controls.Add(lblPaging)
-            lblTotal1.Location = New Point(8, 582) : lblTotal1.Size = New Size(110, 20)
-            ctlPanel.Controls.Add(lblTotal1)
-            lblTotal2.Location = New Point(128, 582) : lblTotal2.Size = New Size(110, 20)
-            ctlPanel.Controls.Add(lblTotal2)
-            lblTotal3.Location = New Point(248, 582) : lblTotal3.Size = New Size(110, 20)
-            ctlPanel.Controls.Add(lblTotal3)
-            ctlPanel.Location = New Point(0, 56) : ctlPanel.Size = New Size(1000, 600)
-            Me.Controls.Add(ctlPanel)
-            ScrollBar.Location = New Point(960, 16) : ScrollBar.Size = New Size(17, 230)
-            grpDetails.Controls.Add(ScrollBar)
-            txtListCol1.Location = New Point(128, 60) : txtListCol1.Size = New Size(110, 20)
-            grpList.Controls.Add(txtListCol1)
-            txtListCol3.Location = New Point(248, 60) : txtListCol3.Size = New Size(110, 20)
-            grpList.Controls.Add(txtListCol3)
-            txtListCol4.Location = New Point(368, 60) : txtListCol4.Size = New Size(110, 20)
-            grpList.Controls.Add(txtListCol4)
-            txtListCol5.Location = New Point(488, 60) : txtListCol5.Size = New Size(110, 20)
-            grpList.Controls.Add(txtListCol5)
-            txtListCol6.Location = New Point(608, 60) : txtListCol6.Size = New Size(110, 20)
-            grpList.Controls.Add(txtListCol6)
-            txtListCol7.Location = New Point(728, 60) : txtListCol7.Size = New Size(110, 20)
-            grpList.Controls.Add(txtListCol7)
-            txtListCol8.Location = New Point(848, 60) : txtListCol8.Size = New Size(110, 20)
-            grpList.Controls.Add(txtListCol8)
-            txtListColA.Location = New Point(98, 16) : txtListColA.Size = New Size(84, 20)
-            grpList.Controls.Add(txtListColA)
-            txtListColC.Location = New Point(578, 16) : txtListColC.Size = New Size(84, 20)
-            grpList.Controls.Add(txtListColC)
-            txtListColD.Location = New Point(818, 16) : txtListColD.Size = New Size(84, 20)
-            grpList.Controls.Add(txtListColD)
-            txtListColE.Location = New Point(98, 38) : txtListColE.Size = New Size(84, 20)
-            grpList.Controls.Add(txtListColE)
-            txtListColG.Location = New Point(578, 38) : txtListColG.Size = New Size(84, 20)
-            grpList.Controls.Add(txtListColG)
-            txtListColH.Location = New Point(818, 38) : txtListColH.Size = New Size(84, 20)
-            grpList.Controls.Add(txtListColH)
-            txtListColI.Location = New Point(98, 60) : txtListColI.Size = New Size(84, 20)
-            grpList.Controls.Add(txtListColI)
-            toolbtnB.Dock = DockStyle.None : toolbtnB.Appearance = ToolBarAppearance.Flat : toolbtnB.ButtonSize = New Size(60, 50) : toolbtnB.Location = New Point(88, 0) : toolbtnB.Size = New Size(70, 55)
-            Me.Controls.Add(toolbtnB)
-            toolbtnRec.Dock = DockStyle.None : toolbtnRec.Appearance = ToolBarAppearance.Flat : toolbtnRec.ButtonSize = New Size(60, 50) : toolbtnRec.Location = New Point(168, 0) : toolbtnRec.Size = New Size(70, 55)
-            Me.Controls.Add(toolbtnRec)
-            toolbtnRec.Buttons.Add(ToolBarButton2)
-            tbbExit = New ToolBarButton() : tbbExit.Text = "終了" : toolBtn1.Buttons.Add(tbbExit)
-            toolbtnB.Buttons.Add(New ToolBarButton("前へ")) : toolbtnB.Buttons.Add(New ToolBarButton("次へ")) : toolbtnB.Size = New Size(130, 55)
-            ToolBarButton2.Text = "保存" : ToolBarButton2.ToolTipText = "保存します"
+            lblKeyNo = Put(New Label, "lblKeyNo", ctlPanel, 620, 24, 80, 20)
+            lblListCol1 = Put(New Label, "lblListCol1", grpList, 8, 16, 80, 20)
+            lblListCol2 = Put(New Label, "lblListCol2", grpList, 202, 16, 80, 20)
+            lblListCol3 = Put(New Label, "lblListCol3", grpList, 396, 16, 80, 20)
+            lblListCol4 = Put(New Label, "lblListCol4", grpList, 590, 16, 80, 20)
+            lblListCol5 = Put(New Label, "lblListCol5", grpList, 784, 16, 80, 20)
+            lblListCol6 = Put(New Label, "lblListCol6", grpList, 8, 38, 80, 20)
+            lblListCol7 = Put(New Label, "lblListCol7", grpList, 202, 38, 80, 20)
+            lblListCol8 = Put(New Label, "lblListCol8", grpList, 396, 38, 80, 20)
+            lblListColA = Put(New Label, "lblListColA", grpList, 590, 38, 80, 20)
+            lblListColB = Put(New Label, "lblListColB", grpList, 784, 38, 80, 20)
+            lblListColC = Put(New Label, "lblListColC", grpList, 8, 60, 80, 20)
+            lblListColD = Put(New Label, "lblListColD", grpList, 202, 60, 80, 20)
+            lblListColE = Put(New Label, "lblListColE", grpList, 396, 60, 80, 20)
+            lblListColF = Put(New Label, "lblListColF", grpList, 590, 60, 80, 20)
+            lblListColG = Put(New Label, "lblListColG", grpList, 784, 60, 80, 20)
+            lblListColH = Put(New Label, "lblListColH", grpList, 8, 82, 80, 20)
+            lblListColI = Put(New Label, "lblListColI", grpList, 202, 82, 80, 20)
+            lblPaging = Put(New Label, "lblPaging", ctlPanel, 848, 560, 110, 20)
+            lblTotal1 = Put(New Label, "lblTotal1", grpDetails, 320, 264, 78, 20)
+            lblTotal2 = Put(New Label, "lblTotal2", grpDetails, 540, 264, 78, 20)
+            lblTotal3 = Put(New Label, "lblTotal3", grpDetails, 760, 264, 78, 20)
+            ScrollBar = Put(New VScrollBar, "ScrollBar", grpDetails, 958, 36, 17, 120)
+            txtListCol1 = Put(New IT2CommonLib.IT2EXCtextBox, "txtListCol1", grpList, 88, 16, 108, 20)
+            txtListCol3 = Put(New IT2CommonLib.IT2EXCtextBox, "txtListCol3", grpList, 476, 16, 108, 20)
+            txtListCol4 = Put(New IT2CommonLib.IT2EXCtextBox, "txtListCol4", grpList, 670, 16, 108, 20)
+            txtListCol5 = Put(New IT2CommonLib.IT2EXCtextBox, "txtListCol5", grpList, 864, 16, 108, 20)
+            txtListCol6 = Put(New IT2CommonLib.IT2EXCtextBox, "txtListCol6", grpList, 88, 38, 108, 20)
+            txtListCol7 = Put(New IT2CommonLib.IT2EXCtextBox, "txtListCol7", grpList, 282, 38, 108, 20)
+            txtListCol8 = Put(New IT2CommonLib.IT2EXCtextBox, "txtListCol8", grpList, 476, 38, 108, 20)
+            txtListColA = Put(New IT2CommonLib.IT2EXCtextBox, "txtListColA", grpList, 670, 38, 108, 20)
+            txtListColC = Put(New IT2CommonLib.IT2EXCtextBox, "txtListColC", grpList, 88, 60, 108, 20)
+            txtListColD = Put(New IT2CommonLib.IT2EXCtextBox, "txtListColD", grpList, 282, 60, 108, 20)
+            txtListColE = Put(New IT2CommonLib.IT2EXCtextBox, "txtListColE", grpList, 476, 60, 108, 20)
+            txtListColG = Put(New IT2CommonLib.IT2EXCtextBox, "txtListColG", grpList, 864, 60, 108, 20)
+            txtListColH = Put(New IT2CommonLib.IT2EXCtextBox, "txtListColH", grpList, 88, 82, 108, 20)
+            txtListColI = Put(New IT2CommonLib.IT2EXCtextBox, "txtListColI", grpList, 282, 82, 108, 20)
+            toolbtnB = Bar("toolbtnB", 88)
+            toolbtnRec = Bar("toolbtnRec", 168)
+            tbbExit = New ToolBarButton("終了") : toolBtn1.Buttons.Add(tbbExit)
+            ToolBarButton2 = New ToolBarButton("保存") With {.Name = "ToolBarButton2", .ToolTipText = "保存します"} : toolbtnRec.Buttons.Add(ToolBarButton2)
+            toolbtnB.Buttons.Add(New ToolBarButton("前へ")) : toolbtnB.Buttons.Add(New ToolBarButton("次へ")) : toolbtnB.Width = 130
             Me.ClientSize = New Size(1000, 660) : Me.KeyPreview = True : Me.StartPosition = FormStartPosition.CenterScreen
         End Sub
 

@@ -196,7 +196,7 @@ Namespace IT2ScreenCtl
         ''' 伝票番号で明細部 (grpDetails) を LocalDs に読む
         Public Overridable Sub getDetailData()
             DetailWHash = New IT2CommonLib.IT2EXHashTable
-            DetailWHash.Add(scr.getGroupBindDBColumnName(cboKeyNo.Name), cboKeyNo.Text.Trim)
+            DetailWHash.Add(scr.getGroupBindDBColumnName(cboKeyNo.Name, grpDetails.Name), cboKeyNo.Text.Trim)
             scr.setGroupDBData(grpDetails.Name, DetailWHash)
             scr.getGroupDBDataSet(LocalDs, grpDetails.Name)
             scr.getGroupDBDataRowArray(DetailDrAry, grpDetails.Name)

@@ -221,6 +221,7 @@ Namespace IT2ScreenCtl
         Public Overridable Sub setListObject2Collection()
             ListObjCollection = New Microsoft.VisualBasic.Collection
             scr.setCollectionInGroupBox(ListObjCollection, grpList)
+            scr.setCollectionInGroupBox(ListObjCollection, grpDetails)   '合計欄
         End Sub
 
         Protected Sub setToolButton()
@@ -263,10 +264,10 @@ Namespace IT2ScreenCtl
             Next
         End Sub
 
-        ''' 伝票番号で明細 (グリッド) を読む
+        ''' 一覧部のキー (txtDetailKey) で明細 (グリッド) を読む。条件の列は定義の grpDetails のキー
         Public Overridable Sub getDetailData()
             DetailWHash = New IT2CommonLib.IT2EXHashTable
-            DetailWHash.Add(scr.getGroupBindDBColumnName(cboKeyNo.Name), cboKeyNo.Text.Trim)
+            scr.setSingleBindDBWhere(grpDetails.Name, txtDetailKey.Text, DetailWHash)
             scr.setGridDBData(GRID_NAME, DetailWHash)
             scr.getGridDBDataRowAry(DetailsDataDataRowAry, GRID_NAME, False)
         End Sub
@@ -478,14 +479,6 @@ Namespace IT2ScreenCtl
             Dim v As String = GnXml.getValue(CStr(Info.USER_CODE), DISPLAY_ID)
             If IsNumeric(v) Then viewID = CInt(v)
             If viewID >= MaxPage Then viewID = 0
-        End Sub
-
-        ''' 請求先・取引先の切替ボタン: 一覧部の入力を有効にする
-        Protected Sub btnBuyerChange_Click()
-            grpList.Enabled = True
-            blnDataChange = True
-            setRecButtonEnabled(True)
-            setRecButtonVisible(True)
         End Sub
 #End Region
 

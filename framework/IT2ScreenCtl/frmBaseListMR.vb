@@ -52,7 +52,7 @@ Namespace IT2ScreenCtl
 
         Public Sub New()
             InitializeComponent()
-            DataSet1.Tables.Add(DataTBName)
+            DataSet1.Tables.Add(DataTBName).Columns.Add("ColKey1")
         End Sub
 
         Public Sub New(ByVal paraInfo As IT2ShareInfo.clsShareInfo)

@@ -1,5 +1,5 @@
 ' 代替: 外部製品 GrapeCity MultiRow の CheckBoxCell (クリックでオン/オフするセル)。
-' 値が TrueValue (無ければ True, 0 以外の数, "True", "1") ならオン。
+' 値が TrueValue か True, 0 以外の数, "True" ならオン。
 Namespace GrapeCity.Win.MultiRow
     Public Class CheckBoxCell
         Inherits Cell
@@ -8,7 +8,7 @@ Namespace GrapeCity.Win.MultiRow
 
         Friend Function IsChecked(v As Object) As Boolean
             If v Is Nothing OrElse IsDBNull(v) Then Return False
-            If TrueValue IsNot Nothing Then Return v.ToString() = TrueValue.ToString()
+            If TrueValue IsNot Nothing AndAlso v.ToString() = TrueValue.ToString() Then Return True
             If TypeOf v Is Boolean Then Return CBool(v)
             If IsNumeric(v) Then Return CDec(v) <> 0
             Return String.Equals(v.ToString(), "True", StringComparison.OrdinalIgnoreCase)

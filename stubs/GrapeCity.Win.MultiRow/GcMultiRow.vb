@@ -5,6 +5,12 @@
 Namespace GrapeCity.Win.MultiRow
     Public Class GcMultiRow
         Inherits Control
+        Implements System.ComponentModel.ISupportInitialize
+
+        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+        End Sub
 
         Public Event CellBeginEdit As EventHandler(Of CellBeginEditEventArgs)
         Public Event CellEndEdit As EventHandler(Of CellEndEditEventArgs)

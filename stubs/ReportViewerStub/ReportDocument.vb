@@ -1,6 +1,6 @@
 ' 代替: 帳票レイアウトエンジン (.rpt を描く外部の帳票レンダラ)。IT2PrintCtl から呼ばれる簡易版で、
 ' 印刷データ (DataSet の最初の表) を題名つきの 1 つの表として見せ、System.Drawing.Printing で印刷する。
-' レイアウト (.rpt) は描かない (題名が空ならそのファイル名を題名にする)。
+' レイアウト (.rpt) は描かず、その題名と見せる列 (順・見出し) だけを使う (XML でなければ 1 行目が題名、題名が空ならファイル名を題名にする)。
 '
 ' API:
 '   New ReportDocument(title As String, data As DataSet, layoutFile As String)
@@ -28,6 +28,23 @@ Namespace ReportViewerStub
             If String.IsNullOrEmpty(title) AndAlso Not String.IsNullOrEmpty(layoutFile) Then title = IO.Path.GetFileNameWithoutExtension(layoutFile)
             Me.Title = If(title, "")
             Table = If(data IsNot Nothing AndAlso data.Tables.Count > 0, data.Tables(0), New DataTable)
+            ' レイアウト <LAYOUT TITLE=""><COLUMN NAME="" CAPTION="" /></LAYOUT>: 題名と、見せる列 (順・見出し)
+            If String.IsNullOrEmpty(layoutFile) OrElse Not IO.File.Exists(layoutFile) Then Return
+            Dim lay As XElement
+            Try
+                lay = XDocument.Load(layoutFile).Root
+            Catch ex As Xml.XmlException   ' XML でないレイアウトは 1 行目が題名
+                Dim first = IO.File.ReadAllLines(layoutFile).FirstOrDefault(Function(l) l.Trim <> "")
+                If first IsNot Nothing Then Me.Title = first.Trim
+                Return
+            End Try
+            If Not String.IsNullOrEmpty(CStr(lay.Attribute("TITLE"))) Then Me.Title = CStr(lay.Attribute("TITLE"))
+            Dim cols = lay.Elements("COLUMN").Where(Function(c) Table.Columns.Contains(CStr(c.Attribute("NAME")))).ToList()
+            If cols.Count = 0 Then Return
+            Table = Table.DefaultView.ToTable(False, cols.Select(Function(c) CStr(c.Attribute("NAME"))).ToArray())
+            For Each c In cols
+                Table.Columns(CStr(c.Attribute("NAME"))).Caption = If(CStr(c.Attribute("CAPTION")), CStr(c.Attribute("NAME")))
+            Next
         End Sub
 
         Public Function ShowPrinterSettings(owner As IWin32Window) As Boolean
@@ -77,7 +94,7 @@ Namespace ReportViewerStub
                 g.DrawString(Title, tf, Brushes.Black, m.Left, m.Top)
                 g.DrawString(Now.ToString("yyyy/MM/dd HH:mm") & "  P." & _page, f, Brushes.Black, m.Right - 150, m.Top)
                 Dim y = m.Top + tf.GetHeight(g) + 8
-                Dim lh = f.GetHeight(g) + 4
+                Dim lh = If(Table.Columns.Cast(Of DataColumn).Any(Function(c) c.DataType Is GetType(Byte())), 60, f.GetHeight(g) + 4)
                 Dim widths = ColumnWidths(g, f, m.Width)
                 Dim x As Single = m.Left
                 For i = 0 To Table.Columns.Count - 1
@@ -90,7 +107,8 @@ Namespace ReportViewerStub
                     Dim r = Table.Rows(_rowPos)
                     x = m.Left
                     For i = 0 To Table.Columns.Count - 1
-                        DrawCell(g, If(r.RowState = DataRowState.Deleted, "", r(i).ToString()), f, x, y, widths(i), lh)
+                        Dim img = ToImage(r(i))
+                        If img Is Nothing Then DrawCell(g, If(r.RowState = DataRowState.Deleted, "", r(i).ToString()), f, x, y, widths(i), lh) Else g.DrawRectangle(Pens.Gray, x, y, widths(i), lh) : g.DrawImage(img, x + 1, y + 1, widths(i) - 2, lh - 2)
                         x += widths(i)
                     Next
                     y += lh
@@ -99,6 +117,17 @@ Namespace ReportViewerStub
             End Using
             e.HasMorePages = _rowPos < Table.Rows.Count
         End Sub
+
+        ' バイト列の値 (画像ファイルの中身) を画像に。画像でなければ Nothing
+        Private Shared Function ToImage(v As Object) As Image
+            Dim b = TryCast(v, Byte())
+            If b Is Nothing OrElse b.Length = 0 Then Return Nothing
+            Try
+                Return Image.FromStream(New IO.MemoryStream(b))
+            Catch ex As ArgumentException
+                Return Nothing
+            End Try
+        End Function
 
         Private Shared Sub DrawCell(g As Graphics, s As String, f As Font, x As Single, y As Single, w As Single, h As Single)
             g.DrawRectangle(Pens.Gray, x, y, w, h)
@@ -154,6 +183,20 @@ Namespace ReportViewerStub
                 Dim grid As New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False, .AllowUserToDeleteRows = False,
                     .DataSource = doc.Table, .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.DisplayedCells, .RowHeadersVisible = False}
                 Controls.AddRange(New Control() {grid, lbl, bar})
+                AddHandler grid.DataBindingComplete, Sub()
+                                                         For Each c As DataGridViewColumn In grid.Columns
+                                                             If c.DataPropertyName <> "" Then c.HeaderText = _doc.Table.Columns(c.DataPropertyName).Caption
+                                                         Next
+                                                         ' 画像 (バイト列) の列: Mono の DataGridView は作らないので画像の列にして入れる
+                                                         For Each dc As DataColumn In _doc.Table.Columns
+                                                             If dc.DataType IsNot GetType(Byte()) OrElse grid.Columns.Contains(dc.ColumnName) Then Continue For
+                                                             Dim ic = grid.Columns(grid.Columns.Add(New DataGridViewImageColumn With {.Name = dc.ColumnName, .HeaderText = dc.Caption, .ImageLayout = DataGridViewImageCellLayout.Zoom, .Width = 200}))
+                                                             For Each r As DataGridViewRow In grid.Rows
+                                                                 r.Cells(ic.Index).Value = ToImage(_doc.Table.Rows(r.Index)(dc))
+                                                                 r.Height = 70
+                                                             Next
+                                                         Next
+                                                     End Sub
                 AddHandler btnClose.Click, Sub() Close()
                 AddHandler btnSet.Click, Sub() _doc.ShowPrinterSettings(Me)
                 AddHandler btnPrint.Click, Sub()

@@ -1,0 +1,21 @@
+' 処理中表示 (IT2newDisp.exe): 作業フォルダ (..\wk) に実行中ファイル (RunInOut / RunPickMerge) がある間だけ窓を出し、無くなれば閉じる。
+Imports System.IO
+
+Module NewDisp
+
+    Private ReadOnly Wk As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "wk")
+
+    Private Function Running() As Boolean
+        Return File.Exists(Path.Combine(Wk, "RunInOut")) OrElse File.Exists(Path.Combine(Wk, "RunPickMerge"))
+    End Function
+
+    Sub Main()
+        Dim frm As New Form With {.Text = "処理中", .FormBorderStyle = FormBorderStyle.FixedDialog, .ControlBox = False, .TopMost = True,
+                                  .StartPosition = FormStartPosition.CenterScreen, .ClientSize = New Size(300, 70)}
+        frm.Controls.Add(New Label With {.Text = "処理中です。しばらくお待ちください。", .Dock = DockStyle.Fill, .TextAlign = ContentAlignment.MiddleCenter})
+        Dim tm As New Timer With {.Interval = 300, .Enabled = True}
+        AddHandler tm.Tick, Sub() If Not Running() Then frm.Close()
+        Application.Run(frm)
+    End Sub
+
+End Module

@@ -1,0 +1,460 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Text
+Imports IT2ShareInfo
+Imports JaldaTo
+Imports Xunit
+
+''' <summary>受注と訂正（005_JaldaTo）。MsgBox は既定のボタンで答え、文言を said に、開いた明細画面の題名を opened に残して閉じる。</summary>
+Public Class OrdersTests
+    Implements IDisposable
+
+    Private Const V7 As String = "4540000000002", V6 As String = "4540000000001", USR As String = "ORDTEST"
+    Private ReadOnly root As String = TestRoot.Lay("orders")
+    Private ReadOnly said As New List(Of String), opened As New List(Of String)
+    Private WithEvents answer As New Timer With {.Interval = 50, .Enabled = True}
+    Private waits As Integer
+
+    Public Sub New()
+        For Each t As String In {"ORDERSHIP_LIST WHERE OL", "ORDERSHIP_DETAILS WHERE OD", "PICKING_ORDERSHIP_LIST WHERE POL", "PICKING_ORDERSHIP_DETAILS WHERE POD", "AUTO_TRADENUMBER WHERE AT"}
+            TestRoot.Sql(root, "DELETE FROM " & t & "_USER_CD = '" & USR & "'")
+        Next
+        Order(V7, "OT1", "0000000101", 10, 5) : Order(V7, "OT2", "0000000102", 4)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        answer.Dispose()
+    End Sub
+
+    Private Sub answer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles answer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
+            If Not f.Visible Then Continue For
+            Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+            If f.GetType.Name = "MessageBoxForm" Then
+                said.Add(CStr(f.GetType.GetField("msgbox_text", fl).GetValue(f)))
+                CType(f.GetType.GetField("buttons", fl).GetValue(f), Button())(0).PerformClick()
+            ElseIf f.Modal Then
+                ' 明細画面は読み込みが済むまで（最大 1 秒）待ってから題名と取引番号を控える
+                Dim no As String = f.Controls.Find("txtListCol1", True).Select(Function(c) c.Text).FirstOrDefault
+                If String.IsNullOrEmpty(no) AndAlso waits < 20 Then waits += 1 : Continue For
+                waits = 0
+                opened.Add(f.Text & ":" & no)
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    ' 受注 1 伝票（外税10%、明細の発注数量を quants の順に、出荷は発注どおり、原単価100 売単価150）
+    Private Sub Order(ByVal chain As String, ByVal idx As String, ByVal no As String, ByVal ParamArray quants() As Integer)
+        TestRoot.Sql(root, String.Format("INSERT INTO ORDERSHIP_LIST (OL_CHAIN_CD, OL_USER_CD, OL_INDEX, OL_TRADE_NUMBER, OL_ORDER_DATE, OL_DIRCT_DELV_CD, OL_DIRCT_DELV_NAME, OL_DIRCT_DELV_DATE, OL_FINL_DELV_CD, OL_FINL_DELV_NAME, OL_FINL_DELV_DATE, OL_BUYER_CD, OL_BUYER_NAME, OL_SELLER_CD, OL_TAXTYPE_CD, OL_TAX_RATE, OL_SHIP_QUANT_TOTAL, OL_ADD_DATE) VALUES ('{0}', '{1}', '{2}', '{3}', '2026-12-15', '100', '東センター', '2026-12-18', '201', '青山店', '2026-12-18', '0001', '本部', 'S01', '02', 10, {4}, NOW())", chain, USR, idx, no, quants.Sum()))
+        For i As Integer = 0 To quants.Length - 1
+            TestRoot.Sql(root, String.Format("INSERT INTO ORDERSHIP_DETAILS (OD_CHAIN_CD, OD_USER_CD, OD_INDEX, OD_INDEX_CHILD, OD_TRADE_NUMBER, OD_LINE_NO, OD_ORDER_ITEM_CD, OD_ITEM_NAME, OD_ORDER_QUANT, OD_ORDER_UNIT_QUANT, OD_ORDER_UNIT, OD_ORIGNL_PRICE, OD_SELL_PRICE, OD_SHIP_QUANT, OD_SHIP_UNIT_QUANT, OD_SHIP_ORDER_UNIT, OD_SHIP_ORIGNL_PRICE, OD_SHIP_SELL_PRICE, OD_SHIP_AMOUNT_ORIGNL_PRICE, OD_SHIP_AMOUNT_SELL_PRICE, OD_SHIP_ITEM_TAX) VALUES ('{0}', '{1}', '{2}', '{3}', '{4}', '{3}', '490100000000{3}', '品{3}', {5}, {5}, 1, 100, 150, {5}, {5}, 1, 100, 150, {5}00, {5} * 150, {5}0)", chain, USR, idx, i + 1, no, quants(i)))
+        Next
+    End Sub
+
+    Private Function Scalar(ByVal sql As String) As String
+        Return TestRoot.Sql(root, sql).Rows(0)(0) & ""
+    End Function
+
+    Private Function Ctl(Of T As Control)(ByVal f As Form, ByVal name As String) As T
+        Return CType(f.Controls.Find(name, True)(0), T)
+    End Function
+
+    Private Function Call_(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
+        Return target.GetType.GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Public).Invoke(target, args)
+    End Function
+
+    Private Function Field(ByVal target As Object, ByVal name As String) As Object
+        Dim t As Type = target.GetType
+        Do
+            Dim fi As FieldInfo = t.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Public)
+            If fi IsNot Nothing Then Return fi.GetValue(target)
+            Dim pi As PropertyInfo = t.GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.DeclaredOnly)
+            If pi IsNot Nothing Then Return pi.GetValue(target)
+            t = t.BaseType
+        Loop
+    End Function
+
+    <Fact>
+    Public Sub OrderListSearchesByDeliveryDateAndOpensTheTradeCorrection()
+        Dim f As New FrmV7OrderShipList(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Ctl(Of TextBox)(f, "txtDateFrom").Text = "20261218"
+        f.SearchButtonClick()
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        Assert.Equal(2, grid.RowCount)
+        Assert.Equal("0:未確定", grid.Rows(0).Cells("Txt_Cell2").Value)
+        f.gotoDetailsForm("0000000102")
+        f.Close()
+        Assert.Equal({"取引番号別数量訂正:0000000102"}, opened.ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub TradeCorrectionRecalculatesTheLineAndTotalsAndSaves()
+        Dim f As New FrmV7TradeCorrect(New clsShareInfo(root, V7, USR), "0000000101")
+        f.Show()
+        Dim rows() As DataRow = CType(Field(f, "DetailsDataDataRowAry"), DataRow())
+        Dim shown As DataTable = CType(Field(f, "DataSet1"), DataSet).Tables(0)
+        Call_(f, "AutoCalcQuant", rows(0), shown.Rows(0), "OD_SHIP_QUANT", "8")
+        Assert.Equal("2", CDec(rows(0)("OD_STOCKOUT_QUANT")).ToString("0"))
+        Assert.Equal("800", CDec(rows(0)("OD_SHIP_AMOUNT_ORIGNL_PRICE")).ToString("0"))
+        Assert.Equal("80", CDec(rows(0)("OD_SHIP_ITEM_TAX")).ToString("0"))
+        Assert.Equal("13", Ctl(Of TextBox)(f, "txtTotal1").Text)
+        Assert.Equal("1300", Ctl(Of TextBox)(f, "txtTotal2").Text)
+        CType(Field(f, "EditIndexAry"), ArrayList).Add("1")
+        For Each flag As String In {"blnDataChange", "FlagListChange", "FlagDetailChange"}
+            Dim t As Type = f.GetType
+            While t.GetField(flag, BindingFlags.NonPublic Or BindingFlags.Instance) Is Nothing : t = t.BaseType : End While
+            t.GetField(flag, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, True)
+        Next
+        Call_(f, "SaveAs")
+        f.Close()
+        Assert.Contains("保存が完了しました", said)
+        Assert.Equal("8.000/2.000/800", Scalar("SELECT CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = 'OT1' AND OD_INDEX_CHILD = '1'"))
+        Assert.Equal("13/1300/130", Scalar("SELECT CONCAT(OL_SHIP_QUANT_TOTAL, '/', OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, '/', OL_SHIP_TAX_TOTAL) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT1'"))
+    End Sub
+
+    ' 取引先の設定（CHAIN_INFO.xml の <USER>）
+    Private Sub UserSetting(ByVal chain As String, ByVal xml As String)
+        Dim f As String = Path.Combine(root, "xml", chain, "CHAIN_INFO.xml")
+        File.WriteAllText(f, File.ReadAllText(f).Replace("</CHAIN_INFO>", "<USER><USER_CODE>" & USR & "</USER_CODE>" & xml & "</USER></CHAIN_INFO>"))
+    End Sub
+
+    <Fact>
+    Public Sub TradeCorrectionRefusesAShipQuantityOverTheOrder()
+        UserSetting(V7, "<CHAIN_OVER_ORDER>2</CHAIN_OVER_ORDER>")
+        Dim f As New FrmV7TradeCorrect(New clsShareInfo(root, V7, USR), "0000000102")
+        f.Show()
+        Dim rows() As DataRow = CType(Field(f, "DetailsDataDataRowAry"), DataRow())
+        Dim ok As Object = Call_(f, "AutoCalcQuant", rows(0), CType(Field(f, "DataSet1"), DataSet).Tables(0).Rows(0), "OD_SHIP_QUANT", "9")
+        f.Close()
+        Assert.False(CBool(ok))
+        Assert.Contains("出荷数量が発注数量を超過しました" & vbCrLf & "数量の超過は禁止されています", said)
+    End Sub
+
+    <Fact>
+    Public Sub GoodsCorrectionBulkShortageClassZeroesTheItemAcrossSlips()
+        Dim f As New FrmV7TradeGoodsCorrect(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Dim key As ComboBox = Ctl(Of ComboBox)(f, "cboKeyNo")
+        key.SelectedItem = "4901000000001"
+        Assert.Equal(2, Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1").RowCount)
+        Call_(f, "AllData_Change", "01:品切れ")
+        Assert.Equal("0", Ctl(Of TextBox)(f, "txtTotal1").Text)
+        Call_(f, "SaveAs")
+        f.Close()
+        Assert.Contains("保存が完了しました", said)
+        Assert.Equal("0.000/10.000/01,5.000//", Scalar("SELECT GROUP_CONCAT(CONCAT(OD_SHIP_QUANT, '/', COALESCE(OD_STOCKOUT_QUANT, ''), '/', COALESCE(OD_STOCKOUT_CD, '')) ORDER BY OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = 'OT1'"))
+        Assert.Equal("5/500", Scalar("SELECT CONCAT(OL_SHIP_QUANT_TOTAL, '/', OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT1'"))
+    End Sub
+
+    <Fact>
+    Public Sub OrderFileOutputAndInputCarryTheOrderLines()
+        Dim f As New FrmV7OrderDataOutput(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Dim out As String = Path.Combine(root, "wk", "ord.csv")
+        Ctl(Of TextBox)(f, "txtOutPath").Text = out
+        Ctl(Of TextBox)(f, "txtWhere21").Text = "0000000101"
+        Ctl(Of TextBox)(f, "txtWhere22").Text = "0000000101"
+        Ctl(Of Button)(f, "Button1").PerformClick()
+        f.Close()
+        Dim l() As String = File.ReadAllLines(out, Encoding.GetEncoding("shift_jis"))
+        Assert.Equal({"0000000101,20261215,100,東センター,20261218,201,青山店,20261218,S01,1,4901000000001,品1,10,100,,150", "0000000101,20261215,100,東センター,20261218,201,青山店,20261218,S01,2,4901000000002,品2,5,100,,150"}, l)
+        File.WriteAllLines(out, l.Select(Function(s) s.Replace("0000000101", "0000000301")), Encoding.GetEncoding("shift_jis"))
+        Dim g As New FrmV7OrderDataInput(New clsShareInfo(root, V7, USR))
+        g.Show()
+        Ctl(Of TextBox)(g, "txtInFile").Text = out
+        Ctl(Of Button)(g, "Button1").PerformClick()
+        g.Close()
+        Assert.Equal("2", Scalar("SELECT COUNT(*) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_TRADE_NUMBER = '0000000301'"))
+    End Sub
+
+    <Fact>
+    Public Sub PickDifferenceListMarksTheLinesWhoseInspectionDiffers()
+        TestRoot.Sql(root, "DELETE FROM ACCEPT_LIST WHERE AL_USER_CD = 'ORDTEST'") : TestRoot.Sql(root, "DELETE FROM ACCEPT_DETAILS WHERE AD_USER_CD = 'ORDTEST'")
+        TestRoot.Sql(root, "INSERT INTO ACCEPT_LIST (AL_CHAIN_CD, AL_USER_CD, AL_INDEX, AL_TRADE_NUMBER) VALUES ('" & V7 & "', 'ORDTEST', 'OA1', '0000000101')")
+        TestRoot.Sql(root, "INSERT INTO ACCEPT_DETAILS (AD_CHAIN_CD, AD_USER_CD, AD_INDEX, AD_LINE_NO, AD_ACCEPT_QUANT, AD_ORIGNL_PRICE) VALUES ('" & V7 & "', 'ORDTEST', 'OA1', '1', 9, 100), ('" & V7 & "', 'ORDTEST', 'OA1', '2', 5, 100)")
+        Dim f As New FrmV7PickDiffOrderShipList(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Ctl(Of TextBox)(f, "txtDateFrom").Text = "20261218"
+        f.SearchButtonClick()
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        Dim names As String = String.Join(",", Enumerable.Range(0, grid.RowCount).Select(Function(i) CStr(grid.Rows(i).Cells("Txt_Cell1").Value)))
+        Dim red As Color = grid.Rows(0).Cells("Txt_Cell12").Style.ForeColor
+        f.Close()
+        Assert.Equal("9:差異あり,0:差異なし,2:検収なし", names)
+        Assert.Equal(Color.Red, red)
+    End Sub
+
+    <Fact>
+    Public Sub OrderSummaryTotalsTheItemsAndPrintsThem()
+        Dim f As New frmV7OrderSummary(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Ctl(Of ComboBox)(f, "cboWhere1").Text = "20261218"
+        Ctl(Of Button)(f, "btnWhere").PerformClick()
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        Assert.Equal(2, grid.RowCount)
+        Assert.Equal("2/14", grid.Rows(0).Cells("Txt_Cell5").Value & "/" & CDec(grid.Rows(0).Cells("Txt_Cell6").Value).ToString("0"))
+        Call_(f, "printOut_List", 1)
+        f.Close()
+        Assert.Equal({"印刷プレビュー - 受注サマリー:"}, opened.ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub PickOrderListSearchesTheSummarySlips()
+        TestRoot.Sql(root, "INSERT INTO PICKING_ORDERSHIP_LIST (POL_CHAIN_CD, POL_USER_CD, POL_INDEX, POL_TRADE_NUMBER, POL_DIRCT_DELV_DATE, POL_SHIP_QUANT_TOTAL) VALUES ('" & V7 & "', 'ORDTEST', 'OP1', '0000000901', '2026-12-18', 7)")
+        Dim f As New FrmV7PickOrderShipList(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Ctl(Of TextBox)(f, "txtDateFrom").Text = "20261218"
+        f.SearchButtonClick()
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        Assert.Equal("集計表一覧", f.Text)
+        Assert.Equal("0000000901", grid.Rows(0).Cells("Txt_Cell4").Value)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub V6OrderListShowsTheSlipsOfTheDate()
+        Order(V6, "OT6", "0000000601", 3)
+        Dim f As New FrmOrderShipList(New clsShareInfo(root, V6, USR))
+        f.Show()
+        Ctl(Of TextBox)(f, "txtDateFrom").Text = "20261218"
+        f.SearchButtonClick()
+        Assert.Equal({"0000000601", "未確定", "3"}, {"txtColA1", "txtColB1", "txtColH1"}.Select(Function(n) Ctl(Of TextBox)(f, n).Text).ToArray)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub V6OrderFileOutputAndInputCarryTheOrderLines()
+        Order(V6, "OT7", "0000000801", 3, 2)
+        Dim f As New frmOrderDataOutput(New clsShareInfo(root, V6, USR))
+        f.Show()
+        Dim out As String = Path.Combine(root, "wk", "ord6.csv")
+        Ctl(Of TextBox)(f, "txtOutPath").Text = out
+        Ctl(Of TextBox)(f, "txtWhere21").Text = "0000000801"
+        Ctl(Of TextBox)(f, "txtWhere22").Text = "0000000801"
+        Ctl(Of Button)(f, "Button1").PerformClick()
+        f.Close()
+        Dim l() As String = File.ReadAllLines(out, Encoding.GetEncoding("shift_jis"))
+        Assert.Equal(2, l.Length)
+        File.WriteAllLines(out, l.Select(Function(x) x.Replace("0000000801", "0000000802")), Encoding.GetEncoding("shift_jis"))
+        Dim g As New frmOrderDataInput(New clsShareInfo(root, V6, USR))
+        g.Show()
+        Ctl(Of TextBox)(g, "txtInFile").Text = out
+        Ctl(Of Button)(g, "Button1").PerformClick()
+        g.Close()
+        Assert.Equal("3.000,2.000", Scalar("SELECT GROUP_CONCAT(OD_ORDER_QUANT ORDER BY OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_CHAIN_CD = '" & V6 & "' AND OD_TRADE_NUMBER = '0000000802'"))
+    End Sub
+
+    <Fact>
+    Public Sub V6SummaryDataFileOutputAndInputCarryThePickLines()
+        Dim f As New frmDsDataOutput(New clsShareInfo(root, V6, USR))
+        f.Show()
+        Dim file As String = Path.Combine(root, "wk", "ds.csv")
+        IO.File.WriteAllLines(file, {"0000000701,20261215,100,東センター,20261218,S01,1,4901000000001,品1,201,青山店,1,6,100,150", "0000000701,20261215,100,東センター,20261218,S01,1,4901000000001,品1,202,赤坂店,2,4,100,150"}, Encoding.GetEncoding("shift_jis"))
+        Dim g As New frmDsDataInput(New clsShareInfo(root, V6, USR))
+        g.Show()
+        Ctl(Of TextBox)(g, "txtInFile").Text = file
+        Ctl(Of Button)(g, "Button1").PerformClick()
+        g.Close()
+        Assert.Equal("6.000,4.000", Scalar("SELECT GROUP_CONCAT(POD_DELV_ORDER_QUANT ORDER BY POD_DELV_LINE_NO) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'"))
+        Ctl(Of TextBox)(f, "txtOutPath").Text = Path.Combine(root, "wk", "ds_out.csv")
+        Ctl(Of Button)(f, "Button1").PerformClick()
+        f.Close()
+        Assert.Equal(IO.File.ReadAllLines(file, Encoding.GetEncoding("shift_jis")), IO.File.ReadAllLines(Path.Combine(root, "wk", "ds_out.csv"), Encoding.GetEncoding("shift_jis")))
+    End Sub
+
+    <Fact>
+    Public Sub PickTradeCorrectionSplitsTheShipQuantityByStore()
+        TestRoot.Sql(root, "INSERT INTO PICKING_ORDERSHIP_LIST (POL_CHAIN_CD, POL_USER_CD, POL_INDEX, POL_TRADE_NUMBER, POL_DIRCT_DELV_DATE) VALUES ('" & V7 & "', 'ORDTEST', 'OP2', '0000000902', '2026-12-18')")
+        TestRoot.Sql(root, "INSERT INTO PICKING_ORDERSHIP_DETAILS (POD_CHAIN_CD, POD_USER_CD, POD_INDEX, POD_INDEX_CHILD, POD_TRADE_NUMBER, POD_LINE_NO, POD_DELV_LINE_NO, POD_ORDER_UNIT, POD_ORDER_QUANT, POD_SHIP_QUANT, POD_SHIP_ORIGNL_PRICE, POD_FINL_DELV_CD, POD_DELV_ORDER_QUANT, POD_DELV_SHIP_QUANT) VALUES ('" & V7 & "', 'ORDTEST', 'OP2', '1', '0000000902', '1', '1', 1, 10, 10, 100, '201', 6, 6), ('" & V7 & "', 'ORDTEST', 'OP2', '2', '0000000902', '1', '2', 1, 10, 10, 100, '202', 4, 4)")
+        Dim f As New FrmV7PickTradeCorrect(New clsShareInfo(root, V7, USR), "0000000902")
+        f.Show()
+        Dim rows() As DataRow = CType(Field(f, "DetailsDataDataRowAry"), DataRow())
+        Assert.True(CBool(Call_(f, "AutoCalcQuant", rows(0), CType(Field(f, "DataSet1"), DataSet).Tables(0).Rows(0), "SHIP_QUANT1", 1, "5")))
+        CType(Field(f, "EditIndexAry"), ArrayList).Add("1")
+        For Each flag As String In {"blnDataChange", "FlagListChange", "FlagDetailChange"}
+            Dim t As Type = f.GetType
+            While t.GetField(flag, BindingFlags.NonPublic Or BindingFlags.Instance) Is Nothing : t = t.BaseType : End While
+            t.GetField(flag, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, True)
+        Next
+        Call_(f, "SaveAs")
+        f.Close()
+        Assert.Contains("保存が完了しました", said)
+        Assert.Equal("201:5.000/1.000,202:4.000/0.000", Scalar("SELECT GROUP_CONCAT(CONCAT(POD_FINL_DELV_CD, ':', POD_DELV_SHIP_QUANT, '/', COALESCE(POD_DELV_STOCKOUT_QUANT, 0)) ORDER BY POD_FINL_DELV_CD) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST' AND POD_INDEX = 'OP2'"))
+        Assert.Equal("9.000", Scalar("SELECT DISTINCT POD_SHIP_QUANT FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST' AND POD_INDEX = 'OP2'"))
+    End Sub
+
+    ' 明細 1 行目のセルを編集して確定する（利用者の入力と同じ経路）
+    Private Sub Type_(ByVal grid As GrapeCity.Win.MultiRow.GcMultiRow, ByVal cell As String, ByVal text As String)
+        Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance, gt As Type = GetType(GrapeCity.Win.MultiRow.GcMultiRow)
+        grid.CurrentCellPosition = New GrapeCity.Win.MultiRow.CellPosition(0, grid.Rows(0).Cells(cell).CellIndex)
+        gt.GetMethod("BeginEdit", fl).Invoke(grid, New Object() {True})
+        CType(gt.GetField(If(cell.StartsWith("Cbo"), "_cb", "_tb"), fl).GetValue(grid), Control).Text = text
+        grid.EndEdit()
+    End Sub
+
+    ' 電話受注の前提: 納品先 201、商品 4901000000011、自動採番は 500 から
+    Private Sub Masters()
+        For Each t As String In {"RECEIVER_MASTER WHERE RM", "ITEM_MASTER WHERE IM"}
+            TestRoot.Sql(root, "DELETE FROM " & t & "_USER_CD = 'ORDTEST'")
+        Next
+        TestRoot.Sql(root, "INSERT INTO RECEIVER_MASTER (RM_CHAIN_CD, RM_USER_CD, RM_DELV_CD, RM_DELV_NAME) VALUES ('" & V7 & "', 'ORDTEST', '201', '青山店')")
+        TestRoot.Sql(root, "INSERT INTO ITEM_MASTER (IM_CHAIN_CD, IM_USER_CD, IM_DATA_CD, IM_ITEM_CD, IM_ITEM_NAME) VALUES ('" & V7 & "', 'ORDTEST', '0', '4901000000011', 'りんごジュース')")
+        TestRoot.Sql(root, "INSERT INTO AUTO_TRADENUMBER (AT_CHAIN_CD, AT_USER_CD, AT_NXT_TRADENUM, AT_MIN_NUM, AT_MAX_NUM, AT_FORMAT) VALUES ('" & V7 & "', 'ORDTEST', 500, 1, 9999999999, '0000000000')")
+    End Sub
+
+    <Fact>
+    Public Sub PhoneOrderEntryDrawsTheTradeNumberFromTheAutoNumberMaster()
+        Masters()
+        Dim f As New FrmV7OrderDataCorrect(New clsShareInfo(root, V7, USR), 1)
+        f.Show()
+        Ctl(Of ComboBox)(f, "cboKeyItem2").Text = "201:青山店"
+        Call_(f, "ProcAutoButton")
+        Assert.Equal("0000000500", Ctl(Of ComboBox)(f, "cboKeyItem1").Text)
+        Ctl(Of TextBox)(f, "txtListCol1").Text = "20261215"
+        Ctl(Of TextBox)(f, "txtListCol2").Text = "20261218"
+        Call_(f, "ProcSaveButton")
+        Assert.Contains("直接納品先名", said.Last)
+        Ctl(Of TextBox)(f, "txtListCol6").Text = "青山店"
+        Dim line As DataRow = CType(Field(f, "DetailDrAry"), DataRow())(0), shown As DataRow = CType(Field(f, "DataSet1"), DataSet).Tables(0).Rows(0)
+        line("OD_ORDER_ITEM_CD") = "4901000000011" : line("OD_ITEM_NAME") = "りんごジュース" : line("OD_ORDER_QUANT") = 6 : line("OD_SHIP_QUANT") = 6
+        shown("Column1") = "4901000000011" : shown("Column6") = 6
+        f.GetType.GetField("editMeisai", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, True)
+        Call_(f, "ProcSaveButton")
+        f.Close()
+        Assert.Contains("保存が完了しました", said)
+        Assert.Equal("201/青山店/20261218/6.000", Scalar("SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500' AND OL_TEL_DATE IS NOT NULL"))
+        Assert.Equal("501", Scalar("SELECT AT_NXT_TRADENUM FROM AUTO_TRADENUMBER WHERE AT_USER_CD = 'ORDTEST'"))
+    End Sub
+
+    <Fact>
+    Public Sub SlipCorrectionRecalculatesTheTotalsAndRefusesAnUnknownSlip()
+        Dim f As New FrmV7OrderDataCorrect(New clsShareInfo(root, V7, USR), 0)
+        f.Show()
+        Ctl(Of ComboBox)(f, "cboKeyItem1").Text = "0000000199"
+        Call_(f, "ProcEditButton")
+        Assert.Contains("選択された伝票データは存在しません", said)
+        Ctl(Of ComboBox)(f, "cboKeyItem1").Text = "0000000101"
+        Call_(f, "ProcEditButton")
+        Dim line As DataRow = CType(Field(f, "DetailDrAry"), DataRow())(1)
+        line("OD_SHIP_QUANT") = 2 : line("OD_SHIP_UNIT_QUANT") = 2 : line("OD_SHIP_AMOUNT_ORIGNL_PRICE") = 200 : line("OD_SHIP_AMOUNT_SELL_PRICE") = 300 : line("OD_SHIP_ITEM_TAX") = 20
+        Call_(f, "AutoCalcTotalProc")
+        For Each flag As String In {"editMeisai", "blnDataChange", "FlagDetailChange"}
+            f.GetType.GetField(flag, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, True)
+        Next
+        CType(Field(f, "EditIndexAry"), ArrayList).Add(line("OD_LINE_NO"))
+        Call_(f, "ProcSaveButton")
+        f.Close()
+        Assert.Contains("保存が完了しました", said)
+        Assert.Equal("12/1200/2.000", Scalar("SELECT CONCAT(OL_SHIP_QUANT_TOTAL, '/', OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, '/', OD_SHIP_QUANT) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_USER_CD = OL_USER_CD AND OD_INDEX = OL_INDEX AND OD_LINE_NO = '2' WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT1'"))
+    End Sub
+
+    <Fact>
+    Public Sub V7PhoneOrderScreenEntersASlipUnderTheNextAutoNumber()
+        Masters()
+        Dim f As New FrmV7TradeTelephone(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Call_(f, "clickNew")
+        Assert.Contains("取引番号が入力されていません", said)
+        Call_(f, "clickAuto")
+        Assert.Equal("0000000500", Ctl(Of ComboBox)(f, "cboKeyNo").Text & String.Join("|", said.Skip(1)))
+        Ctl(Of ComboBox)(f, "cboListColC").Text = "201:青山店"
+        Ctl(Of TextBox)(f, "txtListColU").Text = "20261218"
+        Call_(f, "btnInputChange_Click", Nothing, EventArgs.Empty)
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        Assert.Equal("1/", grid.RowCount & "/" & String.Join("|", said.Skip(1)))
+        said.Clear()
+        Type_(grid, "Cbo_Cell1", "4901000000011")
+        Type_(grid, "Txt_Cell6", "6")
+        Type_(grid, "Txt_Cell8", "5")
+        Call_(f, "SaveAs")
+        f.Close()
+        Assert.Contains("保存が完了しました", said)
+        Assert.Equal("201/青山店/20261218/6.000/5.000", Scalar("SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT, '/', OD_SHIP_QUANT) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
+    End Sub
+
+    <Fact>
+    Public Sub NorritroPhoneOrderSavesTheSlipWithItsRoute()
+        Masters()
+        TestRoot.Sql(root, "DELETE FROM SELLER_MASTER WHERE SM_USER_CD = 'ORDTEST'")
+        TestRoot.Sql(root, "INSERT INTO SELLER_MASTER (SM_CHAIN_CD, SM_USER_CD, SM_SELLER_CD, SM_SELLER_NAME) VALUES ('" & V7 & "', 'ORDTEST', 'S01', '商事')")
+        TestRoot.Sql(root, "INSERT INTO ITEM_MASTER (IM_CHAIN_CD, IM_USER_CD, IM_DATA_CD, IM_ITEM_CD, IM_ITEM_NAME, IM_ORIGNL_PRICE) VALUES ('" & V7 & "', 'ORDTEST', '0', '4901000011', 'みかん', 100)")
+        Dim f As New FrmV7TradeTelephoneForNorritro(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Ctl(Of ComboBox)(f, "cboKeyNo").Text = "1234560"
+        Call_(f, "clickNew")
+        Assert.Equal({"チェックデジットが不正です" & vbCrLf & "正常な伝票番号：1234564"}, said.ToArray)
+        Ctl(Of ComboBox)(f, "cboKeyNo").Text = "1234564"
+        Call_(f, "clickNew")
+        Ctl(Of ComboBox)(f, "cboListCol2").SelectedIndex = 0
+        Ctl(Of ComboBox)(f, "cboListCol4").SelectedIndex = 0
+        Ctl(Of TextBox)(f, "txtListCol6").Text = "20261215"
+        Ctl(Of TextBox)(f, "txtListCol7").Text = "20261218"
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        Type_(grid, "Cbo_Cell2", "4901000011")
+        Type_(grid, "Txt_Cell5", "6")
+        said.Clear()
+        Call_(f, "SaveAs")
+        f.Close()
+        Assert.Contains("保存が完了しました", said)
+        Assert.Equal("201/青山店/01/20261218/6.000/600", Scalar("SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', OL_ROUTE_CD, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '1234564'"))
+    End Sub
+
+    <Fact>
+    Public Sub V6PhoneOrderDrawsTheAutoNumberAndSavesTheSlip()
+        For Each t As String In {"RECEIVER_MASTER WHERE RM", "ITEM_MASTER WHERE IM", "SELLER_MASTER WHERE SM"}
+            TestRoot.Sql(root, "DELETE FROM " & t & "_USER_CD = 'ORDTEST'")
+        Next
+        TestRoot.Sql(root, "INSERT INTO RECEIVER_MASTER (RM_CHAIN_CD, RM_USER_CD, RM_DELV_CD, RM_DELV_NAME, RM_DELV_KANA) VALUES ('" & V6 & "', 'ORDTEST', '201', '青山店', 'ｱｵﾔﾏ')")
+        TestRoot.Sql(root, "INSERT INTO SELLER_MASTER (SM_CHAIN_CD, SM_USER_CD, SM_SELLER_CD, SM_SELLER_NAME, SM_SELLER_KANA) VALUES ('" & V6 & "', 'ORDTEST', 'S01', '商事', 'ｼｮｳｼﾞ')")
+        TestRoot.Sql(root, "INSERT INTO ITEM_MASTER (IM_CHAIN_CD, IM_USER_CD, IM_DATA_CD, IM_ITEM_CD, IM_ITEM_NAME, IM_ORIGNL_PRICE, IM_SELL_PRICE, IM_UNIT_QUANT) VALUES ('" & V6 & "', 'ORDTEST', '0', '4901000000011', 'りんごジュース', 100, 150, 1)")
+        TestRoot.Sql(root, "INSERT INTO AUTO_TRADENUMBER (AT_CHAIN_CD, AT_USER_CD, AT_NXT_TRADENUM, AT_MIN_NUM, AT_MAX_NUM, AT_FORMAT, AT_CHECK_DISIT) VALUES ('" & V6 & "', 'ORDTEST', 700, 1, 9999999999, '0000000000', '0')")
+        Dim f As New FrmTradeTelephone(New clsShareInfo(root, V6, USR))
+        f.Show()
+        Dim bar As ToolBar = CType(Field(f, "ToolBar1"), ToolBar)
+        Call_(f, "ToolBar1_ButtonClick", bar, New ToolBarButtonClickEventArgs(bar.Buttons(0)))
+        Assert.Equal("0000000700", Ctl(Of ComboBox)(f, "cboKeyNo").Text)
+        Ctl(Of ComboBox)(f, "cboListColA").SelectedIndex = 0
+        Ctl(Of ComboBox)(f, "cboListColK").SelectedIndex = 0
+        Ctl(Of TextBox)(f, "txtListColU").Text = "2026/12/18"
+        Ctl(Of TextBox)(f, "txtListColV").Text = "2026/12/18"
+        Ctl(Of ComboBox)(f, "cboDetailA1").SelectedItem = Ctl(Of ComboBox)(f, "cboDetailA1").Items.Cast(Of Object).First(Function(i) CStr(i).StartsWith("4901000000011"))
+        Ctl(Of TextBox)(f, "txtDetailK1").Text = "6"
+        Ctl(Of TextBox)(f, "txtDetailL1").Text = "6"
+        said.Clear()
+        Call_(f, "toolbtnRec_ButtonClick", Nothing, Nothing)
+        f.Close()
+        Assert.Contains("保存が完了しました", said)
+        Assert.Equal("S01/商事/201/青山店/20261218/6.000/600", Scalar("SELECT CONCAT(OL_SELLER_CD, '/', OL_SELLER_NAME, '/', OL_FINL_DELV_CD, '/', OL_FINL_DELV_NAME, '/', DATE_FORMAT(OL_FINL_DELV_DATE, '%Y%m%d'), '/', OD_SHIP_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000700'"))
+        Assert.Equal("701", Scalar("SELECT AT_NXT_TRADENUM FROM AUTO_TRADENUMBER WHERE AT_CHAIN_CD = '" & V6 & "' AND AT_USER_CD = 'ORDTEST'"))
+    End Sub
+
+    <Fact>
+    Public Sub PackageStyleDialogShowsTheLineAndItsPackages()
+        TestRoot.Sql(root, "DELETE FROM SHIP_PACKAGE_STYLE WHERE SP_USER_CD = 'ORDTEST'")
+        TestRoot.Sql(root, "INSERT INTO SHIP_PACKAGE_STYLE (SP_CHAIN_CD, SP_USER_CD, SP_INDEX, SP_INDEX_CHILD, SP_LOT_NUMBER, SP_SHIP_PACK_QUANT) VALUES ('" & V7 & "', 'ORDTEST', 'OT1', '1', 'L1', 6), ('" & V7 & "', 'ORDTEST', 'OT1', '1', 'L2', 4)")
+        Dim f As New FrmV7ShipPackageStyle(New clsShareInfo(root, V7, USR), "OT1", "1", New DataTable)
+        f.Show()
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        Assert.Equal("0000000101/品1/2/10", Ctl(Of TextBox)(f, "txtListColA").Text & "/" & Ctl(Of TextBox)(f, "txtListColE").Text & "/" & grid.RowCount & "/" & CDec(Ctl(Of TextBox)(f, "txtTotalQuant").Text).ToString("0"))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub V6TradeCorrectionSetsTheShortageFromTheShipQuantity()
+        Order(V6, "OV1", "0000000611", 8)
+        Dim f As New FrmTradeCorrect(New clsShareInfo(root, V6, USR))
+        f.Show()
+        Ctl(Of ComboBox)(f, "cboKeyNo").Text = "0000000611"
+        Call_(f, "setDisplayShow")
+        Assert.Equal("8.000", Ctl(Of TextBox)(f, "txtDetailL1").Text)
+        Ctl(Of TextBox)(f, "txtDetailL1").Text = "5"
+        Assert.Equal("500", Ctl(Of TextBox)(f, "txtDetailO1").Text)
+        Call_(f, "toolbtnRec_ButtonClick", Nothing, Nothing)
+        f.Close()
+        Assert.Contains("保存が完了しました", said)
+        Assert.Equal("5.000/3.000/500", Scalar("SELECT CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = 'OV1'"))
+    End Sub
+
+End Class

@@ -1,0 +1,151 @@
+Imports System.IO
+Imports System.Reflection
+Imports IT2CommonLib
+Imports JaldaTo
+Imports Xunit
+
+''' <summary>帳票の画面（005_JaldaTo）：帳票を選び、プレビュー（帳票の代替）に出た表を shown に残して閉じる。MsgBox は OK で答え said に残す。</summary>
+Public Class PrintListTests
+    Implements IDisposable
+
+    Private Const V7 As String = "4540000000002", V6 As String = "4540000000001", USR As String = "PRTTEST"
+    Private ReadOnly root As String = TestRoot.Lay("printlist")
+    Private ReadOnly said As New List(Of String)
+    Private shown As DataTable
+    Private WithEvents answer As New Timer With {.Interval = 50, .Enabled = True}
+
+    Public Sub New()
+        For Each t As String In {"ORDERSHIP_LIST WHERE OL", "ORDERSHIP_DETAILS WHERE OD", "PICKING_ORDERSHIP_LIST WHERE POL", "PICKING_ORDERSHIP_DETAILS WHERE POD", "PACKING_INFO WHERE PI", "PACKING_DETAIL_RELATION WHERE PR"}
+            TestRoot.Sql(root, "DELETE FROM " & t & "_USER_CD = '" & USR & "'")
+        Next
+        For Each c In {V7, V6}
+            TestRoot.Sql(root, String.Format("INSERT INTO ORDERSHIP_LIST (OL_CHAIN_CD, OL_USER_CD, OL_INDEX, OL_TRADE_NUMBER, OL_SELLER_CD, OL_FINL_DELV_DATE, OL_DIRCT_DELV_CD, OL_FINL_DELV_CD, OL_FINL_DELV_NAME, OL_DISP_SPACE_CD, OL_EXTRA_TEXT1) VALUES " &
+                "('{0}', '{1}', '{0}1', 'T1', 'S01', '2026-12-15', 'D1', 'F1', '一号店', '01', '{0}1'), ('{0}', '{1}', '{0}2', 'T2', 'S01', '2026-12-15', 'D1', 'F2', '二号店', '05', '{0}2');" &
+                "INSERT INTO ORDERSHIP_DETAILS (OD_CHAIN_CD, OD_USER_CD, OD_INDEX, OD_INDEX_CHILD, OD_LINE_NO, OD_ORDER_ITEM_CD, OD_GTIN, OD_ITEM_NAME, OD_ORDER_QUANT, OD_SHIP_QUANT, OD_STOCKOUT_QUANT) VALUES " &
+                "('{0}', '{1}', '{0}1', '1', '1', '4901234567894', '4901234567894', 'りんご', 10, 10, 0), ('{0}', '{1}', '{0}2', '1', '1', '4901234567894', '4901234567894', 'りんご', 3, 3, 0)", c, USR))
+        Next
+        TestRoot.Sql(root, String.Format("INSERT INTO PICKING_ORDERSHIP_LIST (POL_CHAIN_CD, POL_USER_CD, POL_INDEX, POL_TRADE_NUMBER, POL_ADD_TRADE_NUMBER, POL_SELLER_CD, POL_FINL_DELV_DATE) VALUES ('{0}', '{1}', 'PP1', 'K1', '07', 'S01', '2026-12-15');" &
+            "INSERT INTO PICKING_ORDERSHIP_DETAILS (POD_CHAIN_CD, POD_USER_CD, POD_INDEX, POD_INDEX_CHILD, POD_LINE_NO, POD_DELV_LINE_NO, POD_ORDER_ITEM_CD, POD_GTIN, POD_ITEM_NAME, POD_ITEM_KANA, POD_FINL_DELV_CD, POD_DELV_ORDER_QUANT, POD_DELV_SHIP_QUANT) VALUES " &
+            "('{0}', '{1}', 'PP1', '1', '1', '1', '4901234567894', '4901234567894', 'りんご', 'ﾘﾝｺﾞ', 'F1', 6, 6), ('{0}', '{1}', 'PP1', '2', '1', '2', '4901234567894', '4901234567894', 'りんご', 'ﾘﾝｺﾞ', 'F2', 4, 4);" &
+            "INSERT INTO PACKING_INFO (PI_CHAIN_CD, PI_USER_CD, PI_PACKING_MGR_NO, PI_PACKAGE_NUMBER, PI_SHIP_DATE) VALUES ('{0}', '{1}', 'PM1', 'PK1', '2026-12-14');" &
+            "INSERT INTO PACKING_DETAIL_RELATION (PR_CHAIN_CD, PR_USER_CD, PR_OL_INDEX, PR_OD_INDEX_CHILD, PR_PI_PACKING_MGR_NO, PR_QUANT) VALUES ('{0}', '{1}', '{0}1', '1', 'PM1', 10)", V7, USR))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        answer.Dispose()
+    End Sub
+
+    Private Sub answer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles answer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
+            If Not f.Visible Then Continue For
+            Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+            If f.GetType.Name = "MessageBoxForm" Then
+                said.Add(CStr(f.GetType.GetField("msgbox_text", fl).GetValue(f)))
+                CType(f.GetType.GetField("buttons", fl).GetValue(f), Button())(0).PerformClick()
+            ElseIf f.Text.StartsWith("印刷プレビュー") Then
+                shown = CType(f.Controls.OfType(Of DataGridView).First.DataSource, DataTable)
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    Private Function Info(ByVal chain As String, Optional ByVal chainMode As String = Nothing) As IT2ShareInfo.clsShareInfo
+        If chainMode IsNot Nothing Then
+            Dim ci = Path.Combine(root, "xml", chain, "CHAIN_INFO.xml")
+            File.WriteAllText(ci, System.Text.RegularExpressions.Regex.Replace(File.ReadAllText(ci), "<CHAIN_MODE>.*</CHAIN_MODE>", "<CHAIN_MODE>" & chainMode & "</CHAIN_MODE>"))
+        End If
+        Return New IT2ShareInfo.clsShareInfo(root, chain, USR)
+    End Function
+
+    ' 帳票 n を選び、画面の印刷処理 (outPint) と同じ順に印刷データを作ってプレビュー（帳票の代替）に出す。印刷データの表を返す
+    Private Function Preview(ByVal f As Form, ByVal n As Integer, Optional ByRef printed As Boolean = False) As DataTable
+        shown = Nothing
+        f.Show()
+        CType(f.Controls.Find("rdoRpt" & n, True)(0), RadioButton).Checked = True
+        CType(f.Controls.Find("rdoAll", True)(0), RadioButton).Checked = True   ' 未発行・再発行の両方
+        Dim o As Object = f, p As New SelsaRex.clsPrintOutProc(o.Info)
+        Assert.True(p.initPrint(o.SelectReportID.ToUpper), p.ERR_MSG)
+        Assert.True(o.makePrintDataSet(p) AndAlso o.makeXsdDs(p) AndAlso p.startPrintOut(True, False), p.ERR_MSG & String.Join(" / ", said))
+        Assert.True(shown IsNot Nothing AndAlso said.Count = 0, String.Join(" / ", said))
+        printed = p.startPrintOut(False, True) AndAlso p.blnPrintOutFlg   ' 印刷 (プリンタが無ければ印刷できない)
+        f.Close()
+        Return p.printDs.Tables(0)
+    End Function
+
+    Private Shared Function Col(ByVal t As DataTable, ByVal name As String) As String()
+        Return t.Rows.Cast(Of DataRow).Select(Function(r As DataRow) CStr(r(name) & "")).ToArray
+    End Function
+
+    <Fact>
+    Public Sub PickingListInBothLayouts()
+        Dim printed As Boolean
+        Dim t = Preview(New FrmV7PrintOutOrderPick(Info(V7)), 1, printed)
+        Assert.Equal({"T1", "T2"}, Col(t, "OL_TRADE_NUMBER"))
+        Assert.Equal(If(printed, "2", "0"), TestRoot.Sql(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_PRINT_PICK_DATE IS NOT NULL AND OL_USER_CD = '" & USR & "'").Rows(0)(0) & "")
+        t = Preview(New FrmV7PrintOutOrderPick(Info(V7)), 2)   ' 商品ごとに店舗を横に並べる
+        Assert.Equal(1, t.Rows.Count)
+        Assert.Equal({"F1", "F2", "13.000"}, {t.Rows(0)("OL_FINL_DELV_CD_1") & "", t.Rows(0)("OL_FINL_DELV_CD_2") & "", t.Rows(0)("ITEM_TOTAL_QUANT") & ""})
+        Assert.Equal(1, Preview(New FrmV7PrintOutOrderPickNeo(Info(V7)), 1).Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub DeliveryListAndItsEan13BarcodeList()
+        Assert.Equal({"一号店", "二号店"}, Col(Preview(New FrmV7PrintOutDelvList(Info(V7)), 1), "OL_FINL_DELV_NAME"))
+        Dim t = Preview(New FrmV7PrintOutDelvList(Info(V7)), 2)
+        Assert.Equal({"01  青果", "05  日配"}, Col(t, "OL_DISP_SPACE_CD").OrderBy(Function(s) s).ToArray)
+        Dim img = CType(t.Rows(0)("BARCODE_IMAGE"), Byte())
+        Assert.Equal("BM", System.Text.Encoding.ASCII.GetString(img, 0, 2))
+    End Sub
+
+    <Fact>
+    Public Sub DeliverySlipOfChain16001()
+        Dim t = Preview(New FrmV7PrintOutDelvListForAlvofen(Info(V7, "16001")), 3)
+        Assert.Equal({"F1", "F2"}, Col(t, "POD_FINL_DELV_CD"))
+        Assert.Equal({"ﾘﾝｺﾞ", "ﾘﾝｺﾞ"}, Col(t, "SHO_NM_A_1"))
+    End Sub
+
+    <Fact>
+    Public Sub ProofsAndPickingLists()
+        Assert.Equal(2, Preview(New FrmV7PrintOutProof(Info(V7)), 1).Rows.Count)
+        Assert.Equal({"PK1"}, Col(Preview(New FrmV7PrintOutPackingProof(Info(V7)), 1), "PI_PACKAGE_NUMBER"))
+        Assert.Contains("PK1", Col(Preview(New FrmV7PrintOutNonPackingProof(Info(V7)), 1), "PI_PACKAGE_NUMBER"))
+        For Each f As Form In {New FrmV7PrintOutPickProof(Info(V7)), New FrmV7PrintOutPickList(Info(V7))}   ' 集計表：店舗を横に並べる
+            Dim r = Preview(f, 1).Rows(0)
+            Assert.Equal({"F1", "F2"}, {r("POD_FINL_DELV_CD_1") & "", r("POD_FINL_DELV_CD_2") & ""})
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub V6PickingDeliveryAndProofLists()
+        Assert.Equal(2, Preview(New frmPrintOutOrderPick(Info(V6)), 1).Rows.Count)
+        Assert.True(Preview(New frmPrintOutOrderPick(Info(V6)), 2).Rows.Count = 1, String.Join(" / ", said))
+        Assert.Equal({"T1", "T2"}, Col(Preview(New frmPrintOutDelvList(Info(V6)), 1), "OL_TRADE_NUMBER"))
+        Assert.Equal(2, Preview(New frmPrintOutProof(Info(V6)), 1).Rows.Count)
+    End Sub
+
+    ' 印刷条件は帳票の種別 (KEY) ごとの列で WHERE 句になり、未発行/再発行は状態列の NULL / NOT NULL になる
+    <Fact>
+    Public Sub ConditionsBecomeTheWhereClauseOfTheReport()
+        Dim sql As New IT2DBEngine.clsSQLEdit, h As IT2EXHashTable = Nothing
+        Using f As New FrmV7PrintOutOrderPick(Info(V7))
+            f.Show()
+            f.cboWhere1.Text = "S01:本社" : f.cboWhere2.Text = "S01:本社" : f.txtWhere7.Text = "T1"
+            Assert.True(f.makeSQLWhere(h))
+            Assert.Equal(" WHERE OL_SELLER_CD >= 'S01' AND OL_SELLER_CD  <= 'S01' AND OL_TRADE_NUMBER >= 'T1' AND OL_PRINT_PICK_DATE IS NULL", sql.makeSQLWhere(h))
+            f.rdoRe.Checked = True : f.txtWhere7.Text = ""
+            Assert.True(f.makeSQLWhere(h))
+            Assert.EndsWith("OL_PRINT_PICK_DATE IS NOT NULL", sql.makeSQLWhere(h))
+            f.rdoAll.Checked = True
+            Assert.True(f.makeSQLWhere(h))
+            Assert.DoesNotContain("PRINT", sql.makeSQLWhere(h))
+        End Using
+        Using f As New FrmV7PrintOutDelvListForAlvofen(Info(V7, "16001"))
+            f.Show()
+            f.rdoRpt3.Checked = True
+            f.cboWhere3.Text = "2026/12/15" : f.Controls.Find("cboWhere11", True)(0).Text = "07"
+            Assert.True(f.makeSQLWhere(h))
+            Assert.Equal(" WHERE POL_FINL_DELV_DATE >= '2026/12/15' AND POL_FINL_DELV_DATE  <= '2026/12/15' AND POL_PRINT_DELV_DATE IS NULL AND POL_ADD_TRADE_NUMBER = '07'", sql.makeSQLWhere(h))
+        End Using
+    End Sub
+
+End Class

@@ -1,0 +1,466 @@
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+Imports System.Text
+Imports IT2ShareInfo
+Imports JaldaTo
+Imports Xunit
+
+''' <summary>出荷（005_JaldaTo）：出荷確定ファイル入出力、出荷確定、出荷送信。MsgBox は既定のボタンで答え、文言を said に残す。</summary>
+Public Class ShipTests
+    Implements IDisposable
+
+    Private Const V7 As String = "4540000000002", V6 As String = "4540000000001", USR As String = "SHPTEST"
+    Private ReadOnly root As String = TestRoot.Lay("ship11")
+    Private ReadOnly edi As String = Path.Combine(root, "edi")
+    Private ReadOnly said As New List(Of String)
+    Private WithEvents answer As New Timer With {.Interval = 50, .Enabled = True}
+    Private server As Process
+    Private button As Integer = 0
+
+    Public Sub New()
+        For Each t As String In {"ORDERSHIP_LIST WHERE OL", "ORDERSHIP_DETAILS WHERE OD", "PICKING_ORDERSHIP_LIST WHERE POL", "PICKING_ORDERSHIP_DETAILS WHERE POD", "PACKING_INFO WHERE PI", "PACKING_DETAIL_RELATION WHERE PR", "NONPACK_INFO WHERE NP"}
+            TestRoot.Sql(root, "DELETE FROM " & t & "_USER_CD = '" & USR & "'")
+        Next
+        Order(V7, "I1", "T000000001", 12, 6) : Order(V7, "I2", "T000000002", 3)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        answer.Dispose()
+        If server IsNot Nothing AndAlso Not server.HasExited Then server.Kill()
+    End Sub
+
+    Private Sub answer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles answer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
+            If f.GetType.Name <> "MessageBoxForm" OrElse Not f.Visible Then Continue For
+            Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+            said.Add(CStr(f.GetType.GetField("msgbox_text", fl).GetValue(f)))
+            CType(f.GetType.GetField("buttons", fl).GetValue(f), Button())(button).PerformClick()
+        Next
+    End Sub
+
+    ' 受注 1 伝票（明細の発注数量を quants の順に）
+    Private Sub Order(ByVal chain As String, ByVal idx As String, ByVal no As String, ByVal ParamArray quants() As Integer)
+        TestRoot.Sql(root, String.Format("INSERT INTO ORDERSHIP_LIST (OL_CHAIN_CD, OL_USER_CD, OL_INDEX, OL_TRADE_NUMBER, OL_ORDER_DATE, OL_DIRCT_DELV_CD, OL_DIRCT_DELV_NAME, OL_DIRCT_DELV_DATE, OL_FINL_DELV_CD, OL_FINL_DELV_NAME, OL_FINL_DELV_DATE, OL_SELLER_CD, OL_SELLER_BRANCH, OL_DELV_SERVICE_CD, OL_DISP_SPACE_CD) VALUES ('{0}', '{1}', '{2}', '{3}', '2026-12-15', '0001', '本店', '2026-12-18', '0101', '一号店', '2026-12-18', 'S01', '01', '1', 'A')", chain, USR, idx, no))
+        For i As Integer = 0 To quants.Length - 1
+            TestRoot.Sql(root, String.Format("INSERT INTO ORDERSHIP_DETAILS (OD_CHAIN_CD, OD_USER_CD, OD_INDEX, OD_INDEX_CHILD, OD_TRADE_NUMBER, OD_LINE_NO, OD_ORDER_ITEM_CD, OD_ITEM_NAME, OD_ORDER_QUANT, OD_ORIGNL_PRICE) VALUES ('{0}', '{1}', '{2}', '{3}', '{4}', '{3}', '490123456789{3}', '品{3}', {5}, 100)", chain, USR, idx, i + 1, no, quants(i)))
+        Next
+    End Sub
+
+    Private Function Scalar(ByVal sql As String) As String
+        Return TestRoot.Sql(root, sql).Rows(0)(0) & ""
+    End Function
+
+    Private Function Ctl(Of T As Control)(ByVal f As Form, ByVal name As String) As T
+        Return CType(f.Controls.Find(name, True)(0), T)
+    End Function
+
+    ' 取引先の設定（CHAIN_INFO.xml の <USER>）
+    Private Sub UserSetting(ByVal chain As String, ByVal xml As String)
+        Dim f As String = Path.Combine(root, "xml", chain, "CHAIN_INFO.xml")
+        File.WriteAllText(f, File.ReadAllText(f).Replace("</CHAIN_INFO>", "<USER><USER_CODE>" & USR & "</USER_CODE>" & xml & "</USER></CHAIN_INFO>"))
+    End Sub
+
+    Private Function Csv(ByVal ParamArray lines() As String) As String
+        Dim f As String = Path.Combine(root, "wk", "in.csv")
+        File.WriteAllLines(f, lines, Encoding.GetEncoding("shift_jis"))
+        Return f
+    End Function
+
+    Private Sub Invoke(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object)
+        target.GetType.GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Public).Invoke(target, args)
+    End Sub
+
+    ' EDI サーバー代替を空いたポートで起こし、通信設定をそこへ向ける
+    Private Sub StartServer()
+        Dim l As New TcpListener(IPAddress.Loopback, 0)
+        l.Start() : Dim port As Integer = CType(l.LocalEndpoint, IPEndPoint).Port : l.Stop()
+        Dim build As String = Environment.GetEnvironmentVariable("AE_BUILD_DIR")
+        Dim exe As String = If(String.IsNullOrEmpty(build), Path.Combine(TestRoot.Top, "stubs", "EdiServer", "bin", "Debug"), Path.Combine(build, "bin", "EdiServer", "Debug"))
+        server = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(exe, "EdiServer.exe") & """ """ & edi & """ " & port) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        server.StandardOutput.ReadLine()
+        Dim c As String = Path.Combine(root, "xml", V7, "COMM_SETTING.xml")
+        File.WriteAllText(c, File.ReadAllText(c).Replace("<PORT>18900</PORT>", "<PORT>" & port & "</PORT>"))
+    End Sub
+
+    Private Function Sent(ByVal dataId As String, ByVal name As String) As String()
+        Return File.ReadAllLines(Path.Combine(edi, "inbox", dataId, name), Encoding.GetEncoding("shift_jis"))
+    End Function
+
+    <Fact>
+    Public Sub ShipmentFileInputUpdatesTheMatchingOrderLines()
+        Dim f As New FrmV7ShipmentDataInput(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Ctl(Of TextBox)(f, "txtInFile").Text = Csv("T000000001,1,10,2,01", "T000000001,2,6,,")
+        Ctl(Of Button)(f, "Button1").PerformClick()
+        f.Close()
+        Assert.Equal("10.000/2.000/01", Scalar("SELECT CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_STOCKOUT_CD) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I1' AND OD_LINE_NO = '1'"))
+        Assert.Equal("6.000", Scalar("SELECT OD_SHIP_QUANT FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I1' AND OD_LINE_NO = '2'"))
+        Assert.Contains("更新件数(明細) ： 2 件", said(0))
+    End Sub
+
+    <Fact>
+    Public Sub ShipmentFileLineWithoutItsOrderIsReportedAndNotStored()
+        Order(V6, "J1", "T000000002", 4)
+        Dim f As New frmShipmentDataInput(New clsShareInfo(root, V6, USR))
+        f.Show()
+        Ctl(Of TextBox)(f, "txtInFile").Text = Csv("T000000002,1,3,,", "T000000009,1,5,,")
+        Ctl(Of Button)(f, "Button1").PerformClick()
+        f.Close()
+        Assert.Contains("2行目:取引番号の値[T000000009]は使用できません", said(0))
+        Assert.Equal("3.000", Scalar("SELECT OD_SHIP_QUANT FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'J1'"))
+        Assert.Equal("", Scalar("SELECT COALESCE(OD_SHIP_QUANT, '') FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I2'"))
+        Assert.Equal("1", Scalar("SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_CHAIN_CD = '4540000000001'"))
+    End Sub
+
+    <Fact>
+    Public Sub ShipmentFileOutputWritesTheShipLines()
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_DETAILS SET OD_SHIP_QUANT = OD_ORDER_QUANT WHERE OD_USER_CD = 'SHPTEST'")
+        Dim f As New FrmV7ShipmentDataOutput(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Dim out As String = Path.Combine(root, "wk", "out.csv")
+        Ctl(Of TextBox)(f, "txtOutPath").Text = out
+        Ctl(Of Button)(f, "Button1").PerformClick()
+        f.Close()
+        Dim l() As String = File.ReadAllLines(out, Encoding.GetEncoding("shift_jis"))
+        Assert.Equal(4, l.Length)
+        Assert.Equal("T000000001,1,0001,0101,20261218,4901234567891,品1,12,12,", l(1))
+    End Sub
+
+    <Fact>
+    Public Sub ShipmentFixAndUnfixStampTheSlip()
+        Dim f As New FrmV7ShipmentFixation(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Ctl(Of Button)(f, "btnSearch").PerformClick()
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        Assert.Equal(2, grid.RowCount)
+        grid.Rows(0).Cells("Chk_Cell1").Value = True
+        Dim bar As ToolBar = Ctl(Of ToolBar)(f, "ctlToolBer")
+        Invoke(f, "toolBer_ButtonClick", bar, New ToolBarButtonClickEventArgs(bar.Buttons(0)))
+        Assert.Equal("確定しました", said(0))
+        Assert.Equal("1", Scalar("SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1' AND OL_FIX_DATE IS NOT NULL"))
+        Ctl(Of RadioButton)(f, "rdbFixed").Checked = True
+        Ctl(Of Button)(f, "btnSearch").PerformClick()
+        grid.Rows(0).Cells("Chk_Cell1").Value = True
+        Invoke(f, "toolBer_ButtonClick", bar, New ToolBarButtonClickEventArgs(bar.Buttons(1)))
+        Assert.Equal("確定解除しました", said(1))
+        Assert.Equal("0", Scalar("SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ShipmentSendBuildsTheShiFileAndStampsTheRows()
+        StartServer()
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW() WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1'")
+        Dim f As New FrmV7ShipTrans(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Ctl(Of CheckBox)(f, "chkRpt1").Checked = True
+        Ctl(Of Button)(f, "btnTrans").PerformClick()
+        Assert.Contains("送信が完了しました", said)
+        Dim l() As String = Sent("SHI", "ShipTrans.dat")
+        Assert.Equal({"""H""", """A""", """B""", """C""", """C"""}, l.Select(Function(s) s.Split(","c)(0)).ToArray)
+        Assert.StartsWith("""B"",""T000000001""", l(2))
+        Assert.Equal("1", Scalar("SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
+        said.Clear()
+        Ctl(Of Button)(f, "btnTrans").PerformClick()
+        Assert.Contains("送信対象データはありませんでした", said)
+        f.Close()
+    End Sub
+
+    ' 集計表 1 伝票（取引番号 no、明細の出荷数量）
+    Private Sub Pick(ByVal idx As String, ByVal no As String, ByVal ParamArray ships() As Integer)
+        TestRoot.Sql(root, String.Format("INSERT INTO PICKING_ORDERSHIP_LIST (POL_CHAIN_CD, POL_USER_CD, POL_INDEX, POL_TRADE_NUMBER, POL_DIRCT_DELV_CD, POL_DIRCT_DELV_DATE, POL_FINL_DELV_DATE, POL_SHIP_QUANT_TOTAL) VALUES ('{0}', '{1}', '{2}', '{3}', '0001', '2026-12-18', '2026-12-18', {4})", V7, USR, idx, no, ships.Sum()))
+        For i As Integer = 0 To ships.Length - 1
+            TestRoot.Sql(root, String.Format("INSERT INTO PICKING_ORDERSHIP_DETAILS (POD_CHAIN_CD, POD_USER_CD, POD_INDEX, POD_INDEX_CHILD, POD_LINE_NO, POD_ORDER_ITEM_CD, POD_ORDER_QUANT, POD_SHIP_QUANT, POD_STOCKOUT_CD) VALUES ('{0}', '{1}', '{2}', '{3}', '{3}', '490123456789{3}', 12, {4}, '01')", V7, USR, idx, i + 1, ships(i)))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub PickShipmentFixMergesThePickRowsIntoTheOrders()
+        Pick("P1", "T000000001", 9, 5)
+        Dim f As New FrmV7PickShipmentFixation(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Ctl(Of Button)(f, "btnSearch").PerformClick()
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        grid.Rows(0).Cells("Chk_Cell1").Value = True
+        Dim bar As ToolBar = Ctl(Of ToolBar)(f, "ctlToolBer")
+        Invoke(f, "toolBer_ButtonClick", bar, New ToolBarButtonClickEventArgs(bar.Buttons(0)))
+        button = 1
+        f.Close()
+        Assert.Equal({"確定しました", "出荷送信対象のデータがあります" & vbCrLf & "集計表出荷送信画面を開きますか？"}, said.ToArray)
+        Assert.Equal("9.000,5.000", Scalar("SELECT GROUP_CONCAT(OD_SHIP_QUANT ORDER BY OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I1'"))
+        Assert.Equal("14", Scalar("SELECT OL_SHIP_QUANT_TOTAL FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1' AND OL_FIX_DATE IS NOT NULL"))
+    End Sub
+
+    <Fact>
+    Public Sub PickMergeRefusesWhenTheDetailLinesDiffer()
+        Pick("P1", "T000000002", 1, 1)
+        Dim fix As Date = Date.Today
+        TestRoot.Sql(root, "UPDATE PICKING_ORDERSHIP_LIST SET POL_FIX_DATE = '" & fix.ToString("yyyy-MM-dd") & "' WHERE POL_USER_CD = 'SHPTEST'")
+        Assert.True(New batV7PickMerge(New clsShareInfo(root, V7, USR)).PickMerge(fix))
+        Assert.Contains("明細数・取引明細番号に差異があります", said(0))
+        Assert.Equal("", Scalar("SELECT COALESCE(OD_SHIP_QUANT, '') FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I2'"))
+    End Sub
+
+    <Fact>
+    Public Sub PickShipmentSendBuildsTheShsFile()
+        StartServer()
+        UserSetting(V7, "<USER_SHIPTYPE>0</USER_SHIPTYPE><CHAIN_SEND_TYPE_SHIPMENT>1</CHAIN_SEND_TYPE_SHIPMENT>")
+        Pick("P1", "T000000001", 9, 5)
+        TestRoot.Sql(root, "UPDATE PICKING_ORDERSHIP_LIST SET POL_FIX_DATE = NOW() WHERE POL_USER_CD = 'SHPTEST'")
+        Dim f As New FrmV7ShipTrans(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Ctl(Of Button)(f, "btnTrans").PerformClick()
+        f.Close()
+        Assert.Contains("送信が完了しました", said)
+        Dim l() As String = Sent("SHS", "PickShipTrans.dat")
+        Assert.Equal("""B"",""T000000001""", String.Join(",", l.First(Function(s) s.StartsWith("""B""")).Split(","c).Take(2)))
+        Assert.Equal(2, l.Count(Function(s) s.StartsWith("""C""")))
+        Assert.Equal("1", Scalar("SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'SHPTEST' AND POL_SHIPTRANS_DATE IS NOT NULL"))
+    End Sub
+
+    <Fact>
+    Public Sub PackingSendBuildsThePacFileFromThePackages()
+        StartServer()
+        UserSetting(V7, "<USER_SHIPTYPE>2</USER_SHIPTYPE>")
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW(), OL_CLAIM_CD = 'C1', OL_CLAIM_GLN = '0', OL_SELLER_GLN = '0', OL_BUYER_CD = 'B1', OL_BUYER_GLN = '0', OL_FINL_DELV_GLN = '0' WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1'")
+        TestRoot.Sql(root, "INSERT INTO PACKING_INFO (PI_CHAIN_CD, PI_USER_CD, PI_PACKING_MGR_NO, PI_PACKAGE_NUMBER, PI_SHIP_DATE, PI_PACKING_SUM) VALUES ('" & V7 & "', 'SHPTEST', 'M1', 'PK0001', '2026-12-17', 1)")
+        For Each l As Integer In {1, 2}
+            TestRoot.Sql(root, "INSERT INTO PACKING_DETAIL_RELATION (PR_CHAIN_CD, PR_USER_CD, PR_PI_PACKING_MGR_NO, PR_OL_INDEX, PR_OD_INDEX_CHILD, PR_PACKING_SEQ, PR_QUANT) VALUES ('" & V7 & "', 'SHPTEST', 'M1', 'I1', '" & l & "', '" & l & "', 6)")
+        Next
+        Dim f As New FrmV7ShipTrans(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Ctl(Of Button)(f, "btnTrans").PerformClick()
+        f.Close()
+        Assert.Contains("送信が完了しました", said)
+        Dim kinds() As String = Sent("PAC", "PackingTrans.dat").Select(Function(s) s.Split(","c)(0).Trim(""""c)).ToArray
+        Assert.Equal("H,A,B", String.Join(",", kinds.Take(3)))
+        Assert.Contains("C", kinds) : Assert.Contains("D", kinds)
+        Assert.Equal("1", Scalar("SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
+    End Sub
+
+    <Fact>
+    Public Sub InspectionFileOutputWritesOddAndTrgInTheChainFolder()
+        Dim f As New FrmV7PellelioFileOutput(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Ctl(Of Button)(f, "Button1").PerformClick()
+        f.Close()
+        Dim dir As String = Path.Combine(root, "Pellelio", V7)
+        Dim l() As String = File.ReadAllLines(Path.Combine(dir, "ODD.0001"), Encoding.GetEncoding("shift_jis"))
+        Assert.Equal({"T000000001,1", "T000000001,2", "T000000002,1"}, l.Select(Function(s) String.Join(",", s.Split(","c).Take(2))).ToArray)
+        Assert.True(File.Exists(Path.Combine(dir, "TRG.0001")))
+    End Sub
+
+    <Fact>
+    Public Sub PickShipmentFileInputAndOutputUseThePickTables()
+        Pick("P1", "T000000001", 0, 0)
+        Dim i As New FrmV7PickShipmentDataInput(New clsShareInfo(root, V7, USR))
+        i.Show()
+        Ctl(Of TextBox)(i, "txtInFile").Text = Csv("T000000001,2,7,5,02")
+        Ctl(Of Button)(i, "Button1").PerformClick()
+        i.Close()
+        Assert.Equal("7.000", Scalar("SELECT POD_SHIP_QUANT FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'SHPTEST' AND POD_LINE_NO = '2'"))
+        Dim o As New FrmV7PickShipmentDataOutput(New clsShareInfo(root, V7, USR))
+        o.Show()
+        Dim out As String = Path.Combine(root, "wk", "pick.csv")
+        Ctl(Of TextBox)(o, "txtOutPath").Text = out
+        Ctl(Of Button)(o, "Button1").PerformClick()
+        o.Close()
+        Assert.StartsWith("T000000001,2,0001,", File.ReadAllLines(out)(2))
+    End Sub
+
+    <Fact>
+    Public Sub DirectDeliveryChangeMovesTheUnfixedSlipsOfTheDate()
+        TestRoot.Sql(root, "DELETE FROM RECEIVER_MASTER WHERE RM_CHAIN_CD = '" & V7 & "' AND RM_DELV_CD = '0009'")
+        TestRoot.Sql(root, "INSERT INTO RECEIVER_MASTER (RM_CHAIN_CD, RM_DELV_CD, RM_DELV_GLN, RM_DELV_NAME, RM_DELV_KANA) VALUES ('" & V7 & "', '0009', '4500000000009', '第二センター', 'ﾀﾞｲﾆｾﾝﾀｰ')")
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW() WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I2'")
+        Dim f As New FrmV7DelvSetting(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Ctl(Of ComboBox)(f, "cboFinlDate").SelectedItem = "20261218"
+        Ctl(Of ComboBox)(f, "cboDelvSet").SelectedItem = "0009:第二センター"
+        Dim bar As ToolBar = Ctl(Of ToolBar)(f, "toolbtnRec")
+        Invoke(f, "toolbtnRec_ButtonClick", bar, New ToolBarButtonClickEventArgs(bar.Buttons(0)))
+        f.Close()
+        Assert.Contains("一括更新処理が終了しました", said)
+        Assert.Equal("I1:0009:第二センター:4500000000009,I2:0001:本店:", Scalar("SELECT GROUP_CONCAT(CONCAT(OL_INDEX, ':', OL_DIRCT_DELV_CD, ':', OL_DIRCT_DELV_NAME, ':', COALESCE(OL_DIRCT_DELV_GLN, '')) ORDER BY OL_INDEX) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST'"))
+    End Sub
+
+    <Fact>
+    Public Sub CenterSlipNumbersAreSetOnTheUnsentSlips()
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FINL_DELV_CD = '0001', OL_SHIPTRANS_DATE = NOW() WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I2'")
+        Dim f As New FrmV7SetDeliverySlipNumber(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Ctl(Of CheckBox)(f, "chkAttention").Checked = True
+        Ctl(Of Button)(f, "btnSubmit").PerformClick()
+        Assert.Contains("センター納品書番号一括設定が完了しました。", said)
+        Assert.Equal("I1:0001000001,I2:", Scalar("SELECT GROUP_CONCAT(CONCAT(OL_INDEX, ':', COALESCE(OL_DELV_SHIP_NUMBER, '')) ORDER BY OL_INDEX) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST'"))
+        said.Clear()
+        Ctl(Of Button)(f, "btnSubmit").PerformClick()
+        Assert.Contains("対象データが存在しません。", said)
+        f.Close()
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_DELV_SHIP_NUMBER = NULL, OL_SHIPTRANS_DATE = NULL WHERE OL_USER_CD = 'SHPTEST'")
+        Dim t As New FrmV7SetDeliverySlipNumberForNewTorleren(New clsShareInfo(root, V7, USR))
+        t.Show()
+        Ctl(Of CheckBox)(t, "chkAttention").Checked = True
+        Ctl(Of Button)(t, "btnSubmit").PerformClick()
+        t.Close()
+        Assert.Equal("I1:0002,I2:0001", Scalar("SELECT GROUP_CONCAT(CONCAT(OL_INDEX, ':', COALESCE(OL_DELV_SHIP_NUMBER, '')) ORDER BY OL_INDEX) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST'"))
+    End Sub
+
+    <Fact>
+    Public Sub V6ShipmentFixStampsTheTickedSlip()
+        Order(V6, "J1", "T000000005", 4)
+        Dim f As New FrmShipmentFixation(New clsShareInfo(root, V6, USR))
+        f.Show()
+        Ctl(Of RadioButton)(f, "rdbNoFix").Checked = True
+        Ctl(Of Button)(f, "btnSearch").PerformClick()
+        Assert.Equal("T000000005", Ctl(Of TextBox)(f, "txtColB1").Text)
+        Ctl(Of CheckBox)(f, "chkColA1").Checked = True
+        Dim bar As ToolBar = Ctl(Of ToolBar)(f, "ctlToolBer")
+        Invoke(f, "ctlToolBer_ButtonClick", bar, New ToolBarButtonClickEventArgs(bar.Buttons(0)))
+        f.Close()
+        Assert.Contains("確定しました", said)
+        Assert.Equal("1", Scalar("SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
+    End Sub
+
+    <Fact>
+    Public Sub NonPackSendCommitsItsPackageNumbers()
+        StartServer()
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW() WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1'")
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_DETAILS SET OD_SHIP_QUANT = OD_ORDER_QUANT WHERE OD_USER_CD = 'SHPTEST'")
+        Dim f As New FrmV7NonPackShipTrans(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Invoke(f, "setSendTargetListDisplayShow", 0)
+        Ctl(Of TextBox)(f, "txtListCol1").Text = "20261217"
+        Ctl(Of Button)(f, "btnAddRow").PerformClick()
+        Dim packs As DataSet = CType(f.GetType.GetProperty("dsInputPackInfo", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), DataSet)
+        packs.Tables(0).Rows(0)("Column2") = "PK0001"
+        Ctl(Of CheckBox)(f, "chkAgree").Checked = True
+        Ctl(Of Button)(f, "btnTrans").PerformClick()
+        f.Close()
+        Assert.Contains("出荷梱包紐付無データ送信が完了しました", said)
+        Dim l() As String = Sent("NPA", "NonPackingTrans.dat")
+        Assert.Contains(l, Function(s) s.StartsWith("""C"","""",""PK0001"""))
+        Assert.Equal("PK0001:20261217", Scalar("SELECT CONCAT(PI_PACKAGE_NUMBER, ':', DATE_FORMAT(PI_SHIP_DATE, '%Y%m%d')) FROM PACKING_INFO INNER JOIN PACKING_DETAIL_RELATION ON PR_PI_PACKING_MGR_NO = PI_PACKING_MGR_NO INNER JOIN ORDERSHIP_LIST ON OL_PACKING_INDEX = PR_OL_INDEX WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
+    End Sub
+
+    <Fact>
+    Public Sub DirectDeliveryChangeFromTheChainMasterFile()
+        File.WriteAllText(Path.Combine(root, "xml", V7, "GN_GalrovikDelvMaster.xml"), "<GENERAL_XML><DATA><KEY1>DELV</KEY1><KEY2>NXD</KEY2><KEY3>0008</KEY3><VALUE>北センター</VALUE></DATA></GENERAL_XML>")
+        Dim f As New FrmGalrovikDelvSetting(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Ctl(Of ComboBox)(f, "cboFinlDate").SelectedItem = "20261218"
+        Ctl(Of ComboBox)(f, "cboDelvSet").SelectedIndex = 0
+        Dim bar As ToolBar = Ctl(Of ToolBar)(f, "toolbtnRec")
+        Invoke(f, "toolbtnRec_ButtonClick", bar, New ToolBarButtonClickEventArgs(bar.Buttons(0)))
+        f.Close()
+        Assert.Contains("一括更新処理が終了しました", said)
+        Assert.Equal("2", Scalar("SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_DIRCT_DELV_CD = '0008' AND OL_DIRCT_DELV_NAME = '北センター'"))
+    End Sub
+
+    <Fact>
+    Public Sub V6ShipmentFileOutputWritesTheChainLines()
+        Order(V6, "J1", "T000000005", 4)
+        Dim f As New frmShipmentDataOutput(New clsShareInfo(root, V6, USR))
+        f.Show()
+        Dim out As String = Path.Combine(root, "wk", "v6.csv")
+        Ctl(Of TextBox)(f, "txtOutPath").Text = out
+        Ctl(Of Button)(f, "Button1").PerformClick()
+        f.Close()
+        Assert.Equal({"取引番号", "T000000005"}, File.ReadAllLines(out, Encoding.GetEncoding("shift_jis")).Select(Function(s) s.Split(","c)(0)).ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub PackingFileInputStoresThePackagesAndOffersTheSend()
+        TestRoot.Sql(root, "DELETE FROM ORDERSHIP_DETAILS WHERE OD_INDEX IN ('I1', 'I2') AND COALESCE(OD_USER_CD, '') <> 'SHPTEST'")
+        Dim f As New FrmV7PackingDataInput(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Ctl(Of TextBox)(f, "txtInFile").Text = Csv("20261217,PK01,T000000001,1,12,", "20261217,PK02,T000000001,2,6,", "20261217,PK02,T000000002,1,3,")
+        button = 1
+        Ctl(Of Button)(f, "Button1").PerformClick()
+        f.Close()
+        Assert.Contains("送信画面を表示しますか？", said(0))
+        Assert.Equal("I1:1:PK01:20261217:12.000,I1:2:PK02:20261217:6.000,I2:1:PK02:20261217:3.000", Scalar("SELECT GROUP_CONCAT(CONCAT(PR_OL_INDEX, ':', PR_OD_INDEX_CHILD, ':', PI_PACKAGE_NUMBER, ':', DATE_FORMAT(PI_SHIP_DATE, '%Y%m%d'), ':', PR_QUANT) ORDER BY PR_OL_INDEX, PR_OD_INDEX_CHILD) FROM PACKING_DETAIL_RELATION INNER JOIN PACKING_INFO ON PI_PACKING_MGR_NO = PR_PI_PACKING_MGR_NO WHERE PR_USER_CD = 'SHPTEST'"))
+        Assert.Equal("18", Scalar("SELECT OL_SHIP_QUANT_TOTAL FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1' AND OL_FIX_DATE IS NOT NULL"))
+    End Sub
+
+    <Fact>
+    Public Sub PackingFileLineWithoutItsOrderIsRefused()
+        Dim f As New FrmV7PackingDataInput(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Ctl(Of TextBox)(f, "txtInFile").Text = Csv("20261217,PK01,T000000009,1,5,")
+        Ctl(Of Button)(f, "Button1").PerformClick()
+        f.Close()
+        Assert.Contains("既存データは存在しません", said(0))
+        Assert.Equal("0", Scalar("SELECT COUNT(*) FROM PACKING_INFO WHERE PI_USER_CD = 'SHPTEST'"))
+    End Sub
+
+    <Fact>
+    Public Sub InspectionFileInputStoresThePackagesAndBacksTheFileUp()
+        TestRoot.Sql(root, "DELETE FROM ORDERSHIP_DETAILS WHERE OD_INDEX IN ('I1', 'I2') AND COALESCE(OD_USER_CD, '') <> 'SHPTEST'")
+        Dim dir As String = Path.Combine(root, "Pellelio", V7)
+        Directory.CreateDirectory(dir)
+        File.Copy(Csv("20261217,PK01,T000000002,1,3,"), Path.Combine(dir, "PSD.0001"))
+        Dim f As New FrmV7PellelioDataInput(New clsShareInfo(root, V7, USR))
+        f.Show()
+        button = 1
+        Ctl(Of Button)(f, "Button1").PerformClick()
+        f.Close()
+        Assert.Contains("送信画面を表示しますか？", said(0))
+        Assert.Equal("PK01:3.000", Scalar("SELECT CONCAT(PI_PACKAGE_NUMBER, ':', PR_QUANT) FROM PACKING_DETAIL_RELATION INNER JOIN PACKING_INFO ON PI_PACKING_MGR_NO = PR_PI_PACKING_MGR_NO WHERE PR_USER_CD = 'SHPTEST' AND PR_OL_INDEX = 'I2'"))
+        Assert.Empty(Directory.GetFiles(dir, "PSD.*"))
+    End Sub
+
+    <Fact>
+    Public Sub PickInspectionFileInputPacksThePickListAndMergesIt()
+        TestRoot.Sql(root, "DELETE FROM PICKING_ORDERSHIP_DETAILS WHERE POD_INDEX = 'P1' AND COALESCE(POD_USER_CD, '') <> 'SHPTEST'")
+        Pick("P1", "T000000001", 0, 0)
+        Dim dir As String = Path.Combine(root, "Pellelio", V7)
+        Directory.CreateDirectory(dir)
+        File.Copy(Csv("20261217,PK01,T000000001,1,12,", "20261217,PK02,T000000001,2,12,"), Path.Combine(dir, "PSD.0001"))
+        Dim f As New FrmV7PickPellelioDataInput(New clsShareInfo(root, V7, USR))
+        f.Show()
+        button = 1
+        Ctl(Of Button)(f, "Button1").PerformClick()
+        f.Close()
+        Assert.Contains("送信画面を表示しますか？", said(0))
+        Assert.Equal("P1:PK01,P1:PK02", Scalar("SELECT GROUP_CONCAT(CONCAT(PR_OL_INDEX, ':', PI_PACKAGE_NUMBER) ORDER BY PR_OD_INDEX_CHILD) FROM PACKING_DETAIL_RELATION INNER JOIN PACKING_INFO ON PI_PACKING_MGR_NO = PR_PI_PACKING_MGR_NO WHERE PR_USER_CD = 'SHPTEST'"))
+        Assert.Equal("12.000,12.000", Scalar("SELECT GROUP_CONCAT(OD_SHIP_QUANT ORDER BY OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I1'"))
+    End Sub
+
+    <Fact>
+    Public Sub ShipmentDataCreateFixesTheSlipsWithTheirPackageCounts()
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_BUYER_NAME = '本部', OL_MAJOR_CATEG = '01', OL_SHIP_NUMBER = CONCAT('S', OL_INDEX) WHERE OL_USER_CD = 'SHPTEST'")
+        Dim f As New FrmV7ShipmentDataCreate(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Invoke(f, "ToolBar_ButtonClick", Ctl(Of ToolBar)(f, "ToolBar1"), New ToolBarButtonClickEventArgs(Ctl(Of ToolBar)(f, "ToolBar1").Buttons(0)))
+        Invoke(f, "ToolBar_ButtonClick", Ctl(Of ToolBar)(f, "ctlToolBar2"), New ToolBarButtonClickEventArgs(Ctl(Of ToolBar)(f, "ctlToolBar2").Buttons(0)))
+        Dim q As New FrmV7PackQuantInput(New clsShareInfo(root, V7, USR), CType(f.GetType.GetField("dsList", fl).GetValue(f), DataSet), "", 0)
+        q.Show()
+        CType(q.GetType.GetField("dsDispData", fl).GetValue(q), DataSet).Tables(0).Rows(0)("PACK_QUANT") = 3
+        Invoke(q, "ToolBar_ButtonClick", Ctl(Of ToolBar)(q, "ToolBar1"), New ToolBarButtonClickEventArgs(Ctl(Of ToolBar)(q, "ToolBar1").Buttons(0)))
+        button = 1
+        Invoke(f, "ToolBar_ButtonClick", Ctl(Of ToolBar)(f, "ToolBar3"), New ToolBarButtonClickEventArgs(Ctl(Of ToolBar)(f, "ToolBar3").Buttons(0)))
+        f.Close()
+        Assert.Equal("保存が完了しました" & vbCrLf & "納入明細書を印刷しますか？", said(0))
+        Assert.Equal("I1:3:00000001:SI1,I2:3:00000001:SI2", Scalar("SELECT GROUP_CONCAT(CONCAT(OL_INDEX, ':', OL_EXTRA_NUM1, ':', OL_DELV_SHIP_NUMBER, ':', OL_EXTRA_TEXT5) ORDER BY OL_INDEX) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
+    End Sub
+
+    <Fact>
+    Public Sub ShipmentFileInputV2StoresTheLabelAndThePackagesOnTheMatchingLines()
+        Dim x As String = Path.Combine(root, "xml", V7)
+        File.WriteAllText(Path.Combine(x, "CHAIN_INFO.xml"), File.ReadAllText(Path.Combine(x, "CHAIN_INFO.xml")).Replace("<CHAIN_MODE>0<", "<CHAIN_MODE>22001<"))
+        File.WriteAllText(Path.Combine(x, "SHI_IN_USR.xml"), File.ReadAllText(Path.Combine(x, "SHI_IN_DEF.xml")).Replace("<USER_USED>0<", "<USER_USED>1<").Replace("<CSV_LENGTH>5<", "<CSV_LENGTH>8<"))
+        Dim f As New FrmV7ShipmentDataInputV2(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Ctl(Of TextBox)(f, "txtInFile").Text = Csv("T000000001,2,6,,,20261217ﾃｽﾄ,ｹｰｽ,2", "T000000001,1,12,,,20261217ﾃｽﾄ,,")
+        Ctl(Of Button)(f, "Button1").PerformClick()
+        f.Close()
+        Assert.Contains("更新件数(荷姿) ： 1 件", said(0))
+        Assert.Equal("1:20261217:12.000,2:20261217:6.000", Scalar("SELECT GROUP_CONCAT(CONCAT(OD_LINE_NO, ':', OL_EXTRA_TEXT1, ':', OD_SHIP_QUANT) ORDER BY OD_LINE_NO) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX AND OD_USER_CD = OL_USER_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1'"))
+        Assert.Equal("2:ｹｰｽ:2.000", Scalar("SELECT CONCAT(SP_INDEX_CHILD, ':', SP_SHIP_UNIT_PACKAGE, ':', SP_SHIP_PACK_QUANT) FROM SHIP_PACKAGE_STYLE WHERE SP_INDEX = 'I1' AND SP_USER_CD = 'SHPTEST'"))
+    End Sub
+
+End Class

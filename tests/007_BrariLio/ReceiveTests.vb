@@ -1,0 +1,172 @@
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Text
+Imports IT2ShareInfo
+Imports BrariLio
+Imports Xunit
+
+''' <summary>データ受信：EDI サーバー代替からファイルを受け取り、表へ取り込む（clsProcRecv、FrmV7Receive の日程実行）</summary>
+Public Class ReceiveTests
+    Implements IDisposable
+
+    Private Const V7 As String = "4540000000002", V6 As String = "4540000000001", USR As String = "RCVTEST"
+    Private ReadOnly root As String = TestRoot.Lay("receive")
+    Private ReadOnly edi As String = Path.Combine(root, "edi")
+    Private server As Process
+    Private port As Integer
+
+    Public Sub New()
+        TestRoot.Sql(root, "DELETE FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'RCVTEST'; DELETE FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'RCVTEST'")
+    End Sub
+
+    ' EDI サーバー代替を空いたポートで起こし、両チェーンの通信設定をそこへ向ける
+    Private Sub StartServer()
+        Dim l As New TcpListener(IPAddress.Loopback, 0)
+        l.Start() : port = CType(l.LocalEndpoint, IPEndPoint).Port : l.Stop()
+        Dim build As String = Environment.GetEnvironmentVariable("AE_BUILD_DIR")
+        Dim exe As String = If(String.IsNullOrEmpty(build), Path.Combine(TestRoot.Top, "stubs", "EdiServer", "bin", "Debug"), Path.Combine(build, "bin", "EdiServer", "Debug"))
+        server = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(exe, "EdiServer.exe") & """ """ & edi & """ " & port) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        server.StandardOutput.ReadLine()
+        PointAt(port)
+    End Sub
+
+    Private Sub PointAt(ByVal p As Integer)
+        For Each c As String In {V7, V6}
+            Dim f As String = Path.Combine(root, "xml", c, "COMM_SETTING.xml")
+            File.WriteAllText(f, File.ReadAllText(f).Replace("<PORT>18900</PORT>", "<PORT>" & p & "</PORT>"))
+        Next
+    End Sub
+
+    Private Sub Put(ByVal name As String, ByVal ParamArray lines() As String)
+        Dim f As String = Path.Combine(edi, "outbox", name)
+        Directory.CreateDirectory(Path.GetDirectoryName(f))
+        File.WriteAllLines(f, lines, Encoding.GetEncoding("shift_jis"))
+    End Sub
+
+    Private Function Order(ByVal no As String, ByVal line As Integer, Optional ByVal quant As String = "12") As String
+        Return no & ",20261215,0001,センター,20261217,0101,本店,20261218,S01," & line & ",4901234567894,りんご," & quant & ",100,1200,150"
+    End Function
+
+    Private Function Count(ByVal sql As String) As Long
+        Return CLng(TestRoot.Sql(root, sql).Rows(0)(0))
+    End Function
+
+    Private Function Recov(ByVal chain As String) As String
+        Return File.ReadAllText(Path.Combine(root, "xml", chain, "RECOV_POINT.xml"))
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If server IsNot Nothing AndAlso Not server.HasExited Then server.Kill()
+    End Sub
+
+    <Fact>
+    Public Sub TwoOrderFilesLandInTables()
+        StartServer()
+        Put("ORD/ORD_A.csv", Order("1001", 1), Order("1001", 2), Order("1002", 1))
+        Put("ORD/ORD_B.csv", Order("1003", 1))
+        Dim recv As New clsProcRecv(New clsShareInfo(root, V7, USR))
+        Assert.Equal(RECEIVE_RTN.OK, CType(recv.ReceiveProc(False), RECEIVE_RTN))
+        Assert.Equal(2, recv.commInfo.R_FILE_COUNT)
+        Assert.Equal(2, recv.commInfo.RESULT(0).INPUT_P_COUNT)
+        Assert.Equal(3, recv.commInfo.RESULT(0).INPUT_C_COUNT)
+        ' 今回の受信分は受信開始日時の登録日時（受信画面の帳票はこれで絞る）と受信のデータ区分を持つ
+        Assert.Equal(3L, Count("SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'RCVTEST' AND OL_CHAIN_CD = '" & V7 & "' AND OL_DATA_KIND = '0' AND OL_ADD_DATE = '" & recv.commInfo.R_PROC_START_DATE & "'"))
+        Assert.Equal(2L, Count("SELECT COUNT(*) FROM ORDERSHIP_DETAILS d JOIN ORDERSHIP_LIST l ON l.OL_INDEX = d.OD_INDEX WHERE l.OL_TRADE_NUMBER = '1001' AND d.OD_USER_CD = 'RCVTEST'"))
+        Assert.True(File.Exists(Path.Combine(root, "wk", "data", "Backup", "ORD_B.csv")))
+        Assert.False(File.Exists(Path.Combine(root, "xml", "CHECK_POINT.xml")))
+    End Sub
+
+    <Fact>
+    Public Sub NothingWaitingReturnsNotFile()
+        StartServer()
+        Assert.Equal(RECEIVE_RTN.NOT_FILE, CType(New clsProcRecv(New clsShareInfo(root, V7, USR)).ReceiveProc(False), RECEIVE_RTN))
+        Assert.DoesNotContain("RECOV_COMMUNICATION", Recov(V7))
+    End Sub
+
+    <Fact>
+    Public Sub FileFailingItsCheckSetsInputErrAndStays()
+        StartServer()
+        Put("ORD/ORD_BAD.csv", Order("2001", 1, "X"), Order("2001", 2, "Y"))
+        Dim recv As New clsProcRecv(New clsShareInfo(root, V7, USR))
+        Assert.Equal(RECEIVE_RTN.ERROR_DATA_FAILLT, CType(recv.ReceiveProc(False), RECEIVE_RTN))
+        Assert.Equal(9, recv.commInfo.RESULT(0).LEVEL)
+        Assert.Equal(2, recv.commInfo.RESULT(0).RECORD_COUNT)
+        Assert.Contains("数値以外", recv.commInfo.RESULT(0).ERR_MESSAGE)
+        Assert.Contains("INPUT_ERR", Recov(V7))
+        ' 取り込めなかったファイルは受信フォルダに残り、次の受信でもう一度渡される
+        Dim again As New clsProcRecv(New clsShareInfo(root, V7, USR))
+        Assert.Equal(RECEIVE_RTN.ERROR_DATA_FAILLT, CType(again.ReceiveProc(False), RECEIVE_RTN))
+        Assert.EndsWith("ORD_BAD.csv", again.commInfo.RESULT(0).FILE_PATH)
+    End Sub
+
+    <Fact>
+    Public Sub PartlyBadFileLoadsGoodLinesAndWarns()
+        StartServer()
+        Put("ORD/ORD_P.csv", Order("3001", 1), Order("3001", 2, "X"))
+        Dim recv As New clsProcRecv(New clsShareInfo(root, V7, USR))
+        Assert.Equal(RECEIVE_RTN.ERROR_DATA_INTEGRITY, CType(recv.ReceiveProc(False), RECEIVE_RTN))
+        Assert.Equal(1, recv.commInfo.RESULT(0).INPUT_C_COUNT)
+        Assert.Equal(1L, Count("SELECT COUNT(*) FROM ORDERSHIP_DETAILS WHERE OD_TRADE_NUMBER = '3001' AND OD_USER_CD = 'RCVTEST'"))
+    End Sub
+
+    <Fact>
+    Public Sub ServerDownIsCommErr()
+        PointAt(1)
+        Dim recv As New clsProcRecv(New clsShareInfo(root, V7, USR))
+        Assert.Equal(RECEIVE_RTN.NG_PROC, CType(recv.ReceiveProc(False), RECEIVE_RTN))
+        Assert.Contains("接続できません", recv.commInfo.R_PROC_ERR_MSG)
+        Assert.Contains("COMM_ERR", Recov(V7))
+        Assert.True(File.Exists(Path.Combine(root, "conf", "COMM_ERR.err")))
+        Assert.Equal(0, recv.ReceiveCommErrProc())
+    End Sub
+
+    <Fact>
+    Public Sub MissingSettingIsNgFile()
+        File.Delete(Path.Combine(root, "xml", V7, "COMM_SETTING.xml"))
+        Assert.Equal(RECEIVE_RTN.NG_FILE, CType(New clsProcRecv(New clsShareInfo(root, V7, USR)).ReceiveProc(False), RECEIVE_RTN))
+    End Sub
+
+    <Fact>
+    Public Sub V6ReceiveLoadsOrders()
+        StartServer()
+        Put("ORD_V6.csv", Order("4001", 1), Order("4001", 2))
+        Dim recv As New clsProcRecv(New clsShareInfo(root, V6, USR))
+        Assert.Equal(RECEIVE_RTN.OK, CType(recv.ReceiveProc(False), RECEIVE_RTN))
+        Assert.Equal(2L, Count("SELECT COUNT(*) FROM ORDERSHIP_DETAILS WHERE OD_CHAIN_CD = '" & V6 & "' AND OD_USER_CD = 'RCVTEST'"))
+    End Sub
+
+    <Fact>
+    Public Sub CamtMovedToCamtDataAndPriceTagUpdatesOrder()
+        StartServer()
+        Put("ORD/ORD_T.csv", Order("5001", 1))
+        Put("CAM/CAM_001.xml", "<Document/>")
+        Put("PTB/PTB_001.csv", "5001,1,4901234567894,198,赤,M,新商品")
+        Dim recv As New clsProcRecv(New clsShareInfo(root, V7, USR))
+        Assert.Equal(RECEIVE_RTN.OK, CType(recv.ReceiveProc(False), RECEIVE_RTN))
+        Dim camt() As String = Directory.GetFiles(Path.Combine(root, "wk", "CamtData"))
+        Assert.Single(camt)
+        Assert.Matches("^\d{17}\.csv$", Path.GetFileName(camt(0)))
+        Assert.Equal("<Document/>", File.ReadAllText(camt(0)).Trim)
+        Assert.True(File.Exists(Path.Combine(root, "wk", "data", "Backup", "PTB_001.csv")))
+        Dim d As DataTable = TestRoot.Sql(root, "SELECT OD_SELL_PRICE, OD_COLOR_NAME FROM ORDERSHIP_DETAILS WHERE OD_TRADE_NUMBER = '5001' AND OD_USER_CD = 'RCVTEST'")
+        Assert.Equal(1, d.Rows.Count)
+        Assert.Equal(198D, CDec(d.Rows(0)(0)))
+        Assert.Equal("赤", d.Rows(0)(1))
+    End Sub
+
+    <Fact>
+    Public Sub SchedulerReceivesWithoutResultScreen()
+        StartServer()
+        Put("ORD/ORD_S.csv", Order("6001", 1))
+        Using f As New FrmV7Receive(New clsShareInfo(root, V7, USR))
+            Assert.True(f.SetScheduler())
+            Dim ok As Boolean
+            Assert.True(f.ReceiveProc(False, True, ok))
+            Assert.True(ok)
+            Assert.Equal(1, f.commInfo.R_FILE_COUNT)
+        End Using
+        Assert.Equal(1L, Count("SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_TRADE_NUMBER = '6001' AND OL_USER_CD = 'RCVTEST'"))
+    End Sub
+
+End Class
