@@ -581,6 +581,7 @@ Partial Public Class FrmNonPackFixation
 
             ' dsIns takes the source schema, so copying by column index below lines up.
             dsIns = NonPack.dsNonPackInfo.Clone()
+            For Each c As String In New String() {"OLD_PACKAGE_NO", "EDIT_FLG", "CHECK"} : dsIns.Tables(0).Columns.Remove(c) : Next   '作業列（np_AddColumn）は表に無い
 
             '追加・修正・削除データを抽出
             editRows = NonPack.dsNonPackInfo.Tables(0).Select(scr.getExtraValue("EDIT_FLG") & " = '" & c_NEW & "' or " & _

@@ -109,6 +109,8 @@ Partial Public Class FrmNonPackPreFixation
         Me.txtPageNow = T(Me.pnlList, "txtPageNow", 656, 308, 32, True)
         Me.lblPaging = L(Me.pnlList, "lblPaging", "／", 688, 308, 16)
         Me.txtPageMax = T(Me.pnlList, "txtPageMax", 704, 308, 32, True)
+        Me.txtPageNow.TextMode = 1 : Me.txtPageNow.Text = "1" : Me.txtPageMax.TextMode = 1 : Me.txtPageMax.Text = "1"
+        Me.txtPageNow.Visible = False : Me.txtPageMax.Visible = False : Me.lblPaging.Visible = False
         Me.picNext = New PictureBox With {.Name = "picNext", .Location = New Point(744, 308), .Size = New Size(32, 16), .BorderStyle = BorderStyle.FixedSingle, .Visible = False}
         Me.pnlList.Controls.AddRange(New Control() {Me.picBefore, Me.picNext})
 
@@ -123,7 +125,7 @@ Partial Public Class FrmNonPackPreFixation
 
     Private Function C(ByVal n As Integer) As CheckBox
         Dim c1 As New CheckBox
-        c1.Name = "chkColA" & n : c1.Location = New Point(8, 36 + (n - 1) * 21) : c1.Size = New Size(16, 19)
+        c1.Name = "chkColA" & n : c1.Tag = "chkColA" : c1.Location = New Point(8, 36 + (n - 1) * 21) : c1.Size = New Size(16, 19)
         grpList.Controls.Add(c1)
         Return c1
     End Function

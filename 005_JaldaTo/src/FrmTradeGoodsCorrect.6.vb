@@ -234,7 +234,7 @@ Partial Public Class FrmTradeGoodsCorrect
 
 
                         StrSQL = SQLEdit.makeSQLInsert(DataRow, dpColval)
-                        If eg.executeSQL(StrSQL) <= 0 Then
+                        If eg.executeSQL(StrSQL) <> 0 Then
                             Err = True
                             Exit For
                         End If
@@ -306,7 +306,7 @@ Partial Public Class FrmTradeGoodsCorrect
                         eg.makeDataRowInsert(DataRow, "ORDERSHIP_LIST_INSERT")
                         StrSQL = SQLEdit.makeSQLInsert(DataRow, dpColval)
 
-                        If eg.executeSQL(StrSQL) <= 0 Then
+                        If eg.executeSQL(StrSQL) <> 0 Then
                             Err = True
                             Exit For
                         End If
@@ -318,7 +318,7 @@ Partial Public Class FrmTradeGoodsCorrect
                 ' are not updated, and their slip totals are not recalculated.
                 If Not ListDrAry(cnt3)(Me.scr.getExtraValue("UP_DATE")) Is System.DBNull.Value Then
 
-                    If Not ListDrAry(cnt3)(Me.scr.getExtraValue("UP_DATE")) = Format(Me.strNow, "yyyy/MM/dd HH:mm:ss") Then
+                    If ListDrAry(cnt3)(Me.scr.getExtraValue("UP_DATE")) = Format(Me.strNow, "yyyy/MM/dd HH:mm:ss") Then
                         dpColval = New IT2CommonLib.IT2EXHashTable
                         dpWhere = New IT2CommonLib.IT2EXHashTable
                         strColumn = Me.scr.getGroupBindDBColumnName("txtN")
@@ -367,7 +367,7 @@ Partial Public Class FrmTradeGoodsCorrect
                         eg.makeDataRowUpdate(DataRow, "ORDERSHIP_DETAILS_UPDATE")
                         StrSQL = SQLEdit.makeSQLUpdate(DataRow, dpColval, dpWhere, dpColSet)
 
-                        If eg.executeSQL(StrSQL) <= 0 Then
+                        If eg.executeSQL(StrSQL) <> 0 Then
                             Err = True
                             Exit For
                         End If
@@ -447,7 +447,7 @@ Partial Public Class FrmTradeGoodsCorrect
                         eg.makeDataRowUpdate(DataRow, "ORDERSHIP_LIST_UPDATE")
                         StrSQL = SQLEdit.makeSQLUpdate(DataRow, dpColval, dpWhere, dpColSet)
 
-                        If eg.executeSQL(StrSQL) <= 0 Then
+                        If eg.executeSQL(StrSQL) <> 0 Then
                             Err = True
                             Exit For
                         End If

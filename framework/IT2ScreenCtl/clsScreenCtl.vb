@@ -3,7 +3,7 @@
 ' <SCREEN>
 '   <TITLE>画面タイトル</TITLE>
 '   <OBJECT NAME="lblCode" [KEY="ラジオ名等"] TEXT="見出し" VISIBLE= ENABLED= READONLY= MUST= JPNAME="必須メッセージ名" MAXLENGTH= />
-'   <PROPERTY OBJECT="論理名" NAME="DB列名" VALUE="値" />                 … getObjectPropertyAry
+'   <PROPERTY OBJECT="論理名" NAME="DB列名" VALUE="値" [KEY="組"] />      … getObjectPropertyAry (第3引数は NAME か KEY に当たる)
 '   <EXTRA KEY="TABLE_NAME" VALUE="RECEIVER_MASTER" />                      … getExtraValue
 '   <SINGLE NAME="GRP1" ENGINE="MASTER" SQLID="SELECT_STORE" TABLE="RECEIVER_MASTER" [CHAIN="TRUE"] [USER="TRUE"]>   … 単一(クエリ)グループ。CHAIN/USER: 読込にチェーン/ユーザコードの条件を付ける
 '     <BIND OBJECT="cmbStoreCd" COLUMN="RM_DELV_CD" TYPE="0" [KEY="TRUE"] [TEXT="名称列"] />  … KEY: setSingleBindDBWhere のキー列、TEXT: コンボ項目を「値:名称」にする列
@@ -205,7 +205,7 @@ Namespace IT2ScreenCtl
             Dim dt As New DataTable
             dt.Columns.Add("OBJECT") : dt.Columns.Add("NAME") : dt.Columns.Add("VALUE")
             For Each e As XElement In els("PROPERTY")
-                If A(e, "OBJECT") = objName AndAlso (String.IsNullOrEmpty(propName) OrElse A(e, "NAME") = propName) Then
+                If A(e, "OBJECT") = objName AndAlso (String.IsNullOrEmpty(propName) OrElse A(e, "NAME") = propName OrElse A(e, "KEY") = propName) Then
                     dt.Rows.Add(A(e, "OBJECT"), A(e, "NAME"), If(e.Attribute("VALUE") Is Nothing, e.Value, A(e, "VALUE")))
                 End If
             Next
@@ -931,6 +931,8 @@ Namespace IT2ScreenCtl
                 Next
                 For Each c As XElement In cols
                     Dim n As String = "Column" & A(c, "NO"), src As String = A(c, "NAME")
+                    'ボタン列は元の列が無ければ見出し (JPNAME) を文字にする
+                    If dt.Columns.Contains(n) AndAlso Not r.Table.Columns.Contains(src) AndAlso A(c, "CELL") = "Btn" Then nr(n) = A(c, "JPNAME")
                     If Not dt.Columns.Contains(n) OrElse Not r.Table.Columns.Contains(src) Then Continue For
                     Dim v As Object = r(src)
                     If A(c, "CODELIST") <> "" AndAlso Not IsDBNull(v) Then v = getCodeListData(A(c, "CODELIST"), CStr(v), 0, False)

@@ -457,4 +457,60 @@ Public Class OrdersTests
         Assert.Equal("5.000/3.000/500", Scalar("SELECT CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = 'OV1'"))
     End Sub
 
+    <Fact>
+    Public Sub V6GoodsCorrectionZeroesTheItemWithAShortageClassAndSaves()
+        Order(V6, "OV2", "0000000621", 8, 3) : Order(V6, "OV3", "0000000622", 6)
+        Dim f As New FrmTradeGoodsCorrect(New clsShareInfo(root, V6, USR))
+        f.Show()
+        Ctl(Of ComboBox)(f, "cboKeyNo").SelectedItem = "4901000000001"
+        Assert.Equal("0000000622", Ctl(Of TextBox)(f, "txtK2").Text)
+        Call_(f, "Button1_Click", Nothing, EventArgs.Empty)
+        Ctl(Of ComboBox)(f, "cboZ1").SelectedIndex = 1
+        Call_(f, "toolbtnRec_ButtonClick", Nothing, Nothing)
+        f.Close()
+        Assert.Contains("保存が完了しました", said)
+        Assert.Equal("0.000/8.000/01/3,0.000/6.000//0", Scalar("SELECT GROUP_CONCAT(CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', COALESCE(OD_STOCKOUT_CD, ''), '/', OL_SHIP_QUANT_TOTAL) ORDER BY OL_INDEX) FROM ORDERSHIP_DETAILS INNER JOIN ORDERSHIP_LIST ON OL_INDEX = OD_INDEX WHERE OD_USER_CD = 'ORDTEST' AND OD_LINE_NO = '1' AND OD_CHAIN_CD = '" & V6 & "'"))
+    End Sub
+
+    <Fact>
+    Public Sub SlipCorrectionDialogsEditThePackagesAndStoresOfTheLineAndHandThemBack()
+        Dim info As New clsShareInfo(root, V7, USR)
+        Dim c As New FrmV7OrderDataCorrect(info, 0)
+        c.Show()
+        Ctl(Of ComboBox)(c, "cboKeyItem1").Text = "0000000101"
+        Call_(c, "ProcEditButton")
+        Dim cell As GrapeCity.Win.MultiRow.Cell = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(c, "GcMultiRow1").Rows(0).Cells("Btn_Cell22")
+        Call_(c, "GcMultiRow1_CellContentClick", Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(c, "GcMultiRow1"), New GrapeCity.Win.MultiRow.CellEventArgs(0, cell.CellIndex, cell.Name, GrapeCity.Win.MultiRow.CellScope.Row))
+        c.Close()
+        Assert.Equal({"荷姿情報入力:"}, opened.ToArray)
+        Dim head As DataRow = TestRoot.Sql(root, "SELECT * FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT1'").Rows(0)
+        Dim line As DataRow = TestRoot.Sql(root, "SELECT * FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = 'OT1' AND OD_LINE_NO = '1'").Rows(0)
+        Dim packs As New DataSet, stores As New DataSet
+        packs.Tables.Add(TestRoot.Sql(root, "SELECT * FROM SHIP_PACKAGE_STYLE WHERE 1 = 0"))
+        stores.Tables.Add(TestRoot.Sql(root, "SELECT * FROM PICKING_ORDERSHIP_DETAILS WHERE 1 = 0"))
+        stores.Tables(0).Rows.Add(stores.Tables(0).NewRow.ItemArray)
+        For Each kv As String() In {({"POD_LINE_NO", "1"}), ({"POD_DELV_LINE_NO", "01"}), ({"POD_FINL_DELV_CD", "201"}), ({"POD_DELV_ORDER_QUANT", "10"}), ({"POD_DELV_SHIP_QUANT", "10"})}
+            stores.Tables(0).Rows(0)(kv(0)) = kv(1)
+        Next
+        Dim p As New FrmV7ShipPackStyleInfoInput(info, head, line, packs, 0, 1)
+        p.Show()
+        Call_(p, "btnRowAdd_Click", Nothing, EventArgs.Empty)
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(p, "GcMultiRow1")
+        Type_(grid, "Txt_Cell1", "L1")
+        Type_(grid, "Txt_Cell3", "10")
+        Call_(p, "SaveAs")
+        Assert.Equal(DialogResult.OK, p.DialogResult)
+        Dim r As DataRow = p.dsPackInfo.Tables(0).Rows(0)
+        Assert.Equal("OT1/1/01/L1/10", String.Join("/", r("SP_INDEX"), r("SP_INDEX_CHILD"), r("SP_LINE_NO"), r("SP_LOT_NUMBER"), CDec(r("SP_SHIP_PACK_QUANT")).ToString("0")))
+        p.Close()
+        Dim s As New FrmV7StoreInfoInput(info, head, line, stores, 0, 1, New IT2CommonLib.IT2EXHashTable)
+        s.Show()
+        grid = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(s, "GcMultiRow1")
+        Type_(grid, "Txt_Cell5", "7")
+        Call_(s, "SaveAs")
+        Assert.Equal("OK/7/3/7", s.DialogResult.ToString & "/" & String.Join("/", CDec(s.dsStoreInfo.Tables(0).Rows(0)("POD_DELV_SHIP_QUANT")).ToString("0"), CDec(s.dsStoreInfo.Tables(0).Rows(0)("POD_DELV_STOCKOUT_QUANT")).ToString("0"), s.valTotalShipQuant.ToString("0")))
+        s.Close()
+        Assert.Empty(said)
+    End Sub
+
 End Class

@@ -20,7 +20,7 @@ Public Class ShipTests
     Private button As Integer = 0
 
     Public Sub New()
-        For Each t As String In {"ORDERSHIP_LIST WHERE OL", "ORDERSHIP_DETAILS WHERE OD", "PICKING_ORDERSHIP_LIST WHERE POL", "PICKING_ORDERSHIP_DETAILS WHERE POD", "PACKING_INFO WHERE PI", "PACKING_DETAIL_RELATION WHERE PR", "NONPACK_INFO WHERE NP"}
+        For Each t As String In {"ORDERSHIP_LIST WHERE OL", "ORDERSHIP_DETAILS WHERE OD", "PICKING_ORDERSHIP_LIST WHERE POL", "PICKING_ORDERSHIP_DETAILS WHERE POD", "PACKING_INFO WHERE PI", "PACKING_DETAIL_RELATION WHERE PR", "NONPACK_INFO WHERE NP", "SELLER_MASTER WHERE SM"}
             TestRoot.Sql(root, "DELETE FROM " & t & "_USER_CD = '" & USR & "'")
         Next
         Order(V7, "I1", "T000000001", 12, 6) : Order(V7, "I2", "T000000002", 3)
@@ -31,8 +31,13 @@ Public Class ShipTests
         If server IsNot Nothing AndAlso Not server.HasExited Then server.Kill()
     End Sub
 
+    Private ReadOnly steps As New Dictionary(Of String, Action(Of Form))   ' 開いたダイアログ（型名）への操作
+
     Private Sub answer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles answer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
+            If f.Visible AndAlso steps.ContainsKey(f.GetType.Name) Then
+                Dim a As Action(Of Form) = steps(f.GetType.Name) : steps.Remove(f.GetType.Name) : f.BeginInvoke(a, f) : Continue For
+            End If
             If f.GetType.Name <> "MessageBoxForm" OrElse Not f.Visible Then Continue For
             Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
             said.Add(CStr(f.GetType.GetField("msgbox_text", fl).GetValue(f)))
@@ -461,6 +466,35 @@ Public Class ShipTests
         Assert.Contains("更新件数(荷姿) ： 1 件", said(0))
         Assert.Equal("1:20261217:12.000,2:20261217:6.000", Scalar("SELECT GROUP_CONCAT(CONCAT(OD_LINE_NO, ':', OL_EXTRA_TEXT1, ':', OD_SHIP_QUANT) ORDER BY OD_LINE_NO) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX AND OD_USER_CD = OL_USER_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1'"))
         Assert.Equal("2:ｹｰｽ:2.000", Scalar("SELECT CONCAT(SP_INDEX_CHILD, ':', SP_SHIP_UNIT_PACKAGE, ':', SP_SHIP_PACK_QUANT) FROM SHIP_PACKAGE_STYLE WHERE SP_INDEX = 'I1' AND SP_USER_CD = 'SHPTEST'"))
+    End Sub
+
+    <Fact>
+    Public Sub V6NonPackFlowDrawsAndCommitsPackageNumbers()
+        Order(V6, "N1", "T000000007", 4) : Order(V6, "N2", "T000000008", 2)
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_BUYER_CD = OL_CHAIN_CD WHERE OL_USER_CD = 'SHPTEST'")
+        TestRoot.Sql(root, "INSERT INTO SELLER_MASTER (SM_CHAIN_CD, SM_USER_CD, SM_SELLER_CD, SM_SELLER_NAME, SM_SELLER_BRANCH) VALUES ('" & V6 & "', 'SHPTEST', 'S01', '卸', '01')")
+        UserSetting(V6, "<USER_SHIP_CONDITION>1</USER_SHIP_CONDITION>")
+        Dim bar As Func(Of Form, String, ToolBarButtonClickEventArgs) = Function(f, n) New ToolBarButtonClickEventArgs(Ctl(Of ToolBar)(f, n).Buttons(0))
+        steps("FrmNonPackPreFixation") = Sub(f)
+                                             Ctl(Of ComboBox)(f, "cboDirectDelv").SelectedIndex = 0
+                                             Ctl(Of ComboBox)(f, "cboFinalDelv").SelectedIndex = 0
+                                             Ctl(Of CheckBox)(f, "chkColA1").Checked = True
+                                             Ctl(Of Button)(f, "btnPackingAdd").PerformClick()
+                                             Invoke(f, "procTmpFix")
+                                             Invoke(f, "ToolBar2_ButtonClick", Ctl(Of ToolBar)(f, "ToolBar2"), bar(f, "ToolBar2"))
+                                         End Sub
+        steps("FrmNonPackNoCreate") = Sub(f)
+                                          Ctl(Of TextBox)(f, "txtPackageNo").Text = "PK7001"
+                                          Ctl(Of Button)(f, "btnInsert").PerformClick()
+                                          Invoke(f, "ToolBar2_ButtonClick", Ctl(Of ToolBar)(f, "ToolBar2"), bar(f, "ToolBar2"))
+                                      End Sub
+        steps("FrmNonPackFixation") = Sub(f) Invoke(f, "procNewModeToolBer", 0)
+        Dim s As New FrmNonPackSelect(New clsShareInfo(root, V6, USR))
+        s.Show()
+        Ctl(Of Button)(s, "btnNew").PerformClick()
+        s.Close()
+        Assert.Contains("確定しました", said)
+        Assert.Equal("T000000007:PK7001", Scalar("SELECT CONCAT(OL_TRADE_NUMBER, ':', NP_PACKAGE_NO) FROM ORDERSHIP_LIST INNER JOIN NONPACK_INFO ON NP_PACKING_INDEX = OL_PACKING_INDEX AND NP_USER_CD = OL_USER_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
     End Sub
 
 End Class
