@@ -89,14 +89,14 @@ Public Module BmsMenu
             Case "frmV7InvoiceList" : Return New MelvoDex.frmV7InvoiceList(Info)
             Case "FrmV7StoreMasterList" : Return New CyveVex.FrmV7StoreMasterList(Info)
             Case "FrmV7ItemMasterList" : Return New CyveVex.FrmV7ItemMasterList(Info)
-            Case "FrmV7SellerMaster" : Return New CyveVex.FrmV7SellerMaster(Info, 0)
+            Case "FrmV7SellerMaster" : Return New CyveVex.FrmV7SellerMaster(Info, SellerMode(Info))
             Case "FrmV7PayerMaster" : Return New CyveVex.FrmV7PayerMaster(Info)
             Case "FrmV7BuyerMaster" : Return New CyveVex.FrmV7BuyerMaster(Info)
             Case "FrmV7AutoNumberingMaster" : Return New CyveVex.FrmV7AutoNumberingMaster(Info)
             Case "FrmV7PackAutoNumberingMaster" : Return New CyveVex.FrmV7PackAutoNumberingMaster(Info)
             Case "FrmV7CoopItemMasterList" : Return New CyveVex.FrmV7CoopItemMasterList(Info)
             Case "FrmV7CoopStoreMasterList" : Return New CyveVex.FrmV7CoopStoreMasterList(Info)
-            Case "FrmV7CoopSellerMaster" : Return New CyveVex.FrmV7CoopSellerMaster(Info, 0)
+            Case "FrmV7CoopSellerMaster" : Return New CyveVex.FrmV7CoopSellerMaster(Info, SellerMode(Info))
             Case "FrmV7CoopOrderCoopMaster" : Return New CyveVex.FrmV7CoopOrderCoopMaster(Info)
             Case "FrmV7CoopOrderOfficeMaster" : Return New CyveVex.FrmV7CoopOrderOfficeMaster(Info)
             Case "FrmV7CoopPostBranchMaster" : Return New CyveVex.FrmV7CoopPostBranchMaster(Info)
@@ -106,6 +106,18 @@ Public Module BmsMenu
     End Function
 
     '出荷梱包（紐付けあり）は期待キー（画面定義 PACKING_LICENSE_KEY）の入力、大車輪連携は登録済みのライセンスが要る
+    ''' <summary>
+    ''' 利用会社マスタの画面モード：自社の行があれば参照モード（0）、まだ無ければ登録できる入力モード（2）
+    ''' </summary>
+    Private Function SellerMode(ByVal Info As clsShareInfo) As Integer
+        Dim ds As DataSet = Nothing
+        Dim where As New IT2CommonLib.IT2EXHashTable
+        where.Add("SM_CHAIN_CD", Info.CHAIN_CODE)
+        where.Add("SM_USER_CD", Info.USER_CODE)
+        If Info.DBECTL.getEngine("MASTER").getDataDataSet(ds, "SELECT_SELLER", where) AndAlso ds.Tables(0).Rows.Count > 0 Then Return 0
+        Return 2
+    End Function
+
     Private Function CheckMenuLicense(ByVal strMenu As String, ByVal scr As clsScreenCtl) As Boolean
         Select Case strMenu
             Case "FrmV7SubMenuPAC", "FrmV7SubMenuSHP"

@@ -746,6 +746,8 @@ Namespace IT2ScreenCtl
             If Not groupCtls.ContainsKey(grp) Then Exit Sub
             For Each c As Control In groupCtls(grp).Values
                 Dim m As System.Text.RegularExpressions.Match = System.Text.RegularExpressions.Regex.Match(c.Name, "^(.*[A-Za-z])(\d+)$")
+                '接頭辞が数字で終わる部品 (txt11 は txt1 の 1 行目)
+                If m.Success AndAlso m.Groups(2).Length > 1 AndAlso findBind("GROUP", m.Groups(1).Value) Is Nothing Then m = System.Text.RegularExpressions.Regex.Match(c.Name, "^(.+)(\d)$")
                 If m.Success AndAlso findBind("GROUP", m.Groups(1).Value) IsNot Nothing Then c.Visible = CInt(m.Groups(2).Value) <= count
             Next
         End Sub

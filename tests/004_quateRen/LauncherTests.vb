@@ -126,6 +126,18 @@ Public Class LauncherTests
         Assert.Null(IT2BmsMenu.BmsMenu.CreateScreen("NOSUCH", Info, scr))
     End Sub
 
+    <Fact>
+    Public Sub SellerMasterOpensInInputModeUntilTheVendorHasItsRow()
+        Dim Info As New clsShareInfo(root, V7, "V009")
+        Dim scr As New IT2ScreenCtl.clsScreenCtl(Info.DBECTL, V7, "V009")
+        Dim mode = Function() CInt(GetType(CyveVex.FrmV7SellerMaster).GetField("intInMode", FL).GetValue(IT2BmsMenu.BmsMenu.CreateScreen("FrmV7SellerMaster", Info, scr)))
+        TestRoot.Sql(root, "DELETE FROM SELLER_MASTER WHERE SM_CHAIN_CD = '" & V7 & "' AND SM_USER_CD = 'V009'")
+        Assert.Equal(2, mode())
+        TestRoot.Sql(root, "INSERT INTO SELLER_MASTER (SM_CHAIN_CD, SM_USER_CD) VALUES ('" & V7 & "', 'V009')")
+        Assert.Equal(0, mode())
+        TestRoot.Sql(root, "DELETE FROM SELLER_MASTER WHERE SM_CHAIN_CD = '" & V7 & "' AND SM_USER_CD = 'V009'")
+    End Sub
+
     <Theory>
     <InlineData(0, "", "", "FrmV7SubMenuSHI")>
     <InlineData(1, "", "", "FrmV7SubMenuNPA")>
