@@ -230,9 +230,9 @@ Public Class ShipTests
         StartServer()
         UserSetting(V7, "<USER_SHIPTYPE>2</USER_SHIPTYPE>")
         TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW(), OL_CLAIM_CD = 'C1', OL_CLAIM_GLN = '0', OL_SELLER_GLN = '0', OL_BUYER_CD = 'B1', OL_BUYER_GLN = '0', OL_FINL_DELV_GLN = '0' WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1'")
-        TestRoot.Sql(root, "INSERT INTO PACKING_INFO (PI_CHAIN_CD, PI_USER_CD, PI_PACKING_MGR_NO, PI_PACKAGE_NUMBER, PI_SHIP_DATE, PI_PACKING_SUM) VALUES ('" & V7 & "', 'SHPTEST', 'M1', 'PK0001', '2026-12-17', 1)")
+        TestRoot.Sql(root, "INSERT INTO PACKING_INFO (PI_CHAIN_CD, PI_USER_CD, PI_PACKING_MGR_NO, PI_PACKAGE_NUMBER, PI_SHIP_DATE, PI_PACKING_SUM) VALUES ('" & V7 & "', 'SHPTEST', '102', 'PK0001', '2026-12-17', 1)")
         For Each l As Integer In {1, 2}
-            TestRoot.Sql(root, "INSERT INTO PACKING_DETAIL_RELATION (PR_CHAIN_CD, PR_USER_CD, PR_PI_PACKING_MGR_NO, PR_OL_INDEX, PR_OD_INDEX_CHILD, PR_PACKING_SEQ, PR_QUANT) VALUES ('" & V7 & "', 'SHPTEST', 'M1', 'I1', '" & l & "', '" & l & "', 6)")
+            TestRoot.Sql(root, "INSERT INTO PACKING_DETAIL_RELATION (PR_CHAIN_CD, PR_USER_CD, PR_PI_PACKING_MGR_NO, PR_OL_INDEX, PR_OD_INDEX_CHILD, PR_PACKING_SEQ, PR_QUANT) VALUES ('" & V7 & "', 'SHPTEST', '102', 'I1', '" & l & "', '" & l & "', 6)")
         Next
         Dim f As New FrmV7ShipTrans(New clsShareInfo(root, V7, USR))
         f.Show()
