@@ -154,7 +154,7 @@ Public Class FrmV7SubMenuNPA
 		' Each click makes a new modal form. ShowDialog does not dispose the form when it closes,
 		' so Dispose must follow.
 		Dim obj As New FrmV7OrderShipList(Info)
-		obj.ShowDialog()
+		obj.ShowDialog() : Me.Enabled = True
 		obj.Dispose()
 
 
@@ -162,27 +162,27 @@ Public Class FrmV7SubMenuNPA
 
 	Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
 		Dim obj As New FrmV7OrderDataOutput(Info)
-		obj.ShowDialog()
+		obj.ShowDialog() : Me.Enabled = True
 		obj.Dispose()
 
 	End Sub
 
 	Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
 		Dim obj As New FrmV7TradeCorrect(Info)
-		obj.ShowDialog()
+		obj.ShowDialog() : Me.Enabled = True
 		obj.Dispose()
 	End Sub
 
 	Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim obj As New FrmV7TradeGoodsCorrect(Info)
-		obj.ShowDialog()
+		obj.ShowDialog() : Me.Enabled = True
 		obj.Dispose()
 
 	End Sub
 
 	Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
 		Dim obj As New FrmV7ShipmentDataInput(Info)
-		obj.ShowDialog()
+		obj.ShowDialog() : Me.Enabled = True
 		obj.Dispose()
 
 
@@ -190,67 +190,67 @@ Public Class FrmV7SubMenuNPA
 
 	Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
 		Dim obj As New FrmV7PrintOutOrderPick(Info)
-		obj.ShowDialog()
+		obj.ShowDialog() : Me.Enabled = True
 		obj.Dispose()
 	End Sub
 
 	Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
 		Dim obj As New FrmV7ShipmentFixation(Info)
-		obj.ShowDialog()
+		obj.ShowDialog() : Me.Enabled = True
 		obj.Dispose()
 	End Sub
 
 	Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         Dim obj As New FrmV7NonPackShipTrans(Info)
-		obj.ShowDialog()
+		obj.ShowDialog() : Me.Enabled = True
 		obj.Dispose()
 	End Sub
 
 	Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
         Dim obj As New FrmV7PrintOutDelvList(Info)
-		obj.ShowDialog()
+		obj.ShowDialog() : Me.Enabled = True
 		obj.Dispose()
 	End Sub
 
 	Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
 		Dim obj As New FrmV7ShipmentDataOutput(Info)
-		obj.ShowDialog()
+		obj.ShowDialog() : Me.Enabled = True
 		obj.Dispose()
 	End Sub
 
     Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
         Dim obj As New FrmV7TradeTelephone(Info)
-        obj.ShowDialog()
+        obj.ShowDialog() : Me.Enabled = True
         obj.Dispose()
     End Sub
 
     Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
         Dim obj As New FrmV7OrderDataInput(Info)
-        obj.ShowDialog()
+        obj.ShowDialog() : Me.Enabled = True
         obj.Dispose()
     End Sub
 
     Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
         Dim obj As New FrmV7PrintOutNonPackingProof(Info)
-        obj.ShowDialog()
+        obj.ShowDialog() : Me.Enabled = True
         obj.Dispose()
     End Sub
 
     Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button14.Click
         Dim obj As New FrmV7PrintOutPickProof(Info)
-        obj.ShowDialog()
+        obj.ShowDialog() : Me.Enabled = True
         obj.Dispose()
     End Sub
 
     Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button15.Click
         Dim obj As New FrmV7PrintOutPickList(Info)
-        obj.ShowDialog()
+        obj.ShowDialog() : Me.Enabled = True
         obj.Dispose()
     End Sub
 
     Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click
         Dim obj As New FrmV7PickOrderDataOutput(Info)
-        obj.ShowDialog()
+        obj.ShowDialog() : Me.Enabled = True
         obj.Dispose()
     End Sub
 

@@ -184,26 +184,26 @@ Public Class FrmV7SubMenuPAC
         ' Every sub-screen opens as a modal dialog and is disposed after it returns, because
         ' ShowDialog does not dispose the form.
         Dim oForm As New FrmV7OrderShipList(Info)
-        oForm.ShowDialog()
+        oForm.ShowDialog() : Me.Enabled = True
         oForm.Dispose()
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim oForm As New FrmV7OrderDataOutput(Info)
-        oForm.ShowDialog()
+        oForm.ShowDialog() : Me.Enabled = True
         oForm.Dispose()
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim oForm As New FrmV7PackingDataInput(Info)
-        oForm.ShowDialog()
+        oForm.ShowDialog() : Me.Enabled = True
         oForm.Dispose()
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim frmSS As New FrmV7ShipTrans(Info)
 
-        frmSS.ShowDialog()
+        frmSS.ShowDialog() : Me.Enabled = True
         frmSS.Dispose()
 
     End Sub
@@ -211,14 +211,14 @@ Public Class FrmV7SubMenuPAC
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         Dim oForm As New FrmV7PrintOutDelvList(Info)
 
-        oForm.ShowDialog()
+        oForm.ShowDialog() : Me.Enabled = True
         oForm.Dispose()
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         Dim oForm As New FrmV7TradeTelephone(Info)
 
-        oForm.ShowDialog()
+        oForm.ShowDialog() : Me.Enabled = True
         oForm.Dispose()
         GC.Collect()
     End Sub
@@ -226,55 +226,55 @@ Public Class FrmV7SubMenuPAC
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         Dim oForm As New FrmV7OrderDataInput(Info)
 
-        oForm.ShowDialog()
+        oForm.ShowDialog() : Me.Enabled = True
         oForm.Dispose()
     End Sub
 
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         Dim oForm As New FrmV7PrintOutPackingProof(Info)
 
-        oForm.ShowDialog()
+        oForm.ShowDialog() : Me.Enabled = True
         oForm.Dispose()
     End Sub
 
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
         Dim oForm As New FrmV7PrintOutOrderPick(Info)
 
-        oForm.ShowDialog()
+        oForm.ShowDialog() : Me.Enabled = True
         oForm.Dispose()
     End Sub
 
     Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
         Dim oForm As New FrmV7PrintOutPickProof(Info)
 
-        oForm.ShowDialog()
+        oForm.ShowDialog() : Me.Enabled = True
         oForm.Dispose()
     End Sub
 
     Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
         Dim oForm As New FrmV7PrintOutPickList(Info)
 
-        oForm.ShowDialog()
+        oForm.ShowDialog() : Me.Enabled = True
         oForm.Dispose()
     End Sub
 
     Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
         Dim oForm As New FrmV7PickOrderDataOutput(Info)
 
-        oForm.ShowDialog()
+        oForm.ShowDialog() : Me.Enabled = True
         oForm.Dispose()
     End Sub
 
     Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
         Dim oForm As New FrmV7DelvSetting(Info)
 
-        oForm.ShowDialog()
+        oForm.ShowDialog() : Me.Enabled = True
         oForm.Dispose()
     End Sub
 
     Private Sub Button18_Click(sender As Object, e As EventArgs) Handles Button18.Click
         Dim oForm As New FrmV7SetDeliverySlipNumberForNewTorleren(Info)
-        oForm.ShowDialog()
+        oForm.ShowDialog() : Me.Enabled = True
         oForm.Dispose()
     End Sub
 #End Region

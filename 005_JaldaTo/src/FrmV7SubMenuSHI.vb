@@ -171,7 +171,7 @@ Public Class FrmV7SubMenuSHI
         Dim cDsp As New FrmV7OrderShipList(Info)
         ' A form shown with ShowDialog is not disposed when it closes, so each handler disposes it
         ' afterwards.
-        cDsp.ShowDialog()
+        cDsp.ShowDialog() : Me.Enabled = True
         cDsp.Dispose()
 
     End Sub
@@ -179,7 +179,7 @@ Public Class FrmV7SubMenuSHI
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
 
         Dim cDsp As New FrmV7OrderDataOutput(Info)
-        cDsp.ShowDialog()
+        cDsp.ShowDialog() : Me.Enabled = True
         cDsp.Dispose()
 
     End Sub
@@ -190,7 +190,7 @@ Public Class FrmV7SubMenuSHI
         ' setting below.
         If Info.CHAIN_MODE = 22001 OrElse Info.CHAIN_MODE = 25001 Then
             Dim DispGui As New FrmV7OrderDataCorrect(Info, 0)
-            DispGui.ShowDialog()
+            DispGui.ShowDialog() : Me.Enabled = True
             DispGui.Dispose()
             Exit Sub
         End If
@@ -203,13 +203,13 @@ Public Class FrmV7SubMenuSHI
         If DenpyoCorrectCtrl = "1" Then
             ' 新V7(伝票訂正)
             Dim DispGui As New FrmV7OrderDataCorrect(Info, 0)
-            DispGui.ShowDialog()
+            DispGui.ShowDialog() : Me.Enabled = True
             DispGui.Dispose()
             Exit Sub
         Else
             ' 新V7(数量訂正)
             Dim cDsp As New FrmV7TradeCorrect(Info)
-            cDsp.ShowDialog()
+            cDsp.ShowDialog() : Me.Enabled = True
             cDsp.Dispose()
             Exit Sub
         End If
@@ -219,7 +219,7 @@ Public Class FrmV7SubMenuSHI
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
 
         Dim cDsp As New FrmV7TradeGoodsCorrect(Info)
-        cDsp.ShowDialog()
+        cDsp.ShowDialog() : Me.Enabled = True
         cDsp.Dispose()
 
     End Sub
@@ -229,11 +229,11 @@ Public Class FrmV7SubMenuSHI
         ' Chain 22001 uses the V2 input screen; every other chain uses the standard one.
         If Info.CHAIN_MODE = 22001 Then
             Dim DispGui As New FrmV7ShipmentDataInputV2(Info)
-            DispGui.ShowDialog()
+            DispGui.ShowDialog() : Me.Enabled = True
             DispGui.Dispose()
         Else
             Dim DispGui As New FrmV7ShipmentDataInput(Info)
-            DispGui.ShowDialog()
+            DispGui.ShowDialog() : Me.Enabled = True
             DispGui.Dispose()
         End If
     End Sub
@@ -241,7 +241,7 @@ Public Class FrmV7SubMenuSHI
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
 
         Dim cDsp As New FrmV7PrintOutOrderPick(Info)
-        cDsp.ShowDialog()
+        cDsp.ShowDialog() : Me.Enabled = True
         cDsp.Dispose()
 
     End Sub
@@ -256,7 +256,7 @@ Public Class FrmV7SubMenuSHI
         Else
             DispGui = New FrmV7ShipmentFixation(Info)
         End If
-        DispGui.ShowDialog()
+        DispGui.ShowDialog() : Me.Enabled = True
         DispGui.Dispose()
         DispGui = Nothing
 
@@ -265,7 +265,7 @@ Public Class FrmV7SubMenuSHI
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
 
         Dim DispGui = New FrmV7ShipTrans(Info)
-        DispGui.ShowDialog()
+        DispGui.ShowDialog() : Me.Enabled = True
         DispGui.Dispose()
 
     End Sub
@@ -273,7 +273,7 @@ Public Class FrmV7SubMenuSHI
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
 
         Dim cDsp As New FrmV7PrintOutDelvList(Info)
-        cDsp.ShowDialog()
+        cDsp.ShowDialog() : Me.Enabled = True
         cDsp.Dispose()
 
     End Sub
@@ -281,7 +281,7 @@ Public Class FrmV7SubMenuSHI
     Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
 
         Dim cDsp As New FrmV7ShipmentDataOutput(Info)
-        cDsp.ShowDialog()
+        cDsp.ShowDialog() : Me.Enabled = True
         cDsp.Dispose()
 
     End Sub
@@ -292,13 +292,13 @@ Public Class FrmV7SubMenuSHI
         If Info.CHAIN_MODE = 23001 Then
             ' 電話受注入力：新規
             Dim DispGui As New FrmV7TradeTelephoneForNorritro(Info)
-            DispGui.ShowDialog()
+            DispGui.ShowDialog() : Me.Enabled = True
             DispGui.Dispose()
 
         ElseIf Info.CHAIN_MODE = 22001 OrElse Info.CHAIN_MODE = 25001 Then
 
             Dim DispGui As New FrmV7OrderDataCorrect(Info, 1)
-            DispGui.ShowDialog()
+            DispGui.ShowDialog() : Me.Enabled = True
             DispGui.Dispose()
         Else
 
@@ -307,11 +307,11 @@ Public Class FrmV7SubMenuSHI
             DenwaJuchuCtrl = scr.getExtraValueNonErr("TEL_SCREEN_CTRL")
             If DenwaJuchuCtrl = "1" Then
                 Dim DispGui As New FrmV7OrderDataCorrect(Info, 1)
-                DispGui.ShowDialog()
+                DispGui.ShowDialog() : Me.Enabled = True
                 DispGui.Dispose()
             Else
                 Dim cDsp As New FrmV7TradeTelephone(Info)
-                cDsp.ShowDialog()
+                cDsp.ShowDialog() : Me.Enabled = True
                 cDsp.Dispose()
             End If
 
@@ -325,7 +325,7 @@ Public Class FrmV7SubMenuSHI
     Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
 
         Dim cDsp As New FrmV7OrderDataInput(Info)
-        cDsp.ShowDialog()
+        cDsp.ShowDialog() : Me.Enabled = True
         cDsp.Dispose()
 
     End Sub
@@ -333,32 +333,32 @@ Public Class FrmV7SubMenuSHI
     Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
 
         Dim cDsp As New FrmV7PrintOutProof(Info)
-        cDsp.ShowDialog()
+        cDsp.ShowDialog() : Me.Enabled = True
         cDsp.Dispose()
 
     End Sub
 
     Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button14.Click
         Dim cDsp As New FrmV7PrintOutPickProof(Info)
-        cDsp.ShowDialog()
+        cDsp.ShowDialog() : Me.Enabled = True
         cDsp.Dispose()
     End Sub
 
     Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button15.Click
         Dim cDsp As New FrmV7PrintOutPickList(Info)
-        cDsp.ShowDialog()
+        cDsp.ShowDialog() : Me.Enabled = True
         cDsp.Dispose()
     End Sub
 
     Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click
         Dim cDsp As New FrmV7PickOrderDataOutput(Info)
-        cDsp.ShowDialog()
+        cDsp.ShowDialog() : Me.Enabled = True
         cDsp.Dispose()
     End Sub
 
     Private Sub Button17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button17.Click
         Dim cDsp As New FrmV7DelvSetting(Info)
-        cDsp.ShowDialog()
+        cDsp.ShowDialog() : Me.Enabled = True
         cDsp.Dispose()
     End Sub
 
@@ -369,11 +369,11 @@ Public Class FrmV7SubMenuSHI
         Select Case Info.CHAIN_MODE
             Case 14003
                 Dim cDsp As New FrmV7SetDeliverySlipNumberForNewTorleren(Info)
-                cDsp.ShowDialog()
+                cDsp.ShowDialog() : Me.Enabled = True
                 cDsp.Dispose()
             Case 20001
                 Dim cDsp As New FrmV7SetDeliverySlipNumber(Info)
-                cDsp.ShowDialog()
+                cDsp.ShowDialog() : Me.Enabled = True
                 cDsp.Dispose()
         End Select
 
@@ -385,7 +385,7 @@ Public Class FrmV7SubMenuSHI
     Private Sub Button19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button19.Click
 
         Dim cDsp As New FrmV7PrintOutOrderPick(Info)
-        cDsp.ShowDialog()
+        cDsp.ShowDialog() : Me.Enabled = True
         cDsp.Dispose()
 
     End Sub
@@ -393,7 +393,7 @@ Public Class FrmV7SubMenuSHI
     Private Sub Button20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button20.Click
 
         Dim cDsp As New FrmV7PrintOutOrderPickNeo(Info)
-        cDsp.ShowDialog()
+        cDsp.ShowDialog() : Me.Enabled = True
         cDsp.Dispose()
 
     End Sub
@@ -401,7 +401,7 @@ Public Class FrmV7SubMenuSHI
     Private Sub Button21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button21.Click
 
         Dim cDsp As New frmV7OrderSummary(Info)
-        cDsp.ShowDialog()
+        cDsp.ShowDialog() : Me.Enabled = True
         cDsp.Dispose()
 
     End Sub
@@ -409,7 +409,7 @@ Public Class FrmV7SubMenuSHI
     Private Sub Button22_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button22.Click
 
         Dim cDsp As New FrmV7PellelioFileOutput(Info, 1)
-        cDsp.ShowDialog()
+        cDsp.ShowDialog() : Me.Enabled = True
         cDsp.Dispose()
 
     End Sub

@@ -187,7 +187,7 @@ Public Class FrmV7SubMenuSHIPELLELIO
         Dim display As New FrmV7OrderShipList(Info)
         ' A form shown with ShowDialog is not disposed when it closes, so each caller disposes it
         ' after the dialog returns.
-        display.ShowDialog()
+        display.ShowDialog() : Me.Enabled = True
         display.Dispose()
     End Sub
 
@@ -198,7 +198,7 @@ Public Class FrmV7SubMenuSHIPELLELIO
     '''' <param name="e"></param>
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim display As New FrmV7OrderDataOutput(Info)
-        display.ShowDialog()
+        display.ShowDialog() : Me.Enabled = True
         display.Dispose()
     End Sub
 
@@ -210,7 +210,7 @@ Public Class FrmV7SubMenuSHIPELLELIO
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         ' The same form also serves Button16, which passes 1 instead of 0.
         Dim display As New FrmV7PellelioFileOutput(Info, 0)
-        display.ShowDialog()
+        display.ShowDialog() : Me.Enabled = True
         display.Dispose()
     End Sub
 
@@ -222,7 +222,7 @@ Public Class FrmV7SubMenuSHIPELLELIO
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         ' Button17 opens this form with 1 instead of 0.
         Dim display As New FrmV7PellelioDataInput(Info, 0)
-        display.ShowDialog()
+        display.ShowDialog() : Me.Enabled = True
         display.Dispose()
     End Sub
 
@@ -233,7 +233,7 @@ Public Class FrmV7SubMenuSHIPELLELIO
     '''' <param name="e"></param>
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         Dim display As New FrmV7ShipTrans(Info)
-        display.ShowDialog()
+        display.ShowDialog() : Me.Enabled = True
         display.Dispose()
     End Sub
 
@@ -244,7 +244,7 @@ Public Class FrmV7SubMenuSHIPELLELIO
     '''' <param name="e"></param>
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         Dim display As New FrmV7PrintOutDelvList(Info)
-        display.ShowDialog()
+        display.ShowDialog() : Me.Enabled = True
         display.Dispose()
     End Sub
 
@@ -255,7 +255,7 @@ Public Class FrmV7SubMenuSHIPELLELIO
     '''' <param name="e"></param>
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim dspTelePhone As New FrmV7TradeTelephone(Info)
-        dspTelePhone.ShowDialog()
+        dspTelePhone.ShowDialog() : Me.Enabled = True
         dspTelePhone.Dispose()
         ' Only the telephone order screen forces a garbage collection after closing.
         GC.Collect()
@@ -268,7 +268,7 @@ Public Class FrmV7SubMenuSHIPELLELIO
     '''' <param name="e"></param>
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim display As New FrmV7OrderDataInput(Info)
-        display.ShowDialog()
+        display.ShowDialog() : Me.Enabled = True
         display.Dispose()
     End Sub
 
@@ -279,7 +279,7 @@ Public Class FrmV7SubMenuSHIPELLELIO
     '''' <param name="e"></param>
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
         Dim display As New FrmV7PrintOutPackingProof(Info)
-        display.ShowDialog()
+        display.ShowDialog() : Me.Enabled = True
         display.Dispose()
     End Sub
 
@@ -290,7 +290,7 @@ Public Class FrmV7SubMenuSHIPELLELIO
     '''' <param name="e"></param>
     Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
         Dim display As New FrmV7PrintOutPickProof(Info)
-        display.ShowDialog()
+        display.ShowDialog() : Me.Enabled = True
         display.Dispose()
     End Sub
 
@@ -301,7 +301,7 @@ Public Class FrmV7SubMenuSHIPELLELIO
     '''' <param name="e"></param>
     Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
         Dim display As New FrmV7PrintOutPickList(Info)
-        display.ShowDialog()
+        display.ShowDialog() : Me.Enabled = True
         display.Dispose()
     End Sub
 
@@ -312,7 +312,7 @@ Public Class FrmV7SubMenuSHIPELLELIO
     '''' <param name="e"></param>
     Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
         Dim display As New FrmV7PickOrderDataOutput(Info)
-        display.ShowDialog()
+        display.ShowDialog() : Me.Enabled = True
         display.Dispose()
     End Sub
 
@@ -323,7 +323,7 @@ Public Class FrmV7SubMenuSHIPELLELIO
     '''' <param name="e"></param>
     Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
         Dim display As New FrmV7DelvSetting(Info)
-        display.ShowDialog()
+        display.ShowDialog() : Me.Enabled = True
         display.Dispose()
     End Sub
 
@@ -334,7 +334,7 @@ Public Class FrmV7SubMenuSHIPELLELIO
     '''' <param name="e"></param>
     Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button14.Click
         Dim display As New FrmV7ShipmentDataOutput(Info)
-        display.ShowDialog()
+        display.ShowDialog() : Me.Enabled = True
         display.Dispose()
     End Sub
 
@@ -345,7 +345,7 @@ Public Class FrmV7SubMenuSHIPELLELIO
     '''' <param name="e"></param>
     Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button15.Click
         Dim display As New FrmV7PrintOutOrderPick(Info)
-        display.ShowDialog()
+        display.ShowDialog() : Me.Enabled = True
         display.Dispose()
     End Sub
 
@@ -356,7 +356,7 @@ Public Class FrmV7SubMenuSHIPELLELIO
     '''' <param name="e"></param>
     Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click
         Dim display As New FrmV7PellelioFileOutput(Info, 1)
-        display.ShowDialog()
+        display.ShowDialog() : Me.Enabled = True
         display.Dispose()
     End Sub
 
@@ -367,7 +367,7 @@ Public Class FrmV7SubMenuSHIPELLELIO
     '''' <param name="e"></param>
     Private Sub Button17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button17.Click
         Dim display As New FrmV7PellelioDataInput(Info, 1)
-        display.ShowDialog()
+        display.ShowDialog() : Me.Enabled = True
         display.Dispose()
     End Sub
 
@@ -377,7 +377,7 @@ Public Class FrmV7SubMenuSHIPELLELIO
     ''' </summary>
     Private Sub Button18_Click(sender As Object, e As EventArgs) Handles Button18.Click
         Dim display As New FrmV7SetDeliverySlipNumberForNewTorleren(Info)
-        display.ShowDialog()
+        display.ShowDialog() : Me.Enabled = True
         display.Dispose()
     End Sub
 

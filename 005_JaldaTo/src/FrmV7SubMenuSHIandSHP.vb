@@ -154,7 +154,7 @@ Public Class FrmV7SubMenuSHIandSHP
 
         ' A form shown with ShowDialog is not disposed when it closes, so every child screen is
         ' disposed right after it returns.
-        orderShipList.ShowDialog()
+        orderShipList.ShowDialog() : Me.Enabled = True
         orderShipList.Dispose()
 
     End Sub
@@ -165,7 +165,7 @@ Public Class FrmV7SubMenuSHIandSHP
 
         Dim orderDataOutput As New FrmV7OrderDataOutput(info)
 
-        orderDataOutput.ShowDialog()
+        orderDataOutput.ShowDialog() : Me.Enabled = True
         orderDataOutput.Dispose()
 
     End Sub
@@ -176,7 +176,7 @@ Public Class FrmV7SubMenuSHIandSHP
 
         Dim pickOrderDataOutput As New FrmV7PickOrderDataOutput(info)
 
-        pickOrderDataOutput.ShowDialog()
+        pickOrderDataOutput.ShowDialog() : Me.Enabled = True
         pickOrderDataOutput.Dispose()
 
     End Sub
@@ -189,7 +189,7 @@ Public Class FrmV7SubMenuSHIandSHP
         ' picks between correction and phone order entry.
         Dim orderDataCorrect As New FrmV7OrderDataCorrect(info, 0)
 
-        orderDataCorrect.ShowDialog()
+        orderDataCorrect.ShowDialog() : Me.Enabled = True
         orderDataCorrect.Dispose()
 
     End Sub
@@ -200,7 +200,7 @@ Public Class FrmV7SubMenuSHIandSHP
 
         Dim shipmentDataInput As New FrmV7ShipmentDataInputV2(info)
 
-        shipmentDataInput.ShowDialog()
+        shipmentDataInput.ShowDialog() : Me.Enabled = True
         shipmentDataInput.Dispose()
 
     End Sub
@@ -211,7 +211,7 @@ Public Class FrmV7SubMenuSHIandSHP
 
         Dim pickShipmentDataInput As New FrmV7PickShipmentDataInput(info)
 
-        pickShipmentDataInput.ShowDialog()
+        pickShipmentDataInput.ShowDialog() : Me.Enabled = True
         pickShipmentDataInput.Dispose()
 
     End Sub
@@ -223,7 +223,7 @@ Public Class FrmV7SubMenuSHIandSHP
         ' Same screen as Button4, opened with 1.
         Dim orderDataCorrect As New FrmV7OrderDataCorrect(info, 1)
 
-        orderDataCorrect.ShowDialog()
+        orderDataCorrect.ShowDialog() : Me.Enabled = True
         orderDataCorrect.Dispose()
 
     End Sub
@@ -234,7 +234,7 @@ Public Class FrmV7SubMenuSHIandSHP
 
         Dim orderDataInput As New FrmV7OrderDataInput(info)
 
-        orderDataInput.ShowDialog()
+        orderDataInput.ShowDialog() : Me.Enabled = True
         orderDataInput.Dispose()
 
     End Sub
@@ -245,7 +245,7 @@ Public Class FrmV7SubMenuSHIandSHP
 
         Dim printOutProof As New FrmV7PrintOutProof(info)
 
-        printOutProof.ShowDialog()
+        printOutProof.ShowDialog() : Me.Enabled = True
         printOutProof.Dispose()
 
     End Sub
@@ -256,7 +256,7 @@ Public Class FrmV7SubMenuSHIandSHP
 
         Dim printOutPickProof As New FrmV7PrintOutPickProof(info)
 
-        printOutPickProof.ShowDialog()
+        printOutPickProof.ShowDialog() : Me.Enabled = True
         printOutPickProof.Dispose()
 
     End Sub
@@ -267,7 +267,7 @@ Public Class FrmV7SubMenuSHIandSHP
 
         Dim printOutOrderPick As New FrmV7PrintOutOrderPick(info)
 
-        printOutOrderPick.ShowDialog()
+        printOutOrderPick.ShowDialog() : Me.Enabled = True
         printOutOrderPick.Dispose()
 
     End Sub
@@ -278,7 +278,7 @@ Public Class FrmV7SubMenuSHIandSHP
 
         Dim printOutDelvList As New FrmV7PrintOutDelvList(info)
 
-        printOutDelvList.ShowDialog()
+        printOutDelvList.ShowDialog() : Me.Enabled = True
         printOutDelvList.Dispose()
 
     End Sub
@@ -289,7 +289,7 @@ Public Class FrmV7SubMenuSHIandSHP
 
         Dim shipmentFixation As New FrmV7ShipmentFixation(info)
 
-        shipmentFixation.ShowDialog()
+        shipmentFixation.ShowDialog() : Me.Enabled = True
         shipmentFixation.Dispose()
 
     End Sub
@@ -300,7 +300,7 @@ Public Class FrmV7SubMenuSHIandSHP
 
         Dim shipTrans As New FrmV7ShipTrans(info)
 
-        shipTrans.ShowDialog()
+        shipTrans.ShowDialog() : Me.Enabled = True
         shipTrans.Dispose()
 
     End Sub
@@ -311,7 +311,7 @@ Public Class FrmV7SubMenuSHIandSHP
 
         Dim shipmentDataOutput As New FrmV7ShipmentDataOutput(info)
 
-        shipmentDataOutput.ShowDialog()
+        shipmentDataOutput.ShowDialog() : Me.Enabled = True
         shipmentDataOutput.Dispose()
 
     End Sub
@@ -322,7 +322,7 @@ Public Class FrmV7SubMenuSHIandSHP
 
         Dim pickShipmentDataOutput As New FrmV7PickShipmentDataOutput(info)
 
-        pickShipmentDataOutput.ShowDialog()
+        pickShipmentDataOutput.ShowDialog() : Me.Enabled = True
         pickShipmentDataOutput.Dispose()
 
     End Sub

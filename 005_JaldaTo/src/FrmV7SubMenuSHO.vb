@@ -115,63 +115,63 @@ Public Class FrmV7SubMenuSHO
         Dim frmPickOrderShipList As New FrmV7PickOrderShipList(Info)
         ' Each screen opens modally, and this menu disposes it once ShowDialog returns. A form
         ' shown with ShowDialog is not disposed when it closes.
-        frmPickOrderShipList.ShowDialog()
+        frmPickOrderShipList.ShowDialog() : Me.Enabled = True
         frmPickOrderShipList.Dispose()
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         '集計表差異一覧
         Dim frmPickDiffOrderShipList As New FrmV7PickDiffOrderShipList(Info)
-        frmPickDiffOrderShipList.ShowDialog()
+        frmPickDiffOrderShipList.ShowDialog() : Me.Enabled = True
         frmPickDiffOrderShipList.Dispose()
     End Sub
 
     Private Sub Button3_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         '受注データファイル出力
         Dim frmOrderDataOutput As New FrmV7OrderDataOutput(Info)
-        frmOrderDataOutput.ShowDialog()
+        frmOrderDataOutput.ShowDialog() : Me.Enabled = True
         frmOrderDataOutput.Dispose()
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         '集計表受注データファイル出力
         Dim frmPickOrderDataOutput As New FrmV7PickOrderDataOutput(Info)
-        frmPickOrderDataOutput.ShowDialog()
+        frmPickOrderDataOutput.ShowDialog() : Me.Enabled = True
         frmPickOrderDataOutput.Dispose()
     End Sub
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         '集計表取引番号別数量訂正
         Dim frmPickTradeCorrect As New FrmV7PickTradeCorrect(Info)
-        frmPickTradeCorrect.ShowDialog()
+        frmPickTradeCorrect.ShowDialog() : Me.Enabled = True
         frmPickTradeCorrect.Dispose()
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         '集計表出荷確定ﾃﾞｰﾀﾌｧｲﾙ入力
         Dim frmPickShipmentDataInput As New FrmV7PickShipmentDataInput(Info)
-        frmPickShipmentDataInput.ShowDialog()
+        frmPickShipmentDataInput.ShowDialog() : Me.Enabled = True
         frmPickShipmentDataInput.Dispose()
     End Sub
 
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         '集計表リスト出力
         Dim frmPrintOutPickList As New FrmV7PrintOutPickList(Info)
-        frmPrintOutPickList.ShowDialog()
+        frmPrintOutPickList.ShowDialog() : Me.Enabled = True
         frmPrintOutPickList.Dispose()
     End Sub
 
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         '出荷確定
         Dim frmPickShipmentFixation As New FrmV7PickShipmentFixation(Info)
-        frmPickShipmentFixation.ShowDialog()
+        frmPickShipmentFixation.ShowDialog() : Me.Enabled = True
         frmPickShipmentFixation.Dispose()
     End Sub
 
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
         '出荷送信
         Dim f As New FrmV7ShipTrans(Info)
-        f.ShowDialog()
+        f.ShowDialog() : Me.Enabled = True
         f.Dispose()
     End Sub
 
@@ -181,13 +181,13 @@ Public Class FrmV7SubMenuSHO
         If Info.CHAIN_MODE = "16001" Then
             'チェーン専用の納品リスト出力
             Dim frmPrintDelvListForAlvofen As New FrmV7PrintOutDelvListForAlvofen(Info)
-            frmPrintDelvListForAlvofen.ShowDialog()
+            frmPrintDelvListForAlvofen.ShowDialog() : Me.Enabled = True
             frmPrintDelvListForAlvofen.Dispose()
 
         Else
             '集計表納品リスト出力
             Dim frmPrintDelvList As New FrmV7PrintOutDelvList(Info)
-            frmPrintDelvList.ShowDialog()
+            frmPrintDelvList.ShowDialog() : Me.Enabled = True
             frmPrintDelvList.Dispose()
 
         End If
@@ -196,14 +196,14 @@ Public Class FrmV7SubMenuSHO
     Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
         '集計表出荷確定ﾃﾞｰﾀﾌｧｲﾙ出力
         Dim frmPickShipmentDataOutput As New FrmV7PickShipmentDataOutput(Info)
-        frmPickShipmentDataOutput.ShowDialog()
+        frmPickShipmentDataOutput.ShowDialog() : Me.Enabled = True
         frmPickShipmentDataOutput.Dispose()
     End Sub
 
     Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
         'プルーフリスト出力
         Dim frmPrintOutPickProof As New FrmV7PrintOutPickProof(Info)
-        frmPrintOutPickProof.ShowDialog()
+        frmPrintOutPickProof.ShowDialog() : Me.Enabled = True
         frmPrintOutPickProof.Dispose()
     End Sub
 

@@ -156,7 +156,7 @@ Partial Public Class FrmV7SubMenuSHP
         ' child screen.
         Dim _FrmV7PickOrderShipList As FrmV7PickOrderShipList
         _FrmV7PickOrderShipList = New FrmV7PickOrderShipList(Info)
-        _FrmV7PickOrderShipList.ShowDialog()
+        _FrmV7PickOrderShipList.ShowDialog() : Me.Enabled = True
         _FrmV7PickOrderShipList.Dispose()
     End Sub
 
@@ -170,7 +170,7 @@ Partial Public Class FrmV7SubMenuSHP
 
         Dim _FrmV7PickDiffOrderShipList As FrmV7PickDiffOrderShipList
         _FrmV7PickDiffOrderShipList = New FrmV7PickDiffOrderShipList(Info)
-        _FrmV7PickDiffOrderShipList.ShowDialog()
+        _FrmV7PickDiffOrderShipList.ShowDialog() : Me.Enabled = True
         _FrmV7PickDiffOrderShipList.Dispose()
     End Sub
 
@@ -184,7 +184,7 @@ Partial Public Class FrmV7SubMenuSHP
 
         Dim _FrmV7OrderDataOutput As FrmV7OrderDataOutput
         _FrmV7OrderDataOutput = New FrmV7OrderDataOutput(Info)
-        _FrmV7OrderDataOutput.ShowDialog()
+        _FrmV7OrderDataOutput.ShowDialog() : Me.Enabled = True
         _FrmV7OrderDataOutput.Dispose()
     End Sub
 
@@ -198,7 +198,7 @@ Partial Public Class FrmV7SubMenuSHP
 
         Dim _FrmV7PickOrderDataOutput As FrmV7PickOrderDataOutput
         _FrmV7PickOrderDataOutput = New FrmV7PickOrderDataOutput(Info)
-        _FrmV7PickOrderDataOutput.ShowDialog()
+        _FrmV7PickOrderDataOutput.ShowDialog() : Me.Enabled = True
         _FrmV7PickOrderDataOutput.Dispose()
     End Sub
 
@@ -212,7 +212,7 @@ Partial Public Class FrmV7SubMenuSHP
 
         Dim _FrmV7PackingDataInput As FrmV7PackingDataInput
         _FrmV7PackingDataInput = New FrmV7PackingDataInput(Info)
-        _FrmV7PackingDataInput.ShowDialog()
+        _FrmV7PackingDataInput.ShowDialog() : Me.Enabled = True
         _FrmV7PackingDataInput.Dispose()
     End Sub
 
@@ -226,7 +226,7 @@ Partial Public Class FrmV7SubMenuSHP
 
         Dim _FrmV7ShipTrans As FrmV7ShipTrans
         _FrmV7ShipTrans = New FrmV7ShipTrans(Info)
-        _FrmV7ShipTrans.ShowDialog()
+        _FrmV7ShipTrans.ShowDialog() : Me.Enabled = True
         _FrmV7ShipTrans.Dispose()
     End Sub
 
@@ -240,7 +240,7 @@ Partial Public Class FrmV7SubMenuSHP
 
         Dim _FrmV7PrintOutDelvList As FrmV7PrintOutDelvList
         _FrmV7PrintOutDelvList = New FrmV7PrintOutDelvList(Info)
-        _FrmV7PrintOutDelvList.ShowDialog()
+        _FrmV7PrintOutDelvList.ShowDialog() : Me.Enabled = True
         _FrmV7PrintOutDelvList.Dispose()
     End Sub
 
@@ -254,7 +254,7 @@ Partial Public Class FrmV7SubMenuSHP
 
         Dim _FrmV7PrintOutPickProof As FrmV7PrintOutPickProof
         _FrmV7PrintOutPickProof = New FrmV7PrintOutPickProof(Info)
-        _FrmV7PrintOutPickProof.ShowDialog()
+        _FrmV7PrintOutPickProof.ShowDialog() : Me.Enabled = True
         _FrmV7PrintOutPickProof.Dispose()
     End Sub
 
@@ -268,7 +268,7 @@ Partial Public Class FrmV7SubMenuSHP
 
         Dim _FrmV7PrintOutPickList As FrmV7PrintOutPickList
         _FrmV7PrintOutPickList = New FrmV7PrintOutPickList(Info)
-        _FrmV7PrintOutPickList.ShowDialog()
+        _FrmV7PrintOutPickList.ShowDialog() : Me.Enabled = True
         _FrmV7PrintOutPickList.Dispose()
     End Sub
 

@@ -146,7 +146,7 @@ Public Class FrmV7SubMenuSHPGENBARYOKU
         ' The screen is disposed once ShowDialog returns, because a form closed from a dialog is
         ' hidden, not disposed. Button2 to Button10 follow the same pattern.
         Dim form As New FrmV7PickOrderShipList(Info)
-        form.ShowDialog()
+        form.ShowDialog() : Me.Enabled = True
         form.Dispose()
     End Sub
 
@@ -158,7 +158,7 @@ Public Class FrmV7SubMenuSHPGENBARYOKU
     ''' <remarks></remarks>
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim form As New FrmV7PickDiffOrderShipList(Info)
-        form.ShowDialog()
+        form.ShowDialog() : Me.Enabled = True
         form.Dispose()
     End Sub
 
@@ -170,7 +170,7 @@ Public Class FrmV7SubMenuSHPGENBARYOKU
     ''' <remarks></remarks>
     Private Sub Button3_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim form As New FrmV7OrderDataOutput(Info)
-        form.ShowDialog()
+        form.ShowDialog() : Me.Enabled = True
         form.Dispose()
     End Sub
 
@@ -182,7 +182,7 @@ Public Class FrmV7SubMenuSHPGENBARYOKU
     ''' <remarks></remarks>
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim form As New FrmV7PickOrderDataOutput(Info)
-        form.ShowDialog()
+        form.ShowDialog() : Me.Enabled = True
         form.Dispose()
     End Sub
 
@@ -194,7 +194,7 @@ Public Class FrmV7SubMenuSHPGENBARYOKU
     ''' <remarks></remarks>
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         Dim form As New FrmV7GenbaryokuFileOutput(Info)
-        form.ShowDialog()
+        form.ShowDialog() : Me.Enabled = True
         form.Dispose()
     End Sub
 
@@ -206,7 +206,7 @@ Public Class FrmV7SubMenuSHPGENBARYOKU
     ''' <remarks></remarks>
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         Dim form As New FrmV7GenbaryokuDataInput(Info)
-        form.ShowDialog()
+        form.ShowDialog() : Me.Enabled = True
         form.Dispose()
     End Sub
 
@@ -219,7 +219,7 @@ Public Class FrmV7SubMenuSHPGENBARYOKU
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         ' This local frm hides the field of the same name.
         Dim frm As New FrmV7ShipTrans(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 
@@ -232,7 +232,7 @@ Public Class FrmV7SubMenuSHPGENBARYOKU
     ''' <remarks></remarks>
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         Dim form As New FrmV7PrintOutDelvList(Info)
-        form.ShowDialog()
+        form.ShowDialog() : Me.Enabled = True
         form.Dispose()
     End Sub
 
@@ -244,7 +244,7 @@ Public Class FrmV7SubMenuSHPGENBARYOKU
     ''' <remarks></remarks>
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
         Dim form As New FrmV7PrintOutPickProof(Info)
-        form.ShowDialog()
+        form.ShowDialog() : Me.Enabled = True
         form.Dispose()
     End Sub
 
@@ -260,7 +260,7 @@ Public Class FrmV7SubMenuSHPGENBARYOKU
     '''</remarks>
     Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
         Dim form As New FrmV7PrintOutPickList(Info)
-        form.ShowDialog()
+        form.ShowDialog() : Me.Enabled = True
         form.Dispose()
     End Sub
     ''' <summary>

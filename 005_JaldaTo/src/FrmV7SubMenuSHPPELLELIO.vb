@@ -152,7 +152,7 @@ Public Class FrmV7SubMenuSHPPELLELIO
         Dim frm As New FrmV7PickOrderShipList(Info)
         ' A form shown with ShowDialog is not disposed when it closes, so each handler disposes it
         ' after the dialog returns.
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 
@@ -161,7 +161,7 @@ Public Class FrmV7SubMenuSHPPELLELIO
     '
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim frm As New FrmV7PickDiffOrderShipList(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 
@@ -170,7 +170,7 @@ Public Class FrmV7SubMenuSHPPELLELIO
     '
     Private Sub Button3_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim frm As New FrmV7OrderDataOutput(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 
@@ -179,7 +179,7 @@ Public Class FrmV7SubMenuSHPPELLELIO
     '
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim frm As New FrmV7PickOrderDataOutput(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 
@@ -189,7 +189,7 @@ Public Class FrmV7SubMenuSHPPELLELIO
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         '検品システム連携データ出力
         Dim frm As New FrmV7PickPellelioFileOutput(Info, 0)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 
@@ -199,7 +199,7 @@ Public Class FrmV7SubMenuSHPPELLELIO
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         '検品システム連携データ入力
         Dim frm As New FrmV7PickPellelioDataInput(Info, 0)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 
@@ -210,7 +210,7 @@ Public Class FrmV7SubMenuSHPPELLELIO
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         '出荷送信
         Dim frm As New FrmV7ShipTrans(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         Call frm.Dispose()
     End Sub
 
@@ -223,11 +223,11 @@ Public Class FrmV7SubMenuSHPPELLELIO
         ' one.
         If Info.CHAIN_MODE = "16001" Then
             Dim frm As New FrmV7PrintOutDelvListForAlvofen(Info)
-            frm.ShowDialog()
+            frm.ShowDialog() : Me.Enabled = True
             frm.Dispose()
         Else
             Dim frm As New FrmV7PrintOutDelvList(Info)
-            frm.ShowDialog()
+            frm.ShowDialog() : Me.Enabled = True
             frm.Dispose()
         End If
 
@@ -238,7 +238,7 @@ Public Class FrmV7SubMenuSHPPELLELIO
     '
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
         Dim frm As New FrmV7PrintOutPickProof(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 
@@ -248,7 +248,7 @@ Public Class FrmV7SubMenuSHPPELLELIO
     Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
         '集計表リスト出力 
         Dim frm As New FrmV7PrintOutPickList(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 
@@ -258,7 +258,7 @@ Public Class FrmV7SubMenuSHPPELLELIO
     Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
         '出荷確定ファイルの出力
         Dim frm As New FrmV7ShipmentDataOutput(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 
@@ -268,7 +268,7 @@ Public Class FrmV7SubMenuSHPPELLELIO
     Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
         '集計表出荷確定出力
         Dim frm As New FrmV7PickShipmentDataOutput(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 
@@ -278,7 +278,7 @@ Public Class FrmV7SubMenuSHPPELLELIO
     Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button15.Click
         '検品システム連携データ出力
         Dim frm As New FrmV7PickPellelioFileOutput(Info, 1)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 
@@ -288,7 +288,7 @@ Public Class FrmV7SubMenuSHPPELLELIO
     Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click
         '検品システム連携データ入力
         Dim frm As New FrmV7PickPellelioDataInput(Info, 1)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 

@@ -184,7 +184,7 @@ Public Class FrmV7SubMenuSHIGENBARYOKU
         ' disposed here once the dialog returns, and a new instance is created on every click.
         Dim frm As New FrmV7OrderShipList(Info)
 
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 
@@ -198,7 +198,7 @@ Public Class FrmV7SubMenuSHIGENBARYOKU
 
         Dim frm As New FrmV7OrderDataOutput(Info)
 
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 
@@ -212,7 +212,7 @@ Public Class FrmV7SubMenuSHIGENBARYOKU
     Private Sub Button5_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button5.Click
 
         Dim frm As New FrmV7GenbaryokuFileOutput(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
 
     End Sub
@@ -226,7 +226,7 @@ Public Class FrmV7SubMenuSHIGENBARYOKU
     Private Sub Button6_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button6.Click
 
         Dim frm As New FrmV7GenbaryokuDataInput(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
 
     End Sub
@@ -240,7 +240,7 @@ Public Class FrmV7SubMenuSHIGENBARYOKU
     Private Sub Button7_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button7.Click
 
         Dim frm As New FrmV7ShipTrans(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
 
     End Sub
@@ -254,7 +254,7 @@ Public Class FrmV7SubMenuSHIGENBARYOKU
     Private Sub Button8_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button8.Click
 
         Dim frm As New FrmV7PrintOutDelvList(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
 
     End Sub
@@ -269,7 +269,7 @@ Public Class FrmV7SubMenuSHIGENBARYOKU
 
         Dim frm As New FrmV7TradeTelephone(Info)
 
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
 
     End Sub
@@ -283,7 +283,7 @@ Public Class FrmV7SubMenuSHIGENBARYOKU
     Private Sub Button4_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button4.Click
 
         Dim frm As New FrmV7OrderDataInput(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
 
     End Sub
@@ -297,7 +297,7 @@ Public Class FrmV7SubMenuSHIGENBARYOKU
     Private Sub Button9_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button9.Click
 
         Dim frm As New FrmV7PrintOutPackingProof(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 
@@ -309,7 +309,7 @@ Public Class FrmV7SubMenuSHIGENBARYOKU
     ''' <remarks></remarks>
     Private Sub Button10_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button10.Click
         Dim frm As New FrmV7PrintOutPickProof(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
 
     End Sub
@@ -322,7 +322,7 @@ Public Class FrmV7SubMenuSHIGENBARYOKU
     ''' <remarks></remarks>
     Private Sub Button11_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button11.Click
         Dim frm As New FrmV7PrintOutPickList(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 
@@ -334,7 +334,7 @@ Public Class FrmV7SubMenuSHIGENBARYOKU
     ''' <remarks></remarks>
     Private Sub Button12_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button12.Click
         Dim frm As New FrmV7PickOrderDataOutput(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 
@@ -346,7 +346,7 @@ Public Class FrmV7SubMenuSHIGENBARYOKU
     ''' <remarks></remarks>
     Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
         Dim frm As New FrmV7DelvSetting(Info)
-        frm.ShowDialog()
+        frm.ShowDialog() : Me.Enabled = True
         frm.Dispose()
     End Sub
 #End Region

@@ -395,4 +395,39 @@ Public Class InvoicePaymentTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub V6InvoiceAndPaymentFileOutputWriteTheirRows()
+        TestRoot.Sql(root, "INSERT INTO INVOICE_LIST (IL_CHAIN_CD, IL_USER_CD, IL_INDEX, IL_PAYER_CD, IL_TRADE_NUMBER, IL_CLAIM_PRICE, IL_TOTAL_TAX, IL_END_DATE) VALUES ('" & V6 & "', '" & USR & "', 'L1', 'P01', 'T8', 2000, 200, '20261130')")
+        TestRoot.Sql(root, "INSERT INTO PAYMENT_LIST (PL_CHAIN_CD, PL_USER_CD, PL_PAYER_CD, PL_TRADE_NUMBER, PL_PAYMENT_PRICE, PL_END_DATE) VALUES ('" & V6 & "', '" & USR & "', 'P01', 'T8', 1800, '20261130')")
+        Dim inv As String = Output(New FrmInvoiceDataOutput(New clsShareInfo(root, V6, USR)), "inv6.csv")
+        Dim pay As String = Output(New FrmPaymentDataOutput(New clsShareInfo(root, V6, USR)), "pay6.csv")
+        Assert.True(said.Count = 2, String.Join("|", said))
+        Assert.Contains("T8", IO.File.ReadAllText(inv, Text.Encoding.GetEncoding("shift_jis")))
+        Assert.Contains("P01,,T8,,1800", IO.File.ReadAllText(pay, Text.Encoding.GetEncoding("shift_jis")))
+    End Sub
+
+    <Fact>
+    Public Sub V6PaymentDetailsShowsTheStoresPayments()
+        TestRoot.Sql(root, "INSERT INTO PAYMENT_LIST (PL_CHAIN_CD, PL_USER_CD, PL_PAYER_CD, PL_SHIPLOC_CD, PL_TRADE_NUMBER, PL_PAYMENT_PRICE, PL_END_DATE, PL_ADD_DATE) VALUES ('" & V6 & "', '" & USR & "', 'P01', 'S01', 'T7', 1800, '20261130', '2026-12-01 10:00:00')")
+        Dim f As New FrmPaymentDetails(New clsShareInfo(root, V6, USR), "P01", "S01", "20261101", "20261130") With {.strRcvDate = "2026/12/01 10:00:00"}
+        f.Show()
+        Assert.Empty(said)
+        Assert.Equal("T7", Ctl(Of TextBox)(f, "txtColB1").Text)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub V6InvoiceEdiEditShowsTheSlip()
+        CreditSale("T1", 10000, 1000, 5) : CreditSale("T2", 500, 50, 6)
+        TestRoot.Sql(root, "UPDATE CREDITSALE_LIST SET CL_ONLINE_TYPE = '1' WHERE CL_USER_CD = '" & USR & "' AND CL_TRADE_NUMBER = 'T1'")
+        Dim rows() As DataRow = TestRoot.Sql(root, "SELECT * FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "'").Select()
+        Dim start As Date = New Date(Now.Year, Now.Month, 1).AddMonths(-1)
+        Dim f As New FrmInvoiceEDIEdit(New clsShareInfo(root, V6, USR), rows, start.ToString("yyyyMMdd"), start.AddMonths(1).AddDays(-1).ToString("yyyyMMdd"))
+        f.Show()
+        Dim g As DataGridView = Ctl(Of DataGridView)(f, "grdEdit")
+        Assert.Equal("P01 S01 T1 1", Ctl(Of Label)(f, "lblKey").Text & "T1 " & g.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+        f.Close()
+        Assert.Empty(said)
+    End Sub
+
 End Class
