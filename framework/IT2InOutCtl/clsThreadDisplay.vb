@@ -1,3 +1,4 @@
+Imports System.IO
 Imports System.Threading
 
 Namespace IT2InOutCtl
@@ -6,6 +7,28 @@ Namespace IT2InOutCtl
         Private th As Thread
         Private frm As Form
         Private ReadOnly shown As New ManualResetEvent(False)
+
+        ''' <summary>処理中表示：DIR_XML に NonDisplay.xml があれば出さず、NewDisplay.xml があれば別プロセス IT2newDisp.exe（実行中ファイル RunInOut の間）、無ければ別スレッドの小窓</summary>
+        Public Shared Function StartFor(ByVal info As IT2ShareInfo.clsShareInfo) As clsThreadDisplay
+            If File.Exists(info.DIR_XML & "NonDisplay.xml") Then Return Nothing
+            If File.Exists(info.DIR_XML & "\NewDisplay.xml") Then
+                Try
+                    Using fs As FileStream = File.Create(info.DIR_WK & "\RunInOut")
+                    End Using
+                    Process.Start(info.DIR_BIN_NEW & "\IT2newDisp.exe", "1")
+                Catch ex As Exception
+                End Try
+                Return Nothing
+            End If
+            Dim d As New clsThreadDisplay
+            d.DisplayStartProc()
+            Return d
+        End Function
+
+        Public Shared Sub EndFor(ByVal info As IT2ShareInfo.clsShareInfo, ByVal d As clsThreadDisplay)
+            If d IsNot Nothing Then d.DisplayEndProc()
+            If File.Exists(info.DIR_WK & "\RunInOut") Then File.Delete(info.DIR_WK & "\RunInOut")
+        End Sub
 
         Public Sub DisplayStartProc()
             If th IsNot Nothing Then Return

@@ -119,10 +119,10 @@ Namespace IT2InOutCtl
                     Return False
                 End If
                 Me.Enabled = False
-                disp = StartDisplay()
+                disp = clsThreadDisplay.StartFor(info)
                 InputMain = New clsInputProcMain(info.DBECTL, info.CHAIN_CODE, info.USER_CODE, info.DIR_CHAIN_XML, info.HISTORY_OBJECT)
                 Dim ok As Boolean = InputMain.DataInput(DataID, def, file, InputType = 2)
-                EndDisplay(disp)
+                clsThreadDisplay.EndFor(info, disp)
                 disp = Nothing
                 Application.DoEvents()
                 Me.Activate()
@@ -139,7 +139,7 @@ Namespace IT2InOutCtl
                 MsgBox("ファイル入力処理にてエラーが発生しました" & vbCrLf & ex.Message & vbCrLf & ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
                 Return False
             Finally
-                If disp IsNot Nothing OrElse Not Me.Enabled Then EndDisplay(disp)
+                If disp IsNot Nothing OrElse Not Me.Enabled Then clsThreadDisplay.EndFor(info, disp)
                 Me.Enabled = True
             End Try
         End Function
@@ -169,28 +169,6 @@ Namespace IT2InOutCtl
                 "入力件数 　　　 ： " & InputMain.insertCSVCount & " 件"
             If InputMain.ErrMsg <> String.Empty Then msg &= vbCrLf & vbCrLf & InputMain.ErrMsg
             MsgBox(msg, If(InputMain.ErrMsg = String.Empty, MsgBoxStyle.Information, MsgBoxStyle.Exclamation), Me.Text)
-        End Sub
-
-        ''' <summary>処理中表示：DIR_XML に NonDisplay.xml があれば出さず、NewDisplay.xml があれば別プロセス IT2newDisp.exe（実行中ファイル RunInOut の間）、無ければ別スレッドの小窓</summary>
-        Private Function StartDisplay() As clsThreadDisplay
-            If File.Exists(info.DIR_XML & "NonDisplay.xml") Then Return Nothing
-            If File.Exists(info.DIR_XML & "\NewDisplay.xml") Then
-                Try
-                    Using fs As FileStream = File.Create(info.DIR_WK & "\RunInOut")
-                    End Using
-                    Process.Start(info.DIR_BIN_NEW & "\IT2newDisp.exe", "1")
-                Catch ex As Exception
-                End Try
-                Return Nothing
-            End If
-            Dim d As New clsThreadDisplay
-            d.DisplayStartProc()
-            Return d
-        End Function
-
-        Private Sub EndDisplay(ByVal d As clsThreadDisplay)
-            If d IsNot Nothing Then d.DisplayEndProc()
-            If File.Exists(info.DIR_WK & "\RunInOut") Then File.Delete(info.DIR_WK & "\RunInOut")
         End Sub
 
         Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked

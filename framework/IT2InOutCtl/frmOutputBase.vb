@@ -197,16 +197,16 @@ Namespace IT2InOutCtl
                 Dim ht As New IT2CommonLib.IT2EXHashTable
                 If grpWhere.Visible Then makeSQLWhere(ht) Else whereHash = ht
                 Me.Enabled = False
-                disp = StartDisplay()
+                disp = clsThreadDisplay.StartFor(info)
                 getOutData()
                 If OutDs.Tables(0).Rows.Count = 0 Then
-                    EndDisplay(disp) : disp = Nothing
+                    clsThreadDisplay.EndFor(info, disp) : disp = Nothing
                     Me.Activate()
                     MsgBox("該当データはありません", MsgBoxStyle.Information, Me.Text)
                     Return True
                 End If
                 Dim ok As Boolean = Out.OutputDS2CSV(OutDs, outFile, Out.OutXml.getHeaderUse)
-                EndDisplay(disp) : disp = Nothing
+                clsThreadDisplay.EndFor(info, disp) : disp = Nothing
                 Me.Activate()
                 If Not ok Then
                     MsgBox("ファイル出力処理にてエラーが発生しました" & vbCrLf & Out.ERR_MSG, MsgBoxStyle.Exclamation, Me.Text)
@@ -224,32 +224,10 @@ Namespace IT2InOutCtl
                 MsgBox("ファイル出力処理に失敗しました" & vbCrLf & ex.Message & vbCrLf & ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
                 result = False : Return False
             Finally
-                If disp IsNot Nothing OrElse Not Me.Enabled Then EndDisplay(disp)
+                If disp IsNot Nothing OrElse Not Me.Enabled Then clsThreadDisplay.EndFor(info, disp)
                 Me.Enabled = True
             End Try
         End Function
-
-        ''' <summary>処理中表示：DIR_XML に NonDisplay.xml があれば出さず、NewDisplay.xml があれば別プロセス IT2newDisp.exe（実行中ファイル RunInOut の間）、無ければ別スレッドの小窓</summary>
-        Private Function StartDisplay() As clsThreadDisplay
-            If File.Exists(info.DIR_XML & "NonDisplay.xml") Then Return Nothing
-            If File.Exists(info.DIR_XML & "\NewDisplay.xml") Then
-                Try
-                    Using fs As FileStream = File.Create(info.DIR_WK & "\RunInOut")
-                    End Using
-                    Process.Start(info.DIR_BIN_NEW & "\IT2newDisp.exe", "1")
-                Catch ex As Exception
-                End Try
-                Return Nothing
-            End If
-            Dim d As New clsThreadDisplay
-            d.DisplayStartProc()
-            Return d
-        End Function
-
-        Private Sub EndDisplay(ByVal d As clsThreadDisplay)
-            If d IsNot Nothing Then d.DisplayEndProc()
-            If File.Exists(info.DIR_WK & "\RunInOut") Then File.Delete(info.DIR_WK & "\RunInOut")
-        End Sub
 
         Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
             Using dlg As New SaveFileDialog
