@@ -198,6 +198,24 @@ Partial Public Class FrmV7OrderDataCorrect
                     deletePackWhere = New IT2CommonLib.IT2EXHashTable
                 End If
 
+                '集計表（明細・取引情報）のDELETE文作成。
+                If flagPickDataUse Then
+                    deletePackWhere.Add(scr.getExtraValue("PD_INDEX"), KeyIndexPickList)
+                    SQL = MySQLEdit.makeSelectDs2DeleteSQL(dsPickingData, deletePackWhere, "")
+                    If MyEngine.executeSQL(SQL) > 0 Then
+                        Return False
+                    End If
+                    deletePackWhere = New IT2CommonLib.IT2EXHashTable
+                    deletePackWhere.Add(scr.getExtraValue("P_INDEX"), KeyIndexPickList)
+                    scr.getSingleDBDataSet(MySelectDs1, "grpPickingIndex")
+                    SQL = MySQLEdit.makeSelectDs2DeleteSQL(MySelectDs1, deletePackWhere, "")
+                    If MyEngine.executeSQL(SQL) > 0 Then
+                        Return False
+                    End If
+                    SQL = Nothing
+                    deletePackWhere = New IT2CommonLib.IT2EXHashTable
+                End If
+
                 ' Mode 2 ends after the deletes and returns True without inserting anything.
                 If procMode = 2 Then
                     '再入力処理から呼び出ししている場合処理を中止
@@ -218,6 +236,20 @@ Partial Public Class FrmV7OrderDataCorrect
                 Return False
             End If
             SQL = Nothing
+
+            '集計表取引情報の登録
+            If flagPickDataUse Then
+                NewRow = Nothing
+                setPickingListData(NewKeyHash)
+                MyEngine.makeDataRowInsert(NewRow, "PICKING_ORDERSHIP_LIST_INSERT")
+                SQL = MySQLEdit.makeSQLInsert(NewRow, NewKeyHash)
+                If MyEngine.executeSQL(SQL) > 0 Then
+                    MsgBox(MyEngine.ERR_MSG, MsgBoxStyle.Exclamation, Me.Text)
+                    Return False
+                End If
+            End If
+            Dim pickChildIndex As Integer = 1
+            Dim drStoreInfoAry() As DataRow = Nothing
 
             For Each dr As DataRow In DetailDrAry
                 ' setDetailsData does not clear the table, so clearing here keeps header values
@@ -247,6 +279,23 @@ Partial Public Class FrmV7OrderDataCorrect
                         If Not setPackageStyleData(MyEngine, dr) Then
                             Return False
                         End If
+                    End If
+
+                    '店別情報が存在すれば集計表明細として登録。
+                    If flagPickDataUse AndAlso dsExistData(dsPickingData) AndAlso getTargetStoreInfo(dr, drStoreInfoAry) Then
+                        For Each drStore As DataRow In drStoreInfoAry
+                            UpdateSVHash.Clear()
+                            NewRow = Nothing
+                            setPickingDetailData(UpdateSVHash, dr, RowCount.ToString)
+                            setStoreInfoData(UpdateSVHash, dr, drStore, RowCount.ToString, pickChildIndex)
+                            pickChildIndex += 1
+                            MyEngine.makeDataRowInsert(NewRow, "PICKING_ORDERSHIP_DETAILS_INSERT")
+                            SQL = MySQLEdit.makeSQLInsert(NewRow, UpdateSVHash)
+                            If MyEngine.executeSQL(SQL) > 0 Then
+                                MsgBox(MyEngine.ERR_MSG, MsgBoxStyle.Exclamation, Me.Text)
+                                Return False
+                            End If
+                        Next
                     End If
 
                     RowCount += 1

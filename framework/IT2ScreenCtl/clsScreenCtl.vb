@@ -741,14 +741,14 @@ Namespace IT2ScreenCtl
             Next
         End Sub
 
-        ''' 行番号が count を超える行の部品を隠し、count 以下は表示する
+        ''' 行番号が count を超える行の部品を隠し、count 以下は表示する (画面定義で VISIBLE="FALSE" の部品は隠したまま)
         Public Sub setGroupObjectVisibleFlase(ByVal grp As String, ByVal count As Integer)
             If Not groupCtls.ContainsKey(grp) Then Exit Sub
             For Each c As Control In groupCtls(grp).Values
                 Dim m As System.Text.RegularExpressions.Match = System.Text.RegularExpressions.Regex.Match(c.Name, "^(.*[A-Za-z])(\d+)$")
                 '接頭辞が数字で終わる部品 (txt11 は txt1 の 1 行目)
                 If m.Success AndAlso m.Groups(2).Length > 1 AndAlso findBind("GROUP", m.Groups(1).Value) Is Nothing Then m = System.Text.RegularExpressions.Regex.Match(c.Name, "^(.+)(\d)$")
-                If m.Success AndAlso findBind("GROUP", m.Groups(1).Value) IsNot Nothing Then c.Visible = CInt(m.Groups(2).Value) <= count
+                If m.Success AndAlso findBind("GROUP", m.Groups(1).Value) IsNot Nothing Then c.Visible = CInt(m.Groups(2).Value) <= count AndAlso A(objDef(c.Name), "VISIBLE").ToUpper <> "FALSE"
             Next
         End Sub
 

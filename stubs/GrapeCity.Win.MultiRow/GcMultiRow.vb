@@ -58,6 +58,8 @@ Namespace GrapeCity.Win.MultiRow
             AddHandler _hs.ValueChanged, Sub() OnScrolled()
             AddHandler _tb.TextChanged, Sub() OnEditorChanged()
             AddHandler _cb.TextChanged, Sub() OnEditorChanged()
+            ' Mono の一覧選択のみのコンボは選んでも TextChanged を出さない
+            AddHandler _cb.SelectedIndexChanged, Sub() If _cb.DropDownStyle = ComboBoxStyle.DropDownList Then OnEditorChanged()
             AddHandler _tb.KeyDown, AddressOf EditorKeyDown
             AddHandler _cb.KeyDown, AddressOf EditorKeyDown
             AddHandler _tb.Leave, AddressOf EditorLeave

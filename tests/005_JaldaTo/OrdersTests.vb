@@ -14,6 +14,8 @@ Public Class OrdersTests
     Private ReadOnly said As New List(Of String), opened As New List(Of String)
     Private WithEvents answer As New Timer With {.Interval = 50, .Enabled = True}
     Private waits As Integer
+    ' 開いた明細画面で利用者がすること（Nothing なら題名を控えて閉じる）
+    Private inDialog As Action(Of Form)
 
     Public Sub New()
         For Each t As String In {"ORDERSHIP_LIST WHERE OL", "ORDERSHIP_DETAILS WHERE OD", "PICKING_ORDERSHIP_LIST WHERE POL", "PICKING_ORDERSHIP_DETAILS WHERE POD", "AUTO_TRADENUMBER WHERE AT"}
@@ -33,6 +35,10 @@ Public Class OrdersTests
             If f.GetType.Name = "MessageBoxForm" Then
                 said.Add(CStr(f.GetType.GetField("msgbox_text", fl).GetValue(f)))
                 CType(f.GetType.GetField("buttons", fl).GetValue(f), Button())(0).PerformClick()
+            ElseIf f.Modal AndAlso inDialog IsNot Nothing Then
+                Dim act As Action(Of Form) = inDialog
+                inDialog = Nothing
+                act(f)
             ElseIf f.Modal Then
                 ' 明細画面は読み込みが済むまで（最大 1 秒）待ってから題名と取引番号を控える
                 Dim no As String = f.Controls.Find("txtListCol1", True).Select(Function(c) c.Text).FirstOrDefault
@@ -290,7 +296,8 @@ Public Class OrdersTests
         Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance, gt As Type = GetType(GrapeCity.Win.MultiRow.GcMultiRow)
         grid.CurrentCellPosition = New GrapeCity.Win.MultiRow.CellPosition(0, grid.Rows(0).Cells(cell).CellIndex)
         gt.GetMethod("BeginEdit", fl).Invoke(grid, New Object() {True})
-        CType(gt.GetField(If(cell.StartsWith("Cbo"), "_cb", "_tb"), fl).GetValue(grid), Control).Text = text
+        Dim ed As Control = CType(gt.GetField(If(cell.StartsWith("Cbo"), "_cb", "_tb"), fl).GetValue(grid), Control)
+        If TypeOf ed Is ComboBox AndAlso CType(ed, ComboBox).DropDownStyle = ComboBoxStyle.DropDownList Then CType(ed, ComboBox).SelectedIndex = CType(ed, ComboBox).FindStringExact(text) Else ed.Text = text
         grid.EndEdit()
     End Sub
 
@@ -511,6 +518,60 @@ Public Class OrdersTests
         Assert.Equal("OK/7/3/7", s.DialogResult.ToString & "/" & String.Join("/", CDec(s.dsStoreInfo.Tables(0).Rows(0)("POD_DELV_SHIP_QUANT")).ToString("0"), CDec(s.dsStoreInfo.Tables(0).Rows(0)("POD_DELV_STOCKOUT_QUANT")).ToString("0"), s.valTotalShipQuant.ToString("0")))
         s.Close()
         Assert.Empty(said)
+    End Sub
+
+    <Fact>
+    Public Sub PhoneOrderEntryStoreAndPackageDialogsSaveAPickListAndPackagesThatTheSlipReopensWith()
+        Masters()
+        Dim info As New clsShareInfo(root, V7, USR)
+        Dim f As New FrmV7OrderDataCorrect(info, 1)
+        f.Show()
+        Ctl(Of ComboBox)(f, "cboKeyItem2").Text = "201:青山店"
+        Call_(f, "ProcAutoButton")
+        Ctl(Of TextBox)(f, "txtListCol1").Text = "20261215"
+        Ctl(Of TextBox)(f, "txtListCol2").Text = "20261218"
+        Ctl(Of TextBox)(f, "txtListCol6").Text = "青山店"
+        Dim line As DataRow = CType(Field(f, "DetailDrAry"), DataRow())(0), shown As DataRow = CType(Field(f, "DataSet1"), DataSet).Tables(0).Rows(0)
+        line("OD_ORDER_ITEM_CD") = "4901000000011" : line("OD_ITEM_NAME") = "りんごジュース" : line("OD_ORDER_QUANT") = 6 : line("OD_SHIP_QUANT") = 6
+        shown("Column1") = "4901000000011" : shown("Column6") = 6
+        inDialog = Sub(d)
+                       Dim g As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(d, "GcMultiRow1")
+                       Type_(g, "Cbo_Cell2", "201")
+                       Type_(g, "Txt_Cell4", "6")
+                       Type_(g, "Txt_Cell5", "4")
+                       Call_(d, "SaveAs")
+                   End Sub
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        Dim cell As GrapeCity.Win.MultiRow.Cell = grid.Rows(0).Cells("Btn_Cell18")
+        Call_(f, "GcMultiRow1_CellContentClick", grid, New GrapeCity.Win.MultiRow.CellEventArgs(0, cell.CellIndex, cell.Name, GrapeCity.Win.MultiRow.CellScope.Row))
+        Assert.Equal("4", CDec(line("OD_SHIP_QUANT")).ToString("0"))
+        inDialog = Sub(d)
+                       Dim g As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(d, "GcMultiRow1")
+                       Call_(d, "btnRowAdd_Click", Nothing, EventArgs.Empty)
+                       Type_(g, "Txt_Cell1", "L1")
+                       Type_(g, "Txt_Cell3", "4")
+                       Call_(d, "SaveAs")
+                   End Sub
+        cell = grid.Rows(0).Cells("Btn_Cell19")
+        Call_(f, "GcMultiRow1_CellContentClick", grid, New GrapeCity.Win.MultiRow.CellEventArgs(0, cell.CellIndex, cell.Name, GrapeCity.Win.MultiRow.CellScope.Row))
+        f.GetType.GetField("editMeisai", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, True)
+        Call_(f, "ProcSaveButton")
+        f.Close()
+        Assert.Contains("保存が完了しました", said)
+        Assert.Equal("0000000500/青山店/201:6.000/4.000", Scalar("SELECT CONCAT(POL_TRADE_NUMBER, '/', POL_DIRCT_DELV_NAME, '/', POD_FINL_DELV_CD, ':', POD_DELV_ORDER_QUANT, '/', POD_DELV_SHIP_QUANT) FROM PICKING_ORDERSHIP_LIST INNER JOIN PICKING_ORDERSHIP_DETAILS ON POD_INDEX = POL_INDEX WHERE POL_USER_CD = 'ORDTEST' AND POD_LINE_NO = (SELECT OD_LINE_NO FROM ORDERSHIP_DETAILS INNER JOIN ORDERSHIP_LIST ON OL_INDEX = OD_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500')"))
+        Assert.Equal("L1/4", Scalar("SELECT CONCAT(SP_LOT_NUMBER, '/', CAST(SP_SHIP_PACK_QUANT AS SIGNED)) FROM SHIP_PACKAGE_STYLE INNER JOIN ORDERSHIP_LIST ON OL_INDEX = SP_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
+        Dim again As New FrmV7OrderDataCorrect(info, 1)
+        again.Show()
+        Ctl(Of ComboBox)(again, "cboKeyItem1").Text = "0000000500"
+        Ctl(Of ComboBox)(again, "cboKeyItem2").Text = "201:青山店"
+        Call_(again, "ProcEditButton")
+        Assert.Equal(1, CType(Field(again, "dsPickingData"), DataSet).Tables(0).Rows.Count)
+        For Each flag As String In {"editMeisai", "blnDataChange", "FlagDetailChange"}
+            again.GetType.GetField(flag, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(again, True)
+        Next
+        Call_(again, "ProcSaveButton")
+        again.Close()
+        Assert.Equal("1/1/4.000", Scalar("SELECT CONCAT((SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST'), '/', COUNT(*), '/', MAX(POD_DELV_SHIP_QUANT)) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'"))
     End Sub
 
 End Class
