@@ -2,7 +2,7 @@ Imports System.IO
 
 ''' <summary>
 ''' テストの実行環境：runtime\ の写し（R\conf, R\xml ...）と、テスト用データベース quateren_test
-''' （scripts/test.sh が作る）を指す conf\IT2DBConf.xml。
+''' （scripts/test.sh が作る。AE_DB_CONF があればその設定）を指す conf\IT2DBConf.xml。
 ''' </summary>
 Public Module TestRoot
 
@@ -22,7 +22,12 @@ Public Module TestRoot
         Directory.CreateDirectory(Path.Combine(root, "bin"))
         Directory.CreateDirectory(Path.Combine(root, "wk"))
         Dim conf As String = Path.Combine(root, "conf", "IT2DBConf.xml")
-        File.WriteAllText(conf, System.Text.RegularExpressions.Regex.Replace(File.ReadAllText(conf), "<DATABASE>.*</DATABASE>", "<DATABASE>quateren_test</DATABASE>"))
+        Dim given As String = Environment.GetEnvironmentVariable("AE_DB_CONF")
+        If Not String.IsNullOrEmpty(given) Then
+            File.Copy(given, conf, True)
+        Else
+            File.WriteAllText(conf, System.Text.RegularExpressions.Regex.Replace(File.ReadAllText(conf), "<DATABASE>.*</DATABASE>", "<DATABASE>quateren_test</DATABASE>"))
+        End If
         Return root
     End Function
 

@@ -834,7 +834,7 @@ Public Class FrmInvoiceCorrect
                 Dim DBColumn As String
                 DBColumn = scr.getGroupBindDBColumnName(sourceName)
 
-                Dim ColumnType As Type
+                Dim ColumnType As Integer
                 ColumnType = scr.getGroupBindDBColumnType(sourceName)
 
                 'detailrowの取り出し

@@ -107,7 +107,7 @@ Public Class FrmInvoiceList
                 End If
 
                 Dim oFrmInvoiceCorrect As New FrmInvoiceCorrect(info, cmbPayerCd.Text, str.text, cmbStart.Text, cmbEnd.Text, endFLG, retDataRow)
-                oFrmInvoiceCorrect.ShowDialog()
+                oFrmInvoiceCorrect.ShowDialog() : Me.Enabled = True
                 ' A form shown with ShowDialog is not disposed when it closes, so it is disposed
                 ' here.
                 oFrmInvoiceCorrect.Dispose()

@@ -154,7 +154,7 @@ Public Class FrmInvoicePaymentDiffList
 
         Try
             Dim frmDetails As New FrmInvoicePaymentDiffDetails(info, strPayerCd, strShiplocCd, strStart, strEnd)
-            frmDetails.ShowDialog()
+            frmDetails.ShowDialog() : Me.Enabled = True
             ' ShowDialog does not dispose the form on close, so it is disposed here once the
             ' dialog returns.
             frmDetails.Dispose()

@@ -169,7 +169,7 @@ Partial Public Class frmV7InvoiceList
                         Return
                     End If
                     Dim frmStore As New CyveVex.FrmV7StoreMasterList(Info)
-                    frmStore.ShowDialog()
+                    frmStore.ShowDialog() : Me.Enabled = True
                     ' The master may have changed while the dialog was open, so its combo is
                     ' rebuilt.
                     MakeComboShipLoc()
@@ -178,7 +178,7 @@ Partial Public Class frmV7InvoiceList
                         Return
                     End If
                     Dim frmPayer As New CyveVex.FrmV7PayerMaster(Info)
-                    frmPayer.ShowDialog()
+                    frmPayer.ShowDialog() : Me.Enabled = True
                     MakeComboPayerCd()
             End Select
             ' The list is rebound after either master dialog, even if nothing changed.

@@ -403,7 +403,7 @@ Partial Public Class frmV7InvoiceListGeneral
                     Dim oFrmStoreMst As CyveVex.FrmV7StoreMasterList = New CyveVex.FrmV7StoreMasterList(Info)
 
                     ' ShowDialog is modal, so the rebuild below runs only after the dialog closes.
-                    oFrmStoreMst.ShowDialog()
+                    oFrmStoreMst.ShowDialog() : Me.Enabled = True
 
                 Case 1  '払出先マスタ更新
 
@@ -411,7 +411,7 @@ Partial Public Class frmV7InvoiceListGeneral
 
                     Dim oFrmStoreMst As CyveVex.FrmV7PayerMaster = New CyveVex.FrmV7PayerMaster(Info)
 
-                    oFrmStoreMst.ShowDialog()
+                    oFrmStoreMst.ShowDialog() : Me.Enabled = True
             End Select
 
             '2018/02/22 ADD ----->>>>>

@@ -327,7 +327,7 @@ Partial Public Class FrmNonPackPreFixation
         ctlToolBer.Enabled = False                      '2012/09/11 追加
         ctlToolBer2.Enabled = False                     '2012/09/11 追加
         ToolBar1.Enabled = False                         'ADD 2013/3/22
-        FrmNonPackNoCreate.ShowDialog()
+        FrmNonPackNoCreate.ShowDialog() : Me.Enabled = True
         ' A form shown with ShowDialog is not disposed on close, so it is disposed here.
         FrmNonPackNoCreate.Dispose()
         ' The controls disabled above are restored whatever the dialog returned.
@@ -389,7 +389,7 @@ Partial Public Class FrmNonPackPreFixation
         NonPack.intSelectMode = 0
 
         Dim FrmNonPackFix As New FrmNonPackFixation(Info, NonPack)  'CHG 2013/04/05 汎用リスト表示編修 ===============================================
-        FrmNonPackFix.ShowDialog()
+        FrmNonPackFix.ShowDialog() : Me.Enabled = True
         FrmNonPackFix.Dispose()
 
         '2012/07/19 追加

@@ -442,7 +442,7 @@ Public Class FrmNonPackSelect
                 NonPack.pSellerBranch = txtSellerBranch.Text.Trim()
                 NonPack.pShipCd = txtShipCd.Text.Trim()
                 Dim ShipFixSelect As New FrmNonPackPreFixation(Info, NonPack)
-                ShipFixSelect.ShowDialog()
+                ShipFixSelect.ShowDialog() : Me.Enabled = True
                 ShipFixSelect.Dispose()
 
                 btnNew.Enabled = True
@@ -503,7 +503,7 @@ Public Class FrmNonPackSelect
             NonPack.sProc_Date_Name = lblTargetDate.Text()
             NonPack.intSelectMode = 1
             Dim ShipFixSelect As New FrmNonPackFixation(Info, NonPack)
-            ShipFixSelect.ShowDialog()
+            ShipFixSelect.ShowDialog() : Me.Enabled = True
             ShipFixSelect.Dispose()
             Me.Enabled = True
         Else

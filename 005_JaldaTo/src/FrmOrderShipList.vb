@@ -37,7 +37,7 @@ Public Class FrmOrderShipList
 
             ' ShowDialog blocks until the detail dialog closes, so the reload below sees any
             ' changes made there.
-            dtlFrm.ShowDialog()
+            dtlFrm.ShowDialog() : Me.Enabled = True
             ' A form shown with ShowDialog is not disposed when it closes, so it is disposed here.
             dtlFrm.Dispose()
 

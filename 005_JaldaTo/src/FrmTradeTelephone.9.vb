@@ -154,7 +154,7 @@ Partial Public Class FrmTradeTelephone
 
     Private Sub ToolBar3_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar3.ButtonClick
         ItemMaster = New CyveVex.FrmItemMaster(Info)
-        ItemMaster.ShowDialog()
+        ItemMaster.ShowDialog() : Me.Enabled = True
         ' The detail combo lists are rebuilt only after the modal item master returns.
         makeDetailComboBox(True)
 

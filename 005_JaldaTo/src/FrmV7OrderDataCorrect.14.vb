@@ -469,6 +469,7 @@ Partial Public Class FrmV7OrderDataCorrect
             '店別ピッキング情報登録フォームオープン
             Dim frmstInfo As New FrmV7StoreInfoInput(Info, ListDr, demDetailDr, dsPickingData, scrMode, demProcMode, hashStoreInfo)
             Dim dlgResult As DialogResult = frmstInfo.ShowDialog()
+            Me.Enabled = True
             'マスタにセットした金額データセット
             dsPickingData = frmstInfo.dsStoreInfo.Copy()
             If dlgResult = DialogResult.OK Then

@@ -40,11 +40,11 @@ Public Class FrmV7OrderShipList
 
             If strType = "1" Then
                 Dim frm As New FrmV7OrderDataCorrect(Info, strDetailKeyNo)
-                frm.ShowDialog()
+                frm.ShowDialog() : Me.Enabled = True
                 frm.Dispose()
             Else
                 Dim frm As New FrmV7TradeCorrect(Info, strDetailKeyNo)
-                frm.ShowDialog()
+                frm.ShowDialog() : Me.Enabled = True
                 frm.Dispose()
             End If
 

@@ -150,7 +150,7 @@ Partial Public Class FrmV7PackingDataInput
                          "送信画面を表示しますか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Information, _
                          scr.getMyTitle) = MsgBoxResult.Yes Then
                 Dim frmT As New FrmV7ShipTrans(info)
-                frmT.ShowDialog()
+                frmT.ShowDialog() : Me.Enabled = True
                 ' A form shown with ShowDialog is not disposed when it closes, so it is disposed
                 ' here.
                 frmT.Dispose()

@@ -171,7 +171,7 @@ Public Class FrmV7PellelioDataInput : Inherits FrmV7PackingDataInput
                 MsgBoxStyle.Information Or MsgBoxStyle.YesNo, scr.getMyTitle) = MsgBoxResult.Yes Then
 
                 Dim sFrm As New FrmV7ShipTrans(info)
-                sFrm.ShowDialog()
+                sFrm.ShowDialog() : Me.Enabled = True
                 sFrm.Dispose()
 
             End If

@@ -13,7 +13,7 @@ Public Class FrmV7PickOrderShipList
     Public Overrides Sub gotoDetailsForm(ByVal strDetailKeyNo As String)
         Try
             Dim frm As New FrmV7PickTradeCorrect(Info, strDetailKeyNo)
-            frm.ShowDialog()
+            frm.ShowDialog() : Me.Enabled = True
             frm.Dispose()
             SearchButtonClick(True)
         Catch ex As Exception

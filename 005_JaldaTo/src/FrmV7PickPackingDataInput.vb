@@ -162,7 +162,7 @@ Partial Public Class FrmV7PickPackingDataInput : Inherits IT2InOutCtl.FrmV7Input
                       MsgBoxStyle.YesNo + MsgBoxStyle.Information, scr.getMyTitle()) = MsgBoxResult.Yes Then
                 '送信登録画面へ
                 Dim NextFrm As New FrmV7ShipTrans(info)
-                NextFrm.ShowDialog()
+                NextFrm.ShowDialog() : Me.Enabled = True
                 ' A form shown with ShowDialog is not disposed when it closes, so it is disposed
                 ' here.
                 NextFrm.Dispose()

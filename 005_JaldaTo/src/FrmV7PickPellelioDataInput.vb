@@ -173,7 +173,7 @@ Public Class FrmV7PickPellelioDataInput
 					  "送信画面を表示しますか？", MsgBoxStyle.YesNo Or vbInformation, _
 					  scr.getMyTitle) = MsgBoxResult.Yes Then
 				Dim form As FrmV7ShipTrans = New FrmV7ShipTrans(info)
-				form.ShowDialog()
+				form.ShowDialog() : Me.Enabled = True
 				form.Dispose()
 			End If
 			Return True

@@ -413,7 +413,7 @@ Public Class FrmV7PickShipmentFixation
                 If MsgBox("出荷送信対象のデータがあります" & vbCrLf & _
                   "集計表出荷送信画面を開きますか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes Then
                     Dim ShowForm As New FrmV7ShipTrans(Info)
-                    ShowForm.ShowDialog()
+                    ShowForm.ShowDialog() : Me.Enabled = True
                     ShowForm.Dispose()
                 End If
             End If

@@ -1087,7 +1087,7 @@ Public Class FrmV7ShipmentDataCreate
             Dim frmV7PackQuantInput As New FrmV7PackQuantInput(Info, dsList, strEditDataWhere, mode)
             ' dsList is passed as is; the save steps read each row's PACK_QUANT_COL_NAME from this
             ' same DataSet.
-            frmV7PackQuantInput.ShowDialog()
+            frmV7PackQuantInput.ShowDialog() : Me.Enabled = True
             frmV7PackQuantInput.Dispose()
 
         Catch ex As Exception
@@ -1692,7 +1692,7 @@ Public Class FrmV7ShipmentDataCreate
             If checkShipTransData() _
             AndAlso MsgBox("出荷送信対象のデータがあります" & vbCrLf & "出荷送信画面を開きますか？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.Yes Then
                 Dim frmv7ShipTrans As New FrmV7ShipTrans(Info)
-                frmv7ShipTrans.ShowDialog()
+                frmv7ShipTrans.ShowDialog() : Me.Enabled = True
                 frmv7ShipTrans.Dispose()
             End If
 

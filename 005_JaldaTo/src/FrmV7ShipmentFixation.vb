@@ -523,13 +523,13 @@ Public Class FrmV7ShipmentFixation
                     If Info.CHAIN_MODE = eChainMode.V2Ralterel Then
                         Dim paraFrom As New FrmV7NonPackShipTrans(Info)
 
-                        paraFrom.ShowDialog()
+                        paraFrom.ShowDialog() : Me.Enabled = True
                         paraFrom.Dispose()
                     Else
 
                         Dim paraFrom As New FrmV7ShipTrans(Info)
 
-                        paraFrom.ShowDialog()
+                        paraFrom.ShowDialog() : Me.Enabled = True
                         paraFrom.Dispose()
                     End If
 

@@ -1913,7 +1913,7 @@ Public Class FrmV7TradeCorrect
         Try
             ' The form is modal and is disposed as soon as it closes.
             Dim frm As New FrmV7ShipPackageStyle(Info, strListIndex, strDetailIndex, dtPackStyle)
-            frm.ShowDialog()
+            frm.ShowDialog() : Me.Enabled = True
             frm.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)

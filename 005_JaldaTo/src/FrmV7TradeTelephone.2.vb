@@ -451,7 +451,7 @@ Partial Public Class FrmV7TradeTelephone
             '商品マスタ画面表示
             Dim winMaster As New CyveVex.FrmV7ItemMasterList(Info)
             ' The master list is modal, and the grid is rebuilt only after it closes.
-            winMaster.ShowDialog()
+            winMaster.ShowDialog() : Me.Enabled = True
             winMaster.Dispose()
 
             '商品マスタ選択後の処理

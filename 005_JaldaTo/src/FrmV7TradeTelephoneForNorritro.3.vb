@@ -325,7 +325,7 @@ Partial Public Class FrmV7TradeTelephoneForNorritro
             If Me.GcMultiRow1.IsCurrentCellInEditMode = True Then Me.GcMultiRow1.EndEdit()  'IM_YOBI3に以前値保持するため
 
             Dim itemMstFrm As New FrmV7ItemMasterList(Me.info)
-            itemMstFrm.ShowDialog()
+            itemMstFrm.ShowDialog() : Me.Enabled = True
             itemMstFrm.Dispose()
 
             ' The item combo is rebuilt after the master dialog closes, so items added or changed

@@ -178,7 +178,7 @@ Public Class FrmV7CoopItemMasterList
             ' The entry form is shown modally. The list is reloaded once it closes, whatever the
             ' result, so any changes appear.
             ItemMaster = New FrmV7CoopItemMaster(info)
-            ItemMaster.ShowDialog()
+            ItemMaster.ShowDialog() : Me.Enabled = True
 
             'データバインド
             DataReadProc()

@@ -250,7 +250,7 @@ Public Class FrmV7CoopStoreMasterList
             ' The dialog is modal. The list is reloaded after it closes, whatever the dialog
             ' result.
             StoreMaster = New FrmV7StoreMaster(info)
-            StoreMaster.ShowDialog()
+            StoreMaster.ShowDialog() : Me.Enabled = True
             '一覧再表示
             DataReadProc()
         Catch ex As Exception

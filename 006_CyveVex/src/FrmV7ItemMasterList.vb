@@ -279,7 +279,7 @@ Public Class FrmV7ItemMasterList
         Try
             ItemMaster = New FrmV7ItemMaster(Info)
 
-            ItemMaster.ShowDialog()
+            ItemMaster.ShowDialog() : Me.Enabled = True
             '再表示
             DataReadProc()
         Catch ex As Exception

@@ -418,7 +418,7 @@ Public Class FrmV7SellerMaster
         Try
             ' The dialog receives DataSet1 to fill, the current mode, keys and names, and cnt.
             twoOrMoreSeller = New CyveVex.FrmV7TwoOrMoreSellerMaster(Info, DataSet1, FLG_MODE, cmbSellerCd.Text, cmbGLNCd.Text, txtSellerNM.Text, txtSellerKANA.Text, cnt)
-            twoOrMoreSeller.ShowDialog()
+            twoOrMoreSeller.ShowDialog() : Me.Enabled = True
             twoOrMoreSeller.Dispose()
             twoOrMoreSeller = Nothing
             ' cnt counts dialog openings since the last reset, including openings where nothing

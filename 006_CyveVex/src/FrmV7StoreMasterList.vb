@@ -204,7 +204,7 @@ Public Class FrmV7StoreMasterList
 
         Try
             StoreMaster = New FrmV7StoreMaster(Info)
-            StoreMaster.ShowDialog()
+            StoreMaster.ShowDialog() : Me.Enabled = True
             ' The list is reloaded after the entry dialog closes, whatever the dialog's result.
             Call DataReadProc()
         Catch ex As Exception

@@ -520,7 +520,7 @@ Public Class FrmV7Receive
 
                 fmV7.DataSet1.AcceptChanges()
 
-                fmV7.ShowDialog()
+                fmV7.ShowDialog() : Me.Enabled = True
                 fmV7.Dispose()
             End If
 

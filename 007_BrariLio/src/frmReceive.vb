@@ -386,7 +386,7 @@ Public Class frmReceive
                 Next
                 ' AcceptChanges marks the new rows as unchanged before the dialog shows them.
                 res.DataSet1.AcceptChanges()
-                res.ShowDialog()
+                res.ShowDialog() : Me.Enabled = True
                 res.Dispose()
                 res = Nothing
             End If

@@ -47,6 +47,8 @@ Namespace IT2ScreenCtl
 
         Private Function Put(Of T As Control)(ByVal c As T, ByVal name As String, ByVal parent As Control, ByVal x As Integer, ByVal y As Integer, ByVal w As Integer, ByVal h As Integer) As T
             c.Name = name : c.SetBounds(x, y, w, h) : parent.Controls.Add(c)
+            ' 明細の行部品 (txtColF3 など) は列名 (txtColF) を Tag に持つ。画面はこの Tag で列のバインドと行番号を引く
+            If parent Is grpDetail AndAlso name Like "???Col?#*" Then c.Tag = name.TrimEnd("0123456789".ToCharArray)
             Return c
         End Function
 

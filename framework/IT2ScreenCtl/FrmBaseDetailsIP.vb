@@ -140,6 +140,8 @@ Namespace IT2ScreenCtl
 
         ''' 検索コンボの値で明細を絞って1ページ目から表示する
         Public Overridable Sub SearchComboChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+            ' 派生画面が自分の DataSet に読んだ明細 (FrmInvoiceCorrect の DetailsDataSet) は、行の属する DataSet で絞る
+            If detailDataRowAry.Length > 0 AndAlso detailDataRowAry(0).Table.DataSet IsNot Nothing Then detailDataSet = detailDataRowAry(0).Table.DataSet
             scr.setGroupDBDataSet(detailDataSet, grpDetail.Name)
             scr.getGroupDBDataRowArray(detailDataRowAry, grpDetail.Name, scr.getComboSQLWhere(grpSearch.Name))
             txtPageNow.Text = "1"

@@ -372,12 +372,19 @@ Public Class InvoicePaymentTests
     <Fact>
     Public Sub V6InvoiceCorrectionShowsTheStoresCreditSales()
         CreditSale("T1", 10000, 1000, 5)
-        TestRoot.Sql(root, "UPDATE CREDITSALE_LIST SET CL_CLAIM_SIGN = '-', CL_ONLINE_TYPE = '0' WHERE CL_USER_CD = '" & USR & "'")
+        TestRoot.Sql(root, "UPDATE CREDITSALE_LIST SET CL_CLAIM_SIGN = '-', CL_ONLINE_TYPE = '0', CL_TAXTYPE_CD = '02', CL_TAX_RATE = 10 WHERE CL_USER_CD = '" & USR & "'")
         Dim rows() As DataRow = TestRoot.Sql(root, "SELECT * FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "'").Select()
         Dim start As String = New Date(Now.Year, Now.Month, 1).AddMonths(-1).ToString("yyyyMMdd"), last As String = New Date(Now.Year, Now.Month, 1).AddDays(-1).ToString("yyyyMMdd")
         Dim f As New FrmInvoiceCorrect(New clsShareInfo(root, V6, USR), "P01", "S01", start, last, True, rows)
         f.Show()
         Assert.Equal("T1 -10000", Ctl(Of TextBox)(f, "txtColB1").Text & " " & CDec(Ctl(Of TextBox)(f, "txtColF1").Text).ToString("0"))
+        ' 金額を打ち直して保存：符号と金額に分け、税 (区分02・10%) を計算し直して書く
+        Dim amount As TextBox = Ctl(Of TextBox)(f, "txtColF1")
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(amount, {New KeyEventArgs(Keys.D8)})
+        amount.Text = "-8000"
+        ToolClick(f, "ToolBar4")
+        Assert.Equal({"保存してもよろしいですか？", "保存が完了しました"}, said.ToArray)
+        Assert.Equal("8000|-|800", Scalar("SELECT CONCAT(CAST(CL_CLAIM_PRICE AS SIGNED), '|', CL_CLAIM_SIGN, '|', CAST(CL_TOTAL_TAX AS SIGNED)) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "'"))
         f.Close()
     End Sub
 
