@@ -572,6 +572,15 @@ Public Class OrdersTests
         Call_(again, "ProcSaveButton")
         again.Close()
         Assert.Equal("1/1/4.000", Scalar("SELECT CONCAT((SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST'), '/', COUNT(*), '/', MAX(POD_DELV_SHIP_QUANT)) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'"))
+        Dim slip As String = Scalar("SELECT OL_INDEX FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'")
+        Dim gone As New FrmV7OrderDataCorrect(info, 1)
+        gone.Show()
+        Ctl(Of ComboBox)(gone, "cboKeyItem1").Text = "0000000500"
+        Ctl(Of ComboBox)(gone, "cboKeyItem2").Text = "201:青山店"
+        Call_(gone, "ProcDeleteButton")
+        Call_(gone, "ProcSaveButton")
+        gone.Close()
+        Assert.Equal("0/0/0/0", Scalar("SELECT CONCAT((SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'), '/', (SELECT COUNT(*) FROM SHIP_PACKAGE_STYLE WHERE SP_INDEX = '" & slip & "'), '/', (SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST'), '/', (SELECT COUNT(*) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'))"))
     End Sub
 
 End Class
