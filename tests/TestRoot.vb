@@ -56,4 +56,20 @@ Public Module TestRoot
         End Using
     End Function
 
+    ''' <summary>SQL の最初の行の最初の列（文字列）</summary>
+    Public Function Scalar(ByVal root As String, ByVal text As String) As String
+        Return Sql(root, text).Rows(0)(0) & ""
+    End Function
+
+    ''' <summary>画面の中の部品を名前で探す</summary>
+    Public Function Ctl(Of T As Control)(ByVal f As Form, ByVal name As String) As T
+        Return CType(f.Controls.Find(name, True)(0), T)
+    End Function
+
+    ''' <summary>取引先の設定（CHAIN_INFO.xml の &lt;USER&gt;）</summary>
+    Public Sub UserSetting(ByVal root As String, ByVal user As String, ByVal chain As String, ByVal xml As String)
+        Dim f As String = Path.Combine(root, "xml", chain, "CHAIN_INFO.xml")
+        File.WriteAllText(f, File.ReadAllText(f).Replace("</CHAIN_INFO>", "<USER><USER_CODE>" & user & "</USER_CODE>" & xml & "</USER></CHAIN_INFO>"))
+    End Sub
+
 End Module

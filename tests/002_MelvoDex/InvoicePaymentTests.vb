@@ -64,14 +64,6 @@ Public Class InvoicePaymentTests
             chain, USR, no, Now, price, tax, rate, If(claimAdded, "NOW()", "NULL")))
     End Sub
 
-    Private Function Scalar(ByVal sql As String) As String
-        Return TestRoot.Sql(root, sql).Rows(0)(0) & ""
-    End Function
-
-    Private Function Ctl(Of T As Control)(ByVal f As Form, ByVal name As String) As T
-        Return CType(f.Controls.Find(name, True)(0), T)
-    End Function
-
     ' 請求確定/送信：支払法人と締め日（月末）を選び「確認」
     Private Function FixSendConfirmed() As FrmV7InvoiceFixSend
         File.WriteAllText(Path.Combine(root, "xml", V7, "GN_PayerManage.xml"), "<GENERAL_XML><DATA><KEY1>PAYER_CD</KEY1><VALUE>P01</VALUE></DATA><DATA><KEY1>CLAIM_DAY</KEY1><KEY2>P01</KEY2><VALUE>99</VALUE></DATA></GENERAL_XML>")
@@ -98,8 +90,8 @@ Public Class InvoicePaymentTests
         Assert.Single(sent)
         Assert.Contains("T0000002", File.ReadAllText(sent(0), Text.Encoding.GetEncoding("shift_jis")))
         Dim w As String = " WHERE IS_USER_CD = '" & USR & "' AND IS_SEND_DATE IS NOT NULL AND IS_CLAIM_ADD_DATE IS NULL AND IS_EXTRA_TEXT1 = '" & monthEnd.ToString("yyyyMMdd") & "'"
-        Assert.Equal("2", Scalar("SELECT COUNT(*) FROM INVOICE_SOURCE" & w))
-        Assert.Equal("2", Scalar("SELECT COUNT(*) FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "' AND IL_PAYER_CD = 'P01' AND IL_END_DATE = '" & monthEnd.ToString("yyyyMMdd") & "'"))
+        Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM INVOICE_SOURCE" & w))
+        Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "' AND IL_PAYER_CD = 'P01' AND IL_END_DATE = '" & monthEnd.ToString("yyyyMMdd") & "'"))
         f.Close()
     End Sub
 
@@ -147,7 +139,7 @@ Public Class InvoicePaymentTests
         Ctl(Of TextBox)(f, "txtInFile").Text = file
         Ctl(Of Button)(f, "Button1").PerformClick()
         f.Close()
-        Assert.Equal("8000|640|9", Scalar("SELECT CONCAT(CAST(IS_CLAIM_PRICE AS SIGNED), '|', IS_TOTAL_TAX, '|', IS_SRC_DATA) FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_TRADE_NUMBER = 'N0000001'"))
+        Assert.Equal("8000|640|9", Scalar(root, "SELECT CONCAT(CAST(IS_CLAIM_PRICE AS SIGNED), '|', IS_TOTAL_TAX, '|', IS_SRC_DATA) FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_TRADE_NUMBER = 'N0000001'"))
     End Sub
 
     <Fact>
@@ -251,7 +243,7 @@ Public Class InvoicePaymentTests
         f.Key(Keys.F4)
         f.Close()
         Assert.Empty(said)
-        Assert.Equal("2", Scalar("SELECT COUNT(*) FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_CLAIM_ADD_DATE IS NOT NULL"))
+        Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_CLAIM_ADD_DATE IS NOT NULL"))
     End Sub
 
     ' V6 売掛データ 1 伝票 (11 月計上)
@@ -275,8 +267,8 @@ Public Class InvoicePaymentTests
         Assert.Equal("1432", Ctl(Of TextBox)(f, "txtTotal3").Text)
         ToolClick(f, "ToolBar3")
         Dim last As Date = New Date(Now.Year, Now.Month, 1).AddDays(-1)
-        Assert.Equal("2", Scalar("SELECT COUNT(*) FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "' AND IL_START_DATE = '" & last.ToString("yyyyMM01") & "' AND IL_END_DATE = '" & last.ToString("yyyyMMdd") & "'"))
-        Assert.Equal("0", Scalar("SELECT COUNT(*) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_CLAIMFIXED_DATE IS NULL"))
+        Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "' AND IL_START_DATE = '" & last.ToString("yyyyMM01") & "' AND IL_END_DATE = '" & last.ToString("yyyyMMdd") & "'"))
+        Assert.Equal("0", Scalar(root, "SELECT COUNT(*) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_CLAIMFIXED_DATE IS NULL"))
         CreditSale("T3", 3000, 300, 25)
         f.SearchButtonClick()
         f.Close()
@@ -297,7 +289,7 @@ Public Class InvoicePaymentTests
         Assert.Contains("送信が完了しました", said)
         Assert.Contains(said, Function(m) m.Contains("既に送信済"))
         Assert.Contains("T1", IO.File.ReadAllText(Directory.GetFiles(Path.Combine(edi, "inbox", "INV"))(0), Text.Encoding.GetEncoding("shift_jis")))
-        Assert.Equal("1", Scalar("SELECT COUNT(*) FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "' AND IL_TRANS_DATE IS NOT NULL"))
+        Assert.Equal("1", Scalar(root, "SELECT COUNT(*) FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "' AND IL_TRANS_DATE IS NOT NULL"))
     End Sub
 
     <Fact>
@@ -318,8 +310,8 @@ Public Class InvoicePaymentTests
         ToolClick(f, "ToolBar3")
         f.Close()
         Assert.Contains("確定解除が完了しました", said)
-        Assert.Equal("0", Scalar("SELECT COUNT(*) FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "'"))
-        Assert.Equal("2", Scalar("SELECT COUNT(*) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_CLAIMFIXED_DATE IS NULL"))
+        Assert.Equal("0", Scalar(root, "SELECT COUNT(*) FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "'"))
+        Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_CLAIMFIXED_DATE IS NULL"))
     End Sub
 
     <Fact>
@@ -356,7 +348,7 @@ Public Class InvoicePaymentTests
         Ctl(Of Button)(f, "Button1").PerformClick()
         f.Close()
         Assert.StartsWith("ファイル入力が完了しました", said.Last)
-        Assert.Equal("8000|640|1", Scalar("SELECT CONCAT(CAST(CL_CLAIM_PRICE AS SIGNED), '|', CL_TOTAL_TAX, '|', CL_ONLINE_TYPE) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_TRADE_NUMBER = 'N1'"))
+        Assert.Equal("8000|640|1", Scalar(root, "SELECT CONCAT(CAST(CL_CLAIM_PRICE AS SIGNED), '|', CL_TOTAL_TAX, '|', CL_ONLINE_TYPE) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_TRADE_NUMBER = 'N1'"))
     End Sub
 
     <Fact>
@@ -384,7 +376,7 @@ Public Class InvoicePaymentTests
         amount.Text = "-8000"
         ToolClick(f, "ToolBar4")
         Assert.Equal({"保存してもよろしいですか？", "保存が完了しました"}, said.ToArray)
-        Assert.Equal("8000|-|800", Scalar("SELECT CONCAT(CAST(CL_CLAIM_PRICE AS SIGNED), '|', CL_CLAIM_SIGN, '|', CAST(CL_TOTAL_TAX AS SIGNED)) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "'"))
+        Assert.Equal("8000|-|800", Scalar(root, "SELECT CONCAT(CAST(CL_CLAIM_PRICE AS SIGNED), '|', CL_CLAIM_SIGN, '|', CAST(CL_TOTAL_TAX AS SIGNED)) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "'"))
         f.Close()
     End Sub
 

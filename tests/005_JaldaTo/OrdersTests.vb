@@ -58,14 +58,6 @@ Public Class OrdersTests
         Next
     End Sub
 
-    Private Function Scalar(ByVal sql As String) As String
-        Return TestRoot.Sql(root, sql).Rows(0)(0) & ""
-    End Function
-
-    Private Function Ctl(Of T As Control)(ByVal f As Form, ByVal name As String) As T
-        Return CType(f.Controls.Find(name, True)(0), T)
-    End Function
-
     Private Function Call_(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
         Return target.GetType.GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Public).Invoke(target, args)
     End Function
@@ -116,19 +108,13 @@ Public Class OrdersTests
         Call_(f, "SaveAs")
         f.Close()
         Assert.Contains("保存が完了しました", said)
-        Assert.Equal("8.000/2.000/800", Scalar("SELECT CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = 'OT1' AND OD_INDEX_CHILD = '1'"))
-        Assert.Equal("13/1300/130", Scalar("SELECT CONCAT(OL_SHIP_QUANT_TOTAL, '/', OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, '/', OL_SHIP_TAX_TOTAL) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT1'"))
-    End Sub
-
-    ' 取引先の設定（CHAIN_INFO.xml の <USER>）
-    Private Sub UserSetting(ByVal chain As String, ByVal xml As String)
-        Dim f As String = Path.Combine(root, "xml", chain, "CHAIN_INFO.xml")
-        File.WriteAllText(f, File.ReadAllText(f).Replace("</CHAIN_INFO>", "<USER><USER_CODE>" & USR & "</USER_CODE>" & xml & "</USER></CHAIN_INFO>"))
+        Assert.Equal("8.000/2.000/800", Scalar(root, "SELECT CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = 'OT1' AND OD_INDEX_CHILD = '1'"))
+        Assert.Equal("13/1300/130", Scalar(root, "SELECT CONCAT(OL_SHIP_QUANT_TOTAL, '/', OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, '/', OL_SHIP_TAX_TOTAL) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT1'"))
     End Sub
 
     <Fact>
     Public Sub TradeCorrectionRefusesAShipQuantityOverTheOrder()
-        UserSetting(V7, "<CHAIN_OVER_ORDER>2</CHAIN_OVER_ORDER>")
+        UserSetting(root, USR, V7, "<CHAIN_OVER_ORDER>2</CHAIN_OVER_ORDER>")
         Dim f As New FrmV7TradeCorrect(New clsShareInfo(root, V7, USR), "0000000102")
         f.Show()
         Dim rows() As DataRow = CType(Field(f, "DetailsDataDataRowAry"), DataRow())
@@ -150,8 +136,8 @@ Public Class OrdersTests
         Call_(f, "SaveAs")
         f.Close()
         Assert.Contains("保存が完了しました", said)
-        Assert.Equal("0.000/10.000/01,5.000//", Scalar("SELECT GROUP_CONCAT(CONCAT(OD_SHIP_QUANT, '/', COALESCE(OD_STOCKOUT_QUANT, ''), '/', COALESCE(OD_STOCKOUT_CD, '')) ORDER BY OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = 'OT1'"))
-        Assert.Equal("5/500", Scalar("SELECT CONCAT(OL_SHIP_QUANT_TOTAL, '/', OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT1'"))
+        Assert.Equal("0.000/10.000/01,5.000//", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OD_SHIP_QUANT, '/', COALESCE(OD_STOCKOUT_QUANT, ''), '/', COALESCE(OD_STOCKOUT_CD, '')) ORDER BY OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = 'OT1'"))
+        Assert.Equal("5/500", Scalar(root, "SELECT CONCAT(OL_SHIP_QUANT_TOTAL, '/', OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT1'"))
     End Sub
 
     <Fact>
@@ -172,7 +158,7 @@ Public Class OrdersTests
         Ctl(Of TextBox)(g, "txtInFile").Text = out
         Ctl(Of Button)(g, "Button1").PerformClick()
         g.Close()
-        Assert.Equal("2", Scalar("SELECT COUNT(*) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_TRADE_NUMBER = '0000000301'"))
+        Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_TRADE_NUMBER = '0000000301'"))
     End Sub
 
     <Fact>
@@ -249,7 +235,7 @@ Public Class OrdersTests
         Ctl(Of TextBox)(g, "txtInFile").Text = out
         Ctl(Of Button)(g, "Button1").PerformClick()
         g.Close()
-        Assert.Equal("3.000,2.000", Scalar("SELECT GROUP_CONCAT(OD_ORDER_QUANT ORDER BY OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_CHAIN_CD = '" & V6 & "' AND OD_TRADE_NUMBER = '0000000802'"))
+        Assert.Equal("3.000,2.000", Scalar(root, "SELECT GROUP_CONCAT(OD_ORDER_QUANT ORDER BY OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_CHAIN_CD = '" & V6 & "' AND OD_TRADE_NUMBER = '0000000802'"))
     End Sub
 
     <Fact>
@@ -263,7 +249,7 @@ Public Class OrdersTests
         Ctl(Of TextBox)(g, "txtInFile").Text = file
         Ctl(Of Button)(g, "Button1").PerformClick()
         g.Close()
-        Assert.Equal("6.000,4.000", Scalar("SELECT GROUP_CONCAT(POD_DELV_ORDER_QUANT ORDER BY POD_DELV_LINE_NO) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'"))
+        Assert.Equal("6.000,4.000", Scalar(root, "SELECT GROUP_CONCAT(POD_DELV_ORDER_QUANT ORDER BY POD_DELV_LINE_NO) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'"))
         Ctl(Of TextBox)(f, "txtOutPath").Text = Path.Combine(root, "wk", "ds_out.csv")
         Ctl(Of Button)(f, "Button1").PerformClick()
         f.Close()
@@ -287,8 +273,8 @@ Public Class OrdersTests
         Call_(f, "SaveAs")
         f.Close()
         Assert.Contains("保存が完了しました", said)
-        Assert.Equal("201:5.000/1.000,202:4.000/0.000", Scalar("SELECT GROUP_CONCAT(CONCAT(POD_FINL_DELV_CD, ':', POD_DELV_SHIP_QUANT, '/', COALESCE(POD_DELV_STOCKOUT_QUANT, 0)) ORDER BY POD_FINL_DELV_CD) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST' AND POD_INDEX = 'OP2'"))
-        Assert.Equal("9.000", Scalar("SELECT DISTINCT POD_SHIP_QUANT FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST' AND POD_INDEX = 'OP2'"))
+        Assert.Equal("201:5.000/1.000,202:4.000/0.000", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(POD_FINL_DELV_CD, ':', POD_DELV_SHIP_QUANT, '/', COALESCE(POD_DELV_STOCKOUT_QUANT, 0)) ORDER BY POD_FINL_DELV_CD) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST' AND POD_INDEX = 'OP2'"))
+        Assert.Equal("9.000", Scalar(root, "SELECT DISTINCT POD_SHIP_QUANT FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST' AND POD_INDEX = 'OP2'"))
     End Sub
 
     ' 明細 1 行目のセルを編集して確定する（利用者の入力と同じ経路）
@@ -331,8 +317,8 @@ Public Class OrdersTests
         Call_(f, "ProcSaveButton")
         f.Close()
         Assert.Contains("保存が完了しました", said)
-        Assert.Equal("201/青山店/20261218/6.000", Scalar("SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500' AND OL_TEL_DATE IS NOT NULL"))
-        Assert.Equal("501", Scalar("SELECT AT_NXT_TRADENUM FROM AUTO_TRADENUMBER WHERE AT_USER_CD = 'ORDTEST'"))
+        Assert.Equal("201/青山店/20261218/6.000", Scalar(root, "SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500' AND OL_TEL_DATE IS NOT NULL"))
+        Assert.Equal("501", Scalar(root, "SELECT AT_NXT_TRADENUM FROM AUTO_TRADENUMBER WHERE AT_USER_CD = 'ORDTEST'"))
     End Sub
 
     <Fact>
@@ -354,7 +340,7 @@ Public Class OrdersTests
         Call_(f, "ProcSaveButton")
         f.Close()
         Assert.Contains("保存が完了しました", said)
-        Assert.Equal("12/1200/2.000", Scalar("SELECT CONCAT(OL_SHIP_QUANT_TOTAL, '/', OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, '/', OD_SHIP_QUANT) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_USER_CD = OL_USER_CD AND OD_INDEX = OL_INDEX AND OD_LINE_NO = '2' WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT1'"))
+        Assert.Equal("12/1200/2.000", Scalar(root, "SELECT CONCAT(OL_SHIP_QUANT_TOTAL, '/', OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, '/', OD_SHIP_QUANT) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_USER_CD = OL_USER_CD AND OD_INDEX = OL_INDEX AND OD_LINE_NO = '2' WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT1'"))
     End Sub
 
     <Fact>
@@ -378,7 +364,7 @@ Public Class OrdersTests
         Call_(f, "SaveAs")
         f.Close()
         Assert.Contains("保存が完了しました", said)
-        Assert.Equal("201/青山店/20261218/6.000/5.000", Scalar("SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT, '/', OD_SHIP_QUANT) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
+        Assert.Equal("201/青山店/20261218/6.000/5.000", Scalar(root, "SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT, '/', OD_SHIP_QUANT) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
     End Sub
 
     <Fact>
@@ -405,7 +391,7 @@ Public Class OrdersTests
         Call_(f, "SaveAs")
         f.Close()
         Assert.Contains("保存が完了しました", said)
-        Assert.Equal("201/青山店/01/20261218/6.000/600", Scalar("SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', OL_ROUTE_CD, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '1234564'"))
+        Assert.Equal("201/青山店/01/20261218/6.000/600", Scalar(root, "SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', OL_ROUTE_CD, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '1234564'"))
     End Sub
 
     <Fact>
@@ -433,8 +419,8 @@ Public Class OrdersTests
         Call_(f, "toolbtnRec_ButtonClick", Nothing, Nothing)
         f.Close()
         Assert.Contains("保存が完了しました", said)
-        Assert.Equal("S01/商事/201/青山店/20261218/6.000/600", Scalar("SELECT CONCAT(OL_SELLER_CD, '/', OL_SELLER_NAME, '/', OL_FINL_DELV_CD, '/', OL_FINL_DELV_NAME, '/', DATE_FORMAT(OL_FINL_DELV_DATE, '%Y%m%d'), '/', OD_SHIP_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000700'"))
-        Assert.Equal("701", Scalar("SELECT AT_NXT_TRADENUM FROM AUTO_TRADENUMBER WHERE AT_CHAIN_CD = '" & V6 & "' AND AT_USER_CD = 'ORDTEST'"))
+        Assert.Equal("S01/商事/201/青山店/20261218/6.000/600", Scalar(root, "SELECT CONCAT(OL_SELLER_CD, '/', OL_SELLER_NAME, '/', OL_FINL_DELV_CD, '/', OL_FINL_DELV_NAME, '/', DATE_FORMAT(OL_FINL_DELV_DATE, '%Y%m%d'), '/', OD_SHIP_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000700'"))
+        Assert.Equal("701", Scalar(root, "SELECT AT_NXT_TRADENUM FROM AUTO_TRADENUMBER WHERE AT_CHAIN_CD = '" & V6 & "' AND AT_USER_CD = 'ORDTEST'"))
     End Sub
 
     <Fact>
@@ -461,7 +447,7 @@ Public Class OrdersTests
         Call_(f, "toolbtnRec_ButtonClick", Nothing, Nothing)
         f.Close()
         Assert.Contains("保存が完了しました", said)
-        Assert.Equal("5.000/3.000/500", Scalar("SELECT CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = 'OV1'"))
+        Assert.Equal("5.000/3.000/500", Scalar(root, "SELECT CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = 'OV1'"))
     End Sub
 
     <Fact>
@@ -476,7 +462,7 @@ Public Class OrdersTests
         Call_(f, "toolbtnRec_ButtonClick", Nothing, Nothing)
         f.Close()
         Assert.Contains("保存が完了しました", said)
-        Assert.Equal("0.000/8.000/01/3,0.000/6.000//0", Scalar("SELECT GROUP_CONCAT(CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', COALESCE(OD_STOCKOUT_CD, ''), '/', OL_SHIP_QUANT_TOTAL) ORDER BY OL_INDEX) FROM ORDERSHIP_DETAILS INNER JOIN ORDERSHIP_LIST ON OL_INDEX = OD_INDEX WHERE OD_USER_CD = 'ORDTEST' AND OD_LINE_NO = '1' AND OD_CHAIN_CD = '" & V6 & "'"))
+        Assert.Equal("0.000/8.000/01/3,0.000/6.000//0", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', COALESCE(OD_STOCKOUT_CD, ''), '/', OL_SHIP_QUANT_TOTAL) ORDER BY OL_INDEX) FROM ORDERSHIP_DETAILS INNER JOIN ORDERSHIP_LIST ON OL_INDEX = OD_INDEX WHERE OD_USER_CD = 'ORDTEST' AND OD_LINE_NO = '1' AND OD_CHAIN_CD = '" & V6 & "'"))
     End Sub
 
     <Fact>
@@ -558,8 +544,8 @@ Public Class OrdersTests
         Call_(f, "ProcSaveButton")
         f.Close()
         Assert.Contains("保存が完了しました", said)
-        Assert.Equal("0000000500/青山店/201:6.000/4.000", Scalar("SELECT CONCAT(POL_TRADE_NUMBER, '/', POL_DIRCT_DELV_NAME, '/', POD_FINL_DELV_CD, ':', POD_DELV_ORDER_QUANT, '/', POD_DELV_SHIP_QUANT) FROM PICKING_ORDERSHIP_LIST INNER JOIN PICKING_ORDERSHIP_DETAILS ON POD_INDEX = POL_INDEX WHERE POL_USER_CD = 'ORDTEST' AND POD_LINE_NO = (SELECT OD_LINE_NO FROM ORDERSHIP_DETAILS INNER JOIN ORDERSHIP_LIST ON OL_INDEX = OD_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500')"))
-        Assert.Equal("L1/4", Scalar("SELECT CONCAT(SP_LOT_NUMBER, '/', CAST(SP_SHIP_PACK_QUANT AS SIGNED)) FROM SHIP_PACKAGE_STYLE INNER JOIN ORDERSHIP_LIST ON OL_INDEX = SP_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
+        Assert.Equal("0000000500/青山店/201:6.000/4.000", Scalar(root, "SELECT CONCAT(POL_TRADE_NUMBER, '/', POL_DIRCT_DELV_NAME, '/', POD_FINL_DELV_CD, ':', POD_DELV_ORDER_QUANT, '/', POD_DELV_SHIP_QUANT) FROM PICKING_ORDERSHIP_LIST INNER JOIN PICKING_ORDERSHIP_DETAILS ON POD_INDEX = POL_INDEX WHERE POL_USER_CD = 'ORDTEST' AND POD_LINE_NO = (SELECT OD_LINE_NO FROM ORDERSHIP_DETAILS INNER JOIN ORDERSHIP_LIST ON OL_INDEX = OD_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500')"))
+        Assert.Equal("L1/4", Scalar(root, "SELECT CONCAT(SP_LOT_NUMBER, '/', CAST(SP_SHIP_PACK_QUANT AS SIGNED)) FROM SHIP_PACKAGE_STYLE INNER JOIN ORDERSHIP_LIST ON OL_INDEX = SP_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
         Dim again As New FrmV7OrderDataCorrect(info, 1)
         again.Show()
         Ctl(Of ComboBox)(again, "cboKeyItem1").Text = "0000000500"
@@ -571,8 +557,8 @@ Public Class OrdersTests
         Next
         Call_(again, "ProcSaveButton")
         again.Close()
-        Assert.Equal("1/1/4.000", Scalar("SELECT CONCAT((SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST'), '/', COUNT(*), '/', MAX(POD_DELV_SHIP_QUANT)) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'"))
-        Dim slip As String = Scalar("SELECT OL_INDEX FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'")
+        Assert.Equal("1/1/4.000", Scalar(root, "SELECT CONCAT((SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST'), '/', COUNT(*), '/', MAX(POD_DELV_SHIP_QUANT)) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'"))
+        Dim slip As String = Scalar(root, "SELECT OL_INDEX FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'")
         Dim gone As New FrmV7OrderDataCorrect(info, 1)
         gone.Show()
         Ctl(Of ComboBox)(gone, "cboKeyItem1").Text = "0000000500"
@@ -580,7 +566,7 @@ Public Class OrdersTests
         Call_(gone, "ProcDeleteButton")
         Call_(gone, "ProcSaveButton")
         gone.Close()
-        Assert.Equal("0/0/0/0", Scalar("SELECT CONCAT((SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'), '/', (SELECT COUNT(*) FROM SHIP_PACKAGE_STYLE WHERE SP_INDEX = '" & slip & "'), '/', (SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST'), '/', (SELECT COUNT(*) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'))"))
+        Assert.Equal("0/0/0/0", Scalar(root, "SELECT CONCAT((SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'), '/', (SELECT COUNT(*) FROM SHIP_PACKAGE_STYLE WHERE SP_INDEX = '" & slip & "'), '/', (SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST'), '/', (SELECT COUNT(*) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'))"))
     End Sub
 
 End Class

@@ -53,20 +53,6 @@ Public Class ShipTests
         Next
     End Sub
 
-    Private Function Scalar(ByVal sql As String) As String
-        Return TestRoot.Sql(root, sql).Rows(0)(0) & ""
-    End Function
-
-    Private Function Ctl(Of T As Control)(ByVal f As Form, ByVal name As String) As T
-        Return CType(f.Controls.Find(name, True)(0), T)
-    End Function
-
-    ' 取引先の設定（CHAIN_INFO.xml の <USER>）
-    Private Sub UserSetting(ByVal chain As String, ByVal xml As String)
-        Dim f As String = Path.Combine(root, "xml", chain, "CHAIN_INFO.xml")
-        File.WriteAllText(f, File.ReadAllText(f).Replace("</CHAIN_INFO>", "<USER><USER_CODE>" & USR & "</USER_CODE>" & xml & "</USER></CHAIN_INFO>"))
-    End Sub
-
     Private Function Csv(ByVal ParamArray lines() As String) As String
         Dim f As String = Path.Combine(root, "wk", "in.csv")
         File.WriteAllLines(f, lines, Encoding.GetEncoding("shift_jis"))
@@ -100,8 +86,8 @@ Public Class ShipTests
         Ctl(Of TextBox)(f, "txtInFile").Text = Csv("T000000001,1,10,2,01", "T000000001,2,6,,")
         Ctl(Of Button)(f, "Button1").PerformClick()
         f.Close()
-        Assert.Equal("10.000/2.000/01", Scalar("SELECT CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_STOCKOUT_CD) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I1' AND OD_LINE_NO = '1'"))
-        Assert.Equal("6.000", Scalar("SELECT OD_SHIP_QUANT FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I1' AND OD_LINE_NO = '2'"))
+        Assert.Equal("10.000/2.000/01", Scalar(root, "SELECT CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_STOCKOUT_CD) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I1' AND OD_LINE_NO = '1'"))
+        Assert.Equal("6.000", Scalar(root, "SELECT OD_SHIP_QUANT FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I1' AND OD_LINE_NO = '2'"))
         Assert.Contains("更新件数(明細) ： 2 件", said(0))
     End Sub
 
@@ -114,9 +100,9 @@ Public Class ShipTests
         Ctl(Of Button)(f, "Button1").PerformClick()
         f.Close()
         Assert.Contains("2行目:取引番号の値[T000000009]は使用できません", said(0))
-        Assert.Equal("3.000", Scalar("SELECT OD_SHIP_QUANT FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'J1'"))
-        Assert.Equal("", Scalar("SELECT COALESCE(OD_SHIP_QUANT, '') FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I2'"))
-        Assert.Equal("1", Scalar("SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_CHAIN_CD = '4540000000001'"))
+        Assert.Equal("3.000", Scalar(root, "SELECT OD_SHIP_QUANT FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'J1'"))
+        Assert.Equal("", Scalar(root, "SELECT COALESCE(OD_SHIP_QUANT, '') FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I2'"))
+        Assert.Equal("1", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_CHAIN_CD = '4540000000001'"))
     End Sub
 
     <Fact>
@@ -144,13 +130,13 @@ Public Class ShipTests
         Dim bar As ToolBar = Ctl(Of ToolBar)(f, "ctlToolBer")
         Invoke(f, "toolBer_ButtonClick", bar, New ToolBarButtonClickEventArgs(bar.Buttons(0)))
         Assert.Equal("確定しました", said(0))
-        Assert.Equal("1", Scalar("SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1' AND OL_FIX_DATE IS NOT NULL"))
+        Assert.Equal("1", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1' AND OL_FIX_DATE IS NOT NULL"))
         Ctl(Of RadioButton)(f, "rdbFixed").Checked = True
         Ctl(Of Button)(f, "btnSearch").PerformClick()
         grid.Rows(0).Cells("Chk_Cell1").Value = True
         Invoke(f, "toolBer_ButtonClick", bar, New ToolBarButtonClickEventArgs(bar.Buttons(1)))
         Assert.Equal("確定解除しました", said(1))
-        Assert.Equal("0", Scalar("SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
+        Assert.Equal("0", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
         f.Dispose()
     End Sub
 
@@ -166,7 +152,7 @@ Public Class ShipTests
         Dim l() As String = Sent("SHI", "ShipTrans.dat")
         Assert.Equal({"""H""", """A""", """B""", """C""", """C"""}, l.Select(Function(s) s.Split(","c)(0)).ToArray)
         Assert.StartsWith("""B"",""T000000001""", l(2))
-        Assert.Equal("1", Scalar("SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
+        Assert.Equal("1", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
         said.Clear()
         Ctl(Of Button)(f, "btnTrans").PerformClick()
         Assert.Contains("送信対象データはありませんでした", said)
@@ -194,8 +180,8 @@ Public Class ShipTests
         button = 1
         f.Close()
         Assert.Equal({"確定しました", "出荷送信対象のデータがあります" & vbCrLf & "集計表出荷送信画面を開きますか？"}, said.ToArray)
-        Assert.Equal("9.000,5.000", Scalar("SELECT GROUP_CONCAT(OD_SHIP_QUANT ORDER BY OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I1'"))
-        Assert.Equal("14", Scalar("SELECT OL_SHIP_QUANT_TOTAL FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1' AND OL_FIX_DATE IS NOT NULL"))
+        Assert.Equal("9.000,5.000", Scalar(root, "SELECT GROUP_CONCAT(OD_SHIP_QUANT ORDER BY OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I1'"))
+        Assert.Equal("14", Scalar(root, "SELECT OL_SHIP_QUANT_TOTAL FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1' AND OL_FIX_DATE IS NOT NULL"))
     End Sub
 
     <Fact>
@@ -205,13 +191,13 @@ Public Class ShipTests
         TestRoot.Sql(root, "UPDATE PICKING_ORDERSHIP_LIST SET POL_FIX_DATE = '" & fix.ToString("yyyy-MM-dd") & "' WHERE POL_USER_CD = 'SHPTEST'")
         Assert.True(New batV7PickMerge(New clsShareInfo(root, V7, USR)).PickMerge(fix))
         Assert.Contains("明細数・取引明細番号に差異があります", said(0))
-        Assert.Equal("", Scalar("SELECT COALESCE(OD_SHIP_QUANT, '') FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I2'"))
+        Assert.Equal("", Scalar(root, "SELECT COALESCE(OD_SHIP_QUANT, '') FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I2'"))
     End Sub
 
     <Fact>
     Public Sub PickShipmentSendBuildsTheShsFile()
         StartServer()
-        UserSetting(V7, "<USER_SHIPTYPE>0</USER_SHIPTYPE><CHAIN_SEND_TYPE_SHIPMENT>1</CHAIN_SEND_TYPE_SHIPMENT>")
+        UserSetting(root, USR, V7, "<USER_SHIPTYPE>0</USER_SHIPTYPE><CHAIN_SEND_TYPE_SHIPMENT>1</CHAIN_SEND_TYPE_SHIPMENT>")
         Pick("P1", "T000000001", 9, 5)
         TestRoot.Sql(root, "UPDATE PICKING_ORDERSHIP_LIST SET POL_FIX_DATE = NOW() WHERE POL_USER_CD = 'SHPTEST'")
         Dim f As New FrmV7ShipTrans(New clsShareInfo(root, V7, USR))
@@ -222,13 +208,13 @@ Public Class ShipTests
         Dim l() As String = Sent("SHS", "PickShipTrans.dat")
         Assert.Equal("""B"",""T000000001""", String.Join(",", l.First(Function(s) s.StartsWith("""B""")).Split(","c).Take(2)))
         Assert.Equal(2, l.Count(Function(s) s.StartsWith("""C""")))
-        Assert.Equal("1", Scalar("SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'SHPTEST' AND POL_SHIPTRANS_DATE IS NOT NULL"))
+        Assert.Equal("1", Scalar(root, "SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'SHPTEST' AND POL_SHIPTRANS_DATE IS NOT NULL"))
     End Sub
 
     <Fact>
     Public Sub PackingSendBuildsThePacFileFromThePackages()
         StartServer()
-        UserSetting(V7, "<USER_SHIPTYPE>2</USER_SHIPTYPE>")
+        UserSetting(root, USR, V7, "<USER_SHIPTYPE>2</USER_SHIPTYPE>")
         TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW(), OL_CLAIM_CD = 'C1', OL_CLAIM_GLN = '0', OL_SELLER_GLN = '0', OL_BUYER_CD = 'B1', OL_BUYER_GLN = '0', OL_FINL_DELV_GLN = '0' WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1'")
         TestRoot.Sql(root, "INSERT INTO PACKING_INFO (PI_CHAIN_CD, PI_USER_CD, PI_PACKING_MGR_NO, PI_PACKAGE_NUMBER, PI_SHIP_DATE, PI_PACKING_SUM) VALUES ('" & V7 & "', 'SHPTEST', '102', 'PK0001', '2026-12-17', 1)")
         For Each l As Integer In {1, 2}
@@ -242,7 +228,7 @@ Public Class ShipTests
         Dim kinds() As String = Sent("PAC", "PackingTrans.dat").Select(Function(s) s.Split(","c)(0).Trim(""""c)).ToArray
         Assert.Equal("H,A,B", String.Join(",", kinds.Take(3)))
         Assert.Contains("C", kinds) : Assert.Contains("D", kinds)
-        Assert.Equal("1", Scalar("SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
+        Assert.Equal("1", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
     End Sub
 
     <Fact>
@@ -265,7 +251,7 @@ Public Class ShipTests
         Ctl(Of TextBox)(i, "txtInFile").Text = Csv("T000000001,2,7,5,02")
         Ctl(Of Button)(i, "Button1").PerformClick()
         i.Close()
-        Assert.Equal("7.000", Scalar("SELECT POD_SHIP_QUANT FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'SHPTEST' AND POD_LINE_NO = '2'"))
+        Assert.Equal("7.000", Scalar(root, "SELECT POD_SHIP_QUANT FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'SHPTEST' AND POD_LINE_NO = '2'"))
         Dim o As New FrmV7PickShipmentDataOutput(New clsShareInfo(root, V7, USR))
         o.Show()
         Dim out As String = Path.Combine(root, "wk", "pick.csv")
@@ -288,7 +274,7 @@ Public Class ShipTests
         Invoke(f, "toolbtnRec_ButtonClick", bar, New ToolBarButtonClickEventArgs(bar.Buttons(0)))
         f.Close()
         Assert.Contains("一括更新処理が終了しました", said)
-        Assert.Equal("I1:0009:第二センター:4500000000009,I2:0001:本店:", Scalar("SELECT GROUP_CONCAT(CONCAT(OL_INDEX, ':', OL_DIRCT_DELV_CD, ':', OL_DIRCT_DELV_NAME, ':', COALESCE(OL_DIRCT_DELV_GLN, '')) ORDER BY OL_INDEX) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST'"))
+        Assert.Equal("I1:0009:第二センター:4500000000009,I2:0001:本店:", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OL_INDEX, ':', OL_DIRCT_DELV_CD, ':', OL_DIRCT_DELV_NAME, ':', COALESCE(OL_DIRCT_DELV_GLN, '')) ORDER BY OL_INDEX) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST'"))
     End Sub
 
     <Fact>
@@ -299,7 +285,7 @@ Public Class ShipTests
         Ctl(Of CheckBox)(f, "chkAttention").Checked = True
         Ctl(Of Button)(f, "btnSubmit").PerformClick()
         Assert.Contains("センター納品書番号一括設定が完了しました。", said)
-        Assert.Equal("I1:0001000001,I2:", Scalar("SELECT GROUP_CONCAT(CONCAT(OL_INDEX, ':', COALESCE(OL_DELV_SHIP_NUMBER, '')) ORDER BY OL_INDEX) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST'"))
+        Assert.Equal("I1:0001000001,I2:", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OL_INDEX, ':', COALESCE(OL_DELV_SHIP_NUMBER, '')) ORDER BY OL_INDEX) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST'"))
         said.Clear()
         Ctl(Of Button)(f, "btnSubmit").PerformClick()
         Assert.Contains("対象データが存在しません。", said)
@@ -310,7 +296,7 @@ Public Class ShipTests
         Ctl(Of CheckBox)(t, "chkAttention").Checked = True
         Ctl(Of Button)(t, "btnSubmit").PerformClick()
         t.Close()
-        Assert.Equal("I1:0002,I2:0001", Scalar("SELECT GROUP_CONCAT(CONCAT(OL_INDEX, ':', COALESCE(OL_DELV_SHIP_NUMBER, '')) ORDER BY OL_INDEX) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST'"))
+        Assert.Equal("I1:0002,I2:0001", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OL_INDEX, ':', COALESCE(OL_DELV_SHIP_NUMBER, '')) ORDER BY OL_INDEX) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST'"))
     End Sub
 
     <Fact>
@@ -326,7 +312,7 @@ Public Class ShipTests
         Invoke(f, "ctlToolBer_ButtonClick", bar, New ToolBarButtonClickEventArgs(bar.Buttons(0)))
         f.Close()
         Assert.Contains("確定しました", said)
-        Assert.Equal("1", Scalar("SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
+        Assert.Equal("1", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
     End Sub
 
     <Fact>
@@ -347,7 +333,7 @@ Public Class ShipTests
         Assert.Contains("出荷梱包紐付無データ送信が完了しました", said)
         Dim l() As String = Sent("NPA", "NonPackingTrans.dat")
         Assert.Contains(l, Function(s) s.StartsWith("""C"","""",""PK0001"""))
-        Assert.Equal("PK0001:20261217", Scalar("SELECT CONCAT(PI_PACKAGE_NUMBER, ':', DATE_FORMAT(PI_SHIP_DATE, '%Y%m%d')) FROM PACKING_INFO INNER JOIN PACKING_DETAIL_RELATION ON PR_PI_PACKING_MGR_NO = PI_PACKING_MGR_NO INNER JOIN ORDERSHIP_LIST ON OL_PACKING_INDEX = PR_OL_INDEX WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
+        Assert.Equal("PK0001:20261217", Scalar(root, "SELECT CONCAT(PI_PACKAGE_NUMBER, ':', DATE_FORMAT(PI_SHIP_DATE, '%Y%m%d')) FROM PACKING_INFO INNER JOIN PACKING_DETAIL_RELATION ON PR_PI_PACKING_MGR_NO = PI_PACKING_MGR_NO INNER JOIN ORDERSHIP_LIST ON OL_PACKING_INDEX = PR_OL_INDEX WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
     End Sub
 
     <Fact>
@@ -361,7 +347,7 @@ Public Class ShipTests
         Invoke(f, "toolbtnRec_ButtonClick", bar, New ToolBarButtonClickEventArgs(bar.Buttons(0)))
         f.Close()
         Assert.Contains("一括更新処理が終了しました", said)
-        Assert.Equal("2", Scalar("SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_DIRCT_DELV_CD = '0008' AND OL_DIRCT_DELV_NAME = '北センター'"))
+        Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_DIRCT_DELV_CD = '0008' AND OL_DIRCT_DELV_NAME = '北センター'"))
     End Sub
 
     <Fact>
@@ -386,8 +372,8 @@ Public Class ShipTests
         Ctl(Of Button)(f, "Button1").PerformClick()
         f.Close()
         Assert.Contains("送信画面を表示しますか？", said(0))
-        Assert.Equal("I1:1:PK01:20261217:12.000,I1:2:PK02:20261217:6.000,I2:1:PK02:20261217:3.000", Scalar("SELECT GROUP_CONCAT(CONCAT(PR_OL_INDEX, ':', PR_OD_INDEX_CHILD, ':', PI_PACKAGE_NUMBER, ':', DATE_FORMAT(PI_SHIP_DATE, '%Y%m%d'), ':', PR_QUANT) ORDER BY PR_OL_INDEX, PR_OD_INDEX_CHILD) FROM PACKING_DETAIL_RELATION INNER JOIN PACKING_INFO ON PI_PACKING_MGR_NO = PR_PI_PACKING_MGR_NO WHERE PR_USER_CD = 'SHPTEST'"))
-        Assert.Equal("18", Scalar("SELECT OL_SHIP_QUANT_TOTAL FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1' AND OL_FIX_DATE IS NOT NULL"))
+        Assert.Equal("I1:1:PK01:20261217:12.000,I1:2:PK02:20261217:6.000,I2:1:PK02:20261217:3.000", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(PR_OL_INDEX, ':', PR_OD_INDEX_CHILD, ':', PI_PACKAGE_NUMBER, ':', DATE_FORMAT(PI_SHIP_DATE, '%Y%m%d'), ':', PR_QUANT) ORDER BY PR_OL_INDEX, PR_OD_INDEX_CHILD) FROM PACKING_DETAIL_RELATION INNER JOIN PACKING_INFO ON PI_PACKING_MGR_NO = PR_PI_PACKING_MGR_NO WHERE PR_USER_CD = 'SHPTEST'"))
+        Assert.Equal("18", Scalar(root, "SELECT OL_SHIP_QUANT_TOTAL FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1' AND OL_FIX_DATE IS NOT NULL"))
     End Sub
 
     <Fact>
@@ -398,7 +384,7 @@ Public Class ShipTests
         Ctl(Of Button)(f, "Button1").PerformClick()
         f.Close()
         Assert.Contains("既存データは存在しません", said(0))
-        Assert.Equal("0", Scalar("SELECT COUNT(*) FROM PACKING_INFO WHERE PI_USER_CD = 'SHPTEST'"))
+        Assert.Equal("0", Scalar(root, "SELECT COUNT(*) FROM PACKING_INFO WHERE PI_USER_CD = 'SHPTEST'"))
     End Sub
 
     <Fact>
@@ -413,7 +399,7 @@ Public Class ShipTests
         Ctl(Of Button)(f, "Button1").PerformClick()
         f.Close()
         Assert.Contains("送信画面を表示しますか？", said(0))
-        Assert.Equal("PK01:3.000", Scalar("SELECT CONCAT(PI_PACKAGE_NUMBER, ':', PR_QUANT) FROM PACKING_DETAIL_RELATION INNER JOIN PACKING_INFO ON PI_PACKING_MGR_NO = PR_PI_PACKING_MGR_NO WHERE PR_USER_CD = 'SHPTEST' AND PR_OL_INDEX = 'I2'"))
+        Assert.Equal("PK01:3.000", Scalar(root, "SELECT CONCAT(PI_PACKAGE_NUMBER, ':', PR_QUANT) FROM PACKING_DETAIL_RELATION INNER JOIN PACKING_INFO ON PI_PACKING_MGR_NO = PR_PI_PACKING_MGR_NO WHERE PR_USER_CD = 'SHPTEST' AND PR_OL_INDEX = 'I2'"))
         Assert.Empty(Directory.GetFiles(dir, "PSD.*"))
     End Sub
 
@@ -430,8 +416,8 @@ Public Class ShipTests
         Ctl(Of Button)(f, "Button1").PerformClick()
         f.Close()
         Assert.Contains("送信画面を表示しますか？", said(0))
-        Assert.Equal("P1:PK01,P1:PK02", Scalar("SELECT GROUP_CONCAT(CONCAT(PR_OL_INDEX, ':', PI_PACKAGE_NUMBER) ORDER BY PR_OD_INDEX_CHILD) FROM PACKING_DETAIL_RELATION INNER JOIN PACKING_INFO ON PI_PACKING_MGR_NO = PR_PI_PACKING_MGR_NO WHERE PR_USER_CD = 'SHPTEST'"))
-        Assert.Equal("12.000,12.000", Scalar("SELECT GROUP_CONCAT(OD_SHIP_QUANT ORDER BY OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I1'"))
+        Assert.Equal("P1:PK01,P1:PK02", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(PR_OL_INDEX, ':', PI_PACKAGE_NUMBER) ORDER BY PR_OD_INDEX_CHILD) FROM PACKING_DETAIL_RELATION INNER JOIN PACKING_INFO ON PI_PACKING_MGR_NO = PR_PI_PACKING_MGR_NO WHERE PR_USER_CD = 'SHPTEST'"))
+        Assert.Equal("12.000,12.000", Scalar(root, "SELECT GROUP_CONCAT(OD_SHIP_QUANT ORDER BY OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I1'"))
     End Sub
 
     <Fact>
@@ -450,7 +436,7 @@ Public Class ShipTests
         Invoke(f, "ToolBar_ButtonClick", Ctl(Of ToolBar)(f, "ToolBar3"), New ToolBarButtonClickEventArgs(Ctl(Of ToolBar)(f, "ToolBar3").Buttons(0)))
         f.Close()
         Assert.Equal("保存が完了しました" & vbCrLf & "納入明細書を印刷しますか？", said(0))
-        Assert.Equal("I1:3:00000001:SI1,I2:3:00000001:SI2", Scalar("SELECT GROUP_CONCAT(CONCAT(OL_INDEX, ':', OL_EXTRA_NUM1, ':', OL_DELV_SHIP_NUMBER, ':', OL_EXTRA_TEXT5) ORDER BY OL_INDEX) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
+        Assert.Equal("I1:3:00000001:SI1,I2:3:00000001:SI2", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OL_INDEX, ':', OL_EXTRA_NUM1, ':', OL_DELV_SHIP_NUMBER, ':', OL_EXTRA_TEXT5) ORDER BY OL_INDEX) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
     End Sub
 
     <Fact>
@@ -464,8 +450,8 @@ Public Class ShipTests
         Ctl(Of Button)(f, "Button1").PerformClick()
         f.Close()
         Assert.Contains("更新件数(荷姿) ： 1 件", said(0))
-        Assert.Equal("1:20261217:12.000,2:20261217:6.000", Scalar("SELECT GROUP_CONCAT(CONCAT(OD_LINE_NO, ':', OL_EXTRA_TEXT1, ':', OD_SHIP_QUANT) ORDER BY OD_LINE_NO) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX AND OD_USER_CD = OL_USER_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1'"))
-        Assert.Equal("2:ｹｰｽ:2.000", Scalar("SELECT CONCAT(SP_INDEX_CHILD, ':', SP_SHIP_UNIT_PACKAGE, ':', SP_SHIP_PACK_QUANT) FROM SHIP_PACKAGE_STYLE WHERE SP_INDEX = 'I1' AND SP_USER_CD = 'SHPTEST'"))
+        Assert.Equal("1:20261217:12.000,2:20261217:6.000", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OD_LINE_NO, ':', OL_EXTRA_TEXT1, ':', OD_SHIP_QUANT) ORDER BY OD_LINE_NO) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX AND OD_USER_CD = OL_USER_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1'"))
+        Assert.Equal("2:ｹｰｽ:2.000", Scalar(root, "SELECT CONCAT(SP_INDEX_CHILD, ':', SP_SHIP_UNIT_PACKAGE, ':', SP_SHIP_PACK_QUANT) FROM SHIP_PACKAGE_STYLE WHERE SP_INDEX = 'I1' AND SP_USER_CD = 'SHPTEST'"))
     End Sub
 
     <Fact>
@@ -473,7 +459,7 @@ Public Class ShipTests
         Order(V6, "N1", "T000000007", 4) : Order(V6, "N2", "T000000008", 2)
         TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_BUYER_CD = OL_CHAIN_CD WHERE OL_USER_CD = 'SHPTEST'")
         TestRoot.Sql(root, "INSERT INTO SELLER_MASTER (SM_CHAIN_CD, SM_USER_CD, SM_SELLER_CD, SM_SELLER_NAME, SM_SELLER_BRANCH) VALUES ('" & V6 & "', 'SHPTEST', 'S01', '卸', '01')")
-        UserSetting(V6, "<USER_SHIP_CONDITION>1</USER_SHIP_CONDITION>")
+        UserSetting(root, USR, V6, "<USER_SHIP_CONDITION>1</USER_SHIP_CONDITION>")
         Dim bar As Func(Of Form, String, ToolBarButtonClickEventArgs) = Function(f, n) New ToolBarButtonClickEventArgs(Ctl(Of ToolBar)(f, n).Buttons(0))
         steps("FrmNonPackPreFixation") = Sub(f)
                                              Ctl(Of ComboBox)(f, "cboDirectDelv").SelectedIndex = 0
@@ -494,7 +480,7 @@ Public Class ShipTests
         Ctl(Of Button)(s, "btnNew").PerformClick()
         s.Close()
         Assert.Contains("確定しました", said)
-        Assert.Equal("T000000007:PK7001", Scalar("SELECT CONCAT(OL_TRADE_NUMBER, ':', NP_PACKAGE_NO) FROM ORDERSHIP_LIST INNER JOIN NONPACK_INFO ON NP_PACKING_INDEX = OL_PACKING_INDEX AND NP_USER_CD = OL_USER_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
+        Assert.Equal("T000000007:PK7001", Scalar(root, "SELECT CONCAT(OL_TRADE_NUMBER, ':', NP_PACKAGE_NO) FROM ORDERSHIP_LIST INNER JOIN NONPACK_INFO ON NP_PACKING_INDEX = OL_PACKING_INDEX AND NP_USER_CD = OL_USER_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
     End Sub
 
 End Class
