@@ -62,6 +62,15 @@ Public Class OrdersTests
         Return target.GetType.GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Public).Invoke(target, args)
     End Function
 
+    ' 画面の編集状態の旗（基底クラスのものも）を立てる
+    Private Sub SetFlags(ByVal target As Object, ByVal ParamArray names() As String)
+        For Each name As String In names
+            Dim t As Type = target.GetType
+            While t.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance) Is Nothing : t = t.BaseType : End While
+            t.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(target, True)
+        Next
+    End Sub
+
     Private Function Field(ByVal target As Object, ByVal name As String) As Object
         Dim t As Type = target.GetType
         Do
@@ -100,11 +109,7 @@ Public Class OrdersTests
         Assert.Equal("13", Ctl(Of TextBox)(f, "txtTotal1").Text)
         Assert.Equal("1300", Ctl(Of TextBox)(f, "txtTotal2").Text)
         CType(Field(f, "EditIndexAry"), ArrayList).Add("1")
-        For Each flag As String In {"blnDataChange", "FlagListChange", "FlagDetailChange"}
-            Dim t As Type = f.GetType
-            While t.GetField(flag, BindingFlags.NonPublic Or BindingFlags.Instance) Is Nothing : t = t.BaseType : End While
-            t.GetField(flag, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, True)
-        Next
+        SetFlags(f, "blnDataChange", "FlagListChange", "FlagDetailChange")
         Call_(f, "SaveAs")
         f.Close()
         Assert.Contains("保存が完了しました", said)
@@ -265,11 +270,7 @@ Public Class OrdersTests
         Dim rows() As DataRow = CType(Field(f, "DetailsDataDataRowAry"), DataRow())
         Assert.True(CBool(Call_(f, "AutoCalcQuant", rows(0), CType(Field(f, "DataSet1"), DataSet).Tables(0).Rows(0), "SHIP_QUANT1", 1, "5")))
         CType(Field(f, "EditIndexAry"), ArrayList).Add("1")
-        For Each flag As String In {"blnDataChange", "FlagListChange", "FlagDetailChange"}
-            Dim t As Type = f.GetType
-            While t.GetField(flag, BindingFlags.NonPublic Or BindingFlags.Instance) Is Nothing : t = t.BaseType : End While
-            t.GetField(flag, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, True)
-        Next
+        SetFlags(f, "blnDataChange", "FlagListChange", "FlagDetailChange")
         Call_(f, "SaveAs")
         f.Close()
         Assert.Contains("保存が完了しました", said)
@@ -313,7 +314,7 @@ Public Class OrdersTests
         Dim line As DataRow = CType(Field(f, "DetailDrAry"), DataRow())(0), shown As DataRow = CType(Field(f, "DataSet1"), DataSet).Tables(0).Rows(0)
         line("OD_ORDER_ITEM_CD") = "4901000000011" : line("OD_ITEM_NAME") = "りんごジュース" : line("OD_ORDER_QUANT") = 6 : line("OD_SHIP_QUANT") = 6
         shown("Column1") = "4901000000011" : shown("Column6") = 6
-        f.GetType.GetField("editMeisai", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, True)
+        SetFlags(f, "editMeisai")
         Call_(f, "ProcSaveButton")
         f.Close()
         Assert.Contains("保存が完了しました", said)
@@ -333,9 +334,7 @@ Public Class OrdersTests
         Dim line As DataRow = CType(Field(f, "DetailDrAry"), DataRow())(1)
         line("OD_SHIP_QUANT") = 2 : line("OD_SHIP_UNIT_QUANT") = 2 : line("OD_SHIP_AMOUNT_ORIGNL_PRICE") = 200 : line("OD_SHIP_AMOUNT_SELL_PRICE") = 300 : line("OD_SHIP_ITEM_TAX") = 20
         Call_(f, "AutoCalcTotalProc")
-        For Each flag As String In {"editMeisai", "blnDataChange", "FlagDetailChange"}
-            f.GetType.GetField(flag, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, True)
-        Next
+        SetFlags(f, "editMeisai", "blnDataChange", "FlagDetailChange")
         CType(Field(f, "EditIndexAry"), ArrayList).Add(line("OD_LINE_NO"))
         Call_(f, "ProcSaveButton")
         f.Close()
@@ -540,7 +539,7 @@ Public Class OrdersTests
                    End Sub
         cell = grid.Rows(0).Cells("Btn_Cell19")
         Call_(f, "GcMultiRow1_CellContentClick", grid, New GrapeCity.Win.MultiRow.CellEventArgs(0, cell.CellIndex, cell.Name, GrapeCity.Win.MultiRow.CellScope.Row))
-        f.GetType.GetField("editMeisai", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, True)
+        SetFlags(f, "editMeisai")
         Call_(f, "ProcSaveButton")
         f.Close()
         Assert.Contains("保存が完了しました", said)
@@ -552,9 +551,7 @@ Public Class OrdersTests
         Ctl(Of ComboBox)(again, "cboKeyItem2").Text = "201:青山店"
         Call_(again, "ProcEditButton")
         Assert.Equal(1, CType(Field(again, "dsPickingData"), DataSet).Tables(0).Rows.Count)
-        For Each flag As String In {"editMeisai", "blnDataChange", "FlagDetailChange"}
-            again.GetType.GetField(flag, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(again, True)
-        Next
+        SetFlags(again, "editMeisai", "blnDataChange", "FlagDetailChange")
         Call_(again, "ProcSaveButton")
         again.Close()
         Assert.Equal("1/1/4.000", Scalar(root, "SELECT CONCAT((SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST'), '/', COUNT(*), '/', MAX(POD_DELV_SHIP_QUANT)) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'"))
