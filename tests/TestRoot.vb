@@ -72,4 +72,67 @@ Public Module TestRoot
         File.WriteAllText(f, File.ReadAllText(f).Replace("</CHAIN_INFO>", "<USER><USER_CODE>" & user & "</USER_CODE>" & xml & "</USER></CHAIN_INFO>"))
     End Sub
 
+    ''' <summary>部品のイベントを利用者の操作として起こす（OnButtonClick, OnClick, OnKeyDown ... を名前で）</summary>
+    Public Function Fire(ByVal c As Object, ByVal name As String, ByVal e As EventArgs) As EventArgs
+        Dim fl As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+        Dim t As Type = c.GetType
+        While t.GetMethod(name, fl, Nothing, {e.GetType()}, Nothing) Is Nothing : t = t.BaseType : End While
+        t.GetMethod(name, fl, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
+        Return e
+    End Function
+
+    ''' <summary>ツールバーのボタンを押す（ToolBar.ButtonClick を、そのボタンで起こす）</summary>
+    Public Sub Press(ByVal bar As ToolBar, ByVal index As Integer)
+        Fire(bar, "OnButtonClick", New ToolBarButtonClickEventArgs(bar.Buttons(index)))
+    End Sub
+
+    ''' <summary>画面の、名前で指すツールバーのボタンを押す</summary>
+    Public Sub Press(ByVal f As Form, ByVal bar As String, ByVal index As Integer)
+        Press(Ctl(Of ToolBar)(f, bar), index)
+    End Sub
+
+    ''' <summary>画面のキー操作（KeyPreview の KeyDown）としてキーを押す</summary>
+    Public Sub Key(ByVal f As Form, ByVal k As Keys)
+        Fire(f, "OnKeyDown", New KeyEventArgs(k))
+    End Sub
+
 End Module
+
+''' <summary>
+''' MsgBox に Button 番目（既定は最初）のボタンで答え、文言を Said に残す。開いた画面の型名が Steps にあれば、その操作をする。
+''' エラーの文言（失敗 / 予期せぬ / エラー / Exception）で Expected のどれも含まないものがあれば、Dispose でテストを失敗にする。
+''' </summary>
+Public Class Answerer
+    Implements IDisposable
+
+    Public ReadOnly Said As New List(Of String)
+    Public ReadOnly Expected As New List(Of String)
+    Public ReadOnly Steps As New Dictionary(Of String, Action(Of Form))
+    Public Button As Integer = 0
+    Private WithEvents tick As New Timer With {.Interval = 50, .Enabled = True}
+    Private Shared ReadOnly Errors() As String = {"失敗", "予期せぬ", "エラー", "Exception"}
+
+    Private Sub tick_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tick.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
+            If Not f.Visible Then Continue For
+            If Steps.ContainsKey(f.GetType.Name) Then
+                Dim a As Action(Of Form) = Steps(f.GetType.Name) : Steps.Remove(f.GetType.Name) : f.BeginInvoke(a, f) : Continue For
+            End If
+            If f.GetType.Name <> "MessageBoxForm" Then Continue For
+            Dim fl As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+            Said.Add(CStr(f.GetType.GetField("msgbox_text", fl).GetValue(f)))
+            CType(f.GetType.GetField("buttons", fl).GetValue(f), Button())(Button).PerformClick()
+        Next
+    End Sub
+
+    ''' <summary>答えた MsgBox のうち、想定外のエラーの文言</summary>
+    Public Function Unexpected() As List(Of String)
+        Return Said.Where(Function(m) Errors.Any(Function(x) m.Contains(x)) AndAlso Not Expected.Any(Function(x) m.Contains(x))).ToList
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        tick.Dispose()
+        Xunit.Assert.Empty(Unexpected())
+    End Sub
+
+End Class
