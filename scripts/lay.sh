@@ -15,6 +15,10 @@ cp -r "$bin/." "$root/bin/"
 bms="$top/004_quateRen/bms/bin/Debug"
 [ -n "$AE_BUILD_DIR" ] && bms="$AE_BUILD_DIR/bin/IT2BmsMenu/Debug"
 [ -d "$bms" ] && cp -r "$bms/." "$root/bin/"
+# the scheduled receive (004_quateRen/scheduler), which the system scheduler starts with a chain code
+sched="$top/004_quateRen/scheduler/bin/Debug"
+[ -n "$AE_BUILD_DIR" ] && sched="$AE_BUILD_DIR/bin/IT2Scheduler/Debug"
+[ -d "$sched" ] && cp -r "$sched/." "$root/bin/"
 # the browser stand-in (stubs/IExplore) where quateRenGM looks for it under Mono: bin/Internet Explorer/IExplore.exe
 ie="$top/stubs/IExplore/bin/Debug"
 [ -n "$AE_BUILD_DIR" ] && ie="$AE_BUILD_DIR/bin/IExplore/Debug"
