@@ -646,14 +646,7 @@ Partial Public Class quateRenGM
                 ' whether or not anything changed.
                 fsSettingObjS.ShowDialog()
 
-                '選択中のチェーンを退避
-                Dim strWorkChainIndex As Integer = cboChain.SelectedIndex
-
                 '新規チェーン作成がなかった場合でも、必ず、コンボボックスの再構築を行う
-
-                '選択中のインデックスをクリアする
-                cboChain.SelectedIndex = 0
-                cboChain.SelectedIndex = strWorkChainIndex
 
                 Dim selectSQL As String
                 selectSQL = "SELECT DISTINCT BST_SYA_CD,BST_BST_NM " & vbNewLine
