@@ -9,25 +9,15 @@ Public Class LauncherTests
 
     Private Const V6 As String = "4540000000001", V7 As String = "4540000000002"
     Private ReadOnly root As String = TestRoot.Lay("launcher")
-    Private ReadOnly said As New List(Of String)
-    Private WithEvents answer As New Timer With {.Interval = 50, .Enabled = True}
+    Private ReadOnly ans As New Answerer
     Private Const FL As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        answer.Dispose()
-    End Sub
-
-    'MsgBox は既定のボタンで答え、文言を said に残す
-    Private Sub answer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles answer.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
-            If f.GetType.Name <> "MessageBoxForm" OrElse Not f.Visible Then Continue For
-            said.Add(CStr(f.GetType.GetField("msgbox_text", FL).GetValue(f)))
-            CType(f.GetType.GetField("buttons", FL).GetValue(f), Button())(0).PerformClick()
-        Next
+        ans.Dispose()
     End Sub
 
     'ランチャーの共通情報（設定とDBはテスト用ルート）
-    Private Function Launcher() As ITZP.ClsITZ99Z
+    Friend Shared Function Launcher(ByVal root As String) As ITZP.ClsITZ99Z
         Dim blnErr As Boolean
         Dim z As New ITZP.ClsITZ99Z(blnErr)
         z.p_ITZ09E = New ITZP.ClsITZ09E(z, Path.Combine(root, "conf"))
@@ -40,7 +30,7 @@ Public Class LauncherTests
 
     <Fact>
     Public Sub MainMenuButtonOpensItsConfiguredScreen()
-        Dim itx As New ITXP.ClsITX000(Launcher())
+        Dim itx As New ITXP.ClsITX000(Launcher(root))
         Dim Info As New clsShareInfo(root, V6, "V001")
         Using f As Form = itx.CreateFromButton("quateRenGM", "Button2", Info)
             Assert.IsType(Of BrariLio.frmReceive)(f)
@@ -66,10 +56,10 @@ Public Class LauncherTests
         TestRoot.Sql(root, "INSERT IGNORE INTO ITMBST (BST_SYA_CD, BST_BST_NM, BST_DATA_KBN, BST_FIL_NUM2, BST_DEL_F) VALUES " &
                      "('4549999999901', 'テスト非BMS', '0', 0, 0), ('4549999999902', 'テストBMS', '0', 2, 0), ('4549999999903', '削除済', '0', 0, 1)")
         Try
-            quateRen.quateRen.ITZ99Z = Launcher()
+            quateRen.quateRen.ITZ99Z = Launcher(root)
             '登録のないチェーンで起動すると先頭（非BMSの見出し）を選び、ライセンス画面は出ない
             Using gm As New quateRen.quateRenGM("TITLE")
-                GetType(Form).GetMethod("OnLoad", FL).Invoke(gm, {EventArgs.Empty})
+                TestRoot.Fire(gm, "OnLoad", EventArgs.Empty)
                 Dim cbo As ComboBox = CType(gm.Controls.Find("cboChain", True)(0), ComboBox)
                 Dim items As List(Of String) = cbo.Items.Cast(Of String).ToList
                 Dim iBms As Integer = items.FindIndex(Function(s) s.Contains("◇◇◇"))
@@ -78,11 +68,30 @@ Public Class LauncherTests
                 Assert.Contains("4549999999901:テスト非BMS", items.Take(iBms))
                 Assert.Contains("4549999999902:テストBMS  [BMS対応システム]", items.Skip(iBms))
                 Assert.DoesNotContain(items, Function(s) s.StartsWith("4549999999903"))
-                Assert.Empty(said)
+                Assert.Empty(ans.Said)
             End Using
         Finally
             TestRoot.Sql(root, "DELETE FROM ITMBST WHERE BST_SYA_CD LIKE '454999999990%'")
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub ChainLicenceDialogOnceAfterInitialSetting()
+        quateRen.quateRen.ITZ99Z = Launcher(root)
+        Dim shown As Integer = 0
+        Dim trial As Action(Of Form) = Sub(f)
+                                           shown += 1 : ans.Steps("frmChainLicenseInput") = trial
+                                           TestRoot.Ctl(Of Button)(f, "btnClose").PerformClick()
+                                       End Sub
+        ans.Steps("frmChainLicenseInput") = trial
+        Using gm As New quateRen.quateRenGM(V6)
+            gm.Show()
+            Assert.Equal(1, shown)
+            '初期設定を閉じると、作り直したチェーン一覧の選択でライセンス画面が一度出る
+            ans.Steps("ClsITX091") = Sub(f) f.Close()
+            TestRoot.Press(gm, "ctlToolBar", 3)
+            Assert.Equal(2, shown)
+        End Using
     End Sub
 
     <Fact>
@@ -171,7 +180,7 @@ Public Class LauncherTests
             btn.PerformClick()
             f.Controls.Find("txtLicenseKey", True)(0).Text = "ABCD-EFGH-1234"
             btn.PerformClick()
-            Assert.Equal({"ライセンスキーが入力されていません", "入力されたライセンスキーが正しくありません"}, said.ToArray)
+            Assert.Equal({"ライセンスキーが入力されていません", "入力されたライセンスキーが正しくありません"}, ans.Said.ToArray)
             Assert.True(f.Visible)
             Assert.False((New PriroTia.clsLicenseCheck).checkBmsLicense)
         End Using

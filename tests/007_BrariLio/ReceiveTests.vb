@@ -6,7 +6,7 @@ Imports IT2ShareInfo
 Imports BrariLio
 Imports Xunit
 
-''' <summary>データ受信：EDI サーバー代替からファイルを受け取り、表へ取り込む（clsProcRecv、FrmV7Receive の日程実行）</summary>
+''' <summary>データ受信：EDI サーバー代替からファイルを受け取り、表へ取り込む（clsProcRecv、スケジューラ起動の受信 IT2Scheduler）</summary>
 Public Class ReceiveTests
     Implements IDisposable
 
@@ -15,18 +15,23 @@ Public Class ReceiveTests
     Private ReadOnly edi As String = Path.Combine(root, "edi")
     Private server As Process
     Private port As Integer
+    Private ReadOnly ans As New Answerer
 
     Public Sub New()
-        TestRoot.Sql(root, "DELETE FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'RCVTEST'; DELETE FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'RCVTEST'")
+        TestRoot.Sql(root, "DELETE FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'RCVTEST'; DELETE FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'RCVTEST'; DELETE FROM ITMTRI WHERE TRI_TRI_CD = 'RCVTEST'")
     End Sub
+
+    'ビルドした実行ファイルのフォルダ（AE_BUILD_DIR があればその下）
+    Private Function Built(ByVal folder As String, ByVal project As String) As String
+        Dim build As String = Environment.GetEnvironmentVariable("AE_BUILD_DIR")
+        Return If(String.IsNullOrEmpty(build), Path.Combine(TestRoot.Top, folder, "bin", "Debug"), Path.Combine(build, "bin", project, "Debug"))
+    End Function
 
     ' EDI サーバー代替を空いたポートで起こし、両チェーンの通信設定をそこへ向ける
     Private Sub StartServer()
         Dim l As New TcpListener(IPAddress.Loopback, 0)
         l.Start() : port = CType(l.LocalEndpoint, IPEndPoint).Port : l.Stop()
-        Dim build As String = Environment.GetEnvironmentVariable("AE_BUILD_DIR")
-        Dim exe As String = If(String.IsNullOrEmpty(build), Path.Combine(TestRoot.Top, "stubs", "EdiServer", "bin", "Debug"), Path.Combine(build, "bin", "EdiServer", "Debug"))
-        server = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(exe, "EdiServer.exe") & """ """ & edi & """ " & port) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        server = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Built(Path.Combine("stubs", "EdiServer"), "EdiServer"), "EdiServer.exe") & """ """ & edi & """ " & port) With {.UseShellExecute = False, .RedirectStandardOutput = True})
         server.StandardOutput.ReadLine()
         PointAt(port)
     End Sub
@@ -58,6 +63,32 @@ Public Class ReceiveTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If server IsNot Nothing AndAlso Not server.HasExited Then server.Kill()
+        ans.Dispose()
+    End Sub
+
+    '取引先を初期設定の画面で登録する（スケジューラ起動の受信はチェーンの最初の取引先で受ける）
+    Private Sub Vendor(ByVal chain As String)
+        Dim z As ITZP.ClsITZ99Z = LauncherTests.Launcher(root)
+        z.p_strChainCD = chain
+        Using f As New ITXP.ClsITX091(z)
+            f.Show()
+            Dim t() As TextBox = f.Controls.OfType(Of TextBox).ToArray
+            t(0).Text = USR : t(1).Text = "受信テスト"
+            f.Controls.OfType(Of Button).First(Function(b) b.Text = "登録").PerformClick()
+        End Using
+    End Sub
+
+    'スケジューラと同じく IT2Scheduler.exe をチェーンコード付きで（テスト用ルートの bin から）起動し、終わりを待つ
+    Private Sub Schedule(ByVal chain As String)
+        For Each f As String In Directory.GetFiles(Built(Path.Combine("004_quateRen", "scheduler"), "IT2Scheduler"))
+            File.Copy(f, Path.Combine(root, "bin", Path.GetFileName(f)), True)
+        Next
+        Using p As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(root, "bin", "IT2Scheduler.exe") & """ " & chain) With {.UseShellExecute = False})
+            Dim ended As Boolean = p.WaitForExit(90000)
+            If Not ended Then p.Kill()
+            Assert.True(ended, "IT2Scheduler が終わらない（メッセージ待ち）")
+            Assert.Equal(0, p.ExitCode)
+        End Using
     End Sub
 
     <Fact>
@@ -156,17 +187,19 @@ Public Class ReceiveTests
     End Sub
 
     <Fact>
-    Public Sub SchedulerReceivesWithoutResultScreen()
+    Public Sub ScheduledStartReceivesEachChain()
         StartServer()
-        Put("ORD/ORD_S.csv", Order("6001", 1))
-        Using f As New FrmV7Receive(New clsShareInfo(root, V7, USR))
-            Assert.True(f.SetScheduler())
-            Dim ok As Boolean
-            Assert.True(f.ReceiveProc(False, True, ok))
-            Assert.True(ok)
-            Assert.Equal(1, f.commInfo.R_FILE_COUNT)
-        End Using
-        Assert.Equal(1L, Count("SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_TRADE_NUMBER = '6001' AND OL_USER_CD = 'RCVTEST'"))
+        Vendor(V7) : Vendor(V6)
+        Put("ORD/ORD_S.csv", Order("6001", 1), Order("6001", 2))
+        Schedule(V7)
+        Assert.Equal(2L, Count("SELECT COUNT(*) FROM ORDERSHIP_DETAILS WHERE OD_TRADE_NUMBER = '6001' AND OD_CHAIN_CD = '" & V7 & "' AND OD_USER_CD = 'RCVTEST'"))
+        Assert.True(File.Exists(Path.Combine(root, "wk", "data", "Backup", "ORD_S.csv")))
+        Put("ORD_S6.csv", Order("6002", 1))
+        Schedule(V6)
+        Assert.Equal(1L, Count("SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_TRADE_NUMBER = '6002' AND OL_CHAIN_CD = '" & V6 & "' AND OL_USER_CD = 'RCVTEST'"))
+        Assert.True(File.Exists(Path.Combine(root, "wk", "data", "Backup", "ORD_S6.csv")))
+        'スケジューラ起動の印は終わりに消える
+        Assert.False(File.Exists(Path.Combine(root, "wk", "IT1iteran.pid")))
     End Sub
 
 End Class
