@@ -96,9 +96,22 @@ Public Class ReceiveTests
         StartServer()
         Put("ORD/ORD_A.csv", Order("1001", 1), Order("1001", 2), Order("1002", 1))
         Put("ORD/ORD_B.csv", Order("1003", 1))
-        Dim recv As New clsProcRecv(New clsShareInfo(root, V7, USR))
-        Assert.Equal(RECEIVE_RTN.OK, CType(recv.ReceiveProc(False), RECEIVE_RTN))
-        Assert.Equal(2, recv.commInfo.R_FILE_COUNT)
+        'BMS対応メニューの「データ受信」から受信画面を開き、受信ボタンを押す（確認に「はい」、結果画面は閉じる）
+        Dim Info As New clsShareInfo(root, V7, USR)
+        Dim scr As New IT2ScreenCtl.clsScreenCtl(Info.DBECTL, V7, USR)
+        scr.initScreen(Path.Combine(Info.DIR_CHAIN_XML, "DISP_FrmMenuV7.xml"))
+        Dim shown As Integer = 0
+        ans.Steps("FrmV7Result") = Sub(f)
+                                       Dim g As DataGrid = TestRoot.Ctl(Of DataGrid)(f, "DataGrid1")
+                                       shown = g.BindingContext(g.DataSource, g.DataMember).Count
+                                       TestRoot.Press(f, "ToolBar1", 0)
+                                   End Sub
+        Dim recv As FrmV7Receive = CType(IT2BmsMenu.BmsMenu.CreateScreen("RECEIVE", Info, scr), FrmV7Receive)
+        recv.Show()
+        TestRoot.Ctl(Of Button)(recv, "Button1").PerformClick()
+        recv.Dispose()
+        Assert.Contains("データ受信を開始します。よろしいですか？", ans.Said)
+        Assert.Equal(2, shown)
         Assert.Equal(2, recv.commInfo.RESULT(0).INPUT_P_COUNT)
         Assert.Equal(3, recv.commInfo.RESULT(0).INPUT_C_COUNT)
         ' 今回の受信分は受信開始日時の登録日時（受信画面の帳票はこれで絞る）と受信のデータ区分を持つ
@@ -162,8 +175,13 @@ Public Class ReceiveTests
     Public Sub V6ReceiveLoadsOrders()
         StartServer()
         Put("ORD_V6.csv", Order("4001", 1), Order("4001", 2))
-        Dim recv As New clsProcRecv(New clsShareInfo(root, V6, USR))
-        Assert.Equal(RECEIVE_RTN.OK, CType(recv.ReceiveProc(False), RECEIVE_RTN))
+        'メインメニューの「データ受信」ボタンの画面で受信する
+        ans.Steps("frmResult") = Sub(f) TestRoot.Press(f, "ToolBar1", 0)
+        Using f As Form = New ITXP.ClsITX000(LauncherTests.Launcher(root)).CreateFromButton("quateRenGM", "Button2", New clsShareInfo(root, V6, USR))
+            f.Show()
+            TestRoot.Ctl(Of Button)(f, "Button1").PerformClick()
+        End Using
+        Assert.False(ans.Steps.ContainsKey("frmResult"))
         Assert.Equal(2L, Count("SELECT COUNT(*) FROM ORDERSHIP_DETAILS WHERE OD_CHAIN_CD = '" & V6 & "' AND OD_USER_CD = 'RCVTEST'"))
     End Sub
 
