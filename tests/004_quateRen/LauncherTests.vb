@@ -88,7 +88,7 @@ Public Class LauncherTests
             gm.Show()
             Assert.Equal(1, shown)
             '初期設定を閉じると、作り直したチェーン一覧の選択でライセンス画面が一度出る
-            ans.Steps("ClsITX091") = Sub(f) f.Close()
+            ans.Steps("ClsITX091") = Sub(f) f.Controls.OfType(Of Button).First(Function(b) b.Text = "閉じる").PerformClick()
             TestRoot.Press(gm, "ctlToolBar", 3)
             Assert.Equal(2, shown)
         End Using
