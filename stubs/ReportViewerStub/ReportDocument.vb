@@ -1,6 +1,8 @@
 ' 代替: 帳票レイアウトエンジン (.rpt を描く外部の帳票レンダラ)。IT2PrintCtl から呼ばれる簡易版で、
 ' 印刷データ (DataSet の最初の表) を題名つきの 1 つの表として見せ、System.Drawing.Printing で印刷する。
 ' レイアウト (.rpt) は描かず、その題名と見せる列 (順・見出し) だけを使う (XML でなければ 1 行目が題名、題名が空ならファイル名を題名にする)。
+' どの行にも値のない列は出さない。用紙幅に収まらない列は次の段に送り、1 行を何段かで印刷する。
+' Mono の印刷 (PostScript) では文字だけが 1/72 インチで描かれるので、文字は縮めて描き、枠に収まるよう切り詰める (矩形指定の DrawString は何も出ない)。
 '
 ' API:
 '   New ReportDocument(title As String, data As DataSet, layoutFile As String)
@@ -41,6 +43,8 @@ Namespace ReportViewerStub
             If Not String.IsNullOrEmpty(CStr(lay.Attribute("TITLE"))) Then Me.Title = CStr(lay.Attribute("TITLE"))
             Dim cols = lay.Elements("COLUMN").Where(Function(c) Table.Columns.Contains(CStr(c.Attribute("NAME")))).ToList()
             If cols.Count = 0 Then Return
+            ' 値のある列だけ (行がなければ全部)
+            If Table.Rows.Count > 0 Then cols = cols.Where(Function(c) Table.Rows.Cast(Of DataRow).Any(Function(r) r.RowState <> DataRowState.Deleted AndAlso r(CStr(c.Attribute("NAME"))).ToString() <> "")).ToList()
             Table = Table.DefaultView.ToTable(False, cols.Select(Function(c) CStr(c.Attribute("NAME"))).ToArray())
             For Each c In cols
                 Table.Columns(CStr(c.Attribute("NAME"))).Caption = If(CStr(c.Attribute("CAPTION")), CStr(c.Attribute("NAME")))
@@ -91,27 +95,30 @@ Namespace ReportViewerStub
             Dim g = e.Graphics, m = e.MarginBounds
             _page += 1
             Using tf As New Font(Control.DefaultFont.FontFamily, 14, FontStyle.Bold), f As New Font(Control.DefaultFont.FontFamily, 8)
-                g.DrawString(Title, tf, Brushes.Black, m.Left, m.Top)
-                g.DrawString(Now.ToString("yyyy/MM/dd HH:mm") & "  P." & _page, f, Brushes.Black, m.Right - 150, m.Top)
+                Dim stamp = Now.ToString("yyyy/MM/dd HH:mm") & "  P." & _page
+                Dim sw = g.MeasureString(stamp, f).Width + 4
+                DrawText(g, Title, tf, m.Left, m.Top, m.Width - sw, tf.GetHeight(g))
+                DrawText(g, stamp, f, m.Right - sw, m.Top, sw, f.GetHeight(g))
                 Dim y = m.Top + tf.GetHeight(g) + 8
                 Dim lh = If(Table.Columns.Cast(Of DataColumn).Any(Function(c) c.DataType Is GetType(Byte())), 60, f.GetHeight(g) + 4)
-                Dim widths = ColumnWidths(g, f, m.Width)
-                Dim x As Single = m.Left
-                For i = 0 To Table.Columns.Count - 1
-                    g.FillRectangle(Brushes.Gainsboro, x, y, widths(i), lh)
-                    DrawCell(g, Table.Columns(i).Caption, f, x, y, widths(i), lh)
-                    x += widths(i)
-                Next
-                y += lh
-                While _rowPos < Table.Rows.Count AndAlso y + lh <= m.Bottom
-                    Dim r = Table.Rows(_rowPos)
-                    x = m.Left
-                    For i = 0 To Table.Columns.Count - 1
-                        Dim img = ToImage(r(i))
-                        If img Is Nothing Then DrawCell(g, If(r.RowState = DataRowState.Deleted, "", r(i).ToString()), f, x, y, widths(i), lh) Else g.DrawRectangle(Pens.Gray, x, y, widths(i), lh) : g.DrawImage(img, x + 1, y + 1, widths(i) - 2, lh - 2)
-                        x += widths(i)
+                Dim bands = ColumnBands(g, f, m.Width)
+                For Each b In bands   ' 見出し
+                    For Each c In b
+                        g.FillRectangle(Brushes.Gainsboro, m.Left + c.X, y, c.W, f.GetHeight(g) + 4)
+                        DrawCell(g, Table.Columns(c.I).Caption, f, m.Left + c.X, y, c.W, f.GetHeight(g) + 4)
                     Next
-                    y += lh
+                    y += f.GetHeight(g) + 4
+                Next
+                While _rowPos < Table.Rows.Count AndAlso y + lh * bands.Count <= m.Bottom
+                    Dim r = Table.Rows(_rowPos)
+                    If bands.Count > 1 Then g.DrawLine(Pens.Black, m.Left, y, m.Right, y)   ' 何段かの行の区切り
+                    For Each b In bands
+                        For Each c In b
+                            Dim img = If(r.RowState = DataRowState.Deleted, Nothing, ToImage(r(c.I)))
+                            If img Is Nothing Then DrawCell(g, If(r.RowState = DataRowState.Deleted, "", r(c.I).ToString()), f, m.Left + c.X, y, c.W, lh) Else g.DrawRectangle(Pens.Gray, m.Left + c.X, y, c.W, lh) : g.DrawImage(img, m.Left + c.X + 1, y + 1, c.W - 2, lh - 2)
+                        Next
+                        y += lh
+                    Next
                     _rowPos += 1
                 End While
             End Using
@@ -131,27 +138,52 @@ Namespace ReportViewerStub
 
         Private Shared Sub DrawCell(g As Graphics, s As String, f As Font, x As Single, y As Single, w As Single, h As Single)
             g.DrawRectangle(Pens.Gray, x, y, w, h)
-            Using sf As New StringFormat With {.Trimming = StringTrimming.EllipsisCharacter, .FormatFlags = StringFormatFlags.NoWrap, .LineAlignment = StringAlignment.Center}
-                g.DrawString(s, f, Brushes.Black, New RectangleF(x + 2, y, w - 4, h), sf)
-            End Using
+            DrawText(g, s, f, x + 2, y + (h - f.GetHeight(g)) / 2, w - 4, h)
         End Sub
 
-        Private Function ColumnWidths(g As Graphics, f As Font, total As Single) As Single()
-            Dim n = Table.Columns.Count
-            Dim w(Math.Max(0, n - 1)) As Single
-            If n = 0 Then Return w
-            For i = 0 To n - 1
-                w(i) = g.MeasureString(Table.Columns(i).Caption, f).Width
+        ' 文字を (x, y) から幅 w に収めて描く (はみ出す分は … に)。Mono の印刷では文字が 100/72 倍に出るので縮めて描く
+        Private Shared Sub DrawText(g As Graphics, s As String, f As Font, x As Single, y As Single, w As Single, h As Single)
+            If g.MeasureString(s, f).Width > w Then
+                While s.Length > 0 AndAlso g.MeasureString(s & "…", f).Width > w
+                    s = s.Substring(0, s.Length - 1)
+                End While
+                s &= "…"
+            End If
+            Dim k = If(Type.GetType("Mono.Runtime") IsNot Nothing AndAlso g.VisibleClipBounds.IsEmpty, 72.0F / 100.0F, 1.0F)
+            Dim st = g.Save()
+            g.TranslateTransform(x, y)
+            g.ScaleTransform(k, k)
+            g.DrawString(s, f, Brushes.Black, 0, 0)
+            g.Restore(st)
+        End Sub
+
+        Private Structure Cell
+            Public I As Integer, X As Single, W As Single
+        End Structure
+
+        ' 列を用紙幅 total に収まる段に分け、各段の幅を内容の幅の比で用紙幅にそろえる
+        Private Function ColumnBands(g As Graphics, f As Font, total As Single) As List(Of List(Of Cell))
+            Dim bands As New List(Of List(Of Cell)), band As New List(Of Cell), used As Single = 0
+            For i = 0 To Table.Columns.Count - 1
+                Dim w = g.MeasureString(Table.Columns(i).Caption, f).Width
                 For Each r As DataRow In Table.Rows.Cast(Of DataRow).Take(50)
-                    If r.RowState <> DataRowState.Deleted Then w(i) = Math.Max(w(i), g.MeasureString(r(i).ToString(), f).Width)
+                    If r.RowState <> DataRowState.Deleted Then w = Math.Max(w, If(TypeOf r(i) Is Byte(), 200, g.MeasureString(r(i).ToString(), f).Width))
                 Next
-                w(i) = Math.Min(w(i) + 6, 300)
+                w = Math.Min(w + 6, Math.Min(300, total))
+                If used + w > total AndAlso band.Count > 0 Then bands.Add(band) : band = New List(Of Cell) : used = 0
+                band.Add(New Cell With {.I = i, .X = used, .W = w})
+                used += w
             Next
-            Dim sum = w.Sum()
-            For i = 0 To n - 1
-                w(i) = w(i) * total / sum
+            If band.Count > 0 Then bands.Add(band)
+            For Each b In bands   ' 段ごとに用紙幅へ
+                Dim sum = b.Sum(Function(c) c.W), x As Single = 0
+                For n = 0 To b.Count - 1
+                    Dim c = b(n)
+                    c.X = x : c.W = c.W * total / sum : x += c.W
+                    b(n) = c
+                Next
             Next
-            Return w
+            Return bands
         End Function
 
         Public Function ShowPreview(owner As IWin32Window) As Boolean
