@@ -8,6 +8,7 @@ Public Class PrintTests
     Private Const CHAIN As String = "4540000000002"
     Private ReadOnly root As String = TestRoot.Lay("print")
     Private ReadOnly info As New IT2ShareInfo.clsShareInfo(root, CHAIN, "0001")
+    Private ReadOnly answer As New Answerer
 
     Public Sub New()
         TestRoot.Sql(root, "DELETE FROM ORDERSHIP_LIST; DELETE FROM ORDERSHIP_DETAILS;" &
@@ -21,6 +22,7 @@ Public Class PrintTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         info.DBECTL.getEngine("ORDERSHIP").engineStop()
+        answer.Dispose()
     End Sub
 
     ' 受注プルーフの画面 (納品日 20～21日、納品先 101、未発行)
@@ -37,11 +39,17 @@ Public Class PrintTests
 
     <Fact>
     Public Sub ProofScreenPrintsTheRowsOfItsConditions()
-        Dim p As SelsaRex.clsPrintOutProc = Nothing
-        Using f = Proof(p)
+        Using f As New JaldaTo.FrmV7PrintOutProof(info)
+            f.Show()
+            f.cboWhere1.Text = "2026/12/20" : f.cboWhere2.Text = "2026/12/21"
+            f.cboWhere3.Text = "101:東店" : f.cboWhere4.Text = "101:東店"
             Assert.Contains("2026/12/22", f.cboWhere1.Items.Cast(Of Object).Select(Function(o) o.ToString))
-            Assert.True(f.makeXsdDs(p))
-            Dim t As DataTable = p.printDs.Tables(0)
+            Dim t As DataTable = Nothing
+            answer.Steps("PreviewForm") = Sub(p As Form)
+                                              t = CType(p.Controls.OfType(Of DataGridView).First.DataSource, DataTable)
+                                              p.Close()
+                                          End Sub
+            TestRoot.Press(f, "ctlToolBar", 1)   ' プレビュー
             Assert.Equal({"りんご", "緑茶"}, t.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("OD_ITEM_NAME"))).ToArray)
             Assert.Equal("1000001", CStr(t.Rows(0)("OL_TRADE_NUMBER")))
         End Using
@@ -79,15 +87,10 @@ Public Class PrintTests
             Assert.Contains("受注プルーフリスト", lst.Items.Cast(Of Object).Select(Function(o) o.ToString))
             lst.SelectedItem = "受注プルーフリスト"
             Dim opened As String = Nothing
-            Using t As New Timer With {.Interval = 50}
-                AddHandler t.Tick, Sub()
-                                       For Each s In Application.OpenForms.OfType(Of IT2PrintCtl.ClsPrintSub).ToList
-                                           opened = s.Text : s.DialogResult = DialogResult.OK
-                                       Next
-                                   End Sub
-                t.Start()
-                CType(f.Controls.Find("Button1", True)(0), Button).PerformClick()
-            End Using
+            answer.Steps("ClsPrintSub") = Sub(x As Form)
+                                              opened = x.Text : x.DialogResult = DialogResult.OK
+                                          End Sub
+            CType(f.Controls.Find("Button1", True)(0), Button).PerformClick()
             Assert.Equal("ORDER_PROOF 印刷設定", opened)
             Dim gn As New IT2CommonLib.clsGeneralXml(Path.Combine(info.DIR_CHAIN_XML, "GN_PRINT_SETTING.xml"))
             Assert.True(gn.initReadXml())
@@ -143,12 +146,10 @@ Public Class PrintTests
     Public Sub UpdateFollowsWhatWasPrinted()
         Dim p As SelsaRex.clsPrintOutProc = Nothing
         Using f = Proof(p)
-            Assert.True(f.makeXsdDs(p))
-            Dim ok = p.startPrintOut(False, True)   ' プリンタがなければ印刷できず、印刷日も書かない
-            Assert.Equal(p.blnPrintOutFlg, ok)
+            TestRoot.Press(f, "ctlToolBar", 0)   ' 印刷 (既定のプリンタがなければ印刷できず、印刷日も書かない)
         End Using
-        Dim n = TestRoot.Sql(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_PRINT_ORDER_DATE IS NOT NULL").Rows(0)(0)
-        Assert.Equal(If(p.blnPrintOutFlg, 1L, 0L), CLng(n))
+        Dim n = TestRoot.Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_PRINT_ORDER_DATE IS NOT NULL")
+        Assert.Equal(If(New Drawing.Printing.PrinterSettings().IsValid, "1", "0"), n)
     End Sub
 
     <Fact>
@@ -158,14 +159,7 @@ Public Class PrintTests
         Dim src As DataSet = Nothing
         Assert.True(p.getDBdata(src, True, True, New IT2CommonLib.IT2EXHashTable), p.ERR_MSG)
         Dim out As DataSet = Nothing
-        Dim ok As Boolean
-        Using t As New Timer With {.Interval = 200}   ' 組立の失敗は MsgBox：閉じて失敗にする
-            AddHandler t.Tick, Sub()
-                                   For Each m In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList : m.Close() : Next
-                               End Sub
-            t.Start()
-            ok = New SelsaRex.clsNorritroDeliveryListXsd(p.strRptDefFile).setXsd(src, p.strXsdFile, out, 2)
-        End Using
+        Dim ok = New SelsaRex.clsNorritroDeliveryListXsd(p.strRptDefFile).setXsd(src, p.strXsdFile, out, 2)   ' 組立の失敗は MsgBox
         Assert.True(ok)
         Dim got = out.Tables(0).Rows.Cast(Of DataRow).Select(Function(r) r("NO_OF_COPY") & ":" & r("OL_TRADE_NUMBER") & "-" & r("OD_LINE_NO"))
         Assert.Equal({"1:1000001-1", "1:1000001-2", "1:1000003-1", "1:1000002-1", "2:1000001-1", "2:1000001-2", "2:1000003-1", "2:1000002-1"}, got.ToArray)   ' 納品先順

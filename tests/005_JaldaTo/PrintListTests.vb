@@ -1,18 +1,15 @@
 Imports System.IO
-Imports System.Reflection
 Imports IT2CommonLib
 Imports JaldaTo
 Imports Xunit
 
-''' <summary>帳票の画面（005_JaldaTo）：帳票を選び、プレビュー（帳票の代替）に出た表を shown に残して閉じる。MsgBox は OK で答え said に残す。</summary>
+''' <summary>帳票の画面（005_JaldaTo）：帳票を選び、ツールバーの [プレビュー] で出た表（帳票の代替のプレビュー）を見て閉じる。</summary>
 Public Class PrintListTests
     Implements IDisposable
 
     Private Const V7 As String = "4540000000002", V6 As String = "4540000000001", USR As String = "PRTTEST"
     Private ReadOnly root As String = TestRoot.Lay("printlist")
-    Private ReadOnly said As New List(Of String)
-    Private shown As DataTable
-    Private WithEvents answer As New Timer With {.Interval = 50, .Enabled = True}
+    Private ReadOnly answer As New Answerer
 
     Public Sub New()
         For Each t As String In {"ORDERSHIP_LIST WHERE OL", "ORDERSHIP_DETAILS WHERE OD", "PICKING_ORDERSHIP_LIST WHERE POL", "PICKING_ORDERSHIP_DETAILS WHERE POD", "PACKING_INFO WHERE PI", "PACKING_DETAIL_RELATION WHERE PR"}
@@ -35,20 +32,6 @@ Public Class PrintListTests
         answer.Dispose()
     End Sub
 
-    Private Sub answer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles answer.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
-            If Not f.Visible Then Continue For
-            Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-            If f.GetType.Name = "MessageBoxForm" Then
-                said.Add(CStr(f.GetType.GetField("msgbox_text", fl).GetValue(f)))
-                CType(f.GetType.GetField("buttons", fl).GetValue(f), Button())(0).PerformClick()
-            ElseIf f.Text.StartsWith("印刷プレビュー") Then
-                shown = CType(f.Controls.OfType(Of DataGridView).First.DataSource, DataTable)
-                f.Close()
-            End If
-        Next
-    End Sub
-
     Private Function Info(ByVal chain As String, Optional ByVal chainMode As String = Nothing) As IT2ShareInfo.clsShareInfo
         If chainMode IsNot Nothing Then
             Dim ci = Path.Combine(root, "xml", chain, "CHAIN_INFO.xml")
@@ -57,19 +40,39 @@ Public Class PrintListTests
         Return New IT2ShareInfo.clsShareInfo(root, chain, USR)
     End Function
 
-    ' 帳票 n を選び、画面の印刷処理 (outPint) と同じ順に印刷データを作ってプレビュー（帳票の代替）に出す。印刷データの表を返す
-    Private Function Preview(ByVal f As Form, ByVal n As Integer, Optional ByRef printed As Boolean = False) As DataTable
-        shown = Nothing
+    ' 帳票 n を選び、ツールバーのボタン (0 印刷 / 1 プレビュー) を押す。プレビューに出た表を返す
+    Private Function Press(ByVal f As Form, ByVal n As Integer, ByVal button As Integer) As DataTable
+        Dim shown As DataTable = Nothing
         f.Show()
-        CType(f.Controls.Find("rdoRpt" & n, True)(0), RadioButton).Checked = True
-        CType(f.Controls.Find("rdoAll", True)(0), RadioButton).Checked = True   ' 未発行・再発行の両方
+        TestRoot.Ctl(Of RadioButton)(f, "rdoRpt" & n).Checked = True
+        TestRoot.Ctl(Of RadioButton)(f, "rdoAll").Checked = True   ' 未発行・再発行の両方
+        answer.Steps("PreviewForm") = Sub(p As Form)
+                                          shown = CType(p.Controls.OfType(Of DataGridView).First.DataSource, DataTable)
+                                          p.Close()
+                                      End Sub
+        TestRoot.Press(f, "ctlToolBar", button)
+        answer.Steps.Remove("PreviewForm")
+        Return shown
+    End Function
+
+    ' 帳票 n のプレビューの表。その帳票のレイアウトが、帳票のデータが値を入れる列をすべて見せることも確かめる
+    ' （レイアウトを題名だけにすると代替はデータの列をすべて出す。その値のある列と、レイアウトで出た列を比べる）
+    Private Function Preview(ByVal f As Form, ByVal n As Integer) As DataTable
+        f.Show()
+        TestRoot.Ctl(Of RadioButton)(f, "rdoRpt" & n).Checked = True
         Dim o As Object = f, p As New SelsaRex.clsPrintOutProc(o.Info)
         Assert.True(p.initPrint(o.SelectReportID.ToUpper), p.ERR_MSG)
-        Assert.True(o.makePrintDataSet(p) AndAlso o.makeXsdDs(p) AndAlso p.startPrintOut(True, False), p.ERR_MSG & String.Join(" / ", said))
-        Assert.True(shown IsNot Nothing AndAlso said.Count = 0, String.Join(" / ", said))
-        printed = p.startPrintOut(False, True) AndAlso p.blnPrintOutFlg   ' 印刷 (プリンタが無ければ印刷できない)
+        Dim layout = File.ReadAllText(p.strRptFile)
+        File.WriteAllText(p.strRptFile, "題名だけ" & vbCrLf)
+        Dim all = Press(f, n, 1)
+        File.WriteAllText(p.strRptFile, layout)
+        Dim shown = Press(f, n, 1)
+        Assert.True(shown IsNot Nothing, String.Join(" / ", answer.Said))
+        Dim filled = all.Columns.Cast(Of DataColumn).Where(Function(c) all.Rows.Cast(Of DataRow).Any(Function(r) r(c).ToString <> "")).Select(Function(c) c.ColumnName)
+        Assert.Equal(filled.OrderBy(Function(c) c), shown.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName).OrderBy(Function(c) c))
+        Assert.DoesNotContain(shown.Columns.Cast(Of DataColumn), Function(c) c.Caption = c.ColumnName AndAlso c.ColumnName Like "*_*")   ' 見出しは生の列名でない
         f.Close()
-        Return p.printDs.Tables(0)
+        Return shown
     End Function
 
     Private Shared Function Col(ByVal t As DataTable, ByVal name As String) As String()
@@ -78,10 +81,12 @@ Public Class PrintListTests
 
     <Fact>
     Public Sub PickingListInBothLayouts()
-        Dim printed As Boolean
-        Dim t = Preview(New FrmV7PrintOutOrderPick(Info(V7)), 1, printed)
+        Dim t = Preview(New FrmV7PrintOutOrderPick(Info(V7)), 1)
         Assert.Equal({"T1", "T2"}, Col(t, "OL_TRADE_NUMBER"))
-        Assert.Equal(If(printed, "2", "0"), TestRoot.Sql(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_PRINT_PICK_DATE IS NOT NULL AND OL_USER_CD = '" & USR & "'").Rows(0)(0) & "")
+        Dim f As New FrmV7PrintOutOrderPick(Info(V7))
+        Press(f, 1, 0)   ' 印刷 (既定のプリンタがなければ印刷できず、印刷日も書かない)
+        f.Close()
+        Assert.Equal(If(New Drawing.Printing.PrinterSettings().IsValid, "2", "0"), TestRoot.Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_PRINT_PICK_DATE IS NOT NULL AND OL_USER_CD = '" & USR & "'"))
         t = Preview(New FrmV7PrintOutOrderPick(Info(V7)), 2)   ' 商品ごとに店舗を横に並べる
         Assert.Equal(1, t.Rows.Count)
         Assert.Equal({"F1", "F2", "13.000"}, {t.Rows(0)("OL_FINL_DELV_CD_1") & "", t.Rows(0)("OL_FINL_DELV_CD_2") & "", t.Rows(0)("ITEM_TOTAL_QUANT") & ""})
@@ -118,7 +123,7 @@ Public Class PrintListTests
     <Fact>
     Public Sub V6PickingDeliveryAndProofLists()
         Assert.Equal(2, Preview(New frmPrintOutOrderPick(Info(V6)), 1).Rows.Count)
-        Assert.True(Preview(New frmPrintOutOrderPick(Info(V6)), 2).Rows.Count = 1, String.Join(" / ", said))
+        Assert.Equal(1, Preview(New frmPrintOutOrderPick(Info(V6)), 2).Rows.Count)
         Assert.Equal({"T1", "T2"}, Col(Preview(New frmPrintOutDelvList(Info(V6)), 1), "OL_TRADE_NUMBER"))
         Assert.Equal(2, Preview(New frmPrintOutProof(Info(V6)), 1).Rows.Count)
     End Sub
