@@ -1,7 +1,7 @@
 ' 代替: 帳票レイアウトエンジン (.rpt を描く外部の帳票レンダラ)。IT2PrintCtl から呼ばれる簡易版で、
 ' 印刷データ (DataSet の最初の表) を題名つきの 1 つの表として見せ、System.Drawing.Printing で印刷する。
 ' レイアウト (.rpt) は描かず、その題名と見せる列 (順・見出し) だけを使う (XML でなければ 1 行目が題名、題名が空ならファイル名を題名にする)。
-' どの行にも値のない列は出さない。用紙幅に収まらない列は次の段に送り、1 行を何段かで印刷する。
+' どの行にも値のない列は出さない。用紙幅に収まらない列と、列名の末尾の番号 (_1, _2 ...: 店舗・明細の枠) が変わる列は次の段に送り、1 行を何段かで印刷する。
 ' Mono の印刷 (PostScript) では文字だけが 1/72 インチで描かれるので、文字は縮めて描き、枠に収まるよう切り詰める (矩形指定の DrawString は何も出ない)。
 '
 ' API:
@@ -109,13 +109,14 @@ Namespace ReportViewerStub
                     Next
                     y += f.GetHeight(g) + 4
                 Next
-                While _rowPos < Table.Rows.Count AndAlso y + lh * bands.Count <= m.Bottom
+                Dim first = _rowPos   ' 1 ページに少なくとも 1 行
+                While _rowPos < Table.Rows.Count AndAlso (_rowPos = first OrElse y + lh * bands.Count <= m.Bottom)
                     Dim r = Table.Rows(_rowPos)
                     If bands.Count > 1 Then g.DrawLine(Pens.Black, m.Left, y, m.Right, y)   ' 何段かの行の区切り
                     For Each b In bands
                         For Each c In b
                             Dim img = If(r.RowState = DataRowState.Deleted, Nothing, ToImage(r(c.I)))
-                            If img Is Nothing Then DrawCell(g, If(r.RowState = DataRowState.Deleted, "", r(c.I).ToString()), f, m.Left + c.X, y, c.W, lh) Else g.DrawRectangle(Pens.Gray, m.Left + c.X, y, c.W, lh) : g.DrawImage(img, m.Left + c.X + 1, y + 1, c.W - 2, lh - 2)
+                            If img Is Nothing Then DrawCell(g, If(r.RowState = DataRowState.Deleted, "", CellText(r(c.I))), f, m.Left + c.X, y, c.W, lh) Else g.DrawRectangle(Pens.Gray, m.Left + c.X, y, c.W, lh) : g.DrawImage(img, m.Left + c.X + 1, y + 1, c.W - 2, lh - 2)
                         Next
                         y += lh
                     Next
@@ -134,6 +135,12 @@ Namespace ReportViewerStub
             Catch ex As ArgumentException
                 Return Nothing
             End Try
+        End Function
+
+        ' 日付だけの値 (時刻 0:00) は日付で
+        Private Shared Function CellText(v As Object) As String
+            If TypeOf v Is Date AndAlso CDate(v).TimeOfDay = TimeSpan.Zero Then Return CDate(v).ToString("yyyy/MM/dd")
+            Return v.ToString()
         End Function
 
         Private Shared Sub DrawCell(g As Graphics, s As String, f As Font, x As Single, y As Single, w As Single, h As Single)
@@ -167,10 +174,11 @@ Namespace ReportViewerStub
             For i = 0 To Table.Columns.Count - 1
                 Dim w = g.MeasureString(Table.Columns(i).Caption, f).Width
                 For Each r As DataRow In Table.Rows.Cast(Of DataRow).Take(50)
-                    If r.RowState <> DataRowState.Deleted Then w = Math.Max(w, If(TypeOf r(i) Is Byte(), 200, g.MeasureString(r(i).ToString(), f).Width))
+                    If r.RowState <> DataRowState.Deleted Then w = Math.Max(w, If(TypeOf r(i) Is Byte(), 200, g.MeasureString(CellText(r(i)), f).Width))
                 Next
                 w = Math.Min(w + 6, Math.Min(300, total))
-                If used + w > total AndAlso band.Count > 0 Then bands.Add(band) : band = New List(Of Cell) : used = 0
+                Dim slot = Text.RegularExpressions.Regex.Match(Table.Columns(i).ColumnName, "_\d+$").Value
+                If band.Count > 0 AndAlso (used + w > total OrElse slot <> Text.RegularExpressions.Regex.Match(Table.Columns(band.Last.I).ColumnName, "_\d+$").Value) Then bands.Add(band) : band = New List(Of Cell) : used = 0
                 band.Add(New Cell With {.I = i, .X = used, .W = w})
                 used += w
             Next
