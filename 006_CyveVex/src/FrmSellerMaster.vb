@@ -1344,6 +1344,7 @@ QUIT_CONT:
                     Dim ctlInsert As New IT2CommonLib.IT2EXHashTable
 
                     scr.setDBWhereHashChainCode("SELLER_MASTER", ctlInsert)
+                    scr.setDBWhereHashUserCode("SELLER_MASTER", ctlInsert)
 
                     scr.setDBWhereHashWithComboBox(cmbClaimCd, ctlInsert, "")
                     scr.setDBWhereHashWithTextBox(txtClaimGln, ctlInsert, "")
@@ -1401,6 +1402,7 @@ QUIT_CONT:
                 Dim ctlInsert As New IT2CommonLib.IT2EXHashTable
 
                 scr.setDBWhereHashChainCode("SELLER_MASTER", ctlInsert)
+                scr.setDBWhereHashUserCode("SELLER_MASTER", ctlInsert)
                 scr.setDBWhereHashWithComboBox(cmbClaimCd, ctlInsert, "")
                 scr.setDBWhereHashWithTextBox(txtClaimGln, ctlInsert, "")
                 scr.setDBWhereHashWithTextBox(txtClaimNAME, ctlInsert, "")
@@ -1647,6 +1649,7 @@ QUIT_CONT:
                     Dim ctlInsert As New IT2CommonLib.IT2EXHashTable
 
                     scr.setDBWhereHashChainCode("SELLER_MASTER", ctlInsert)
+                    scr.setDBWhereHashUserCode("SELLER_MASTER", ctlInsert)
                     scr.setDBWhereHashWithComboBox(cmbClaimCd, ctlInsert, "")
                     scr.setDBWhereHashWithTextBox(txtClaimGln, ctlInsert, "")
                     scr.setDBWhereHashWithTextBox(txtClaimNAME, ctlInsert, "")

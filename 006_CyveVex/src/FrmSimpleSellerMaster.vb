@@ -515,6 +515,7 @@ Public Class FrmSimpleSellerMaster
 
             '条件文作成（主キー部分）
             scr.setDBWhereHashChainCode("SELLER_MASTER", setlist)
+            scr.setDBWhereHashUserCode("SELLER_MASTER", setlist)
             scr.setDBWhereHashWithComboBox(cmbClaimCd, setlist, "")  '利用会社コード
             setlist.Add(scr.getSingleBindDBColumnName("txtClaimGln"), 0)
 

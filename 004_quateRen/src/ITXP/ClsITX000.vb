@@ -130,9 +130,10 @@ Namespace Global.ITXP
                 'マスタ
                 Case "FrmStoreMaster" : Return New CyveVex.FrmStoreMaster(Info)
                 Case "FrmItemMaster" : Return New CyveVex.FrmItemMaster(Info)
-                Case "FrmSellerMaster" : Return New CyveVex.FrmSellerMaster(Info, 0)
-                Case "FrmSimpleSellerMaster" : Return New CyveVex.FrmSimpleSellerMaster(Info, 0)
+                Case "FrmSellerMaster" : Return New CyveVex.FrmSellerMaster(Info, 2)
+                Case "FrmSimpleSellerMaster" : Return New CyveVex.FrmSimpleSellerMaster(Info, 2)
                 Case "FrmChainManage" : Return New CyveVex.FrmChainManage(Info)
+                Case "FrmAutoNumberingMaster" : Return New CyveVex.FrmAutoNumberingMaster(Info)
                 'データ受信・プリンタ設定
                 Case "frmReceive" : Return New BrariLio.frmReceive(Info)
                 Case "frmPrintSet" : Return New SelsaRex.frmPrintSet(Info)
