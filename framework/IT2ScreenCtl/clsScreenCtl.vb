@@ -227,14 +227,14 @@ Namespace IT2ScreenCtl
             Next
         End Sub
 
-        ''' 部品群の必須未入力メッセージの一覧
+        ''' 部品群の必須未入力メッセージの一覧（パネルの中は調べ、グループ枠の中は呼出し元が枠ごとに調べる）
         Public Function checkInputMustBe(ByVal ctls As Control.ControlCollection) As ArrayList
             Dim msg As New ArrayList
             For Each c As Control In ctls
                 If TypeOf c Is IT2CommonLib.IT2EXCtextBox OrElse TypeOf c Is IT2CommonLib.IT2EXCcmbBox Then
                     Dim m As String = mustMsg(c)
                     If m IsNot Nothing Then msg.Add(m)
-                ElseIf c.Controls.Count > 0 Then
+                ElseIf c.Controls.Count > 0 AndAlso Not TypeOf c Is GroupBox Then
                     msg.AddRange(checkInputMustBe(c.Controls))
                 End If
             Next
