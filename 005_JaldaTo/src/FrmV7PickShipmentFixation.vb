@@ -270,19 +270,22 @@ Public Class FrmV7PickShipmentFixation
                 End If
                 rowcount += 1
             Next
-            Call MainEngine.engineTransCommit() ''トランザクションコミット
             ''確定処理・確定解除の後処理
             Select Case proc_mode
                 Case 0 ''確定処理の時
-                    ''集計表マージバッチを呼び出す
+                    ''集計表マージバッチを呼び出す（確定と同じトランザクションで。マージできなければ確定も取り消す）
                     If Me.Info.CHAIN_MODE <> 16001 Then
                         Dim batPickMerge As New batV7PickMerge(Me.Info)
                         If Not batPickMerge.PickMerge(CurrentTime) Then
+                            Call MainEngine.engineTransRollBack()
                             MsgBox("集計表マージ処理に失敗しました", MsgBoxStyle.Exclamation, Me.Text)
+                            Exit Sub
                         End If
                     End If
+                    Call MainEngine.engineTransCommit() ''トランザクションコミット
                     MsgBox("確定しました", MsgBoxStyle.Information, Me.Text)
                 Case 1 ''確定解除処理の時
+                    Call MainEngine.engineTransCommit() ''トランザクションコミット
                     MsgBox("確定解除しました", MsgBoxStyle.Information, Me.Text)
             End Select
             ' Clears the list so the next action starts from a fresh search.

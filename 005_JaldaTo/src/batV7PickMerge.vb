@@ -79,11 +79,10 @@ Public Class batV7PickMerge
         End If
       End If
 
-      ' A detail mismatch stops the run before any update is made, yet the function still returns
-      ' True.
+      ' A detail mismatch stops the run before any update is made, and the function returns False.
       If DetailDataDiffFlag = True Then
         MsgBox("集計表出荷明細データと出荷伝票明細データで明細数・取引明細番号に差異があります" & vbCrLf & "集計表データマージ処理ができませんでした", MsgBoxStyle.Exclamation, PROC_TITLE)
-        Return True
+        Return False
       End If
 
 
