@@ -178,8 +178,9 @@ Namespace IT2ScreenCtl
             Next
         End Sub
 
-        ''' グループ内の全部品に表示設定を行い、グループの部品として覚える
+        ''' グループ枠とその中の全部品に表示設定を行い、グループの部品として覚える
         Public Sub setGroupBoxAllObjectProperty(ByVal grp As GroupBox, Optional ByVal flg As Boolean = True)
+            applyProps(grp, objDef(grp.Name))
             For Each c As Control In grp.Controls
                 registCtl(grp.Name, c)
                 applyProps(c, objDef(c.Name))
