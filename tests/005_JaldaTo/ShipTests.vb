@@ -7,17 +7,16 @@ Imports IT2ShareInfo
 Imports JaldaTo
 Imports Xunit
 
-''' <summary>出荷（005_JaldaTo）：出荷確定ファイル入出力、出荷確定、出荷送信。MsgBox は既定のボタンで答え、文言を said に残す。</summary>
+''' <summary>出荷（005_JaldaTo）：出荷確定ファイル入出力、出荷確定、出荷送信。MsgBox は Answerer が答え、想定外のエラーの文言があればテストを失敗にする。</summary>
 Public Class ShipTests
     Implements IDisposable
 
     Private Const V7 As String = "4540000000002", V6 As String = "4540000000001", USR As String = "SHPTEST"
     Private ReadOnly root As String = TestRoot.Lay("ship11")
     Private ReadOnly edi As String = Path.Combine(root, "edi")
-    Private ReadOnly said As New List(Of String)
-    Private WithEvents answer As New Timer With {.Interval = 50, .Enabled = True}
+    Private ReadOnly answer As New Answerer
+    Private ReadOnly said As List(Of String) = answer.Said
     Private server As Process
-    Private button As Integer = 0
 
     Public Sub New()
         For Each t As String In {"ORDERSHIP_LIST WHERE OL", "ORDERSHIP_DETAILS WHERE OD", "PICKING_ORDERSHIP_LIST WHERE POL", "PICKING_ORDERSHIP_DETAILS WHERE POD", "PACKING_INFO WHERE PI", "PACKING_DETAIL_RELATION WHERE PR", "NONPACK_INFO WHERE NP", "SELLER_MASTER WHERE SM"}
@@ -27,22 +26,8 @@ Public Class ShipTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        answer.Dispose()
         If server IsNot Nothing AndAlso Not server.HasExited Then server.Kill()
-    End Sub
-
-    Private ReadOnly steps As New Dictionary(Of String, Action(Of Form))   ' 開いたダイアログ（型名）への操作
-
-    Private Sub answer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles answer.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
-            If f.Visible AndAlso steps.ContainsKey(f.GetType.Name) Then
-                Dim a As Action(Of Form) = steps(f.GetType.Name) : steps.Remove(f.GetType.Name) : f.BeginInvoke(a, f) : Continue For
-            End If
-            If f.GetType.Name <> "MessageBoxForm" OrElse Not f.Visible Then Continue For
-            Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-            said.Add(CStr(f.GetType.GetField("msgbox_text", fl).GetValue(f)))
-            CType(f.GetType.GetField("buttons", fl).GetValue(f), Button())(button).PerformClick()
-        Next
+        answer.Dispose()
     End Sub
 
     ' 受注 1 伝票（明細の発注数量を quants の順に）
@@ -58,10 +43,6 @@ Public Class ShipTests
         File.WriteAllLines(f, lines, Encoding.GetEncoding("shift_jis"))
         Return f
     End Function
-
-    Private Sub Invoke(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object)
-        target.GetType.GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Public).Invoke(target, args)
-    End Sub
 
     ' EDI サーバー代替を空いたポートで起こし、通信設定をそこへ向ける
     Private Sub StartServer()
@@ -81,6 +62,7 @@ Public Class ShipTests
 
     <Fact>
     Public Sub ShipmentFileInputUpdatesTheMatchingOrderLines()
+        answer.Expected.Add("ファイル入力が完了しました")   ' 件数の一覧に「エラー件数」がある
         Dim f As New FrmV7ShipmentDataInput(New clsShareInfo(root, V7, USR))
         f.Show()
         Ctl(Of TextBox)(f, "txtInFile").Text = Csv("T000000001,1,10,2,01", "T000000001,2,6,,")
@@ -93,6 +75,7 @@ Public Class ShipTests
 
     <Fact>
     Public Sub ShipmentFileLineWithoutItsOrderIsReportedAndNotStored()
+        answer.Expected.Add("ファイル入力が完了しました")   ' 件数の一覧に「エラー件数」がある
         Order(V6, "J1", "T000000002", 4)
         Dim f As New frmShipmentDataInput(New clsShareInfo(root, V6, USR))
         f.Show()
@@ -127,14 +110,13 @@ Public Class ShipTests
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
         Assert.Equal(2, grid.RowCount)
         grid.Rows(0).Cells("Chk_Cell1").Value = True
-        Dim bar As ToolBar = Ctl(Of ToolBar)(f, "ctlToolBer")
-        Invoke(f, "toolBer_ButtonClick", bar, New ToolBarButtonClickEventArgs(bar.Buttons(0)))
+        TestRoot.Press(f, "ctlToolBer", 0)
         Assert.Equal("確定しました", said(0))
         Assert.Equal("1", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1' AND OL_FIX_DATE IS NOT NULL"))
         Ctl(Of RadioButton)(f, "rdbFixed").Checked = True
         Ctl(Of Button)(f, "btnSearch").PerformClick()
         grid.Rows(0).Cells("Chk_Cell1").Value = True
-        Invoke(f, "toolBer_ButtonClick", bar, New ToolBarButtonClickEventArgs(bar.Buttons(1)))
+        TestRoot.Press(f, "ctlToolBer", 1)
         Assert.Equal("確定解除しました", said(1))
         Assert.Equal("0", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
         f.Dispose()
@@ -163,7 +145,7 @@ Public Class ShipTests
     Private Sub Pick(ByVal idx As String, ByVal no As String, ByVal ParamArray ships() As Integer)
         TestRoot.Sql(root, String.Format("INSERT INTO PICKING_ORDERSHIP_LIST (POL_CHAIN_CD, POL_USER_CD, POL_INDEX, POL_TRADE_NUMBER, POL_DIRCT_DELV_CD, POL_DIRCT_DELV_DATE, POL_FINL_DELV_DATE, POL_SHIP_QUANT_TOTAL) VALUES ('{0}', '{1}', '{2}', '{3}', '0001', '2026-12-18', '2026-12-18', {4})", V7, USR, idx, no, ships.Sum()))
         For i As Integer = 0 To ships.Length - 1
-            TestRoot.Sql(root, String.Format("INSERT INTO PICKING_ORDERSHIP_DETAILS (POD_CHAIN_CD, POD_USER_CD, POD_INDEX, POD_INDEX_CHILD, POD_LINE_NO, POD_ORDER_ITEM_CD, POD_ORDER_QUANT, POD_SHIP_QUANT, POD_STOCKOUT_CD) VALUES ('{0}', '{1}', '{2}', '{3}', '{3}', '490123456789{3}', 12, {4}, '01')", V7, USR, idx, i + 1, ships(i)))
+            TestRoot.Sql(root, String.Format("INSERT INTO PICKING_ORDERSHIP_DETAILS (POD_CHAIN_CD, POD_USER_CD, POD_INDEX, POD_INDEX_CHILD, POD_LINE_NO, POD_ORDER_ITEM_CD, POD_ORDER_QUANT, POD_SHIP_QUANT, POD_STOCKOUT_CD, POD_FINL_DELV_CD) VALUES ('{0}', '{1}', '{2}', '{3}', '{3}', '490123456789{3}', 12, {4}, '01', '0101')", V7, USR, idx, i + 1, ships(i)))
         Next
     End Sub
 
@@ -175,9 +157,8 @@ Public Class ShipTests
         Ctl(Of Button)(f, "btnSearch").PerformClick()
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
         grid.Rows(0).Cells("Chk_Cell1").Value = True
-        Dim bar As ToolBar = Ctl(Of ToolBar)(f, "ctlToolBer")
-        Invoke(f, "toolBer_ButtonClick", bar, New ToolBarButtonClickEventArgs(bar.Buttons(0)))
-        button = 1
+        TestRoot.Press(f, "ctlToolBer", 0)
+        answer.Button = 1
         f.Close()
         Assert.Equal({"確定しました", "出荷送信対象のデータがあります" & vbCrLf & "集計表出荷送信画面を開きますか？"}, said.ToArray)
         Assert.Equal("9.000,5.000", Scalar(root, "SELECT GROUP_CONCAT(OD_SHIP_QUANT ORDER BY OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I1'"))
@@ -185,12 +166,18 @@ Public Class ShipTests
     End Sub
 
     <Fact>
-    Public Sub PickMergeRefusesWhenTheDetailLinesDiffer()
+    Public Sub PickMergeRefusalLeavesThePickRowUnfixed()
         Pick("P1", "T000000002", 1, 1)
-        Dim fix As Date = Date.Today
-        TestRoot.Sql(root, "UPDATE PICKING_ORDERSHIP_LIST SET POL_FIX_DATE = '" & fix.ToString("yyyy-MM-dd") & "' WHERE POL_USER_CD = 'SHPTEST'")
-        Assert.True(New batV7PickMerge(New clsShareInfo(root, V7, USR)).PickMerge(fix))
+        answer.Expected.Add("集計表マージ処理に失敗しました")
+        Dim f As New FrmV7PickShipmentFixation(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Ctl(Of Button)(f, "btnSearch").PerformClick()
+        Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1").Rows(0).Cells("Chk_Cell1").Value = True
+        TestRoot.Press(f, "ctlToolBer", 0)
+        f.Close()
         Assert.Contains("明細数・取引明細番号に差異があります", said(0))
+        Assert.DoesNotContain("確定しました", said)
+        Assert.Equal("0", Scalar(root, "SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'SHPTEST' AND POL_FIX_DATE IS NOT NULL"))
         Assert.Equal("", Scalar(root, "SELECT COALESCE(OD_SHIP_QUANT, '') FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I2'"))
     End Sub
 
@@ -244,7 +231,23 @@ Public Class ShipTests
     End Sub
 
     <Fact>
+    Public Sub PickInspectionSaaSOutputWritesThePickLines()
+        Pick("P1", "T000000001", 0, 0)
+        answer.Steps("FrmV7PickPellelioFileOutput") = Sub(f)
+                                                          Ctl(Of Button)(f, "Button1").PerformClick()
+                                                          f.Close()
+                                                      End Sub
+        Dim m As New FrmV7SubMenuSHPPELLELIO(New clsShareInfo(root, V7, USR))
+        m.Show()
+        Ctl(Of Button)(m, "Button15").PerformClick()
+        m.Close()
+        Dim l() As String = File.ReadAllLines(Directory.GetFiles(root, "ODD.*", SearchOption.AllDirectories).Single, Encoding.GetEncoding("shift_jis"))
+        Assert.Equal({"T000000001,1,0001,0101", "T000000001,2,0001,0101"}, l.Select(Function(s) String.Join(",", s.Split(","c).Take(4)).Replace("""", "")).ToArray)
+    End Sub
+
+    <Fact>
     Public Sub PickShipmentFileInputAndOutputUseThePickTables()
+        answer.Expected.Add("ファイル入力が完了しました")   ' 件数の一覧に「エラー件数」がある
         Pick("P1", "T000000001", 0, 0)
         Dim i As New FrmV7PickShipmentDataInput(New clsShareInfo(root, V7, USR))
         i.Show()
@@ -270,8 +273,7 @@ Public Class ShipTests
         f.Show()
         Ctl(Of ComboBox)(f, "cboFinlDate").SelectedItem = "20261218"
         Ctl(Of ComboBox)(f, "cboDelvSet").SelectedItem = "0009:第二センター"
-        Dim bar As ToolBar = Ctl(Of ToolBar)(f, "toolbtnRec")
-        Invoke(f, "toolbtnRec_ButtonClick", bar, New ToolBarButtonClickEventArgs(bar.Buttons(0)))
+        TestRoot.Press(f, "toolbtnRec", 0)
         f.Close()
         Assert.Contains("一括更新処理が終了しました", said)
         Assert.Equal("I1:0009:第二センター:4500000000009,I2:0001:本店:", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OL_INDEX, ':', OL_DIRCT_DELV_CD, ':', OL_DIRCT_DELV_NAME, ':', COALESCE(OL_DIRCT_DELV_GLN, '')) ORDER BY OL_INDEX) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST'"))
@@ -300,19 +302,25 @@ Public Class ShipTests
     End Sub
 
     <Fact>
-    Public Sub V6ShipmentFixStampsTheTickedSlip()
-        Order(V6, "J1", "T000000005", 4)
+    Public Sub V6ShipmentFixFixesTwoSlipsAndReleasesOne()
+        Order(V6, "J1", "T000000005", 4) : Order(V6, "J2", "T000000006", 2)
         Dim f As New FrmShipmentFixation(New clsShareInfo(root, V6, USR))
         f.Show()
-        Ctl(Of RadioButton)(f, "rdbNoFix").Checked = True
         Ctl(Of Button)(f, "btnSearch").PerformClick()
-        Assert.Equal("T000000005", Ctl(Of TextBox)(f, "txtColB1").Text)
         Ctl(Of CheckBox)(f, "chkColA1").Checked = True
-        Dim bar As ToolBar = Ctl(Of ToolBar)(f, "ctlToolBer")
-        Invoke(f, "ctlToolBer_ButtonClick", bar, New ToolBarButtonClickEventArgs(bar.Buttons(0)))
+        Ctl(Of CheckBox)(f, "chkColA2").Checked = True
+        TestRoot.Press(f, "ctlToolBer", 0)
+        Assert.Equal("J1,J2", Scalar(root, "SELECT GROUP_CONCAT(OL_INDEX ORDER BY OL_INDEX) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
+        ' 確定済の一覧では確定した伝票がチェック付き：外したものを解除する
+        Ctl(Of RadioButton)(f, "rdbFixed").Checked = True
+        Ctl(Of Button)(f, "btnSearch").PerformClick()
+        Assert.True(Ctl(Of CheckBox)(f, "chkColA1").Checked AndAlso Ctl(Of CheckBox)(f, "chkColA2").Checked)
+        Ctl(Of CheckBox)(f, "chkColA2").Checked = False
+        TestRoot.Press(f, "ctlToolBer", 1)
+        Assert.False(f.IsDisposed)
         f.Close()
-        Assert.Contains("確定しました", said)
-        Assert.Equal("1", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
+        Assert.Equal({"確定しました", "確定解除しました"}, said.ToArray)
+        Assert.Equal("J1", Scalar(root, "SELECT GROUP_CONCAT(OL_INDEX) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
     End Sub
 
     <Fact>
@@ -322,11 +330,12 @@ Public Class ShipTests
         TestRoot.Sql(root, "UPDATE ORDERSHIP_DETAILS SET OD_SHIP_QUANT = OD_ORDER_QUANT WHERE OD_USER_CD = 'SHPTEST'")
         Dim f As New FrmV7NonPackShipTrans(New clsShareInfo(root, V7, USR))
         f.Show()
-        Invoke(f, "setSendTargetListDisplayShow", 0)
+        Dim list As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRSendDataList")
+        Dim pick As GrapeCity.Win.MultiRow.Cell = list.Rows(0).Cells.Cast(Of GrapeCity.Win.MultiRow.Cell).First(Function(c) TypeOf c Is GrapeCity.Win.MultiRow.ButtonCell)
+        TestRoot.Fire(list, "OnCellContentClick", New GrapeCity.Win.MultiRow.CellEventArgs(0, pick.CellIndex, pick.Name, GrapeCity.Win.MultiRow.CellScope.Row))
         Ctl(Of TextBox)(f, "txtListCol1").Text = "20261217"
         Ctl(Of Button)(f, "btnAddRow").PerformClick()
-        Dim packs As DataSet = CType(f.GetType.GetProperty("dsInputPackInfo", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), DataSet)
-        packs.Tables(0).Rows(0)("Column2") = "PK0001"
+        Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRInputPackNoData").Rows(0).Cells.Cast(Of GrapeCity.Win.MultiRow.Cell).First(Function(c) c.DataField = "Column2").Value = "PK0001"
         Ctl(Of CheckBox)(f, "chkAgree").Checked = True
         Ctl(Of Button)(f, "btnTrans").PerformClick()
         f.Close()
@@ -343,8 +352,7 @@ Public Class ShipTests
         f.Show()
         Ctl(Of ComboBox)(f, "cboFinlDate").SelectedItem = "20261218"
         Ctl(Of ComboBox)(f, "cboDelvSet").SelectedIndex = 0
-        Dim bar As ToolBar = Ctl(Of ToolBar)(f, "toolbtnRec")
-        Invoke(f, "toolbtnRec_ButtonClick", bar, New ToolBarButtonClickEventArgs(bar.Buttons(0)))
+        TestRoot.Press(f, "toolbtnRec", 0)
         f.Close()
         Assert.Contains("一括更新処理が終了しました", said)
         Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_DIRCT_DELV_CD = '0008' AND OL_DIRCT_DELV_NAME = '北センター'"))
@@ -368,7 +376,7 @@ Public Class ShipTests
         Dim f As New FrmV7PackingDataInput(New clsShareInfo(root, V7, USR))
         f.Show()
         Ctl(Of TextBox)(f, "txtInFile").Text = Csv("20261217,PK01,T000000001,1,12,", "20261217,PK02,T000000001,2,6,", "20261217,PK02,T000000002,1,3,")
-        button = 1
+        answer.Button = 1
         Ctl(Of Button)(f, "Button1").PerformClick()
         f.Close()
         Assert.Contains("送信画面を表示しますか？", said(0))
@@ -378,6 +386,7 @@ Public Class ShipTests
 
     <Fact>
     Public Sub PackingFileLineWithoutItsOrderIsRefused()
+        answer.Expected.Add("データ整合性エラー")
         Dim f As New FrmV7PackingDataInput(New clsShareInfo(root, V7, USR))
         f.Show()
         Ctl(Of TextBox)(f, "txtInFile").Text = Csv("20261217,PK01,T000000009,1,5,")
@@ -395,7 +404,7 @@ Public Class ShipTests
         File.Copy(Csv("20261217,PK01,T000000002,1,3,"), Path.Combine(dir, "PSD.0001"))
         Dim f As New FrmV7PellelioDataInput(New clsShareInfo(root, V7, USR))
         f.Show()
-        button = 1
+        answer.Button = 1
         Ctl(Of Button)(f, "Button1").PerformClick()
         f.Close()
         Assert.Contains("送信画面を表示しますか？", said(0))
@@ -410,11 +419,16 @@ Public Class ShipTests
         Dim dir As String = Path.Combine(root, "Pellelio", V7)
         Directory.CreateDirectory(dir)
         File.Copy(Csv("20261217,PK01,T000000001,1,12,", "20261217,PK02,T000000001,2,12,"), Path.Combine(dir, "PSD.0001"))
-        Dim f As New FrmV7PickPellelioDataInput(New clsShareInfo(root, V7, USR))
-        f.Show()
-        button = 1
-        Ctl(Of Button)(f, "Button1").PerformClick()
-        f.Close()
+        ' 検品システム連携メニュー（ライセンス確認の後に BMS メニューが作るもの）の SaaS 連携入力
+        answer.Steps("FrmV7PickPellelioDataInput") = Sub(f)
+                                                         answer.Button = 1
+                                                         Ctl(Of Button)(f, "Button1").PerformClick()
+                                                         f.Close()
+                                                     End Sub
+        Dim m As New FrmV7SubMenuSHPPELLELIO(New clsShareInfo(root, V7, USR))
+        m.Show()
+        Ctl(Of Button)(m, "Button16").PerformClick()
+        m.Close()
         Assert.Contains("送信画面を表示しますか？", said(0))
         Assert.Equal("P1:PK01,P1:PK02", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(PR_OL_INDEX, ':', PI_PACKAGE_NUMBER) ORDER BY PR_OD_INDEX_CHILD) FROM PACKING_DETAIL_RELATION INNER JOIN PACKING_INFO ON PI_PACKING_MGR_NO = PR_PI_PACKING_MGR_NO WHERE PR_USER_CD = 'SHPTEST'"))
         Assert.Equal("12.000,12.000", Scalar(root, "SELECT GROUP_CONCAT(OD_SHIP_QUANT ORDER BY OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I1'"))
@@ -425,15 +439,16 @@ Public Class ShipTests
         TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_BUYER_NAME = '本部', OL_MAJOR_CATEG = '01', OL_SHIP_NUMBER = CONCAT('S', OL_INDEX) WHERE OL_USER_CD = 'SHPTEST'")
         Dim f As New FrmV7ShipmentDataCreate(New clsShareInfo(root, V7, USR))
         f.Show()
-        Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-        Invoke(f, "ToolBar_ButtonClick", Ctl(Of ToolBar)(f, "ToolBar1"), New ToolBarButtonClickEventArgs(Ctl(Of ToolBar)(f, "ToolBar1").Buttons(0)))
-        Invoke(f, "ToolBar_ButtonClick", Ctl(Of ToolBar)(f, "ctlToolBar2"), New ToolBarButtonClickEventArgs(Ctl(Of ToolBar)(f, "ctlToolBar2").Buttons(0)))
-        Dim q As New FrmV7PackQuantInput(New clsShareInfo(root, V7, USR), CType(f.GetType.GetField("dsList", fl).GetValue(f), DataSet), "", 0)
-        q.Show()
-        CType(q.GetType.GetField("dsDispData", fl).GetValue(q), DataSet).Tables(0).Rows(0)("PACK_QUANT") = 3
-        Invoke(q, "ToolBar_ButtonClick", Ctl(Of ToolBar)(q, "ToolBar1"), New ToolBarButtonClickEventArgs(Ctl(Of ToolBar)(q, "ToolBar1").Buttons(0)))
-        button = 1
-        Invoke(f, "ToolBar_ButtonClick", Ctl(Of ToolBar)(f, "ToolBar3"), New ToolBarButtonClickEventArgs(Ctl(Of ToolBar)(f, "ToolBar3").Buttons(0)))
+        TestRoot.Press(f, "ToolBar1", 0)
+        TestRoot.Press(f, "ctlToolBar2", 0)
+        answer.Steps("FrmV7PackQuantInput") = Sub(q)
+                                                  CType(q.GetType.GetField("dsDispData", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(q), DataSet).Tables(0).Rows(0)("PACK_QUANT") = 3
+                                                  TestRoot.Press(q, "ToolBar1", 0)
+                                                  TestRoot.Press(q, "ToolBar3", 0)
+                                              End Sub
+        Ctl(Of Button)(f, "btnPackQuant").PerformClick()
+        answer.Button = 1
+        TestRoot.Press(f, "ToolBar3", 0)
         f.Close()
         Assert.Equal("保存が完了しました" & vbCrLf & "納入明細書を印刷しますか？", said(0))
         Assert.Equal("I1:3:00000001:SI1,I2:3:00000001:SI2", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OL_INDEX, ':', OL_EXTRA_NUM1, ':', OL_DELV_SHIP_NUMBER, ':', OL_EXTRA_TEXT5) ORDER BY OL_INDEX) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
@@ -446,11 +461,11 @@ Public Class ShipTests
         File.WriteAllText(Path.Combine(x, "SHI_IN_USR.xml"), File.ReadAllText(Path.Combine(x, "SHI_IN_DEF.xml")).Replace("<USER_USED>0<", "<USER_USED>1<").Replace("<CSV_LENGTH>5<", "<CSV_LENGTH>8<"))
         Dim f As New FrmV7ShipmentDataInputV2(New clsShareInfo(root, V7, USR))
         f.Show()
-        Ctl(Of TextBox)(f, "txtInFile").Text = Csv("T000000001,2,6,,,20261217ﾃｽﾄ,ｹｰｽ,2", "T000000001,1,12,,,20261217ﾃｽﾄ,,")
+        Ctl(Of TextBox)(f, "txtInFile").Text = Csv("T000000001,2,6,,,20261217ﾃｽﾄ,ｹｰｽ,2", "T000000001,1,10,2,01,20261217ﾃｽﾄ,,")
         Ctl(Of Button)(f, "Button1").PerformClick()
         f.Close()
         Assert.Contains("更新件数(荷姿) ： 1 件", said(0))
-        Assert.Equal("1:20261217:12.000,2:20261217:6.000", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OD_LINE_NO, ':', OL_EXTRA_TEXT1, ':', OD_SHIP_QUANT) ORDER BY OD_LINE_NO) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX AND OD_USER_CD = OL_USER_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1'"))
+        Assert.Equal("1:20261217:10.000:01,2:20261217:6.000:", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OD_LINE_NO, ':', OL_EXTRA_TEXT1, ':', OD_SHIP_QUANT, ':', COALESCE(OD_STOCKOUT_CD, '')) ORDER BY OD_LINE_NO) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX AND OD_USER_CD = OL_USER_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1'"))
         Assert.Equal("2:ｹｰｽ:2.000", Scalar(root, "SELECT CONCAT(SP_INDEX_CHILD, ':', SP_SHIP_UNIT_PACKAGE, ':', SP_SHIP_PACK_QUANT) FROM SHIP_PACKAGE_STYLE WHERE SP_INDEX = 'I1' AND SP_USER_CD = 'SHPTEST'"))
     End Sub
 
@@ -460,26 +475,32 @@ Public Class ShipTests
         TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_BUYER_CD = OL_CHAIN_CD WHERE OL_USER_CD = 'SHPTEST'")
         TestRoot.Sql(root, "INSERT INTO SELLER_MASTER (SM_CHAIN_CD, SM_USER_CD, SM_SELLER_CD, SM_SELLER_NAME, SM_SELLER_BRANCH) VALUES ('" & V6 & "', 'SHPTEST', 'S01', '卸', '01')")
         UserSetting(root, USR, V6, "<USER_SHIP_CONDITION>1</USER_SHIP_CONDITION>")
-        Dim bar As Func(Of Form, String, ToolBarButtonClickEventArgs) = Function(f, n) New ToolBarButtonClickEventArgs(Ctl(Of ToolBar)(f, n).Buttons(0))
-        steps("FrmNonPackPreFixation") = Sub(f)
+        Dim captions As New List(Of String)
+        answer.Steps("FrmNonPackPreFixation") = Sub(f)
                                              Ctl(Of ComboBox)(f, "cboDirectDelv").SelectedIndex = 0
                                              Ctl(Of ComboBox)(f, "cboFinalDelv").SelectedIndex = 0
                                              Ctl(Of CheckBox)(f, "chkColA1").Checked = True
                                              Ctl(Of Button)(f, "btnPackingAdd").PerformClick()
-                                             Invoke(f, "procTmpFix")
-                                             Invoke(f, "ToolBar2_ButtonClick", Ctl(Of ToolBar)(f, "ToolBar2"), bar(f, "ToolBar2"))
+                                             TestRoot.Press(f, "ctlToolBer", 0)
+                                             TestRoot.Press(f, "ToolBar2", 0)
                                          End Sub
-        steps("FrmNonPackNoCreate") = Sub(f)
+        answer.Steps("FrmNonPackNoCreate") = Sub(f)
+                                          captions.Add(Ctl(Of GroupBox)(f, "grpTarget").Text & "/" & Ctl(Of GroupBox)(f, "grpPackage").Text)
                                           Ctl(Of TextBox)(f, "txtPackageNo").Text = "PK7001"
                                           Ctl(Of Button)(f, "btnInsert").PerformClick()
-                                          Invoke(f, "ToolBar2_ButtonClick", Ctl(Of ToolBar)(f, "ToolBar2"), bar(f, "ToolBar2"))
+                                          TestRoot.Press(f, "ToolBar2", 0)
                                       End Sub
-        steps("FrmNonPackFixation") = Sub(f) Invoke(f, "procNewModeToolBer", 0)
+        answer.Steps("FrmNonPackFixation") = Sub(f)
+                                                 captions.Add(Ctl(Of GroupBox)(f, "grpShipmentTarget").Text)
+                                                 TestRoot.Press(f, "ctlToolBer", 0)
+                                             End Sub
         Dim s As New FrmNonPackSelect(New clsShareInfo(root, V6, USR))
         s.Show()
+        captions.Add(Ctl(Of GroupBox)(s, "grpProcDate").Text & "/" & Ctl(Of GroupBox)(s, "grpSellerInfo").Text)
         Ctl(Of Button)(s, "btnNew").PerformClick()
         s.Close()
         Assert.Contains("確定しました", said)
+        Assert.Equal({"処理日/取引先情報", "対象/梱包情報", "出荷対象"}, captions.ToArray)
         Assert.Equal("T000000007:PK7001", Scalar(root, "SELECT CONCAT(OL_TRADE_NUMBER, ':', NP_PACKAGE_NO) FROM ORDERSHIP_LIST INNER JOIN NONPACK_INFO ON NP_PACKING_INDEX = OL_PACKING_INDEX AND NP_USER_CD = OL_USER_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
     End Sub
 
