@@ -399,7 +399,9 @@ Partial Public Class FrmV7ShipTrans
                         'Hashの日付を更新してからxsddsからCSV出力
                         objPrinter.UpdateWhereHash.Add(scr.getExtraValue("UPDATE_COLUMN"), updateDate)
                     End If
-                    objPrinter.startPrintOut(False, True)
+                    If objPrinter.startPrintOut(False, True) = False Then
+                        MsgBox("帳票出力に失敗しました" & vbCrLf & objPrinter.ERR_MSG, MsgBoxStyle.Exclamation, Me.Text)
+                    End If
                     ds = Nothing
                 End If
             Next

@@ -129,8 +129,13 @@ Public Class ShipTests
         Dim f As New FrmV7ShipTrans(New clsShareInfo(root, V7, USR))
         f.Show()
         Ctl(Of CheckBox)(f, "chkRpt1").Checked = True
+        ' チェックした帳票（受注プルーフリスト）は送信分を直接印刷し、印刷日時を付ける。プリンタの無い所では印刷失敗を知らせる
+        Dim printer As Boolean = New Drawing.Printing.PrinterSettings().IsValid
+        If Not printer Then answer.Expected.Add("帳票出力に失敗しました")
         Ctl(Of Button)(f, "btnTrans").PerformClick()
         Assert.Contains("送信が完了しました", said)
+        Assert.Equal(If(printer, "1", "0"), Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_PRINT_ORDER_DATE IS NOT NULL"))
+        Assert.Equal(printer, Not said.Any(Function(m) m.StartsWith("帳票出力に失敗しました")))
         Dim l() As String = Sent("SHI", "ShipTrans.dat")
         Assert.Equal({"""H""", """A""", """B""", """C""", """C"""}, l.Select(Function(s) s.Split(","c)(0)).ToArray)
         Assert.StartsWith("""B"",""T000000001""", l(2))
