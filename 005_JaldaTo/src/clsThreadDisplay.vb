@@ -30,8 +30,10 @@ Public Class clsThreadDisplay
 
     Private Sub DisplayWait_ctl()     ' 別ｽﾚｯﾄﾞによる画面の表示
         Try
-            ' Blocks this worker until the form closes or the thread is aborted.
-            DispFrm.ShowDialog()      ' 画面表示
+            ' Blocks this worker until the form closes or the thread is aborted. The form runs its own
+            ' message loop on this thread (a modal ShowDialog here would leave the caller's dialog
+            ' behind it unresponsive under Mono).
+            Application.Run(DispFrm)      ' 画面表示
         Catch e As System.Threading.ThreadAbortException
             Try
                 ' Cancels the abort so the Finally can still close and dispose the form.
