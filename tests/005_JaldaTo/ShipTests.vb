@@ -1,7 +1,6 @@
 Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
-Imports System.Reflection
 Imports System.Text
 Imports IT2ShareInfo
 Imports JaldaTo
@@ -235,17 +234,22 @@ Public Class ShipTests
         Assert.True(File.Exists(Path.Combine(dir, "TRG.0001")))
     End Sub
 
+    ' 検品システム連携メニュー（ライセンス確認の後に BMS メニューが作るもの）のボタンで開いた画面で実行する
+    Private Sub RunFromPickInspectionMenu(ByVal menuButton As String, ByVal screen As String)
+        answer.Steps(screen) = Sub(f)
+                                   Ctl(Of Button)(f, "Button1").PerformClick()
+                                   f.Close()
+                               End Sub
+        Dim m As New FrmV7SubMenuSHPPELLELIO(New clsShareInfo(root, V7, USR))
+        m.Show()
+        Ctl(Of Button)(m, menuButton).PerformClick()
+        m.Close()
+    End Sub
+
     <Fact>
     Public Sub PickInspectionSaaSOutputWritesThePickLines()
         Pick("P1", "T000000001", 0, 0)
-        answer.Steps("FrmV7PickPellelioFileOutput") = Sub(f)
-                                                          Ctl(Of Button)(f, "Button1").PerformClick()
-                                                          f.Close()
-                                                      End Sub
-        Dim m As New FrmV7SubMenuSHPPELLELIO(New clsShareInfo(root, V7, USR))
-        m.Show()
-        Ctl(Of Button)(m, "Button15").PerformClick()
-        m.Close()
+        RunFromPickInspectionMenu("Button15", "FrmV7PickPellelioFileOutput")
         Dim l() As String = File.ReadAllLines(Directory.GetFiles(root, "ODD.*", SearchOption.AllDirectories).Single, Encoding.GetEncoding("shift_jis"))
         Assert.Equal({"T000000001,1,0001,0101", "T000000001,2,0001,0101"}, l.Select(Function(s) String.Join(",", s.Split(","c).Take(4)).Replace("""", "")).ToArray)
     End Sub
@@ -424,16 +428,8 @@ Public Class ShipTests
         Dim dir As String = Path.Combine(root, "Pellelio", V7)
         Directory.CreateDirectory(dir)
         File.Copy(Csv("20261217,PK01,T000000001,1,12,", "20261217,PK02,T000000001,2,12,"), Path.Combine(dir, "PSD.0001"))
-        ' 検品システム連携メニュー（ライセンス確認の後に BMS メニューが作るもの）の SaaS 連携入力
-        answer.Steps("FrmV7PickPellelioDataInput") = Sub(f)
-                                                         answer.Button = 1
-                                                         Ctl(Of Button)(f, "Button1").PerformClick()
-                                                         f.Close()
-                                                     End Sub
-        Dim m As New FrmV7SubMenuSHPPELLELIO(New clsShareInfo(root, V7, USR))
-        m.Show()
-        Ctl(Of Button)(m, "Button16").PerformClick()
-        m.Close()
+        answer.Button = 1
+        RunFromPickInspectionMenu("Button16", "FrmV7PickPellelioDataInput")
         Assert.Contains("送信画面を表示しますか？", said(0))
         Assert.Equal("P1:PK01,P1:PK02", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(PR_OL_INDEX, ':', PI_PACKAGE_NUMBER) ORDER BY PR_OD_INDEX_CHILD) FROM PACKING_DETAIL_RELATION INNER JOIN PACKING_INFO ON PI_PACKING_MGR_NO = PR_PI_PACKING_MGR_NO WHERE PR_USER_CD = 'SHPTEST'"))
         Assert.Equal("12.000,12.000", Scalar(root, "SELECT GROUP_CONCAT(OD_SHIP_QUANT ORDER BY OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I1'"))
@@ -447,7 +443,12 @@ Public Class ShipTests
         TestRoot.Press(f, "ToolBar1", 0)
         TestRoot.Press(f, "ctlToolBar2", 0)
         answer.Steps("FrmV7PackQuantInput") = Sub(q)
-                                                  CType(q.GetType.GetField("dsDispData", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(q), DataSet).Tables(0).Rows(0)("PACK_QUANT") = 3
+                                                  ' 梱包個数のセルを F2 で編集し、3 を入れる
+                                                  Dim g As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(q, "GcMultiRow1")
+                                                  Dim c As GrapeCity.Win.MultiRow.Cell = g.Rows(0).Cells.Cast(Of GrapeCity.Win.MultiRow.Cell).First(Function(x) TypeOf x Is GrapeCity.Win.MultiRow.TextBoxCell AndAlso Not x.ReadOnly AndAlso x.Visible)
+                                                  g.CurrentCellPosition = New GrapeCity.Win.MultiRow.CellPosition(0, c.CellIndex)
+                                                  TestRoot.Fire(g, "OnKeyDown", New KeyEventArgs(Keys.F2))
+                                                  g.Controls.OfType(Of TextBox).First(Function(t) t.Visible).Text = "3"
                                                   TestRoot.Press(q, "ToolBar1", 0)
                                                   TestRoot.Press(q, "ToolBar3", 0)
                                               End Sub
