@@ -276,8 +276,13 @@ Public Class FrmV7PickShipmentFixation
                     ''集計表マージバッチを呼び出す（確定と同じトランザクションで。マージできなければ確定も取り消す）
                     If Me.Info.CHAIN_MODE <> 16001 Then
                         Dim batPickMerge As New batV7PickMerge(Me.Info)
-                        If Not batPickMerge.PickMerge(CurrentTime) Then
-                            Call MainEngine.engineTransRollBack()
+                        Dim merged As Boolean = False
+                        Try
+                            merged = batPickMerge.PickMerge(CurrentTime)
+                        Finally
+                            If Not merged Then Call MainEngine.engineTransRollBack()
+                        End Try
+                        If Not merged Then
                             MsgBox("集計表マージ処理に失敗しました", MsgBoxStyle.Exclamation, Me.Text)
                             Exit Sub
                         End If
