@@ -98,9 +98,7 @@ Public Class batV7PickMerge
         End If
       End If
 
-      Call MergeProc()
-
-      Return True
+      Return MergeProc()
 
     Catch ex As Exception
       Throw New Exception("集計表データマージ処理エラー" & vbCrLf & ex.Message)
@@ -401,7 +399,7 @@ Public Class batV7PickMerge
 
   End Sub
 
-  Private Sub MergeProc()
+  Private Function MergeProc() As Boolean
 
     Try
       ' All header and detail updates share one transaction, which is committed only after every
@@ -417,25 +415,26 @@ Public Class batV7PickMerge
         If drPickList IsNot Nothing Then
           If ShipDetailIndex <> String.Empty Then
             ' Each update routine rolls back the transaction itself and returns False on failure,
-            ' so Exit Sub here must skip the commit.
+            ' so returning False here skips the commit and tells the caller the merge failed.
             If UpdateOrderShipListTable(drPickList, ShipDetailIndex) = False Then
-              Exit Sub
+              Return False
             End If
 
             If UpdateOrderShipDetailTable(PickDetailIndex, ShipDetailIndex) = False Then
-              Exit Sub
+              Return False
             End If
           End If
         End If
       Next
 
       BaseEngine.engineTransCommit()
+      Return True
 
     Catch ex As Exception
       Throw New Exception("マージ処理エラー" & vbCrLf & ex.Message)
     End Try
 
-  End Sub
+  End Function
 
   Private Sub GetPickListDataRow(ByVal pickIndex As String, ByRef dr As DataRow)
 
