@@ -79,11 +79,10 @@ Public Class batV7PickMerge
         End If
       End If
 
-      ' A detail mismatch stops the run before any update is made, yet the function still returns
-      ' True.
+      ' A detail mismatch stops the run before any update is made, and the function returns False.
       If DetailDataDiffFlag = True Then
         MsgBox("集計表出荷明細データと出荷伝票明細データで明細数・取引明細番号に差異があります" & vbCrLf & "集計表データマージ処理ができませんでした", MsgBoxStyle.Exclamation, PROC_TITLE)
-        Return True
+        Return False
       End If
 
 
@@ -99,9 +98,7 @@ Public Class batV7PickMerge
         End If
       End If
 
-      Call MergeProc()
-
-      Return True
+      Return MergeProc()
 
     Catch ex As Exception
       Throw New Exception("集計表データマージ処理エラー" & vbCrLf & ex.Message)
@@ -402,7 +399,7 @@ Public Class batV7PickMerge
 
   End Sub
 
-  Private Sub MergeProc()
+  Private Function MergeProc() As Boolean
 
     Try
       ' All header and detail updates share one transaction, which is committed only after every
@@ -418,25 +415,26 @@ Public Class batV7PickMerge
         If drPickList IsNot Nothing Then
           If ShipDetailIndex <> String.Empty Then
             ' Each update routine rolls back the transaction itself and returns False on failure,
-            ' so Exit Sub here must skip the commit.
+            ' so returning False here skips the commit and tells the caller the merge failed.
             If UpdateOrderShipListTable(drPickList, ShipDetailIndex) = False Then
-              Exit Sub
+              Return False
             End If
 
             If UpdateOrderShipDetailTable(PickDetailIndex, ShipDetailIndex) = False Then
-              Exit Sub
+              Return False
             End If
           End If
         End If
       Next
 
       BaseEngine.engineTransCommit()
+      Return True
 
     Catch ex As Exception
       Throw New Exception("マージ処理エラー" & vbCrLf & ex.Message)
     End Try
 
-  End Sub
+  End Function
 
   Private Sub GetPickListDataRow(ByVal pickIndex As String, ByRef dr As DataRow)
 
