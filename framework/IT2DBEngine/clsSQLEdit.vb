@@ -65,9 +65,10 @@ Namespace IT2DBEngine
             Return "INSERT INTO " & dt.TableName & " (" & String.Join(", ", cols) & ") VALUES (" & String.Join(", ", vals) & ")"
         End Function
 
-        ' " WHERE 条件 AND 条件 AND (strWhere)"（条件が無ければ空）
+        ' " WHERE 条件 AND 条件 AND (strWhere)"（条件が無ければ空）。strWhere は頭に WHERE が付いていても良い
         Friend Function whereClause(ByVal hash As IT2EXHashTable, ByVal addHash As IT2EXHashTable, ByVal strWhere As String) As String
             Dim l As New List(Of String)
+            strWhere = Text.RegularExpressions.Regex.Replace(If(strWhere, ""), "^\s*WHERE\b", "", Text.RegularExpressions.RegexOptions.IgnoreCase)
             For Each h As IT2EXHashTable In {hash, addHash}
                 For i As Integer = 0 To count(h) - 1
                     l.Add(condition(h.getKey(i), h.getItem(i), h.getAddInfo(i)))
