@@ -673,6 +673,8 @@ Public Class FrmInvoiceDataSend
 
             Dim strOut As String
             Dim tmpClsFnc As New IT2CommonLib.ClsFuncDataSet
+            ' 日付・金額を C レコードの書式 (yyyyMMdd・余分な小数桁なし) にする
+            Dim fmt = Function(v As Object, style As String) If(IsDBNull(v), "", Format(v, style))
             ' The file is overwritten, not appended, and written as Shift_JIS. The path is a plain
             ' concatenation, so DIR_WK must end with a path separator.
             sw = New StreamWriter(strCSVFilePath, False, System.Text.Encoding.GetEncoding("Shift_JIS"))
@@ -682,6 +684,7 @@ Public Class FrmInvoiceDataSend
 
             ' The first pass writes nothing. It counts the rows for the header total, which equals
             ' the number of C records.
+            SendRecordCount = 0
             For i As Integer = 0 To dr.Length - 1
 
                 ' Each field in a key is followed by ",", so split values such as "1","23" and
@@ -832,15 +835,15 @@ Public Class FrmInvoiceDataSend
                 strOut = strOut & Me.makeCSVColumn(tmpClsFnc.DB2String(dr(i)("IL_SELLER_KANA")))
                 strOut = strOut & Me.makeCSVColumn(tmpClsFnc.DB2String(dr(i)("IL_MAJOR_CATEG")))
                 strOut = strOut & Me.makeCSVColumn(tmpClsFnc.DB2String(dr(i)("IL_SUB_MAJOR_CATEG")))
-                strOut = strOut & Me.makeCSVColumn(tmpClsFnc.DB2String(dr(i)("IL_TRANS_OWNERSHIP_DATE")), 2)
+                strOut = strOut & Me.makeCSVColumn(fmt(dr(i)("IL_TRANS_OWNERSHIP_DATE"), "yyyyMMdd"), 2)
                 strOut = strOut & Me.makeCSVColumn(tmpClsFnc.DB2String(dr(i)("IL_TOTAL_TAX")), 1)
                 strOut = strOut & Me.makeCSVColumn(tmpClsFnc.DB2String(dr(i)("IL_CLAIM_SIGN")))
-                strOut = strOut & Me.makeCSVColumn(tmpClsFnc.DB2String(dr(i)("IL_CLAIM_PRICE")), 1)
+                strOut = strOut & Me.makeCSVColumn(fmt(dr(i)("IL_CLAIM_PRICE"), "0.###"), 1)
                 strOut = strOut & Me.makeCSVColumn(tmpClsFnc.DB2String(dr(i)("IL_CLAIM_TYPE")))
                 strOut = strOut & Me.makeCSVColumn(tmpClsFnc.DB2String(dr(i)("IL_UNPAID_CA_TYPE")))
                 strOut = strOut & Me.makeCSVColumn(tmpClsFnc.DB2String(dr(i)("IL_PAY_CONTENTS")))
                 strOut = strOut & Me.makeCSVColumn(tmpClsFnc.DB2String(dr(i)("IL_TAXTYPE_CD")))
-                strOut = strOut & Me.makeCSVColumn(tmpClsFnc.DB2String(dr(i)("IL_TAX_RATE")), 1)
+                strOut = strOut & Me.makeCSVColumn(fmt(dr(i)("IL_TAX_RATE"), "0.###"), 1)
 
                 sw.WriteLine(removeC(strOut))
                 SendRecordCount += 1
