@@ -114,6 +114,9 @@ Partial Public Class FrmV7InvoiceFixSend
         ' Only the row number that follows keeps the indices of one run apart.
         Dim curDate As String = Format(strSendDate, "yyMMddHHmmssfff")
         Dim editIndex As String = String.Empty
+        ' 対象期間(自)：支払法人の締め日で、この締め日の前の締め日の翌日
+        Dim cutOff As New clsInvoicePaymentCommonFunc(info)
+        Dim startDate As String = Format(cutOff.getCutOffStartDate(cutOff.getCutOffDay(strPayerCd), cutOff.cnvString2Date(strClaimDay)), "yyyyMMdd")
         Try
 
             updateDate = Format(strSendDate, "yyyy/MM/dd HH:mm:ss")
@@ -179,7 +182,7 @@ Partial Public Class FrmV7InvoiceFixSend
                 hstInsert.Add(ex_IL_CLAIM_GLN, orrw(ex_IS_CLAIM_GLN))
                 hstInsert.Add(ex_IL_CLAIM_NAME, orrw(ex_IS_CLAIM_NAME))
                 hstInsert.Add(ex_IL_CLAIM_KANA, orrw(ex_IS_CLAIM_KANA))
-                hstInsert.Add(ex_IL_START_DATE, String.Empty)
+                hstInsert.Add(ex_IL_START_DATE, startDate)
                 hstInsert.Add(ex_IL_END_DATE, strClaimDay)
                 hstInsert.Add(ex_IL_TRADE_NUMBER, orrw(ex_IS_TRADE_NUMBER))
                 hstInsert.Add(ex_IL_ISSUE_CD, orrw(ex_IS_ISSUE_CD))

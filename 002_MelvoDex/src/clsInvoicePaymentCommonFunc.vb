@@ -16,9 +16,9 @@ Public Class clsInvoicePaymentCommonFunc
     End Sub
 
     ''' <summary>
-    ''' 締日の一覧（２桁の日付文字列、"99"は末日）
+    ''' 締日の一覧（２桁の日付文字列、"99"は末日）。支払法人コードを渡すとその支払法人の締日
     ''' </summary>
-    Public Function getCutOffDay() As ArrayList
+    Public Function getCutOffDay(Optional ByVal payerCd As String = "") As ArrayList
         Dim ary As New ArrayList
         Dim rows() As DataRow = Nothing
         Dim gnXml As New IT2CommonLib.clsGeneralXml(Path.Combine(info.DIR_CHAIN_XML, c_GN_FILE))
@@ -28,6 +28,7 @@ Public Class clsInvoicePaymentCommonFunc
         End If
         gnXml.getDataRowAry(rows, c_GN_CLAIM_DAY)
         For Each dr As DataRow In rows
+            If payerCd <> "" AndAlso Convert.ToString(dr("KEY2")) <> payerCd Then Continue For
             For Each strDay As String In Convert.ToString(dr(c_GN_VALUE)).Split(","c)
                 '２桁に調整
                 strDay = strDay.Trim.PadLeft(2, "0"c)
