@@ -41,7 +41,7 @@ Partial Public Class frmV7InvoiceList
                 Call Me.scr.setDBWhereHashWithComboBoxFromTo(cmbToriCDFrom, cmbToriCDTo, htSQLWhere)
 
                 SQLWhere = clsESQLE.makeSQLWhere(htSQLWhere, _
-                                                 "(" & scr.getExtraValue("TRANS_OWNERSHIP_DATE") & " IS NULL AND NEWFLG = 1 AND DELFLG = 0) OR  DELFLG = 0 ")
+                                                 "(" & scr.getExtraValue("TRANS_OWNERSHIP_DATE") & " IS NULL AND NEWFLG = 1 AND DELFLG = 0) OR  DELFLG = 0 ").Replace(" WHERE ", "")
 
                 ' Check-all and uncheck-all reuse this filter, so they select the same source rows
                 ' that the list shows.
