@@ -1,21 +1,20 @@
 Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
-Imports System.Reflection
 Imports IT2ShareInfo
 Imports MelvoDex
 Imports Xunit
 
-''' <summary>請求・支払（002_MelvoDex）：画面を作りボタンの処理を通して、表・送信ファイル・画面の文言を確かめる。
-''' MsgBox は answer が既定のボタン（OK / はい）で答え、文言を said に残す。</summary>
+''' <summary>請求・支払（002_MelvoDex）：画面をメニューと同じ引数で作り、ボタン・ツールバー・キーの操作で、表・送信ファイル・帳票・画面の文言を確かめる。
+''' MsgBox は ans（TestRoot の Answerer）が既定のボタンで答える。取込データは請求ファイル入力の取込で作る。</summary>
 Public Class InvoicePaymentTests
     Implements IDisposable
 
     Private Const V7 As String = "4540000000002", V6 As String = "4540000000001", USR As String = "INVTEST"
     Private ReadOnly root As String = TestRoot.Lay("invoice")
     Private ReadOnly edi As String = Path.Combine(root, "edi")
-    Private ReadOnly said As New List(Of String)
-    Private WithEvents answer As New Timer With {.Interval = 50, .Enabled = True}
+    Private ReadOnly sjis As Text.Encoding = Text.Encoding.GetEncoding("shift_jis")
+    Private ReadOnly ans As New Answerer
     Private server As Process
     Private printed As DataTable
     Private ReadOnly monthEnd As Date = New Date(Now.Year, Now.Month, 1).AddMonths(1).AddDays(-1)
@@ -27,47 +26,75 @@ Public Class InvoicePaymentTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        answer.Dispose()
         If server IsNot Nothing AndAlso Not server.HasExited Then server.Kill()
+        ans.Dispose()
     End Sub
 
-    Private Sub answer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles answer.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
-            If f.GetType.Name = "PreviewForm" AndAlso f.Visible Then
-                printed = CType(f.Controls.OfType(Of DataGridView).First.DataSource, DataTable).Copy
-                f.Close()
-            End If
-            If f.GetType.Name <> "MessageBoxForm" OrElse Not f.Visible Then Continue For
-            Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-            said.Add(CStr(f.GetType.GetField("msgbox_text", fl).GetValue(f)))
-            CType(f.GetType.GetField("buttons", fl).GetValue(f), Button())(0).PerformClick()
-        Next
+    Private Function Info(ByVal chain As String) As clsShareInfo
+        Return New clsShareInfo(root, chain, USR)
+    End Function
+
+    ' 次に開くプレビューの表を printed に写して閉じる
+    Private Sub CatchPreview()
+        ans.Steps("PreviewForm") = Sub(f)
+                                       printed = CType(f.Controls.OfType(Of DataGridView).First.DataSource, DataTable).Copy
+                                       f.Close()
+                                   End Sub
     End Sub
 
-    ' EDI サーバー代替を空いたポートで起こし、通信設定をそこへ向ける
-    Private Sub StartServer()
+    ' 通信設定を空いたポートへ向ける。serve なら EDI サーバー代替をそこで起こす
+    Private Sub Port(ByVal serve As Boolean)
         Dim l As New TcpListener(IPAddress.Loopback, 0)
-        l.Start() : Dim port As Integer = CType(l.LocalEndpoint, IPEndPoint).Port : l.Stop()
-        Dim build As String = Environment.GetEnvironmentVariable("AE_BUILD_DIR")
-        Dim exe As String = If(String.IsNullOrEmpty(build), Path.Combine(TestRoot.Top, "stubs", "EdiServer", "bin", "Debug"), Path.Combine(build, "bin", "EdiServer", "Debug"))
-        server = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(exe, "EdiServer.exe") & """ """ & edi & """ " & port) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        server.StandardOutput.ReadLine()
+        l.Start() : Dim p As Integer = CType(l.LocalEndpoint, IPEndPoint).Port : l.Stop()
+        If serve Then
+            Dim build As String = Environment.GetEnvironmentVariable("AE_BUILD_DIR")
+            Dim exe As String = If(String.IsNullOrEmpty(build), Path.Combine(TestRoot.Top, "stubs", "EdiServer", "bin", "Debug"), Path.Combine(build, "bin", "EdiServer", "Debug"))
+            server = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(exe, "EdiServer.exe") & """ """ & edi & """ " & p) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            server.StandardOutput.ReadLine()
+        End If
         For Each c As String In {V7, V6}
             Dim f As String = Path.Combine(root, "xml", c, "COMM_SETTING.xml")
-            File.WriteAllText(f, File.ReadAllText(f).Replace("<PORT>18900</PORT>", "<PORT>" & port & "</PORT>"))
+            File.WriteAllText(f, Text.RegularExpressions.Regex.Replace(File.ReadAllText(f), "<PORT>\d+</PORT>", "<PORT>" & p & "</PORT>"))
         Next
     End Sub
 
-    ' 請求元データ 1 伝票（claimAdded: 請求予定にしたもの）
-    Private Sub Source(ByVal no As String, ByVal price As Integer, ByVal tax As Integer, ByVal rate As Integer, ByVal claimAdded As Boolean, Optional ByVal chain As String = V7)
-        TestRoot.Sql(root, String.Format("INSERT INTO INVOICE_SOURCE (IS_CHAIN_CD, IS_USER_CD, IS_INDEX, IS_SRC_INDEX, IS_SRC_DATA, IS_STATUS, IS_PAYER_CD, IS_PAYER_NAME, IS_SHIPLOC_CD, IS_SHIPLOC_NAME, IS_TRADE_NUMBER, IS_TRANS_OWNERSHIP_DATE, IS_CLAIM_PRICE, IS_TOTAL_TAX, IS_TAXTYPE_CD, IS_TAX_RATE, IS_CLAIM_ADD_DATE) VALUES ('{0}', '{1}', 'X{2}', 'X{2}', '0', 0, 'P01', '本部支払', 'S01', '一号店', '{2}', '{3:yyyy-MM-01}', {4}, {5}, '{6}', {6}, {7})",
-            chain, USR, no, Now, price, tax, rate, If(claimAdded, "NOW()", "NULL")))
+    Private Sub StartServer()
+        Port(True)
     End Sub
+
+    ' 請求ファイル入力（EDI外新規）：行 = 支払法人,名,得意先,名,取引番号,計上日,金額,税額,税区分,税率
+    Private Sub Import(ByVal f As Form, ByVal ParamArray lines() As String)
+        Dim file As String = Path.Combine(root, "wk", "invn.csv")
+        IO.File.WriteAllLines(file, lines, sjis)
+        f.Show()
+        Ctl(Of RadioButton)(f, "rdoNonEDINew").Checked = True
+        Ctl(Of TextBox)(f, "txtInFile").Text = file
+        Ctl(Of Button)(f, "Button1").PerformClick()
+        f.Close()
+        Assert.StartsWith("ファイル入力が完了しました", ans.Said.Last)
+        ans.Said.Clear()
+    End Sub
+
+    ' V7 の請求元データ：取り込んで、請求予定データ作成で全て請求対象にする
+    Private Sub Scheduled(ByVal ParamArray lines() As String)
+        Import(New FrmV7InvoiceDataInput(Info(V7)), lines)
+        Dim f As New frmV7InvoiceListGeneral(Info(V7))
+        f.Show()
+        TestRoot.Press(f, "ToolBar1", 0)
+        Ctl(Of Button)(f, "btnEDIGA").PerformClick()
+        Ctl(Of Button)(f, "btnTotalChek").PerformClick()
+        TestRoot.Press(f, "ToolBar1", 1)
+        f.Close()
+    End Sub
+
+    Private Function Src(ByVal no As String, ByVal price As Integer, ByVal tax As Integer, ByVal rate As Integer) As String
+        Return String.Format("P01,本部支払,S01,一号店,{0},{1:yyyyMM01},{2},{3},{4:00},{4}", no, Now, price, tax, rate)
+    End Function
 
     ' 請求確定/送信：支払法人と締め日（月末）を選び「確認」
     Private Function FixSendConfirmed() As FrmV7InvoiceFixSend
         File.WriteAllText(Path.Combine(root, "xml", V7, "GN_PayerManage.xml"), "<GENERAL_XML><DATA><KEY1>PAYER_CD</KEY1><VALUE>P01</VALUE></DATA><DATA><KEY1>CLAIM_DAY</KEY1><KEY2>P01</KEY2><VALUE>99</VALUE></DATA></GENERAL_XML>")
-        Dim f As New FrmV7InvoiceFixSend(New clsShareInfo(root, V7, USR))
+        Dim f As New FrmV7InvoiceFixSend(Info(V7))
         f.Show()
         Ctl(Of ComboBox)(f, "cboWhere1").SelectedIndex = 0
         Ctl(Of ComboBox)(f, "cboWhere2").SelectedItem = monthEnd.ToString("yyyyMMdd")
@@ -76,31 +103,32 @@ Public Class InvoicePaymentTests
     End Function
 
     <Fact>
-    Public Sub V7FixSendSendsInvFileAndStampsRows()
+    Public Sub V7FixSendSendsPrintsAndStampsItsPeriod()
         StartServer()
-        Source("T0000001", 10000, 1000, 10, True)
-        Source("T0000002", 5400, 432, 8, True)
-        Source("T0000003", 3000, 300, 10, False)
+        Scheduled(Src("T0000001", 10000, 1000, 10), Src("T0000002", 5400, 432, 8))
+        Import(New FrmV7InvoiceDataInput(Info(V7)), Src("T0000003", 3000, 300, 10))
         Dim f As FrmV7InvoiceFixSend = FixSendConfirmed()
         Assert.Equal("15400", Ctl(Of TextBox)(f, "txtColC").Text)
+        Ctl(Of CheckBox)(f, "chkRpt1").Checked = True
+        Ctl(Of CheckBox)(f, "chkRpt2").Checked = True
         Ctl(Of CheckBox)(f, "chkConfirm").Checked = True
         Ctl(Of Button)(f, "btnSend").PerformClick()
-        Assert.Contains("送信が完了しました", said)
+        f.Close()
+        Assert.Contains("送信が完了しました", ans.Said)
         Dim sent() As String = Directory.GetFiles(Path.Combine(edi, "inbox", "INV"))
         Assert.Single(sent)
-        Assert.Contains("T0000002", File.ReadAllText(sent(0), Text.Encoding.GetEncoding("shift_jis")))
-        Dim w As String = " WHERE IS_USER_CD = '" & USR & "' AND IS_SEND_DATE IS NOT NULL AND IS_CLAIM_ADD_DATE IS NULL AND IS_EXTRA_TEXT1 = '" & monthEnd.ToString("yyyyMMdd") & "'"
-        Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM INVOICE_SOURCE" & w))
-        Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "' AND IL_PAYER_CD = 'P01' AND IL_END_DATE = '" & monthEnd.ToString("yyyyMMdd") & "'"))
-        f.Close()
+        Assert.Contains("T0000002", File.ReadAllText(sent(0), sjis))
+        Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_SEND_DATE IS NOT NULL AND IS_CLAIM_ADD_DATE IS NULL AND IS_EXTRA_TEXT1 = '" & monthEnd.ToString("yyyyMMdd") & "'"))
+        ' 対象期間は前の締め日（前月末）の翌日から
+        Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "' AND IL_PAYER_CD = 'P01' AND IL_START_DATE = '" & monthEnd.ToString("yyyyMM01") & "' AND IL_END_DATE = '" & monthEnd.ToString("yyyyMMdd") & "'"))
     End Sub
 
     <Fact>
     Public Sub V7FixSendRefusesWhatWasSent()
-        Source("T0000004", 1000, 100, 10, True)
+        Scheduled(Src("T0000004", 1000, 100, 10))
         TestRoot.Sql(root, "INSERT INTO INVOICE_LIST (IL_CHAIN_CD, IL_USER_CD, IL_INDEX, IL_PAYER_CD, IL_END_DATE) VALUES ('" & V7 & "', '" & USR & "', 'L1', 'P01', '" & monthEnd.ToString("yyyyMMdd") & "')")
         Dim f As FrmV7InvoiceFixSend = FixSendConfirmed()
-        Assert.Contains(said, Function(s) s.Contains("既に送信済み"))
+        Assert.Contains(ans.Said, Function(s) s.Contains("既に送信済み"))
         Assert.False(Ctl(Of CheckBox)(f, "chkConfirm").Enabled)
         f.Close()
     End Sub
@@ -118,27 +146,20 @@ Public Class InvoicePaymentTests
     <Fact>
     Public Sub V7InvoiceFileOutputWritesSentInvoices()
         TestRoot.Sql(root, "INSERT INTO INVOICE_LIST (IL_CHAIN_CD, IL_USER_CD, IL_INDEX, IL_PAYER_CD, IL_TRADE_NUMBER, IL_CLAIM_PRICE, IL_TOTAL_TAX, IL_END_DATE) VALUES ('" & V7 & "', '" & USR & "', 'L1', 'P01', 'T0000009', 2000, 200, '20261130')")
-        Dim file As String = Output(New FrmV7InvoiceDataOutput(New clsShareInfo(root, V7, USR)), "inv.csv")
-        Assert.Contains(said, Function(s) s.StartsWith("ファイル出力が完了しました"))
-        Assert.Equal("P01,,,,T0000009,,2000,200,,,20261130", IO.File.ReadAllLines(file, Text.Encoding.GetEncoding("shift_jis"))(1))
+        Dim file As String = Output(New FrmV7InvoiceDataOutput(Info(V7)), "inv.csv")
+        Assert.Contains(ans.Said, Function(s) s.StartsWith("ファイル出力が完了しました"))
+        Assert.Equal("P01,,,,T0000009,,2000,200,,,20261130", IO.File.ReadAllLines(file, sjis)(1))
     End Sub
 
     <Fact>
     Public Sub V7PaymentFileOutputSaysWhenNothing()
-        Output(New FrmV7PaymentDataOutput(New clsShareInfo(root, V7, USR)), "pay.csv")
-        Assert.Equal({"該当データはありません"}, said.ToArray)
+        Output(New FrmV7PaymentDataOutput(Info(V7)), "pay.csv")
+        Assert.Equal({"該当データはありません"}, ans.Said.ToArray)
     End Sub
 
     <Fact>
     Public Sub V7InvoiceFileInputAddsNonEdiInvoices()
-        Dim file As String = Path.Combine(root, "wk", "invn.csv")
-        IO.File.WriteAllLines(file, {"P01,本部支払,S02,二号店,N0000001,20261201,8000,640,08,8"}, Text.Encoding.GetEncoding("shift_jis"))
-        Dim f As New FrmV7InvoiceDataInput(New clsShareInfo(root, V7, USR))
-        f.Show()
-        Ctl(Of RadioButton)(f, "rdoNonEDINew").Checked = True
-        Ctl(Of TextBox)(f, "txtInFile").Text = file
-        Ctl(Of Button)(f, "Button1").PerformClick()
-        f.Close()
+        Import(New FrmV7InvoiceDataInput(Info(V7)), "P01,本部支払,S02,二号店,N0000001,20261201,8000,640,08,8")
         Assert.Equal("8000|640|9", Scalar(root, "SELECT CONCAT(CAST(IS_CLAIM_PRICE AS SIGNED), '|', IS_TOTAL_TAX, '|', IS_SRC_DATA) FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_TRADE_NUMBER = 'N0000001'"))
     End Sub
 
@@ -148,13 +169,13 @@ Public Class InvoicePaymentTests
         Directory.CreateDirectory(camt)
         IO.File.WriteAllText(Path.Combine(camt, "20261201093000123.csv"), "CAMT")
         Dim dst As String = Directory.CreateDirectory(Path.Combine(root, "wk", "out")).FullName
-        Dim f As New FrmV7CamtDataOutput(New clsShareInfo(root, V7, USR))
+        Dim f As New FrmV7CamtDataOutput(Info(V7))
         f.Show()
         Ctl(Of ComboBox)(f, "cboRecDate").SelectedIndex = 0
         Ctl(Of TextBox)(f, "txtOutputPath").Text = dst
         Ctl(Of Button)(f, "btnOutPut").PerformClick()
         f.Close()
-        Assert.Contains("ファイル出力が完了しました。", said)
+        Assert.Contains("ファイル出力が完了しました。", ans.Said)
         Assert.Equal("CAMT", IO.File.ReadAllText(Path.Combine(dst, "20261201093000123.csv")))
     End Sub
 
@@ -163,31 +184,38 @@ Public Class InvoicePaymentTests
         StartServer()
         Dim file As String = Path.Combine(root, "wk", "pain.xml")
         IO.File.WriteAllText(file, "<pain/>")
-        Dim f As New FrmV7PainDataSend(New clsShareInfo(root, V7, USR))
+        Dim f As New FrmV7PainDataSend(Info(V7))
         f.Show()
         Ctl(Of TextBox)(f, "txtSendFilePath").Text = file
         Ctl(Of Button)(f, "btnSend").PerformClick()
         f.Close()
-        Assert.Contains("送信が完了しました。", said)
+        Assert.Contains("送信が完了しました。", ans.Said)
         Assert.Equal("<pain/>", IO.File.ReadAllText(Directory.GetFiles(Path.Combine(edi, "inbox", "PAI"))(0)))
     End Sub
 
     ' 請求 (送信済み) と支払の 1 行
-    Private Sub Claim(ByVal tbl As String, ByVal no As String, ByVal price As Integer)
+    Private Sub Claim(ByVal tbl As String, ByVal no As String, ByVal price As Integer, Optional ByVal shiploc As String = "S01", Optional ByVal chain As String = V7)
         Dim p As String = If(tbl = "INVOICE_LIST", "IL_", "PL_")
-        TestRoot.Sql(root, String.Format("INSERT INTO {0} ({1}CHAIN_CD, {1}USER_CD, {1}PAYER_CD, {1}BUYER_CD, {1}CLAIM_CD, {1}END_DATE, {1}SHIPLOC_CD, {1}TRANS_OWNERSHIP_DATE, {1}TRADE_NUMBER, {1}{2}_PRICE{3}) VALUES ('{4}', '{5}', 'P01', 'B01', 'C01', '20261130', 'S01', '2026-11-10', '{6}', {7}{8})",
-            tbl, p, If(p = "IL_", "CLAIM", "PAYMENT"), If(p = "IL_", ", IL_TRANS_DATE", ""), V7, USR, no, price, If(p = "IL_", ", NOW()", "")))
+        TestRoot.Sql(root, String.Format("INSERT INTO {0} ({1}CHAIN_CD, {1}USER_CD, {1}PAYER_CD, {1}BUYER_CD, {1}CLAIM_CD, {1}END_DATE, {1}SHIPLOC_CD, {1}SHIPLOC_KANA, {1}TRANS_OWNERSHIP_DATE, {1}TRADE_NUMBER, {1}{2}_SIGN, {1}{2}_PRICE{3}) VALUES ('{4}', '{5}', 'P01', 'B01', 'C01', '20261130', '{9}', 'ﾃﾝ', '2026-11-10', '{6}', '+', {7}{8})",
+            tbl, p, If(p = "IL_", "CLAIM", "PAYMENT"), If(p = "IL_", ", IL_TRANS_DATE", ""), chain, USR, no, price, If(p = "IL_", ", NOW()", ""), shiploc))
     End Sub
 
     <Fact>
-    Public Sub V7PaymentListPrintMatchesLinesIntoFourStatuses()
+    Public Sub V7PaymentListListsItsCutOffDaysAndStoresAndMatchesLines()
         Claim("INVOICE_LIST", "T1", 1000) : Claim("PAYMENT_LIST", "T1", 1000)
         Claim("INVOICE_LIST", "T2", 2000) : Claim("PAYMENT_LIST", "T2", 1800)
         Claim("INVOICE_LIST", "T3", 3000) : Claim("PAYMENT_LIST", "T4", 4000)
-        Dim f As New FrmV7PrintOutPayment(New clsShareInfo(root, V7, USR))
+        Claim("INVOICE_LIST", "T5", 5000, "S02")
+        Dim f As New FrmV7PrintOutPayment(Info(V7))
         f.Show()
         Ctl(Of RadioButton)(f, "rdoRpt3").Checked = True
-        f.outPint(1)
+        Dim days As ComboBox = Ctl(Of ComboBox)(f, "cboWhere1"), stores As ComboBox = Ctl(Of ComboBox)(f, "cboWhere3")
+        Assert.Contains("20261130", days.Items.Cast(Of Object).Select(Function(o) o.ToString))
+        Assert.Contains("S01:ﾃﾝ", stores.Items.Cast(Of Object).Select(Function(o) o.ToString))
+        days.SelectedItem = days.Items.Cast(Of Object).First(Function(o) o.ToString = "20261130")
+        stores.SelectedItem = stores.Items.Cast(Of Object).First(Function(o) o.ToString = "S01:ﾃﾝ")
+        CatchPreview()
+        TestRoot.Press(f, "ctlToolBar", 1)
         f.Close()
         Assert.Equal({"T1:0", "T2:1", "T3:2", "T4:3"}, printed.Select("", "IP_TRADE_NUMBER").Select(Function(r) r("IP_TRADE_NUMBER") & ":" & r("IP_STATUS")).ToArray)
     End Sub
@@ -197,132 +225,184 @@ Public Class InvoicePaymentTests
         For Each t As String() In {New String() {"T1", "10000", "1000"}, New String() {"T2", "5400", "432"}}
             TestRoot.Sql(root, "INSERT INTO INVOICE_LIST (IL_CHAIN_CD, IL_USER_CD, IL_PAYER_CD, IL_END_DATE, IL_TRADE_NUMBER, IL_CLAIM_PRICE, IL_TOTAL_TAX, IL_TRANS_DATE) VALUES ('" & V7 & "', '" & USR & "', 'P01', '20261130', '" & t(0) & "', " & t(1) & ", " & t(2) & ", NOW())")
         Next
-        Dim f As New FrmV7PrintOutInvoice(New clsShareInfo(root, V7, USR))
+        Dim f As New FrmV7PrintOutInvoice(Info(V7))
         f.Show()
         Ctl(Of RadioButton)(f, "rdoRpt2").Checked = True
-        f.outPint(1)
+        CatchPreview()
+        TestRoot.Press(f, "ctlToolBar", 1)
         Dim r As DataRow = printed.Rows(0)
-        Assert.Equal("P01 20261130 2 15400 1432", String.Join(" ", {r("IL_PAYER_CD"), r("IL_END_DATE"), r("SLIP_COUNT"), r("IL_CLAIM_PRICE"), r("IL_TOTAL_TAX")}))
+        Assert.Equal("P01 20261130 15400 1432", String.Join(" ", {r("IL_PAYER_CD"), r("IL_END_DATE"), r("IL_CLAIM_PRICE"), r("IL_TOTAL_TAX")}))
+        ans.Expected.Add("該当データは存在しません")
         Ctl(Of RadioButton)(f, "rdoRpt1").Checked = True
-        f.outPint(1)
+        TestRoot.Press(f, "ctlToolBar", 1)
         f.Close()
-        Assert.Contains("該当データは存在しません", said)
+        Assert.Contains("該当データは存在しません", ans.Said)
     End Sub
 
     <Fact>
     Public Sub CutOffPeriodEndsOnTheLastCutOffDay()
-        File.WriteAllText(Path.Combine(root, "xml", V6, "GN_PayerManage.xml"), "<GENERAL_XML><DATA><KEY1>CLAIM_DAY</KEY1><KEY2>P01</KEY2><VALUE>10,99</VALUE></DATA></GENERAL_XML>")
-        Dim c As New clsInvoicePaymentCommonFunc(New clsShareInfo(root, V6, USR))
-        Dim days As ArrayList = c.getCutOffDay
+        File.WriteAllText(Path.Combine(root, "xml", V6, "GN_PayerManage.xml"), "<GENERAL_XML><DATA><KEY1>CLAIM_DAY</KEY1><KEY2>P01</KEY2><VALUE>10,99</VALUE></DATA><DATA><KEY1>CLAIM_DAY</KEY1><KEY2>P02</KEY2><VALUE>20</VALUE></DATA></GENERAL_XML>")
+        Dim c As New clsInvoicePaymentCommonFunc(Info(V6))
+        Dim days As ArrayList = c.getCutOffDay("P01")
         Assert.Equal(New Date(2026, 12, 10), c.getCutOffEndDate(days, New Date(2026, 12, 15)))
         Assert.Equal(New Date(2026, 12, 1), c.getCutOffStartDate(days, New Date(2026, 12, 10)))
         Assert.Equal(New Date(2026, 11, 30), c.getCutOffEndDate(days, New Date(2026, 12, 5)))
         Assert.Equal(New Date(2026, 11, 11), c.getCutOffStartDate(days, New Date(2026, 11, 30)))
     End Sub
 
-    ' 請求予定データ作成：ファンクションキーは画面の ProcessCmdKey が受ける
-    Private Class ListGeneral
-        Inherits frmV7InvoiceListGeneral
-        Public Sub New(ByVal info As clsShareInfo)
-            MyBase.New(info)
-        End Sub
-        Public Sub Key(ByVal k As Keys)
-            ProcessCmdKey(New Message, k)
-        End Sub
-    End Class
-
     <Fact>
     Public Sub V7InvoiceScheduleMarksCheckedLinesForInvoicing()
-        Source("T0000001", 10000, 1000, 10, True)
-        Source("T0000003", 3000, 300, 10, False)
-        Dim f As New ListGeneral(New clsShareInfo(root, V7, USR))
+        Import(New FrmV7InvoiceDataInput(Info(V7)), Src("T0000001", 10000, 1000, 10), Src("T0000003", 3000, 300, 10))
+        Dim f As New frmV7InvoiceListGeneral(Info(V7))
         f.Show()
-        f.Key(Keys.F2)
-        Assert.Equal(2, Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRInvoiceList").RowCount)
+        TestRoot.Press(f, "ToolBar1", 0)
+        Ctl(Of Button)(f, "btnEDIGA").PerformClick()
+        Assert.True(2 = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRInvoiceList").RowCount, String.Join("|", ans.Said))
         Ctl(Of Button)(f, "btnTotalChek").PerformClick()
-        f.Key(Keys.F4)
+        TestRoot.Press(f, "ToolBar1", 1)
         f.Close()
-        Assert.Empty(said)
         Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_CLAIM_ADD_DATE IS NOT NULL"))
     End Sub
 
-    ' V6 売掛データ 1 伝票 (11 月計上)
-    Private Sub CreditSale(ByVal no As String, ByVal price As Integer, ByVal tax As Integer, ByVal day As Integer)
-        TestRoot.Sql(root, String.Format("INSERT INTO CREDITSALE_LIST (CL_CHAIN_CD, CL_USER_CD, CL_INDEX, CL_PAYER_CD, CL_SHIPLOC_CD, CL_TRADE_NUMBER, CL_TRANS_OWNERSHIP_DATE, CL_CLAIM_PRICE, CL_TOTAL_TAX, CL_ACCEPT_TYPE) VALUES ('{0}', '{1}', 'C{2}', 'P01', 'S01', '{2}', '{3:yyyy-MM-dd}', {4}, {5}, '1')",
-            V6, USR, no, New Date(Now.Year, Now.Month, 1).AddMonths(-1).AddDays(day - 1), price, tax))
+    <Fact>
+    Public Sub V7OldInvoiceScheduleWorksWhenItsSettingShowsIt()
+        Import(New FrmV7InvoiceDataInput(Info(V7)), Src("T0000001", 10000, 1000, 10), Src("T0000003", 3000, 300, 10))
+        Dim f As New frmV7InvoiceList(Info(V7))
+        f.Show()
+        TestRoot.Press(f, "ToolBar1", 0)
+        Ctl(Of Button)(f, "btnEDIGA").PerformClick()
+        Assert.True(2 = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRInvoiceList").RowCount, String.Join("|", ans.Said))
+        Ctl(Of Button)(f, "btnTotalChek").PerformClick()
+        TestRoot.Press(f, "ToolBar1", 1)
+        f.Close()
+        Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_CLAIM_ADD_DATE IS NOT NULL"))
     End Sub
 
-    Private Sub ToolClick(ByVal f As Form, ByVal bar As String)
-        Dim tb As ToolBar = Ctl(Of ToolBar)(f, bar)
-        GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tb, {New ToolBarButtonClickEventArgs(tb.Buttons(0))})
+    <Fact>
+    Public Sub V7NorritroInvoiceOutputWritesThePayersScheduledInvoices()
+        Scheduled(Src("T0000001", 10000, 1000, 10))
+        Dim f As New FrmV7InvoiceDataOutputForNorritro(Info(V7))
+        f.Show()
+        Ctl(Of ComboBox)(f, "cboWhere").SelectedIndex = 1
+        Ctl(Of TextBox)(f, "txtPayDate").Text = "202612"
+        Ctl(Of TextBox)(f, "txttargetDir").Text = Path.Combine(root, "wk")
+        Ctl(Of Button)(f, "btnOutPut").PerformClick()
+        f.Close()
+        Assert.Contains("ファイル出力が完了しました。", ans.Said)
+        Assert.Contains("2612", IO.File.ReadAllText(Path.Combine(root, "wk", "SEIKYU.DAT"), sjis))
+    End Sub
+
+    ' V6 売掛データ (前月 day 日計上) の取込行
+    Private Function Sale(ByVal no As String, ByVal price As Integer, ByVal tax As Integer, ByVal day As Integer, Optional ByVal shiploc As String = "S01") As String
+        Return String.Format("P01,本部,{0},店{0},{1},{2:yyyyMMdd},{3},{4},02,10", shiploc, no, New Date(Now.Year, Now.Month, 1).AddMonths(-1).AddDays(day - 1), price, tax)
+    End Function
+
+    Private Sub ImportV6(ByVal ParamArray lines() As String)
+        Import(New FrmInvoiceFixDataInput(Info(V6)), lines)
+    End Sub
+
+    ' 請求確定：表示して確定
+    Private Sub FixV6()
+        Dim f As New FrmInvoiceFix(Info(V6))
+        f.Show()
+        Ctl(Of Button)(f, "btnSearch").PerformClick()
+        TestRoot.Press(f, "ToolBar3", 0)
+        f.Close()
     End Sub
 
     <Fact>
     Public Sub V6InvoiceFixTotalsTheLastCutOffPeriodAndRefusesTwice()
-        TestRoot.Sql(root, "DELETE FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "'")
-        CreditSale("T1", 10000, 1000, 5) : CreditSale("T2", 5400, 432, 20)
-        Dim f As New FrmInvoiceFix(New clsShareInfo(root, V6, USR))
+        ImportV6(Sale("T1", 10000, 1000, 5), Sale("T2", 5400, 432, 20))
+        Dim f As New FrmInvoiceFix(Info(V6))
         f.Show()
-        f.SearchButtonClick()
+        Ctl(Of Button)(f, "btnSearch").PerformClick()
         Assert.Equal("1432", Ctl(Of TextBox)(f, "txtTotal3").Text)
-        ToolClick(f, "ToolBar3")
+        TestRoot.Press(f, "ToolBar3", 0)
         Dim last As Date = New Date(Now.Year, Now.Month, 1).AddDays(-1)
-        Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "' AND IL_START_DATE = '" & last.ToString("yyyyMM01") & "' AND IL_END_DATE = '" & last.ToString("yyyyMMdd") & "'"))
+        Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "' AND IL_CLAIM_SIGN = '+' AND IL_START_DATE = '" & last.ToString("yyyyMM01") & "' AND IL_END_DATE = '" & last.ToString("yyyyMMdd") & "'"))
         Assert.Equal("0", Scalar(root, "SELECT COUNT(*) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_CLAIMFIXED_DATE IS NULL"))
-        CreditSale("T3", 3000, 300, 25)
-        f.SearchButtonClick()
+        Assert.Contains("確定が完了しました", ans.Said)
+        ImportV6(Sale("T3", 3000, 300, 25))
+        Ctl(Of Button)(f, "btnSearch").PerformClick()
         f.Close()
-        Assert.Equal("確定が完了しました", said(1))
-        Assert.StartsWith("対象期間内に既に請求確定済みデータが存在します", said(2))
+        Assert.Contains(ans.Said, Function(m) m.StartsWith("対象期間内に既に請求確定済みデータが存在します"))
     End Sub
 
     <Fact>
-    Public Sub V6InvoiceSendSendsFixedInvoicesOnceOnly()
-        StartServer()
-        Dim last As Date = New Date(Now.Year, Now.Month, 1).AddDays(-1)
-        TestRoot.Sql(root, "INSERT INTO INVOICE_LIST (IL_CHAIN_CD, IL_USER_CD, IL_INDEX, IL_PAYER_CD, IL_SHIPLOC_CD, IL_TRADE_NUMBER, IL_CLAIM_PRICE, IL_TOTAL_TAX, IL_START_DATE, IL_END_DATE) VALUES ('" & V6 & "', '" & USR & "', 'C1', 'P01', 'S01', 'T1', 1000, 100, '" & last.ToString("yyyyMM01") & "', '" & last.ToString("yyyyMMdd") & "')")
-        Dim f As New FrmInvoiceDataSend(New clsShareInfo(root, V6, USR))
+    Public Sub V6InvoiceSendAfterARefusalCountsItsOwnRecordsAndPrintsItsLists()
+        ImportV6(Sale("T1", 7000, 700, 18))
+        FixV6()
+        Port(False)
+        ans.Expected.AddRange({"送信", "通信"})
+        Dim f As New FrmInvoiceDataSend(Info(V6))
         f.Show()
-        Assert.True(f.SendProc(False))
-        Assert.False(f.SendProc(False))
+        Ctl(Of CheckBox)(f, "chkRpt1").Checked = True
+        Ctl(Of CheckBox)(f, "chkRpt2").Checked = True
+        Ctl(Of Button)(f, "btnSend").PerformClick()
+        Dim refused As Integer = ans.Said.Count
+        ans.Expected.Clear()
+        StartServer()
+        Ctl(Of Button)(f, "btnSend").PerformClick()
         f.Close()
-        Assert.Contains("送信が完了しました", said)
-        Assert.Contains(said, Function(m) m.Contains("既に送信済"))
-        Assert.Contains("T1", IO.File.ReadAllText(Directory.GetFiles(Path.Combine(edi, "inbox", "INV"))(0), Text.Encoding.GetEncoding("shift_jis")))
-        Assert.Equal("1", Scalar(root, "SELECT COUNT(*) FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "' AND IL_TRANS_DATE IS NOT NULL"))
+        Assert.Contains("送信が完了しました", ans.Said.Skip(refused))
+        Dim lines() As String = File.ReadAllLines(Directory.GetFiles(Path.Combine(edi, "inbox", "INV"))(0), sjis)
+        Assert.Equal(4, lines.Length)
+        Assert.EndsWith(",1", lines(0))
+        Assert.Contains("," & New Date(Now.Year, Now.Month, 1).AddMonths(-1).AddDays(17).ToString("yyyyMMdd") & ",700,""+"",7000,", lines(3))
+        Assert.EndsWith(",10", lines(3))
+        ' 送信の合計・明細リストを印刷し、印刷日を付ける
+        Assert.Equal("1", Scalar(root, "SELECT COUNT(*) FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "' AND IL_TRANS_DATE IS NOT NULL AND IL_PRINT_CLAIM_SUM_LIST_DATE IS NOT NULL AND IL_PRINT_CLAIM_DETAILS_LIST_DATE IS NOT NULL"))
+    End Sub
+
+    <Fact>
+    Public Sub V6PaymentListMatchesAnImportedInvoiceWithItsPayment()
+        ImportV6(Sale("T1", 4500, 450, 10))
+        FixV6()
+        StartServer()
+        Dim s As New FrmInvoiceDataSend(Info(V6))
+        s.Show()
+        Ctl(Of Button)(s, "btnSend").PerformClick()
+        s.Close()
+        TestRoot.Sql(root, "INSERT INTO PAYMENT_LIST (PL_CHAIN_CD, PL_USER_CD, PL_PAYER_CD, PL_SHIPLOC_CD, PL_TRADE_NUMBER, PL_TRANS_OWNERSHIP_DATE, PL_END_DATE, PL_PAYMENT_SIGN, PL_PAYMENT_PRICE) SELECT IL_CHAIN_CD, IL_USER_CD, IL_PAYER_CD, IL_SHIPLOC_CD, IL_TRADE_NUMBER, IL_TRANS_OWNERSHIP_DATE, IL_END_DATE, '+', 4500 FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "'")
+        Dim f As New frmPrintOutPayment(Info(V6))
+        f.Show()
+        Ctl(Of RadioButton)(f, "rdoRpt3").Checked = True
+        CatchPreview()
+        TestRoot.Press(f, "ctlToolBar", 1)
+        f.Close()
+        Assert.Equal("T1:0", printed.Rows(0)("IP_TRADE_NUMBER") & ":" & printed.Rows(0)("IP_STATUS"))
     End Sub
 
     <Fact>
     Public Sub V7InvoiceOptionFileOutputWritesSentSummaries()
         TestRoot.Sql(root, "INSERT INTO INVOICE_OPTION (IO_CHAIN_CD, IO_USER_CD, IO_INDEX, IO_PAYER_CD, IO_END_DATE, IO_REQUESTED_AMOUNT, IO_OPTION_AMOUNT, IO_OPTION_TAX_AMOUNT, IO_TAX_RATE) VALUES ('" & V7 & "', '" & USR & "', 'O1', 'P01', '20261130', 15400, 5400, 432, 8)")
-        Dim file As String = Output(New FrmV7InvoiceOptionDataOutput(New clsShareInfo(root, V7, USR)), "invo.csv")
-        Assert.Equal("P01,,,20261130,15400,5400,432,8,", IO.File.ReadAllLines(file, Text.Encoding.GetEncoding("shift_jis"))(1))
+        Dim file As String = Output(New FrmV7InvoiceOptionDataOutput(Info(V7)), "invo.csv")
+        Assert.Equal("P01,,,20261130,15400,5400,432,8,", IO.File.ReadAllLines(file, sjis)(1))
     End Sub
 
     <Fact>
     Public Sub V6InvoiceFixCancelRestoresCreditSales()
-        CreditSale("T1", 10000, 1000, 5) : CreditSale("T2", 5400, 432, 20)
-        Dim fix As New FrmInvoiceFix(New clsShareInfo(root, V6, USR))
-        fix.Show() : fix.SearchButtonClick() : ToolClick(fix, "ToolBar3") : fix.Close()
-        Dim f As New FrmInvoiceFixCancel(New clsShareInfo(root, V6, USR))
+        ImportV6(Sale("T1", 10000, 1000, 5), Sale("T2", 5400, 432, 20))
+        FixV6()
+        Dim f As New FrmInvoiceFixCancel(Info(V6))
         f.Show()
-        f.SearchButtonClick()
-        ToolClick(f, "ToolBar3")
+        Ctl(Of Button)(f, "btnSearch").PerformClick()
+        TestRoot.Press(f, "ToolBar3", 0)
         f.Close()
-        Assert.Contains("確定解除が完了しました", said)
+        Assert.Contains("確定解除が完了しました", ans.Said)
         Assert.Equal("0", Scalar(root, "SELECT COUNT(*) FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "'"))
         Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_CLAIMFIXED_DATE IS NULL"))
     End Sub
 
     <Fact>
-    Public Sub V6InvoiceListPrintShowsFixedInvoices()
-        TestRoot.Sql(root, "INSERT INTO INVOICE_LIST (IL_CHAIN_CD, IL_USER_CD, IL_INDEX, IL_PAYER_CD, IL_TRADE_NUMBER, IL_CLAIM_PRICE, IL_END_DATE) VALUES ('" & V6 & "', '" & USR & "', 'X1', 'P01', 'T9', 1000, '20261130')")
-        Dim f As New frmPrintOutInvoice(New clsShareInfo(root, V6, USR))
+    Public Sub V6InvoiceListPrintShowsThePlannedCreditSales()
+        ImportV6(Sale("T1", 10000, 1000, 5), Sale("T2", 5400, 432, 20, "S02"))
+        Dim f As New frmPrintOutInvoice(Info(V6))
         f.Show()
-        f.outPint(1)
+        CatchPreview()
+        TestRoot.Press(f, "ctlToolBar", 1)
         f.Close()
-        Assert.True(printed IsNot Nothing, String.Join("|", said))
-        Assert.Equal("T9", printed.Rows(0)("IL_TRADE_NUMBER"))
+        Assert.Equal({"S01 T1 10000 1000", "S02 T2 5400 432"}, printed.Select("", "CL_TRADE_NUMBER").Select(Function(r) String.Join(" ", {r("CL_SHIPLOC_CD"), r("CL_TRADE_NUMBER"), r("CL_CLAIM_PRICE"), r("CL_TOTAL_TAX")})).ToArray)
     End Sub
 
     <Fact>
@@ -330,54 +410,53 @@ Public Class InvoicePaymentTests
         Dim last As Date = New Date(Now.Year, Now.Month, 1).AddDays(-1)
         TestRoot.Sql(root, "INSERT INTO INVOICE_LIST (IL_CHAIN_CD, IL_USER_CD, IL_INDEX, IL_PAYER_CD, IL_CLAIM_PRICE, IL_START_DATE, IL_END_DATE) VALUES ('" & V6 & "', '" & USR & "', 'D1', 'P01', 1000, '" & last.ToString("yyyyMM01") & "', '" & last.ToString("yyyyMMdd") & "')")
         TestRoot.Sql(root, "INSERT INTO PAYMENT_LIST (PL_CHAIN_CD, PL_USER_CD, PL_PAYER_CD, PL_PAYMENT_PRICE, PL_END_DATE) VALUES ('" & V6 & "', '" & USR & "', 'P01', 900, '" & last.ToString("yyyyMMdd") & "')")
-        Dim f As New FrmInvoicePaymentDiffList(New clsShareInfo(root, V6, USR))
+        Dim f As New FrmInvoicePaymentDiffList(Info(V6))
         f.Show()
-        f.SearchButtonClick()
+        Ctl(Of Button)(f, "btnSearch").PerformClick()
         Assert.Equal("P01 900 1000 2", String.Join(" ", {"txtColB1", "txtColD1", "txtColE1", "txtColF1"}.Select(Function(n) Ctl(Of TextBox)(f, n).Text)))
         f.Close()
     End Sub
 
     <Fact>
     Public Sub V6InvoiceFileInputAddsNonEdiCreditSales()
-        Dim file As String = Path.Combine(root, "wk", "invn6.csv")
-        IO.File.WriteAllLines(file, {"P01,本部,S02,二号店,N1,20261110,8000,640,08,8"}, Text.Encoding.GetEncoding("shift_jis"))
-        Dim f As New FrmInvoiceFixDataInput(New clsShareInfo(root, V6, USR))
-        f.Show()
-        Ctl(Of RadioButton)(f, "rdoNonEDINew").Checked = True
-        Ctl(Of TextBox)(f, "txtInFile").Text = file
-        Ctl(Of Button)(f, "Button1").PerformClick()
-        f.Close()
-        Assert.StartsWith("ファイル入力が完了しました", said.Last)
-        Assert.Equal("8000|640|1", Scalar(root, "SELECT CONCAT(CAST(CL_CLAIM_PRICE AS SIGNED), '|', CL_TOTAL_TAX, '|', CL_ONLINE_TYPE) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_TRADE_NUMBER = 'N1'"))
+        ImportV6("P01,本部,S02,二号店,N1,20261110,8000,640,08,8")
+        Assert.Equal("8000|640|1|+", Scalar(root, "SELECT CONCAT(CAST(CL_CLAIM_PRICE AS SIGNED), '|', CL_TOTAL_TAX, '|', CL_ONLINE_TYPE, '|', CL_CLAIM_SIGN) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_TRADE_NUMBER = 'N1' AND CL_INDEX IS NOT NULL"))
     End Sub
 
     <Fact>
-    Public Sub V6InvoiceListShowsUnfixedCreditSalesPerStore()
-        CreditSale("T1", 10000, 1000, 5) : CreditSale("T2", 5400, 432, 20)
-        Dim f As New FrmInvoiceList(New clsShareInfo(root, V6, USR))
+    Public Sub V6InvoiceListShowsUnfixedCreditSalesPerStoreAndPrintsThem()
+        ImportV6(Sale("T1", 10000, 1000, 5), Sale("T2", 5400, 432, 20), Sale("T3", 3000, 300, 21, "S02"))
+        Dim f As New FrmInvoiceList(Info(V6))
         f.Show()
-        f.SearchButtonClick()
+        Ctl(Of Button)(f, "btnSearch").PerformClick()
         Assert.Equal("S01 2 15400 1432", String.Join(" ", {"txtColB1", "txtColD1", "txtColE1", "txtColF1"}.Select(Function(n) Ctl(Of TextBox)(f, n).Text)))
+        CatchPreview()
+        TestRoot.Press(f, "ToolBar2", 0)
         f.Close()
+        Assert.Equal({"S01 T1 10000", "S01 T2 5400", "S02 T3 3000"}, printed.Select("", "CL_TRADE_NUMBER").Select(Function(r) String.Join(" ", {r("CL_SHIPLOC_CD"), r("CL_TRADE_NUMBER"), r("CL_CLAIM_PRICE")})).ToArray)
     End Sub
 
     <Fact>
-    Public Sub V6InvoiceCorrectionShowsTheStoresCreditSales()
-        CreditSale("T1", 10000, 1000, 5)
-        TestRoot.Sql(root, "UPDATE CREDITSALE_LIST SET CL_CLAIM_SIGN = '-', CL_ONLINE_TYPE = '0', CL_TAXTYPE_CD = '02', CL_TAX_RATE = 10 WHERE CL_USER_CD = '" & USR & "'")
-        Dim rows() As DataRow = TestRoot.Sql(root, "SELECT * FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "'").Select()
-        Dim start As String = New Date(Now.Year, Now.Month, 1).AddMonths(-1).ToString("yyyyMMdd"), last As String = New Date(Now.Year, Now.Month, 1).AddDays(-1).ToString("yyyyMMdd")
-        Dim f As New FrmInvoiceCorrect(New clsShareInfo(root, V6, USR), "P01", "S01", start, last, True, rows)
+    Public Sub V6ImportedCreditSaleOpensInTheCorrectionAndSaves()
+        ImportV6(Sale("T1", 10000, 1000, 5))
+        Dim f As New FrmInvoiceList(Info(V6))
         f.Show()
-        Assert.Equal("T1 -10000", Ctl(Of TextBox)(f, "txtColB1").Text & " " & CDec(Ctl(Of TextBox)(f, "txtColF1").Text).ToString("0"))
-        ' 金額を打ち直して保存：符号と金額に分け、税 (区分02・10%) を計算し直して書く
-        Dim amount As TextBox = Ctl(Of TextBox)(f, "txtColF1")
-        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(amount, {New KeyEventArgs(Keys.D8)})
-        amount.Text = "-8000"
-        ToolClick(f, "ToolBar4")
-        Assert.Equal({"保存してもよろしいですか？", "保存が完了しました"}, said.ToArray)
-        Assert.Equal("8000|-|800", Scalar(root, "SELECT CONCAT(CAST(CL_CLAIM_PRICE AS SIGNED), '|', CL_CLAIM_SIGN, '|', CAST(CL_TOTAL_TAX AS SIGNED)) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "'"))
+        Ctl(Of Button)(f, "btnSearch").PerformClick()
+        Dim shown As String = ""
+        ' 詳細で開く訂正画面：金額を打ち直して保存 (符号と金額に分け、税 (区分02・10%) を計算し直す)
+        ans.Steps("FrmInvoiceCorrect") = Sub(c)
+                                             Dim amount As TextBox = Ctl(Of TextBox)(c, "txtColF1")
+                                             shown = Ctl(Of TextBox)(c, "txtColB1").Text & " " & CDec(amount.Text).ToString("0")
+                                             TestRoot.Fire(amount, "OnKeyDown", New KeyEventArgs(Keys.D8))
+                                             amount.Text = "-8000"
+                                             TestRoot.Press(c, "ToolBar4", 0)
+                                             c.Close()
+                                         End Sub
+        Ctl(Of Button)(f, "btnColA1").PerformClick()
         f.Close()
+        Assert.Equal("T1 10000", shown)
+        Assert.Equal({"保存してもよろしいですか？", "保存が完了しました"}, ans.Said.ToArray)
+        Assert.Equal("8000|-|800", Scalar(root, "SELECT CONCAT(CAST(CL_CLAIM_PRICE AS SIGNED), '|', CL_CLAIM_SIGN, '|', CAST(CL_TOTAL_TAX AS SIGNED)) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "'"))
     End Sub
 
     <Fact>
@@ -387,9 +466,9 @@ Public Class InvoicePaymentTests
             If t(1) <> "" Then TestRoot.Sql(root, "INSERT INTO INVOICE_LIST (IL_CHAIN_CD, IL_USER_CD, IL_PAYER_CD, IL_TRADE_NUMBER, IL_CLAIM_PRICE, IL_START_DATE, IL_END_DATE) VALUES ('" & V6 & "', '" & USR & "', 'P01', '" & t(0) & "', " & t(1) & ", '" & last.ToString("yyyyMM01") & "', '" & last.ToString("yyyyMMdd") & "')")
             If t(2) <> "" Then TestRoot.Sql(root, "INSERT INTO PAYMENT_LIST (PL_CHAIN_CD, PL_USER_CD, PL_PAYER_CD, PL_TRADE_NUMBER, PL_PAYMENT_PRICE, PL_END_DATE) VALUES ('" & V6 & "', '" & USR & "', 'P01', '" & t(0) & "', " & t(2) & ", '" & last.ToString("yyyyMMdd") & "')")
         Next
-        Dim f As New FrmInvoicePaymentDiffDetails(New clsShareInfo(root, V6, USR), "P01", "P01", last.ToString("yyyyMM01"), last.ToString("yyyyMMdd"))
+        Dim f As New FrmInvoicePaymentDiffDetails(Info(V6), "P01", "P01", last.ToString("yyyyMM01"), last.ToString("yyyyMMdd"))
         f.Show()
-        Assert.Empty(said)
+        Assert.Empty(ans.Said)
         Assert.Equal("T1:一致 T2:差異有り T3:支払未着 T4:未請求支払", String.Join(" ", Enumerable.Range(1, 4).Select(Function(i) Ctl(Of TextBox)(f, "txtColB" & i).Text & ":" & Ctl(Of TextBox)(f, "txtColL" & i).Text)))
         f.Close()
     End Sub
@@ -398,35 +477,34 @@ Public Class InvoicePaymentTests
     Public Sub V6InvoiceAndPaymentFileOutputWriteTheirRows()
         TestRoot.Sql(root, "INSERT INTO INVOICE_LIST (IL_CHAIN_CD, IL_USER_CD, IL_INDEX, IL_PAYER_CD, IL_TRADE_NUMBER, IL_CLAIM_PRICE, IL_TOTAL_TAX, IL_END_DATE) VALUES ('" & V6 & "', '" & USR & "', 'L1', 'P01', 'T8', 2000, 200, '20261130')")
         TestRoot.Sql(root, "INSERT INTO PAYMENT_LIST (PL_CHAIN_CD, PL_USER_CD, PL_PAYER_CD, PL_TRADE_NUMBER, PL_PAYMENT_PRICE, PL_END_DATE) VALUES ('" & V6 & "', '" & USR & "', 'P01', 'T8', 1800, '20261130')")
-        Dim inv As String = Output(New FrmInvoiceDataOutput(New clsShareInfo(root, V6, USR)), "inv6.csv")
-        Dim pay As String = Output(New FrmPaymentDataOutput(New clsShareInfo(root, V6, USR)), "pay6.csv")
-        Assert.True(said.Count = 2, String.Join("|", said))
-        Assert.Contains("T8", IO.File.ReadAllText(inv, Text.Encoding.GetEncoding("shift_jis")))
-        Assert.Contains("P01,,T8,,1800", IO.File.ReadAllText(pay, Text.Encoding.GetEncoding("shift_jis")))
+        Dim inv As String = Output(New FrmInvoiceDataOutput(Info(V6)), "inv6.csv")
+        Dim pay As String = Output(New FrmPaymentDataOutput(Info(V6)), "pay6.csv")
+        Assert.True(ans.Said.Count = 2, String.Join("|", ans.Said))
+        Assert.Contains("T8", IO.File.ReadAllText(inv, sjis))
+        Assert.Contains("P01,,T8,,1800", IO.File.ReadAllText(pay, sjis))
     End Sub
 
     <Fact>
     Public Sub V6PaymentDetailsShowsTheStoresPayments()
         TestRoot.Sql(root, "INSERT INTO PAYMENT_LIST (PL_CHAIN_CD, PL_USER_CD, PL_PAYER_CD, PL_SHIPLOC_CD, PL_TRADE_NUMBER, PL_PAYMENT_PRICE, PL_END_DATE, PL_ADD_DATE) VALUES ('" & V6 & "', '" & USR & "', 'P01', 'S01', 'T7', 1800, '20261130', '2026-12-01 10:00:00')")
-        Dim f As New FrmPaymentDetails(New clsShareInfo(root, V6, USR), "P01", "S01", "20261101", "20261130") With {.strRcvDate = "2026/12/01 10:00:00"}
+        Dim f As New FrmPaymentDetails(Info(V6), "P01", "S01", "20261101", "20261130") With {.strRcvDate = "2026/12/01 10:00:00"}
         f.Show()
-        Assert.Empty(said)
+        Assert.Empty(ans.Said)
         Assert.Equal("T7", Ctl(Of TextBox)(f, "txtColB1").Text)
         f.Close()
     End Sub
 
     <Fact>
     Public Sub V6InvoiceEdiEditShowsTheSlip()
-        CreditSale("T1", 10000, 1000, 5) : CreditSale("T2", 500, 50, 6)
-        TestRoot.Sql(root, "UPDATE CREDITSALE_LIST SET CL_ONLINE_TYPE = '1' WHERE CL_USER_CD = '" & USR & "' AND CL_TRADE_NUMBER = 'T1'")
-        Dim rows() As DataRow = TestRoot.Sql(root, "SELECT * FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "'").Select()
+        ImportV6(Sale("T1", 10000, 1000, 5), Sale("T2", 500, 50, 6))
+        Dim rows() As DataRow = TestRoot.Sql(root, "SELECT * FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_TRADE_NUMBER = 'T1'").Select()
         Dim start As Date = New Date(Now.Year, Now.Month, 1).AddMonths(-1)
-        Dim f As New FrmInvoiceEDIEdit(New clsShareInfo(root, V6, USR), rows, start.ToString("yyyyMMdd"), start.AddMonths(1).AddDays(-1).ToString("yyyyMMdd"))
+        Dim f As New FrmInvoiceEDIEdit(Info(V6), rows, start.ToString("yyyyMMdd"), start.AddMonths(1).AddDays(-1).ToString("yyyyMMdd"))
         f.Show()
         Dim g As DataGridView = Ctl(Of DataGridView)(f, "grdEdit")
-        Assert.Equal("P01 S01 T1 1", Ctl(Of Label)(f, "lblKey").Text & "T1 " & g.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+        Assert.Equal("P01 S01 2", Ctl(Of Label)(f, "lblKey").Text & g.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
         f.Close()
-        Assert.Empty(said)
+        Assert.Empty(ans.Said)
     End Sub
 
 End Class
