@@ -265,7 +265,7 @@ Public Class InvoicePaymentTests
     End Sub
 
     <Fact>
-    Public Sub V7OldInvoiceScheduleWorksWhenItsSettingShowsIt()
+    Public Sub V7OldInvoiceScheduleMarksLinesAndKeepsTheirAmounts()
         Import(New FrmV7InvoiceDataInput(Info(V7)), Src("T0000001", 10000, 1000, 10), Src("T0000003", 3000, 300, 10))
         Dim f As New frmV7InvoiceList(Info(V7))
         f.Show()
@@ -275,7 +275,7 @@ Public Class InvoicePaymentTests
         Ctl(Of Button)(f, "btnTotalChek").PerformClick()
         TestRoot.Press(f, "ToolBar1", 1)
         f.Close()
-        Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_CLAIM_ADD_DATE IS NOT NULL"))
+        Assert.Equal("2 13000", Scalar(root, "SELECT CONCAT(COUNT(*), ' ', CAST(SUM(IS_CLAIM_PRICE) AS SIGNED)) FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_CLAIM_ADD_DATE IS NOT NULL"))
     End Sub
 
     <Fact>
