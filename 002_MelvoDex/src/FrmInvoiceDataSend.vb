@@ -673,7 +673,7 @@ Public Class FrmInvoiceDataSend
 
             Dim strOut As String
             Dim tmpClsFnc As New IT2CommonLib.ClsFuncDataSet
-            ' 日付・金額を C レコードの書式 (yyyyMMdd・余分な小数桁なし) にする
+            ' 日付・税率を C レコードの書式 (yyyyMMdd・余分な小数桁なし) にする
             Dim fmt = Function(v As Object, style As String) If(IsDBNull(v), "", Format(v, style))
             ' The file is overwritten, not appended, and written as Shift_JIS. The path is a plain
             ' concatenation, so DIR_WK must end with a path separator.
@@ -838,7 +838,7 @@ Public Class FrmInvoiceDataSend
                 strOut = strOut & Me.makeCSVColumn(fmt(dr(i)("IL_TRANS_OWNERSHIP_DATE"), "yyyyMMdd"), 2)
                 strOut = strOut & Me.makeCSVColumn(tmpClsFnc.DB2String(dr(i)("IL_TOTAL_TAX")), 1)
                 strOut = strOut & Me.makeCSVColumn(tmpClsFnc.DB2String(dr(i)("IL_CLAIM_SIGN")))
-                strOut = strOut & Me.makeCSVColumn(fmt(dr(i)("IL_CLAIM_PRICE"), "0.###"), 1)
+                strOut = strOut & Me.makeCSVColumn(tmpClsFnc.DB2String(dr(i)("IL_CLAIM_PRICE")), 1)
                 strOut = strOut & Me.makeCSVColumn(tmpClsFnc.DB2String(dr(i)("IL_CLAIM_TYPE")))
                 strOut = strOut & Me.makeCSVColumn(tmpClsFnc.DB2String(dr(i)("IL_UNPAID_CA_TYPE")))
                 strOut = strOut & Me.makeCSVColumn(tmpClsFnc.DB2String(dr(i)("IL_PAY_CONTENTS")))

@@ -289,7 +289,8 @@ Public Class InvoicePaymentTests
         Ctl(Of Button)(f, "btnOutPut").PerformClick()
         f.Close()
         Assert.Contains("ファイル出力が完了しました。", ans.Said)
-        Assert.Contains("2612", IO.File.ReadAllText(Path.Combine(root, "wk", "SEIKYU.DAT"), sjis))
+        ' 34・事業所・請求年月 (yyMM)・カード番号 7 桁・請求額 9 桁・保留分 9 桁
+        Assert.Equal("34" & USR & "2612" & "0000001" & "000010000" & "000001000", IO.File.ReadAllLines(Path.Combine(root, "wk", "SEIKYU.DAT"), sjis)(0))
     End Sub
 
     ' V6 売掛データ (前月 day 日計上) の取込行
