@@ -75,13 +75,14 @@ Public Class InvoicePaymentTests
         ans.Said.Clear()
     End Sub
 
-    ' V7 の請求元データ：取り込んで、請求予定データ作成で全て請求対象にする
-    Private Sub Scheduled(ByVal ParamArray lines() As String)
+    ' V7 の請求元データ：取り込んで、請求予定データ作成の画面 (既定は今の画面) で EDI外の全行を請求対象にする
+    Private Sub Scheduled(ByVal lines() As String, Optional ByVal f As Form = Nothing)
         Import(New FrmV7InvoiceDataInput(Info(V7)), lines)
-        Dim f As New frmV7InvoiceListGeneral(Info(V7))
+        f = If(f, New frmV7InvoiceListGeneral(Info(V7)))
         f.Show()
         TestRoot.Press(f, "ToolBar1", 0)
         Ctl(Of Button)(f, "btnEDIGA").PerformClick()
+        Assert.True(lines.Length = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRInvoiceList").RowCount, String.Join("|", ans.Said))
         Ctl(Of Button)(f, "btnTotalChek").PerformClick()
         TestRoot.Press(f, "ToolBar1", 1)
         f.Close()
@@ -105,7 +106,7 @@ Public Class InvoicePaymentTests
     <Fact>
     Public Sub V7FixSendSendsPrintsAndStampsItsPeriod()
         StartServer()
-        Scheduled(Src("T0000001", 10000, 1000, 10), Src("T0000002", 5400, 432, 8))
+        Scheduled({Src("T0000001", 10000, 1000, 10), Src("T0000002", 5400, 432, 8)})
         Import(New FrmV7InvoiceDataInput(Info(V7)), Src("T0000003", 3000, 300, 10))
         Dim f As FrmV7InvoiceFixSend = FixSendConfirmed()
         Assert.Equal("15400", Ctl(Of TextBox)(f, "txtColC").Text)
@@ -125,7 +126,7 @@ Public Class InvoicePaymentTests
 
     <Fact>
     Public Sub V7FixSendRefusesWhatWasSent()
-        Scheduled(Src("T0000004", 1000, 100, 10))
+        Scheduled({Src("T0000004", 1000, 100, 10)})
         TestRoot.Sql(root, "INSERT INTO INVOICE_LIST (IL_CHAIN_CD, IL_USER_CD, IL_INDEX, IL_PAYER_CD, IL_END_DATE) VALUES ('" & V7 & "', '" & USR & "', 'L1', 'P01', '" & monthEnd.ToString("yyyyMMdd") & "')")
         Dim f As FrmV7InvoiceFixSend = FixSendConfirmed()
         Assert.Contains(ans.Said, Function(s) s.Contains("既に送信済み"))
@@ -252,35 +253,19 @@ Public Class InvoicePaymentTests
 
     <Fact>
     Public Sub V7InvoiceScheduleMarksCheckedLinesForInvoicing()
-        Import(New FrmV7InvoiceDataInput(Info(V7)), Src("T0000001", 10000, 1000, 10), Src("T0000003", 3000, 300, 10))
-        Dim f As New frmV7InvoiceListGeneral(Info(V7))
-        f.Show()
-        TestRoot.Press(f, "ToolBar1", 0)
-        Ctl(Of Button)(f, "btnEDIGA").PerformClick()
-        Assert.True(2 = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRInvoiceList").RowCount, String.Join("|", ans.Said))
-        Ctl(Of Button)(f, "btnTotalChek").PerformClick()
-        TestRoot.Press(f, "ToolBar1", 1)
-        f.Close()
-        Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_CLAIM_ADD_DATE IS NOT NULL"))
+        Scheduled({Src("T0000001", 10000, 1000, 10), Src("T0000003", 3000, 300, 10)})
+        Assert.Equal("2 13000", Scalar(root, "SELECT CONCAT(COUNT(*), ' ', CAST(SUM(IS_CLAIM_PRICE) AS SIGNED)) FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_CLAIM_ADD_DATE IS NOT NULL"))
     End Sub
 
     <Fact>
     Public Sub V7OldInvoiceScheduleMarksLinesAndKeepsTheirAmounts()
-        Import(New FrmV7InvoiceDataInput(Info(V7)), Src("T0000001", 10000, 1000, 10), Src("T0000003", 3000, 300, 10))
-        Dim f As New frmV7InvoiceList(Info(V7))
-        f.Show()
-        TestRoot.Press(f, "ToolBar1", 0)
-        Ctl(Of Button)(f, "btnEDIGA").PerformClick()
-        Assert.True(2 = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRInvoiceList").RowCount, String.Join("|", ans.Said))
-        Ctl(Of Button)(f, "btnTotalChek").PerformClick()
-        TestRoot.Press(f, "ToolBar1", 1)
-        f.Close()
+        Scheduled({Src("T0000001", 10000, 1000, 10), Src("T0000003", 3000, 300, 10)}, New frmV7InvoiceList(Info(V7)))
         Assert.Equal("2 13000", Scalar(root, "SELECT CONCAT(COUNT(*), ' ', CAST(SUM(IS_CLAIM_PRICE) AS SIGNED)) FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_CLAIM_ADD_DATE IS NOT NULL"))
     End Sub
 
     <Fact>
     Public Sub V7NorritroInvoiceOutputWritesThePayersScheduledInvoices()
-        Scheduled(Src("T0000001", 10000, 1000, 10))
+        Scheduled({Src("T0000001", 10000, 1000, 10)})
         Dim f As New FrmV7InvoiceDataOutputForNorritro(Info(V7))
         f.Show()
         Ctl(Of ComboBox)(f, "cboWhere").SelectedIndex = 1
