@@ -10,7 +10,7 @@ Partial Public Class FrmTradeTelephone
     Inherits IT2ScreenCtl.frmBaseDetails
 
     '個別更新ボタン処理
-    Private Sub toolbtnRec_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs)
+    Private Sub toolbtnRec_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles toolbtnRec.ButtonClick
 
         ' Save handler: checks input, drops lines with no cboDetailA value, rewrites the slip in
         ' one transaction, advances the auto-number counter and clears the screen.

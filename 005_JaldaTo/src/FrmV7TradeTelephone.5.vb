@@ -499,7 +499,7 @@ Partial Public Class FrmV7TradeTelephone
         overFlag = False
     End Sub
 
-    Private Sub toolbtnRec_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs)
+    Private Sub toolbtnRec_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles toolbtnRec.ButtonClick
         Try
             Me.SaveAs()
         Catch ex As Exception
