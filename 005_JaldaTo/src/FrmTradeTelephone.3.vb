@@ -152,6 +152,7 @@ Partial Public Class FrmTradeTelephone
             setHandleOff()
             '画面クリア
             DisplayInit()
+            NoDataShow()
             grpList.Enabled = False
             grpDetails.Enabled = False
             cboKeyNo.Text = Nothing

@@ -237,6 +237,7 @@ Namespace IT2ScreenCtl
             If scr IsNot Nothing Then scr.setGroupObjectVisibleFlase(grpDetails.Name, 0)
             setPagingOff()
             For Each c As Control In listObjs
+                If TypeOf c Is ComboBox Then CType(c, ComboBox).SelectedIndex = -1
                 c.Text = String.Empty
             Next
             ListDr = Nothing

@@ -11,11 +11,7 @@ Public Class OrdersTests
 
     Private Const V7 As String = "4540000000002", V6 As String = "4540000000001", USR As String = "ORDTEST"
     Private ReadOnly root As String = TestRoot.Lay("orders")
-    Private ReadOnly said As New List(Of String), opened As New List(Of String)
-    Private WithEvents answer As New Timer With {.Interval = 50, .Enabled = True}
-    Private waits As Integer
-    ' 開いた明細画面で利用者がすること（Nothing なら題名を控えて閉じる）
-    Private inDialog As Action(Of Form)
+    Private ReadOnly answer As New Answerer, said As List(Of String) = answer.Said, opened As New List(Of String)
 
     Public Sub New()
         For Each t As String In {"ORDERSHIP_LIST WHERE OL", "ORDERSHIP_DETAILS WHERE OD", "PICKING_ORDERSHIP_LIST WHERE POL", "PICKING_ORDERSHIP_DETAILS WHERE POD", "AUTO_TRADENUMBER WHERE AT"}
@@ -26,28 +22,6 @@ Public Class OrdersTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         answer.Dispose()
-    End Sub
-
-    Private Sub answer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles answer.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
-            If Not f.Visible Then Continue For
-            Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-            If f.GetType.Name = "MessageBoxForm" Then
-                said.Add(CStr(f.GetType.GetField("msgbox_text", fl).GetValue(f)))
-                CType(f.GetType.GetField("buttons", fl).GetValue(f), Button())(0).PerformClick()
-            ElseIf f.Modal AndAlso inDialog IsNot Nothing Then
-                Dim act As Action(Of Form) = inDialog
-                inDialog = Nothing
-                act(f)
-            ElseIf f.Modal Then
-                ' 明細画面は読み込みが済むまで（最大 1 秒）待ってから題名と取引番号を控える
-                Dim no As String = f.Controls.Find("txtListCol1", True).Select(Function(c) c.Text).FirstOrDefault
-                If String.IsNullOrEmpty(no) AndAlso waits < 20 Then waits += 1 : Continue For
-                waits = 0
-                opened.Add(f.Text & ":" & no)
-                f.Close()
-            End If
-        Next
     End Sub
 
     ' 受注 1 伝票（外税10%、明細の発注数量を quants の順に、出荷は発注どおり、原単価100 売単価150）
@@ -394,7 +368,8 @@ Public Class OrdersTests
     End Sub
 
     <Fact>
-    Public Sub V6PhoneOrderDrawsTheAutoNumberAndSavesTheSlip()
+    Public Sub V6PhoneOrderSavesChangesClearsAndDeletesItsOwnSlip()
+        Order(V6, "OT6", "0000000601", 3)
         For Each t As String In {"RECEIVER_MASTER WHERE RM", "ITEM_MASTER WHERE IM", "SELLER_MASTER WHERE SM"}
             TestRoot.Sql(root, "DELETE FROM " & t & "_USER_CD = 'ORDTEST'")
         Next
@@ -404,8 +379,7 @@ Public Class OrdersTests
         TestRoot.Sql(root, "INSERT INTO AUTO_TRADENUMBER (AT_CHAIN_CD, AT_USER_CD, AT_NXT_TRADENUM, AT_MIN_NUM, AT_MAX_NUM, AT_FORMAT, AT_CHECK_DISIT) VALUES ('" & V6 & "', 'ORDTEST', 700, 1, 9999999999, '0000000000', '0')")
         Dim f As New FrmTradeTelephone(New clsShareInfo(root, V6, USR))
         f.Show()
-        Dim bar As ToolBar = CType(Field(f, "ToolBar1"), ToolBar)
-        Call_(f, "ToolBar1_ButtonClick", bar, New ToolBarButtonClickEventArgs(bar.Buttons(0)))
+        TestRoot.Press(f, "ToolBar1", 0)
         Assert.Equal("0000000700", Ctl(Of ComboBox)(f, "cboKeyNo").Text)
         Ctl(Of ComboBox)(f, "cboListColA").SelectedIndex = 0
         Ctl(Of ComboBox)(f, "cboListColK").SelectedIndex = 0
@@ -414,12 +388,29 @@ Public Class OrdersTests
         Ctl(Of ComboBox)(f, "cboDetailA1").SelectedItem = Ctl(Of ComboBox)(f, "cboDetailA1").Items.Cast(Of Object).First(Function(i) CStr(i).StartsWith("4901000000011"))
         Ctl(Of TextBox)(f, "txtDetailK1").Text = "6"
         Ctl(Of TextBox)(f, "txtDetailL1").Text = "6"
-        said.Clear()
-        Call_(f, "toolbtnRec_ButtonClick", Nothing, Nothing)
-        f.Close()
-        Assert.Contains("保存が完了しました", said)
+        TestRoot.Press(f, "toolbtnRec", 0)
+        Assert.Equal({"保存が完了しました"}, answer.Said.ToArray)
         Assert.Equal("S01/商事/201/青山店/20261218/6.000/600", Scalar(root, "SELECT CONCAT(OL_SELLER_CD, '/', OL_SELLER_NAME, '/', OL_FINL_DELV_CD, '/', OL_FINL_DELV_NAME, '/', DATE_FORMAT(OL_FINL_DELV_DATE, '%Y%m%d'), '/', OD_SHIP_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000700'"))
         Assert.Equal("701", Scalar(root, "SELECT AT_NXT_TRADENUM FROM AUTO_TRADENUMBER WHERE AT_CHAIN_CD = '" & V6 & "' AND AT_USER_CD = 'ORDTEST'"))
+        ' 変更: その伝票の明細だけが出て、直した数量で保存される
+        Ctl(Of ComboBox)(f, "cboKeyNo").Text = "0000000700"
+        TestRoot.Press(f, "ToolBar1", 1)
+        Assert.Equal("4901000000011/", Ctl(Of ComboBox)(f, "cboDetailA1").Text.Substring(0, 13) & "/" & Ctl(Of ComboBox)(f, "cboDetailA2").Text)
+        Ctl(Of TextBox)(f, "txtDetailL1").Text = "4"
+        TestRoot.Press(f, "toolbtnRec", 0)
+        Assert.Equal("1/4.000/400", Scalar(root, "SELECT CONCAT(COUNT(*), '/', MAX(OD_SHIP_QUANT), '/', MAX(OD_SHIP_AMOUNT_ORIGNL_PRICE)) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000700'"))
+        ' 取消: 入れた値が画面から消える
+        Ctl(Of ComboBox)(f, "cboKeyNo").Text = "0000000700"
+        TestRoot.Press(f, "ToolBar1", 1)
+        TestRoot.Press(f, "toolbtnCancel", 0)
+        Assert.Equal("/False/", Ctl(Of ComboBox)(f, "cboKeyNo").Text & "/" & Ctl(Of TextBox)(f, "txtDetailL1").Visible & "/" & Ctl(Of TextBox)(f, "txtListColU").Text)
+        ' 削除: その伝票だけが消える
+        Ctl(Of ComboBox)(f, "cboKeyNo").Text = "0000000700"
+        TestRoot.Press(f, "ToolBar1", 2)
+        TestRoot.Press(f, "toolbtnRec", 0)
+        f.Close()
+        Assert.Equal({"保存が完了しました", "保存が完了しました", "削除が完了しました"}, answer.Said.ToArray)
+        Assert.Equal("0/1", Scalar(root, "SELECT CONCAT(SUM(OD_TRADE_NUMBER = '0000000700'), '/', SUM(OD_TRADE_NUMBER = '0000000601')) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST'"))
     End Sub
 
     <Fact>
@@ -519,7 +510,7 @@ Public Class OrdersTests
         Dim line As DataRow = CType(Field(f, "DetailDrAry"), DataRow())(0), shown As DataRow = CType(Field(f, "DataSet1"), DataSet).Tables(0).Rows(0)
         line("OD_ORDER_ITEM_CD") = "4901000000011" : line("OD_ITEM_NAME") = "りんごジュース" : line("OD_ORDER_QUANT") = 6 : line("OD_SHIP_QUANT") = 6
         shown("Column1") = "4901000000011" : shown("Column6") = 6
-        inDialog = Sub(d)
+        answer.Steps("FrmV7StoreInfoInput") = Sub(d)
                        Dim g As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(d, "GcMultiRow1")
                        Type_(g, "Cbo_Cell2", "201")
                        Type_(g, "Txt_Cell4", "6")
@@ -530,7 +521,7 @@ Public Class OrdersTests
         Dim cell As GrapeCity.Win.MultiRow.Cell = grid.Rows(0).Cells("Btn_Cell18")
         Call_(f, "GcMultiRow1_CellContentClick", grid, New GrapeCity.Win.MultiRow.CellEventArgs(0, cell.CellIndex, cell.Name, GrapeCity.Win.MultiRow.CellScope.Row))
         Assert.Equal("4", CDec(line("OD_SHIP_QUANT")).ToString("0"))
-        inDialog = Sub(d)
+        answer.Steps("FrmV7ShipPackStyleInfoInput") = Sub(d)
                        Dim g As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(d, "GcMultiRow1")
                        Call_(d, "btnRowAdd_Click", Nothing, EventArgs.Empty)
                        Type_(g, "Txt_Cell1", "L1")
