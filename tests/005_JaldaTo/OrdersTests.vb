@@ -317,27 +317,35 @@ Public Class OrdersTests
     End Sub
 
     <Fact>
-    Public Sub V7PhoneOrderScreenEntersASlipUnderTheNextAutoNumber()
+    Public Sub V7PhoneOrderScreenSavesChangesAndDeletesASlipUnderTheNextAutoNumber()
         Masters()
         Dim f As New FrmV7TradeTelephone(New clsShareInfo(root, V7, USR))
         f.Show()
-        Call_(f, "clickNew")
-        Assert.Contains("取引番号が入力されていません", said)
-        Call_(f, "clickAuto")
-        Assert.Equal("0000000500", Ctl(Of ComboBox)(f, "cboKeyNo").Text & String.Join("|", said.Skip(1)))
+        TestRoot.Press(f, "ToolBar1", 1)
+        TestRoot.Press(f, "ToolBar1", 0)
+        Assert.Equal("0000000500", Ctl(Of ComboBox)(f, "cboKeyNo").Text)
         Ctl(Of ComboBox)(f, "cboListColC").Text = "201:青山店"
         Ctl(Of TextBox)(f, "txtListColU").Text = "20261218"
-        Call_(f, "btnInputChange_Click", Nothing, EventArgs.Empty)
+        Ctl(Of Button)(f, "btnInputChange").PerformClick()
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
-        Assert.Equal("1/", grid.RowCount & "/" & String.Join("|", said.Skip(1)))
-        said.Clear()
+        Assert.Equal(1, grid.RowCount)
         Type_(grid, "Cbo_Cell1", "4901000000011")
         Type_(grid, "Txt_Cell6", "6")
         Type_(grid, "Txt_Cell8", "5")
-        Call_(f, "SaveAs")
-        f.Close()
-        Assert.Contains("保存が完了しました", said)
+        TestRoot.Press(f, "toolbtnRec", 0)
+        Assert.Equal({"取引番号が入力されていません", "保存が完了しました"}, said.ToArray)
         Assert.Equal("201/青山店/20261218/6.000/5.000", Scalar(root, "SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT, '/', OD_SHIP_QUANT) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
+        Ctl(Of ComboBox)(f, "cboKeyNo").Text = "0000000500"
+        TestRoot.Press(f, "ToolBar1", 2)
+        Type_(grid, "Txt_Cell8", "4")
+        TestRoot.Press(f, "toolbtnRec", 0)
+        Assert.Equal("1/4.000", Scalar(root, "SELECT CONCAT(COUNT(*), '/', MAX(OD_SHIP_QUANT)) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
+        Ctl(Of ComboBox)(f, "cboKeyNo").Text = "0000000500"
+        TestRoot.Press(f, "ToolBar1", 3)
+        TestRoot.Press(f, "toolbtnRec", 0)
+        f.Close()
+        Assert.Equal({"取引番号が入力されていません", "保存が完了しました", "保存が完了しました", "削除が完了しました"}, said.ToArray)
+        Assert.Equal("0/3", Scalar(root, "SELECT CONCAT(SUM(OD_TRADE_NUMBER = '0000000500'), '/', COUNT(*)) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST'"))
     End Sub
 
     <Fact>
