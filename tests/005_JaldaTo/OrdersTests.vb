@@ -252,6 +252,12 @@ Public Class OrdersTests
         Assert.Equal("9.000", Scalar(root, "SELECT DISTINCT POD_SHIP_QUANT FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST' AND POD_INDEX = 'OP2'"))
     End Sub
 
+    ' 利用者が書ける箱（見えて、使えて、読み取り専用でない）に書く
+    Private Sub Edit(ByVal box As TextBoxBase, ByVal text As String)
+        Assert.True(box.Visible AndAlso box.Enabled AndAlso Not box.ReadOnly, box.Name & " は入力できない")
+        box.Text = text
+    End Sub
+
     ' 明細 1 行目のセルを編集して確定する（利用者の入力と同じ経路）
     Private Sub Type_(ByVal grid As GrapeCity.Win.MultiRow.GcMultiRow, ByVal cell As String, ByVal text As String)
         Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance, gt As Type = GetType(GrapeCity.Win.MultiRow.GcMultiRow)
@@ -357,19 +363,19 @@ Public Class OrdersTests
         Dim f As New FrmV7TradeTelephoneForNorritro(New clsShareInfo(root, V7, USR))
         f.Show()
         Ctl(Of ComboBox)(f, "cboKeyNo").Text = "1234560"
-        Call_(f, "clickNew")
+        TestRoot.Press(f, "ToolBar1", 0)
         Assert.Equal({"チェックデジットが不正です" & vbCrLf & "正常な伝票番号：1234564"}, said.ToArray)
         Ctl(Of ComboBox)(f, "cboKeyNo").Text = "1234564"
-        Call_(f, "clickNew")
+        TestRoot.Press(f, "ToolBar1", 0)
         Ctl(Of ComboBox)(f, "cboListCol2").SelectedIndex = 0
         Ctl(Of ComboBox)(f, "cboListCol4").SelectedIndex = 0
-        Ctl(Of TextBox)(f, "txtListCol6").Text = "20261215"
-        Ctl(Of TextBox)(f, "txtListCol7").Text = "20261218"
+        Edit(Ctl(Of TextBox)(f, "txtListCol6"), "20261215")
+        Edit(Ctl(Of TextBox)(f, "txtListCol7"), "20261218")
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
         Type_(grid, "Cbo_Cell2", "4901000011")
         Type_(grid, "Txt_Cell5", "6")
         said.Clear()
-        Call_(f, "SaveAs")
+        TestRoot.Press(f, "ToolBar2", 0)
         f.Close()
         Assert.Contains("保存が完了しました", said)
         Assert.Equal("201/青山店/01/20261218/6.000/600", Scalar(root, "SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', OL_ROUTE_CD, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '1234564'"))
