@@ -713,7 +713,8 @@ Namespace IT2ScreenCtl
                         If n < t.Rows.Count Then dr = t.Rows(n)
                     End If
                 End If
-                Dim col As String = bindCol(CStr(p1))
+                '定義にバインドの無い部品は空にする
+                Dim col As String = If(findBind("SINGLE", CStr(p1)) Is Nothing AndAlso findBind("GROUP", CStr(p1)) Is Nothing, "", bindCol(CStr(p1)))
                 setCtlValue(p2, If(dr Is Nothing OrElse Not dr.Table.Columns.Contains(col), Nothing, dr(col)))
             End If
         End Sub

@@ -56,18 +56,44 @@ Public Class OrdersTests
         Loop
     End Function
 
+    ' 一覧のボタンセルを押す（グリッドの CellContentClick を起こす）
+    Private Sub ClickCell(ByVal grid As GrapeCity.Win.MultiRow.GcMultiRow, ByVal row As Integer, ByVal name As String)
+        Dim cell As GrapeCity.Win.MultiRow.Cell = grid.Rows(row).Cells(name)
+        TestRoot.Fire(grid, "OnCellContentClick", New GrapeCity.Win.MultiRow.CellEventArgs(row, cell.CellIndex, cell.Name, GrapeCity.Win.MultiRow.CellScope.Row))
+    End Sub
+
+    ' 開いた画面 name の題名と取引番号を opened に控えて閉じる
+    Private Sub Note(ByVal name As String, ByVal keyBox As String)
+        answer.Steps(name) = Sub(d)
+                                 opened.Add(d.Text & ":" & d.Controls.Find(keyBox, True)(0).Text)
+                                 d.Close()
+                             End Sub
+    End Sub
+
     <Fact>
-    Public Sub OrderListSearchesByDeliveryDateAndOpensTheTradeCorrection()
+    Public Sub OrderListSearchesByDeliveryDateAndOpensTheChosenSlipsDetail()
         Dim f As New FrmV7OrderShipList(New clsShareInfo(root, V7, USR))
         f.Show()
         Ctl(Of TextBox)(f, "txtDateFrom").Text = "20261218"
-        f.SearchButtonClick()
+        Ctl(Of Button)(f, "btnSearch").PerformClick()
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
         Assert.Equal(2, grid.RowCount)
         Assert.Equal("0:未確定", grid.Rows(0).Cells("Txt_Cell2").Value)
-        f.gotoDetailsForm("0000000102")
+        Note("FrmV7TradeCorrect", "txtKeyNo")
+        ClickCell(grid, 1, "Txt_Cell1")
         f.Close()
-        Assert.Equal({"取引番号別数量訂正:0000000102"}, opened.ToArray)
+        ' DETAIL_SCREEN_SELECT 1 (と取引情報番号を渡す設定) では伝票訂正がその伝票で開く
+        Dim def As String = Path.Combine(root, "xml", V7, "DISP_FrmV7OrderShipList.xml")
+        File.WriteAllText(def, File.ReadAllText(def).Replace("VALUE=""OL_TRADE_NUMBER""", "VALUE=""OL_INDEX""").Replace("""DETAIL_SCREEN_SELECT"" VALUE=""0""", """DETAIL_SCREEN_SELECT"" VALUE=""1"""))
+        f = New FrmV7OrderShipList(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Ctl(Of TextBox)(f, "txtDateFrom").Text = "20261218"
+        Ctl(Of Button)(f, "btnSearch").PerformClick()
+        Note("FrmV7OrderDataCorrect", "txtKeyItem1")
+        ClickCell(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1"), 1, "Txt_Cell1")
+        Assert.True(f.Enabled)
+        f.Close()
+        Assert.Equal({"取引番号別数量訂正:0000000102", "受注データ訂正:0000000102"}, opened.ToArray)
     End Sub
 
     <Fact>
