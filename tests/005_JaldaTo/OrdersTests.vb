@@ -24,11 +24,11 @@ Public Class OrdersTests
         answer.Dispose()
     End Sub
 
-    ' 受注 1 伝票（外税10%、明細の発注数量を quants の順に、出荷は発注どおり、原単価100 売単価150）
+    ' 受注 1 伝票（外税10%、明細の発注数量を quants の順に、出荷は発注どおり、原単価100 売単価150。V7 の出荷単価は受信と同じく空、V6 の訂正は出荷原単価で計算する）
     Private Sub Order(ByVal chain As String, ByVal idx As String, ByVal no As String, ByVal ParamArray quants() As Integer)
         TestRoot.Sql(root, String.Format("INSERT INTO ORDERSHIP_LIST (OL_CHAIN_CD, OL_USER_CD, OL_INDEX, OL_TRADE_NUMBER, OL_ORDER_DATE, OL_DIRCT_DELV_CD, OL_DIRCT_DELV_NAME, OL_DIRCT_DELV_DATE, OL_FINL_DELV_CD, OL_FINL_DELV_NAME, OL_FINL_DELV_DATE, OL_BUYER_CD, OL_BUYER_NAME, OL_SELLER_CD, OL_TAXTYPE_CD, OL_TAX_RATE, OL_SHIP_QUANT_TOTAL, OL_ADD_DATE) VALUES ('{0}', '{1}', '{2}', '{3}', '2026-12-15', '100', '東センター', '2026-12-18', '201', '青山店', '2026-12-18', '0001', '本部', 'S01', '02', 10, {4}, NOW())", chain, USR, idx, no, quants.Sum()))
         For i As Integer = 0 To quants.Length - 1
-            TestRoot.Sql(root, String.Format("INSERT INTO ORDERSHIP_DETAILS (OD_CHAIN_CD, OD_USER_CD, OD_INDEX, OD_INDEX_CHILD, OD_TRADE_NUMBER, OD_LINE_NO, OD_ORDER_ITEM_CD, OD_ITEM_NAME, OD_ORDER_QUANT, OD_ORDER_UNIT_QUANT, OD_ORDER_UNIT, OD_ORIGNL_PRICE, OD_SELL_PRICE, OD_SHIP_QUANT, OD_SHIP_UNIT_QUANT, OD_SHIP_ORDER_UNIT, OD_SHIP_ORIGNL_PRICE, OD_SHIP_SELL_PRICE, OD_SHIP_AMOUNT_ORIGNL_PRICE, OD_SHIP_AMOUNT_SELL_PRICE, OD_SHIP_ITEM_TAX) VALUES ('{0}', '{1}', '{2}', '{3}', '{4}', '{3}', '490100000000{3}', '品{3}', {5}, {5}, 1, 100, 150, {5}, {5}, 1, 100, 150, {5}00, {5} * 150, {5}0)", chain, USR, idx, i + 1, no, quants(i)))
+            TestRoot.Sql(root, String.Format("INSERT INTO ORDERSHIP_DETAILS (OD_CHAIN_CD, OD_USER_CD, OD_INDEX, OD_INDEX_CHILD, OD_TRADE_NUMBER, OD_LINE_NO, OD_ORDER_ITEM_CD, OD_ITEM_NAME, OD_ORDER_QUANT, OD_ORDER_UNIT_QUANT, OD_ORDER_UNIT, OD_ORIGNL_PRICE, OD_SELL_PRICE, OD_SHIP_QUANT, OD_SHIP_UNIT_QUANT, OD_SHIP_ORDER_UNIT, OD_SHIP_ORIGNL_PRICE, OD_SHIP_AMOUNT_ORIGNL_PRICE, OD_SHIP_AMOUNT_SELL_PRICE, OD_SHIP_ITEM_TAX) VALUES ('{0}', '{1}', '{2}', '{3}', '{4}', '{3}', '490100000000{3}', '品{3}', {5}, {5}, 1, 100, 150, {5}, {5}, 1, {6}, {5}00, {5} * 150, {5}0)", chain, USR, idx, i + 1, no, quants(i), If(chain = V6, "100", "NULL")))
         Next
     End Sub
 
@@ -97,22 +97,17 @@ Public Class OrdersTests
     End Sub
 
     <Fact>
-    Public Sub TradeCorrectionRecalculatesTheLineAndTotalsAndSaves()
+    Public Sub TradeCorrectionPricesTheShipQuantityAtTheOrderPriceAndSaves()
         Dim f As New FrmV7TradeCorrect(New clsShareInfo(root, V7, USR), "0000000101")
         f.Show()
-        Dim rows() As DataRow = CType(Field(f, "DetailsDataDataRowAry"), DataRow())
-        Dim shown As DataTable = CType(Field(f, "DataSet1"), DataSet).Tables(0)
-        Call_(f, "AutoCalcQuant", rows(0), shown.Rows(0), "OD_SHIP_QUANT", "8")
-        Assert.Equal("2", CDec(rows(0)("OD_STOCKOUT_QUANT")).ToString("0"))
-        Assert.Equal("800", CDec(rows(0)("OD_SHIP_AMOUNT_ORIGNL_PRICE")).ToString("0"))
-        Assert.Equal("80", CDec(rows(0)("OD_SHIP_ITEM_TAX")).ToString("0"))
-        Assert.Equal("13", Ctl(Of TextBox)(f, "txtTotal1").Text)
-        Assert.Equal("1300", Ctl(Of TextBox)(f, "txtTotal2").Text)
-        CType(Field(f, "EditIndexAry"), ArrayList).Add("1")
-        SetFlags(f, "blnDataChange", "FlagListChange", "FlagDetailChange")
-        Call_(f, "SaveAs")
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        Assert.Equal("100.000/150.000", grid.Rows(0).Cells("Txt_Cell12").Value & "/" & grid.Rows(0).Cells("Txt_Cell13").Value)
+        Type_(grid, "Txt_Cell8", "8")
+        Assert.Equal("2/800", CDec(grid.Rows(0).Cells("Txt_Cell14").Value).ToString("0") & "/" & CDec(grid.Rows(0).Cells("Txt_Cell18").Value).ToString("0"))
+        Assert.Equal("13/1300", Ctl(Of TextBox)(f, "txtTotal1").Text & "/" & Ctl(Of TextBox)(f, "txtTotal2").Text)
+        TestRoot.Press(f, "toolbtnRec", 0)
         f.Close()
-        Assert.Contains("保存が完了しました", said)
+        Assert.Equal({"保存が完了しました"}, said.ToArray)
         Assert.Equal("8.000/2.000/800", Scalar(root, "SELECT CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = 'OT1' AND OD_INDEX_CHILD = '1'"))
         Assert.Equal("13/1300/130", Scalar(root, "SELECT CONCAT(OL_SHIP_QUANT_TOTAL, '/', OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, '/', OL_SHIP_TAX_TOTAL) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT1'"))
     End Sub
@@ -122,23 +117,25 @@ Public Class OrdersTests
         UserSetting(root, USR, V7, "<CHAIN_OVER_ORDER>2</CHAIN_OVER_ORDER>")
         Dim f As New FrmV7TradeCorrect(New clsShareInfo(root, V7, USR), "0000000102")
         f.Show()
-        Dim rows() As DataRow = CType(Field(f, "DetailsDataDataRowAry"), DataRow())
-        Dim ok As Object = Call_(f, "AutoCalcQuant", rows(0), CType(Field(f, "DataSet1"), DataSet).Tables(0).Rows(0), "OD_SHIP_QUANT", "9")
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        Type_(grid, "Txt_Cell8", "9")
+        Dim shown As String = CStr(grid.Rows(0).Cells("Txt_Cell8").Value)
         f.Close()
-        Assert.False(CBool(ok))
-        Assert.Contains("出荷数量が発注数量を超過しました" & vbCrLf & "数量の超過は禁止されています", said)
+        Assert.Equal("4.000", shown)
+        Assert.Equal("出荷数量が発注数量を超過しました" & vbCrLf & "数量の超過は禁止されています", said(0))
     End Sub
 
     <Fact>
     Public Sub GoodsCorrectionBulkShortageClassZeroesTheItemAcrossSlips()
         Dim f As New FrmV7TradeGoodsCorrect(New clsShareInfo(root, V7, USR))
         f.Show()
-        Dim key As ComboBox = Ctl(Of ComboBox)(f, "cboKeyNo")
-        key.SelectedItem = "4901000000001"
-        Assert.Equal(2, Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1").RowCount)
-        Call_(f, "AllData_Change", "01:品切れ")
+        Ctl(Of ComboBox)(f, "cboKeyNo").SelectedItem = "4901000000001"
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        Assert.Equal("2/100.000", grid.RowCount & "/" & grid.Rows(0).Cells("Txt_Cell12").Value)
+        Ctl(Of ComboBox)(f, "cboAllChange").SelectedItem = "01:品切れ"
+        Ctl(Of Button)(f, "btnAllChange").PerformClick()
         Assert.Equal("0", Ctl(Of TextBox)(f, "txtTotal1").Text)
-        Call_(f, "SaveAs")
+        TestRoot.Press(f, "toolbtnRec", 0)
         f.Close()
         Assert.Contains("保存が完了しました", said)
         Assert.Equal("0.000/10.000/01,5.000//", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OD_SHIP_QUANT, '/', COALESCE(OD_STOCKOUT_QUANT, ''), '/', COALESCE(OD_STOCKOUT_CD, '')) ORDER BY OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = 'OT1'"))
@@ -192,9 +189,13 @@ Public Class OrdersTests
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
         Assert.Equal(2, grid.RowCount)
         Assert.Equal("2/14", grid.Rows(0).Cells("Txt_Cell5").Value & "/" & CDec(grid.Rows(0).Cells("Txt_Cell6").Value).ToString("0"))
-        Call_(f, "printOut_List", 1)
+        answer.Steps("PreviewForm") = Sub(d)
+                                          opened.Add(d.Text)
+                                          d.Close()
+                                      End Sub
+        TestRoot.Press(f, "ToolBar2", 0)
         f.Close()
-        Assert.Equal({"印刷プレビュー - 受注サマリー:"}, opened.ToArray)
+        Assert.Equal({"印刷プレビュー - 受注サマリー"}, opened.ToArray)
     End Sub
 
     <Fact>
@@ -262,20 +263,19 @@ Public Class OrdersTests
     End Sub
 
     <Fact>
-    Public Sub PickTradeCorrectionSplitsTheShipQuantityByStore()
+    Public Sub PickTradeCorrectionSplitsTheShipQuantityByStoreAtTheOrderPrice()
         TestRoot.Sql(root, "INSERT INTO PICKING_ORDERSHIP_LIST (POL_CHAIN_CD, POL_USER_CD, POL_INDEX, POL_TRADE_NUMBER, POL_DIRCT_DELV_DATE) VALUES ('" & V7 & "', 'ORDTEST', 'OP2', '0000000902', '2026-12-18')")
-        TestRoot.Sql(root, "INSERT INTO PICKING_ORDERSHIP_DETAILS (POD_CHAIN_CD, POD_USER_CD, POD_INDEX, POD_INDEX_CHILD, POD_TRADE_NUMBER, POD_LINE_NO, POD_DELV_LINE_NO, POD_ORDER_UNIT, POD_ORDER_QUANT, POD_SHIP_QUANT, POD_SHIP_ORIGNL_PRICE, POD_FINL_DELV_CD, POD_DELV_ORDER_QUANT, POD_DELV_SHIP_QUANT) VALUES ('" & V7 & "', 'ORDTEST', 'OP2', '1', '0000000902', '1', '1', 1, 10, 10, 100, '201', 6, 6), ('" & V7 & "', 'ORDTEST', 'OP2', '2', '0000000902', '1', '2', 1, 10, 10, 100, '202', 4, 4)")
+        TestRoot.Sql(root, "INSERT INTO PICKING_ORDERSHIP_DETAILS (POD_CHAIN_CD, POD_USER_CD, POD_INDEX, POD_INDEX_CHILD, POD_TRADE_NUMBER, POD_LINE_NO, POD_DELV_LINE_NO, POD_ORDER_UNIT, POD_ORDER_QUANT, POD_SHIP_QUANT, POD_ORIGNL_PRICE, POD_FINL_DELV_CD, POD_DELV_ORDER_QUANT, POD_DELV_SHIP_QUANT) VALUES ('" & V7 & "', 'ORDTEST', 'OP2', '1', '0000000902', '1', '1', 1, 12, 12, 100, '201', 7, 7), ('" & V7 & "', 'ORDTEST', 'OP2', '2', '0000000902', '1', '2', 1, 12, 12, 100, '202', 5, 5)")
         Dim f As New FrmV7PickTradeCorrect(New clsShareInfo(root, V7, USR), "0000000902")
         f.Show()
-        Dim rows() As DataRow = CType(Field(f, "DetailsDataDataRowAry"), DataRow())
-        Assert.True(CBool(Call_(f, "AutoCalcQuant", rows(0), CType(Field(f, "DataSet1"), DataSet).Tables(0).Rows(0), "SHIP_QUANT1", 1, "5")))
-        CType(Field(f, "EditIndexAry"), ArrayList).Add("1")
-        SetFlags(f, "blnDataChange", "FlagListChange", "FlagDetailChange")
-        Call_(f, "SaveAs")
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        Type_(grid, "Txt_Cell17", "5")
+        Assert.Equal("12/10/100", String.Join("/", {"Txt_Cell5", "Txt_Cell7", "Txt_Cell9"}.Select(Function(c) CDec(grid.Rows(0).Cells(c).Value).ToString("0"))))
+        TestRoot.Press(f, "toolbtnRec", 0)
         f.Close()
-        Assert.Contains("保存が完了しました", said)
-        Assert.Equal("201:5.000/1.000,202:4.000/0.000", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(POD_FINL_DELV_CD, ':', POD_DELV_SHIP_QUANT, '/', COALESCE(POD_DELV_STOCKOUT_QUANT, 0)) ORDER BY POD_FINL_DELV_CD) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST' AND POD_INDEX = 'OP2'"))
-        Assert.Equal("9.000", Scalar(root, "SELECT DISTINCT POD_SHIP_QUANT FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST' AND POD_INDEX = 'OP2'"))
+        Assert.Equal({"保存が完了しました"}, said.ToArray)
+        Assert.Equal("201:5.000/2.000,202:5.000/0.000", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(POD_FINL_DELV_CD, ':', POD_DELV_SHIP_QUANT, '/', COALESCE(POD_DELV_STOCKOUT_QUANT, 0)) ORDER BY POD_FINL_DELV_CD) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST' AND POD_INDEX = 'OP2'"))
+        Assert.Equal("12.000/10.000/1000", Scalar(root, "SELECT DISTINCT CONCAT(POD_ORDER_QUANT, '/', POD_SHIP_QUANT, '/', CAST(POD_SHIP_AMOUNT_ORIGNL_PRICE AS SIGNED)) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST' AND POD_INDEX = 'OP2'"))
     End Sub
 
     ' 利用者が書ける箱（見えて、使えて、読み取り専用でない）に書く
@@ -469,12 +469,11 @@ Public Class OrdersTests
         Order(V6, "OV1", "0000000611", 8)
         Dim f As New FrmTradeCorrect(New clsShareInfo(root, V6, USR))
         f.Show()
-        Ctl(Of ComboBox)(f, "cboKeyNo").Text = "0000000611"
-        Call_(f, "setDisplayShow")
+        Ctl(Of ComboBox)(f, "cboKeyNo").SelectedItem = "0000000611"
         Assert.Equal("8.000", Ctl(Of TextBox)(f, "txtDetailL1").Text)
-        Ctl(Of TextBox)(f, "txtDetailL1").Text = "5"
+        Edit(Ctl(Of TextBox)(f, "txtDetailL1"), "5")
         Assert.Equal("500", Ctl(Of TextBox)(f, "txtDetailO1").Text)
-        Call_(f, "toolbtnRec_ButtonClick", Nothing, Nothing)
+        TestRoot.Press(f, "toolbtnRec", 0)
         f.Close()
         Assert.Contains("保存が完了しました", said)
         Assert.Equal("5.000/3.000/500", Scalar(root, "SELECT CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = 'OV1'"))
@@ -487,9 +486,9 @@ Public Class OrdersTests
         f.Show()
         Ctl(Of ComboBox)(f, "cboKeyNo").SelectedItem = "4901000000001"
         Assert.Equal("0000000622", Ctl(Of TextBox)(f, "txtK2").Text)
-        Call_(f, "Button1_Click", Nothing, EventArgs.Empty)
+        Ctl(Of Button)(f, "Button1").PerformClick()
         Ctl(Of ComboBox)(f, "cboZ1").SelectedIndex = 1
-        Call_(f, "toolbtnRec_ButtonClick", Nothing, Nothing)
+        TestRoot.Press(f, "toolbtnRec", 0)
         f.Close()
         Assert.Contains("保存が完了しました", said)
         Assert.Equal("0.000/8.000/01/3,0.000/6.000//0", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', COALESCE(OD_STOCKOUT_CD, ''), '/', OL_SHIP_QUANT_TOTAL) ORDER BY OL_INDEX) FROM ORDERSHIP_DETAILS INNER JOIN ORDERSHIP_LIST ON OL_INDEX = OD_INDEX WHERE OD_USER_CD = 'ORDTEST' AND OD_LINE_NO = '1' AND OD_CHAIN_CD = '" & V6 & "'"))
