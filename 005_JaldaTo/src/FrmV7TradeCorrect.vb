@@ -1927,8 +1927,8 @@ Public Class FrmV7TradeCorrect
             Dim c As GrapeCity.Win.MultiRow.Cell
             Dim HashWhere As IT2CommonLib.IT2EXHashTable
             Dim detailsDataRowAry() As System.Data.DataRow
-            ' Each row runs its own packing-style query. Rows with packing data get column 13
-            ' locked in views 0 and 1.
+            ' Each row runs its own packing-style query. Rows with packing data get their packing
+            ' button enabled and column 13 locked in views 0 and 1.
             For Each r In Me.GcMultiRow1.Rows
                 HashWhere = New IT2CommonLib.IT2EXHashTable
                 detailsDataRowAry = Nothing
@@ -1940,6 +1940,8 @@ Public Class FrmV7TradeCorrect
                     '出荷梱包形態なし
                     Continue For
                 End If
+                ' 梱包形態のある行は荷姿ボタンで出荷梱包形態画面を開ける
+                r.Cells("Btn_Cell20").Enabled = True
                 For Each c In r.Cells
                     If TypeOf c Is GrapeCity.Win.MultiRow.TextBoxCell Then
                         Dim ColumnNo As Integer = Me.GetIntegerItem(Replace(c.Name, "Txt_Cell", ""))

@@ -454,14 +454,37 @@ Public Class OrdersTests
     End Sub
 
     <Fact>
-    Public Sub PackageStyleDialogShowsTheLineAndItsPackages()
+    Public Sub GoodsCorrectionPackageDialogSavesTheLinesPackagesThatTheTradeCorrectionShows()
+        Dim def As String = Path.Combine(root, "xml", V7, "DISP_FrmV7TradeGoodsCorrect.xml")
+        File.WriteAllText(def, File.ReadAllText(def).Replace("""PACKAGE_STYLE_USE"" VALUE=""FALSE""", """PACKAGE_STYLE_USE"" VALUE=""TRUE"""))
         TestRoot.Sql(root, "DELETE FROM SHIP_PACKAGE_STYLE WHERE SP_USER_CD = 'ORDTEST'")
-        TestRoot.Sql(root, "INSERT INTO SHIP_PACKAGE_STYLE (SP_CHAIN_CD, SP_USER_CD, SP_INDEX, SP_INDEX_CHILD, SP_LOT_NUMBER, SP_SHIP_PACK_QUANT) VALUES ('" & V7 & "', 'ORDTEST', 'OT1', '1', 'L1', 6), ('" & V7 & "', 'ORDTEST', 'OT1', '1', 'L2', 4)")
-        Dim f As New FrmV7ShipPackageStyle(New clsShareInfo(root, V7, USR), "OT1", "1", New DataTable)
+        Dim g As New FrmV7TradeGoodsCorrect(New clsShareInfo(root, V7, USR))
+        g.Show()
+        Ctl(Of ComboBox)(g, "cboKeyNo").SelectedItem = "4901000000001"
+        answer.Steps("FrmV7ShipPackStyleInfoInput") = Sub(d)
+                                                          Ctl(Of Button)(d, "btnRowAdd").PerformClick()
+                                                          Dim pg As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(d, "GcMultiRow1")
+                                                          Type_(pg, "Txt_Cell1", "L1")
+                                                          Type_(pg, "Txt_Cell3", "10")
+                                                          TestRoot.Press(d, "ToolBar1", 0)
+                                                      End Sub
+        ClickCell(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(g, "GcMultiRow1"), 0, "Btn_Cell30")
+        TestRoot.Press(g, "toolbtnRec", 0)
+        g.Close()
+        Assert.Equal({"保存が完了しました"}, said.ToArray)
+        Assert.Equal("OT1/1/L1/10", Scalar(root, "SELECT CONCAT(SP_INDEX, '/', SP_INDEX_CHILD, '/', SP_LOT_NUMBER, '/', CAST(SP_SHIP_PACK_QUANT AS SIGNED)) FROM SHIP_PACKAGE_STYLE WHERE SP_USER_CD = 'ORDTEST'"))
+        ' 取引番号別数量訂正: 荷姿のある行の荷姿ボタンで出荷梱包形態が開く
+        Dim f As New FrmV7TradeCorrect(New clsShareInfo(root, V7, USR), "0000000101")
         f.Show()
+        answer.Steps("FrmV7ShipPackageStyle") = Sub(d)
+                                                    opened.Add(Ctl(Of TextBox)(d, "txtListColA").Text & "/" & Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(d, "GcMultiRow1").RowCount & "/" & CDec(Ctl(Of TextBox)(d, "txtTotalQuant").Text).ToString("0"))
+                                                    d.Close()
+                                                End Sub
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
-        Assert.Equal("0000000101/品1/2/10", Ctl(Of TextBox)(f, "txtListColA").Text & "/" & Ctl(Of TextBox)(f, "txtListColE").Text & "/" & grid.RowCount & "/" & CDec(Ctl(Of TextBox)(f, "txtTotalQuant").Text).ToString("0"))
+        Assert.False(grid.Rows(1).Cells("Btn_Cell20").Enabled)
+        ClickCell(grid, 0, "Btn_Cell20")
         f.Close()
+        Assert.Equal({"0000000101/1/10"}, opened.ToArray)
     End Sub
 
     <Fact>
