@@ -5,7 +5,7 @@ Imports IT2ShareInfo
 Imports JaldaTo
 Imports Xunit
 
-''' <summary>受注と訂正（005_JaldaTo）。MsgBox は既定のボタンで答え、文言を said に、開いた明細画面の題名を opened に残して閉じる。</summary>
+''' <summary>受注と訂正（005_JaldaTo）。MsgBox は Answerer が既定のボタンで答えて文言を said に残し、開いた画面で利用者がすることは answer.Steps に置く。</summary>
 Public Class OrdersTests
     Implements IDisposable
 
@@ -31,30 +31,6 @@ Public Class OrdersTests
             TestRoot.Sql(root, String.Format("INSERT INTO ORDERSHIP_DETAILS (OD_CHAIN_CD, OD_USER_CD, OD_INDEX, OD_INDEX_CHILD, OD_TRADE_NUMBER, OD_LINE_NO, OD_ORDER_ITEM_CD, OD_ITEM_NAME, OD_ORDER_QUANT, OD_ORDER_UNIT_QUANT, OD_ORDER_UNIT, OD_ORIGNL_PRICE, OD_SELL_PRICE, OD_SHIP_QUANT, OD_SHIP_UNIT_QUANT, OD_SHIP_ORDER_UNIT, OD_SHIP_ORIGNL_PRICE, OD_SHIP_AMOUNT_ORIGNL_PRICE, OD_SHIP_AMOUNT_SELL_PRICE, OD_SHIP_ITEM_TAX) VALUES ('{0}', '{1}', '{2}', '{3}', '{4}', '{3}', '490100000000{3}', '品{3}', {5}, {5}, 1, 100, 150, {5}, {5}, 1, {6}, {5}00, {5} * 150, {5}0)", chain, USR, idx, i + 1, no, quants(i), If(chain = V6, "100", "NULL")))
         Next
     End Sub
-
-    Private Function Call_(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
-        Return target.GetType.GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Public).Invoke(target, args)
-    End Function
-
-    ' 画面の編集状態の旗（基底クラスのものも）を立てる
-    Private Sub SetFlags(ByVal target As Object, ByVal ParamArray names() As String)
-        For Each name As String In names
-            Dim t As Type = target.GetType
-            While t.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance) Is Nothing : t = t.BaseType : End While
-            t.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(target, True)
-        Next
-    End Sub
-
-    Private Function Field(ByVal target As Object, ByVal name As String) As Object
-        Dim t As Type = target.GetType
-        Do
-            Dim fi As FieldInfo = t.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Public)
-            If fi IsNot Nothing Then Return fi.GetValue(target)
-            Dim pi As PropertyInfo = t.GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.DeclaredOnly)
-            If pi IsNot Nothing Then Return pi.GetValue(target)
-            t = t.BaseType
-        Loop
-    End Function
 
     ' 一覧のボタンセルを押す（グリッドの CellContentClick を起こす）
     Private Sub ClickCell(ByVal grid As GrapeCity.Win.MultiRow.GcMultiRow, ByVal row As Integer, ByVal name As String)
@@ -144,6 +120,7 @@ Public Class OrdersTests
 
     <Fact>
     Public Sub OrderFileOutputAndInputCarryTheOrderLines()
+        answer.Expected.Add("ファイル入力が完了しました")
         Dim f As New FrmV7OrderDataOutput(New clsShareInfo(root, V7, USR))
         f.Show()
         Dim out As String = Path.Combine(root, "wk", "ord.csv")
@@ -224,6 +201,7 @@ Public Class OrdersTests
 
     <Fact>
     Public Sub V6OrderFileOutputAndInputCarryTheOrderLines()
+        answer.Expected.Add("ファイル入力が完了しました")
         Order(V6, "OT7", "0000000801", 3, 2)
         Dim f As New frmOrderDataOutput(New clsShareInfo(root, V6, USR))
         f.Show()
@@ -246,6 +224,7 @@ Public Class OrdersTests
 
     <Fact>
     Public Sub V6SummaryDataFileOutputAndInputCarryThePickLines()
+        answer.Expected.Add("ファイル入力が完了しました")
         Dim f As New frmDsDataOutput(New clsShareInfo(root, V6, USR))
         f.Show()
         Dim file As String = Path.Combine(root, "wk", "ds.csv")
@@ -284,10 +263,10 @@ Public Class OrdersTests
         box.Text = text
     End Sub
 
-    ' 明細 1 行目のセルを編集して確定する（利用者の入力と同じ経路）
-    Private Sub Type_(ByVal grid As GrapeCity.Win.MultiRow.GcMultiRow, ByVal cell As String, ByVal text As String)
+    ' 明細 row 行目（既定は 1 行目）のセルを編集して確定する（利用者の入力と同じ経路）
+    Private Sub Type_(ByVal grid As GrapeCity.Win.MultiRow.GcMultiRow, ByVal cell As String, ByVal text As String, Optional ByVal row As Integer = 0)
         Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance, gt As Type = GetType(GrapeCity.Win.MultiRow.GcMultiRow)
-        grid.CurrentCellPosition = New GrapeCity.Win.MultiRow.CellPosition(0, grid.Rows(0).Cells(cell).CellIndex)
+        grid.CurrentCellPosition = New GrapeCity.Win.MultiRow.CellPosition(row, grid.Rows(row).Cells(cell).CellIndex)
         gt.GetMethod("BeginEdit", fl).Invoke(grid, New Object() {True})
         Dim ed As Control = CType(gt.GetField(If(cell.StartsWith("Cbo"), "_cb", "_tb"), fl).GetValue(grid), Control)
         If TypeOf ed Is ComboBox AndAlso CType(ed, ComboBox).DropDownStyle = ComboBoxStyle.DropDownList Then CType(ed, ComboBox).SelectedIndex = CType(ed, ComboBox).FindStringExact(text) Else ed.Text = text
@@ -305,47 +284,83 @@ Public Class OrdersTests
     End Sub
 
     <Fact>
-    Public Sub PhoneOrderEntryDrawsTheTradeNumberFromTheAutoNumberMaster()
-        Masters()
-        Dim f As New FrmV7OrderDataCorrect(New clsShareInfo(root, V7, USR), 1)
-        f.Show()
-        Ctl(Of ComboBox)(f, "cboKeyItem2").Text = "201:青山店"
-        Call_(f, "ProcAutoButton")
-        Assert.Equal("0000000500", Ctl(Of ComboBox)(f, "cboKeyItem1").Text)
-        Ctl(Of TextBox)(f, "txtListCol1").Text = "20261215"
-        Ctl(Of TextBox)(f, "txtListCol2").Text = "20261218"
-        Call_(f, "ProcSaveButton")
-        Assert.Contains("直接納品先名", said.Last)
-        Ctl(Of TextBox)(f, "txtListCol6").Text = "青山店"
-        Dim line As DataRow = CType(Field(f, "DetailDrAry"), DataRow())(0), shown As DataRow = CType(Field(f, "DataSet1"), DataSet).Tables(0).Rows(0)
-        line("OD_ORDER_ITEM_CD") = "4901000000011" : line("OD_ITEM_NAME") = "りんごジュース" : line("OD_ORDER_QUANT") = 6 : line("OD_SHIP_QUANT") = 6
-        shown("Column1") = "4901000000011" : shown("Column6") = 6
-        SetFlags(f, "editMeisai")
-        Call_(f, "ProcSaveButton")
-        f.Close()
-        Assert.Contains("保存が完了しました", said)
-        Assert.Equal("201/青山店/20261218/6.000", Scalar(root, "SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500' AND OL_TEL_DATE IS NOT NULL"))
-        Assert.Equal("501", Scalar(root, "SELECT AT_NXT_TRADENUM FROM AUTO_TRADENUMBER WHERE AT_USER_CD = 'ORDTEST'"))
-    End Sub
-
-    <Fact>
     Public Sub SlipCorrectionRecalculatesTheTotalsAndRefusesAnUnknownSlip()
         Dim f As New FrmV7OrderDataCorrect(New clsShareInfo(root, V7, USR), 0)
         f.Show()
         Ctl(Of ComboBox)(f, "cboKeyItem1").Text = "0000000199"
-        Call_(f, "ProcEditButton")
-        Assert.Contains("選択された伝票データは存在しません", said)
+        TestRoot.Press(f, "ToolBar3", 0)
+        Assert.Equal({"選択された伝票データは存在しません"}, said.ToArray)
         Ctl(Of ComboBox)(f, "cboKeyItem1").Text = "0000000101"
-        Call_(f, "ProcEditButton")
-        Dim line As DataRow = CType(Field(f, "DetailDrAry"), DataRow())(1)
-        line("OD_SHIP_QUANT") = 2 : line("OD_SHIP_UNIT_QUANT") = 2 : line("OD_SHIP_AMOUNT_ORIGNL_PRICE") = 200 : line("OD_SHIP_AMOUNT_SELL_PRICE") = 300 : line("OD_SHIP_ITEM_TAX") = 20
-        Call_(f, "AutoCalcTotalProc")
-        SetFlags(f, "editMeisai", "blnDataChange", "FlagDetailChange")
-        CType(Field(f, "EditIndexAry"), ArrayList).Add(line("OD_LINE_NO"))
-        Call_(f, "ProcSaveButton")
+        TestRoot.Press(f, "ToolBar3", 0)
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        Type_(grid, "Txt_Cell12", "2", 1)
+        Assert.Equal("12/1200", Ctl(Of TextBox)(f, "txtTotal1").Text & "/" & Ctl(Of TextBox)(f, "txtTotal2").Text)
+        TestRoot.Press(f, "ToolBar5", 0)
         f.Close()
         Assert.Contains("保存が完了しました", said)
         Assert.Equal("12/1200/2.000", Scalar(root, "SELECT CONCAT(OL_SHIP_QUANT_TOTAL, '/', OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, '/', OD_SHIP_QUANT) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_USER_CD = OL_USER_CD AND OD_INDEX = OL_INDEX AND OD_LINE_NO = '2' WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT1'"))
+    End Sub
+
+    <Fact>
+    Public Sub PhoneOrderEntrySavesChangesAndDeletesASlipWithItsStoresAndPackages()
+        Masters()
+        Dim info As New clsShareInfo(root, V7, USR)
+        Dim f As New FrmV7OrderDataCorrect(info, 1)
+        f.Show()
+        Ctl(Of ComboBox)(f, "cboKeyItem2").Text = "201:青山店"
+        TestRoot.Press(f, "ToolBar1", 0)
+        Assert.Equal("0000000500", Ctl(Of ComboBox)(f, "cboKeyItem1").Text)
+        Edit(Ctl(Of TextBox)(f, "txtListCol1"), "20261215")
+        Edit(Ctl(Of TextBox)(f, "txtListCol2"), "20261218")
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        Type_(grid, "Cbo_Cell1", "4901000000011")
+        Type_(grid, "Txt_Cell6", "6")
+        TestRoot.Press(f, "ToolBar5", 0)
+        Assert.Contains("直接納品先名", said.Last)
+        Edit(Ctl(Of TextBox)(f, "txtListCol6"), "青山店")
+        answer.Steps("FrmV7StoreInfoInput") = Sub(d)
+                                                  Dim g As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(d, "GcMultiRow1")
+                                                  Type_(g, "Cbo_Cell2", "201")
+                                                  Type_(g, "Txt_Cell4", "6")
+                                                  Type_(g, "Txt_Cell5", "4")
+                                                  TestRoot.Press(d, "ToolBar1", 0)
+                                              End Sub
+        ClickCell(grid, 0, "Btn_Cell18")
+        Assert.Equal("4", CDec(grid.Rows(0).Cells("Txt_Cell12").Value).ToString("0"))
+        answer.Steps("FrmV7ShipPackStyleInfoInput") = Sub(d)
+                                                          Ctl(Of Button)(d, "btnRowAdd").PerformClick()
+                                                          Dim g As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(d, "GcMultiRow1")
+                                                          Type_(g, "Txt_Cell1", "L1")
+                                                          Type_(g, "Txt_Cell3", "4")
+                                                          TestRoot.Press(d, "ToolBar1", 0)
+                                                      End Sub
+        ClickCell(grid, 0, "Btn_Cell19")
+        TestRoot.Press(f, "ToolBar5", 0)
+        f.Close()
+        Assert.Contains("保存が完了しました", said)
+        Assert.Equal("501", Scalar(root, "SELECT AT_NXT_TRADENUM FROM AUTO_TRADENUMBER WHERE AT_USER_CD = 'ORDTEST'"))
+        Assert.Equal("201/青山店/20261218/6.000/4.000", Scalar(root, "SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT, '/', OD_SHIP_QUANT) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX AND OD_TRADE_NUMBER = OL_TRADE_NUMBER WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500' AND OL_TEL_DATE IS NOT NULL"))
+        Assert.Equal("0000000500/青山店/201:6.000/4.000", Scalar(root, "SELECT CONCAT(POL_TRADE_NUMBER, '/', POL_DIRCT_DELV_NAME, '/', POD_FINL_DELV_CD, ':', POD_DELV_ORDER_QUANT, '/', POD_DELV_SHIP_QUANT) FROM PICKING_ORDERSHIP_LIST INNER JOIN PICKING_ORDERSHIP_DETAILS ON POD_INDEX = POL_INDEX WHERE POL_USER_CD = 'ORDTEST'"))
+        Assert.Equal("L1/4", Scalar(root, "SELECT CONCAT(SP_LOT_NUMBER, '/', CAST(SP_SHIP_PACK_QUANT AS SIGNED)) FROM SHIP_PACKAGE_STYLE INNER JOIN ORDERSHIP_LIST ON OL_INDEX = SP_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
+        ' 変更: 店別を持ったまま開き、原単価を直して保存しても集計表は増えない
+        Dim again As New FrmV7OrderDataCorrect(info, 1)
+        again.Show()
+        Ctl(Of ComboBox)(again, "cboKeyItem1").Text = "0000000500"
+        Ctl(Of ComboBox)(again, "cboKeyItem2").Text = "201:青山店"
+        TestRoot.Press(again, "ToolBar3", 0)
+        Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(again, "GcMultiRow1"), "Txt_Cell8", "120")
+        TestRoot.Press(again, "ToolBar5", 0)
+        again.Close()
+        Assert.Equal("1/1/4.000/120.000", Scalar(root, "SELECT CONCAT((SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST'), '/', COUNT(*), '/', MAX(POD_DELV_SHIP_QUANT), '/', (SELECT OD_ORIGNL_PRICE FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_TRADE_NUMBER = '0000000500')) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'"))
+        Dim slip As String = Scalar(root, "SELECT OL_INDEX FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'")
+        Dim gone As New FrmV7OrderDataCorrect(info, 1)
+        gone.Show()
+        Ctl(Of ComboBox)(gone, "cboKeyItem1").Text = "0000000500"
+        Ctl(Of ComboBox)(gone, "cboKeyItem2").Text = "201:青山店"
+        TestRoot.Press(gone, "ToolBar4", 0)
+        TestRoot.Press(gone, "ToolBar5", 0)
+        gone.Close()
+        Assert.Equal("0/0/0/0", Scalar(root, "SELECT CONCAT((SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'), '/', (SELECT COUNT(*) FROM SHIP_PACKAGE_STYLE WHERE SP_INDEX = '" & slip & "'), '/', (SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST'), '/', (SELECT COUNT(*) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'))"))
     End Sub
 
     <Fact>
@@ -515,108 +530,6 @@ Public Class OrdersTests
         f.Close()
         Assert.Contains("保存が完了しました", said)
         Assert.Equal("0.000/8.000/01/3,0.000/6.000//0", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', COALESCE(OD_STOCKOUT_CD, ''), '/', OL_SHIP_QUANT_TOTAL) ORDER BY OL_INDEX) FROM ORDERSHIP_DETAILS INNER JOIN ORDERSHIP_LIST ON OL_INDEX = OD_INDEX WHERE OD_USER_CD = 'ORDTEST' AND OD_LINE_NO = '1' AND OD_CHAIN_CD = '" & V6 & "'"))
-    End Sub
-
-    <Fact>
-    Public Sub SlipCorrectionDialogsEditThePackagesAndStoresOfTheLineAndHandThemBack()
-        Dim info As New clsShareInfo(root, V7, USR)
-        Dim c As New FrmV7OrderDataCorrect(info, 0)
-        c.Show()
-        Ctl(Of ComboBox)(c, "cboKeyItem1").Text = "0000000101"
-        Call_(c, "ProcEditButton")
-        Dim cell As GrapeCity.Win.MultiRow.Cell = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(c, "GcMultiRow1").Rows(0).Cells("Btn_Cell22")
-        Call_(c, "GcMultiRow1_CellContentClick", Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(c, "GcMultiRow1"), New GrapeCity.Win.MultiRow.CellEventArgs(0, cell.CellIndex, cell.Name, GrapeCity.Win.MultiRow.CellScope.Row))
-        c.Close()
-        Assert.Equal({"荷姿情報入力:"}, opened.ToArray)
-        Dim head As DataRow = TestRoot.Sql(root, "SELECT * FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT1'").Rows(0)
-        Dim line As DataRow = TestRoot.Sql(root, "SELECT * FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = 'OT1' AND OD_LINE_NO = '1'").Rows(0)
-        Dim packs As New DataSet, stores As New DataSet
-        packs.Tables.Add(TestRoot.Sql(root, "SELECT * FROM SHIP_PACKAGE_STYLE WHERE 1 = 0"))
-        stores.Tables.Add(TestRoot.Sql(root, "SELECT * FROM PICKING_ORDERSHIP_DETAILS WHERE 1 = 0"))
-        stores.Tables(0).Rows.Add(stores.Tables(0).NewRow.ItemArray)
-        For Each kv As String() In {({"POD_LINE_NO", "1"}), ({"POD_DELV_LINE_NO", "01"}), ({"POD_FINL_DELV_CD", "201"}), ({"POD_DELV_ORDER_QUANT", "10"}), ({"POD_DELV_SHIP_QUANT", "10"})}
-            stores.Tables(0).Rows(0)(kv(0)) = kv(1)
-        Next
-        Dim p As New FrmV7ShipPackStyleInfoInput(info, head, line, packs, 0, 1)
-        p.Show()
-        Call_(p, "btnRowAdd_Click", Nothing, EventArgs.Empty)
-        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(p, "GcMultiRow1")
-        Type_(grid, "Txt_Cell1", "L1")
-        Type_(grid, "Txt_Cell3", "10")
-        Call_(p, "SaveAs")
-        Assert.Equal(DialogResult.OK, p.DialogResult)
-        Dim r As DataRow = p.dsPackInfo.Tables(0).Rows(0)
-        Assert.Equal("OT1/1/01/L1/10", String.Join("/", r("SP_INDEX"), r("SP_INDEX_CHILD"), r("SP_LINE_NO"), r("SP_LOT_NUMBER"), CDec(r("SP_SHIP_PACK_QUANT")).ToString("0")))
-        p.Close()
-        Dim s As New FrmV7StoreInfoInput(info, head, line, stores, 0, 1, New IT2CommonLib.IT2EXHashTable)
-        s.Show()
-        grid = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(s, "GcMultiRow1")
-        Type_(grid, "Txt_Cell5", "7")
-        Call_(s, "SaveAs")
-        Assert.Equal("OK/7/3/7", s.DialogResult.ToString & "/" & String.Join("/", CDec(s.dsStoreInfo.Tables(0).Rows(0)("POD_DELV_SHIP_QUANT")).ToString("0"), CDec(s.dsStoreInfo.Tables(0).Rows(0)("POD_DELV_STOCKOUT_QUANT")).ToString("0"), s.valTotalShipQuant.ToString("0")))
-        s.Close()
-        Assert.Empty(said)
-    End Sub
-
-    <Fact>
-    Public Sub PhoneOrderEntryStoreAndPackageDialogsSaveAPickListAndPackagesThatTheSlipReopensWith()
-        Masters()
-        Dim info As New clsShareInfo(root, V7, USR)
-        Dim f As New FrmV7OrderDataCorrect(info, 1)
-        f.Show()
-        Ctl(Of ComboBox)(f, "cboKeyItem2").Text = "201:青山店"
-        Call_(f, "ProcAutoButton")
-        Ctl(Of TextBox)(f, "txtListCol1").Text = "20261215"
-        Ctl(Of TextBox)(f, "txtListCol2").Text = "20261218"
-        Ctl(Of TextBox)(f, "txtListCol6").Text = "青山店"
-        Dim line As DataRow = CType(Field(f, "DetailDrAry"), DataRow())(0), shown As DataRow = CType(Field(f, "DataSet1"), DataSet).Tables(0).Rows(0)
-        line("OD_ORDER_ITEM_CD") = "4901000000011" : line("OD_ITEM_NAME") = "りんごジュース" : line("OD_ORDER_QUANT") = 6 : line("OD_SHIP_QUANT") = 6
-        shown("Column1") = "4901000000011" : shown("Column6") = 6
-        answer.Steps("FrmV7StoreInfoInput") = Sub(d)
-                       Dim g As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(d, "GcMultiRow1")
-                       Type_(g, "Cbo_Cell2", "201")
-                       Type_(g, "Txt_Cell4", "6")
-                       Type_(g, "Txt_Cell5", "4")
-                       Call_(d, "SaveAs")
-                   End Sub
-        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
-        Dim cell As GrapeCity.Win.MultiRow.Cell = grid.Rows(0).Cells("Btn_Cell18")
-        Call_(f, "GcMultiRow1_CellContentClick", grid, New GrapeCity.Win.MultiRow.CellEventArgs(0, cell.CellIndex, cell.Name, GrapeCity.Win.MultiRow.CellScope.Row))
-        Assert.Equal("4", CDec(line("OD_SHIP_QUANT")).ToString("0"))
-        answer.Steps("FrmV7ShipPackStyleInfoInput") = Sub(d)
-                       Dim g As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(d, "GcMultiRow1")
-                       Call_(d, "btnRowAdd_Click", Nothing, EventArgs.Empty)
-                       Type_(g, "Txt_Cell1", "L1")
-                       Type_(g, "Txt_Cell3", "4")
-                       Call_(d, "SaveAs")
-                   End Sub
-        cell = grid.Rows(0).Cells("Btn_Cell19")
-        Call_(f, "GcMultiRow1_CellContentClick", grid, New GrapeCity.Win.MultiRow.CellEventArgs(0, cell.CellIndex, cell.Name, GrapeCity.Win.MultiRow.CellScope.Row))
-        SetFlags(f, "editMeisai")
-        Call_(f, "ProcSaveButton")
-        f.Close()
-        Assert.Contains("保存が完了しました", said)
-        Assert.Equal("0000000500/青山店/201:6.000/4.000", Scalar(root, "SELECT CONCAT(POL_TRADE_NUMBER, '/', POL_DIRCT_DELV_NAME, '/', POD_FINL_DELV_CD, ':', POD_DELV_ORDER_QUANT, '/', POD_DELV_SHIP_QUANT) FROM PICKING_ORDERSHIP_LIST INNER JOIN PICKING_ORDERSHIP_DETAILS ON POD_INDEX = POL_INDEX WHERE POL_USER_CD = 'ORDTEST' AND POD_LINE_NO = (SELECT OD_LINE_NO FROM ORDERSHIP_DETAILS INNER JOIN ORDERSHIP_LIST ON OL_INDEX = OD_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500')"))
-        Assert.Equal("L1/4", Scalar(root, "SELECT CONCAT(SP_LOT_NUMBER, '/', CAST(SP_SHIP_PACK_QUANT AS SIGNED)) FROM SHIP_PACKAGE_STYLE INNER JOIN ORDERSHIP_LIST ON OL_INDEX = SP_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
-        Dim again As New FrmV7OrderDataCorrect(info, 1)
-        again.Show()
-        Ctl(Of ComboBox)(again, "cboKeyItem1").Text = "0000000500"
-        Ctl(Of ComboBox)(again, "cboKeyItem2").Text = "201:青山店"
-        Call_(again, "ProcEditButton")
-        Assert.Equal(1, CType(Field(again, "dsPickingData"), DataSet).Tables(0).Rows.Count)
-        SetFlags(again, "editMeisai", "blnDataChange", "FlagDetailChange")
-        Call_(again, "ProcSaveButton")
-        again.Close()
-        Assert.Equal("1/1/4.000", Scalar(root, "SELECT CONCAT((SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST'), '/', COUNT(*), '/', MAX(POD_DELV_SHIP_QUANT)) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'"))
-        Dim slip As String = Scalar(root, "SELECT OL_INDEX FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'")
-        Dim gone As New FrmV7OrderDataCorrect(info, 1)
-        gone.Show()
-        Ctl(Of ComboBox)(gone, "cboKeyItem1").Text = "0000000500"
-        Ctl(Of ComboBox)(gone, "cboKeyItem2").Text = "201:青山店"
-        Call_(gone, "ProcDeleteButton")
-        Call_(gone, "ProcSaveButton")
-        gone.Close()
-        Assert.Equal("0/0/0/0", Scalar(root, "SELECT CONCAT((SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'), '/', (SELECT COUNT(*) FROM SHIP_PACKAGE_STYLE WHERE SP_INDEX = '" & slip & "'), '/', (SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST'), '/', (SELECT COUNT(*) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'))"))
     End Sub
 
 End Class
