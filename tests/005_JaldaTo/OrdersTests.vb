@@ -38,6 +38,17 @@ Public Class OrdersTests
         TestRoot.Fire(grid, "OnCellContentClick", New GrapeCity.Win.MultiRow.CellEventArgs(row, cell.CellIndex, cell.Name, GrapeCity.Win.MultiRow.CellScope.Row))
     End Sub
 
+    ' 次に開く荷姿情報入力で、行を足してロット番号と荷姿数を入れ保存する
+    Private Sub PackOnce(ByVal lot As String, ByVal quant As String)
+        answer.Steps("FrmV7ShipPackStyleInfoInput") = Sub(d)
+                                                          Ctl(Of Button)(d, "btnRowAdd").PerformClick()
+                                                          Dim g As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(d, "GcMultiRow1")
+                                                          Type_(g, "Txt_Cell1", lot)
+                                                          Type_(g, "Txt_Cell3", quant)
+                                                          TestRoot.Press(d, "ToolBar1", 0)
+                                                      End Sub
+    End Sub
+
     ' 開いた画面 name の題名と取引番号を opened に控えて閉じる
     Private Sub Note(ByVal name As String, ByVal keyBox As String)
         answer.Steps(name) = Sub(d)
@@ -327,13 +338,7 @@ Public Class OrdersTests
                                               End Sub
         ClickCell(grid, 0, "Btn_Cell18")
         Assert.Equal("4", CDec(grid.Rows(0).Cells("Txt_Cell12").Value).ToString("0"))
-        answer.Steps("FrmV7ShipPackStyleInfoInput") = Sub(d)
-                                                          Ctl(Of Button)(d, "btnRowAdd").PerformClick()
-                                                          Dim g As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(d, "GcMultiRow1")
-                                                          Type_(g, "Txt_Cell1", "L1")
-                                                          Type_(g, "Txt_Cell3", "4")
-                                                          TestRoot.Press(d, "ToolBar1", 0)
-                                                      End Sub
+        PackOnce("L1", "4")
         ClickCell(grid, 0, "Btn_Cell19")
         TestRoot.Press(f, "ToolBar5", 0)
         f.Close()
@@ -476,13 +481,7 @@ Public Class OrdersTests
         Dim g As New FrmV7TradeGoodsCorrect(New clsShareInfo(root, V7, USR))
         g.Show()
         Ctl(Of ComboBox)(g, "cboKeyNo").SelectedItem = "4901000000001"
-        answer.Steps("FrmV7ShipPackStyleInfoInput") = Sub(d)
-                                                          Ctl(Of Button)(d, "btnRowAdd").PerformClick()
-                                                          Dim pg As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(d, "GcMultiRow1")
-                                                          Type_(pg, "Txt_Cell1", "L1")
-                                                          Type_(pg, "Txt_Cell3", "10")
-                                                          TestRoot.Press(d, "ToolBar1", 0)
-                                                      End Sub
+        PackOnce("L1", "10")
         ClickCell(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(g, "GcMultiRow1"), 0, "Btn_Cell30")
         TestRoot.Press(g, "toolbtnRec", 0)
         g.Close()
