@@ -5,17 +5,13 @@ Imports IT2ShareInfo
 Imports JaldaTo
 Imports Xunit
 
-''' <summary>受注と訂正（005_JaldaTo）。MsgBox は既定のボタンで答え、文言を said に、開いた明細画面の題名を opened に残して閉じる。</summary>
+''' <summary>受注と訂正（005_JaldaTo）。MsgBox は Answerer が既定のボタンで答えて文言を said に残し、開いた画面で利用者がすることは answer.Steps に置く。</summary>
 Public Class OrdersTests
     Implements IDisposable
 
     Private Const V7 As String = "4540000000002", V6 As String = "4540000000001", USR As String = "ORDTEST"
     Private ReadOnly root As String = TestRoot.Lay("orders")
-    Private ReadOnly said As New List(Of String), opened As New List(Of String)
-    Private WithEvents answer As New Timer With {.Interval = 50, .Enabled = True}
-    Private waits As Integer
-    ' 開いた明細画面で利用者がすること（Nothing なら題名を控えて閉じる）
-    Private inDialog As Action(Of Form)
+    Private ReadOnly answer As New Answerer, said As List(Of String) = answer.Said, opened As New List(Of String)
 
     Public Sub New()
         For Each t As String In {"ORDERSHIP_LIST WHERE OL", "ORDERSHIP_DETAILS WHERE OD", "PICKING_ORDERSHIP_LIST WHERE POL", "PICKING_ORDERSHIP_DETAILS WHERE POD", "AUTO_TRADENUMBER WHERE AT"}
@@ -28,91 +24,77 @@ Public Class OrdersTests
         answer.Dispose()
     End Sub
 
-    Private Sub answer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles answer.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
-            If Not f.Visible Then Continue For
-            Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-            If f.GetType.Name = "MessageBoxForm" Then
-                said.Add(CStr(f.GetType.GetField("msgbox_text", fl).GetValue(f)))
-                CType(f.GetType.GetField("buttons", fl).GetValue(f), Button())(0).PerformClick()
-            ElseIf f.Modal AndAlso inDialog IsNot Nothing Then
-                Dim act As Action(Of Form) = inDialog
-                inDialog = Nothing
-                act(f)
-            ElseIf f.Modal Then
-                ' 明細画面は読み込みが済むまで（最大 1 秒）待ってから題名と取引番号を控える
-                Dim no As String = f.Controls.Find("txtListCol1", True).Select(Function(c) c.Text).FirstOrDefault
-                If String.IsNullOrEmpty(no) AndAlso waits < 20 Then waits += 1 : Continue For
-                waits = 0
-                opened.Add(f.Text & ":" & no)
-                f.Close()
-            End If
-        Next
-    End Sub
-
-    ' 受注 1 伝票（外税10%、明細の発注数量を quants の順に、出荷は発注どおり、原単価100 売単価150）
+    ' 受注 1 伝票（外税10%、明細の発注数量を quants の順に、出荷は発注どおり、原単価100 売単価150。V7 の出荷単価は受信と同じく空、V6 の訂正は出荷原単価で計算する）
     Private Sub Order(ByVal chain As String, ByVal idx As String, ByVal no As String, ByVal ParamArray quants() As Integer)
         TestRoot.Sql(root, String.Format("INSERT INTO ORDERSHIP_LIST (OL_CHAIN_CD, OL_USER_CD, OL_INDEX, OL_TRADE_NUMBER, OL_ORDER_DATE, OL_DIRCT_DELV_CD, OL_DIRCT_DELV_NAME, OL_DIRCT_DELV_DATE, OL_FINL_DELV_CD, OL_FINL_DELV_NAME, OL_FINL_DELV_DATE, OL_BUYER_CD, OL_BUYER_NAME, OL_SELLER_CD, OL_TAXTYPE_CD, OL_TAX_RATE, OL_SHIP_QUANT_TOTAL, OL_ADD_DATE) VALUES ('{0}', '{1}', '{2}', '{3}', '2026-12-15', '100', '東センター', '2026-12-18', '201', '青山店', '2026-12-18', '0001', '本部', 'S01', '02', 10, {4}, NOW())", chain, USR, idx, no, quants.Sum()))
         For i As Integer = 0 To quants.Length - 1
-            TestRoot.Sql(root, String.Format("INSERT INTO ORDERSHIP_DETAILS (OD_CHAIN_CD, OD_USER_CD, OD_INDEX, OD_INDEX_CHILD, OD_TRADE_NUMBER, OD_LINE_NO, OD_ORDER_ITEM_CD, OD_ITEM_NAME, OD_ORDER_QUANT, OD_ORDER_UNIT_QUANT, OD_ORDER_UNIT, OD_ORIGNL_PRICE, OD_SELL_PRICE, OD_SHIP_QUANT, OD_SHIP_UNIT_QUANT, OD_SHIP_ORDER_UNIT, OD_SHIP_ORIGNL_PRICE, OD_SHIP_SELL_PRICE, OD_SHIP_AMOUNT_ORIGNL_PRICE, OD_SHIP_AMOUNT_SELL_PRICE, OD_SHIP_ITEM_TAX) VALUES ('{0}', '{1}', '{2}', '{3}', '{4}', '{3}', '490100000000{3}', '品{3}', {5}, {5}, 1, 100, 150, {5}, {5}, 1, 100, 150, {5}00, {5} * 150, {5}0)", chain, USR, idx, i + 1, no, quants(i)))
+            TestRoot.Sql(root, String.Format("INSERT INTO ORDERSHIP_DETAILS (OD_CHAIN_CD, OD_USER_CD, OD_INDEX, OD_INDEX_CHILD, OD_TRADE_NUMBER, OD_LINE_NO, OD_ORDER_ITEM_CD, OD_ITEM_NAME, OD_ORDER_QUANT, OD_ORDER_UNIT_QUANT, OD_ORDER_UNIT, OD_ORIGNL_PRICE, OD_SELL_PRICE, OD_SHIP_QUANT, OD_SHIP_UNIT_QUANT, OD_SHIP_ORDER_UNIT, OD_SHIP_ORIGNL_PRICE, OD_SHIP_AMOUNT_ORIGNL_PRICE, OD_SHIP_AMOUNT_SELL_PRICE, OD_SHIP_ITEM_TAX) VALUES ('{0}', '{1}', '{2}', '{3}', '{4}', '{3}', '490100000000{3}', '品{3}', {5}, {5}, 1, 100, 150, {5}, {5}, 1, {6}, {5}00, {5} * 150, {5}0)", chain, USR, idx, i + 1, no, quants(i), If(chain = V6, "100", "NULL")))
         Next
     End Sub
 
-    Private Function Call_(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
-        Return target.GetType.GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Public).Invoke(target, args)
-    End Function
-
-    ' 画面の編集状態の旗（基底クラスのものも）を立てる
-    Private Sub SetFlags(ByVal target As Object, ByVal ParamArray names() As String)
-        For Each name As String In names
-            Dim t As Type = target.GetType
-            While t.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance) Is Nothing : t = t.BaseType : End While
-            t.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(target, True)
-        Next
+    ' 一覧のボタンセルを押す（グリッドの CellContentClick を起こす）
+    Private Sub ClickCell(ByVal grid As GrapeCity.Win.MultiRow.GcMultiRow, ByVal row As Integer, ByVal name As String)
+        Dim cell As GrapeCity.Win.MultiRow.Cell = grid.Rows(row).Cells(name)
+        TestRoot.Fire(grid, "OnCellContentClick", New GrapeCity.Win.MultiRow.CellEventArgs(row, cell.CellIndex, cell.Name, GrapeCity.Win.MultiRow.CellScope.Row))
     End Sub
 
-    Private Function Field(ByVal target As Object, ByVal name As String) As Object
-        Dim t As Type = target.GetType
-        Do
-            Dim fi As FieldInfo = t.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Public)
-            If fi IsNot Nothing Then Return fi.GetValue(target)
-            Dim pi As PropertyInfo = t.GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.DeclaredOnly)
-            If pi IsNot Nothing Then Return pi.GetValue(target)
-            t = t.BaseType
-        Loop
-    End Function
+    ' 次に開く荷姿情報入力で、行を足してロット番号と荷姿数を入れ保存する
+    Private Sub PackOnce(ByVal lot As String, ByVal quant As String)
+        answer.Steps("FrmV7ShipPackStyleInfoInput") = Sub(d)
+                                                          Ctl(Of Button)(d, "btnRowAdd").PerformClick()
+                                                          Dim g As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(d, "GcMultiRow1")
+                                                          Type_(g, "Txt_Cell1", lot)
+                                                          Type_(g, "Txt_Cell3", quant)
+                                                          TestRoot.Press(d, "ToolBar1", 0)
+                                                      End Sub
+    End Sub
+
+    ' 開いた画面 name の題名と取引番号を opened に控えて閉じる
+    Private Sub Note(ByVal name As String, ByVal keyBox As String)
+        answer.Steps(name) = Sub(d)
+                                 opened.Add(d.Text & ":" & d.Controls.Find(keyBox, True)(0).Text)
+                                 d.Close()
+                             End Sub
+    End Sub
 
     <Fact>
-    Public Sub OrderListSearchesByDeliveryDateAndOpensTheTradeCorrection()
+    Public Sub OrderListSearchesByDeliveryDateAndOpensTheChosenSlipsDetail()
         Dim f As New FrmV7OrderShipList(New clsShareInfo(root, V7, USR))
         f.Show()
         Ctl(Of TextBox)(f, "txtDateFrom").Text = "20261218"
-        f.SearchButtonClick()
+        Ctl(Of Button)(f, "btnSearch").PerformClick()
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
         Assert.Equal(2, grid.RowCount)
         Assert.Equal("0:未確定", grid.Rows(0).Cells("Txt_Cell2").Value)
-        f.gotoDetailsForm("0000000102")
+        Note("FrmV7TradeCorrect", "txtKeyNo")
+        ClickCell(grid, 1, "Txt_Cell1")
         f.Close()
-        Assert.Equal({"取引番号別数量訂正:0000000102"}, opened.ToArray)
+        ' DETAIL_SCREEN_SELECT 1 (と取引情報番号を渡す設定) では伝票訂正がその伝票で開く
+        Dim def As String = Path.Combine(root, "xml", V7, "DISP_FrmV7OrderShipList.xml")
+        File.WriteAllText(def, File.ReadAllText(def).Replace("VALUE=""OL_TRADE_NUMBER""", "VALUE=""OL_INDEX""").Replace("""DETAIL_SCREEN_SELECT"" VALUE=""0""", """DETAIL_SCREEN_SELECT"" VALUE=""1"""))
+        f = New FrmV7OrderShipList(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Ctl(Of TextBox)(f, "txtDateFrom").Text = "20261218"
+        Ctl(Of Button)(f, "btnSearch").PerformClick()
+        Note("FrmV7OrderDataCorrect", "txtKeyItem1")
+        ClickCell(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1"), 1, "Txt_Cell1")
+        Assert.True(f.Enabled)
+        f.Close()
+        Assert.Equal({"取引番号別数量訂正:0000000102", "受注データ訂正:0000000102"}, opened.ToArray)
     End Sub
 
     <Fact>
-    Public Sub TradeCorrectionRecalculatesTheLineAndTotalsAndSaves()
+    Public Sub TradeCorrectionPricesTheShipQuantityAtTheOrderPriceAndSaves()
         Dim f As New FrmV7TradeCorrect(New clsShareInfo(root, V7, USR), "0000000101")
         f.Show()
-        Dim rows() As DataRow = CType(Field(f, "DetailsDataDataRowAry"), DataRow())
-        Dim shown As DataTable = CType(Field(f, "DataSet1"), DataSet).Tables(0)
-        Call_(f, "AutoCalcQuant", rows(0), shown.Rows(0), "OD_SHIP_QUANT", "8")
-        Assert.Equal("2", CDec(rows(0)("OD_STOCKOUT_QUANT")).ToString("0"))
-        Assert.Equal("800", CDec(rows(0)("OD_SHIP_AMOUNT_ORIGNL_PRICE")).ToString("0"))
-        Assert.Equal("80", CDec(rows(0)("OD_SHIP_ITEM_TAX")).ToString("0"))
-        Assert.Equal("13", Ctl(Of TextBox)(f, "txtTotal1").Text)
-        Assert.Equal("1300", Ctl(Of TextBox)(f, "txtTotal2").Text)
-        CType(Field(f, "EditIndexAry"), ArrayList).Add("1")
-        SetFlags(f, "blnDataChange", "FlagListChange", "FlagDetailChange")
-        Call_(f, "SaveAs")
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        Assert.Equal("100.000/150.000", grid.Rows(0).Cells("Txt_Cell12").Value & "/" & grid.Rows(0).Cells("Txt_Cell13").Value)
+        Type_(grid, "Txt_Cell8", "8")
+        Assert.Equal("2/800", CDec(grid.Rows(0).Cells("Txt_Cell14").Value).ToString("0") & "/" & CDec(grid.Rows(0).Cells("Txt_Cell18").Value).ToString("0"))
+        Assert.Equal("13/1300", Ctl(Of TextBox)(f, "txtTotal1").Text & "/" & Ctl(Of TextBox)(f, "txtTotal2").Text)
+        TestRoot.Press(f, "toolbtnRec", 0)
         f.Close()
-        Assert.Contains("保存が完了しました", said)
+        Assert.Equal({"保存が完了しました"}, said.ToArray)
         Assert.Equal("8.000/2.000/800", Scalar(root, "SELECT CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = 'OT1' AND OD_INDEX_CHILD = '1'"))
         Assert.Equal("13/1300/130", Scalar(root, "SELECT CONCAT(OL_SHIP_QUANT_TOTAL, '/', OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, '/', OL_SHIP_TAX_TOTAL) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT1'"))
     End Sub
@@ -122,23 +104,25 @@ Public Class OrdersTests
         UserSetting(root, USR, V7, "<CHAIN_OVER_ORDER>2</CHAIN_OVER_ORDER>")
         Dim f As New FrmV7TradeCorrect(New clsShareInfo(root, V7, USR), "0000000102")
         f.Show()
-        Dim rows() As DataRow = CType(Field(f, "DetailsDataDataRowAry"), DataRow())
-        Dim ok As Object = Call_(f, "AutoCalcQuant", rows(0), CType(Field(f, "DataSet1"), DataSet).Tables(0).Rows(0), "OD_SHIP_QUANT", "9")
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        Type_(grid, "Txt_Cell8", "9")
+        Dim shown As String = CStr(grid.Rows(0).Cells("Txt_Cell8").Value)
         f.Close()
-        Assert.False(CBool(ok))
-        Assert.Contains("出荷数量が発注数量を超過しました" & vbCrLf & "数量の超過は禁止されています", said)
+        Assert.Equal("4.000", shown)
+        Assert.Equal("出荷数量が発注数量を超過しました" & vbCrLf & "数量の超過は禁止されています", said(0))
     End Sub
 
     <Fact>
     Public Sub GoodsCorrectionBulkShortageClassZeroesTheItemAcrossSlips()
         Dim f As New FrmV7TradeGoodsCorrect(New clsShareInfo(root, V7, USR))
         f.Show()
-        Dim key As ComboBox = Ctl(Of ComboBox)(f, "cboKeyNo")
-        key.SelectedItem = "4901000000001"
-        Assert.Equal(2, Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1").RowCount)
-        Call_(f, "AllData_Change", "01:品切れ")
+        Ctl(Of ComboBox)(f, "cboKeyNo").SelectedItem = "4901000000001"
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        Assert.Equal("2/100.000", grid.RowCount & "/" & grid.Rows(0).Cells("Txt_Cell12").Value)
+        Ctl(Of ComboBox)(f, "cboAllChange").SelectedItem = "01:品切れ"
+        Ctl(Of Button)(f, "btnAllChange").PerformClick()
         Assert.Equal("0", Ctl(Of TextBox)(f, "txtTotal1").Text)
-        Call_(f, "SaveAs")
+        TestRoot.Press(f, "toolbtnRec", 0)
         f.Close()
         Assert.Contains("保存が完了しました", said)
         Assert.Equal("0.000/10.000/01,5.000//", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OD_SHIP_QUANT, '/', COALESCE(OD_STOCKOUT_QUANT, ''), '/', COALESCE(OD_STOCKOUT_CD, '')) ORDER BY OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = 'OT1'"))
@@ -147,6 +131,7 @@ Public Class OrdersTests
 
     <Fact>
     Public Sub OrderFileOutputAndInputCarryTheOrderLines()
+        answer.Expected.Add("ファイル入力が完了しました")
         Dim f As New FrmV7OrderDataOutput(New clsShareInfo(root, V7, USR))
         f.Show()
         Dim out As String = Path.Combine(root, "wk", "ord.csv")
@@ -192,9 +177,13 @@ Public Class OrdersTests
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
         Assert.Equal(2, grid.RowCount)
         Assert.Equal("2/14", grid.Rows(0).Cells("Txt_Cell5").Value & "/" & CDec(grid.Rows(0).Cells("Txt_Cell6").Value).ToString("0"))
-        Call_(f, "printOut_List", 1)
+        answer.Steps("PreviewForm") = Sub(d)
+                                          opened.Add(d.Text)
+                                          d.Close()
+                                      End Sub
+        TestRoot.Press(f, "ToolBar2", 0)
         f.Close()
-        Assert.Equal({"印刷プレビュー - 受注サマリー:"}, opened.ToArray)
+        Assert.Equal({"印刷プレビュー - 受注サマリー"}, opened.ToArray)
     End Sub
 
     <Fact>
@@ -223,6 +212,7 @@ Public Class OrdersTests
 
     <Fact>
     Public Sub V6OrderFileOutputAndInputCarryTheOrderLines()
+        answer.Expected.Add("ファイル入力が完了しました")
         Order(V6, "OT7", "0000000801", 3, 2)
         Dim f As New frmOrderDataOutput(New clsShareInfo(root, V6, USR))
         f.Show()
@@ -245,6 +235,7 @@ Public Class OrdersTests
 
     <Fact>
     Public Sub V6SummaryDataFileOutputAndInputCarryThePickLines()
+        answer.Expected.Add("ファイル入力が完了しました")
         Dim f As New frmDsDataOutput(New clsShareInfo(root, V6, USR))
         f.Show()
         Dim file As String = Path.Combine(root, "wk", "ds.csv")
@@ -262,26 +253,31 @@ Public Class OrdersTests
     End Sub
 
     <Fact>
-    Public Sub PickTradeCorrectionSplitsTheShipQuantityByStore()
+    Public Sub PickTradeCorrectionSplitsTheShipQuantityByStoreAtTheOrderPrice()
         TestRoot.Sql(root, "INSERT INTO PICKING_ORDERSHIP_LIST (POL_CHAIN_CD, POL_USER_CD, POL_INDEX, POL_TRADE_NUMBER, POL_DIRCT_DELV_DATE) VALUES ('" & V7 & "', 'ORDTEST', 'OP2', '0000000902', '2026-12-18')")
-        TestRoot.Sql(root, "INSERT INTO PICKING_ORDERSHIP_DETAILS (POD_CHAIN_CD, POD_USER_CD, POD_INDEX, POD_INDEX_CHILD, POD_TRADE_NUMBER, POD_LINE_NO, POD_DELV_LINE_NO, POD_ORDER_UNIT, POD_ORDER_QUANT, POD_SHIP_QUANT, POD_SHIP_ORIGNL_PRICE, POD_FINL_DELV_CD, POD_DELV_ORDER_QUANT, POD_DELV_SHIP_QUANT) VALUES ('" & V7 & "', 'ORDTEST', 'OP2', '1', '0000000902', '1', '1', 1, 10, 10, 100, '201', 6, 6), ('" & V7 & "', 'ORDTEST', 'OP2', '2', '0000000902', '1', '2', 1, 10, 10, 100, '202', 4, 4)")
+        TestRoot.Sql(root, "INSERT INTO PICKING_ORDERSHIP_DETAILS (POD_CHAIN_CD, POD_USER_CD, POD_INDEX, POD_INDEX_CHILD, POD_TRADE_NUMBER, POD_LINE_NO, POD_DELV_LINE_NO, POD_ORDER_UNIT, POD_ORDER_QUANT, POD_SHIP_QUANT, POD_ORIGNL_PRICE, POD_FINL_DELV_CD, POD_DELV_ORDER_QUANT, POD_DELV_SHIP_QUANT) VALUES ('" & V7 & "', 'ORDTEST', 'OP2', '1', '0000000902', '1', '1', 1, 12, 12, 100, '201', 7, 7), ('" & V7 & "', 'ORDTEST', 'OP2', '2', '0000000902', '1', '2', 1, 12, 12, 100, '202', 5, 5)")
         Dim f As New FrmV7PickTradeCorrect(New clsShareInfo(root, V7, USR), "0000000902")
         f.Show()
-        Dim rows() As DataRow = CType(Field(f, "DetailsDataDataRowAry"), DataRow())
-        Assert.True(CBool(Call_(f, "AutoCalcQuant", rows(0), CType(Field(f, "DataSet1"), DataSet).Tables(0).Rows(0), "SHIP_QUANT1", 1, "5")))
-        CType(Field(f, "EditIndexAry"), ArrayList).Add("1")
-        SetFlags(f, "blnDataChange", "FlagListChange", "FlagDetailChange")
-        Call_(f, "SaveAs")
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        Type_(grid, "Txt_Cell17", "5")
+        Assert.Equal("12/10/100", String.Join("/", {"Txt_Cell5", "Txt_Cell7", "Txt_Cell9"}.Select(Function(c) CDec(grid.Rows(0).Cells(c).Value).ToString("0"))))
+        TestRoot.Press(f, "toolbtnRec", 0)
         f.Close()
-        Assert.Contains("保存が完了しました", said)
-        Assert.Equal("201:5.000/1.000,202:4.000/0.000", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(POD_FINL_DELV_CD, ':', POD_DELV_SHIP_QUANT, '/', COALESCE(POD_DELV_STOCKOUT_QUANT, 0)) ORDER BY POD_FINL_DELV_CD) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST' AND POD_INDEX = 'OP2'"))
-        Assert.Equal("9.000", Scalar(root, "SELECT DISTINCT POD_SHIP_QUANT FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST' AND POD_INDEX = 'OP2'"))
+        Assert.Equal({"保存が完了しました"}, said.ToArray)
+        Assert.Equal("201:5.000/2.000,202:5.000/0.000", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(POD_FINL_DELV_CD, ':', POD_DELV_SHIP_QUANT, '/', COALESCE(POD_DELV_STOCKOUT_QUANT, 0)) ORDER BY POD_FINL_DELV_CD) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST' AND POD_INDEX = 'OP2'"))
+        Assert.Equal("12.000/10.000/1000", Scalar(root, "SELECT DISTINCT CONCAT(POD_ORDER_QUANT, '/', POD_SHIP_QUANT, '/', CAST(POD_SHIP_AMOUNT_ORIGNL_PRICE AS SIGNED)) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST' AND POD_INDEX = 'OP2'"))
     End Sub
 
-    ' 明細 1 行目のセルを編集して確定する（利用者の入力と同じ経路）
-    Private Sub Type_(ByVal grid As GrapeCity.Win.MultiRow.GcMultiRow, ByVal cell As String, ByVal text As String)
+    ' 利用者が書ける箱（見えて、使えて、読み取り専用でない）に書く
+    Private Sub Edit(ByVal box As TextBoxBase, ByVal text As String)
+        Assert.True(box.Visible AndAlso box.Enabled AndAlso Not box.ReadOnly, box.Name & " は入力できない")
+        box.Text = text
+    End Sub
+
+    ' 明細 row 行目（既定は 1 行目）のセルを編集して確定する（利用者の入力と同じ経路）
+    Private Sub Type_(ByVal grid As GrapeCity.Win.MultiRow.GcMultiRow, ByVal cell As String, ByVal text As String, Optional ByVal row As Integer = 0)
         Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance, gt As Type = GetType(GrapeCity.Win.MultiRow.GcMultiRow)
-        grid.CurrentCellPosition = New GrapeCity.Win.MultiRow.CellPosition(0, grid.Rows(0).Cells(cell).CellIndex)
+        grid.CurrentCellPosition = New GrapeCity.Win.MultiRow.CellPosition(row, grid.Rows(row).Cells(cell).CellIndex)
         gt.GetMethod("BeginEdit", fl).Invoke(grid, New Object() {True})
         Dim ed As Control = CType(gt.GetField(If(cell.StartsWith("Cbo"), "_cb", "_tb"), fl).GetValue(grid), Control)
         If TypeOf ed Is ComboBox AndAlso CType(ed, ComboBox).DropDownStyle = ComboBoxStyle.DropDownList Then CType(ed, ComboBox).SelectedIndex = CType(ed, ComboBox).FindStringExact(text) Else ed.Text = text
@@ -299,71 +295,109 @@ Public Class OrdersTests
     End Sub
 
     <Fact>
-    Public Sub PhoneOrderEntryDrawsTheTradeNumberFromTheAutoNumberMaster()
-        Masters()
-        Dim f As New FrmV7OrderDataCorrect(New clsShareInfo(root, V7, USR), 1)
-        f.Show()
-        Ctl(Of ComboBox)(f, "cboKeyItem2").Text = "201:青山店"
-        Call_(f, "ProcAutoButton")
-        Assert.Equal("0000000500", Ctl(Of ComboBox)(f, "cboKeyItem1").Text)
-        Ctl(Of TextBox)(f, "txtListCol1").Text = "20261215"
-        Ctl(Of TextBox)(f, "txtListCol2").Text = "20261218"
-        Call_(f, "ProcSaveButton")
-        Assert.Contains("直接納品先名", said.Last)
-        Ctl(Of TextBox)(f, "txtListCol6").Text = "青山店"
-        Dim line As DataRow = CType(Field(f, "DetailDrAry"), DataRow())(0), shown As DataRow = CType(Field(f, "DataSet1"), DataSet).Tables(0).Rows(0)
-        line("OD_ORDER_ITEM_CD") = "4901000000011" : line("OD_ITEM_NAME") = "りんごジュース" : line("OD_ORDER_QUANT") = 6 : line("OD_SHIP_QUANT") = 6
-        shown("Column1") = "4901000000011" : shown("Column6") = 6
-        SetFlags(f, "editMeisai")
-        Call_(f, "ProcSaveButton")
-        f.Close()
-        Assert.Contains("保存が完了しました", said)
-        Assert.Equal("201/青山店/20261218/6.000", Scalar(root, "SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500' AND OL_TEL_DATE IS NOT NULL"))
-        Assert.Equal("501", Scalar(root, "SELECT AT_NXT_TRADENUM FROM AUTO_TRADENUMBER WHERE AT_USER_CD = 'ORDTEST'"))
-    End Sub
-
-    <Fact>
     Public Sub SlipCorrectionRecalculatesTheTotalsAndRefusesAnUnknownSlip()
         Dim f As New FrmV7OrderDataCorrect(New clsShareInfo(root, V7, USR), 0)
         f.Show()
         Ctl(Of ComboBox)(f, "cboKeyItem1").Text = "0000000199"
-        Call_(f, "ProcEditButton")
-        Assert.Contains("選択された伝票データは存在しません", said)
+        TestRoot.Press(f, "ToolBar3", 0)
+        Assert.Equal({"選択された伝票データは存在しません"}, said.ToArray)
         Ctl(Of ComboBox)(f, "cboKeyItem1").Text = "0000000101"
-        Call_(f, "ProcEditButton")
-        Dim line As DataRow = CType(Field(f, "DetailDrAry"), DataRow())(1)
-        line("OD_SHIP_QUANT") = 2 : line("OD_SHIP_UNIT_QUANT") = 2 : line("OD_SHIP_AMOUNT_ORIGNL_PRICE") = 200 : line("OD_SHIP_AMOUNT_SELL_PRICE") = 300 : line("OD_SHIP_ITEM_TAX") = 20
-        Call_(f, "AutoCalcTotalProc")
-        SetFlags(f, "editMeisai", "blnDataChange", "FlagDetailChange")
-        CType(Field(f, "EditIndexAry"), ArrayList).Add(line("OD_LINE_NO"))
-        Call_(f, "ProcSaveButton")
+        TestRoot.Press(f, "ToolBar3", 0)
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        Type_(grid, "Txt_Cell12", "2", 1)
+        Assert.Equal("12/1200", Ctl(Of TextBox)(f, "txtTotal1").Text & "/" & Ctl(Of TextBox)(f, "txtTotal2").Text)
+        TestRoot.Press(f, "ToolBar5", 0)
         f.Close()
         Assert.Contains("保存が完了しました", said)
         Assert.Equal("12/1200/2.000", Scalar(root, "SELECT CONCAT(OL_SHIP_QUANT_TOTAL, '/', OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, '/', OD_SHIP_QUANT) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_USER_CD = OL_USER_CD AND OD_INDEX = OL_INDEX AND OD_LINE_NO = '2' WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT1'"))
     End Sub
 
     <Fact>
-    Public Sub V7PhoneOrderScreenEntersASlipUnderTheNextAutoNumber()
+    Public Sub PhoneOrderEntrySavesChangesAndDeletesASlipWithItsStoresAndPackages()
+        Masters()
+        Dim info As New clsShareInfo(root, V7, USR)
+        Dim f As New FrmV7OrderDataCorrect(info, 1)
+        f.Show()
+        Ctl(Of ComboBox)(f, "cboKeyItem2").Text = "201:青山店"
+        TestRoot.Press(f, "ToolBar1", 0)
+        Assert.Equal("0000000500", Ctl(Of ComboBox)(f, "cboKeyItem1").Text)
+        Edit(Ctl(Of TextBox)(f, "txtListCol1"), "20261215")
+        Edit(Ctl(Of TextBox)(f, "txtListCol2"), "20261218")
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        Type_(grid, "Cbo_Cell1", "4901000000011")
+        Type_(grid, "Txt_Cell6", "6")
+        TestRoot.Press(f, "ToolBar5", 0)
+        Assert.Contains("直接納品先名", said.Last)
+        Edit(Ctl(Of TextBox)(f, "txtListCol6"), "青山店")
+        answer.Steps("FrmV7StoreInfoInput") = Sub(d)
+                                                  Dim g As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(d, "GcMultiRow1")
+                                                  Type_(g, "Cbo_Cell2", "201")
+                                                  Type_(g, "Txt_Cell4", "6")
+                                                  Type_(g, "Txt_Cell5", "4")
+                                                  TestRoot.Press(d, "ToolBar1", 0)
+                                              End Sub
+        ClickCell(grid, 0, "Btn_Cell18")
+        Assert.Equal("4", CDec(grid.Rows(0).Cells("Txt_Cell12").Value).ToString("0"))
+        PackOnce("L1", "4")
+        ClickCell(grid, 0, "Btn_Cell19")
+        TestRoot.Press(f, "ToolBar5", 0)
+        f.Close()
+        Assert.Contains("保存が完了しました", said)
+        Assert.Equal("501", Scalar(root, "SELECT AT_NXT_TRADENUM FROM AUTO_TRADENUMBER WHERE AT_USER_CD = 'ORDTEST'"))
+        Assert.Equal("201/青山店/20261218/6.000/4.000", Scalar(root, "SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT, '/', OD_SHIP_QUANT) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX AND OD_TRADE_NUMBER = OL_TRADE_NUMBER WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500' AND OL_TEL_DATE IS NOT NULL"))
+        Assert.Equal("0000000500/青山店/201:6.000/4.000", Scalar(root, "SELECT CONCAT(POL_TRADE_NUMBER, '/', POL_DIRCT_DELV_NAME, '/', POD_FINL_DELV_CD, ':', POD_DELV_ORDER_QUANT, '/', POD_DELV_SHIP_QUANT) FROM PICKING_ORDERSHIP_LIST INNER JOIN PICKING_ORDERSHIP_DETAILS ON POD_INDEX = POL_INDEX WHERE POL_USER_CD = 'ORDTEST'"))
+        Assert.Equal("L1/4", Scalar(root, "SELECT CONCAT(SP_LOT_NUMBER, '/', CAST(SP_SHIP_PACK_QUANT AS SIGNED)) FROM SHIP_PACKAGE_STYLE INNER JOIN ORDERSHIP_LIST ON OL_INDEX = SP_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
+        ' 変更: 店別を持ったまま開き、原単価を直して保存しても集計表は増えない
+        Dim again As New FrmV7OrderDataCorrect(info, 1)
+        again.Show()
+        Ctl(Of ComboBox)(again, "cboKeyItem1").Text = "0000000500"
+        Ctl(Of ComboBox)(again, "cboKeyItem2").Text = "201:青山店"
+        TestRoot.Press(again, "ToolBar3", 0)
+        Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(again, "GcMultiRow1"), "Txt_Cell8", "120")
+        TestRoot.Press(again, "ToolBar5", 0)
+        again.Close()
+        Assert.Equal("1/1/4.000/120.000", Scalar(root, "SELECT CONCAT((SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST'), '/', COUNT(*), '/', MAX(POD_DELV_SHIP_QUANT), '/', (SELECT OD_ORIGNL_PRICE FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_TRADE_NUMBER = '0000000500')) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'"))
+        Dim slip As String = Scalar(root, "SELECT OL_INDEX FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'")
+        Dim gone As New FrmV7OrderDataCorrect(info, 1)
+        gone.Show()
+        Ctl(Of ComboBox)(gone, "cboKeyItem1").Text = "0000000500"
+        Ctl(Of ComboBox)(gone, "cboKeyItem2").Text = "201:青山店"
+        TestRoot.Press(gone, "ToolBar4", 0)
+        TestRoot.Press(gone, "ToolBar5", 0)
+        gone.Close()
+        Assert.Equal("0/0/0/0", Scalar(root, "SELECT CONCAT((SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'), '/', (SELECT COUNT(*) FROM SHIP_PACKAGE_STYLE WHERE SP_INDEX = '" & slip & "'), '/', (SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST'), '/', (SELECT COUNT(*) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'))"))
+    End Sub
+
+    <Fact>
+    Public Sub V7PhoneOrderScreenSavesChangesAndDeletesASlipUnderTheNextAutoNumber()
         Masters()
         Dim f As New FrmV7TradeTelephone(New clsShareInfo(root, V7, USR))
         f.Show()
-        Call_(f, "clickNew")
-        Assert.Contains("取引番号が入力されていません", said)
-        Call_(f, "clickAuto")
-        Assert.Equal("0000000500", Ctl(Of ComboBox)(f, "cboKeyNo").Text & String.Join("|", said.Skip(1)))
+        TestRoot.Press(f, "ToolBar1", 1)
+        TestRoot.Press(f, "ToolBar1", 0)
+        Assert.Equal("0000000500", Ctl(Of ComboBox)(f, "cboKeyNo").Text)
         Ctl(Of ComboBox)(f, "cboListColC").Text = "201:青山店"
         Ctl(Of TextBox)(f, "txtListColU").Text = "20261218"
-        Call_(f, "btnInputChange_Click", Nothing, EventArgs.Empty)
+        Ctl(Of Button)(f, "btnInputChange").PerformClick()
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
-        Assert.Equal("1/", grid.RowCount & "/" & String.Join("|", said.Skip(1)))
-        said.Clear()
+        Assert.Equal(1, grid.RowCount)
         Type_(grid, "Cbo_Cell1", "4901000000011")
         Type_(grid, "Txt_Cell6", "6")
         Type_(grid, "Txt_Cell8", "5")
-        Call_(f, "SaveAs")
-        f.Close()
-        Assert.Contains("保存が完了しました", said)
+        TestRoot.Press(f, "toolbtnRec", 0)
+        Assert.Equal({"取引番号が入力されていません", "保存が完了しました"}, said.ToArray)
         Assert.Equal("201/青山店/20261218/6.000/5.000", Scalar(root, "SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT, '/', OD_SHIP_QUANT) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
+        Ctl(Of ComboBox)(f, "cboKeyNo").Text = "0000000500"
+        TestRoot.Press(f, "ToolBar1", 2)
+        Type_(grid, "Txt_Cell8", "4")
+        TestRoot.Press(f, "toolbtnRec", 0)
+        Assert.Equal("1/4.000", Scalar(root, "SELECT CONCAT(COUNT(*), '/', MAX(OD_SHIP_QUANT)) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
+        Ctl(Of ComboBox)(f, "cboKeyNo").Text = "0000000500"
+        TestRoot.Press(f, "ToolBar1", 3)
+        TestRoot.Press(f, "toolbtnRec", 0)
+        f.Close()
+        Assert.Equal({"取引番号が入力されていません", "保存が完了しました", "保存が完了しました", "削除が完了しました"}, said.ToArray)
+        Assert.Equal("0/3", Scalar(root, "SELECT CONCAT(SUM(OD_TRADE_NUMBER = '0000000500'), '/', COUNT(*)) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST'"))
     End Sub
 
     <Fact>
@@ -375,26 +409,27 @@ Public Class OrdersTests
         Dim f As New FrmV7TradeTelephoneForNorritro(New clsShareInfo(root, V7, USR))
         f.Show()
         Ctl(Of ComboBox)(f, "cboKeyNo").Text = "1234560"
-        Call_(f, "clickNew")
+        TestRoot.Press(f, "ToolBar1", 0)
         Assert.Equal({"チェックデジットが不正です" & vbCrLf & "正常な伝票番号：1234564"}, said.ToArray)
         Ctl(Of ComboBox)(f, "cboKeyNo").Text = "1234564"
-        Call_(f, "clickNew")
+        TestRoot.Press(f, "ToolBar1", 0)
         Ctl(Of ComboBox)(f, "cboListCol2").SelectedIndex = 0
         Ctl(Of ComboBox)(f, "cboListCol4").SelectedIndex = 0
-        Ctl(Of TextBox)(f, "txtListCol6").Text = "20261215"
-        Ctl(Of TextBox)(f, "txtListCol7").Text = "20261218"
+        Edit(Ctl(Of TextBox)(f, "txtListCol6"), "20261215")
+        Edit(Ctl(Of TextBox)(f, "txtListCol7"), "20261218")
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
         Type_(grid, "Cbo_Cell2", "4901000011")
         Type_(grid, "Txt_Cell5", "6")
         said.Clear()
-        Call_(f, "SaveAs")
+        TestRoot.Press(f, "ToolBar2", 0)
         f.Close()
         Assert.Contains("保存が完了しました", said)
         Assert.Equal("201/青山店/01/20261218/6.000/600", Scalar(root, "SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', OL_ROUTE_CD, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '1234564'"))
     End Sub
 
     <Fact>
-    Public Sub V6PhoneOrderDrawsTheAutoNumberAndSavesTheSlip()
+    Public Sub V6PhoneOrderSavesChangesClearsAndDeletesItsOwnSlip()
+        Order(V6, "OT6", "0000000601", 3)
         For Each t As String In {"RECEIVER_MASTER WHERE RM", "ITEM_MASTER WHERE IM", "SELLER_MASTER WHERE SM"}
             TestRoot.Sql(root, "DELETE FROM " & t & "_USER_CD = 'ORDTEST'")
         Next
@@ -404,8 +439,7 @@ Public Class OrdersTests
         TestRoot.Sql(root, "INSERT INTO AUTO_TRADENUMBER (AT_CHAIN_CD, AT_USER_CD, AT_NXT_TRADENUM, AT_MIN_NUM, AT_MAX_NUM, AT_FORMAT, AT_CHECK_DISIT) VALUES ('" & V6 & "', 'ORDTEST', 700, 1, 9999999999, '0000000000', '0')")
         Dim f As New FrmTradeTelephone(New clsShareInfo(root, V6, USR))
         f.Show()
-        Dim bar As ToolBar = CType(Field(f, "ToolBar1"), ToolBar)
-        Call_(f, "ToolBar1_ButtonClick", bar, New ToolBarButtonClickEventArgs(bar.Buttons(0)))
+        TestRoot.Press(f, "ToolBar1", 0)
         Assert.Equal("0000000700", Ctl(Of ComboBox)(f, "cboKeyNo").Text)
         Ctl(Of ComboBox)(f, "cboListColA").SelectedIndex = 0
         Ctl(Of ComboBox)(f, "cboListColK").SelectedIndex = 0
@@ -414,23 +448,57 @@ Public Class OrdersTests
         Ctl(Of ComboBox)(f, "cboDetailA1").SelectedItem = Ctl(Of ComboBox)(f, "cboDetailA1").Items.Cast(Of Object).First(Function(i) CStr(i).StartsWith("4901000000011"))
         Ctl(Of TextBox)(f, "txtDetailK1").Text = "6"
         Ctl(Of TextBox)(f, "txtDetailL1").Text = "6"
-        said.Clear()
-        Call_(f, "toolbtnRec_ButtonClick", Nothing, Nothing)
-        f.Close()
-        Assert.Contains("保存が完了しました", said)
+        TestRoot.Press(f, "toolbtnRec", 0)
+        Assert.Equal({"保存が完了しました"}, answer.Said.ToArray)
         Assert.Equal("S01/商事/201/青山店/20261218/6.000/600", Scalar(root, "SELECT CONCAT(OL_SELLER_CD, '/', OL_SELLER_NAME, '/', OL_FINL_DELV_CD, '/', OL_FINL_DELV_NAME, '/', DATE_FORMAT(OL_FINL_DELV_DATE, '%Y%m%d'), '/', OD_SHIP_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000700'"))
         Assert.Equal("701", Scalar(root, "SELECT AT_NXT_TRADENUM FROM AUTO_TRADENUMBER WHERE AT_CHAIN_CD = '" & V6 & "' AND AT_USER_CD = 'ORDTEST'"))
+        ' 変更: その伝票の明細だけが出て、直した数量で保存される
+        Ctl(Of ComboBox)(f, "cboKeyNo").Text = "0000000700"
+        TestRoot.Press(f, "ToolBar1", 1)
+        Assert.Equal("4901000000011/", Ctl(Of ComboBox)(f, "cboDetailA1").Text.Substring(0, 13) & "/" & Ctl(Of ComboBox)(f, "cboDetailA2").Text)
+        Ctl(Of TextBox)(f, "txtDetailL1").Text = "4"
+        TestRoot.Press(f, "toolbtnRec", 0)
+        Assert.Equal("1/4.000/400", Scalar(root, "SELECT CONCAT(COUNT(*), '/', MAX(OD_SHIP_QUANT), '/', MAX(OD_SHIP_AMOUNT_ORIGNL_PRICE)) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000700'"))
+        ' 取消: 入れた値が画面から消える
+        Ctl(Of ComboBox)(f, "cboKeyNo").Text = "0000000700"
+        TestRoot.Press(f, "ToolBar1", 1)
+        TestRoot.Press(f, "toolbtnCancel", 0)
+        Assert.Equal("/False/", Ctl(Of ComboBox)(f, "cboKeyNo").Text & "/" & Ctl(Of TextBox)(f, "txtDetailL1").Visible & "/" & Ctl(Of TextBox)(f, "txtListColU").Text)
+        ' 削除: その伝票だけが消える
+        Ctl(Of ComboBox)(f, "cboKeyNo").Text = "0000000700"
+        TestRoot.Press(f, "ToolBar1", 2)
+        TestRoot.Press(f, "toolbtnRec", 0)
+        f.Close()
+        Assert.Equal({"保存が完了しました", "保存が完了しました", "削除が完了しました"}, answer.Said.ToArray)
+        Assert.Equal("0/1", Scalar(root, "SELECT CONCAT(SUM(OD_TRADE_NUMBER = '0000000700'), '/', SUM(OD_TRADE_NUMBER = '0000000601')) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST'"))
     End Sub
 
     <Fact>
-    Public Sub PackageStyleDialogShowsTheLineAndItsPackages()
+    Public Sub GoodsCorrectionPackageDialogSavesTheLinesPackagesThatTheTradeCorrectionShows()
+        Dim def As String = Path.Combine(root, "xml", V7, "DISP_FrmV7TradeGoodsCorrect.xml")
+        File.WriteAllText(def, File.ReadAllText(def).Replace("""PACKAGE_STYLE_USE"" VALUE=""FALSE""", """PACKAGE_STYLE_USE"" VALUE=""TRUE"""))
         TestRoot.Sql(root, "DELETE FROM SHIP_PACKAGE_STYLE WHERE SP_USER_CD = 'ORDTEST'")
-        TestRoot.Sql(root, "INSERT INTO SHIP_PACKAGE_STYLE (SP_CHAIN_CD, SP_USER_CD, SP_INDEX, SP_INDEX_CHILD, SP_LOT_NUMBER, SP_SHIP_PACK_QUANT) VALUES ('" & V7 & "', 'ORDTEST', 'OT1', '1', 'L1', 6), ('" & V7 & "', 'ORDTEST', 'OT1', '1', 'L2', 4)")
-        Dim f As New FrmV7ShipPackageStyle(New clsShareInfo(root, V7, USR), "OT1", "1", New DataTable)
+        Dim g As New FrmV7TradeGoodsCorrect(New clsShareInfo(root, V7, USR))
+        g.Show()
+        Ctl(Of ComboBox)(g, "cboKeyNo").SelectedItem = "4901000000001"
+        PackOnce("L1", "10")
+        ClickCell(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(g, "GcMultiRow1"), 0, "Btn_Cell30")
+        TestRoot.Press(g, "toolbtnRec", 0)
+        g.Close()
+        Assert.Equal({"保存が完了しました"}, said.ToArray)
+        Assert.Equal("OT1/1/L1/10", Scalar(root, "SELECT CONCAT(SP_INDEX, '/', SP_INDEX_CHILD, '/', SP_LOT_NUMBER, '/', CAST(SP_SHIP_PACK_QUANT AS SIGNED)) FROM SHIP_PACKAGE_STYLE WHERE SP_USER_CD = 'ORDTEST'"))
+        ' 取引番号別数量訂正: 荷姿のある行の荷姿ボタンで出荷梱包形態が開く
+        Dim f As New FrmV7TradeCorrect(New clsShareInfo(root, V7, USR), "0000000101")
         f.Show()
+        answer.Steps("FrmV7ShipPackageStyle") = Sub(d)
+                                                    opened.Add(Ctl(Of TextBox)(d, "txtListColA").Text & "/" & Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(d, "GcMultiRow1").RowCount & "/" & CDec(Ctl(Of TextBox)(d, "txtTotalQuant").Text).ToString("0"))
+                                                    d.Close()
+                                                End Sub
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
-        Assert.Equal("0000000101/品1/2/10", Ctl(Of TextBox)(f, "txtListColA").Text & "/" & Ctl(Of TextBox)(f, "txtListColE").Text & "/" & grid.RowCount & "/" & CDec(Ctl(Of TextBox)(f, "txtTotalQuant").Text).ToString("0"))
+        Assert.False(grid.Rows(1).Cells("Btn_Cell20").Enabled)
+        ClickCell(grid, 0, "Btn_Cell20")
         f.Close()
+        Assert.Equal({"0000000101/1/10"}, opened.ToArray)
     End Sub
 
     <Fact>
@@ -438,12 +506,11 @@ Public Class OrdersTests
         Order(V6, "OV1", "0000000611", 8)
         Dim f As New FrmTradeCorrect(New clsShareInfo(root, V6, USR))
         f.Show()
-        Ctl(Of ComboBox)(f, "cboKeyNo").Text = "0000000611"
-        Call_(f, "setDisplayShow")
+        Ctl(Of ComboBox)(f, "cboKeyNo").SelectedItem = "0000000611"
         Assert.Equal("8.000", Ctl(Of TextBox)(f, "txtDetailL1").Text)
-        Ctl(Of TextBox)(f, "txtDetailL1").Text = "5"
+        Edit(Ctl(Of TextBox)(f, "txtDetailL1"), "5")
         Assert.Equal("500", Ctl(Of TextBox)(f, "txtDetailO1").Text)
-        Call_(f, "toolbtnRec_ButtonClick", Nothing, Nothing)
+        TestRoot.Press(f, "toolbtnRec", 0)
         f.Close()
         Assert.Contains("保存が完了しました", said)
         Assert.Equal("5.000/3.000/500", Scalar(root, "SELECT CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = 'OV1'"))
@@ -456,114 +523,12 @@ Public Class OrdersTests
         f.Show()
         Ctl(Of ComboBox)(f, "cboKeyNo").SelectedItem = "4901000000001"
         Assert.Equal("0000000622", Ctl(Of TextBox)(f, "txtK2").Text)
-        Call_(f, "Button1_Click", Nothing, EventArgs.Empty)
+        Ctl(Of Button)(f, "Button1").PerformClick()
         Ctl(Of ComboBox)(f, "cboZ1").SelectedIndex = 1
-        Call_(f, "toolbtnRec_ButtonClick", Nothing, Nothing)
+        TestRoot.Press(f, "toolbtnRec", 0)
         f.Close()
         Assert.Contains("保存が完了しました", said)
         Assert.Equal("0.000/8.000/01/3,0.000/6.000//0", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', COALESCE(OD_STOCKOUT_CD, ''), '/', OL_SHIP_QUANT_TOTAL) ORDER BY OL_INDEX) FROM ORDERSHIP_DETAILS INNER JOIN ORDERSHIP_LIST ON OL_INDEX = OD_INDEX WHERE OD_USER_CD = 'ORDTEST' AND OD_LINE_NO = '1' AND OD_CHAIN_CD = '" & V6 & "'"))
-    End Sub
-
-    <Fact>
-    Public Sub SlipCorrectionDialogsEditThePackagesAndStoresOfTheLineAndHandThemBack()
-        Dim info As New clsShareInfo(root, V7, USR)
-        Dim c As New FrmV7OrderDataCorrect(info, 0)
-        c.Show()
-        Ctl(Of ComboBox)(c, "cboKeyItem1").Text = "0000000101"
-        Call_(c, "ProcEditButton")
-        Dim cell As GrapeCity.Win.MultiRow.Cell = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(c, "GcMultiRow1").Rows(0).Cells("Btn_Cell22")
-        Call_(c, "GcMultiRow1_CellContentClick", Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(c, "GcMultiRow1"), New GrapeCity.Win.MultiRow.CellEventArgs(0, cell.CellIndex, cell.Name, GrapeCity.Win.MultiRow.CellScope.Row))
-        c.Close()
-        Assert.Equal({"荷姿情報入力:"}, opened.ToArray)
-        Dim head As DataRow = TestRoot.Sql(root, "SELECT * FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT1'").Rows(0)
-        Dim line As DataRow = TestRoot.Sql(root, "SELECT * FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = 'OT1' AND OD_LINE_NO = '1'").Rows(0)
-        Dim packs As New DataSet, stores As New DataSet
-        packs.Tables.Add(TestRoot.Sql(root, "SELECT * FROM SHIP_PACKAGE_STYLE WHERE 1 = 0"))
-        stores.Tables.Add(TestRoot.Sql(root, "SELECT * FROM PICKING_ORDERSHIP_DETAILS WHERE 1 = 0"))
-        stores.Tables(0).Rows.Add(stores.Tables(0).NewRow.ItemArray)
-        For Each kv As String() In {({"POD_LINE_NO", "1"}), ({"POD_DELV_LINE_NO", "01"}), ({"POD_FINL_DELV_CD", "201"}), ({"POD_DELV_ORDER_QUANT", "10"}), ({"POD_DELV_SHIP_QUANT", "10"})}
-            stores.Tables(0).Rows(0)(kv(0)) = kv(1)
-        Next
-        Dim p As New FrmV7ShipPackStyleInfoInput(info, head, line, packs, 0, 1)
-        p.Show()
-        Call_(p, "btnRowAdd_Click", Nothing, EventArgs.Empty)
-        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(p, "GcMultiRow1")
-        Type_(grid, "Txt_Cell1", "L1")
-        Type_(grid, "Txt_Cell3", "10")
-        Call_(p, "SaveAs")
-        Assert.Equal(DialogResult.OK, p.DialogResult)
-        Dim r As DataRow = p.dsPackInfo.Tables(0).Rows(0)
-        Assert.Equal("OT1/1/01/L1/10", String.Join("/", r("SP_INDEX"), r("SP_INDEX_CHILD"), r("SP_LINE_NO"), r("SP_LOT_NUMBER"), CDec(r("SP_SHIP_PACK_QUANT")).ToString("0")))
-        p.Close()
-        Dim s As New FrmV7StoreInfoInput(info, head, line, stores, 0, 1, New IT2CommonLib.IT2EXHashTable)
-        s.Show()
-        grid = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(s, "GcMultiRow1")
-        Type_(grid, "Txt_Cell5", "7")
-        Call_(s, "SaveAs")
-        Assert.Equal("OK/7/3/7", s.DialogResult.ToString & "/" & String.Join("/", CDec(s.dsStoreInfo.Tables(0).Rows(0)("POD_DELV_SHIP_QUANT")).ToString("0"), CDec(s.dsStoreInfo.Tables(0).Rows(0)("POD_DELV_STOCKOUT_QUANT")).ToString("0"), s.valTotalShipQuant.ToString("0")))
-        s.Close()
-        Assert.Empty(said)
-    End Sub
-
-    <Fact>
-    Public Sub PhoneOrderEntryStoreAndPackageDialogsSaveAPickListAndPackagesThatTheSlipReopensWith()
-        Masters()
-        Dim info As New clsShareInfo(root, V7, USR)
-        Dim f As New FrmV7OrderDataCorrect(info, 1)
-        f.Show()
-        Ctl(Of ComboBox)(f, "cboKeyItem2").Text = "201:青山店"
-        Call_(f, "ProcAutoButton")
-        Ctl(Of TextBox)(f, "txtListCol1").Text = "20261215"
-        Ctl(Of TextBox)(f, "txtListCol2").Text = "20261218"
-        Ctl(Of TextBox)(f, "txtListCol6").Text = "青山店"
-        Dim line As DataRow = CType(Field(f, "DetailDrAry"), DataRow())(0), shown As DataRow = CType(Field(f, "DataSet1"), DataSet).Tables(0).Rows(0)
-        line("OD_ORDER_ITEM_CD") = "4901000000011" : line("OD_ITEM_NAME") = "りんごジュース" : line("OD_ORDER_QUANT") = 6 : line("OD_SHIP_QUANT") = 6
-        shown("Column1") = "4901000000011" : shown("Column6") = 6
-        inDialog = Sub(d)
-                       Dim g As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(d, "GcMultiRow1")
-                       Type_(g, "Cbo_Cell2", "201")
-                       Type_(g, "Txt_Cell4", "6")
-                       Type_(g, "Txt_Cell5", "4")
-                       Call_(d, "SaveAs")
-                   End Sub
-        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
-        Dim cell As GrapeCity.Win.MultiRow.Cell = grid.Rows(0).Cells("Btn_Cell18")
-        Call_(f, "GcMultiRow1_CellContentClick", grid, New GrapeCity.Win.MultiRow.CellEventArgs(0, cell.CellIndex, cell.Name, GrapeCity.Win.MultiRow.CellScope.Row))
-        Assert.Equal("4", CDec(line("OD_SHIP_QUANT")).ToString("0"))
-        inDialog = Sub(d)
-                       Dim g As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(d, "GcMultiRow1")
-                       Call_(d, "btnRowAdd_Click", Nothing, EventArgs.Empty)
-                       Type_(g, "Txt_Cell1", "L1")
-                       Type_(g, "Txt_Cell3", "4")
-                       Call_(d, "SaveAs")
-                   End Sub
-        cell = grid.Rows(0).Cells("Btn_Cell19")
-        Call_(f, "GcMultiRow1_CellContentClick", grid, New GrapeCity.Win.MultiRow.CellEventArgs(0, cell.CellIndex, cell.Name, GrapeCity.Win.MultiRow.CellScope.Row))
-        SetFlags(f, "editMeisai")
-        Call_(f, "ProcSaveButton")
-        f.Close()
-        Assert.Contains("保存が完了しました", said)
-        Assert.Equal("0000000500/青山店/201:6.000/4.000", Scalar(root, "SELECT CONCAT(POL_TRADE_NUMBER, '/', POL_DIRCT_DELV_NAME, '/', POD_FINL_DELV_CD, ':', POD_DELV_ORDER_QUANT, '/', POD_DELV_SHIP_QUANT) FROM PICKING_ORDERSHIP_LIST INNER JOIN PICKING_ORDERSHIP_DETAILS ON POD_INDEX = POL_INDEX WHERE POL_USER_CD = 'ORDTEST' AND POD_LINE_NO = (SELECT OD_LINE_NO FROM ORDERSHIP_DETAILS INNER JOIN ORDERSHIP_LIST ON OL_INDEX = OD_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500')"))
-        Assert.Equal("L1/4", Scalar(root, "SELECT CONCAT(SP_LOT_NUMBER, '/', CAST(SP_SHIP_PACK_QUANT AS SIGNED)) FROM SHIP_PACKAGE_STYLE INNER JOIN ORDERSHIP_LIST ON OL_INDEX = SP_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
-        Dim again As New FrmV7OrderDataCorrect(info, 1)
-        again.Show()
-        Ctl(Of ComboBox)(again, "cboKeyItem1").Text = "0000000500"
-        Ctl(Of ComboBox)(again, "cboKeyItem2").Text = "201:青山店"
-        Call_(again, "ProcEditButton")
-        Assert.Equal(1, CType(Field(again, "dsPickingData"), DataSet).Tables(0).Rows.Count)
-        SetFlags(again, "editMeisai", "blnDataChange", "FlagDetailChange")
-        Call_(again, "ProcSaveButton")
-        again.Close()
-        Assert.Equal("1/1/4.000", Scalar(root, "SELECT CONCAT((SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST'), '/', COUNT(*), '/', MAX(POD_DELV_SHIP_QUANT)) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'"))
-        Dim slip As String = Scalar(root, "SELECT OL_INDEX FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'")
-        Dim gone As New FrmV7OrderDataCorrect(info, 1)
-        gone.Show()
-        Ctl(Of ComboBox)(gone, "cboKeyItem1").Text = "0000000500"
-        Ctl(Of ComboBox)(gone, "cboKeyItem2").Text = "201:青山店"
-        Call_(gone, "ProcDeleteButton")
-        Call_(gone, "ProcSaveButton")
-        gone.Close()
-        Assert.Equal("0/0/0/0", Scalar(root, "SELECT CONCAT((SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'), '/', (SELECT COUNT(*) FROM SHIP_PACKAGE_STYLE WHERE SP_INDEX = '" & slip & "'), '/', (SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST'), '/', (SELECT COUNT(*) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'))"))
     End Sub
 
 End Class
