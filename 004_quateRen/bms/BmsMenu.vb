@@ -19,6 +19,8 @@ Public Module BmsMenu
     Public Sub Main(ByVal CmdArgs() As String)
         Dim processCtl As New IT2ProcessCtl.clsProcessCtl
         Try
+            'ツールバーのボタンを画面のツールバーの中に収める（Mono）
+            IT2CommonLib.clsToolBarFit.Use()
             Select Case processCtl.quateRenStartProc(2, True, False)
                 Case 5, 90
                     processCtl.setProcessActive(processCtl.getProcessNo2Name(2))

@@ -15,6 +15,8 @@ Public Module quateRen
         Dim fmGM As quateRenGM
         Dim blnInitError As Boolean
         Try
+            'ツールバーのボタンを画面のツールバーの中に収める（Mono）
+            IT2CommonLib.clsToolBarFit.Use()
 
             Dim fmTM As quateRenTM
             Dim blnProcCheckErrMsg As Boolean
