@@ -176,7 +176,6 @@ Partial Class FrmV7CamtDataOutput
         Me.ToolBar1.ShowToolTips = True
         Me.ToolBar1.Size = New System.Drawing.Size(60, 55)
         Me.ToolBar1.TabIndex = 4
-        Me.ToolBar1.Wrappable = False
         '
         'ToolBarButton1
         '

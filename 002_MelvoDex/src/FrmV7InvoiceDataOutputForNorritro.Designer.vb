@@ -64,7 +64,6 @@ Partial Class FrmV7InvoiceDataOutputForNorritro
         Me.ToolBar1.ShowToolTips = True
         Me.ToolBar1.Size = New System.Drawing.Size(60, 55)
         Me.ToolBar1.TabIndex = 0
-        Me.ToolBar1.Wrappable = False
         '
         'ToolBarButton1
         '

@@ -351,7 +351,6 @@ Partial Class FrmV7InvoiceOptionFixSend
         Me.ToolBar1.ShowToolTips = True
         Me.ToolBar1.Size = New System.Drawing.Size(60, 55)
         Me.ToolBar1.TabIndex = 6
-        Me.ToolBar1.Wrappable = False
         '
         'ToolBarButton1
         '

@@ -116,7 +116,6 @@ Partial Class FrmV7PainDataSend
         Me.ToolBar1.ShowToolTips = True
         Me.ToolBar1.Size = New System.Drawing.Size(60, 55)
         Me.ToolBar1.TabIndex = 3
-        Me.ToolBar1.Wrappable = False
         '
         'ToolBarButton1
         '

@@ -1533,7 +1533,6 @@ Partial Class FrmV7NonPackShipTrans
         Me.ctlToolBer_Exit.ShowToolTips = True
         Me.ctlToolBer_Exit.Size = New System.Drawing.Size(65, 55)
         Me.ctlToolBer_Exit.TabIndex = 16
-        Me.ctlToolBer_Exit.Wrappable = False
         '
         'tbbExit
         '
@@ -1557,7 +1556,6 @@ Partial Class FrmV7NonPackShipTrans
         Me.ToolBar2.ShowToolTips = True
         Me.ToolBar2.Size = New System.Drawing.Size(50, 55)
         Me.ToolBar2.TabIndex = 19
-        Me.ToolBar2.Wrappable = False
         '
         'toolbtnCan
         '

@@ -3536,7 +3536,6 @@ Partial Class FrmV7OrderDataCorrect
         Me.ToolBar6.ShowToolTips = True
         Me.ToolBar6.Size = New System.Drawing.Size(52, 55)
         Me.ToolBar6.TabIndex = 19
-        Me.ToolBar6.Wrappable = False
         '
         'ToolBarButton2
         '
@@ -3560,7 +3559,6 @@ Partial Class FrmV7OrderDataCorrect
         Me.ToolBar5.ShowToolTips = True
         Me.ToolBar5.Size = New System.Drawing.Size(52, 55)
         Me.ToolBar5.TabIndex = 20
-        Me.ToolBar5.Wrappable = False
         '
         'tbbSave
         '
@@ -3584,7 +3582,6 @@ Partial Class FrmV7OrderDataCorrect
         Me.ToolBar7.ShowToolTips = True
         Me.ToolBar7.Size = New System.Drawing.Size(65, 55)
         Me.ToolBar7.TabIndex = 21
-        Me.ToolBar7.Wrappable = False
         '
         'tbbClose
         '
@@ -3608,7 +3605,6 @@ Partial Class FrmV7OrderDataCorrect
         Me.ToolBar1.ShowToolTips = True
         Me.ToolBar1.Size = New System.Drawing.Size(76, 55)
         Me.ToolBar1.TabIndex = 22
-        Me.ToolBar1.Wrappable = False
         '
         'tbbAuto
         '
@@ -3632,7 +3628,6 @@ Partial Class FrmV7OrderDataCorrect
         Me.ToolBar2.ShowToolTips = True
         Me.ToolBar2.Size = New System.Drawing.Size(52, 55)
         Me.ToolBar2.TabIndex = 23
-        Me.ToolBar2.Wrappable = False
         '
         'tbbNew
         '
@@ -3656,7 +3651,6 @@ Partial Class FrmV7OrderDataCorrect
         Me.ToolBar3.ShowToolTips = True
         Me.ToolBar3.Size = New System.Drawing.Size(52, 55)
         Me.ToolBar3.TabIndex = 24
-        Me.ToolBar3.Wrappable = False
         '
         'tbbEdit
         '
@@ -3680,7 +3674,6 @@ Partial Class FrmV7OrderDataCorrect
         Me.ToolBar4.ShowToolTips = True
         Me.ToolBar4.Size = New System.Drawing.Size(52, 55)
         Me.ToolBar4.TabIndex = 25
-        Me.ToolBar4.Wrappable = False
         '
         'tbbDelete
         '
@@ -3711,7 +3704,6 @@ Partial Class FrmV7OrderDataCorrect
         Me.ToolBar9.ShowToolTips = True
         Me.ToolBar9.Size = New System.Drawing.Size(58, 55)
         Me.ToolBar9.TabIndex = 27
-        Me.ToolBar9.Wrappable = False
         '
         'ToolBarButton3
         '
@@ -3735,7 +3727,6 @@ Partial Class FrmV7OrderDataCorrect
         Me.ToolBar8.ShowToolTips = True
         Me.ToolBar8.Size = New System.Drawing.Size(58, 55)
         Me.ToolBar8.TabIndex = 26
-        Me.ToolBar8.Wrappable = False
         '
         'lblMessage1
         '

@@ -297,7 +297,6 @@ Partial Class FrmV7PackQuantInput
         Me.ToolBar3.ShowToolTips = True
         Me.ToolBar3.Size = New System.Drawing.Size(65, 55)
         Me.ToolBar3.TabIndex = 22
-        Me.ToolBar3.Wrappable = False
         '
         'tbbExit
         '
@@ -343,7 +342,6 @@ Partial Class FrmV7PackQuantInput
         Me.ToolBar2.ShowToolTips = True
         Me.ToolBar2.Size = New System.Drawing.Size(60, 55)
         Me.ToolBar2.TabIndex = 23
-        Me.ToolBar2.Wrappable = False
         '
         'tbbClear
         '

@@ -101,7 +101,6 @@ Partial Class FrmV7PickShipmentFixation
         Me.ctlToolBer.ShowToolTips = True
         Me.ctlToolBer.Size = New System.Drawing.Size(158, 55)
         Me.ctlToolBer.TabIndex = 14
-        Me.ctlToolBer.Wrappable = False
         '
         'toolbtnFix
         '
@@ -132,7 +131,6 @@ Partial Class FrmV7PickShipmentFixation
         Me.ctlToolBer2.ShowToolTips = True
         Me.ctlToolBer2.Size = New System.Drawing.Size(168, 55)
         Me.ctlToolBer2.TabIndex = 15
-        Me.ctlToolBer2.Wrappable = False
         '
         'toolbtnAllCheck
         '
@@ -163,7 +161,6 @@ Partial Class FrmV7PickShipmentFixation
         Me.toolbtnCancel.ShowToolTips = True
         Me.toolbtnCancel.Size = New System.Drawing.Size(60, 55)
         Me.toolbtnCancel.TabIndex = 19
-        Me.toolbtnCancel.Wrappable = False
         '
         'ToolBar2
         '

@@ -62,7 +62,6 @@ Partial Class FrmV7SetDeliverySlipNumber
         Me.ToolBar1.ShowToolTips = True
         Me.ToolBar1.Size = New System.Drawing.Size(65, 55)
         Me.ToolBar1.TabIndex = 36
-        Me.ToolBar1.Wrappable = False
         '
         'ToolBarButton1
         '

@@ -58,7 +58,6 @@ Partial Class FrmV7SetDeliverySlipNumberForNewTorleren
         Me.ToolBar1.ShowToolTips = True
         Me.ToolBar1.Size = New System.Drawing.Size(65, 55)
         Me.ToolBar1.TabIndex = 37
-        Me.ToolBar1.Wrappable = False
         '
         'ToolBarButton1
         '

@@ -265,7 +265,6 @@ Partial Class FrmV7ShipPackStyleInfoInput
         Me.ToolBar1.ShowToolTips = True
         Me.ToolBar1.Size = New System.Drawing.Size(55, 55)
         Me.ToolBar1.TabIndex = 34
-        Me.ToolBar1.Wrappable = False
         '
         'tbbSave
         '
@@ -288,7 +287,6 @@ Partial Class FrmV7ShipPackStyleInfoInput
         Me.ToolBar3.ShowToolTips = True
         Me.ToolBar3.Size = New System.Drawing.Size(55, 55)
         Me.ToolBar3.TabIndex = 33
-        Me.ToolBar3.Wrappable = False
         '
         'toolbtnCan
         '
@@ -312,7 +310,6 @@ Partial Class FrmV7ShipPackStyleInfoInput
         Me.ToolBar2.ShowToolTips = True
         Me.ToolBar2.Size = New System.Drawing.Size(65, 55)
         Me.ToolBar2.TabIndex = 32
-        Me.ToolBar2.Wrappable = False
         '
         'tbbDelete
         '
@@ -720,7 +717,6 @@ Partial Class FrmV7ShipPackStyleInfoInput
         Me.ToolBar4.ShowToolTips = True
         Me.ToolBar4.Size = New System.Drawing.Size(65, 55)
         Me.ToolBar4.TabIndex = 39
-        Me.ToolBar4.Wrappable = False
         '
         'tbbClose
         '

@@ -601,7 +601,6 @@ Partial Class FrmV7ShipPackageStyle
         Me.toolbtnCancel.ShowToolTips = True
         Me.toolbtnCancel.Size = New System.Drawing.Size(60, 55)
         Me.toolbtnCancel.TabIndex = 20
-        Me.toolbtnCancel.Wrappable = False
         '
         'ToolBar2
         '
@@ -633,7 +632,6 @@ Partial Class FrmV7ShipPackageStyle
         Me.ctlToolBer_Exit.ShowToolTips = True
         Me.ctlToolBer_Exit.Size = New System.Drawing.Size(65, 55)
         Me.ctlToolBer_Exit.TabIndex = 21
-        Me.ctlToolBer_Exit.Wrappable = False
         '
         'tbbExit
         '

@@ -359,7 +359,6 @@ Partial Public Class FrmV7ShipTrans
         Me.ctlToolBer_Exit.ShowToolTips = True
         Me.ctlToolBer_Exit.Size = New System.Drawing.Size(65, 55)
         Me.ctlToolBer_Exit.TabIndex = 16
-        Me.ctlToolBer_Exit.Wrappable = False
         '
         'tbbExit
         '

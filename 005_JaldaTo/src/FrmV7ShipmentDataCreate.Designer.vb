@@ -181,7 +181,6 @@ Partial Class FrmV7ShipmentDataCreate
         Me.ToolBar5.ShowToolTips = True
         Me.ToolBar5.Size = New System.Drawing.Size(150, 55)
         Me.ToolBar5.TabIndex = 30
-        Me.ToolBar5.Wrappable = False
         '
         'tbbPrint
         '
@@ -232,7 +231,6 @@ Partial Class FrmV7ShipmentDataCreate
         Me.ToolBar1.ShowToolTips = True
         Me.ToolBar1.Size = New System.Drawing.Size(170, 55)
         Me.ToolBar1.TabIndex = 28
-        Me.ToolBar1.Wrappable = False
         '
         'toolbtnNew2
         '
@@ -270,7 +268,6 @@ Partial Class FrmV7ShipmentDataCreate
         Me.ToolBar4.ShowToolTips = True
         Me.ToolBar4.Size = New System.Drawing.Size(60, 55)
         Me.ToolBar4.TabIndex = 27
-        Me.ToolBar4.Wrappable = False
         '
         'ToolBar2
         '
@@ -581,7 +578,6 @@ Partial Class FrmV7ShipmentDataCreate
         Me.ctlToolBar2.ShowToolTips = True
         Me.ctlToolBar2.Size = New System.Drawing.Size(168, 55)
         Me.ctlToolBar2.TabIndex = 31
-        Me.ctlToolBar2.Wrappable = False
         '
         'ToolBarButton1
         '

@@ -104,7 +104,6 @@ Partial Class FrmV7ShipmentFixation
         Me.ctlToolBer.ShowToolTips = True
         Me.ctlToolBer.Size = New System.Drawing.Size(158, 55)
         Me.ctlToolBer.TabIndex = 14
-        Me.ctlToolBer.Wrappable = False
         '
         'toolbtnFix
         '
@@ -135,7 +134,6 @@ Partial Class FrmV7ShipmentFixation
         Me.ctlToolBer2.ShowToolTips = True
         Me.ctlToolBer2.Size = New System.Drawing.Size(168, 55)
         Me.ctlToolBer2.TabIndex = 15
-        Me.ctlToolBer2.Wrappable = False
         '
         'toolbtnAllCheck
         '
@@ -166,7 +164,6 @@ Partial Class FrmV7ShipmentFixation
         Me.toolbtnCancel.ShowToolTips = True
         Me.toolbtnCancel.Size = New System.Drawing.Size(60, 55)
         Me.toolbtnCancel.TabIndex = 19
-        Me.toolbtnCancel.Wrappable = False
         '
         'ToolBar2
         '

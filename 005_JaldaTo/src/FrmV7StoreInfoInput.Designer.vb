@@ -271,7 +271,6 @@ Partial Class FrmV7StoreInfoInput
         Me.ToolBar2.ShowToolTips = True
         Me.ToolBar2.Size = New System.Drawing.Size(65, 55)
         Me.ToolBar2.TabIndex = 26
-        Me.ToolBar2.Wrappable = False
         '
         'tbbDelete
         '
@@ -294,7 +293,6 @@ Partial Class FrmV7StoreInfoInput
         Me.ToolBar1.ShowToolTips = True
         Me.ToolBar1.Size = New System.Drawing.Size(55, 55)
         Me.ToolBar1.TabIndex = 28
-        Me.ToolBar1.Wrappable = False
         '
         'tbbSave
         '
@@ -317,7 +315,6 @@ Partial Class FrmV7StoreInfoInput
         Me.ToolBar3.ShowToolTips = True
         Me.ToolBar3.Size = New System.Drawing.Size(55, 55)
         Me.ToolBar3.TabIndex = 27
-        Me.ToolBar3.Wrappable = False
         '
         'toolbtnCan
         '
@@ -852,7 +849,6 @@ Partial Class FrmV7StoreInfoInput
         Me.ToolBar4.ShowToolTips = True
         Me.ToolBar4.Size = New System.Drawing.Size(65, 55)
         Me.ToolBar4.TabIndex = 37
-        Me.ToolBar4.Wrappable = False
         '
         'tbbClose
         '

@@ -120,7 +120,6 @@ Partial Class FrmV7SubMenuPAC
         Me.ctlToolBar.ShowToolTips = True
         Me.ctlToolBar.Size = New System.Drawing.Size(65, 55)
         Me.ctlToolBar.TabIndex = 0
-        Me.ctlToolBar.Wrappable = False
         '
         'lblMenu
         '

@@ -87,7 +87,6 @@ Partial Class FrmV7SubMenuSHIandSHP
         Me.ctlToolBar.ShowToolTips = True
         Me.ctlToolBar.Size = New System.Drawing.Size(65, 55)
         Me.ctlToolBar.TabIndex = 41
-        Me.ctlToolBar.Wrappable = False
         '
         'tbbExit
         '

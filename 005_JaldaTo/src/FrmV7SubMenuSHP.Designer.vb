@@ -91,7 +91,6 @@ Partial Class FrmV7SubMenuSHP
         Me.ctlToolBar.ShowToolTips = True
         Me.ctlToolBar.Size = New System.Drawing.Size(65, 55)
         Me.ctlToolBar.TabIndex = 0
-        Me.ctlToolBar.Wrappable = False
         '
         'lblMenu
         '

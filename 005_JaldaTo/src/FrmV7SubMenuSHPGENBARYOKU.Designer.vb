@@ -79,7 +79,6 @@ Partial Class FrmV7SubMenuSHPGENBARYOKU
 		Me.ctlToolBar.ShowToolTips = True
 		Me.ctlToolBar.Size = New System.Drawing.Size(65, 55)
 		Me.ctlToolBar.TabIndex = 0
-		Me.ctlToolBar.Wrappable = False
 		'
 		'lblMenu
 		'

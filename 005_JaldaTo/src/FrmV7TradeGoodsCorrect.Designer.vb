@@ -736,7 +736,6 @@ Partial Class FrmV7TradeGoodsCorrect
         Me.ctlToolBer_Exit.ShowToolTips = True
         Me.ctlToolBer_Exit.Size = New System.Drawing.Size(65, 55)
         Me.ctlToolBer_Exit.TabIndex = 15
-        Me.ctlToolBer_Exit.Wrappable = False
         '
         'tbbExit
         '

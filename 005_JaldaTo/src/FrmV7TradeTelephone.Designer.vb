@@ -481,7 +481,6 @@ Partial Class FrmV7TradeTelephone
         Me.ToolBar3.ShowToolTips = True
         Me.ToolBar3.Size = New System.Drawing.Size(85, 55)
         Me.ToolBar3.TabIndex = 19
-        Me.ToolBar3.Wrappable = False
         '
         'ToolBarButton1
         '

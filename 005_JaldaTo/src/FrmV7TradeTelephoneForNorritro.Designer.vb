@@ -216,7 +216,6 @@ Partial Class FrmV7TradeTelephoneForNorritro
         Me.ToolBar5.ShowToolTips = True
         Me.ToolBar5.Size = New System.Drawing.Size(65, 55)
         Me.ToolBar5.TabIndex = 22
-        Me.ToolBar5.Wrappable = False
         'toolbtnClose
         Me.toolbtnClose.ImageIndex = 6
         Me.toolbtnClose.Name = "toolbtnClose"

@@ -398,7 +398,6 @@
         Me.ToolBar4.ShowToolTips = True
         Me.ToolBar4.Size = New System.Drawing.Size(65, 55)
         Me.ToolBar4.TabIndex = 43
-        Me.ToolBar4.Wrappable = False
         '
         'tbbClose
         '
@@ -466,7 +465,6 @@
         Me.ToolBar2.ShowToolTips = True
         Me.ToolBar2.Size = New System.Drawing.Size(70, 55)
         Me.ToolBar2.TabIndex = 40
-        Me.ToolBar2.Wrappable = False
         '
         'tbbDelete
         '

@@ -445,7 +445,6 @@ Partial Class FrmV7CoopItemMaster
         Me.ctlToolBar_Exit.ShowToolTips = True
         Me.ctlToolBar_Exit.Size = New System.Drawing.Size(65, 55)
         Me.ctlToolBar_Exit.TabIndex = 5
-        Me.ctlToolBar_Exit.Wrappable = False
         '
         'tbbExit
         '
@@ -469,7 +468,6 @@ Partial Class FrmV7CoopItemMaster
         Me.ctlToolBar.ShowToolTips = True
         Me.ctlToolBar.Size = New System.Drawing.Size(208, 55)
         Me.ctlToolBar.TabIndex = 4
-        Me.ctlToolBar.Wrappable = False
         '
         'tbbHome
         '

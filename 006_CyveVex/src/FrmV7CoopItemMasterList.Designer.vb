@@ -233,7 +233,6 @@ Partial Class FrmV7CoopItemMasterList
         Me.ctl_ToolBar_InsDel.ShowToolTips = True
         Me.ctl_ToolBar_InsDel.Size = New System.Drawing.Size(164, 55)
         Me.ctl_ToolBar_InsDel.TabIndex = 12
-        Me.ctl_ToolBar_InsDel.Wrappable = False
         '
         'tbbUpdate
         '
@@ -263,7 +262,6 @@ Partial Class FrmV7CoopItemMasterList
         Me.ctl_ToolBar_Print.ShowToolTips = True
         Me.ctl_ToolBar_Print.Size = New System.Drawing.Size(168, 55)
         Me.ctl_ToolBar_Print.TabIndex = 14
-        Me.ctl_ToolBar_Print.Wrappable = False
         '
         'tbbPrint
         '
@@ -302,7 +300,6 @@ Partial Class FrmV7CoopItemMasterList
         Me.ctl_ToolBar_check.ShowToolTips = True
         Me.ctl_ToolBar_check.Size = New System.Drawing.Size(164, 55)
         Me.ctl_ToolBar_check.TabIndex = 13
-        Me.ctl_ToolBar_check.Wrappable = False
         '
         'toolbtnAllCheck
         '
@@ -333,7 +330,6 @@ Partial Class FrmV7CoopItemMasterList
         Me.ctlToolBer_Exit.ShowToolTips = True
         Me.ctlToolBer_Exit.Size = New System.Drawing.Size(65, 55)
         Me.ctlToolBer_Exit.TabIndex = 15
-        Me.ctlToolBer_Exit.Wrappable = False
         '
         'tbbExit
         '

@@ -166,7 +166,6 @@ Partial Class FrmV7CoopOrderCoopMaster
         Me.ctlToolBar_Exit.ShowToolTips = True
         Me.ctlToolBar_Exit.Size = New System.Drawing.Size(65, 55)
         Me.ctlToolBar_Exit.TabIndex = 5
-        Me.ctlToolBar_Exit.Wrappable = False
         '
         'tbbExit
         '
@@ -190,7 +189,6 @@ Partial Class FrmV7CoopOrderCoopMaster
         Me.ctlToolBar.ShowToolTips = True
         Me.ctlToolBar.Size = New System.Drawing.Size(270, 55)
         Me.ctlToolBar.TabIndex = 4
-        Me.ctlToolBar.Wrappable = False
         '
         'tbbHome
         '

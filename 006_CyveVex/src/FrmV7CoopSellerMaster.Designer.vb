@@ -83,7 +83,6 @@ Partial Class FrmV7CoopSellerMaster
         Me.ctlToolBar_Exit.ShowToolTips = True
         Me.ctlToolBar_Exit.Size = New System.Drawing.Size(65, 55)
         Me.ctlToolBar_Exit.TabIndex = 9
-        Me.ctlToolBar_Exit.Wrappable = False
         '
         'tbbExit
         '
@@ -107,7 +106,6 @@ Partial Class FrmV7CoopSellerMaster
         Me.ctlToolBar.ShowToolTips = True
         Me.ctlToolBar.Size = New System.Drawing.Size(270, 55)
         Me.ctlToolBar.TabIndex = 8
-        Me.ctlToolBar.Wrappable = False
         '
         'tbbHome
         '

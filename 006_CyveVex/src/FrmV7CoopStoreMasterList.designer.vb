@@ -81,7 +81,6 @@ Partial Class FrmV7CoopStoreMasterList
         Me.ctl_ToolBar_InsDel.ShowToolTips = True
         Me.ctl_ToolBar_InsDel.Size = New System.Drawing.Size(164, 55)
         Me.ctl_ToolBar_InsDel.TabIndex = 12
-        Me.ctl_ToolBar_InsDel.Wrappable = False
         '
         'tbbUpdate
         '
@@ -111,7 +110,6 @@ Partial Class FrmV7CoopStoreMasterList
         Me.ctl_ToolBar_Print.ShowToolTips = True
         Me.ctl_ToolBar_Print.Size = New System.Drawing.Size(168, 55)
         Me.ctl_ToolBar_Print.TabIndex = 14
-        Me.ctl_ToolBar_Print.Wrappable = False
         '
         'tbbPrint
         '
@@ -211,7 +209,6 @@ Partial Class FrmV7CoopStoreMasterList
         Me.ctl_ToolBar_check.ShowToolTips = True
         Me.ctl_ToolBar_check.Size = New System.Drawing.Size(164, 55)
         Me.ctl_ToolBar_check.TabIndex = 13
-        Me.ctl_ToolBar_check.Wrappable = False
         '
         'toolbtnAllCheck
         '
@@ -242,7 +239,6 @@ Partial Class FrmV7CoopStoreMasterList
         Me.ctlToolBer_Exit.ShowToolTips = True
         Me.ctlToolBer_Exit.Size = New System.Drawing.Size(65, 55)
         Me.ctlToolBer_Exit.TabIndex = 15
-        Me.ctlToolBer_Exit.Wrappable = False
         '
         'tbbExit
         '
