@@ -81,18 +81,17 @@ Partial Public Class FrmV7SubMenu
             ' The flag is compared after ToUpper, so "true", "True" and "TRUE" all enable the
             ' option group.
             If scr.getExtraValueNonErr("INVOICE_OPTION_USE_FLAG").ToUpper.Equals("TRUE") Then
-                ' The option group is 100 high at y 350. Showing it adds 100 to the panel (380 to
-                ' 480) and 108 to the form (462 to 570).
-                Me.Height = 570
-                ctlPanel.Height = 480
+                ' The option group is the Designer's last row: the form keeps its Designer size
+                ' (as autoscaling made it).
                 GroupBox8.Visible = True
                 scr.setSimpleObjectProperty(Me.GroupBox8)
                 scr.setSimpleObjectProperty(Me.Button12)
                 scr.setSimpleObjectProperty(Me.Button13)
                 scr.setSimpleObjectProperty(Me.Button14)
             Else
-                Me.Height = 462
-                ctlPanel.Height = 380
+                ' Without it the panel and the form lose the group's height.
+                Me.Height -= GroupBox8.Height
+                ctlPanel.Height -= GroupBox8.Height
                 GroupBox8.Visible = False
             End If
 
