@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports JaldaTo
 Imports Xunit
 
@@ -10,20 +9,18 @@ Public Class MenuTests
     Private Const V7 As String = "4540000000002", USR As String = "MENUTEST"
     Private ReadOnly root As String = TestRoot.Lay("menu")
     Private ReadOnly opened As New List(Of String)
-    Private WithEvents answer As New Timer With {.Interval = 50, .Enabled = True}
+    Private ReadOnly answer As New Answerer
 
     Public Sub Dispose() Implements IDisposable.Dispose
         answer.Dispose()
     End Sub
 
-    Private Sub answer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles answer.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
-            If Not f.Visible Then Continue For
-            If f.GetType.Name = "MessageBoxForm" Then
-                CType(f.GetType.GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Button())(0).PerformClick()
-            ElseIf f.Modal Then
-                opened.Add(f.GetType.Name) : f.Close()
-            End If
+    ' 次に開く画面（型名）を opened に残して閉じる
+    Private Sub CloseOnOpen(ByVal ParamArray names() As String)
+        For Each n In names
+            answer.Steps(n) = Sub(f)
+                                  opened.Add(f.GetType.Name) : f.Close()
+                              End Sub
         Next
     End Sub
 
@@ -71,8 +68,9 @@ Public Class MenuTests
     Public Sub EachShownListButtonOpensItsPrintScreen(ByVal name As String)
         Dim got As New List(Of String)
         Using f = Menu(name, 0, 2)
+            Dim prints = GetType(FrmV7SubMenuSHI).Assembly.GetTypes.Where(Function(t) t.Name.StartsWith("FrmV7PrintOut")).Select(Function(t) t.Name).ToArray
             For Each b In Buttons(f).Where(Function(x) x.Text.EndsWith("リスト出力")).ToList
-                opened.Clear()
+                opened.Clear() : CloseOnOpen(prints)
                 b.PerformClick()
                 got.Add(b.Name & "=" & opened.FirstOrDefault)
             Next
@@ -82,6 +80,22 @@ Public Class MenuTests
         If name = "FrmV7SubMenuSHI" Then
             Assert.Subset(got.ToHashSet, New HashSet(Of String) From {"Button6=FrmV7PrintOutOrderPick", "Button9=FrmV7PrintOutDelvList", "Button13=FrmV7PrintOutProof", "Button14=FrmV7PrintOutPickProof", "Button15=FrmV7PrintOutPickList"})
         End If
+    End Sub
+
+    ' 請求/支払業務メニュー：請求鑑の枠が画面の中に見え、その三つのボタンが各画面を開く
+    <Fact>
+    Public Sub InvoiceMenuShowsItsInvoiceOptionGroupAndOpensItsScreens()
+        Using f As New MelvoDex.FrmV7SubMenu(New IT2ShareInfo.clsShareInfo(root, V7, USR))
+            f.Show()
+            Dim g = f.Controls.Find("GroupBox8", True)(0), p = f.Controls.Find("ctlPanel", True)(0)
+            Dim r = g.RectangleToScreen(g.ClientRectangle)
+            Assert.True(g.Visible AndAlso p.RectangleToScreen(p.ClientRectangle).Contains(r) AndAlso f.RectangleToScreen(f.ClientRectangle).Contains(r), r.ToString)
+            For Each b In {"Button12", "Button13", "Button14"}
+                CloseOnOpen("FrmV7InvoiceOptionFixSend", "FrmV7PrintOutInvoiceOption", "FrmV7InvoiceOptionDataOutput")
+                CType(f.Controls.Find(b, True)(0), Button).PerformClick()
+            Next
+        End Using
+        Assert.Equal({"FrmV7InvoiceOptionFixSend", "FrmV7PrintOutInvoiceOption", "FrmV7InvoiceOptionDataOutput"}, opened)
     End Sub
 
 End Class
