@@ -72,13 +72,13 @@ Partial Public Class FrmNonPackPreFixation
         Me.toolbtnAllClear = New ToolBarButton With {.Text = "全解除"}
         Me.toolbtnFix = New ToolBarButton With {.Text = "確定"}
         Me.toolbtnExit = New ToolBarButton With {.Text = "閉じる"}
-        Me.ctlToolBer = New ToolBar With {.Name = "ctlToolBer", .Dock = DockStyle.None, .Location = New Point(8, 4), .Size = New Size(160, 32), .ButtonSize = New Size(70, 26), .Appearance = ToolBarAppearance.Flat}
+        Me.ctlToolBer = New ToolBar With {.Name = "ctlToolBer", .Dock = DockStyle.None, .Location = New Point(8, 4), .Size = New Size(160, 36), .ButtonSize = New Size(70, 26), .Appearance = ToolBarAppearance.Flat}
         Me.ctlToolBer.Buttons.AddRange(New ToolBarButton() {Me.toolbtnTmpFix, Me.toolbtnRelease})
-        Me.ctlToolBer2 = New ToolBar With {.Name = "ctlToolBer2", .Dock = DockStyle.None, .Location = New Point(176, 4), .Size = New Size(160, 32), .ButtonSize = New Size(70, 26), .Appearance = ToolBarAppearance.Flat}
+        Me.ctlToolBer2 = New ToolBar With {.Name = "ctlToolBer2", .Dock = DockStyle.None, .Location = New Point(176, 4), .Size = New Size(160, 36), .ButtonSize = New Size(70, 26), .Appearance = ToolBarAppearance.Flat}
         Me.ctlToolBer2.Buttons.AddRange(New ToolBarButton() {Me.toolbtnAllCheck, Me.toolbtnAllClear})
-        Me.ToolBar2 = New ToolBar With {.Name = "ToolBar2", .Dock = DockStyle.None, .Location = New Point(344, 4), .Size = New Size(80, 32), .ButtonSize = New Size(70, 26), .Appearance = ToolBarAppearance.Flat}
+        Me.ToolBar2 = New ToolBar With {.Name = "ToolBar2", .Dock = DockStyle.None, .Location = New Point(344, 4), .Size = New Size(80, 36), .ButtonSize = New Size(70, 26), .Appearance = ToolBarAppearance.Flat}
         Me.ToolBar2.Buttons.Add(Me.toolbtnFix)
-        Me.ToolBar1 = New ToolBar With {.Name = "ToolBar1", .Dock = DockStyle.None, .Location = New Point(826, 4), .Size = New Size(80, 32), .ButtonSize = New Size(70, 26), .Appearance = ToolBarAppearance.Flat}
+        Me.ToolBar1 = New ToolBar With {.Name = "ToolBar1", .Dock = DockStyle.None, .Location = New Point(826, 4), .Size = New Size(80, 36), .ButtonSize = New Size(70, 26), .Appearance = ToolBarAppearance.Flat}
         Me.ToolBar1.Buttons.Add(Me.toolbtnExit)
         Me.pnlWhere.Controls.AddRange(New Control() {Me.ctlToolBer, Me.ctlToolBer2, Me.ToolBar2, Me.ToolBar1})
 
