@@ -98,4 +98,21 @@ Public Class MenuTests
         Assert.Equal({"FrmV7InvoiceOptionFixSend", "FrmV7PrintOutInvoiceOption", "FrmV7InvoiceOptionDataOutput"}, opened)
     End Sub
 
+    ' 現場力連携ファイル出力（SHI-G メニュー）：実行のメッセージの後も、クリックを受けるのはこの画面（Mono のモーダルの積み重ねの一番上）
+    <Fact>
+    Public Sub OutputScreenTakesClicksAfterItsRun()
+        Dim top As Object = Nothing, own As IntPtr
+        answer.Steps("FrmV7GenbaryokuFileOutput") = Sub(o)
+                                                        own = o.Handle
+                                                        CType(o.Controls.Find("Button1", True)(0), Button).PerformClick()
+                                                        top = CType(GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUIX11").GetField("ModalWindows", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), Stack).Peek()
+                                                        o.Close()
+                                                    End Sub
+        Using f = Menu("FrmV7SubMenuSHIGENBARYOKU", 0, 0)
+            CType(f.Controls.Find("Button5", True)(0), Button).PerformClick()
+        End Using
+        Assert.Contains("該当データはありません", answer.Said)
+        Assert.Equal(own, CType(top, IntPtr))
+    End Sub
+
 End Class
