@@ -61,7 +61,7 @@ Public Class clsThreadDisplay
         If Not IsNothing(Disp_Thread) Then
 
             Try
-                ' The Close above ends the worker's ShowDialog, whose loop then takes the form off
+                ' The Close above ends the worker's message loop (Application.Run), which takes the form off
                 ' Mono's modal stack (an abort leaves it there, and the screens take no more clicks).
                 ' Abort only a worker that does not end. Join waits until its Finally has released the form.
                 If Not Disp_Thread.Join(5000) Then Disp_Thread.Abort()      ' スレッドの中止
