@@ -483,12 +483,17 @@ Namespace IT2ScreenCtl
             Else
                 col = bindCol(txt.Name) : hash = CType(p2, IT2CommonLib.IT2EXHashTable) : op = If(p3 Is Nothing, "", CStr(p3))
             End If
-            If txt.Text.Trim <> "" Then addHash(hash, col, txt.Text, op)
+            If txt.Text.Trim <> "" Then addHash(hash, col, textValue(txt), op)
         End Sub
 
         Public Sub setDBWhereHashWithTextBoxForUpdate(ByVal txt As IT2CommonLib.IT2EXCtextBox, ByVal hash As IT2CommonLib.IT2EXHashTable, Optional ByVal op As String = "")
-            addHash(hash, bindCol(txt.Name), If(txt.Text.Trim = "", CObj(DBNull.Value), txt.Text), op)
+            addHash(hash, bindCol(txt.Name), If(txt.Text.Trim = "", CObj(DBNull.Value), textValue(txt)), op)
         End Sub
+
+        ' 数値の部品は書式（桁区切り）を除いた値
+        Private Function textValue(ByVal txt As IT2CommonLib.IT2EXCtextBox) As String
+            Return If(txt.TextMode = 1, txt.Text.Replace(",", ""), txt.Text)
+        End Function
 
         ''' 範囲条件 (From は >=、To は <=): (from, to, hash) / (from, 種別, to, 種別, hash)
         Public Sub setDBWhereHashWithComboBoxFromTo(ByVal cFrom As IT2CommonLib.IT2EXCcmbBox, ByVal p2 As Object, ByVal p3 As Object, Optional ByVal p4 As Object = Nothing, Optional ByVal p5 As IT2CommonLib.IT2EXHashTable = Nothing)
