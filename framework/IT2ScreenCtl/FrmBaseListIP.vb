@@ -31,9 +31,7 @@ Namespace IT2ScreenCtl
         Public Sub New()
             InitializeComponent()
             For i As Integer = 1 To PAGE_ROWS
-                Dim b As Button = CType(grpClaimList.Controls("btnColA" & i), Button)
-                b.Tag = "btnColA"
-                AddHandler b.Click, AddressOf btnCol_Click
+                AddHandler grpClaimList.Controls("btnColA" & i).Click, AddressOf btnCol_Click
             Next
         End Sub
 
