@@ -114,7 +114,6 @@ Namespace GrapeCity.Win.MultiRow
         Friend Shared Function FormatValue(v As Object, fmt As String) As String
             If v Is Nothing OrElse IsDBNull(v) Then Return ""
             If Not String.IsNullOrEmpty(fmt) Then
-                If TypeOf v Is String AndAlso IsNumeric(v) Then v = CDec(v)
                 Dim f = TryCast(v, IFormattable)
                 If f IsNot Nothing Then Return f.ToString(fmt, Nothing)
             End If
