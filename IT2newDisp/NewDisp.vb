@@ -3,7 +3,8 @@ Imports System.IO
 
 Module NewDisp
 
-    Private ReadOnly Wk As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "wk")
+    ' 画面は R & "\bin\IT2newDisp.exe" で起こす。Mono では \ が区切りにならず基底フォルダが R の上になるので、exe の場所から求める
+    Private ReadOnly Wk As String = Path.Combine(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location.Replace("\"c, Path.DirectorySeparatorChar)), "..", "wk")
 
     Private Function Running() As Boolean
         Return File.Exists(Path.Combine(Wk, "RunInOut")) OrElse File.Exists(Path.Combine(Wk, "RunPickMerge"))
