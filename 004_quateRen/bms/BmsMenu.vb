@@ -35,6 +35,7 @@ Public Module BmsMenu
                 End Using
             End If
 
+            AddHandler Application.ThreadException, AddressOf ITXP.ClsITX000.ScreenError
             Dim frmMenu As New FrmMenuV7(If(CmdArgs.Length > 0, CmdArgs(0), String.Empty), Not license.checkBmsLicense)
             frmMenu.ShowDialog()
             Dim strBack As String = frmMenu.p_strBackChain

@@ -12,6 +12,16 @@ Namespace Global.ITXP
 
         Public Sub New(ByVal objITZ99Z As ITZP.ClsITZ99Z)
             m_ITZ99Z = objITZ99Z
+            RemoveHandler Application.ThreadException, AddressOf ScreenError
+            AddHandler Application.ThreadException, AddressOf ScreenError
+        End Sub
+
+        ''' <summary>
+        ''' 画面が捕まえなかった例外（Load 中など）を知らせ、メニューは続ける。
+        ''' 受け手がないと Mono は Application.Exit に進み、メニューの終了確認（既定の答えで終了）を出す
+        ''' </summary>
+        Public Shared Sub ScreenError(ByVal sender As Object, ByVal e As System.Threading.ThreadExceptionEventArgs)
+            MsgBox("画面の処理に失敗しました" & vbCrLf & e.Exception.Message & vbCrLf & e.Exception.StackTrace, MsgBoxStyle.Critical, "quateRen/AE")
         End Sub
 
         ''' <summary>
