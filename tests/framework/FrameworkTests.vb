@@ -9,17 +9,23 @@ Imports Xunit
 Public Class FrameworkTests
     Implements IDisposable
 
-    Private Const V7 As String = "4540000000002", USR As String = "FW01"
+    Private Const V7 As String = "4540000000002", V6 As String = "4540000000001", USR As String = "FW01"
     Private ReadOnly root As String = TestRoot.Lay("fw")
     Private ReadOnly Info As New IT2ShareInfo.clsShareInfo(root, V7, USR)
     Private ReadOnly eng As clsBaseEngine = Info.DBECTL.getEngine("MASTER")
+    Private ReadOnly ans As New Answerer
 
     Public Sub New()
         TestRoot.Sql(root, "DELETE FROM RECEIVER_MASTER WHERE RM_USER_CD IN ('FW01', 'FW02') OR RM_CHAIN_CD = 'FWTR'")
+        For Each t As String In {"CREDITSALE_LIST WHERE CL", "INVOICE_SOURCE WHERE IS"}
+            TestRoot.Sql(root, "DELETE FROM " & t & "_USER_CD = '" & USR & "'")
+        Next
+        TestRoot.Sql(root, "DELETE FROM ITEM_MASTER WHERE IM_CHAIN_CD = '" & V7 & "' AND IM_ITEM_CD = '91200'")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         eng.engineStop()
+        ans.Dispose()
     End Sub
 
     Private Sub Store(ByVal user As String, ByVal code As String, ByVal name As String)
@@ -96,13 +102,8 @@ Public Class FrameworkTests
     End Sub
 
     ' ---- IT2CommonLib の入力コントロール ----
-    Private Shared Function Fire(ByVal c As Control, ByVal name As String, ByVal e As EventArgs) As EventArgs
-        GetType(Control).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
-        Return e
-    End Function
-
     Private Shared Function Refused(ByVal c As Control, ByVal ch As Char) As Boolean
-        Return CType(Fire(c, "OnKeyPress", New KeyPressEventArgs(ch)), KeyPressEventArgs).Handled
+        Return CType(TestRoot.Fire(c, "OnKeyPress", New KeyPressEventArgs(ch)), KeyPressEventArgs).Handled
     End Function
 
     <Fact>
@@ -113,7 +114,7 @@ Public Class FrameworkTests
         Assert.False(Refused(num, "5"c))
         Assert.False(Refused(num, ChrW(8)))
         num.Text = "1234.56"
-        Fire(num, "OnLeave", EventArgs.Empty)
+        TestRoot.Fire(num, "OnLeave", EventArgs.Empty)
         Assert.Equal("1,234.5", num.Text)
         Assert.Equal(1234.5D, num.ValueText)
         Dim code As New IT2EXCtextBox With {.AllowNumber = True, .AllowUpper = True}
@@ -132,12 +133,12 @@ Public Class FrameworkTests
         c.Items.AddRange({"01:個", "02:ケース", "10:箱"})
         Assert.True(Refused(c, "x"c))
         c.Text = "02"
-        Fire(c, "OnLeave", EventArgs.Empty)
+        TestRoot.Fire(c, "OnLeave", EventArgs.Empty)
         Assert.Equal(1, c.SelectedIndex)
         Assert.Equal("02", c.getSplitStringBf())
         Assert.Equal("ケース", c.getSplitStringAf())
         c.Text = "99"
-        Fire(c, "OnLeave", EventArgs.Empty)
+        TestRoot.Fire(c, "OnLeave", EventArgs.Empty)
         Assert.Equal("99", c.Text)
     End Sub
 
@@ -193,6 +194,147 @@ Public Class FrameworkTests
         Assert.Equal(0, eng.executeSQL(New clsSQLEdit().makeSQLUpdate(def, setHash, where)))
         Assert.Equal({"001=店A", "002=店B'改"}, Names())
         Assert.Equal("他社", TestRoot.Sql(root, "SELECT RM_DELV_NAME FROM RECEIVER_MASTER WHERE RM_USER_CD = 'FW02'").Rows(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub DetailScreenSavesANumberOfFourDigitsAndShowsItAgain()
+        Using f As New CyveVex.FrmV7ItemMaster(Info)
+            f.Show()
+            TestRoot.Ctl(Of ComboBox)(f, "cmbOrd_Itmcd").Text = "91200" : TestRoot.Ctl(Of ComboBox)(f, "cmbGtin").Text = "4901234591206"
+            TestRoot.Press(f, "ctlToolBar", 1)
+            TestRoot.Ctl(Of TextBox)(f, "txtItemNM").Text = "みかん"
+            Dim price As IT2EXCtextBox = TestRoot.Ctl(Of IT2EXCtextBox)(f, "txtOrgnlPrice")
+            price.Text = "1200"
+            TestRoot.Fire(price, "OnLeave", EventArgs.Empty)
+            Assert.Equal("1,200", price.Text)
+            TestRoot.Ctl(Of ComboBox)(f, "cmbItem_Cdtype").SelectedIndex = 0 : TestRoot.Ctl(Of ComboBox)(f, "cmbUnitCD").SelectedIndex = 0
+            TestRoot.Press(f, "ctlToolBar", 3)
+            Assert.Equal("1200.00", TestRoot.Scalar(root, "SELECT IM_ORIGNL_PRICE FROM ITEM_MASTER WHERE IM_CHAIN_CD = '" & V7 & "' AND IM_ITEM_CD = '91200'"))
+            TestRoot.Ctl(Of ComboBox)(f, "cmbOrd_Itmcd").Text = "91200" : TestRoot.Ctl(Of ComboBox)(f, "cmbGtin").Text = "4901234591206"
+            TestRoot.Press(f, "ctlToolBar", 2)
+            Assert.Equal(1200D, price.ValueText)
+        End Using
+    End Sub
+
+    ' 請求・支払業務：請求ファイル入力で売掛を作り、請求予定一覧で印刷の印を外し、詳細を開く。開いた画面が読込みに失敗しても、メインメニューは開いたまま
+    <Fact>
+    Public Sub InvoicePlanListTogglesTicksAndAFailingDetailLeavesTheMainMenuOpen()
+        Dim last As Date = New Date(Now.Year, Now.Month, 1).AddDays(-1)
+        Dim csv As String = Path.Combine(root, "wk", "cl.csv")
+        File.WriteAllLines(csv, {"P01,本部,S01,一号店,N1," & last.ToString("yyyyMM10") & ",8000,640,08,8", "P01,本部,S02,二号店,N2," & last.ToString("yyyyMM12") & ",1500,120,08,8"}, Encoding.GetEncoding("Shift_JIS"))
+        File.Delete(Path.Combine(root, "xml", V6, "DISP_FrmInvoiceCorrect.xml"))
+        Dim v6Info As New IT2ShareInfo.clsShareInfo(root, V6, USR)
+        Dim blnErr As Boolean
+        quateRen.quateRen.ITZ99Z = New ITZP.ClsITZ99Z(blnErr)
+        With quateRen.quateRen.ITZ99Z
+            .p_ITZ09E = New ITZP.ClsITZ09E(quateRen.quateRen.ITZ99Z, Path.Combine(root, "conf"))
+            .p_ITZ09C = New ITZP.ClsITZ09C(.p_ITZ09E)
+            .p_ITZ09D = New ITZP.ClsITZ09D(Path.Combine(root, "conf"))
+            .p_ITZ09F = New ITZP.ClsITZ09F(quateRen.quateRen.ITZ99Z)
+            .p_ITZ09E.GetConfFile()
+        End With
+        Dim ticks As New List(Of Boolean), menuOpen As Boolean
+        ans.Expected.AddRange({"ファイル入力が完了しました", "画面定義ファイルが存在しません"})
+        ans.Steps("quateRenGM") = Sub(gm)
+                                      ITXP.ClsITX000.ShowScreen(New ITXP.ClsITX000(quateRen.quateRen.ITZ99Z).CreateFromButton("quateRenGM", "Button8", v6Info))
+                                      menuOpen = gm.Visible AndAlso Not ans.Said.Any(Function(m) m.Contains("終了します"))
+                                      gm.Close()
+                                  End Sub
+        ans.Steps("ClsITX010") = Sub(m)
+                                     TestRoot.Ctl(Of Button)(m, "Button2").PerformClick()
+                                     TestRoot.Ctl(Of Button)(m, "Button1").PerformClick()
+                                     m.Close()
+                                 End Sub
+        ans.Steps("FrmInvoiceFixDataInput") = Sub(f)
+                                                  TestRoot.Ctl(Of RadioButton)(f, "rdoNonEDINew").Checked = True
+                                                  TestRoot.Ctl(Of TextBox)(f, "txtInFile").Text = csv
+                                                  TestRoot.Ctl(Of Button)(f, "Button1").PerformClick()
+                                                  f.Close()
+                                              End Sub
+        ans.Steps("FrmInvoiceList") = Sub(f)
+                                          Try
+                                              TestRoot.Ctl(Of Button)(f, "btnSearch").PerformClick()
+                                              For Each n As String In {"chkColI1", "chkColI2"}
+                                                  Dim chk As CheckBox = TestRoot.Ctl(Of CheckBox)(f, n)
+                                                  TestRoot.Fire(chk, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                                                  TestRoot.Fire(chk, "OnClick", EventArgs.Empty)
+                                                  ticks.Add(chk.Checked)
+                                              Next
+                                              TestRoot.Press(f, "ToolBar2", 0)
+                                              Dim detail As Button = TestRoot.Ctl(Of Button)(f, "btnColA1")
+                                              Assert.Equal("詳細", detail.Text)
+                                              Assert.False(detail.Bounds.IntersectsWith(TestRoot.Ctl(Of TextBox)(f, "txtColA1").Bounds))
+                                              detail.PerformClick()
+                                          Finally
+                                              f.Close()
+                                          End Try
+                                      End Sub
+        ans.Steps("FrmInvoiceCorrect") = Sub(f) f.Close()
+        Using gm As New quateRen.quateRenGM("TITLE")
+            gm.ShowDialog()
+        End Using
+        Assert.Equal({False, False}, ticks)
+        Assert.True(menuOpen, String.Join("|", ans.Said))
+        Assert.Contains("印刷対象データが選択されていません", ans.Said)
+        Assert.Contains(ans.Said, Function(m) m.StartsWith("画面の処理に失敗しました") AndAlso m.Contains("画面定義ファイルが存在しません"))
+    End Sub
+
+    ' 請求予定データ作成：請求ファイル入力の支払法人コードは入れたとおりに出て、その法人を押すと計上部署が並ぶ
+    <Fact>
+    Public Sub InvoiceSchedulePayerShowsItsCodeAndDrillsDownToItsStores()
+        Dim csv As String = Path.Combine(root, "wk", "is.csv")
+        File.WriteAllLines(csv, {"100001,本部支払,201,一号店,N0000001," & Now.ToString("yyyyMM01") & ",8000,640,08,8", "100001,本部支払,202,二号店,N0000002," & Now.ToString("yyyyMM02") & ",5000,400,08,8"}, Encoding.GetEncoding("Shift_JIS"))
+        Dim payer As String = Nothing, stores As Integer = -1
+        ans.Expected.Add("ファイル入力が完了しました")
+        ans.Steps("FrmV7SubMenu") = Sub(m)
+                                        TestRoot.Ctl(Of Button)(m, "Button2").PerformClick()
+                                        TestRoot.Ctl(Of Button)(m, "Button1").PerformClick()
+                                        m.Close()
+                                    End Sub
+        ans.Steps("FrmV7InvoiceDataInput") = Sub(f)
+                                                 TestRoot.Ctl(Of RadioButton)(f, "rdoNonEDINew").Checked = True
+                                                 TestRoot.Ctl(Of TextBox)(f, "txtInFile").Text = csv
+                                                 TestRoot.Ctl(Of Button)(f, "Button1").PerformClick()
+                                                 f.Close()
+                                             End Sub
+        ans.Steps("frmV7InvoiceListGeneral") = Sub(f)
+                                                   Dim g As GrapeCity.Win.MultiRow.GcMultiRow = TestRoot.Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRHojinList")
+                                                   payer = g.Rows(0).Cells("Txt_Cell1").DisplayText
+                                                   Dim btn As GrapeCity.Win.MultiRow.Cell = g.Rows(0).Cells("Btn_Cell4")
+                                                   TestRoot.Fire(g, "OnCellContentClick", New GrapeCity.Win.MultiRow.CellEventArgs(0, btn.CellIndex, btn.Name, GrapeCity.Win.MultiRow.CellScope.Row))
+                                                   stores = TestRoot.Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRKeizyoList").RowCount
+                                                   f.Close()
+                                               End Sub
+        Using m As New MelvoDex.FrmV7SubMenu(Info)
+            m.ShowDialog()
+        End Using
+        Assert.Equal("100001", payer)
+        Assert.Equal(2, stores)
+    End Sub
+
+    ' 処理中表示：画面と同じく R\bin\IT2newDisp.exe を起こすと、wk\RunInOut がある間は出ていて、消えれば閉じる
+    <Fact>
+    Public Sub ProgressDisplayStaysWhileTheRunFileExists()
+        Dim build As String = Environment.GetEnvironmentVariable("AE_BUILD_DIR")
+        Dim exe As String = If(String.IsNullOrEmpty(build), Path.Combine(TestRoot.Top, "IT2newDisp", "bin", "Debug"), Path.Combine(build, "bin", "IT2newDisp", "Debug"))
+        File.Copy(Path.Combine(exe, "IT2newDisp.exe"), Path.Combine(root, "bin", "IT2newDisp.exe"), True)
+        File.WriteAllText(Path.Combine(root, "xml", "NewDisplay.xml"), "<NewDisplay />")
+        Dim running = Function() Directory.GetDirectories("/proc").Any(Function(d)
+                                                                              Try
+                                                                                  Dim cmd As String = File.ReadAllText(Path.Combine(d, "cmdline"))
+                                                                                  Return cmd.Contains(root) AndAlso cmd.Contains("IT2newDisp.exe")
+                                                                              Catch ex As Exception
+                                                                                  Return False
+                                                                              End Try
+                                                                          End Function)
+        Dim v6Info As New IT2ShareInfo.clsShareInfo(root, V6, USR)
+        Assert.Null(IT2InOutCtl.clsThreadDisplay.StartFor(v6Info))
+        Threading.Thread.Sleep(2500)
+        Assert.True(running())
+        IT2InOutCtl.clsThreadDisplay.EndFor(v6Info, Nothing)
+        Dim t As Date = Now.AddSeconds(5)
+        While running() AndAlso Now < t : Threading.Thread.Sleep(200) : End While
+        Assert.False(running())
     End Sub
 
     ' ---- IT2InOutCtl ----
