@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports System.Text
 Imports IT2CommonLib
 Imports IT2DBEngine
@@ -216,6 +215,22 @@ Public Class FrameworkTests
         End Using
     End Sub
 
+    ' 請求・支払業務のメニューで、請求ファイル入力（Button2）に EDI 外の新規 csv を入れ、次に一覧（Button1）を開く
+    Private Sub InputThenList(ByVal menu As String, ByVal input As String, ByVal csv As String)
+        ans.Expected.Add("ファイル入力が完了しました")
+        ans.Steps(menu) = Sub(m)
+                              TestRoot.Ctl(Of Button)(m, "Button2").PerformClick()
+                              TestRoot.Ctl(Of Button)(m, "Button1").PerformClick()
+                              m.Close()
+                          End Sub
+        ans.Steps(input) = Sub(f)
+                               TestRoot.Ctl(Of RadioButton)(f, "rdoNonEDINew").Checked = True
+                               TestRoot.Ctl(Of TextBox)(f, "txtInFile").Text = csv
+                               TestRoot.Ctl(Of Button)(f, "Button1").PerformClick()
+                               f.Close()
+                           End Sub
+    End Sub
+
     ' 請求・支払業務：請求ファイル入力で売掛を作り、請求予定一覧で印刷の印を外し、詳細を開く。開いた画面が読込みに失敗しても、メインメニューは開いたまま
     <Fact>
     Public Sub InvoicePlanListTogglesTicksAndAFailingDetailLeavesTheMainMenuOpen()
@@ -234,23 +249,13 @@ Public Class FrameworkTests
             .p_ITZ09E.GetConfFile()
         End With
         Dim ticks As New List(Of Boolean), menuOpen As Boolean
-        ans.Expected.AddRange({"ファイル入力が完了しました", "画面定義ファイルが存在しません"})
+        ans.Expected.Add("画面定義ファイルが存在しません")
         ans.Steps("quateRenGM") = Sub(gm)
                                       ITXP.ClsITX000.ShowScreen(New ITXP.ClsITX000(quateRen.quateRen.ITZ99Z).CreateFromButton("quateRenGM", "Button8", v6Info))
                                       menuOpen = gm.Visible AndAlso Not ans.Said.Any(Function(m) m.Contains("終了します"))
                                       gm.Close()
                                   End Sub
-        ans.Steps("ClsITX010") = Sub(m)
-                                     TestRoot.Ctl(Of Button)(m, "Button2").PerformClick()
-                                     TestRoot.Ctl(Of Button)(m, "Button1").PerformClick()
-                                     m.Close()
-                                 End Sub
-        ans.Steps("FrmInvoiceFixDataInput") = Sub(f)
-                                                  TestRoot.Ctl(Of RadioButton)(f, "rdoNonEDINew").Checked = True
-                                                  TestRoot.Ctl(Of TextBox)(f, "txtInFile").Text = csv
-                                                  TestRoot.Ctl(Of Button)(f, "Button1").PerformClick()
-                                                  f.Close()
-                                              End Sub
+        InputThenList("ClsITX010", "FrmInvoiceFixDataInput", csv)
         ans.Steps("FrmInvoiceList") = Sub(f)
                                           Try
                                               TestRoot.Ctl(Of Button)(f, "btnSearch").PerformClick()
@@ -285,18 +290,7 @@ Public Class FrameworkTests
         Dim csv As String = Path.Combine(root, "wk", "is.csv")
         File.WriteAllLines(csv, {"100001,本部支払,201,一号店,N0000001," & Now.ToString("yyyyMM01") & ",8000,640,08,8", "100001,本部支払,202,二号店,N0000002," & Now.ToString("yyyyMM02") & ",5000,400,08,8"}, Encoding.GetEncoding("Shift_JIS"))
         Dim payer As String = Nothing, stores As Integer = -1
-        ans.Expected.Add("ファイル入力が完了しました")
-        ans.Steps("FrmV7SubMenu") = Sub(m)
-                                        TestRoot.Ctl(Of Button)(m, "Button2").PerformClick()
-                                        TestRoot.Ctl(Of Button)(m, "Button1").PerformClick()
-                                        m.Close()
-                                    End Sub
-        ans.Steps("FrmV7InvoiceDataInput") = Sub(f)
-                                                 TestRoot.Ctl(Of RadioButton)(f, "rdoNonEDINew").Checked = True
-                                                 TestRoot.Ctl(Of TextBox)(f, "txtInFile").Text = csv
-                                                 TestRoot.Ctl(Of Button)(f, "Button1").PerformClick()
-                                                 f.Close()
-                                             End Sub
+        InputThenList("FrmV7SubMenu", "FrmV7InvoiceDataInput", csv)
         ans.Steps("frmV7InvoiceListGeneral") = Sub(f)
                                                    Dim g As GrapeCity.Win.MultiRow.GcMultiRow = TestRoot.Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRHojinList")
                                                    payer = g.Rows(0).Cells("Txt_Cell1").DisplayText
