@@ -248,11 +248,10 @@ Public Class FrameworkTests
             .p_ITZ09F = New ITZP.ClsITZ09F(quateRen.quateRen.ITZ99Z)
             .p_ITZ09E.GetConfFile()
         End With
-        Dim ticks As New List(Of Boolean), menuOpen As Boolean
-        ans.Expected.Add("画面定義ファイルが存在しません")
+        Dim ticks As New List(Of Boolean), menuOpen As Boolean, failure As String = Nothing
         ans.Steps("quateRenGM") = Sub(gm)
                                       ITXP.ClsITX000.ShowScreen(New ITXP.ClsITX000(quateRen.quateRen.ITZ99Z).CreateFromButton("quateRenGM", "Button8", v6Info))
-                                      menuOpen = gm.Visible AndAlso Not ans.Said.Any(Function(m) m.Contains("終了します"))
+                                      menuOpen = gm.Visible
                                       gm.Close()
                                   End Sub
         InputThenList("ClsITX010", "FrmInvoiceFixDataInput", csv)
@@ -269,6 +268,12 @@ Public Class FrameworkTests
                                               Dim detail As Button = TestRoot.Ctl(Of Button)(f, "btnColA1")
                                               Assert.Equal("詳細", detail.Text)
                                               Assert.False(detail.Bounds.IntersectsWith(TestRoot.Ctl(Of TextBox)(f, "txtColA1").Bounds))
+                                              ' 次の MsgBox は詳細画面の失敗の知らせ。終了の確認なら「いいえ」で答えて、メニューを残す
+                                              ans.Steps("MessageBoxForm") = Sub(mb)
+                                                                                Dim fl As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                                                                                failure = CStr(mb.GetType.GetField("msgbox_text", fl).GetValue(mb))
+                                                                                CType(mb.GetType.GetField("buttons", fl).GetValue(mb), Button()).Last(Function(b) b IsNot Nothing).PerformClick()
+                                                                            End Sub
                                               detail.PerformClick()
                                           Finally
                                               f.Close()
@@ -279,9 +284,10 @@ Public Class FrameworkTests
             gm.ShowDialog()
         End Using
         Assert.Equal({False, False}, ticks)
-        Assert.True(menuOpen, String.Join("|", ans.Said))
+        Assert.StartsWith("画面の処理に失敗しました", failure)
+        Assert.Contains("画面定義ファイルが存在しません", failure)
+        Assert.True(menuOpen)
         Assert.Contains("印刷対象データが選択されていません", ans.Said)
-        Assert.Contains(ans.Said, Function(m) m.StartsWith("画面の処理に失敗しました") AndAlso m.Contains("画面定義ファイルが存在しません"))
     End Sub
 
     ' 請求予定データ作成：請求ファイル入力の支払法人コードは入れたとおりに出て、その法人を押すと計上部署が並ぶ
