@@ -13,9 +13,13 @@ Public Module Scheduler
             Dim ITZ99Z As New ITZP.ClsITZ99Z(blnInitError)
             If blnInitError Then Throw New ApplicationException("設定ファイルを読み込めません（..\conf）")
             Dim Info As New IT2ShareInfo.clsShareInfo(ITZ99Z.Combine("..", String.Empty), CmdArgs(0), IT2BmsMenu.BmsMenu.FirstVendor(ITZ99Z.p_ITZ09D, CmdArgs(0)))
-            ' チェーンのライセンス（未登録なら試用期間内）はメニューからの選択と同じく要る（BMS対応チェーンはBMSメニューと同じく試用版で動く）
+            ' チェーンのライセンス（未登録なら試用期間内）はメニューからの選択と同じく要る（BMS対応チェーンはBMSメニューと同じく試用版で動く）。
+            ' 無ければ受信せず、終了コード 1 で終わる（無人の起動なので、答えを待つ画面は出さない）
             Dim datLimit As Date, license As New PriroTia.clsLicenseCheck
-            If Info.CHAIN_BMS_SYSTEM <> 7 AndAlso Not (license.checkChainLicense(CmdArgs(0)) OrElse license.checkChainTrialLimit(CmdArgs(0), datLimit)) Then Throw New ApplicationException("試用版期限を超過してます。利用出来ません。")
+            If Info.CHAIN_BMS_SYSTEM <> 7 AndAlso Not (license.checkChainLicense(CmdArgs(0)) OrElse license.checkChainTrialLimit(CmdArgs(0), datLimit)) Then
+                Environment.ExitCode = 1
+                Exit Try
+            End If
             Dim frm As Object
             If Info.CHAIN_BMS_SYSTEM = 7 Then frm = New BrariLio.FrmV7Receive(Info) Else frm = New BrariLio.frmReceive(Info)
             If frm.SetScheduler() Then frm.ReceiveProc(False)

@@ -78,8 +78,8 @@ Public Class ReceiveTests
         End Using
     End Sub
 
-    'スケジューラと同じく IT2Scheduler.exe をチェーンコード付きで（テスト用ルートの bin から）起動し、終わりを待つ
-    Private Sub Schedule(ByVal chain As String)
+    'スケジューラと同じく IT2Scheduler.exe をチェーンコード付きで（テスト用ルートの bin から）起動し、終わりを待って終了コードを返す
+    Private Function Schedule(ByVal chain As String) As Integer
         For Each f As String In Directory.GetFiles(Built(Path.Combine("004_quateRen", "scheduler"), "IT2Scheduler"))
             File.Copy(f, Path.Combine(root, "bin", Path.GetFileName(f)), True)
         Next
@@ -87,9 +87,9 @@ Public Class ReceiveTests
             Dim ended As Boolean = p.WaitForExit(90000)
             If Not ended Then p.Kill()
             Assert.True(ended, "IT2Scheduler が終わらない（メッセージ待ち）")
-            Assert.Equal(0, p.ExitCode)
+            Return p.ExitCode
         End Using
-    End Sub
+    End Function
 
     <Fact>
     Public Sub TwoOrderFilesLandInTables()
@@ -209,15 +209,26 @@ Public Class ReceiveTests
         StartServer()
         Vendor(V7) : Vendor(V6)
         Put("ORD/ORD_S.csv", Order("6001", 1), Order("6001", 2))
-        Schedule(V7)
+        Assert.Equal(0, Schedule(V7))
         Assert.Equal(2L, Count("SELECT COUNT(*) FROM ORDERSHIP_DETAILS WHERE OD_TRADE_NUMBER = '6001' AND OD_CHAIN_CD = '" & V7 & "' AND OD_USER_CD = 'RCVTEST'"))
         Assert.True(File.Exists(Path.Combine(root, "wk", "data", "Backup", "ORD_S.csv")))
         Put("ORD_S6.csv", Order("6002", 1))
-        Schedule(V6)
+        Assert.Equal(0, Schedule(V6))
         Assert.Equal(1L, Count("SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_TRADE_NUMBER = '6002' AND OL_CHAIN_CD = '" & V6 & "' AND OL_USER_CD = 'RCVTEST'"))
         Assert.True(File.Exists(Path.Combine(root, "wk", "data", "Backup", "ORD_S6.csv")))
         'スケジューラ起動の印は終わりに消える
         Assert.False(File.Exists(Path.Combine(root, "wk", "IT1iteran.pid")))
+    End Sub
+
+    <Fact>
+    Public Sub ScheduledStartRefusesAChainPastItsTrial()
+        StartServer()
+        Vendor(V6)
+        File.WriteAllText(Path.Combine(root, "conf", "IT2License.xml"), "<LicenseConfiguration><LicenseConf><KUBUN>TRIAL</KUBUN><KEY1>" & V6 & "</KEY1><VALUE>20200101</VALUE></LicenseConf></LicenseConfiguration>")
+        Put("ORD_S6.csv", Order("6003", 1))
+        Assert.Equal(1, Schedule(V6))
+        Assert.Equal(0L, Count("SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_TRADE_NUMBER = '6003'"))
+        Assert.True(File.Exists(Path.Combine(edi, "outbox", "ORD_S6.csv")))
     End Sub
 
 End Class
