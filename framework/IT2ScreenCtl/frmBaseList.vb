@@ -1,7 +1,7 @@
 Namespace IT2ScreenCtl
 
     ''' 一覧画面の基本: 期間(GrpWhereDate)で検索し、絞込コンボ(GrpWhereAdd)で絞った行を grpList に15行ずつ表示する。
-    ''' 行の詳細ボタン(btnColA1..)で gotoDetailsForm(txtColA の値) を呼ぶ。
+    ''' 行の詳細ボタン(btnColA1..、txtColA の右端の上)で gotoDetailsForm(txtColA の値) を呼ぶ。
     Partial Public Class frmBaseList
 
         Protected Const PAGE_ROWS As Integer = 15
@@ -21,6 +21,7 @@ Namespace IT2ScreenCtl
             For i As Integer = 1 To PAGE_ROWS
                 Dim b As Button = CType(grpList.Controls("btnColA" & i), Button)
                 b.Tag = "btnColA"
+                b.BringToFront() '行の txtColA の右端に重ねて見せる
                 AddHandler b.Click, AddressOf btnCol_Click
             Next
         End Sub

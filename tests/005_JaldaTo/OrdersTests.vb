@@ -207,6 +207,9 @@ Public Class OrdersTests
         Ctl(Of TextBox)(f, "txtDateFrom").Text = "20261218"
         f.SearchButtonClick()
         Assert.Equal({"0000000601", "未確定", "3"}, {"txtColA1", "txtColB1", "txtColH1"}.Select(Function(n) Ctl(Of TextBox)(f, n).Text).ToArray)
+        ' 行の 詳細 は見えている（その真ん中をクリックすると、取引番号の欄でなくボタンに当たる）
+        Dim detail As Button = Ctl(Of Button)(f, "btnColA1")
+        Assert.Same(detail, detail.Parent.GetChildAtPoint(New Point(detail.Left + detail.Width \ 2, detail.Top + detail.Height \ 2)))
         f.Close()
     End Sub
 
