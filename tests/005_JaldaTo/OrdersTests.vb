@@ -159,7 +159,7 @@ Public Class OrdersTests
         Dim f As New FrmV7PickDiffOrderShipList(New clsShareInfo(root, V7, USR))
         f.Show()
         Ctl(Of TextBox)(f, "txtDateFrom").Text = "20261218"
-        f.SearchButtonClick()
+        Ctl(Of Button)(f, "btnSearch").PerformClick()
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
         Dim names As String = String.Join(",", Enumerable.Range(0, grid.RowCount).Select(Function(i) CStr(grid.Rows(i).Cells("Txt_Cell1").Value)))
         Dim red As Color = grid.Rows(0).Cells("Txt_Cell12").Style.ForeColor
@@ -192,7 +192,7 @@ Public Class OrdersTests
         Dim f As New FrmV7PickOrderShipList(New clsShareInfo(root, V7, USR))
         f.Show()
         Ctl(Of TextBox)(f, "txtDateFrom").Text = "20261218"
-        f.SearchButtonClick()
+        Ctl(Of Button)(f, "btnSearch").PerformClick()
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
         Assert.Equal("集計表一覧", f.Text)
         Assert.Equal("0000000901", grid.Rows(0).Cells("Txt_Cell4").Value)
@@ -205,7 +205,7 @@ Public Class OrdersTests
         Dim f As New FrmOrderShipList(New clsShareInfo(root, V6, USR))
         f.Show()
         Ctl(Of TextBox)(f, "txtDateFrom").Text = "20261218"
-        f.SearchButtonClick()
+        Ctl(Of Button)(f, "btnSearch").PerformClick()
         Assert.Equal({"0000000601", "未確定", "3"}, {"txtColA1", "txtColB1", "txtColH1"}.Select(Function(n) Ctl(Of TextBox)(f, n).Text).ToArray)
         f.Close()
     End Sub
