@@ -200,17 +200,6 @@ Public Class OrdersTests
     End Sub
 
     <Fact>
-    Public Sub V6OrderListShowsTheSlipsOfTheDate()
-        Order(V6, "OT6", "0000000601", 3)
-        Dim f As New FrmOrderShipList(New clsShareInfo(root, V6, USR))
-        f.Show()
-        Ctl(Of TextBox)(f, "txtDateFrom").Text = "20261218"
-        Ctl(Of Button)(f, "btnSearch").PerformClick()
-        Assert.Equal({"0000000601", "未確定", "3"}, {"txtColA1", "txtColB1", "txtColH1"}.Select(Function(n) Ctl(Of TextBox)(f, n).Text).ToArray)
-        f.Close()
-    End Sub
-
-    <Fact>
     Public Sub V6OrderFileOutputAndInputCarryTheOrderLines()
         answer.Expected.Add("ファイル入力が完了しました")
         Order(V6, "OT7", "0000000801", 3, 2)
@@ -502,17 +491,26 @@ Public Class OrdersTests
     End Sub
 
     <Fact>
-    Public Sub V6TradeCorrectionSetsTheShortageFromTheShipQuantity()
+    Public Sub V6OrderListOpensTheSlipsCorrectionWhichSetsTheShortageFromTheShipQuantity()
         Order(V6, "OV1", "0000000611", 8)
-        Dim f As New FrmTradeCorrect(New clsShareInfo(root, V6, USR))
+        Dim f As New FrmOrderShipList(New clsShareInfo(root, V6, USR))
         f.Show()
-        Ctl(Of ComboBox)(f, "cboKeyNo").SelectedItem = "0000000611"
-        Assert.Equal("8.000", Ctl(Of TextBox)(f, "txtDetailL1").Text)
-        Edit(Ctl(Of TextBox)(f, "txtDetailL1"), "5")
-        Assert.Equal("500", Ctl(Of TextBox)(f, "txtDetailO1").Text)
-        TestRoot.Press(f, "toolbtnRec", 0)
+        Ctl(Of TextBox)(f, "txtDateFrom").Text = "20261218"
+        Ctl(Of Button)(f, "btnSearch").PerformClick()
+        Assert.Equal({"0000000611", "未確定", "8"}, {"txtColA1", "txtColB1", "txtColH1"}.Select(Function(n) Ctl(Of TextBox)(f, n).Text).ToArray)
+        ' 詳細で開く取引番号別数量訂正：出荷数量を 5 にして保存する
+        answer.Steps("FrmTradeCorrect") = Sub(d)
+                                              Dim q As TextBox = Ctl(Of TextBox)(d, "txtDetailL1")
+                                              opened.Add(q.Text & "/" & (q.Visible AndAlso q.Enabled AndAlso Not q.ReadOnly))
+                                              q.Text = "5"
+                                              opened.Add(Ctl(Of TextBox)(d, "txtDetailO1").Text)
+                                              TestRoot.Press(d, "toolbtnRec", 0)
+                                              d.Close()
+                                          End Sub
+        Ctl(Of Button)(f, "btnColA1").PerformClick()
         f.Close()
-        Assert.Contains("保存が完了しました", said)
+        Assert.Equal({"8.000/True", "500"}, opened.ToArray)
+        Assert.Equal({"保存が完了しました"}, said.ToArray)
         Assert.Equal("5.000/3.000/500", Scalar(root, "SELECT CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = 'OV1'"))
     End Sub
 
