@@ -159,7 +159,7 @@ Public Class OrdersTests
         Dim f As New FrmV7PickDiffOrderShipList(New clsShareInfo(root, V7, USR))
         f.Show()
         Ctl(Of TextBox)(f, "txtDateFrom").Text = "20261218"
-        f.SearchButtonClick()
+        Ctl(Of Button)(f, "btnSearch").PerformClick()
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
         Dim names As String = String.Join(",", Enumerable.Range(0, grid.RowCount).Select(Function(i) CStr(grid.Rows(i).Cells("Txt_Cell1").Value)))
         Dim red As Color = grid.Rows(0).Cells("Txt_Cell12").Style.ForeColor
@@ -192,24 +192,10 @@ Public Class OrdersTests
         Dim f As New FrmV7PickOrderShipList(New clsShareInfo(root, V7, USR))
         f.Show()
         Ctl(Of TextBox)(f, "txtDateFrom").Text = "20261218"
-        f.SearchButtonClick()
+        Ctl(Of Button)(f, "btnSearch").PerformClick()
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
         Assert.Equal("集計表一覧", f.Text)
         Assert.Equal("0000000901", grid.Rows(0).Cells("Txt_Cell4").Value)
-        f.Close()
-    End Sub
-
-    <Fact>
-    Public Sub V6OrderListShowsTheSlipsOfTheDate()
-        Order(V6, "OT6", "0000000601", 3)
-        Dim f As New FrmOrderShipList(New clsShareInfo(root, V6, USR))
-        f.Show()
-        Ctl(Of TextBox)(f, "txtDateFrom").Text = "20261218"
-        f.SearchButtonClick()
-        Assert.Equal({"0000000601", "未確定", "3"}, {"txtColA1", "txtColB1", "txtColH1"}.Select(Function(n) Ctl(Of TextBox)(f, n).Text).ToArray)
-        ' 行の 詳細 は見えている（その真ん中をクリックすると、取引番号の欄でなくボタンに当たる）
-        Dim detail As Button = Ctl(Of Button)(f, "btnColA1")
-        Assert.Same(detail, detail.Parent.GetChildAtPoint(New Point(detail.Left + detail.Width \ 2, detail.Top + detail.Height \ 2)))
         f.Close()
     End Sub
 
@@ -505,17 +491,29 @@ Public Class OrdersTests
     End Sub
 
     <Fact>
-    Public Sub V6TradeCorrectionSetsTheShortageFromTheShipQuantity()
+    Public Sub V6OrderListOpensTheSlipsCorrectionWhichSetsTheShortageFromTheShipQuantity()
         Order(V6, "OV1", "0000000611", 8)
-        Dim f As New FrmTradeCorrect(New clsShareInfo(root, V6, USR))
+        Dim f As New FrmOrderShipList(New clsShareInfo(root, V6, USR))
         f.Show()
-        Ctl(Of ComboBox)(f, "cboKeyNo").SelectedItem = "0000000611"
-        Assert.Equal("8.000", Ctl(Of TextBox)(f, "txtDetailL1").Text)
-        Edit(Ctl(Of TextBox)(f, "txtDetailL1"), "5")
-        Assert.Equal("500", Ctl(Of TextBox)(f, "txtDetailO1").Text)
-        TestRoot.Press(f, "toolbtnRec", 0)
+        Ctl(Of TextBox)(f, "txtDateFrom").Text = "20261218"
+        Ctl(Of Button)(f, "btnSearch").PerformClick()
+        Assert.Equal({"0000000611", "未確定", "8"}, {"txtColA1", "txtColB1", "txtColH1"}.Select(Function(n) Ctl(Of TextBox)(f, n).Text).ToArray)
+        ' 詳細で開く取引番号別数量訂正：出荷数量を 5 にして保存する
+        answer.Steps("FrmTradeCorrect") = Sub(d)
+                                              Dim q As TextBox = Ctl(Of TextBox)(d, "txtDetailL1")
+                                              opened.Add(q.Text & "/" & (q.Visible AndAlso q.Enabled AndAlso Not q.ReadOnly))
+                                              q.Text = "5"
+                                              opened.Add(Ctl(Of TextBox)(d, "txtDetailO1").Text)
+                                              TestRoot.Press(d, "toolbtnRec", 0)
+                                              d.Close()
+                                          End Sub
+        ' 行の 詳細 は見えている（その真ん中をクリックすると、取引番号の欄でなくボタンに当たる）
+        Dim detail As Button = Ctl(Of Button)(f, "btnColA1")
+        Assert.Same(detail, detail.Parent.GetChildAtPoint(New Point(detail.Left + detail.Width \ 2, detail.Top + detail.Height \ 2)))
+        detail.PerformClick()
         f.Close()
-        Assert.Contains("保存が完了しました", said)
+        Assert.Equal({"8.000/True", "500"}, opened.ToArray)
+        Assert.Equal({"保存が完了しました"}, said.ToArray)
         Assert.Equal("5.000/3.000/500", Scalar(root, "SELECT CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = 'OV1'"))
     End Sub
 
