@@ -273,14 +273,34 @@ Public Class OrdersTests
         grid.EndEdit()
     End Sub
 
-    ' 電話受注の前提: 納品先 201、商品 4901000000011、自動採番は 500 から
+    ' 電話受注の前提: 納品先 201、商品 4901000000011（利用者と同じく V7 の納品先マスタ・商品マスタ画面で登録する）、自動採番は 500 から
     Private Sub Masters()
         For Each t As String In {"RECEIVER_MASTER WHERE RM", "ITEM_MASTER WHERE IM"}
-            TestRoot.Sql(root, "DELETE FROM " & t & "_USER_CD = 'ORDTEST'")
+            TestRoot.Sql(root, "DELETE FROM " & t & "_CHAIN_CD = '" & V7 & "'")
         Next
-        TestRoot.Sql(root, "INSERT INTO RECEIVER_MASTER (RM_CHAIN_CD, RM_USER_CD, RM_DELV_CD, RM_DELV_NAME) VALUES ('" & V7 & "', 'ORDTEST', '201', '青山店')")
-        TestRoot.Sql(root, "INSERT INTO ITEM_MASTER (IM_CHAIN_CD, IM_USER_CD, IM_DATA_CD, IM_ITEM_CD, IM_ITEM_NAME) VALUES ('" & V7 & "', 'ORDTEST', '0', '4901000000011', 'りんごジュース')")
+        Dim info As New clsShareInfo(root, V7, USR)
+        Using m As New CyveVex.FrmV7StoreMaster(info)
+            m.Show()
+            Ctl(Of Control)(m, "cmbStoreCd").Text = "201" : Ctl(Of Control)(m, "cmbGLNCd").Text = "4500000000011"
+            MasterButton(m, "tbbNew")
+            Ctl(Of ComboBox)(m, "cmbTypeCd").SelectedIndex = 1 : Ctl(Of Control)(m, "txtStoreNM").Text = "青山店"
+            MasterButton(m, "tbbCommit")
+        End Using
+        Using m As New CyveVex.FrmV7ItemMaster(info)
+            m.Show()
+            Ctl(Of Control)(m, "cmbOrd_Itmcd").Text = "4901000000011" : Ctl(Of Control)(m, "cmbGtin").Text = "4901234567894"
+            MasterButton(m, "tbbNew")
+            Ctl(Of Control)(m, "txtItemNM").Text = "りんごジュース" : Ctl(Of Control)(m, "txtOrgnlPrice").Text = "100"
+            Ctl(Of ComboBox)(m, "cmbItem_Cdtype").SelectedIndex = 0 : Ctl(Of ComboBox)(m, "cmbUnitCD").SelectedIndex = 0
+            MasterButton(m, "tbbCommit")
+        End Using
         TestRoot.Sql(root, "INSERT INTO AUTO_TRADENUMBER (AT_CHAIN_CD, AT_USER_CD, AT_NXT_TRADENUM, AT_MIN_NUM, AT_MAX_NUM, AT_FORMAT) VALUES ('" & V7 & "', 'ORDTEST', 500, 1, 9999999999, '0000000000')")
+    End Sub
+
+    ' マスタ画面のツールバー ctlToolBar の、名前のボタンを押す
+    Private Sub MasterButton(ByVal f As Form, ByVal button As String)
+        Dim bar As ToolBar = Ctl(Of ToolBar)(f, "ctlToolBar")
+        TestRoot.Press(bar, bar.Buttons.IndexOf(bar.Buttons.Cast(Of ToolBarButton).Single(Function(b) b.Name = button)))
     End Sub
 
     <Fact>
