@@ -243,6 +243,8 @@ Public Class OrdersTests
 
     <Fact>
     Public Sub PickTradeCorrectionSplitsTheShipQuantityByStoreAtTheOrderPrice()
+        ' 店舗の列はチェーンの納品先マスタの順（ここでは空：伝票の店舗 201, 202 が列 1, 2）
+        TestRoot.Sql(root, "DELETE FROM RECEIVER_MASTER WHERE RM_CHAIN_CD = '" & V7 & "'")
         TestRoot.Sql(root, "INSERT INTO PICKING_ORDERSHIP_LIST (POL_CHAIN_CD, POL_USER_CD, POL_INDEX, POL_TRADE_NUMBER, POL_DIRCT_DELV_DATE) VALUES ('" & V7 & "', 'ORDTEST', 'OP2', '0000000902', '2026-12-18')")
         TestRoot.Sql(root, "INSERT INTO PICKING_ORDERSHIP_DETAILS (POD_CHAIN_CD, POD_USER_CD, POD_INDEX, POD_INDEX_CHILD, POD_TRADE_NUMBER, POD_LINE_NO, POD_DELV_LINE_NO, POD_ORDER_UNIT, POD_ORDER_QUANT, POD_SHIP_QUANT, POD_ORIGNL_PRICE, POD_FINL_DELV_CD, POD_DELV_ORDER_QUANT, POD_DELV_SHIP_QUANT) VALUES ('" & V7 & "', 'ORDTEST', 'OP2', '1', '0000000902', '1', '1', 1, 12, 12, 100, '201', 7, 7), ('" & V7 & "', 'ORDTEST', 'OP2', '2', '0000000902', '1', '2', 1, 12, 12, 100, '202', 5, 5)")
         Dim f As New FrmV7PickTradeCorrect(New clsShareInfo(root, V7, USR), "0000000902")
