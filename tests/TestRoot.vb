@@ -91,6 +91,14 @@ Public Module TestRoot
         Press(Ctl(Of ToolBar)(f, bar), index)
     End Sub
 
+    ''' <summary>画面の、名前で指すツールバーの、名前で指すボタン（画面の部品 tbbNew ...）を、押せることを確かめて押す</summary>
+    Public Sub Press(ByVal f As Form, ByVal bar As String, ByVal button As String)
+        Dim b As ToolBarButton = CType(f.GetType.GetProperty(button, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(f), ToolBarButton)
+        Xunit.Assert.True(b.Enabled AndAlso b.Visible, button & " は押せない")
+        Dim tb As ToolBar = Ctl(Of ToolBar)(f, bar)
+        Press(tb, tb.Buttons.IndexOf(b))
+    End Sub
+
     ''' <summary>画面のキー操作（KeyPreview の KeyDown）としてキーを押す</summary>
     Public Sub Key(ByVal f As Form, ByVal k As Keys)
         Fire(f, "OnKeyDown", New KeyEventArgs(k))

@@ -284,25 +284,19 @@ Public Class OrdersTests
         Using m As New CyveVex.FrmV7StoreMaster(info)
             m.Show()
             Ctl(Of Control)(m, "cmbStoreCd").Text = "201" : Ctl(Of Control)(m, "cmbGLNCd").Text = "4500000000011"
-            MasterButton(m, "tbbNew")
+            TestRoot.Press(m, "ctlToolBar", "tbbNew")
             Ctl(Of ComboBox)(m, "cmbTypeCd").SelectedIndex = 1 : Ctl(Of Control)(m, "txtStoreNM").Text = "青山店"
-            MasterButton(m, "tbbCommit")
+            TestRoot.Press(m, "ctlToolBar", "tbbCommit")
         End Using
         Using m As New CyveVex.FrmV7ItemMaster(info)
             m.Show()
             Ctl(Of Control)(m, "cmbOrd_Itmcd").Text = "4901000000011" : Ctl(Of Control)(m, "cmbGtin").Text = "4901234567894"
-            MasterButton(m, "tbbNew")
+            TestRoot.Press(m, "ctlToolBar", "tbbNew")
             Ctl(Of Control)(m, "txtItemNM").Text = "りんごジュース" : Ctl(Of Control)(m, "txtOrgnlPrice").Text = "100"
             Ctl(Of ComboBox)(m, "cmbItem_Cdtype").SelectedIndex = 0 : Ctl(Of ComboBox)(m, "cmbUnitCD").SelectedIndex = 0
-            MasterButton(m, "tbbCommit")
+            TestRoot.Press(m, "ctlToolBar", "tbbCommit")
         End Using
         TestRoot.Sql(root, "INSERT INTO AUTO_TRADENUMBER (AT_CHAIN_CD, AT_USER_CD, AT_NXT_TRADENUM, AT_MIN_NUM, AT_MAX_NUM, AT_FORMAT) VALUES ('" & V7 & "', 'ORDTEST', 500, 1, 9999999999, '0000000000')")
-    End Sub
-
-    ' マスタ画面のツールバー ctlToolBar の、名前のボタンを押す
-    Private Sub MasterButton(ByVal f As Form, ByVal button As String)
-        Dim bar As ToolBar = Ctl(Of ToolBar)(f, "ctlToolBar")
-        TestRoot.Press(bar, bar.Buttons.IndexOf(bar.Buttons.Cast(Of ToolBarButton).Single(Function(b) b.Name = button)))
     End Sub
 
     <Fact>

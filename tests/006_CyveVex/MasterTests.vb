@@ -62,10 +62,7 @@ Public Class MasterTests
 
     ''' ツールバー ctlToolBar のボタン (tbbNew, tbbCommit ...) を押す
     Private Sub Press(ByVal f As Form, ByVal button As String)
-        Dim bar As ToolBar = CType(C(f, "ctlToolBar"), ToolBar)
-        Dim b As Object = f.GetType.GetProperty(button, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(f)
-        Assert.True(CType(b, ToolBarButton).Enabled AndAlso CType(b, ToolBarButton).Visible, button & " は押せない")
-        TestRoot.Press(bar, bar.Buttons.IndexOf(CType(b, ToolBarButton)))
+        TestRoot.Press(f, "ctlToolBar", button)
     End Sub
 
     Private Function Scalar(ByVal sql As String) As String
