@@ -113,6 +113,8 @@ Public Class InvoicePaymentTests
         Ctl(Of CheckBox)(f, "chkRpt1").Checked = True
         Ctl(Of CheckBox)(f, "chkRpt2").Checked = True
         Ctl(Of CheckBox)(f, "chkConfirm").Checked = True
+        ' プリンタの無い所では、チェックした帳票の印刷失敗を知らせる
+        If Not New Drawing.Printing.PrinterSettings().IsValid Then ans.Expected.Add("帳票出力に失敗しました")
         Ctl(Of Button)(f, "btnSend").PerformClick()
         f.Close()
         Assert.Contains("送信が完了しました", ans.Said)
@@ -327,6 +329,8 @@ Public Class InvoicePaymentTests
         Ctl(Of Button)(f, "btnSend").PerformClick()
         Dim refused As Integer = ans.Said.Count
         ans.Expected.Clear()
+        Dim printer As Boolean = New Drawing.Printing.PrinterSettings().IsValid
+        If Not printer Then ans.Expected.Add("帳票出力に失敗しました")
         StartServer()
         Ctl(Of Button)(f, "btnSend").PerformClick()
         f.Close()
@@ -336,8 +340,8 @@ Public Class InvoicePaymentTests
         Assert.EndsWith(",1", lines(0))
         Assert.Contains("," & New Date(Now.Year, Now.Month, 1).AddMonths(-1).AddDays(17).ToString("yyyyMMdd") & ",700,""+"",7000,", lines(3))
         Assert.EndsWith(",10", lines(3))
-        ' 送信の合計・明細リストを印刷し、印刷日を付ける
-        Assert.Equal("1", Scalar(root, "SELECT COUNT(*) FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "' AND IL_TRANS_DATE IS NOT NULL AND IL_PRINT_CLAIM_SUM_LIST_DATE IS NOT NULL AND IL_PRINT_CLAIM_DETAILS_LIST_DATE IS NOT NULL"))
+        ' 送信の合計・明細リストを印刷し、印刷日を付ける（プリンタの無い所では付けない）
+        Assert.Equal(If(printer, "1", "0"), Scalar(root, "SELECT COUNT(*) FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "' AND IL_TRANS_DATE IS NOT NULL AND IL_PRINT_CLAIM_SUM_LIST_DATE IS NOT NULL AND IL_PRINT_CLAIM_DETAILS_LIST_DATE IS NOT NULL"))
     End Sub
 
     <Fact>
