@@ -756,6 +756,9 @@ Namespace IT2ScreenCtl
                 '接頭辞が数字で終わる部品 (txt11 は txt1 の 1 行目)
                 If m.Success AndAlso m.Groups(2).Length > 1 AndAlso findBind("GROUP", m.Groups(1).Value) Is Nothing Then m = System.Text.RegularExpressions.Regex.Match(c.Name, "^(.+)(\d)$")
                 If m.Success AndAlso findBind("GROUP", m.Groups(1).Value) IsNot Nothing Then c.Visible = CInt(m.Groups(2).Value) <= count AndAlso A(objDef(c.Name), "VISIBLE").ToUpper <> "FALSE"
+                '画面定義が列 (txtColH) ごと隠す部品は、どの行も隠す
+                Dim col As String = c.Name.TrimEnd("0123456789".ToCharArray)
+                If col <> c.Name AndAlso A(objDef(col), "VISIBLE").ToUpper = "FALSE" Then c.Visible = False
             Next
         End Sub
 

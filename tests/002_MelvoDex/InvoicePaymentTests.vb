@@ -305,6 +305,8 @@ Public Class InvoicePaymentTests
         f.Show()
         Ctl(Of Button)(f, "btnSearch").PerformClick()
         Assert.Equal("1432", Ctl(Of TextBox)(f, "txtTotal3").Text)
+        ' 画面定義が隠す列 (txtColI) は、データのある行でも出さない
+        Assert.False(Ctl(Of TextBox)(f, "txtColI1").Visible OrElse Ctl(Of TextBox)(f, "txtColI12").Visible)
         TestRoot.Press(f, "ToolBar3", 0)
         Dim last As Date = New Date(Now.Year, Now.Month, 1).AddDays(-1)
         Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "' AND IL_CLAIM_SIGN = '+' AND IL_START_DATE = '" & last.ToString("yyyyMM01") & "' AND IL_END_DATE = '" & last.ToString("yyyyMMdd") & "'"))
