@@ -53,6 +53,9 @@ Namespace IT2ScreenCtl
                 totalObjCollection.Add(t, t.Name)
                 scr.setSimpleObjectProperty(t)
             Next
+            For Each l As Control In New Control() {lblTotal1, lblTotal2, lblTotal3, lblTotal4, lblTotal5}
+                scr.setSimpleObjectProperty(l)
+            Next
             isDetailes = True
             ComboInitialize()
             FormInitialize()
