@@ -72,6 +72,34 @@ Public Module TestRoot
         File.WriteAllText(f, File.ReadAllText(f).Replace("</CHAIN_INFO>", "<USER><USER_CODE>" & user & "</USER_CODE>" & xml & "</USER></CHAIN_INFO>"))
     End Sub
 
+    ''' <summary>ビルドした実行ファイルのフォルダ（AE_BUILD_DIR があればその下の bin\project\Debug、無ければ folder\bin\Debug）</summary>
+    Public Function Built(ByVal folder As String, ByVal project As String) As String
+        Dim build As String = Environment.GetEnvironmentVariable("AE_BUILD_DIR")
+        Return If(String.IsNullOrEmpty(build), Path.Combine(Top, folder, "bin", "Debug"), Path.Combine(build, "bin", project, "Debug"))
+    End Function
+
+    ''' <summary>今空いているポート</summary>
+    Public Function FreePort() As Integer
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start() : Dim p As Integer = CType(l.LocalEndpoint, Net.IPEndPoint).Port : l.Stop()
+        Return p
+    End Function
+
+    ''' <summary>EDI サーバー代替 (stubs/EdiServer) を、フォルダ edi・ポート port で起こし、受け付けを始めるまで待つ</summary>
+    Public Function StartEdiServer(ByVal edi As String, ByVal port As Integer) As Process
+        Dim server As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Built(Path.Combine("stubs", "EdiServer"), "EdiServer"), "EdiServer.exe") & """ """ & edi & """ " & port) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        server.StandardOutput.ReadLine()
+        Return server
+    End Function
+
+    ''' <summary>チェーンの通信設定 (COMM_SETTING.xml) をポート port へ向ける</summary>
+    Public Sub PointAt(ByVal root As String, ByVal port As Integer, ByVal ParamArray chains() As String)
+        For Each c As String In chains
+            Dim f As String = Path.Combine(root, "xml", c, "COMM_SETTING.xml")
+            File.WriteAllText(f, System.Text.RegularExpressions.Regex.Replace(File.ReadAllText(f), "<PORT>\d+</PORT>", "<PORT>" & port & "</PORT>"))
+        Next
+    End Sub
+
     ''' <summary>部品のイベントを利用者の操作として起こす（OnButtonClick, OnClick, OnKeyDown ... を名前で）</summary>
     Public Function Fire(ByVal c As Object, ByVal name As String, ByVal e As EventArgs) As EventArgs
         Dim fl As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public

@@ -1,6 +1,4 @@
 Imports System.IO
-Imports System.Net
-Imports System.Net.Sockets
 Imports IT2ShareInfo
 Imports MelvoDex
 Imports Xunit
@@ -44,18 +42,9 @@ Public Class InvoicePaymentTests
 
     ' 通信設定を空いたポートへ向ける。serve なら EDI サーバー代替をそこで起こす
     Private Sub Port(ByVal serve As Boolean)
-        Dim l As New TcpListener(IPAddress.Loopback, 0)
-        l.Start() : Dim p As Integer = CType(l.LocalEndpoint, IPEndPoint).Port : l.Stop()
-        If serve Then
-            Dim build As String = Environment.GetEnvironmentVariable("AE_BUILD_DIR")
-            Dim exe As String = If(String.IsNullOrEmpty(build), Path.Combine(TestRoot.Top, "stubs", "EdiServer", "bin", "Debug"), Path.Combine(build, "bin", "EdiServer", "Debug"))
-            server = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(exe, "EdiServer.exe") & """ """ & edi & """ " & p) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-            server.StandardOutput.ReadLine()
-        End If
-        For Each c As String In {V7, V6}
-            Dim f As String = Path.Combine(root, "xml", c, "COMM_SETTING.xml")
-            File.WriteAllText(f, Text.RegularExpressions.Regex.Replace(File.ReadAllText(f), "<PORT>\d+</PORT>", "<PORT>" & p & "</PORT>"))
-        Next
+        Dim p As Integer = TestRoot.FreePort()
+        If serve Then server = TestRoot.StartEdiServer(edi, p)
+        TestRoot.PointAt(root, p, V7, V6)
     End Sub
 
     Private Sub StartServer()

@@ -1,6 +1,4 @@
 Imports System.IO
-Imports System.Net
-Imports System.Net.Sockets
 Imports System.Text
 Imports IT2ShareInfo
 Imports JaldaTo
@@ -45,14 +43,9 @@ Public Class ShipTests
 
     ' EDI サーバー代替を空いたポートで起こし、通信設定をそこへ向ける
     Private Sub StartServer()
-        Dim l As New TcpListener(IPAddress.Loopback, 0)
-        l.Start() : Dim port As Integer = CType(l.LocalEndpoint, IPEndPoint).Port : l.Stop()
-        Dim build As String = Environment.GetEnvironmentVariable("AE_BUILD_DIR")
-        Dim exe As String = If(String.IsNullOrEmpty(build), Path.Combine(TestRoot.Top, "stubs", "EdiServer", "bin", "Debug"), Path.Combine(build, "bin", "EdiServer", "Debug"))
-        server = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(exe, "EdiServer.exe") & """ """ & edi & """ " & port) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        server.StandardOutput.ReadLine()
-        Dim c As String = Path.Combine(root, "xml", V7, "COMM_SETTING.xml")
-        File.WriteAllText(c, File.ReadAllText(c).Replace("<PORT>18900</PORT>", "<PORT>" & port & "</PORT>"))
+        Dim port As Integer = TestRoot.FreePort()
+        server = TestRoot.StartEdiServer(edi, port)
+        TestRoot.PointAt(root, port, V7)
     End Sub
 
     Private Function Sent(ByVal dataId As String, ByVal name As String) As String()

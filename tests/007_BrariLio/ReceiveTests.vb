@@ -1,6 +1,4 @@
 Imports System.IO
-Imports System.Net
-Imports System.Net.Sockets
 Imports System.Text
 Imports IT2ShareInfo
 Imports BrariLio
@@ -14,33 +12,17 @@ Public Class ReceiveTests
     Private ReadOnly root As String = TestRoot.Lay("receive")
     Private ReadOnly edi As String = Path.Combine(root, "edi")
     Private server As Process
-    Private port As Integer
     Private ReadOnly ans As New Answerer
 
     Public Sub New()
         TestRoot.Sql(root, "DELETE FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'RCVTEST'; DELETE FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'RCVTEST'; DELETE FROM ITMTRI WHERE TRI_TRI_CD = 'RCVTEST'")
     End Sub
 
-    'ビルドした実行ファイルのフォルダ（AE_BUILD_DIR があればその下）
-    Private Function Built(ByVal folder As String, ByVal project As String) As String
-        Dim build As String = Environment.GetEnvironmentVariable("AE_BUILD_DIR")
-        Return If(String.IsNullOrEmpty(build), Path.Combine(TestRoot.Top, folder, "bin", "Debug"), Path.Combine(build, "bin", project, "Debug"))
-    End Function
-
     ' EDI サーバー代替を空いたポートで起こし、両チェーンの通信設定をそこへ向ける
     Private Sub StartServer()
-        Dim l As New TcpListener(IPAddress.Loopback, 0)
-        l.Start() : port = CType(l.LocalEndpoint, IPEndPoint).Port : l.Stop()
-        server = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Built(Path.Combine("stubs", "EdiServer"), "EdiServer"), "EdiServer.exe") & """ """ & edi & """ " & port) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        server.StandardOutput.ReadLine()
-        PointAt(port)
-    End Sub
-
-    Private Sub PointAt(ByVal p As Integer)
-        For Each c As String In {V7, V6}
-            Dim f As String = Path.Combine(root, "xml", c, "COMM_SETTING.xml")
-            File.WriteAllText(f, File.ReadAllText(f).Replace("<PORT>18900</PORT>", "<PORT>" & p & "</PORT>"))
-        Next
+        Dim port As Integer = TestRoot.FreePort()
+        server = TestRoot.StartEdiServer(edi, port)
+        TestRoot.PointAt(root, port, V7, V6)
     End Sub
 
     Private Sub Put(ByVal name As String, ByVal ParamArray lines() As String)
@@ -80,7 +62,7 @@ Public Class ReceiveTests
 
     'スケジューラと同じく IT2Scheduler.exe をチェーンコード付きで（テスト用ルートの bin から）起動し、終わりを待って終了コードを返す
     Private Function Schedule(ByVal chain As String) As Integer
-        For Each f As String In Directory.GetFiles(Built(Path.Combine("004_quateRen", "scheduler"), "IT2Scheduler"))
+        For Each f As String In Directory.GetFiles(TestRoot.Built(Path.Combine("004_quateRen", "scheduler"), "IT2Scheduler"))
             File.Copy(f, Path.Combine(root, "bin", Path.GetFileName(f)), True)
         Next
         Using p As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(root, "bin", "IT2Scheduler.exe") & """ " & chain) With {.UseShellExecute = False})
@@ -156,7 +138,7 @@ Public Class ReceiveTests
 
     <Fact>
     Public Sub ServerDownIsCommErr()
-        PointAt(1)
+        TestRoot.PointAt(root, 1, V7, V6)
         Dim recv As New clsProcRecv(New clsShareInfo(root, V7, USR))
         Assert.Equal(RECEIVE_RTN.NG_PROC, CType(recv.ReceiveProc(False), RECEIVE_RTN))
         Assert.Contains("接続できません", recv.commInfo.R_PROC_ERR_MSG)

@@ -315,9 +315,7 @@ Public Class FrameworkTests
     ' 処理中表示：画面と同じく R\bin\IT2newDisp.exe を起こすと、wk\RunInOut がある間は出ていて、消えれば閉じる
     <Fact>
     Public Sub ProgressDisplayStaysWhileTheRunFileExists()
-        Dim build As String = Environment.GetEnvironmentVariable("AE_BUILD_DIR")
-        Dim exe As String = If(String.IsNullOrEmpty(build), Path.Combine(TestRoot.Top, "IT2newDisp", "bin", "Debug"), Path.Combine(build, "bin", "IT2newDisp", "Debug"))
-        File.Copy(Path.Combine(exe, "IT2newDisp.exe"), Path.Combine(root, "bin", "IT2newDisp.exe"), True)
+        File.Copy(Path.Combine(TestRoot.Built("IT2newDisp", "IT2newDisp"), "IT2newDisp.exe"), Path.Combine(root, "bin", "IT2newDisp.exe"), True)
         File.WriteAllText(Path.Combine(root, "xml", "NewDisplay.xml"), "<NewDisplay />")
         Dim running = Function() Directory.GetDirectories("/proc").Any(Function(d)
                                                                               Try
