@@ -25,6 +25,7 @@ Namespace ReportViewerStub
         Public ReadOnly Property ErrorMessage As String = ""
         Private _rowPos As Integer
         Private _page As Integer
+        Private Shared ReadOnly OnMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
 
         Public Sub New(title As String, data As DataSet, layoutFile As String)
             If String.IsNullOrEmpty(title) AndAlso Not String.IsNullOrEmpty(layoutFile) Then title = IO.Path.GetFileNameWithoutExtension(layoutFile)
@@ -156,7 +157,7 @@ Namespace ReportViewerStub
                 End While
                 s &= "…"
             End If
-            Dim k = If(Type.GetType("Mono.Runtime") IsNot Nothing AndAlso g.VisibleClipBounds.IsEmpty, 72.0F / 100.0F, 1.0F)
+            Dim k = If(OnMono AndAlso g.VisibleClipBounds.IsEmpty, 72.0F / 100.0F, 1.0F)
             Dim st = g.Save()
             g.TranslateTransform(x, y)
             g.ScaleTransform(k, k)
