@@ -688,7 +688,7 @@ Namespace IT2ScreenCtl
                     Dim it As String = CStr(cb.Items(i))
                     If it = s OrElse it.StartsWith(s & splitOf(cb)) Then idx = i : Exit For
                 Next
-                If idx >= 0 Then cb.SelectedIndex = idx Else cb.Text = s
+                If idx >= 0 Then cb.SelectedIndex = idx Else cb.SelectedIndex = -1 : cb.Text = s
             Else
                 c.Text = s
             End If
