@@ -440,7 +440,7 @@ Public Class OrdersTests
         Next
         TestRoot.Sql(root, "INSERT INTO RECEIVER_MASTER (RM_CHAIN_CD, RM_USER_CD, RM_DELV_CD, RM_DELV_NAME, RM_DELV_KANA) VALUES ('" & V6 & "', 'ORDTEST', '201', '青山店', 'ｱｵﾔﾏ')")
         TestRoot.Sql(root, "INSERT INTO SELLER_MASTER (SM_CHAIN_CD, SM_USER_CD, SM_SELLER_CD, SM_SELLER_NAME, SM_SELLER_KANA) VALUES ('" & V6 & "', 'ORDTEST', 'S01', '商事', 'ｼｮｳｼﾞ')")
-        TestRoot.Sql(root, "INSERT INTO ITEM_MASTER (IM_CHAIN_CD, IM_USER_CD, IM_DATA_CD, IM_ITEM_CD, IM_ITEM_NAME, IM_ORIGNL_PRICE, IM_SELL_PRICE, IM_UNIT_QUANT) VALUES ('" & V6 & "', 'ORDTEST', '0', '4901000000011', 'りんごジュース', 100, 150, 1)")
+        TestRoot.Sql(root, "INSERT INTO ITEM_MASTER (IM_CHAIN_CD, IM_USER_CD, IM_DATA_CD, IM_ITEM_CD, IM_ITEM_NAME, IM_ORIGNL_PRICE, IM_SELL_PRICE, IM_UNIT_QUANT) VALUES ('" & V6 & "', 'ORDTEST', '0', '4901000000011', 'りんごジュース', 100, 150, 1), ('" & V6 & "', 'ORDTEST', '0', '4901000000012', 'みかんジュース', 200, 300, 1)")
         TestRoot.Sql(root, "INSERT INTO AUTO_TRADENUMBER (AT_CHAIN_CD, AT_USER_CD, AT_NXT_TRADENUM, AT_MIN_NUM, AT_MAX_NUM, AT_FORMAT, AT_CHECK_DISIT) VALUES ('" & V6 & "', 'ORDTEST', 700, 1, 9999999999, '0000000000', '0')")
         Dim f As New FrmTradeTelephone(New clsShareInfo(root, V6, USR))
         f.Show()
@@ -450,31 +450,62 @@ Public Class OrdersTests
         Ctl(Of ComboBox)(f, "cboListColK").SelectedIndex = 0
         Ctl(Of TextBox)(f, "txtListColU").Text = "2026/12/18"
         Ctl(Of TextBox)(f, "txtListColV").Text = "2026/12/18"
-        Ctl(Of ComboBox)(f, "cboDetailA1").SelectedItem = Ctl(Of ComboBox)(f, "cboDetailA1").Items.Cast(Of Object).First(Function(i) CStr(i).StartsWith("4901000000011"))
-        Ctl(Of TextBox)(f, "txtDetailK1").Text = "6"
-        Ctl(Of TextBox)(f, "txtDetailL1").Text = "6"
+        ' 2行: 発注 10 と 6、出荷 6 と 5（出荷の計は 11 / 1600 / 2400、発注の計は 16 / 2200 / 3300）
+        For Each l As String() In {New String() {"1", "4901000000011", "10", "6"}, New String() {"2", "4901000000012", "6", "5"}}
+            Dim item As ComboBox = Ctl(Of ComboBox)(f, "cboDetailA" & l(0))
+            item.SelectedItem = item.Items.Cast(Of Object).First(Function(i) CStr(i).StartsWith(l(1)))
+            Ctl(Of TextBox)(f, "txtDetailK" & l(0)).Text = l(2)
+            Ctl(Of TextBox)(f, "txtDetailL" & l(0)).Text = l(3)
+        Next
+        Dim totals As Func(Of String) = Function() String.Join("/", {"txtTotal1", "txtTotal2", "txtTotal3"}.Select(Function(n) Ctl(Of TextBox)(f, n).Text))
+        Assert.Equal("11/1600/2400", totals())
         TestRoot.Press(f, "toolbtnRec", 0)
         Assert.Equal({"保存が完了しました"}, answer.Said.ToArray)
-        Assert.Equal("S01/商事/201/青山店/20261218/6.000/600", Scalar(root, "SELECT CONCAT(OL_SELLER_CD, '/', OL_SELLER_NAME, '/', OL_FINL_DELV_CD, '/', OL_FINL_DELV_NAME, '/', DATE_FORMAT(OL_FINL_DELV_DATE, '%Y%m%d'), '/', OD_SHIP_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000700'"))
+        Const SLIP As String = " FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000700'"
+        Assert.Equal("S01/商事/201/青山店/20261218/6.000/600", Scalar(root, "SELECT CONCAT(OL_SELLER_CD, '/', OL_SELLER_NAME, '/', OL_FINL_DELV_CD, '/', OL_FINL_DELV_NAME, '/', DATE_FORMAT(OL_FINL_DELV_DATE, '%Y%m%d'), '/', OD_SHIP_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE)" & SLIP & " AND OD_LINE_NO = '01'"))
+        ' 見出しには画面の出荷の計、発注の計はその列に、行には行番号
+        Assert.Equal("11/1600/2400/16/2200/3300/01,02", Scalar(root, "SELECT CONCAT_WS('/', OL_SHIP_QUANT_TOTAL, OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, OL_SHIP_AMOUNT_SELL_PRICE_TOTAL, OL_ORDER_QUANT_TOTAL, OL_ORDER_AMOUNT_ORIGNL_PRICE_TOTAL, OL_ORDER_AMOUNT_SELL_PRICE_TOTAL, GROUP_CONCAT(OD_LINE_NO ORDER BY OD_LINE_NO))" & SLIP & " GROUP BY OL_INDEX"))
         Assert.Equal("701", Scalar(root, "SELECT AT_NXT_TRADENUM FROM AUTO_TRADENUMBER WHERE AT_CHAIN_CD = '" & V6 & "' AND AT_USER_CD = 'ORDTEST'"))
-        ' 変更: その伝票の明細だけが出て、直した数量で保存される
+        ' 保存のあとの新規: 次の番号で空の伝票が開く
+        TestRoot.Press(f, "ToolBar1", 0)
+        Assert.Equal({"保存が完了しました"}, answer.Said.ToArray)
+        Assert.Equal("0000000701//0/0/0", Ctl(Of ComboBox)(f, "cboKeyNo").Text & "/" & Ctl(Of ComboBox)(f, "cboDetailA1").Text & "/" & totals())
+        TestRoot.Press(f, "toolbtnCancel", 0)
+        ' 変更: その伝票の2行と、その計が出て、直した数量で保存される
         Ctl(Of ComboBox)(f, "cboKeyNo").Text = "0000000700"
         TestRoot.Press(f, "ToolBar1", 1)
-        Assert.Equal("4901000000011/", Ctl(Of ComboBox)(f, "cboDetailA1").Text.Substring(0, 13) & "/" & Ctl(Of ComboBox)(f, "cboDetailA2").Text)
+        Assert.Equal("4901000000011/4901000000012/", Ctl(Of ComboBox)(f, "cboDetailA1").Text.Split(":"c)(0) & "/" & Ctl(Of ComboBox)(f, "cboDetailA2").Text.Split(":"c)(0) & "/" & Ctl(Of ComboBox)(f, "cboDetailA3").Text)
+        Assert.Equal("11/1600/2400", totals())
         Ctl(Of TextBox)(f, "txtDetailL1").Text = "4"
         TestRoot.Press(f, "toolbtnRec", 0)
-        Assert.Equal("1/4.000/400", Scalar(root, "SELECT CONCAT(COUNT(*), '/', MAX(OD_SHIP_QUANT), '/', MAX(OD_SHIP_AMOUNT_ORIGNL_PRICE)) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000700'"))
+        Assert.Equal("2/9/1400/01:4.000,02:5.000", Scalar(root, "SELECT CONCAT_WS('/', COUNT(*), MAX(OL_SHIP_QUANT_TOTAL), MAX(OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL), GROUP_CONCAT(OD_LINE_NO, ':', OD_SHIP_QUANT ORDER BY OD_LINE_NO))" & SLIP))
         ' 取消: 入れた値が画面から消える
         Ctl(Of ComboBox)(f, "cboKeyNo").Text = "0000000700"
         TestRoot.Press(f, "ToolBar1", 1)
         TestRoot.Press(f, "toolbtnCancel", 0)
         Assert.Equal("/False/", Ctl(Of ComboBox)(f, "cboKeyNo").Text & "/" & Ctl(Of TextBox)(f, "txtDetailL1").Visible & "/" & Ctl(Of TextBox)(f, "txtListColU").Text)
+        ' 商品訂正: 1行目の商品を欠品にしても、2行目はそのまま
+        Dim g As New FrmTradeGoodsCorrect(New clsShareInfo(root, V6, USR))
+        g.Show()
+        Ctl(Of ComboBox)(g, "cboKeyNo").SelectedItem = "4901000000011"
+        Ctl(Of Button)(g, "Button1").PerformClick()
+        Ctl(Of ComboBox)(g, "cboZ1").SelectedIndex = 1
+        TestRoot.Press(g, "toolbtnRec", 0)
+        g.Close()
+        Assert.Equal("5/1000/01:0.000,02:5.000", Scalar(root, "SELECT CONCAT_WS('/', MAX(OL_SHIP_QUANT_TOTAL), MAX(OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL), GROUP_CONCAT(OD_LINE_NO, ':', OD_SHIP_QUANT ORDER BY OD_LINE_NO))" & SLIP))
+        ' 伝票訂正: 2行目の出荷数量を直すと、その行だけが変わる
+        Dim c As New FrmTradeCorrect(New clsShareInfo(root, V6, USR), "0000000700")
+        c.Show()
+        Ctl(Of TextBox)(c, "txtDetailL2").Text = "3"
+        TestRoot.Press(c, "toolbtnRec", 0)
+        c.Close()
+        Assert.Equal("3/01:0.000,02:3.000", Scalar(root, "SELECT CONCAT_WS('/', MAX(OL_SHIP_QUANT_TOTAL), GROUP_CONCAT(OD_LINE_NO, ':', OD_SHIP_QUANT ORDER BY OD_LINE_NO))" & SLIP))
         ' 削除: その伝票だけが消える
         Ctl(Of ComboBox)(f, "cboKeyNo").Text = "0000000700"
         TestRoot.Press(f, "ToolBar1", 2)
         TestRoot.Press(f, "toolbtnRec", 0)
         f.Close()
-        Assert.Equal({"保存が完了しました", "保存が完了しました", "削除が完了しました"}, answer.Said.ToArray)
+        Assert.Equal({"保存が完了しました", "保存が完了しました", "保存が完了しました", "保存が完了しました", "削除が完了しました"}, answer.Said.ToArray)
         Assert.Equal("0/1", Scalar(root, "SELECT CONCAT(SUM(OD_TRADE_NUMBER = '0000000700'), '/', SUM(OD_TRADE_NUMBER = '0000000601')) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST'"))
     End Sub
 
