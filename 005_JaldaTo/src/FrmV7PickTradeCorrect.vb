@@ -2391,8 +2391,12 @@ Public Class FrmV7PickTradeCorrect
             Dim TotalSWeight As Decimal = 0        '出荷重量
 
             ' Line totals are summed over every destination, not only the five on the current
-            ' page, then capped at the chain maximums.
+            ' page, then capped at the chain maximums. Each destination's cases and sell amount
+            ' follow from its ship quantity as for the one just edited (a stored pick list may
+            ' lack them).
             For ColNo As Integer = 1 To HashDispReceiverList.Count
+                If IsDBNull(dadr(COL_REC_SHIP_QUANT & ColNo)) = False AndAlso ORDER_U_QUANT <> 0 Then dadr(COL_REC_SHIP_UNIT & ColNo) = calc.VerificationMaxValue(Math.Ceiling(dadr(COL_REC_SHIP_QUANT & ColNo) / ORDER_U_QUANT), Info.MAX_UNIT_QUANT)
+                If IsDBNull(dadr(COL_REC_SHIP_QUANT & ColNo)) = False Then dadr(COL_REC_DELV_ASP & ColNo) = calc.GetMoneyOfSalePrice(dadr(COL_REC_SHIP_QUANT & ColNo), SellPrice, Info.CHAIN_CAL_SELL_PRICE, Info.MAX_AMOUNT_SELL_PRICE)
                 TotalSQuant += GetDecimalItem(dadr(COL_REC_SHIP_QUANT & ColNo), 0)
                 TotalSUint += GetDecimalItem(dadr(COL_REC_SHIP_UNIT & ColNo), 0)
                 TotalSSPrice += GetDecimalItem(dadr(COL_REC_DELV_ASP & ColNo), 0)

@@ -246,15 +246,19 @@ Public Class OrdersTests
         ' 店舗の列はチェーンの納品先マスタの順（ここでは空：伝票の店舗 201, 202 が列 1, 2）
         TestRoot.Sql(root, "DELETE FROM RECEIVER_MASTER WHERE RM_CHAIN_CD = '" & V7 & "'")
         TestRoot.Sql(root, "INSERT INTO PICKING_ORDERSHIP_LIST (POL_CHAIN_CD, POL_USER_CD, POL_INDEX, POL_TRADE_NUMBER, POL_DIRCT_DELV_DATE) VALUES ('" & V7 & "', 'ORDTEST', 'OP2', '0000000902', '2026-12-18')")
-        TestRoot.Sql(root, "INSERT INTO PICKING_ORDERSHIP_DETAILS (POD_CHAIN_CD, POD_USER_CD, POD_INDEX, POD_INDEX_CHILD, POD_TRADE_NUMBER, POD_LINE_NO, POD_DELV_LINE_NO, POD_ORDER_UNIT, POD_ORDER_QUANT, POD_SHIP_QUANT, POD_ORIGNL_PRICE, POD_FINL_DELV_CD, POD_DELV_ORDER_QUANT, POD_DELV_SHIP_QUANT) VALUES ('" & V7 & "', 'ORDTEST', 'OP2', '1', '0000000902', '1', '1', 1, 12, 12, 100, '201', 7, 7), ('" & V7 & "', 'ORDTEST', 'OP2', '2', '0000000902', '1', '2', 1, 12, 12, 100, '202', 5, 5)")
+        TestRoot.Sql(root, "INSERT INTO PICKING_ORDERSHIP_DETAILS (POD_CHAIN_CD, POD_USER_CD, POD_INDEX, POD_INDEX_CHILD, POD_TRADE_NUMBER, POD_LINE_NO, POD_DELV_LINE_NO, POD_ORDER_UNIT, POD_ORDER_QUANT, POD_SHIP_QUANT, POD_ORIGNL_PRICE, POD_SELL_PRICE, POD_FINL_DELV_CD, POD_DELV_ORDER_QUANT, POD_DELV_SHIP_QUANT) VALUES ('" & V7 & "', 'ORDTEST', 'OP2', '1', '0000000902', '1', '1', 1, 12, 12, 100, 150, '201', 7, 7), ('" & V7 & "', 'ORDTEST', 'OP2', '2', '0000000902', '1', '2', 1, 12, 12, 100, 150, '202', 5, 5)")
         Dim f As New FrmV7PickTradeCorrect(New clsShareInfo(root, V7, USR), "0000000902")
         f.Show()
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
         Type_(grid, "Txt_Cell17", "5")
         Assert.Equal("12/10/100", String.Join("/", {"Txt_Cell5", "Txt_Cell7", "Txt_Cell9"}.Select(Function(c) CDec(grid.Rows(0).Cells(c).Value).ToString("0"))))
         TestRoot.Press(f, "toolbtnRec", 0)
+        ' 明細切替の 2 ページ目は原価金額・売価金額（店別の集計表は店ごとの単位数・売価金額を持たない：電話受注の店別と同じ）
+        Ctl(Of Button)(f, "btnSwitch").PerformClick()
+        Assert.Equal("1000/1500", CDec(grid.Rows(0).Cells("Txt_Cell6").Value).ToString("0") & "/" & CDec(grid.Rows(0).Cells("Txt_Cell7").Value).ToString("0"))
         f.Close()
         Assert.Equal({"保存が完了しました"}, said.ToArray)
+        Assert.Equal("10/1000/1500", Scalar(root, "SELECT CONCAT(POL_SHIP_UNITQUANT_TOTAL, '/', POL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, '/', POL_SHIP_AMOUNT_SELL_PRICE_TOTAL) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST' AND POL_INDEX = 'OP2'"))
         Assert.Equal("201:5.000/2.000,202:5.000/0.000", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(POD_FINL_DELV_CD, ':', POD_DELV_SHIP_QUANT, '/', COALESCE(POD_DELV_STOCKOUT_QUANT, 0)) ORDER BY POD_FINL_DELV_CD) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST' AND POD_INDEX = 'OP2'"))
         Assert.Equal("12.000/10.000/1000", Scalar(root, "SELECT DISTINCT CONCAT(POD_ORDER_QUANT, '/', POD_SHIP_QUANT, '/', CAST(POD_SHIP_AMOUNT_ORIGNL_PRICE AS SIGNED)) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST' AND POD_INDEX = 'OP2'"))
     End Sub
