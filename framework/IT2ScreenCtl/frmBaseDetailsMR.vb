@@ -73,7 +73,7 @@ Namespace IT2ScreenCtl
         Protected Const ex_TAXTYPE_CD As String = "TAXTYPE_CD"
         Protected Const ex_TRADE_NUMBER As String = "TRADE_NUMBER"
         Protected Const FILE_MASTER_BUYER As String = "GN_BuyerManage.xml"
-        Protected Const FILE_MASTER_ITEM_CONNECT As String = "DISP_FrmV7OrderDataCorrectTelephoneSubGN.xml"
+        Protected Const FILE_MASTER_ITEM_CONNECT As String = "DISP_FrmV7TradeTelephoneSubGN.xml"
         Protected Const FILE_MASTER_PAYER As String = "GN_PayerManage.xml"
         Protected GnXml As IT2CommonLib.clsGeneralXml
         Protected gnXmlBuyer As IT2CommonLib.clsGeneralXml

@@ -393,9 +393,11 @@ Public Class OrdersTests
         Type_(grid, "Cbo_Cell1", "4901000000011")
         Type_(grid, "Txt_Cell6", "6")
         Type_(grid, "Txt_Cell8", "5")
+        ' 商品マスタの原単価 100 で出荷数量を計算する
+        Assert.Equal("100/500/500", CDec(grid.Rows(0).Cells("Txt_Cell12").Value).ToString("0") & "/" & CDec(grid.Rows(0).Cells("Txt_Cell18").Value).ToString("0") & "/" & Ctl(Of TextBox)(f, "txtTotal2").Text)
         TestRoot.Press(f, "toolbtnRec", 0)
         Assert.Equal({"取引番号が入力されていません", "保存が完了しました"}, said.ToArray)
-        Assert.Equal("201/青山店/20261218/6.000/5.000", Scalar(root, "SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT, '/', OD_SHIP_QUANT) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
+        Assert.Equal("201/青山店/20261218/6.000/5.000/100.000/500/500", Scalar(root, "SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT, '/', OD_SHIP_QUANT, '/', OD_ORIGNL_PRICE, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE, '/', OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
         Ctl(Of ComboBox)(f, "cboKeyNo").Text = "0000000500"
         TestRoot.Press(f, "ToolBar1", 2)
         Type_(grid, "Txt_Cell8", "4")
