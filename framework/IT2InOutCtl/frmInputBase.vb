@@ -65,6 +65,8 @@ Namespace IT2InOutCtl
 
         ''' <summary>画面定義の読込み、題名、前回の入力形式・ファイルの復元</summary>
         Public Sub Display()
+            '埋める Panel1 を前面へ：派生画面のデザイナがツールバーを前に並べ替えても、ツールバーに重ならずその下を埋める
+            Panel1.BringToFront()
             scr.initScreen(Path.Combine(info.DIR_CHAIN_XML, DISPLAY_ID & ".xml"))
             Dim title As String = scr.getMyTitle()
             If title <> String.Empty Then Me.Text = title

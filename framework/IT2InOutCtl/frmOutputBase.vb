@@ -63,7 +63,7 @@ Namespace IT2InOutCtl
             Dim cb(9) As IT2CommonLib.IT2EXCcmbBox, tx(9) As IT2CommonLib.IT2EXCtextBox
             For i As Integer = 0 To 4
                 Dim y As Integer = 20 + i * 29
-                lw(i) = New Label With {.Name = "lblWhere" & (i + 1), .Location = New Point(8, y + 3), .Size = New Size(90, 16), .Visible = False}
+                lw(i) = New Label With {.Name = "lblWhere" & (i + 1), .Location = New Point(8, y + 3), .Size = New Size(90, 20), .Visible = False}   '高さは日本語の行より低いと見出しが描かれない
                 lf(i) = New Label With {.Name = "lblFrom" & (i + 1), .Text = "～", .Location = New Point(236, y + 3), .AutoSize = True, .Visible = False}
                 For j As Integer = 0 To 1
                     Dim nm As String = (i + 1).ToString & (j + 1).ToString
