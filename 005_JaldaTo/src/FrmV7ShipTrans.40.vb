@@ -67,9 +67,9 @@ Partial Public Class FrmV7ShipTrans
             Dim keyValue = GnXml.getValue(CheckB.Name, c_CHECKED)
 
             ' A missing or empty value leaves the box as it is. Only "TRUE", in any case, ticks
-            ' it, and nothing here ever unticks it.
+            ' it, and only while the screen definition shows it; nothing here ever unticks it.
             If keyValue <> String.Empty Then
-                If keyValue.ToUpper = "TRUE" Then
+                If keyValue.ToUpper = "TRUE" AndAlso CheckB.Visible Then
                     CheckB.Checked = True
                 End If
             End If

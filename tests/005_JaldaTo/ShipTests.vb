@@ -181,11 +181,20 @@ Public Class ShipTests
     <Fact>
     Public Sub PickShipmentSendBuildsTheShsFile()
         StartServer()
+        ' 出荷送信 (SHI) で受注プルーフリストにチェックしたまま閉じる。集計表出荷送信ではその欄は出ず、印刷もしない
+        Dim shi As New FrmV7ShipTrans(New clsShareInfo(root, V7, USR))
+        shi.Show()
+        Ctl(Of CheckBox)(shi, "chkRpt1").Checked = True
+        shi.Close()
+        shi = New FrmV7ShipTrans(New clsShareInfo(root, V7, USR)) : shi.Show()
+        Assert.True(Ctl(Of CheckBox)(shi, "chkRpt1").Checked)
+        shi.Close()
         UserSetting(root, USR, V7, "<USER_SHIPTYPE>0</USER_SHIPTYPE><CHAIN_SEND_TYPE_SHIPMENT>1</CHAIN_SEND_TYPE_SHIPMENT>")
         Pick("P1", "T000000001", 9, 5)
         TestRoot.Sql(root, "UPDATE PICKING_ORDERSHIP_LIST SET POL_FIX_DATE = NOW() WHERE POL_USER_CD = 'SHPTEST'")
         Dim f As New FrmV7ShipTrans(New clsShareInfo(root, V7, USR))
         f.Show()
+        Assert.False(Ctl(Of CheckBox)(f, "chkRpt1").Visible Or Ctl(Of CheckBox)(f, "chkRpt1").Checked)
         Ctl(Of Button)(f, "btnTrans").PerformClick()
         f.Close()
         Assert.Contains("送信が完了しました", said)
