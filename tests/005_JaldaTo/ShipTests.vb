@@ -346,14 +346,28 @@ Public Class ShipTests
         TestRoot.Fire(list, "OnCellContentClick", New GrapeCity.Win.MultiRow.CellEventArgs(0, pick.CellIndex, pick.Name, GrapeCity.Win.MultiRow.CellScope.Row))
         Ctl(Of TextBox)(f, "txtListCol1").Text = "20261217"
         Ctl(Of Button)(f, "btnAddRow").PerformClick()
-        Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRInputPackNoData").Rows(0).Cells.Cast(Of GrapeCity.Win.MultiRow.Cell).First(Function(c) c.DataField = "Column2").Value = "PK0001"
+        Dim packs As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRInputPackNoData")
+        packs.Rows(0).Cells.Cast(Of GrapeCity.Win.MultiRow.Cell).First(Function(c) c.DataField = "Column2").Value = "PK0001"
+        Ctl(Of Button)(f, "btnAddRow").PerformClick()
+        packs.Rows(1).Cells.Cast(Of GrapeCity.Win.MultiRow.Cell).First(Function(c) c.DataField = "Column2").Value = "PK0002"
         Ctl(Of CheckBox)(f, "chkAgree").Checked = True
         Ctl(Of Button)(f, "btnTrans").PerformClick()
         f.Close()
         Assert.Contains("出荷梱包紐付無データ送信が完了しました", said)
         Dim l() As String = Sent("NPA", "NonPackingTrans.dat")
         Assert.Contains(l, Function(s) s.StartsWith("""C"","""",""PK0001"""))
-        Assert.Equal("PK0001:20261217", Scalar(root, "SELECT CONCAT(PI_PACKAGE_NUMBER, ':', DATE_FORMAT(PI_SHIP_DATE, '%Y%m%d')) FROM PACKING_INFO INNER JOIN PACKING_DETAIL_RELATION ON PR_PI_PACKING_MGR_NO = PI_PACKING_MGR_NO INNER JOIN ORDERSHIP_LIST ON OL_PACKING_INDEX = PR_OL_INDEX WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
+        Assert.Equal("PK0001:20261217,PK0002:20261217", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(PI_PACKAGE_NUMBER, ':', DATE_FORMAT(PI_SHIP_DATE, '%Y%m%d')) ORDER BY PI_PACKAGE_NUMBER) FROM PACKING_INFO INNER JOIN PACKING_DETAIL_RELATION ON PR_PI_PACKING_MGR_NO = PI_PACKING_MGR_NO INNER JOIN ORDERSHIP_LIST ON OL_EXTRA_TEXT1 = PR_OL_INDEX WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
+        ' 送った梱包は出荷梱包紐付無プルーフリストに梱包番号で出る（プレビューの表）
+        Dim shown As DataTable = Nothing
+        answer.Steps("PreviewForm") = Sub(p As Form)
+                                          shown = CType(p.Controls.OfType(Of DataGridView).First.DataSource, DataTable)
+                                          p.Close()
+                                      End Sub
+        Dim proof As New FrmV7PrintOutNonPackingProof(New clsShareInfo(root, V7, USR))
+        proof.Show()
+        TestRoot.Press(proof, "ctlToolBar", 1)
+        proof.Close()
+        Assert.Equal({"PK0001", "PK0002"}, shown.Rows.Cast(Of DataRow).Select(Function(r) r("PI_PACKAGE_NUMBER") & "").Where(Function(n) n.StartsWith("PK")).ToArray)
     End Sub
 
     <Fact>
