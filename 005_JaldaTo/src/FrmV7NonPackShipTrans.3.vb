@@ -131,7 +131,7 @@ Partial Public Class FrmV7NonPackShipTrans
         End Try
     End Sub
 
-    Private Sub chkPackNoAuto_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub chkPackNoAuto_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkPackNoAuto.CheckedChanged
         Try
             If chkPackNoAuto.Checked Then
                 If Not autoMaster.GetAutoNumSetting() Then
@@ -209,6 +209,13 @@ Partial Public Class FrmV7NonPackShipTrans
                     ' grid becomes empty.
                     rdbNomal.Enabled = False
                     rdbLaw.Enabled = False
+                Case Else
+                    ' With automatic numbering the row takes the next number of the user's setting;
+                    ' the numbers drawn are committed once the send has succeeded.
+                    If chkPackNoAuto.Checked Then
+                        dsInputPackInfo.Tables(0).Rows(dsInputPackInfo.Tables(0).Rows.Count - 1).Item("Column2") = autoMaster.GetNextTradeNumber()
+                        autoMasterUpdFlag = True
+                    End If
             End Select
 
             ' The data source is cleared before reassigning, so the grid rebinds to the changed

@@ -345,17 +345,20 @@ Public Class ShipTests
         Dim pick As GrapeCity.Win.MultiRow.Cell = list.Rows(0).Cells.Cast(Of GrapeCity.Win.MultiRow.Cell).First(Function(c) TypeOf c Is GrapeCity.Win.MultiRow.ButtonCell)
         TestRoot.Fire(list, "OnCellContentClick", New GrapeCity.Win.MultiRow.CellEventArgs(0, pick.CellIndex, pick.Name, GrapeCity.Win.MultiRow.CellScope.Row))
         Ctl(Of TextBox)(f, "txtListCol1").Text = "20261217"
+        ' 梱包No自動採番：行を足すたびに採番マスタの次の番号が入り、送信で次回番号が進む
+        TestRoot.Sql(root, "DELETE FROM PACKING_AUTONUM_MASTER WHERE PAM_USER_CD = 'SHPTEST'")
+        TestRoot.Sql(root, "INSERT INTO PACKING_AUTONUM_MASTER (PAM_CHAIN_CD, PAM_USER_CD, PAM_NXT_TRADENUM, PAM_MIN_NUM, PAM_MAX_NUM, PAM_FORMAT, PAM_FIX_FLAG) VALUES ('" & V7 & "', 'SHPTEST', 1, 1, 9999, 'PK0000', 0)")
+        Assert.True(Ctl(Of CheckBox)(f, "chkPackNoAuto").Visible)
+        Ctl(Of CheckBox)(f, "chkPackNoAuto").Checked = True
         Ctl(Of Button)(f, "btnAddRow").PerformClick()
-        Dim packs As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRInputPackNoData")
-        packs.Rows(0).Cells.Cast(Of GrapeCity.Win.MultiRow.Cell).First(Function(c) c.DataField = "Column2").Value = "PK0001"
         Ctl(Of Button)(f, "btnAddRow").PerformClick()
-        packs.Rows(1).Cells.Cast(Of GrapeCity.Win.MultiRow.Cell).First(Function(c) c.DataField = "Column2").Value = "PK0002"
         Ctl(Of CheckBox)(f, "chkAgree").Checked = True
         Ctl(Of Button)(f, "btnTrans").PerformClick()
         f.Close()
         Assert.Contains("出荷梱包紐付無データ送信が完了しました", said)
         Dim l() As String = Sent("NPA", "NonPackingTrans.dat")
         Assert.Contains(l, Function(s) s.StartsWith("""C"","""",""PK0001"""))
+        Assert.Equal("3", Scalar(root, "SELECT PAM_NXT_TRADENUM FROM PACKING_AUTONUM_MASTER WHERE PAM_USER_CD = 'SHPTEST'"))
         Assert.Equal("PK0001:20261217,PK0002:20261217", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(PI_PACKAGE_NUMBER, ':', DATE_FORMAT(PI_SHIP_DATE, '%Y%m%d')) ORDER BY PI_PACKAGE_NUMBER) FROM PACKING_INFO INNER JOIN PACKING_DETAIL_RELATION ON PR_PI_PACKING_MGR_NO = PI_PACKING_MGR_NO INNER JOIN ORDERSHIP_LIST ON OL_EXTRA_TEXT1 = PR_OL_INDEX WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
         ' 送った梱包は出荷梱包紐付無プルーフリストに梱包番号で出る（プレビューの表）
         Dim shown As DataTable = Nothing
@@ -368,6 +371,17 @@ Public Class ShipTests
         TestRoot.Press(proof, "ctlToolBar", 1)
         proof.Close()
         Assert.Equal({"PK0001", "PK0002"}, shown.Rows.Cast(Of DataRow).Select(Function(r) r("PI_PACKAGE_NUMBER") & "").Where(Function(n) n.StartsWith("PK")).ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub NonPackAutoNumberWithoutItsSettingIsRefused()
+        TestRoot.Sql(root, "DELETE FROM PACKING_AUTONUM_MASTER WHERE PAM_USER_CD = 'SHPTEST'")
+        Dim f As New FrmV7NonPackShipTrans(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Ctl(Of CheckBox)(f, "chkPackNoAuto").Checked = True
+        Assert.False(Ctl(Of CheckBox)(f, "chkPackNoAuto").Checked)
+        f.Close()
+        Assert.StartsWith("梱包No自動採番設定が設定されていません", said.Single)
     End Sub
 
     <Fact>
