@@ -37,6 +37,10 @@ Public Class PrintListTests
             Dim ci = Path.Combine(root, "xml", chain, "CHAIN_INFO.xml")
             File.WriteAllText(ci, System.Text.RegularExpressions.Regex.Replace(File.ReadAllText(ci), "<CHAIN_MODE>.*</CHAIN_MODE>", "<CHAIN_MODE>" & chainMode & "</CHAIN_MODE>"))
         End If
+        If chainMode = "16001" Then   ' 16001 のチェーンの納品リストの定義：納品伝票 (rdoRpt3) を見せ、1・2 を隠す
+            Dim d = Path.Combine(root, "xml", chain, "DISP_RptV7PrintOutDelvList.xml")
+            File.WriteAllText(d, System.Text.RegularExpressions.Regex.Replace(File.ReadAllText(d), "(NAME=""rdoRpt([123])"" TEXT=""[^""]*"" VISIBLE="")\w+", Function(m) m.Groups(1).Value & If(m.Groups(2).Value = "3", "TRUE", "FALSE")))
+        End If
         Return New IT2ShareInfo.clsShareInfo(root, chain, USR)
     End Function
 
@@ -44,6 +48,7 @@ Public Class PrintListTests
     Private Function Press(ByVal f As Form, ByVal n As Integer, ByVal button As Integer) As DataTable
         Dim shown As DataTable = Nothing
         f.Show()
+        Assert.True(TestRoot.Ctl(Of RadioButton)(f, "rdoRpt" & n).Visible)   ' 利用者が選べる帳票
         TestRoot.Ctl(Of RadioButton)(f, "rdoRpt" & n).Checked = True
         TestRoot.Ctl(Of RadioButton)(f, "rdoAll").Checked = True   ' 未発行・再発行の両方
         answer.Steps("PreviewForm") = Sub(p As Form)
@@ -143,6 +148,11 @@ Public Class PrintListTests
             f.rdoAll.Checked = True
             Assert.True(f.makeSQLWhere(h))
             Assert.DoesNotContain("PRINT", sql.makeSQLWhere(h))
+        End Using
+        Using f As New FrmV7PrintOutPickProof(Info(V7))   ' 集計表プルーフリストは集計表リストと別の印刷日で未発行を見る
+            f.Show()
+            Assert.True(f.makeSQLWhere(h))
+            Assert.EndsWith("POL_PRINT_PROOF_DATE IS NULL", sql.makeSQLWhere(h))
         End Using
         Using f As New FrmV7PrintOutDelvListForAlvofen(Info(V7, "16001"))
             f.Show()
