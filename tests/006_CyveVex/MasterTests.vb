@@ -158,15 +158,31 @@ Public Class MasterTests
         Assert.Equal("1001", Scalar("SELECT IM_ITEM_CD FROM ITEM_MASTER WHERE IM_CHAIN_CD = '" & V7 & "'"))
     End Sub
 
+    ''' 複数取引先コード設定の表の、行 row の列 col (Column2 ...) のセル
+    Private Function Cell(ByVal d As Form, ByVal row As Integer, ByVal col As String) As GrapeCity.Win.MultiRow.Cell
+        Return CType(C(d, "GcMultiRow1"), GrapeCity.Win.MultiRow.GcMultiRow).Rows(row).Cells.Cast(Of GrapeCity.Win.MultiRow.Cell).First(Function(x) x.DataField = col)
+    End Function
+
     <Fact>
     Public Sub SellerMasterSavesTheCompanyAndItsSellerCodes()
         Dim f As Form = Menu("FrmV7SellerMaster")
         Type(f, "cmbSellerCd", "100001", "cmbGLNCd", "4912345000001")
         Press(f, "tbbNew")
         Type(f, "txtSellerNM", "卸A", "txtSellerKANA", "ｵﾛｼA")
+        '複数取引先コード設定で2つ目の取引先を足す
+        answer.Steps("FrmV7TwoOrMoreSellerMaster") = Sub(d)
+                                                         Cell(d, 1, "Column2").Value = "100002" : Cell(d, 1, "Column3").Value = "4912345000002"
+                                                         CType(C(d, "btnSetting"), Button).PerformClick()
+                                                     End Sub
+        CType(C(f, "btnSellerSet"), Button).PerformClick()
         Press(f, "tbbCommit")
-        Assert.Equal("100001,100001,4912345000001,卸A,100001,卸A", Scalar("SELECT SM_USER_CD, SM_CLAIM_CD, SM_CLAIM_GLN, SM_CLAIM_NAME, SM_SELLER_CD, SM_SELLER_NAME FROM SELLER_MASTER WHERE SM_CHAIN_CD = '" & V7 & "'"))
-        Type(f, "cmbSellerCd", "100001", "cmbGLNCd", "4912345000001")
+        Assert.Equal("100001,100001,4912345000001,卸A,100001|100001,100001,4912345000001,卸A,100002", Scalar("SELECT SM_USER_CD, SM_CLAIM_CD, SM_CLAIM_GLN, SM_CLAIM_NAME, SM_SELLER_CD FROM SELLER_MASTER WHERE SM_CHAIN_CD = '" & V7 & "' ORDER BY SM_SELLER_CD"))
+        '開き直し、取引先が2つある請求取引先のコードをコンボで選ぶと GLN が、GLN を選ぶとコードが入り、変更が保存される
+        f = Menu("FrmV7SellerMaster")
+        CType(C(f, "cmbSellerCd"), ComboBox).SelectedItem = "100001"
+        Assert.Equal("4912345000001", C(f, "cmbGLNCd").Text)
+        CType(C(f, "cmbGLNCd"), ComboBox).SelectedItem = "4912345000001"
+        Assert.Equal("100001", C(f, "cmbSellerCd").Text)
         Press(f, "tbbUpdate")
         Assert.Equal("卸A", C(f, "txtSellerNM").Text)
         Dim codes As String = Nothing
@@ -176,7 +192,10 @@ Public Class MasterTests
                                                          d.Close()
                                                      End Sub
         CType(C(f, "btnSellerSet"), Button).PerformClick()
-        Assert.Equal("100001|", codes)
+        Assert.Equal("100001|100002|", codes)
+        Type(f, "txtSellerNM", "卸A2")
+        Press(f, "tbbCommit")
+        Assert.Equal("卸A2,100001|卸A2,100002", Scalar("SELECT SM_CLAIM_NAME, SM_SELLER_CD FROM SELLER_MASTER WHERE SM_CHAIN_CD = '" & V7 & "' ORDER BY SM_SELLER_CD"))
     End Sub
 
     <Fact>
