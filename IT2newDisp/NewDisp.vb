@@ -10,9 +10,10 @@ Module NewDisp
         Return File.Exists(Path.Combine(Wk, "RunInOut")) OrElse File.Exists(Path.Combine(Wk, "RunPickMerge"))
     End Function
 
+    ' 窓は画面上端の中央に出し、最前面にはしない。別プロセスの窓は処理中の問い (MsgBox) より後に現れることがあり、中央や最前面ではその問いを覆って Enter も届かなくなる
     Sub Main()
-        Dim frm As New Form With {.Text = "処理中", .FormBorderStyle = FormBorderStyle.FixedDialog, .ControlBox = False, .TopMost = True,
-                                  .StartPosition = FormStartPosition.CenterScreen, .ClientSize = New Size(300, 70)}
+        Dim frm As New Form With {.Text = "処理中", .FormBorderStyle = FormBorderStyle.FixedDialog, .ControlBox = False,
+                                  .StartPosition = FormStartPosition.Manual, .Location = New Point((Screen.PrimaryScreen.WorkingArea.Width - 300) \ 2, 0), .ClientSize = New Size(300, 70)}
         frm.Controls.Add(New Label With {.Text = "処理中です。しばらくお待ちください。", .Dock = DockStyle.Fill, .TextAlign = ContentAlignment.MiddleCenter})
         Dim tm As New Timer With {.Interval = 300, .Enabled = True}
         AddHandler tm.Tick, Sub() If Not Running() Then frm.Close()
