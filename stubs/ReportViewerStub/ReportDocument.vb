@@ -117,7 +117,7 @@ Namespace ReportViewerStub
                     For Each b In bands
                         For Each c In b
                             Dim img = If(r.RowState = DataRowState.Deleted, Nothing, ToImage(r(c.I)))
-                            If img Is Nothing Then DrawCell(g, If(r.RowState = DataRowState.Deleted, "", CellText(r(c.I))), f, m.Left + c.X, y, c.W, lh) Else g.DrawRectangle(Pens.Gray, m.Left + c.X, y, c.W, lh) : g.DrawImage(img, m.Left + c.X + 1, y + 1, c.W - 2, lh - 2)
+                            If img Is Nothing Then DrawCell(g, If(r.RowState = DataRowState.Deleted, "", CellText(r(c.I))), f, m.Left + c.X, y, c.W, lh) Else DrawImage(g, img, m.Left + c.X + 1, y + 1, c.W - 2, lh - 2) : g.DrawRectangle(Pens.Gray, m.Left + c.X, y, c.W, lh)
                         Next
                         y += lh
                     Next
@@ -127,16 +127,30 @@ Namespace ReportViewerStub
             e.HasMorePages = _rowPos < Table.Rows.Count
         End Sub
 
-        ' バイト列の値 (画像ファイルの中身) を画像に。画像でなければ Nothing
+        ' バイト列の値 (画像ファイルの中身) を画像に。画像でなければ Nothing。左右に幅の 1/10 ずつ白い余白を足し、
+        ' バーコードが読み取りに要る余白 (EAN-13 は左 11・右 7 モジュール) を枠の線との間に持つようにする
         Private Shared Function ToImage(v As Object) As Image
             Dim b = TryCast(v, Byte())
             If b Is Nothing OrElse b.Length = 0 Then Return Nothing
+            Dim img As Image
             Try
-                Return Image.FromStream(New IO.MemoryStream(b))
+                img = Image.FromStream(New IO.MemoryStream(b))
             Catch ex As ArgumentException
                 Return Nothing
             End Try
+            Dim pad = img.Width \ 10, bmp As New Bitmap(img.Width + pad * 2, img.Height)
+            Using g = Graphics.FromImage(bmp)
+                g.Clear(Color.White)
+                g.DrawImage(img, pad, 0, img.Width, img.Height)
+            End Using
+            Return bmp
         End Function
+
+        ' 画像を縦横比を保って枠 (x, y, w, h) の中央に描く (引き伸ばすとバーの幅の比が崩れる)
+        Private Shared Sub DrawImage(g As Graphics, img As Image, x As Single, y As Single, w As Single, h As Single)
+            Dim k = Math.Min(w / img.Width, h / img.Height)
+            g.DrawImage(img, x + (w - img.Width * k) / 2, y + (h - img.Height * k) / 2, img.Width * k, img.Height * k)
+        End Sub
 
         ' 日付だけの値 (時刻 0:00) は日付で
         Private Shared Function CellText(v As Object) As String
@@ -213,7 +227,7 @@ Namespace ReportViewerStub
             Public Sub New(doc As ReportDocument)
                 _doc = doc
                 Text = "印刷プレビュー - " & doc.Title
-                Size = New Size(900, 600)
+                Size = New Size(1200, 700)
                 StartPosition = FormStartPosition.CenterParent
                 Dim bar As New FlowLayoutPanel With {.Dock = DockStyle.Top, .Height = 34}
                 Dim btnPrint As New Button With {.Text = "印刷", .Name = "btnPrint"}
@@ -228,13 +242,14 @@ Namespace ReportViewerStub
                                                          For Each c As DataGridViewColumn In grid.Columns
                                                              If c.DataPropertyName <> "" Then c.HeaderText = _doc.Table.Columns(c.DataPropertyName).Caption
                                                          Next
-                                                         ' 画像 (バイト列) の列: Mono の DataGridView は作らないので画像の列にして入れる
+                                                         ' 画像 (バイト列) の列: Mono の DataGridView は作らないので画像の列にして入れる。幅は決めておき (バーを 2 画素以上に)、行を画像がその幅に収まる高さに
                                                          For Each dc As DataColumn In _doc.Table.Columns
                                                              If dc.DataType IsNot GetType(Byte()) OrElse grid.Columns.Contains(dc.ColumnName) Then Continue For
-                                                             Dim ic = grid.Columns(grid.Columns.Add(New DataGridViewImageColumn With {.Name = dc.ColumnName, .HeaderText = dc.Caption, .ImageLayout = DataGridViewImageCellLayout.Zoom, .Width = 200}))
+                                                             Dim ic = grid.Columns(grid.Columns.Add(New DataGridViewImageColumn With {.Name = dc.ColumnName, .HeaderText = dc.Caption, .ImageLayout = DataGridViewImageCellLayout.Zoom, .AutoSizeMode = DataGridViewAutoSizeColumnMode.None, .Width = 320}))
                                                              For Each r As DataGridViewRow In grid.Rows
-                                                                 r.Cells(ic.Index).Value = ToImage(_doc.Table.Rows(r.Index)(dc))
-                                                                 r.Height = 70
+                                                                 Dim img = ToImage(_doc.Table.Rows(r.Index)(dc))
+                                                                 r.Cells(ic.Index).Value = img
+                                                                 r.Height = If(img Is Nothing, 70, Math.Max(r.Height, ic.Width * img.Height \ img.Width))
                                                              Next
                                                          Next
                                                      End Sub
