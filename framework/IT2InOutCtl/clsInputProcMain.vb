@@ -193,6 +193,7 @@ Namespace IT2InOutCtl
         ''' 行を親子へ振り分けて登録する。親は照合列（SEARCH_KEY=1, DB_RELATION 0）の値が同じ行を1伝票とし、
         ''' 既存の伝票があればその索引（PARENT_SEQ_COL、無ければ PARENT_KEY）で更新、無ければ新しい索引で登録する。
         ''' 子は親の索引を CHILD_SEQ_COL に、伝票内の連番を CHILD_SEQ_CHILD_COL に持つ。
+        ''' 子表の無い定義（1行1伝票、例 支払）では伝票の行がその明細でもあり、明細の件数にも数える（受信結果の誤り件数 = 行数 − 格納明細件数）。
         ''' </summary>
         Private Sub Store(ByVal ixml As clsInputXml, ByVal eng As IT2DBEngine.clsBaseEngine, ByVal lines As List(Of String()))
             Dim items() As DataRow = Nothing
@@ -248,11 +249,13 @@ Namespace IT2InOutCtl
                             End If
                             Update(ixml, eng, pTable, If(pIndexCol = String.Empty, pSearch.Cast(Of String).ToArray, New String() {pIndexCol}), p, pAdd, pUp, stamp, "PARENT_UPDATE_SQL_ID")
                             updateParentCount += 1
+                            If cTable = String.Empty Then updateChildCount += 1
                         Else
                             If pIndexCol <> String.Empty AndAlso (Not p.ContainsKey(pIndexCol) OrElse IsDBNull(p(pIndexCol))) Then p(pIndexCol) = idxBase & seq.ToString("D5")
                             If pIndexCol <> String.Empty Then parentIndex = p(pIndexCol)
                             Insert(eng, pTable, p, pAdd, pUp, stamp)
                             insertParentCount += 1
+                            If cTable = String.Empty Then insertChildCount += 1
                         End If
                         parents(gk) = parentIndex
                         insertDenCount += 1
