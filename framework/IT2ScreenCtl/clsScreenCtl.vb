@@ -455,7 +455,9 @@ Namespace IT2ScreenCtl
             Return If(b Is Nothing, key, A(b, "COLUMN"))
         End Function
 
+        ''' 項目が「値:名称」のコンボは値の部分。日時の項目 (受信日 "yyyy/MM/dd HH:mm:ss") は区切り文字を含んでも表示のまま
         Private Function comboValue(ByVal cbo As IT2CommonLib.IT2EXCcmbBox) As String
+            If Date.TryParseExact(cbo.Text, "yyyy/M/d H:mm:ss", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, Nothing) Then Return cbo.Text
             Dim s As String = CStr(cbo.getSplitStringBf())
             Return If(s Is Nothing OrElse s = "", cbo.Text, s)
         End Function
