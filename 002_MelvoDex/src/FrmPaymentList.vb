@@ -92,6 +92,8 @@ Public Class FrmPaymentList
     Public Overrides Sub SetTotalShow()
         '総計データの表示
         Try
+            '一覧の合計（伝票件数計・支払金額計・消費税額計）
+            MyBase.SetTotalShow()
             Dim mstHash As New IT2CommonLib.IT2EXHashTable
 
             ' Same three conditions as GetListData, so the grand total covers the same records as
