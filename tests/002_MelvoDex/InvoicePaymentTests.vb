@@ -335,23 +335,104 @@ Public Class InvoicePaymentTests
         Assert.Equal(If(printer, "1", "0"), Scalar(root, "SELECT COUNT(*) FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "' AND IL_TRANS_DATE IS NOT NULL AND IL_PRINT_CLAIM_SUM_LIST_DATE IS NOT NULL AND IL_PRINT_CLAIM_DETAILS_LIST_DATE IS NOT NULL"))
     End Sub
 
+    ' 支払データ (PAY) の行 = 支払法人,発注者,請求取引先,計上部署,店舗,店舗名カナ,取引番号,計上日,支払内容,符号,支払金額,消費税額,期間開始,締め日,照合結果
+    Private Function Pay(ByVal no As String, ByVal owned As Date, ByVal price As String, ByVal tax As Integer, ByVal start As String, ByVal last As String, ByVal result As String, Optional ByVal buyer As String = "", Optional ByVal claim As String = "") As String
+        Return String.Format("P01,{0},{1},,S01,ﾃﾝ,{2},{3:yyyyMMdd},01,+,{4},{5},{6},{7},{8}", buyer, claim, no, owned, price, tax, start, last, result)
+    End Function
+
+    ' データ受信：支払ファイルを EDI サーバー代替の outbox に置き、チェーンの受信画面 (BMS は BMS 対応メニュー、他はメインメニューのボタン) で受ける。
+    ' 受信結果画面の1行目「格納伝票件数|格納明細件数|エラー明細件数|詳細」を返す
+    Private Function ReceivePayments(ByVal chain As String, ByVal ParamArray lines() As String) As String
+        If server Is Nothing Then StartServer()
+        Dim file As String = Path.Combine(edi, "outbox", "PAY", "PAY_" & chain & ".csv")
+        Directory.CreateDirectory(Path.GetDirectoryName(file))
+        IO.File.WriteAllLines(file, lines, sjis)
+        Dim shown As String = Nothing
+        ans.Steps(If(chain = V7, "FrmV7Result", "frmResult")) = Sub(r)
+                                                                     Dim g As DataGrid = Ctl(Of DataGrid)(r, "DataGrid1")
+                                                                     Dim row As DataRow = CType(g.DataSource, DataSet).Tables(g.DataMember).Rows(0)
+                                                                     shown = String.Join("|", {row("IN_CNT"), row("IN_DETAILS_CNT"), row("ERR_CNT"), row("MSG")})
+                                                                     TestRoot.Press(r, "ToolBar1", 0)
+                                                                 End Sub
+        Dim f As Form
+        If chain = V7 Then
+            Dim scr As New IT2ScreenCtl.clsScreenCtl(Info(V7).DBECTL, V7, USR)
+            scr.initScreen(Path.Combine(Info(V7).DIR_CHAIN_XML, "DISP_FrmMenuV7.xml"))
+            f = IT2BmsMenu.BmsMenu.CreateScreen("RECEIVE", Info(V7), scr)
+        Else
+            f = New ITXP.ClsITX000(LauncherTests.Launcher(root)).CreateFromButton("quateRenGM", "Button2", Info(V6))
+        End If
+        f.Show()
+        Ctl(Of Button)(f, "Button1").PerformClick()
+        f.Dispose()
+        Assert.False(IO.File.Exists(file))
+        ans.Said.Clear()
+        Return shown
+    End Function
+
     <Fact>
-    Public Sub V6PaymentListMatchesAnImportedInvoiceWithItsPayment()
-        ImportV6(Sale("T1", 4500, 450, 10))
+    Public Sub V6ReceivedPaymentsListMatchTheirInvoicesAndAreWrittenOut()
+        ImportV6(Sale("T1", 4500, 450, 10), Sale("T2", 3000, 300, 12))
         FixV6()
         StartServer()
         Dim s As New FrmInvoiceDataSend(Info(V6))
         s.Show()
         Ctl(Of Button)(s, "btnSend").PerformClick()
         s.Close()
-        TestRoot.Sql(root, "INSERT INTO PAYMENT_LIST (PL_CHAIN_CD, PL_USER_CD, PL_PAYER_CD, PL_SHIPLOC_CD, PL_TRADE_NUMBER, PL_TRANS_OWNERSHIP_DATE, PL_END_DATE, PL_PAYMENT_SIGN, PL_PAYMENT_PRICE) SELECT IL_CHAIN_CD, IL_USER_CD, IL_PAYER_CD, IL_SHIPLOC_CD, IL_TRADE_NUMBER, IL_TRANS_OWNERSHIP_DATE, IL_END_DATE, '+', 4500 FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "'")
+        Dim month As Date = New Date(Now.Year, Now.Month, 1).AddMonths(-1)
+        Dim start As String = month.ToString("yyyyMMdd"), last As String = month.AddMonths(1).AddDays(-1).ToString("yyyyMMdd")
+        ' 2伝票と、支払金額の誤った1行
+        Assert.Equal("2|2|1|3行目:支払金額に数値以外が入力されました", ReceivePayments(V6, Pay("T1", month.AddDays(9), "4500", 450, start, last, "00"), Pay("T2", month.AddDays(11), "2800", 280, start, last, "04"), Pay("T3", month.AddDays(12), "X", 0, start, last, "00")))
+        '支払一覧：受信日の店舗ごとの行と合計
+        Dim l As New FrmPaymentList(Info(V6))
+        l.Show()
+        Ctl(Of Button)(l, "btnSearch").PerformClick()
+        Assert.Equal("S01 2 7300 730 | 2 7300 730 7300", String.Join(" ", {"txtColB1", "txtColD1", "txtColE1", "txtColF1"}.Select(Function(n) Ctl(Of TextBox)(l, n).Text)) & " | " & String.Join(" ", {"txtTotal1", "txtTotal2", "txtTotal3", "txtTotal5"}.Select(Function(n) Ctl(Of TextBox)(l, n).Text)))
+        l.Close()
+        '請求支払差異一覧：支払法人ごとの支払・請求
+        Dim d As New FrmInvoicePaymentDiffList(Info(V6))
+        d.Show()
+        Ctl(Of Button)(d, "btnSearch").PerformClick()
+        Assert.Equal("P01 7300 7500", String.Join(" ", {"txtColB1", "txtColD1", "txtColE1"}.Select(Function(n) Ctl(Of TextBox)(d, n).Text)))
+        d.Close()
+        '支払リスト：一致と差異
         Dim f As New frmPrintOutPayment(Info(V6))
         f.Show()
         Ctl(Of RadioButton)(f, "rdoRpt3").Checked = True
         CatchPreview()
         TestRoot.Press(f, "ctlToolBar", 1)
         f.Close()
-        Assert.Equal("T1:0", printed.Rows(0)("IP_TRADE_NUMBER") & ":" & printed.Rows(0)("IP_STATUS"))
+        Assert.Equal({"T1:0", "T2:1"}, printed.Select("", "IP_TRADE_NUMBER").Select(Function(r) r("IP_TRADE_NUMBER") & ":" & r("IP_STATUS")).ToArray)
+        '支払データファイル出力：照合結果は受信した支払のもの
+        Dim out() As String = IO.File.ReadAllLines(Output(New FrmPaymentDataOutput(Info(V6)), "pay6r.csv"), sjis)
+        Assert.Contains("P01,S01,T1," & month.AddDays(9).ToString("yyyyMMdd") & ",4500,450,01," & start & "," & last & ",00", out)
+        Assert.Contains(out, Function(o) o.StartsWith("P01,S01,T2,") AndAlso o.EndsWith(",04"))
+    End Sub
+
+    <Fact>
+    Public Sub V7ReceivedPaymentsListMatchTheirInvoicesAndAreWrittenOut()
+        Claim("INVOICE_LIST", "T1", 1000) : Claim("INVOICE_LIST", "T2", 2000)
+        Dim owned As New Date(2026, 11, 10)
+        ' 2伝票と、締め日の無い1行
+        Assert.Equal("2|2|1|3行目:締め日が入力されていません", ReceivePayments(V7, Pay("T1", owned, "1000", 100, "20261101", "20261130", "00", "B01", "C01"), Pay("T2", owned, "1800", 180, "20261101", "20261130", "04", "B01", "C01"), Pay("T3", owned, "500", 50, "20261101", "", "00", "B01", "C01")))
+        '支払一覧：受信日で検索し、伝票件数・支払金額の計と支払の行
+        Dim l As New FrmV7PaymentList(Info(V7))
+        l.Show()
+        Ctl(Of ComboBox)(l, "cmbRecvDateFrom").SelectedIndex = 1
+        Ctl(Of Button)(l, "btnSearch").PerformClick()
+        Assert.Equal("2 2800 2", Ctl(Of TextBox)(l, "txtColA").Text & " " & Ctl(Of TextBox)(l, "txtColB").Text & " " & Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(l, "GcMRPayDataList").RowCount)
+        l.Close()
+        '支払リスト：一致と差異
+        Dim f As New FrmV7PrintOutPayment(Info(V7))
+        f.Show()
+        Ctl(Of RadioButton)(f, "rdoRpt3").Checked = True
+        CatchPreview()
+        TestRoot.Press(f, "ctlToolBar", 1)
+        f.Close()
+        Assert.Equal({"T1:0", "T2:1"}, printed.Select("", "IP_TRADE_NUMBER").Select(Function(r) r("IP_TRADE_NUMBER") & ":" & r("IP_STATUS")).ToArray)
+        '支払データファイル出力：照合結果は受信した支払のもの
+        Dim out() As String = IO.File.ReadAllLines(Output(New FrmV7PaymentDataOutput(Info(V7)), "pay7r.csv"), sjis)
+        Assert.Contains("P01,S01,T1,20261110,1000,100,01,20261101,20261130,00", out)
     End Sub
 
     <Fact>
