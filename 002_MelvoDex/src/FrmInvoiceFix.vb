@@ -367,7 +367,9 @@ Public Class FrmInvoiceFix
             updateHash.Add("CL_CLAIMFIXED_DATE", nowTime)
             claimEngine.makeDataRowUpdate(tmpDataRow, "UPDATE_CL_CLAIMFIXED_DATE")
             ' listHash is the WHERE built by the last GetListData call. The update therefore
-            ' stamps exactly the claims listed by the last search.
+            ' stamps the claims listed by the last search, but not those whose 請求 tick was taken
+            ' off in the correction (CL_CHECK set), which SELECT_CREDITSALE_LIST left out.
+            workHash.Add("CL_CHECK", DBNull.Value)
             sqlStr = sqlEdit.makeSQLUpdate(tmpDataRow, updateHash, listHash, workHash, "")
             If claimEngine.executeSQL(sqlStr) > 0 Then
                 Throw New Exception(claimEngine.ERR_MSG)

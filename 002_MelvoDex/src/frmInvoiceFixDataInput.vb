@@ -99,6 +99,16 @@ Public Class FrmInvoiceFixDataInput
                     End If
                 Next
 
+                ' A minus amount is kept as the correction screen keeps it: sign "-" with the amount and
+                ' tax as positive numbers.
+                sql = "UPDATE CREDITSALE_LIST SET " & scr.getExtraValue("WHERE7") & " = '-', " & scr.getExtraValue("WHERE8") & " = -" & scr.getExtraValue("WHERE8") & ", " & scr.getExtraValue("TAX") & " = ABS(" & scr.getExtraValue("TAX") & ")"
+                sql &= New IT2DBEngine.clsSQLEdit().makeSQLWhere(hashCD, scr.getExtraValue("WHERE8") & " < 0")
+                If engine.executeSQL(sql) <> 0 Then
+                    MsgBox("更新処理に失敗しました" & vbCrLf & engine.ERR_MSG, MsgBoxStyle.Critical, Me.Text)
+                    engine.engineTransRollBack()
+                    Exit Sub
+                End If
+
                 sql = Nothing
                 ' Tax is set to zero only for rows of the current chain and user codes.
                 sql = "UPDATE CREDITSALE_LIST SET " & scr.getExtraValue("TAX") & " = 0 WHERE " & scr.getExtraValue("TAX") & " IS NULL"

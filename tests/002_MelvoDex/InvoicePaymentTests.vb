@@ -441,6 +441,45 @@ Public Class InvoicePaymentTests
     End Sub
 
     <Fact>
+    Public Sub V6MinusAndUntickedClaimsCountAsCorrectedThroughListFixAndOutput()
+        ' 取込の -3000 は符号 - と 3000。訂正で T1 を -2500 に、T2 の「請求」を外す
+        ImportV6(Sale("T1", 10000, 1000, 5), Sale("T2", 5400, 432, 20), Sale("T3", -3000, -300, 21))
+        Assert.Equal("-|3000|300", Scalar(root, "SELECT CONCAT(CL_CLAIM_SIGN, '|', CAST(CL_CLAIM_PRICE AS SIGNED), '|', CAST(CL_TOTAL_TAX AS SIGNED)) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_TRADE_NUMBER = 'T3'"))
+        Dim f As New FrmInvoiceList(Info(V6))
+        f.Show()
+        Ctl(Of Button)(f, "btnSearch").PerformClick()
+        ans.Steps("FrmInvoiceCorrect") = Sub(c)
+                                             Dim amount As TextBox = Ctl(Of TextBox)(c, "txtColF1"), tick As CheckBox = Ctl(Of CheckBox)(c, "chkColA2")
+                                             TestRoot.Fire(amount, "OnKeyDown", New KeyEventArgs(Keys.D2))
+                                             amount.Text = "-2500"
+                                             TestRoot.Fire(tick, "OnKeyDown", New KeyEventArgs(Keys.Space))
+                                             tick.Checked = False
+                                             TestRoot.Press(c, "ToolBar4", 0)
+                                             c.Close()
+                                         End Sub
+        Ctl(Of Button)(f, "btnColA1").PerformClick()
+        Dim row As Func(Of Form, String) = Function(g) String.Join(" ", {"txtColB1", "txtColD1", "txtColE1", "txtColF1"}.Select(Function(n) Ctl(Of TextBox)(g, n).Text))
+        Assert.Equal("S01 2 -5500 -550", row(f))
+        f.Close()
+        FixV6()
+        Assert.Equal("T1 - 2500|T3 - 3000", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(IL_TRADE_NUMBER, ' ', IL_CLAIM_SIGN, ' ', CAST(IL_CLAIM_PRICE AS SIGNED)) ORDER BY IL_TRADE_NUMBER SEPARATOR '|') FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "'"))
+        Assert.Equal("T2", Scalar(root, "SELECT GROUP_CONCAT(CL_TRADE_NUMBER) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_CLAIMFIXED_DATE IS NULL"))
+        ' 確定解除・差異一覧の支払法人の計も差し引く。請求ファイル出力は符号付きの金額
+        Dim c2 As New FrmInvoiceFixCancel(Info(V6))
+        c2.Show()
+        Ctl(Of Button)(c2, "btnSearch").PerformClick()
+        Assert.Equal("S01 2 -5500 -550", row(c2))
+        c2.Close()
+        Dim d As New FrmInvoicePaymentDiffList(Info(V6))
+        d.Show()
+        Ctl(Of Button)(d, "btnSearch").PerformClick()
+        Assert.Equal("-5500", Ctl(Of TextBox)(d, "txtColE1").Text)
+        d.Close()
+        Dim file As String = Output(New FrmInvoiceDataOutput(Info(V6)), "inv6m.csv")
+        Assert.Contains(",T1," & New Date(Now.Year, Now.Month, 1).AddMonths(-1).AddDays(4).ToString("yyyyMMdd") & ",-2500,-250,", IO.File.ReadAllText(file, sjis))
+    End Sub
+
+    <Fact>
     Public Sub V6InvoicePaymentDiffDetailsMarksEachSlip()
         Dim last As Date = New Date(Now.Year, Now.Month, 1).AddDays(-1)
         For Each t As String() In {New String() {"T1", "1000", "1000"}, New String() {"T2", "2000", "1800"}, New String() {"T3", "3000", ""}, New String() {"T4", "", "4000"}}
