@@ -68,10 +68,11 @@ Public Class clsPrintOutProc
 
     ''' <summary>
     ''' This is the same object the caller passed to getDBdata, including the user and chain code
-    ''' conditions added there. PrintUpDate uses it so the time stamp goes to the rows that were
-    ''' selected.
+    ''' conditions added there. PrintUpDate uses it, with the where text getDBdata was given
+    ''' (UpdateWhere), so the time stamp goes to the rows that were selected.
     ''' </summary>
     Public UpdateWhereHash As IT2EXHashTable
+    Private UpdateWhere As String = String.Empty
 
     Private CodeListHash As Hashtable
 
@@ -219,6 +220,7 @@ Public Class clsPrintOutProc
             ' This is stored before the SQL is checked, so a failed build still replaces the
             ' conditions PrintUpDate will use.
             UpdateWhereHash = whereHash
+            UpdateWhere = strWhere
             If SELECT_SQL = String.Empty Then
                 ERR_MSG = "SQL作成に失敗しました：" & selectEngine.ERR_MSG
                 Return False
@@ -295,6 +297,7 @@ Public Class clsPrintOutProc
             SELECT_SQL = EditSQL.makeSQLSelect(selectDR, whereHash, selectHash, "")
 
             UpdateWhereHash = whereHash
+            UpdateWhere = String.Empty
             If SELECT_SQL = String.Empty Then
                 ERR_MSG = "SQL作成に失敗しました：" & selectEngine.ERR_MSG
                 Return False
@@ -589,8 +592,8 @@ Public Class clsPrintOutProc
     End Function
 
     ''' <summary>
-    ''' Sets the configured update column to the current time. The WHERE comes from UpdateWhereHash,
-    ''' so this must follow a getDBdata call for the same report.
+    ''' Sets the configured update column to the current time. The WHERE comes from UpdateWhereHash
+    ''' and UpdateWhere, so this must follow a getDBdata call for the same report.
     ''' </summary>
     Public Function PrintUpDate() As Boolean
         Try
@@ -626,7 +629,7 @@ Public Class clsPrintOutProc
             '印刷日時を設定
             updateHash.Add(updateColumnName, Now)
 
-            UpdateSQL = EditSQL.makeSQLUpdate(updateDR, updateHash, UpdateWhereHash, selectHash, "")
+            UpdateSQL = EditSQL.makeSQLUpdate(updateDR, updateHash, UpdateWhereHash, selectHash, UpdateWhere)
             If UpdateSQL = String.Empty Then
                 ERR_MSG = "SQL作成に失敗しました：" & updateEngine.ERR_MSG
                 Return False

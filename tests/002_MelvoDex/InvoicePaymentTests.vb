@@ -411,10 +411,17 @@ Public Class InvoicePaymentTests
         f.Show()
         Ctl(Of Button)(f, "btnSearch").PerformClick()
         Assert.Equal("S01 2 15400 1432", String.Join(" ", {"txtColB1", "txtColD1", "txtColE1", "txtColF1"}.Select(Function(n) Ctl(Of TextBox)(f, n).Text)))
+        ' 店舗 S02 の「印刷」を外す：S02 の行は印刷せず、印刷日 (印刷できたとき startPrintOut が呼ぶ PrintUpDate) も付けない
+        Dim tick As CheckBox = Ctl(Of CheckBox)(f, "chkColI2")
+        TestRoot.Fire(tick, "OnKeyDown", New KeyEventArgs(Keys.Space))
+        tick.Checked = False
         CatchPreview()
         TestRoot.Press(f, "ToolBar2", 0)
+        Assert.Equal({"S01 T1 10000", "S01 T2 5400"}, printed.Select("", "CL_TRADE_NUMBER").Select(Function(r) String.Join(" ", {r("CL_SHIPLOC_CD"), r("CL_TRADE_NUMBER"), r("CL_CLAIM_PRICE")})).ToArray)
+        Dim p As New SelsaRex.clsPrintOutProc(Info(V6))
+        Assert.True(p.initPrint("INVOICE_PLAN_DETAILS") AndAlso f.makeListDataSet(p) AndAlso p.PrintUpDate(), p.ERR_MSG)
         f.Close()
-        Assert.Equal({"S01 T1 10000", "S01 T2 5400", "S02 T3 3000"}, printed.Select("", "CL_TRADE_NUMBER").Select(Function(r) String.Join(" ", {r("CL_SHIPLOC_CD"), r("CL_TRADE_NUMBER"), r("CL_CLAIM_PRICE")})).ToArray)
+        Assert.Equal("T1,T2", Scalar(root, "SELECT GROUP_CONCAT(CL_TRADE_NUMBER ORDER BY CL_TRADE_NUMBER) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_PRINT_CLAIM_DETAILS_LIST_DATE IS NOT NULL"))
     End Sub
 
     <Fact>
