@@ -48,6 +48,8 @@ Partial Public Class FrmV7InvoiceFixSend
             Dim h_flg As Boolean = False
             Dim ct_flg As Boolean = False
             Dim commonCls As New IT2CommonLib.ClsFuncDataSet
+            ' 日付・税率を C レコードの書式 (yyyyMMdd・余分な小数桁なし) にする
+            Dim fmt = Function(v As Object, style As String) If(IsDBNull(v), "", Format(v, style))
             ' Characters with no Shift_JIS form are replaced during encoding and are not reported
             ' as errors.
             writer = New System.IO.StreamWriter(strCSVFilePath, False, System.Text.Encoding.GetEncoding("Shift_JIS"))
@@ -264,7 +266,7 @@ Partial Public Class FrmV7InvoiceFixSend
                     End If
                 End If
 
-                t_str.Append(makeCSVColumn(commonCls.DB2String(outDR(i).Item(ex_IS_TRANS_OWNERSHIP_DATE)), 3))
+                t_str.Append(makeCSVColumn(fmt(outDR(i).Item(ex_IS_TRANS_OWNERSHIP_DATE), "yyyyMMdd"), 3))
                 '2013/08/07 消費税込みの前(=発生)に最大桁数がある様に桁数を調整
                 t_str.Append(makeCSVColumn(commonCls.DB2String(outDR(i).Item(ex_IS_TOTAL_TAX)), 1))
                 t_str.Append(makeCSVColumn(commonCls.DB2String(outDR(i).Item(ex_IS_CLAIM_SIGN)), 0))
@@ -282,12 +284,12 @@ Partial Public Class FrmV7InvoiceFixSend
                     Else
                         t_str.Append(makeCSVColumn("00", 0))
                         '2013/08/07 消費税率の前に最大桁数がある様に桁数を調整
-                        t_str.Append(makeCSVColumn(commonCls.DB2String(outDR(i).Item(ex_IS_TAX_RATE)), 1))
+                        t_str.Append(makeCSVColumn(fmt(outDR(i).Item(ex_IS_TAX_RATE), "0.###"), 1))
                     End If
                 Else
                     t_str.Append(makeCSVColumn(commonCls.DB2String(outDR(i).Item(ex_IS_TAXTYPE_CD)), 0))
                     '2013/08/07 消費税率の前に最大桁数がある様に桁数を調整
-                    t_str.Append(makeCSVColumn(commonCls.DB2String(outDR(i).Item(ex_IS_TAX_RATE)), 1))
+                    t_str.Append(makeCSVColumn(fmt(outDR(i).Item(ex_IS_TAX_RATE), "0.###"), 1))
                 End If
 
                 writer.WriteLine(removeC(t_str.ToString))

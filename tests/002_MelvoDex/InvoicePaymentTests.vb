@@ -109,7 +109,10 @@ Public Class InvoicePaymentTests
         Assert.Contains("送信が完了しました", ans.Said)
         Dim sent() As String = Directory.GetFiles(Path.Combine(edi, "inbox", "INV"))
         Assert.Single(sent)
-        Assert.Contains("T0000002", File.ReadAllText(sent(0), sjis))
+        ' C レコード：計上日は yyyyMMdd、税率は小数桁なし
+        Dim c As String = File.ReadAllLines(sent(0), sjis).Single(Function(l) l.Contains("T0000002"))
+        Assert.Contains(",""" & monthEnd.ToString("yyyyMM01") & """,432,", c)
+        Assert.EndsWith(",""08"",8", c)
         Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_SEND_DATE IS NOT NULL AND IS_CLAIM_ADD_DATE IS NULL AND IS_EXTRA_TEXT1 = '" & monthEnd.ToString("yyyyMMdd") & "'"))
         ' 対象期間は前の締め日（前月末）の翌日から
         Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "' AND IL_PAYER_CD = 'P01' AND IL_START_DATE = '" & monthEnd.ToString("yyyyMM01") & "' AND IL_END_DATE = '" & monthEnd.ToString("yyyyMMdd") & "'"))
