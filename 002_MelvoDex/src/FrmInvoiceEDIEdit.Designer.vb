@@ -17,6 +17,7 @@ Partial Class FrmInvoiceEDIEdit
     Friend WithEvents ToolBarButton1 As System.Windows.Forms.ToolBarButton
     Friend WithEvents ToolBarButton2 As System.Windows.Forms.ToolBarButton
     Friend WithEvents ToolBarButton3 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton4 As System.Windows.Forms.ToolBarButton
     Friend WithEvents grpKey As System.Windows.Forms.GroupBox
     Friend WithEvents lblKey As System.Windows.Forms.Label
     Friend WithEvents lblStart As System.Windows.Forms.Label
@@ -32,6 +33,7 @@ Partial Class FrmInvoiceEDIEdit
         Me.ToolBarButton1 = New System.Windows.Forms.ToolBarButton()
         Me.ToolBarButton2 = New System.Windows.Forms.ToolBarButton()
         Me.ToolBarButton3 = New System.Windows.Forms.ToolBarButton()
+        Me.ToolBarButton4 = New System.Windows.Forms.ToolBarButton()
         Me.grpKey = New System.Windows.Forms.GroupBox()
         Me.lblKey = New System.Windows.Forms.Label()
         Me.lblStart = New System.Windows.Forms.Label()
@@ -46,7 +48,7 @@ Partial Class FrmInvoiceEDIEdit
         'ToolBar1
         '
         Me.ToolBar1.Appearance = System.Windows.Forms.ToolBarAppearance.Flat
-        Me.ToolBar1.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.ToolBarButton1, Me.ToolBarButton2, Me.ToolBarButton3})
+        Me.ToolBar1.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.ToolBarButton1, Me.ToolBarButton4, Me.ToolBarButton2, Me.ToolBarButton3})
         Me.ToolBar1.ButtonSize = New System.Drawing.Size(60, 36)
         Me.ToolBar1.DropDownArrows = True
         Me.ToolBar1.Name = "ToolBar1"
@@ -58,6 +60,11 @@ Partial Class FrmInvoiceEDIEdit
         '
         Me.ToolBarButton1.Name = "ToolBarButton1"
         Me.ToolBarButton1.Text = "保存"
+        '
+        'ToolBarButton4
+        '
+        Me.ToolBarButton4.Name = "ToolBarButton4"
+        Me.ToolBarButton4.Text = "行追加"
         '
         'ToolBarButton2
         '
@@ -124,7 +131,7 @@ Partial Class FrmInvoiceEDIEdit
         '
         'grdEdit
         '
-        Me.grdEdit.AllowUserToAddRows = True
+        Me.grdEdit.AllowUserToAddRows = False
         Me.grdEdit.AllowUserToDeleteRows = True
         Me.grdEdit.Location = New System.Drawing.Point(8, 112)
         Me.grdEdit.Name = "grdEdit"

@@ -20,6 +20,7 @@ Public Class FrmInvoiceEDIEdit
     Private Const c_TABLE As String = "CREDITSALE_LIST"
     Private Const c_INDEX As String = "CL_INDEX"
     Private Const c_EDI_OUT As String = "1"    'オンライン区分：EDI外
+    Private Const c_ACCEPT As String = "1"     '計上区分：請求ファイル入力の EDI外新規と同じ
 #End Region
 
 #Region "コンストラクタ"
@@ -136,10 +137,16 @@ Public Class FrmInvoiceEDIEdit
                     MsgBox("保存が完了しました", MsgBoxStyle.Information, Me.Text)
                     GetEditData()
                 Case 1
+                    '行を足してその行を編集させる (Mono の DataGridView は、表に結び付けた新しい行 (*) に打ち込んだ
+                    '値を、行を離れるときに捨てて空の行を足すため、* の行は出さない)
+                    editDs.Tables(0).Rows.Add(editDs.Tables(0).NewRow())
+                    grdEdit.CurrentCell = grdEdit.Rows(grdEdit.Rows.Count - 1).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+                    grdEdit.BeginEdit(True)
+                Case 2
                     For Each r As DataGridViewRow In grdEdit.SelectedRows
                         If Not r.IsNewRow Then grdEdit.Rows.Remove(r)
                     Next
-                Case 2
+                Case 3
                     Me.Close()
             End Select
         Catch ex As Exception
@@ -169,13 +176,17 @@ Public Class FrmInvoiceEDIEdit
                 keyHash = New IT2CommonLib.IT2EXHashTable
                 Select Case dr.RowState
                     Case DataRowState.Added
-                        '明細キー・EDI外区分・キー番号は請求修正の対象から設定
+                        '何も入れなかった新しい行は登録しない
+                        If getList("EDIT_COLUMNS").Cast(Of String).All(Function(col) IsDBNull(dr(col))) Then Continue For
+                        '明細キー・EDI外区分・計上区分・キー番号は請求修正の対象から設定
                         dr(engine.getChainCodeDBColumn(c_TABLE)) = info.CHAIN_CODE
                         dr(engine.getUserCodeDBColumn(c_TABLE)) = info.USER_CODE
                         For Each col As String In getList("KEY_COLUMNS")
                             dr(col) = keyListDataRow(0)(col)
                         Next
                         dr(scr.getExtraValue("ONLINE_TYPE_COLUMN")) = c_EDI_OUT
+                        dr(scr.getExtraValue("ACCEPT_TYPE_COLUMN")) = c_ACCEPT
+                        SetSign(dr)
                         dr(c_INDEX) = getIndexNo()
                         dr(updCol) = Now
                         For Each c As DataColumn In dr.Table.Columns
@@ -184,6 +195,8 @@ Public Class FrmInvoiceEDIEdit
                         engine.makeDataRowInsert(dbRow, scr.getExtraValue("INSERT_SQL_ID"))
                         sql = sqlEdit.makeSQLInsert(dbRow, valueHash)
                     Case DataRowState.Modified
+                        SetSign(dr)
+                        valueHash.Add(scr.getExtraValue("SIGN_COLUMN"), dr(scr.getExtraValue("SIGN_COLUMN")))
                         For Each col As String In getList("EDIT_COLUMNS")
                             valueHash.Add(col, dr(col))
                         Next
@@ -212,6 +225,20 @@ Public Class FrmInvoiceEDIEdit
 #End Region
 
 #Region "共通"
+    ''' <summary>
+    ''' 請求訂正と同じく、マイナスの金額は符号 "-" と金額・税額の絶対値にする (符号の無い行は "+")
+    ''' </summary>
+    Private Sub SetSign(ByVal dr As DataRow)
+        Dim signCol As String = scr.getExtraValue("SIGN_COLUMN"), priceCol As String = scr.getExtraValue("PRICE_COLUMN"), taxCol As String = scr.getExtraValue("TAX_COLUMN")
+        If Not IsDBNull(dr(priceCol)) AndAlso dr(priceCol) < 0 Then
+            dr(signCol) = "-"
+            dr(priceCol) = -dr(priceCol)
+            If Not IsDBNull(dr(taxCol)) Then dr(taxCol) = Math.Abs(dr(taxCol))
+        ElseIf IsDBNull(dr(signCol)) Then
+            dr(signCol) = "+"
+        End If
+    End Sub
+
     Private Function GetEngine() As IT2DBEngine.clsBaseEngine
         Dim engine As IT2DBEngine.clsBaseEngine = info.DBECTL.getEngine(scr.getExtraValue("ENGINE"))
         If engine.engineStatus = False Then engine.engineStart(True)

@@ -525,16 +525,40 @@ Public Class InvoicePaymentTests
     End Sub
 
     <Fact>
-    Public Sub V6InvoiceEdiEditShowsTheSlip()
+    Public Sub V6InvoiceEdiEditAddsASlipListedOnceWithItsValues()
         ImportV6(Sale("T1", 10000, 1000, 5), Sale("T2", 500, 50, 6))
-        Dim rows() As DataRow = TestRoot.Sql(root, "SELECT * FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_TRADE_NUMBER = 'T1'").Select()
-        Dim start As Date = New Date(Now.Year, Now.Month, 1).AddMonths(-1)
-        Dim f As New FrmInvoiceEDIEdit(Info(V6), rows, start.ToString("yyyyMMdd"), start.AddMonths(1).AddDays(-1).ToString("yyyyMMdd"))
+        Dim day As String = New Date(Now.Year, Now.Month, 1).AddMonths(-1).AddDays(19).ToString("yyyy/MM/dd")
+        Dim f As New FrmInvoiceList(Info(V6))
         f.Show()
-        Dim g As DataGridView = Ctl(Of DataGridView)(f, "grdEdit")
-        Assert.Equal("P01 S01 2", Ctl(Of Label)(f, "lblKey").Text & g.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+        Ctl(Of Button)(f, "btnSearch").PerformClick()
+        Dim shown As String = ""
+        ' 請求訂正の「EDI外編集」で開き、新しい行に 1 伝票を打ち込み (セルごとに編集して次のセルへ)、行を離れて保存
+        ans.Steps("FrmInvoiceCorrect") = Sub(c)
+                                             ans.Steps("FrmInvoiceEDIEdit") = Sub(e)
+                                                                                  Dim g As DataGridView = Ctl(Of DataGridView)(e, "grdEdit")
+                                                                                  shown = Ctl(Of Label)(e, "lblKey").Text & g.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow)
+                                                                                  TestRoot.Press(e, "ToolBar1", 1)   ' 行追加
+                                                                                  Dim at As Integer = g.CurrentCell.RowIndex
+                                                                                  For Each cv As String() In {New String() {"CL_CLAIM_PRICE", "7000"}, New String() {"CL_TAXTYPE_CD", "02"}, New String() {"CL_TAX_RATE", "10"}, New String() {"CL_TOTAL_TAX", "700"}, New String() {"CL_TRADE_NUMBER", "N9"}, New String() {"CL_TRANS_OWNERSHIP_DATE", day}}
+                                                                                      g.CurrentCell = g.Rows(at).Cells(cv(0))
+                                                                                      g.BeginEdit(True)
+                                                                                      g.EditingControl.Text = cv(1)
+                                                                                      g.NotifyCurrentCellDirty(True)
+                                                                                  Next
+                                                                                  g.CurrentCell = g.Rows(0).Cells("CL_CLAIM_PRICE")
+                                                                                  shown &= " " & g.RowCount
+                                                                                  TestRoot.Press(e, "ToolBar1", 0)
+                                                                                  e.Close()
+                                                                              End Sub
+                                             TestRoot.Press(c, "ToolBar2", 0)
+                                             c.Close()
+                                         End Sub
+        Ctl(Of Button)(f, "btnColA1").PerformClick()
+        Assert.Equal("P01 S01 2 3", shown)
+        Assert.Equal("N9|+|7000|700|1|1", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(CL_TRADE_NUMBER, '|', COALESCE(CL_CLAIM_SIGN, ''), '|', CAST(CL_CLAIM_PRICE AS SIGNED), '|', CAST(CL_TOTAL_TAX AS SIGNED), '|', COALESCE(CL_ACCEPT_TYPE, ''), '|', CL_ONLINE_TYPE)) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_TRADE_NUMBER NOT IN ('T1', 'T2')"))
+        ' 請求予定一覧に 1 度だけ、その金額で載る
+        Assert.Equal("S01 3 17500 1750", String.Join(" ", {"txtColB1", "txtColD1", "txtColE1", "txtColF1"}.Select(Function(n) Ctl(Of TextBox)(f, n).Text)))
         f.Close()
-        Assert.Empty(ans.Said)
     End Sub
 
 End Class
