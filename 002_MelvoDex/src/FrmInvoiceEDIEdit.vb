@@ -169,6 +169,14 @@ Public Class FrmInvoiceEDIEdit
         Dim updCol As String = scr.getExtraValue("UPDATE")
 
         grdEdit.EndEdit()
+        'Mono の DataGridView は、何も入れない行では EndEdit の後も編集中のままで今のセルを動かせず、今のセルの行が
+        '消えると読み直しで結び付けを外すときに落ちる。編集を終え、今のセルを先頭の行へ移してから反映する
+        If grdEdit.IsCurrentCellInEditMode Then grdEdit.CancelEdit()
+        If grdEdit.CurrentCell IsNot Nothing Then grdEdit.CurrentCell = grdEdit(grdEdit.CurrentCell.ColumnIndex, 0)
+        '何も入れなかった新しい行は登録せず、先に除く
+        For Each dr As DataRow In editDs.Tables(0).Select("", "", DataViewRowState.Added)
+            If getList("EDIT_COLUMNS").Cast(Of String).All(Function(col) IsDBNull(dr(col))) Then dr.Delete()
+        Next
         engine.engineTransStart()
         Try
             For Each dr As DataRow In editDs.Tables(0).Select("", "", DataViewRowState.Added Or DataViewRowState.ModifiedCurrent Or DataViewRowState.Deleted)
@@ -176,8 +184,6 @@ Public Class FrmInvoiceEDIEdit
                 keyHash = New IT2CommonLib.IT2EXHashTable
                 Select Case dr.RowState
                     Case DataRowState.Added
-                        '何も入れなかった新しい行は登録しない
-                        If getList("EDIT_COLUMNS").Cast(Of String).All(Function(col) IsDBNull(dr(col))) Then Continue For
                         '明細キー・EDI外区分・計上区分・キー番号は請求修正の対象から設定
                         dr(engine.getChainCodeDBColumn(c_TABLE)) = info.CHAIN_CODE
                         dr(engine.getUserCodeDBColumn(c_TABLE)) = info.USER_CODE

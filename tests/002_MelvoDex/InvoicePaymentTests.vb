@@ -545,8 +545,8 @@ Public Class InvoicePaymentTests
                                                                                       g.EditingControl.Text = cv(1)
                                                                                       g.NotifyCurrentCellDirty(True)
                                                                                   Next
-                                                                                  g.CurrentCell = g.Rows(0).Cells("CL_CLAIM_PRICE")
                                                                                   shown &= " " & g.RowCount
+                                                                                  TestRoot.Press(e, "ToolBar1", 1)   ' 空のまま残す行は保存しない
                                                                                   TestRoot.Press(e, "ToolBar1", 0)
                                                                                   e.Close()
                                                                               End Sub
