@@ -109,7 +109,10 @@ Public Class InvoicePaymentTests
         Assert.Contains("送信が完了しました", ans.Said)
         Dim sent() As String = Directory.GetFiles(Path.Combine(edi, "inbox", "INV"))
         Assert.Single(sent)
-        Assert.Contains("T0000002", File.ReadAllText(sent(0), sjis))
+        ' C レコード：計上日は yyyyMMdd、税率は小数桁なし
+        Dim c As String = File.ReadAllLines(sent(0), sjis).Single(Function(l) l.Contains("T0000002"))
+        Assert.Contains(",""" & monthEnd.ToString("yyyyMM01") & """,432,", c)
+        Assert.EndsWith(",""08"",8", c)
         Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_SEND_DATE IS NOT NULL AND IS_CLAIM_ADD_DATE IS NULL AND IS_EXTRA_TEXT1 = '" & monthEnd.ToString("yyyyMMdd") & "'"))
         ' 対象期間は前の締め日（前月末）の翌日から
         Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "' AND IL_PAYER_CD = 'P01' AND IL_START_DATE = '" & monthEnd.ToString("yyyyMM01") & "' AND IL_END_DATE = '" & monthEnd.ToString("yyyyMMdd") & "'"))
@@ -492,10 +495,17 @@ Public Class InvoicePaymentTests
         f.Show()
         Ctl(Of Button)(f, "btnSearch").PerformClick()
         Assert.Equal("S01 2 15400 1432", String.Join(" ", {"txtColB1", "txtColD1", "txtColE1", "txtColF1"}.Select(Function(n) Ctl(Of TextBox)(f, n).Text)))
+        ' 店舗 S02 の「印刷」を外す：S02 の行は印刷せず、印刷日 (印刷できたとき startPrintOut が呼ぶ PrintUpDate) も付けない
+        Dim tick As CheckBox = Ctl(Of CheckBox)(f, "chkColI2")
+        TestRoot.Fire(tick, "OnKeyDown", New KeyEventArgs(Keys.Space))
+        tick.Checked = False
         CatchPreview()
         TestRoot.Press(f, "ToolBar2", 0)
+        Assert.Equal({"S01 T1 10000", "S01 T2 5400"}, printed.Select("", "CL_TRADE_NUMBER").Select(Function(r) String.Join(" ", {r("CL_SHIPLOC_CD"), r("CL_TRADE_NUMBER"), r("CL_CLAIM_PRICE")})).ToArray)
+        Dim p As New SelsaRex.clsPrintOutProc(Info(V6))
+        Assert.True(p.initPrint("INVOICE_PLAN_DETAILS") AndAlso f.makeListDataSet(p) AndAlso p.PrintUpDate(), p.ERR_MSG)
         f.Close()
-        Assert.Equal({"S01 T1 10000", "S01 T2 5400", "S02 T3 3000"}, printed.Select("", "CL_TRADE_NUMBER").Select(Function(r) String.Join(" ", {r("CL_SHIPLOC_CD"), r("CL_TRADE_NUMBER"), r("CL_CLAIM_PRICE")})).ToArray)
+        Assert.Equal("T1,T2", Scalar(root, "SELECT GROUP_CONCAT(CL_TRADE_NUMBER ORDER BY CL_TRADE_NUMBER) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_PRINT_CLAIM_DETAILS_LIST_DATE IS NOT NULL"))
     End Sub
 
     <Fact>
@@ -519,6 +529,45 @@ Public Class InvoicePaymentTests
         Assert.Equal("T1 10000", shown)
         Assert.Equal({"保存してもよろしいですか？", "保存が完了しました"}, ans.Said.ToArray)
         Assert.Equal("8000|-|800", Scalar(root, "SELECT CONCAT(CAST(CL_CLAIM_PRICE AS SIGNED), '|', CL_CLAIM_SIGN, '|', CAST(CL_TOTAL_TAX AS SIGNED)) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "'"))
+    End Sub
+
+    <Fact>
+    Public Sub V6MinusAndUntickedClaimsCountAsCorrectedThroughListFixAndOutput()
+        ' 取込の -3000 は符号 - と 3000。訂正で T1 を -2500 に、T2 の「請求」を外す
+        ImportV6(Sale("T1", 10000, 1000, 5), Sale("T2", 5400, 432, 20), Sale("T3", -3000, -300, 21))
+        Assert.Equal("-|3000|300", Scalar(root, "SELECT CONCAT(CL_CLAIM_SIGN, '|', CAST(CL_CLAIM_PRICE AS SIGNED), '|', CAST(CL_TOTAL_TAX AS SIGNED)) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_TRADE_NUMBER = 'T3'"))
+        Dim f As New FrmInvoiceList(Info(V6))
+        f.Show()
+        Ctl(Of Button)(f, "btnSearch").PerformClick()
+        ans.Steps("FrmInvoiceCorrect") = Sub(c)
+                                             Dim amount As TextBox = Ctl(Of TextBox)(c, "txtColF1"), tick As CheckBox = Ctl(Of CheckBox)(c, "chkColA2")
+                                             TestRoot.Fire(amount, "OnKeyDown", New KeyEventArgs(Keys.D2))
+                                             amount.Text = "-2500"
+                                             TestRoot.Fire(tick, "OnKeyDown", New KeyEventArgs(Keys.Space))
+                                             tick.Checked = False
+                                             TestRoot.Press(c, "ToolBar4", 0)
+                                             c.Close()
+                                         End Sub
+        Ctl(Of Button)(f, "btnColA1").PerformClick()
+        Dim row As Func(Of Form, String) = Function(g) String.Join(" ", {"txtColB1", "txtColD1", "txtColE1", "txtColF1"}.Select(Function(n) Ctl(Of TextBox)(g, n).Text))
+        Assert.Equal("S01 2 -5500 -550", row(f))
+        f.Close()
+        FixV6()
+        Assert.Equal("T1 - 2500|T3 - 3000", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(IL_TRADE_NUMBER, ' ', IL_CLAIM_SIGN, ' ', CAST(IL_CLAIM_PRICE AS SIGNED)) ORDER BY IL_TRADE_NUMBER SEPARATOR '|') FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "'"))
+        Assert.Equal("T2", Scalar(root, "SELECT GROUP_CONCAT(CL_TRADE_NUMBER) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_CLAIMFIXED_DATE IS NULL"))
+        ' 確定解除・差異一覧の支払法人の計も差し引く。請求ファイル出力は符号付きの金額
+        Dim c2 As New FrmInvoiceFixCancel(Info(V6))
+        c2.Show()
+        Ctl(Of Button)(c2, "btnSearch").PerformClick()
+        Assert.Equal("S01 2 -5500 -550", row(c2))
+        c2.Close()
+        Dim d As New FrmInvoicePaymentDiffList(Info(V6))
+        d.Show()
+        Ctl(Of Button)(d, "btnSearch").PerformClick()
+        Assert.Equal("-5500", Ctl(Of TextBox)(d, "txtColE1").Text)
+        d.Close()
+        Dim file As String = Output(New FrmInvoiceDataOutput(Info(V6)), "inv6m.csv")
+        Assert.Contains(",T1," & New Date(Now.Year, Now.Month, 1).AddMonths(-1).AddDays(4).ToString("yyyyMMdd") & ",-2500,-250,", IO.File.ReadAllText(file, sjis))
     End Sub
 
     <Fact>
@@ -557,16 +606,40 @@ Public Class InvoicePaymentTests
     End Sub
 
     <Fact>
-    Public Sub V6InvoiceEdiEditShowsTheSlip()
+    Public Sub V6InvoiceEdiEditAddsASlipListedOnceWithItsValues()
         ImportV6(Sale("T1", 10000, 1000, 5), Sale("T2", 500, 50, 6))
-        Dim rows() As DataRow = TestRoot.Sql(root, "SELECT * FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_TRADE_NUMBER = 'T1'").Select()
-        Dim start As Date = New Date(Now.Year, Now.Month, 1).AddMonths(-1)
-        Dim f As New FrmInvoiceEDIEdit(Info(V6), rows, start.ToString("yyyyMMdd"), start.AddMonths(1).AddDays(-1).ToString("yyyyMMdd"))
+        Dim day As String = New Date(Now.Year, Now.Month, 1).AddMonths(-1).AddDays(19).ToString("yyyy/MM/dd")
+        Dim f As New FrmInvoiceList(Info(V6))
         f.Show()
-        Dim g As DataGridView = Ctl(Of DataGridView)(f, "grdEdit")
-        Assert.Equal("P01 S01 2", Ctl(Of Label)(f, "lblKey").Text & g.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+        Ctl(Of Button)(f, "btnSearch").PerformClick()
+        Dim shown As String = ""
+        ' 請求訂正の「EDI外編集」で開き、新しい行に 1 伝票を打ち込み (セルごとに編集して次のセルへ)、行を離れて保存
+        ans.Steps("FrmInvoiceCorrect") = Sub(c)
+                                             ans.Steps("FrmInvoiceEDIEdit") = Sub(e)
+                                                                                  Dim g As DataGridView = Ctl(Of DataGridView)(e, "grdEdit")
+                                                                                  shown = Ctl(Of Label)(e, "lblKey").Text & g.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow)
+                                                                                  TestRoot.Press(e, "ToolBar1", 1)   ' 行追加
+                                                                                  Dim at As Integer = g.CurrentCell.RowIndex
+                                                                                  For Each cv As String() In {New String() {"CL_CLAIM_PRICE", "7000"}, New String() {"CL_TAXTYPE_CD", "02"}, New String() {"CL_TAX_RATE", "10"}, New String() {"CL_TOTAL_TAX", "700"}, New String() {"CL_TRADE_NUMBER", "N9"}, New String() {"CL_TRANS_OWNERSHIP_DATE", day}}
+                                                                                      g.CurrentCell = g.Rows(at).Cells(cv(0))
+                                                                                      g.BeginEdit(True)
+                                                                                      g.EditingControl.Text = cv(1)
+                                                                                      g.NotifyCurrentCellDirty(True)
+                                                                                  Next
+                                                                                  shown &= " " & g.RowCount
+                                                                                  TestRoot.Press(e, "ToolBar1", 1)   ' 空のまま残す行は保存しない
+                                                                                  TestRoot.Press(e, "ToolBar1", 0)
+                                                                                  e.Close()
+                                                                              End Sub
+                                             TestRoot.Press(c, "ToolBar2", 0)
+                                             c.Close()
+                                         End Sub
+        Ctl(Of Button)(f, "btnColA1").PerformClick()
+        Assert.Equal("P01 S01 2 3", shown)
+        Assert.Equal("N9|+|7000|700|1|1", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(CL_TRADE_NUMBER, '|', COALESCE(CL_CLAIM_SIGN, ''), '|', CAST(CL_CLAIM_PRICE AS SIGNED), '|', CAST(CL_TOTAL_TAX AS SIGNED), '|', COALESCE(CL_ACCEPT_TYPE, ''), '|', CL_ONLINE_TYPE)) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_TRADE_NUMBER NOT IN ('T1', 'T2')"))
+        ' 請求予定一覧に 1 度だけ、その金額で載る
+        Assert.Equal("S01 3 17500 1750", String.Join(" ", {"txtColB1", "txtColD1", "txtColE1", "txtColF1"}.Select(Function(n) Ctl(Of TextBox)(f, n).Text)))
         f.Close()
-        Assert.Empty(ans.Said)
     End Sub
 
 End Class
