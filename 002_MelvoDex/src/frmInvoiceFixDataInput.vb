@@ -100,9 +100,9 @@ Public Class FrmInvoiceFixDataInput
                 Next
 
                 ' A minus amount is kept as the correction screen keeps it: sign "-" with the amount and
-                ' tax as positive numbers.
+                ' tax as positive numbers (no stored amount is minus otherwise).
                 sql = "UPDATE CREDITSALE_LIST SET " & scr.getExtraValue("WHERE7") & " = '-', " & scr.getExtraValue("WHERE8") & " = -" & scr.getExtraValue("WHERE8") & ", " & scr.getExtraValue("TAX") & " = ABS(" & scr.getExtraValue("TAX") & ")"
-                sql &= New IT2DBEngine.clsSQLEdit().makeSQLWhere(hashCD, scr.getExtraValue("WHERE8") & " < 0")
+                sql &= " WHERE " & scr.getExtraValue("WHERE8") & " < 0"
                 If engine.executeSQL(sql) <> 0 Then
                     MsgBox("更新処理に失敗しました" & vbCrLf & engine.ERR_MSG, MsgBoxStyle.Critical, Me.Text)
                     engine.engineTransRollBack()
