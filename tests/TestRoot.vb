@@ -6,6 +6,11 @@ Imports System.IO
 ''' </summary>
 Public Module TestRoot
 
+    ' ボタンの見出しを、起動時の Sub Main と同じく、字の枠に行が丸ごと入らなくても描く
+    Sub New()
+        IT2CommonLib.clsButtonCaption.Use()
+    End Sub
+
     Public ReadOnly Property Top As String
         Get
             Dim env As String = Environment.GetEnvironmentVariable("AE_TOP")
@@ -126,6 +131,24 @@ Public Module TestRoot
         Dim tb As ToolBar = Ctl(Of ToolBar)(f, bar)
         Press(tb, tb.Buttons.IndexOf(b))
     End Sub
+
+    ''' <summary>画面の、見えているボタンのうち、画面に映った枠の内に見出しの字がないもの（地の色でない点が 10 未満）の見出し</summary>
+    Public Function Blank(ByVal f As Form) As String()
+        For i = 1 To 5 : Application.DoEvents() : Next
+        Dim shown = Function(b As Button) As Boolean
+                        Using bm As New Bitmap(b.Width, b.Height), g As Graphics = Graphics.FromImage(bm)
+                            g.CopyFromScreen(b.PointToScreen(Point.Empty), Point.Empty, b.Size)
+                            Dim inner = (From x In Enumerable.Range(5, Math.Max(0, b.Width - 10)) From y In Enumerable.Range(5, Math.Max(0, b.Height - 10)) Select bm.GetPixel(x, y).ToArgb).ToList
+                            Dim ground As Integer = inner.GroupBy(Function(p) p).OrderByDescending(Function(c) c.Count).Select(Function(c) c.Key).FirstOrDefault
+                            Return inner.Where(Function(p) p <> ground).Count >= 10
+                        End Using
+                    End Function
+        Return Buttons(f).Where(Function(b) b.Visible AndAlso b.Text <> "" AndAlso Not shown(b)).Select(Function(b) b.Text).ToArray
+    End Function
+
+    Private Function Buttons(ByVal c As Control) As IEnumerable(Of Button)
+        Return c.Controls.OfType(Of Button).Concat(c.Controls.Cast(Of Control).SelectMany(AddressOf Buttons))
+    End Function
 
     ''' <summary>画面のキー操作（KeyPreview の KeyDown）としてキーを押す</summary>
     Public Sub Key(ByVal f As Form, ByVal k As Keys)

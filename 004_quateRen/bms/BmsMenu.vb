@@ -21,6 +21,8 @@ Public Module BmsMenu
         Try
             'ツールバーのボタンを画面のツールバーの中に収める（Mono）
             IT2CommonLib.clsToolBarFit.Use()
+            'ボタンの見出しを、字の枠に行が丸ごと入らなくても描く（Mono）
+            IT2CommonLib.clsButtonCaption.Use()
             Select Case processCtl.quateRenStartProc(2, True, False)
                 Case 5, 90
                     processCtl.setProcessActive(processCtl.getProcessNo2Name(2))

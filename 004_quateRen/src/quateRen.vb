@@ -17,6 +17,8 @@ Public Module quateRen
         Try
             'ツールバーのボタンを画面のツールバーの中に収める（Mono）
             IT2CommonLib.clsToolBarFit.Use()
+            'ボタンの見出しを、字の枠に行が丸ごと入らなくても描く（Mono）
+            IT2CommonLib.clsButtonCaption.Use()
 
             Dim fmTM As quateRenTM
             Dim blnProcCheckErrMsg As Boolean

@@ -248,7 +248,7 @@ Public Class FrameworkTests
             .p_ITZ09F = New ITZP.ClsITZ09F(quateRen.quateRen.ITZ99Z)
             .p_ITZ09E.GetConfFile()
         End With
-        Dim ticks As New List(Of Boolean), menuOpen As Boolean, failure As String = Nothing
+        Dim ticks As New List(Of Boolean), menuOpen As Boolean, failure As String = Nothing, blank() As String = Nothing
         ans.Steps("quateRenGM") = Sub(gm)
                                       ITXP.ClsITX000.ShowScreen(New ITXP.ClsITX000(quateRen.quateRen.ITZ99Z).CreateFromButton("quateRenGM", "Button8", v6Info))
                                       menuOpen = gm.Visible
@@ -272,6 +272,7 @@ Public Class FrameworkTests
                                               ans.Steps("MessageBoxForm") = Sub(mb)
                                                                                 Dim fl As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
                                                                                 failure = CStr(mb.GetType.GetField("msgbox_text", fl).GetValue(mb))
+                                                                                blank = TestRoot.Blank(mb)
                                                                                 CType(mb.GetType.GetField("buttons", fl).GetValue(mb), Button()).Last(Function(b) b IsNot Nothing).PerformClick()
                                                                             End Sub
                                               detail.PerformClick()
@@ -285,6 +286,7 @@ Public Class FrameworkTests
         End Using
         Assert.Equal({False, False}, ticks)
         Assert.StartsWith("画面の処理に失敗しました", failure)
+        Assert.Empty(blank)
         Assert.Contains("画面定義ファイルが存在しません", failure)
         Assert.True(menuOpen)
         Assert.Contains("印刷対象データが選択されていません", ans.Said)
@@ -295,7 +297,7 @@ Public Class FrameworkTests
     Public Sub InvoiceSchedulePayerShowsItsCodeAndDrillsDownToItsStores()
         Dim csv As String = Path.Combine(root, "wk", "is.csv")
         File.WriteAllLines(csv, {"100001,本部支払,201,一号店,N0000001," & Now.ToString("yyyyMM01") & ",8000,640,08,8", "100001,本部支払,202,二号店,N0000002," & Now.ToString("yyyyMM02") & ",5000,400,08,8"}, Encoding.GetEncoding("Shift_JIS"))
-        Dim payer As String = Nothing, stores As Integer = -1
+        Dim payer As String = Nothing, stores As Integer = -1, blank() As String = Nothing
         InputThenList("FrmV7SubMenu", "FrmV7InvoiceDataInput", csv)
         ans.Steps("frmV7InvoiceListGeneral") = Sub(f)
                                                    Dim g As GrapeCity.Win.MultiRow.GcMultiRow = TestRoot.Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRHojinList")
@@ -303,6 +305,7 @@ Public Class FrameworkTests
                                                    Dim btn As GrapeCity.Win.MultiRow.Cell = g.Rows(0).Cells("Btn_Cell4")
                                                    TestRoot.Fire(g, "OnCellContentClick", New GrapeCity.Win.MultiRow.CellEventArgs(0, btn.CellIndex, btn.Name, GrapeCity.Win.MultiRow.CellScope.Row))
                                                    stores = TestRoot.Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRKeizyoList").RowCount
+                                                   blank = TestRoot.Blank(f)
                                                    f.Close()
                                                End Sub
         Using m As New MelvoDex.FrmV7SubMenu(Info)
@@ -310,6 +313,7 @@ Public Class FrameworkTests
         End Using
         Assert.Equal("100001", payer)
         Assert.Equal(2, stores)
+        Assert.Empty(blank)
     End Sub
 
     ' 処理中表示：画面と同じく R\bin\IT2newDisp.exe を起こすと、wk\RunInOut がある間は出ていて、消えれば閉じる
