@@ -30,7 +30,7 @@ Namespace IT2CommonLib
             If Not Overflows(tb) Then Exit Sub
             tb.Wrappable = False
             tb.ButtonSize = Size.Empty
-            Do While Overflows(tb) AndAlso tb.Font.SizeInPoints > 6
+            Do While Overflows(tb) AndAlso tb.Font.SizeInPoints > 5
                 tb.Font = New Font(tb.Font.FontFamily, tb.Font.SizeInPoints - 0.5F, tb.Font.Style, GraphicsUnit.Point, tb.Font.GdiCharSet)
             Loop
         End Sub
