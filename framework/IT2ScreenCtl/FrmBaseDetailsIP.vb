@@ -46,6 +46,10 @@ Namespace IT2ScreenCtl
             For Each g As GroupBox In New GroupBox() {grpSearch, grpDetail, grpSellerInfo}
                 scr.setGroupBoxAllObjectProperty(g)
             Next
+            '合計欄とその見出しも画面定義の表示・文言に従う (グループの外にある)
+            For Each c As Control In New Control() {txtTotal1, txtTotal2, lblTotal1, lblTotal2}
+                scr.setSimpleObjectProperty(c)
+            Next
             MakeSearchCombo()
             SetComboWhereGroup()
             InitDisplay()

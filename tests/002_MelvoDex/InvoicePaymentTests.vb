@@ -601,7 +601,7 @@ Public Class InvoicePaymentTests
         Dim f As New FrmPaymentDetails(Info(V6), "P01", "S01", "20261101", "20261130") With {.strRcvDate = "2026/12/01 10:00:00"}
         f.Show()
         Assert.Empty(ans.Said)
-        Assert.Equal("T7", Ctl(Of TextBox)(f, "txtColB1").Text)
+        Assert.Equal("T7 1800", Ctl(Of TextBox)(f, "txtColB1").Text & " " & Ctl(Of TextBox)(f, "txtTotal1").Text)
         f.Close()
     End Sub
 
