@@ -58,7 +58,10 @@ Namespace IT2ScreenCtl
 
         Protected Sub InitDisplay()
             SetSearchComboHandle(False)
+            '明細は 1 ページ目から (派生画面の SetDetailShow は txtPageNow で見える行数を決める)
+            txtPageNow.Text = "1"
             SetDisplayShow()
+            setPaging()
             SetSearchComboHandle(True)
             blnDataChange = False
         End Sub
