@@ -17,14 +17,13 @@ Partial Class FrmInvoiceEDIEdit
     Friend WithEvents ToolBarButton1 As System.Windows.Forms.ToolBarButton
     Friend WithEvents ToolBarButton2 As System.Windows.Forms.ToolBarButton
     Friend WithEvents ToolBarButton3 As System.Windows.Forms.ToolBarButton
-    Friend WithEvents ToolBarButton4 As System.Windows.Forms.ToolBarButton
     Friend WithEvents grpKey As System.Windows.Forms.GroupBox
     Friend WithEvents lblKey As System.Windows.Forms.Label
     Friend WithEvents lblStart As System.Windows.Forms.Label
     Friend WithEvents txtStart As System.Windows.Forms.TextBox
     Friend WithEvents lblEnd As System.Windows.Forms.Label
     Friend WithEvents txtEnd As System.Windows.Forms.TextBox
-    Friend WithEvents grdEdit As System.Windows.Forms.DataGridView
+    Friend WithEvents grdEdit As EditGrid
     'メモ: 以下のプロシージャは Windows フォーム デザイナーで必要です。
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
@@ -33,14 +32,13 @@ Partial Class FrmInvoiceEDIEdit
         Me.ToolBarButton1 = New System.Windows.Forms.ToolBarButton()
         Me.ToolBarButton2 = New System.Windows.Forms.ToolBarButton()
         Me.ToolBarButton3 = New System.Windows.Forms.ToolBarButton()
-        Me.ToolBarButton4 = New System.Windows.Forms.ToolBarButton()
         Me.grpKey = New System.Windows.Forms.GroupBox()
         Me.lblKey = New System.Windows.Forms.Label()
         Me.lblStart = New System.Windows.Forms.Label()
         Me.txtStart = New System.Windows.Forms.TextBox()
         Me.lblEnd = New System.Windows.Forms.Label()
         Me.txtEnd = New System.Windows.Forms.TextBox()
-        Me.grdEdit = New System.Windows.Forms.DataGridView()
+        Me.grdEdit = New EditGrid()
         Me.grpKey.SuspendLayout()
         CType(Me.grdEdit, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -48,7 +46,7 @@ Partial Class FrmInvoiceEDIEdit
         'ToolBar1
         '
         Me.ToolBar1.Appearance = System.Windows.Forms.ToolBarAppearance.Flat
-        Me.ToolBar1.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.ToolBarButton1, Me.ToolBarButton4, Me.ToolBarButton2, Me.ToolBarButton3})
+        Me.ToolBar1.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.ToolBarButton1, Me.ToolBarButton2, Me.ToolBarButton3})
         Me.ToolBar1.ButtonSize = New System.Drawing.Size(60, 36)
         Me.ToolBar1.DropDownArrows = True
         Me.ToolBar1.Name = "ToolBar1"
@@ -60,11 +58,6 @@ Partial Class FrmInvoiceEDIEdit
         '
         Me.ToolBarButton1.Name = "ToolBarButton1"
         Me.ToolBarButton1.Text = "保存"
-        '
-        'ToolBarButton4
-        '
-        Me.ToolBarButton4.Name = "ToolBarButton4"
-        Me.ToolBarButton4.Text = "行追加"
         '
         'ToolBarButton2
         '
@@ -131,7 +124,7 @@ Partial Class FrmInvoiceEDIEdit
         '
         'grdEdit
         '
-        Me.grdEdit.AllowUserToAddRows = False
+        Me.grdEdit.AllowUserToAddRows = True
         Me.grdEdit.AllowUserToDeleteRows = True
         Me.grdEdit.Location = New System.Drawing.Point(8, 112)
         Me.grdEdit.Name = "grdEdit"

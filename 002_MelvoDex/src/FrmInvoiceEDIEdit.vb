@@ -137,16 +137,10 @@ Public Class FrmInvoiceEDIEdit
                     MsgBox("保存が完了しました", MsgBoxStyle.Information, Me.Text)
                     GetEditData()
                 Case 1
-                    '行を足してその行を編集させる (Mono の DataGridView は、表に結び付けた新しい行 (*) に打ち込んだ
-                    '値を、行を離れるときに捨てて空の行を足すため、* の行は出さない)
-                    editDs.Tables(0).Rows.Add(editDs.Tables(0).NewRow())
-                    grdEdit.CurrentCell = grdEdit.Rows(grdEdit.Rows.Count - 1).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
-                    grdEdit.BeginEdit(True)
-                Case 2
                     For Each r As DataGridViewRow In grdEdit.SelectedRows
                         If Not r.IsNewRow Then grdEdit.Rows.Remove(r)
                     Next
-                Case 3
+                Case 2
                     Me.Close()
             End Select
         Catch ex As Exception
@@ -231,6 +225,20 @@ Public Class FrmInvoiceEDIEdit
 #End Region
 
 #Region "共通"
+    ''' <summary>
+    ''' 一覧。Mono の DataGridView は、表に結び付けた新しい行 (*) に入ると AddNew の行を作ってそれを新しい行とし、セルを
+    ''' 確定するたびに次の新しい行へ移り、行を離れると取り消し、確定すると一覧に行を二重に足す。新しい行に入ったら表に
+    ''' 行を足して今のセルをその行へ移し、* の行は残す
+    ''' </summary>
+    Friend Class EditGrid
+        Inherits DataGridView
+        Protected Overrides Sub OnUserAddedRow(ByVal e As DataGridViewRowEventArgs)
+            Dim tbl As DataTable = DataSource
+            tbl.Rows.Add(tbl.NewRow())
+            CurrentCell = Rows(NewRowIndex - 1).Cells(CurrentCell.ColumnIndex)
+        End Sub
+    End Class
+
     ''' <summary>
     ''' 請求訂正と同じく、マイナスの金額は符号 "-" と金額・税額の絶対値にする (符号の無い行は "+")
     ''' </summary>

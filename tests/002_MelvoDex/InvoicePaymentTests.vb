@@ -532,29 +532,32 @@ Public Class InvoicePaymentTests
         f.Show()
         Ctl(Of Button)(f, "btnSearch").PerformClick()
         Dim shown As String = ""
-        ' 請求訂正の「EDI外編集」で開き、新しい行に 1 伝票を打ち込み (セルごとに編集して次のセルへ)、行を離れて保存
+        ' 請求訂正の「EDI外編集」で開き、新しい行 (*) に 1 伝票を打ち込み (セルを選んで編集して次のセルへ)、もう一度 * の行を選んで行を離れ、保存
         ans.Steps("FrmInvoiceCorrect") = Sub(c)
                                              ans.Steps("FrmInvoiceEDIEdit") = Sub(e)
                                                                                   Dim g As DataGridView = Ctl(Of DataGridView)(e, "grdEdit")
                                                                                   shown = Ctl(Of Label)(e, "lblKey").Text & g.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow)
-                                                                                  TestRoot.Press(e, "ToolBar1", 1)   ' 行追加
-                                                                                  Dim at As Integer = g.CurrentCell.RowIndex
-                                                                                  For Each cv As String() In {New String() {"CL_CLAIM_PRICE", "7000"}, New String() {"CL_TAXTYPE_CD", "02"}, New String() {"CL_TAX_RATE", "10"}, New String() {"CL_TOTAL_TAX", "700"}, New String() {"CL_TRADE_NUMBER", "N9"}, New String() {"CL_TRANS_OWNERSHIP_DATE", day}}
-                                                                                      g.CurrentCell = g.Rows(at).Cells(cv(0))
-                                                                                      g.BeginEdit(True)
-                                                                                      g.EditingControl.Text = cv(1)
-                                                                                      g.NotifyCurrentCellDirty(True)
-                                                                                  Next
-                                                                                  shown &= " " & g.RowCount
-                                                                                  TestRoot.Press(e, "ToolBar1", 1)   ' 空のまま残す行は保存しない
-                                                                                  TestRoot.Press(e, "ToolBar1", 0)
-                                                                                  e.Close()
+                                                                                  Try
+                                                                                      g.CurrentCell = g.Rows(g.NewRowIndex).Cells("CL_CLAIM_PRICE")
+                                                                                      Dim at As Integer = g.CurrentCell.RowIndex
+                                                                                      For Each cv As String() In {New String() {"CL_CLAIM_PRICE", "7000"}, New String() {"CL_TAXTYPE_CD", "02"}, New String() {"CL_TAX_RATE", "10"}, New String() {"CL_TOTAL_TAX", "700"}, New String() {"CL_TRADE_NUMBER", "N9"}, New String() {"CL_TRANS_OWNERSHIP_DATE", day}}
+                                                                                          g.CurrentCell = g.Rows(at).Cells(cv(0))
+                                                                                          g.BeginEdit(True)
+                                                                                          g.EditingControl.Text = cv(1)
+                                                                                          g.NotifyCurrentCellDirty(True)
+                                                                                      Next
+                                                                                      g.CurrentCell = g.Rows(g.NewRowIndex).Cells("CL_TRADE_NUMBER")   ' 空のまま残す行は保存しない
+                                                                                      shown &= " " & g.RowCount & " " & g.Rows(at).Cells("CL_TRADE_NUMBER").Value
+                                                                                      TestRoot.Press(e, "ToolBar1", 0)
+                                                                                  Finally
+                                                                                      e.Close()
+                                                                                  End Try
                                                                               End Sub
                                              TestRoot.Press(c, "ToolBar2", 0)
                                              c.Close()
                                          End Sub
         Ctl(Of Button)(f, "btnColA1").PerformClick()
-        Assert.Equal("P01 S01 2 3", shown)
+        Assert.Equal("P01 S01 2 5 N9", shown)
         Assert.Equal("N9|+|7000|700|1|1", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(CL_TRADE_NUMBER, '|', COALESCE(CL_CLAIM_SIGN, ''), '|', CAST(CL_CLAIM_PRICE AS SIGNED), '|', CAST(CL_TOTAL_TAX AS SIGNED), '|', COALESCE(CL_ACCEPT_TYPE, ''), '|', CL_ONLINE_TYPE)) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_TRADE_NUMBER NOT IN ('T1', 'T2')"))
         ' 請求予定一覧に 1 度だけ、その金額で載る
         Assert.Equal("S01 3 17500 1750", String.Join(" ", {"txtColB1", "txtColD1", "txtColE1", "txtColF1"}.Select(Function(n) Ctl(Of TextBox)(f, n).Text)))
