@@ -40,6 +40,16 @@ Public Class InvoicePaymentTests
                                    End Sub
     End Sub
 
+    ' 支払リストの照合の一覧 (rdoRpt3) をプレビューし、その行の「取引番号:照合」を返す
+    Private Function MatchList(ByVal f As Form) As String()
+        f.Show()
+        Ctl(Of RadioButton)(f, "rdoRpt3").Checked = True
+        CatchPreview()
+        TestRoot.Press(f, "ctlToolBar", 1)
+        f.Close()
+        Return printed.Select("", "IP_TRADE_NUMBER").Select(Function(r) CStr(r("IP_TRADE_NUMBER") & ":" & r("IP_STATUS"))).ToArray
+    End Function
+
     ' 通信設定を空いたポートへ向ける。serve なら EDI サーバー代替をそこで起こす
     Private Sub Port(ByVal serve As Boolean)
         Dim p As Integer = TestRoot.FreePort()
@@ -399,13 +409,7 @@ Public Class InvoicePaymentTests
         Assert.Equal("P01 7300 7500", String.Join(" ", {"txtColB1", "txtColD1", "txtColE1"}.Select(Function(n) Ctl(Of TextBox)(d, n).Text)))
         d.Close()
         '支払リスト：一致と差異
-        Dim f As New frmPrintOutPayment(Info(V6))
-        f.Show()
-        Ctl(Of RadioButton)(f, "rdoRpt3").Checked = True
-        CatchPreview()
-        TestRoot.Press(f, "ctlToolBar", 1)
-        f.Close()
-        Assert.Equal({"T1:0", "T2:1"}, printed.Select("", "IP_TRADE_NUMBER").Select(Function(r) r("IP_TRADE_NUMBER") & ":" & r("IP_STATUS")).ToArray)
+        Assert.Equal({"T1:0", "T2:1"}, MatchList(New frmPrintOutPayment(Info(V6))))
         '支払データファイル出力：照合結果は受信した支払のもの
         Dim out() As String = IO.File.ReadAllLines(Output(New FrmPaymentDataOutput(Info(V6)), "pay6r.csv"), sjis)
         Assert.Contains("P01,S01,T1," & month.AddDays(9).ToString("yyyyMMdd") & ",4500,450,01," & start & "," & last & ",00", out)
@@ -426,13 +430,7 @@ Public Class InvoicePaymentTests
         Assert.Equal("2 2800 2", Ctl(Of TextBox)(l, "txtColA").Text & " " & Ctl(Of TextBox)(l, "txtColB").Text & " " & Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(l, "GcMRPayDataList").RowCount)
         l.Close()
         '支払リスト：一致と差異
-        Dim f As New FrmV7PrintOutPayment(Info(V7))
-        f.Show()
-        Ctl(Of RadioButton)(f, "rdoRpt3").Checked = True
-        CatchPreview()
-        TestRoot.Press(f, "ctlToolBar", 1)
-        f.Close()
-        Assert.Equal({"T1:0", "T2:1"}, printed.Select("", "IP_TRADE_NUMBER").Select(Function(r) r("IP_TRADE_NUMBER") & ":" & r("IP_STATUS")).ToArray)
+        Assert.Equal({"T1:0", "T2:1"}, MatchList(New FrmV7PrintOutPayment(Info(V7))))
         '支払データファイル出力：照合結果は受信した支払のもの
         Dim out() As String = IO.File.ReadAllLines(Output(New FrmV7PaymentDataOutput(Info(V7)), "pay7r.csv"), sjis)
         Assert.Contains("P01,S01,T1,20261110,1000,100,01,20261101,20261130,00", out)
