@@ -79,7 +79,8 @@ Namespace IT2InOutCtl
                     If ErrMsg = String.Empty Then ErrMsg = "取込むデータがありません"
                     level = 9
                     WriteHistory(dataID, file, ErrMsg, 9)
-                    Return lines.Count = 0
+                    '誤りの行は一部が誤りのときと同じく退けたもの（False は格納の失敗）
+                    Return True
                 End If
                 eng = DBECTL.getEngine(ixml.getParentDBEngine)
                 If eng Is Nothing Then Throw New IT2InOutException(ixml.getParentDBEngine & "のDBエンジンが設定されていません")

@@ -73,23 +73,29 @@ Public Class ReceiveTests
         End Using
     End Function
 
+    'BMS対応メニューの「データ受信」から受信画面を開く
+    Private Function V7Screen() As FrmV7Receive
+        Dim Info As New clsShareInfo(root, V7, USR)
+        Dim scr As New IT2ScreenCtl.clsScreenCtl(Info.DBECTL, V7, USR)
+        scr.initScreen(Path.Combine(Info.DIR_CHAIN_XML, "DISP_FrmMenuV7.xml"))
+        Dim recv As FrmV7Receive = CType(IT2BmsMenu.BmsMenu.CreateScreen("RECEIVE", Info, scr), FrmV7Receive)
+        recv.Show()
+        Return recv
+    End Function
+
     <Fact>
     Public Sub TwoOrderFilesLandInTables()
         StartServer()
         Put("ORD/ORD_A.csv", Order("1001", 1), Order("1001", 2), Order("1002", 1))
         Put("ORD/ORD_B.csv", Order("1003", 1))
-        'BMS対応メニューの「データ受信」から受信画面を開き、受信ボタンを押す（確認に「はい」、結果画面は閉じる）
-        Dim Info As New clsShareInfo(root, V7, USR)
-        Dim scr As New IT2ScreenCtl.clsScreenCtl(Info.DBECTL, V7, USR)
-        scr.initScreen(Path.Combine(Info.DIR_CHAIN_XML, "DISP_FrmMenuV7.xml"))
+        '受信画面の受信ボタンを押す（確認に「はい」、結果画面は閉じる）
         Dim shown As Integer = 0
         ans.Steps("FrmV7Result") = Sub(f)
                                        Dim g As DataGrid = TestRoot.Ctl(Of DataGrid)(f, "DataGrid1")
                                        shown = g.BindingContext(g.DataSource, g.DataMember).Count
                                        TestRoot.Press(f, "ToolBar1", 0)
                                    End Sub
-        Dim recv As FrmV7Receive = CType(IT2BmsMenu.BmsMenu.CreateScreen("RECEIVE", Info, scr), FrmV7Receive)
-        recv.Show()
+        Dim recv As FrmV7Receive = V7Screen()
         TestRoot.Ctl(Of Button)(recv, "Button1").PerformClick()
         recv.Dispose()
         Assert.Contains("データ受信を開始します。よろしいですか？", ans.Said)
@@ -111,19 +117,25 @@ Public Class ReceiveTests
     End Sub
 
     <Fact>
-    Public Sub FileFailingItsCheckSetsInputErrAndStays()
+    Public Sub FileOfOnlyBadLinesIsSkippedAndNextFileStores()
         StartServer()
         Put("ORD/ORD_BAD.csv", Order("2001", 1, "X"), Order("2001", 2, "Y"))
-        Dim recv As New clsProcRecv(New clsShareInfo(root, V7, USR))
-        Assert.Equal(RECEIVE_RTN.ERROR_DATA_FAILLT, CType(recv.ReceiveProc(False), RECEIVE_RTN))
+        ans.Expected.Add("対象データはスキップしました")
+        ans.Steps("FrmV7Result") = Sub(f) TestRoot.Press(f, "ToolBar1", 0)
+        Dim recv As FrmV7Receive = V7Screen()
+        TestRoot.Ctl(Of Button)(recv, "Button1").PerformClick()
         Assert.Equal(9, recv.commInfo.RESULT(0).LEVEL)
-        Assert.Equal(2, recv.commInfo.RESULT(0).RECORD_COUNT)
         Assert.Contains("数値以外", recv.commInfo.RESULT(0).ERR_MESSAGE)
-        Assert.Contains("INPUT_ERR", Recov(V7))
-        ' 取り込めなかったファイルは受信フォルダに残り、次の受信でもう一度渡される
-        Dim again As New clsProcRecv(New clsShareInfo(root, V7, USR))
-        Assert.Equal(RECEIVE_RTN.ERROR_DATA_FAILLT, CType(again.ReceiveProc(False), RECEIVE_RTN))
-        Assert.EndsWith("ORD_BAD.csv", again.commInfo.RESULT(0).FILE_PATH)
+        '誤りの行だけのファイルも一部が誤りのファイルと同じく退けて片付け、再開の印を残さない
+        Assert.True(File.Exists(Path.Combine(root, "wk", "data", "Backup", "ORD_BAD.csv")))
+        Assert.DoesNotContain("<VALUE>INPUT_ERR", Recov(V7))
+        '次の受信は再開を問わずに正しいファイルを格納する
+        Put("ORD/ORD_GOOD.csv", Order("2002", 1))
+        ans.Steps("FrmV7Result") = Sub(f) TestRoot.Press(f, "ToolBar1", 0)
+        TestRoot.Ctl(Of Button)(recv, "Button1").PerformClick()
+        recv.Dispose()
+        Assert.DoesNotContain(ans.Said, Function(m) m.StartsWith("前回の受信処理"))
+        Assert.Equal(1L, Count("SELECT COUNT(*) FROM ORDERSHIP_DETAILS WHERE OD_TRADE_NUMBER = '2002' AND OD_USER_CD = 'RCVTEST'"))
     End Sub
 
     <Fact>
