@@ -6,6 +6,8 @@
 Public Module Scheduler
 
     Public Sub Main(ByVal CmdArgs() As String)
+        'ボタンの見出しを、字の枠に行が丸ごと入らなくても描く（Mono）
+        IT2CommonLib.clsButtonCaption.Use()
         Dim processCtl As New IT2ProcessCtl.clsProcessCtl
         If CmdArgs.Length = 0 OrElse processCtl.quateRenStartProc(1, True, True) <> 10 Then Exit Sub
         Try

@@ -5,6 +5,8 @@
 Module IExplore
 
     Sub Main(ByVal args() As String)
+        'ボタンの見出しを、字の枠に行が丸ごと入らなくても描く（Mono。IExplore.vbproj が IT2CommonLib の clsButtonCaption.vb を取り込む）
+        IT2CommonLib.clsButtonCaption.Use()
         Dim url As String = If(args.Length > 0, args(0), String.Empty)
         Try
             Using p As Process = Process.Start(New ProcessStartInfo("xdg-open", """" & url & """") With {.UseShellExecute = False})
