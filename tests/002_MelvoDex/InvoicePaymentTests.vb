@@ -348,9 +348,9 @@ Public Class InvoicePaymentTests
         Assert.Equal(If(printer, "1", "0"), Scalar(root, "SELECT COUNT(*) FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "' AND IL_TRANS_DATE IS NOT NULL AND IL_PRINT_CLAIM_SUM_LIST_DATE IS NOT NULL AND IL_PRINT_CLAIM_DETAILS_LIST_DATE IS NOT NULL"))
     End Sub
 
-    ' 支払データ (PAY) の行 = 支払法人,発注者,請求取引先,計上部署,店舗,店舗名カナ,取引番号,計上日,支払内容,符号,支払金額,消費税額,期間開始,締め日,照合結果
+    ' 支払データ (PAY) の行 = 支払法人,発注者,請求取引先,計上部署,店舗,店舗名カナ,取引番号,計上日,支払内容,符号,支払金額,消費税額,期間開始,締め日,照合結果。price の - は符号に
     Private Function Pay(ByVal no As String, ByVal owned As Date, ByVal price As String, ByVal tax As Integer, ByVal start As String, ByVal last As String, ByVal result As String, Optional ByVal buyer As String = "", Optional ByVal claim As String = "") As String
-        Return String.Format("P01,{0},{1},,S01,ﾃﾝ,{2},{3:yyyyMMdd},01,+,{4},{5},{6},{7},{8}", buyer, claim, no, owned, price, tax, start, last, result)
+        Return String.Format("P01,{0},{1},,S01,ﾃﾝ,{2},{3:yyyyMMdd},01,{9},{4},{5},{6},{7},{8}", buyer, claim, no, owned, price.TrimStart("-"c), tax, start, last, result, If(price.StartsWith("-"), "-", "+"))
     End Function
 
     ' データ受信：支払ファイルを EDI サーバー代替の outbox に置き、チェーンの受信画面 (BMS は BMS 対応メニュー、他はメインメニューのボタン) で受ける。
@@ -394,25 +394,32 @@ Public Class InvoicePaymentTests
         s.Close()
         Dim month As Date = New Date(Now.Year, Now.Month, 1).AddMonths(-1)
         Dim start As String = month.ToString("yyyyMMdd"), last As String = month.AddMonths(1).AddDays(-1).ToString("yyyyMMdd")
-        ' 2伝票と、支払金額の誤った1行
-        Assert.Equal("2|2|1|3行目:支払金額に数値以外が入力されました", ReceivePayments(V6, Pay("T1", month.AddDays(9), "4500", 450, start, last, "00"), Pay("T2", month.AddDays(11), "2800", 280, start, last, "04"), Pay("T3", month.AddDays(12), "X", 0, start, last, "00")))
-        '支払一覧：受信日の店舗ごとの行と合計
-        Dim l As New FrmPaymentList(Info(V6))
+        ' 2伝票と、支払金額の誤った1行と、符号 - の1伝票
+        Assert.Equal("3|3|1|3行目:支払金額に数値以外が入力されました", ReceivePayments(V6, Pay("T1", month.AddDays(9), "4500", 450, start, last, "00"), Pay("T2", month.AddDays(11), "2800", 280, start, last, "04"), Pay("T3", month.AddDays(12), "X", 0, start, last, "00"), Pay("T4", month.AddDays(12), "-200", -20, start, last, "00")))
+        '支払一覧：受信日の店舗ごとの行と合計。詳細の支払明細も符号 - を差し引く
+        Dim l As New FrmPaymentList(Info(V6)), detail As String = ""
         l.Show()
         Ctl(Of Button)(l, "btnSearch").PerformClick()
-        Assert.Equal("S01 2 7300 730 | 2 7300 730 7300", String.Join(" ", {"txtColB1", "txtColD1", "txtColE1", "txtColF1"}.Select(Function(n) Ctl(Of TextBox)(l, n).Text)) & " | " & String.Join(" ", {"txtTotal1", "txtTotal2", "txtTotal3", "txtTotal5"}.Select(Function(n) Ctl(Of TextBox)(l, n).Text)))
+        Assert.Equal("S01 3 7100 710 | 3 7100 710 7100", String.Join(" ", {"txtColB1", "txtColD1", "txtColE1", "txtColF1"}.Select(Function(n) Ctl(Of TextBox)(l, n).Text)) & " | " & String.Join(" ", {"txtTotal1", "txtTotal2", "txtTotal3", "txtTotal5"}.Select(Function(n) Ctl(Of TextBox)(l, n).Text)))
+        ans.Steps("FrmPaymentDetails") = Sub(p)
+                                             detail = Ctl(Of TextBox)(p, "txtColB3").Text & " " & Ctl(Of TextBox)(p, "txtColD3").Text & " " & Ctl(Of TextBox)(p, "txtTotal1").Text
+                                             p.Close()
+                                         End Sub
+        Ctl(Of Button)(l, "btnColA1").PerformClick()
         l.Close()
+        Assert.Equal("T4 -200 7100", detail)
         '請求支払差異一覧：支払法人ごとの支払・請求
         Dim d As New FrmInvoicePaymentDiffList(Info(V6))
         d.Show()
         Ctl(Of Button)(d, "btnSearch").PerformClick()
-        Assert.Equal("P01 7300 7500", String.Join(" ", {"txtColB1", "txtColD1", "txtColE1"}.Select(Function(n) Ctl(Of TextBox)(d, n).Text)))
+        Assert.Equal("P01 7100 7500", String.Join(" ", {"txtColB1", "txtColD1", "txtColE1"}.Select(Function(n) Ctl(Of TextBox)(d, n).Text)))
         d.Close()
-        '支払リスト：一致と差異
-        Assert.Equal({"T1:0", "T2:1"}, MatchList(New frmPrintOutPayment(Info(V6))))
-        '支払データファイル出力：照合結果は受信した支払のもの
+        '支払リスト：一致と差異と支払のみ
+        Assert.Equal({"T1:0", "T2:1", "T4:3"}, MatchList(New frmPrintOutPayment(Info(V6))))
+        '支払データファイル出力：照合結果は受信した支払のもの。符号 - の金額は - を付けて
         Dim out() As String = IO.File.ReadAllLines(Output(New FrmPaymentDataOutput(Info(V6)), "pay6r.csv"), sjis)
         Assert.Contains("P01,S01,T1," & month.AddDays(9).ToString("yyyyMMdd") & ",4500,450,01," & start & "," & last & ",00", out)
+        Assert.Contains("P01,S01,T4," & month.AddDays(12).ToString("yyyyMMdd") & ",-200,-20,01," & start & "," & last & ",00", out)
         Assert.Contains(out, Function(o) o.StartsWith("P01,S01,T2,") AndAlso o.EndsWith(",04"))
     End Sub
 
@@ -420,20 +427,22 @@ Public Class InvoicePaymentTests
     Public Sub V7ReceivedPaymentsListMatchTheirInvoicesAndAreWrittenOut()
         Claim("INVOICE_LIST", "T1", 1000) : Claim("INVOICE_LIST", "T2", 2000)
         Dim owned As New Date(2026, 11, 10)
-        ' 2伝票と、締め日の無い1行
-        Assert.Equal("2|2|1|3行目:締め日が入力されていません", ReceivePayments(V7, Pay("T1", owned, "1000", 100, "20261101", "20261130", "00", "B01", "C01"), Pay("T2", owned, "1800", 180, "20261101", "20261130", "04", "B01", "C01"), Pay("T3", owned, "500", 50, "20261101", "", "00", "B01", "C01")))
-        '支払一覧：受信日で検索し、伝票件数・支払金額の計と支払の行
+        ' 2伝票と、締め日の無い1行と、符号 - の1伝票・取引番号の無い1行 (手数料など)
+        Assert.Equal("4|4|1|3行目:締め日が入力されていません", ReceivePayments(V7, Pay("T1", owned, "1000", 100, "20261101", "20261130", "00", "B01", "C01"), Pay("T2", owned, "1800", 180, "20261101", "20261130", "04", "B01", "C01"), Pay("T3", owned, "500", 50, "20261101", "", "00", "B01", "C01"), Pay("T4", owned, "-300", -30, "20261101", "20261130", "00", "B01", "C01"), Pay("", owned, "-500", 0, "20261101", "20261130", "", "B01", "C01")))
+        '支払一覧：受信日で検索し、伝票件数・支払金額の計と支払の行、支払合計情報の行
         Dim l As New FrmV7PaymentList(Info(V7))
         l.Show()
         Ctl(Of ComboBox)(l, "cmbRecvDateFrom").SelectedIndex = 1
         Ctl(Of Button)(l, "btnSearch").PerformClick()
-        Assert.Equal("2 2800 2", Ctl(Of TextBox)(l, "txtColA").Text & " " & Ctl(Of TextBox)(l, "txtColB").Text & " " & Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(l, "GcMRPayDataList").RowCount)
+        Assert.Equal("3 2500 3", Ctl(Of TextBox)(l, "txtColA").Text & " " & Ctl(Of TextBox)(l, "txtColB").Text & " " & Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(l, "GcMRPayDataList").RowCount)
+        Assert.Equal("-500", CStr(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(l, "GcMRPaySumInfoList").Rows(0).Cells.Cast(Of GrapeCity.Win.MultiRow.Cell).First(Function(c) c.DataField = "Column4").Value))
         l.Close()
-        '支払リスト：一致と差異
-        Assert.Equal({"T1:0", "T2:1"}, MatchList(New FrmV7PrintOutPayment(Info(V7))))
-        '支払データファイル出力：照合結果は受信した支払のもの
+        '支払リスト：一致と差異と支払のみ
+        Assert.Equal({":3", "T1:0", "T2:1", "T4:3"}, MatchList(New FrmV7PrintOutPayment(Info(V7))))
+        '支払データファイル出力：照合結果は受信した支払のもの。符号 - の金額は - を付けて
         Dim out() As String = IO.File.ReadAllLines(Output(New FrmV7PaymentDataOutput(Info(V7)), "pay7r.csv"), sjis)
         Assert.Contains("P01,S01,T1,20261110,1000,100,01,20261101,20261130,00", out)
+        Assert.Contains("P01,S01,,20261110,-500,0,01,20261101,20261130,", out)
     End Sub
 
     <Fact>
@@ -571,14 +580,15 @@ Public Class InvoicePaymentTests
     <Fact>
     Public Sub V6InvoicePaymentDiffDetailsMarksEachSlip()
         Dim last As Date = New Date(Now.Year, Now.Month, 1).AddDays(-1)
-        For Each t As String() In {New String() {"T1", "1000", "1000"}, New String() {"T2", "2000", "1800"}, New String() {"T3", "3000", ""}, New String() {"T4", "", "4000"}}
-            If t(1) <> "" Then TestRoot.Sql(root, "INSERT INTO INVOICE_LIST (IL_CHAIN_CD, IL_USER_CD, IL_PAYER_CD, IL_TRADE_NUMBER, IL_CLAIM_PRICE, IL_START_DATE, IL_END_DATE) VALUES ('" & V6 & "', '" & USR & "', 'P01', '" & t(0) & "', " & t(1) & ", '" & last.ToString("yyyyMM01") & "', '" & last.ToString("yyyyMMdd") & "')")
-            If t(2) <> "" Then TestRoot.Sql(root, "INSERT INTO PAYMENT_LIST (PL_CHAIN_CD, PL_USER_CD, PL_PAYER_CD, PL_TRADE_NUMBER, PL_PAYMENT_PRICE, PL_END_DATE) VALUES ('" & V6 & "', '" & USR & "', 'P01', '" & t(0) & "', " & t(2) & ", '" & last.ToString("yyyyMMdd") & "')")
+        ' 金額の - は符号 - と金額に
+        For Each t As String() In {New String() {"T1", "-1000", "-1000"}, New String() {"T2", "2000", "1800"}, New String() {"T3", "-3000", ""}, New String() {"T4", "", "-4000"}}
+            If t(1) <> "" Then TestRoot.Sql(root, "INSERT INTO INVOICE_LIST (IL_CHAIN_CD, IL_USER_CD, IL_PAYER_CD, IL_TRADE_NUMBER, IL_CLAIM_SIGN, IL_CLAIM_PRICE, IL_START_DATE, IL_END_DATE) VALUES ('" & V6 & "', '" & USR & "', 'P01', '" & t(0) & "', IF(" & t(1) & " < 0, '-', '+'), ABS(" & t(1) & "), '" & last.ToString("yyyyMM01") & "', '" & last.ToString("yyyyMMdd") & "')")
+            If t(2) <> "" Then TestRoot.Sql(root, "INSERT INTO PAYMENT_LIST (PL_CHAIN_CD, PL_USER_CD, PL_PAYER_CD, PL_TRADE_NUMBER, PL_PAYMENT_SIGN, PL_PAYMENT_PRICE, PL_END_DATE) VALUES ('" & V6 & "', '" & USR & "', 'P01', '" & t(0) & "', IF(" & t(2) & " < 0, '-', '+'), ABS(" & t(2) & "), '" & last.ToString("yyyyMMdd") & "')")
         Next
         Dim f As New FrmInvoicePaymentDiffDetails(Info(V6), "P01", "P01", last.ToString("yyyyMM01"), last.ToString("yyyyMMdd"))
         f.Show()
         Assert.Empty(ans.Said)
-        Assert.Equal("T1:一致 T2:差異有り T3:支払未着 T4:未請求支払", String.Join(" ", Enumerable.Range(1, 4).Select(Function(i) Ctl(Of TextBox)(f, "txtColB" & i).Text & ":" & Ctl(Of TextBox)(f, "txtColL" & i).Text)))
+        Assert.Equal("T1:-1000:-1000:一致 T2:2000:1800:差異有り T3:-3000::支払未着 T4::-4000:未請求支払", String.Join(" ", Enumerable.Range(1, 4).Select(Function(i) String.Join(":", {"B", "F", "G", "L"}.Select(Function(c) Ctl(Of TextBox)(f, "txtCol" & c & i).Text)))))
         f.Close()
     End Sub
 
