@@ -63,15 +63,16 @@ Public Class FrmInvoiceFixDataInput
 
         Try
 
+            engine = info.DBECTL.getEngine(scr.getExtraValue("ENGINE"))
+            If engine.engineStatus = False Then engine.engineStart(True)
+
+            scr.setDBWhereHashChainCode(scr.getExtraValue("TABLE"), hashCD)
+            scr.setDBWhereHashUserCode(scr.getExtraValue("TABLE"), hashCD)
+
             ' Keys and tax defaults are set only for a new non-EDI import that had no error detail
             ' rows.
             If DataID = "INVN" And InputMain.errChildCount = 0 Then
 
-                engine = info.DBECTL.getEngine(scr.getExtraValue("ENGINE"))
-                If engine.engineStatus = False Then engine.engineStart(True)
-
-                scr.setDBWhereHashChainCode(scr.getExtraValue("TABLE"), hashCD)
-                scr.setDBWhereHashUserCode(scr.getExtraValue("TABLE"), hashCD)
                 Call engine.getDataDataSet(dataSet, scr.getExtraValue("SQLID"), hashCD, hashExtra)
 
                 ' The transaction starts after the select, so the per-row keys and the tax update
@@ -99,16 +100,6 @@ Public Class FrmInvoiceFixDataInput
                     End If
                 Next
 
-                ' A minus amount is kept as the correction screen keeps it: sign "-" with the amount and
-                ' tax as positive numbers (no stored amount is minus otherwise).
-                sql = "UPDATE CREDITSALE_LIST SET " & scr.getExtraValue("WHERE7") & " = '-', " & scr.getExtraValue("WHERE8") & " = -" & scr.getExtraValue("WHERE8") & ", " & scr.getExtraValue("TAX") & " = ABS(" & scr.getExtraValue("TAX") & ")"
-                sql &= " WHERE " & scr.getExtraValue("WHERE8") & " < 0"
-                If engine.executeSQL(sql) <> 0 Then
-                    MsgBox("更新処理に失敗しました" & vbCrLf & engine.ERR_MSG, MsgBoxStyle.Critical, Me.Text)
-                    engine.engineTransRollBack()
-                    Exit Sub
-                End If
-
                 sql = Nothing
                 ' Tax is set to zero only for rows of the current chain and user codes.
                 sql = "UPDATE CREDITSALE_LIST SET " & scr.getExtraValue("TAX") & " = 0 WHERE " & scr.getExtraValue("TAX") & " IS NULL"
@@ -123,6 +114,14 @@ Public Class FrmInvoiceFixDataInput
 
                 engine.engineTransCommit()
 
+            End If
+
+            ' 新規 (INVN)・訂正 (INVC) とも、取り込んだ負の金額は訂正画面と同じく符号 "-" と正の金額・税額にする
+            ' (取り込んだチェーン・利用者の行だけ。ほかに負の金額を持つ行は無い)
+            sql = "UPDATE CREDITSALE_LIST SET " & scr.getExtraValue("WHERE7") & " = '-', " & scr.getExtraValue("WHERE8") & " = -" & scr.getExtraValue("WHERE8") & ", " & scr.getExtraValue("TAX") & " = ABS(" & scr.getExtraValue("TAX") & ")"
+            If engine.executeSQL(sql, hashCD, scr.getExtraValue("WHERE8") & " < 0") <> 0 Then
+                MsgBox("更新処理に失敗しました" & vbCrLf & engine.ERR_MSG, MsgBoxStyle.Critical, Me.Text)
+                Exit Sub
             End If
 
             MsgBox("ファイル入力が完了しました" & vbCrLf & vbCrLf & _
@@ -141,8 +140,7 @@ Public Class FrmInvoiceFixDataInput
         Finally
             Try
                 dataSet = Nothing
-                ' When no new-file import ran, engine is never assigned, and the inner Try absorbs
-                ' the failed stop.
+                ' When the engine was never assigned, the inner Try absorbs the failed stop.
                 engine.engineStop()
             Catch ex As Exception
                 'エラーにしない

@@ -89,6 +89,12 @@ Namespace IT2DBEngine
             Return execute(sql, Nothing)
         End Function
 
+        ' sql に条件（whereHash の値はパラメータ、strWhere は付け足す条件）を付けて実行
+        Public Function executeSQL(ByVal sql As String, ByVal whereHash As IT2EXHashTable, Optional ByVal strWhere As String = "") As Integer
+            Dim ed As New clsSQLEdit With {.Params = New List(Of MySqlParameter)}
+            Return execute(sql & ed.whereClause(whereHash, Nothing, strWhere), ed.Params)
+        End Function
+
         Friend Function execute(ByVal sql As String, ByVal params As List(Of MySqlParameter)) As Integer
             If Not engineStatus() AndAlso Not engineStart() Then Return 1
             Try

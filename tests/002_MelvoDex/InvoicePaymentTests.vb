@@ -19,7 +19,7 @@ Public Class InvoicePaymentTests
 
     Public Sub New()
         For Each t As String In {"INVOICE_SOURCE WHERE IS", "INVOICE_LIST WHERE IL", "PAYMENT_LIST WHERE PL", "INVOICE_OPTION WHERE IO", "CREDITSALE_LIST WHERE CL"}
-            TestRoot.Sql(root, "DELETE FROM " & t & "_USER_CD = '" & USR & "'")
+            TestRoot.Sql(root, "DELETE FROM " & t & "_USER_CD LIKE '" & USR & "%'")
         Next
     End Sub
 
@@ -61,12 +61,11 @@ Public Class InvoicePaymentTests
         Port(True)
     End Sub
 
-    ' 請求ファイル入力（EDI外新規）：行 = 支払法人,名,得意先,名,取引番号,計上日,金額,税額,税区分,税率
+    ' 請求ファイル入力（EDI外新規）：行 = 支払法人,名,得意先,名,取引番号,計上日,金額,税額,税区分,税率。開いてある画面は選んだ入力区分のまま
     Private Sub Import(ByVal f As Form, ByVal ParamArray lines() As String)
         Dim file As String = Path.Combine(root, "wk", "invn.csv")
         IO.File.WriteAllLines(file, lines, sjis)
-        f.Show()
-        Ctl(Of RadioButton)(f, "rdoNonEDINew").Checked = True
+        If Not f.Visible Then f.Show() : Ctl(Of RadioButton)(f, "rdoNonEDINew").Checked = True
         Ctl(Of TextBox)(f, "txtInFile").Text = file
         Ctl(Of Button)(f, "Button1").PerformClick()
         f.Close()
@@ -482,8 +481,16 @@ Public Class InvoicePaymentTests
 
     <Fact>
     Public Sub V6InvoiceFileInputAddsNonEdiCreditSales()
+        ' ほかの利用者・チェーンの行 (負の金額のまま) は、どちらの取込も変えない
+        TestRoot.Sql(root, "INSERT INTO CREDITSALE_LIST (CL_CHAIN_CD, CL_USER_CD, CL_INDEX, CL_TRADE_NUMBER, CL_CLAIM_SIGN, CL_CLAIM_PRICE) VALUES ('" & V6 & "', '" & USR & "2', 'O1', 'N9', '+', -100), ('" & V7 & "', '" & USR & "', 'O2', 'N9', '+', -100)")
         ImportV6("P01,本部,S02,二号店,N1,20261110,8000,640,08,8")
         Assert.Equal("8000|640|1|+", Scalar(root, "SELECT CONCAT(CAST(CL_CLAIM_PRICE AS SIGNED), '|', CL_TOTAL_TAX, '|', CL_ONLINE_TYPE, '|', CL_CLAIM_SIGN) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_TRADE_NUMBER = 'N1' AND CL_INDEX IS NOT NULL"))
+        ' 訂正ファイル (INVC) の -700 も符号 - と 700
+        Dim f As New FrmInvoiceFixDataInput(Info(V6))
+        f.Show()
+        Ctl(Of RadioButton)(f, "rdoEDICorrect").Checked = True
+        Import(f, "N1,-700,-70,08,8")
+        Assert.Equal("V6 INVTEST - 700 70|V6 INVTEST2 + -100 |V7 INVTEST + -100 ", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(IF(CL_CHAIN_CD = '" & V6 & "', 'V6', 'V7'), ' ', CL_USER_CD, ' ', CL_CLAIM_SIGN, ' ', CAST(CL_CLAIM_PRICE AS SIGNED), ' ', COALESCE(CAST(CL_TOTAL_TAX AS SIGNED), '')) ORDER BY CL_CHAIN_CD, CL_USER_CD SEPARATOR '|') FROM CREDITSALE_LIST WHERE CL_USER_CD LIKE '" & USR & "%'"))
     End Sub
 
     <Fact>
@@ -549,6 +556,10 @@ Public Class InvoicePaymentTests
         Ctl(Of Button)(f, "btnColA1").PerformClick()
         Dim row As Func(Of Form, String) = Function(g) String.Join(" ", {"txtColB1", "txtColD1", "txtColE1", "txtColF1"}.Select(Function(n) Ctl(Of TextBox)(g, n).Text))
         Assert.Equal("S01 2 -5500 -550", row(f))
+        ' 請求予定明細リストも「請求」を外した T2 を載せない
+        CatchPreview()
+        TestRoot.Press(f, "ToolBar2", 0)
+        Assert.Equal("T1 -2500|T3 -3000", String.Join("|", printed.Select("", "CL_TRADE_NUMBER").Select(Function(r) r("CL_TRADE_NUMBER") & " " & r("CL_CLAIM_PRICE"))))
         f.Close()
         FixV6()
         Assert.Equal("T1 - 2500|T3 - 3000", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(IL_TRADE_NUMBER, ' ', IL_CLAIM_SIGN, ' ', CAST(IL_CLAIM_PRICE AS SIGNED)) ORDER BY IL_TRADE_NUMBER SEPARATOR '|') FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "'"))
@@ -566,6 +577,11 @@ Public Class InvoicePaymentTests
         d.Close()
         Dim file As String = Output(New FrmInvoiceDataOutput(Info(V6)), "inv6m.csv")
         Assert.Contains(",T1," & New Date(Now.Year, Now.Month, 1).AddMonths(-1).AddDays(4).ToString("yyyyMMdd") & ",-2500,-250,", IO.File.ReadAllText(file, sjis))
+        ' 固定長では符号を先頭に 0 で埋める
+        Dim fix As New FrmInvoiceDataOutput(Info(V6))
+        fix.Show()
+        Ctl(Of RadioButton)(fix, "rdoFix").Checked = True
+        Assert.Contains("-000002500-000000250", IO.File.ReadAllText(Output(fix, "inv6m.txt"), sjis))
     End Sub
 
     <Fact>
