@@ -444,6 +444,23 @@ Public Class InvoicePaymentTests
     End Sub
 
     <Fact>
+    Public Sub V7InvoiceOptionSendWritesTheTaxRatesWithoutDecimals()
+        StartServer()
+        For Each r As String In {"'L1', 10000, 1000, '10', 10", "'L2', 5400, 432, '08', 8"}
+            TestRoot.Sql(root, "INSERT INTO INVOICE_LIST (IL_CHAIN_CD, IL_USER_CD, IL_PAYER_CD, IL_BUYER_CD, IL_END_DATE, IL_TRANS_DATE, IL_INDEX, IL_CLAIM_PRICE, IL_TOTAL_TAX, IL_TAXTYPE_CD, IL_TAX_RATE) VALUES ('" & V7 & "', '" & USR & "', 'P01', 'S01', '20261130', NOW(), " & r & ")")
+        Next
+        Dim f As New FrmV7InvoiceOptionFixSend(Info(V7))
+        f.Show()
+        Dim grid = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRInvoiceList")
+        TestRoot.Fire(grid, "OnCellContentClick", New GrapeCity.Win.MultiRow.CellEventArgs(0, grid.Rows(0).Cells("Btn_Cell8").CellIndex, "Btn_Cell8", GrapeCity.Win.MultiRow.CellScope.Row))
+        f.Close()
+        Assert.Contains("請求鑑データ送信が完了しました", ans.Said)
+        ' C レコード：税率は小数桁なし
+        Dim c = File.ReadAllLines(Directory.GetFiles(Path.Combine(edi, "inbox", "INVO"))(0), sjis).Where(Function(l) l.StartsWith("""C""")).OrderBy(Function(l) l)
+        Assert.Equal({"""C"",""08"",8,""02"",5400,""+"",432,""+""", """C"",""10"",10,""01"",10000,""+"",1000,""+"""}, c)
+    End Sub
+
+    <Fact>
     Public Sub V6InvoiceFixCancelRestoresCreditSales()
         ImportV6(Sale("T1", 10000, 1000, 5), Sale("T2", 5400, 432, 20))
         FixV6()
