@@ -70,6 +70,12 @@ Namespace IT2PrintCtl
                 End Using
                 Return
             End If
+            ' プレビューの印刷も設定のプリンタ・部数で（Mono は無いプリンタの名に例外を出すが、名は残り、印刷が無いと知らせる）
+            Try
+                If PrinterName <> "" Then doc.PrinterSettings.PrinterName = PrinterName
+            Catch ex As NullReferenceException
+            End Try
+            doc.PrinterSettings.Copies = CShort(Copies)
             outFlg = doc.ShowPreview(Form.ActiveForm)
         End Sub
 

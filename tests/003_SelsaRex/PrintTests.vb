@@ -44,13 +44,18 @@ Public Class PrintTests
             f.cboWhere1.Text = "2026/12/20" : f.cboWhere2.Text = "2026/12/21"
             f.cboWhere3.Text = "101:東店" : f.cboWhere4.Text = "101:東店"
             Assert.Contains("2026/12/22", f.cboWhere1.Items.Cast(Of Object).Select(Function(o) o.ToString))
+            ' プリンタ設定で保存したプリンタ (ここには無いもの) へ、プレビューの印刷も送る
+            Dim gn As New IT2CommonLib.clsGeneralXml(Path.Combine(info.DIR_CHAIN_XML, "GN_PRINT_SETTING.xml"))
+            gn.initWriteXml() : gn.setEditValue("ORDER_PROOF", "PRINTER", "保存プリンタ") : gn.xmlFileMake()
             Dim t As DataTable = Nothing, blank() As String = Nothing
             answer.Steps("PreviewForm") = Sub(p As Form)
                                               t = CType(p.Controls.OfType(Of DataGridView).First.DataSource, DataTable)
                                               blank = TestRoot.Blank(p)
+                                              TestRoot.Ctl(Of Button)(p, "btnPrint").PerformClick()
                                               p.Close()
                                           End Sub
             TestRoot.Press(f, "ctlToolBar", 1)   ' プレビュー
+            Assert.Contains(answer.Said, Function(s) s.StartsWith("印刷できませんでした") AndAlso s.Contains("保存プリンタ"))
             Assert.Equal({"りんご", "緑茶"}, t.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("OD_ITEM_NAME"))).ToArray)
             Assert.Equal("1000001", CStr(t.Rows(0)("OL_TRADE_NUMBER")))
             Assert.Empty(blank)
