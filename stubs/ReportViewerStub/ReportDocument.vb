@@ -8,7 +8,7 @@
 '   New ReportDocument(title As String, data As DataSet, layoutFile As String)
 '   ShowPreview(owner As IWin32Window) As Boolean   プレビュー画面 (表、[印刷] [プリンタ設定] [閉じる])。印刷したら True
 '   Print(printerName As String, copies As Integer) As Boolean   すぐ印刷 (printerName が空なら PrinterSettings / 既定のプリンタ)。印刷したら True
-'   ShowPrinterSettings(owner As IWin32Window) As Boolean   プリンタ選択画面。OK なら PrinterSettings を置き換えて True
+'   ShowPrinterSettings(owner As IWin32Window) As Boolean   プリンタ選択画面 (今の PrinterSettings から。Mono の Clone は既定の設定を返す)。OK なら PrinterSettings を選んだものにして True
 '   PrinterSettings As PrinterSettings   次の印刷に使う設定
 '   Printed As Boolean   一度でも印刷したか (呼び出し側の PrintOutFlg)
 '   ErrorMessage As String   印刷できなかった理由
@@ -53,7 +53,7 @@ Namespace ReportViewerStub
         End Sub
 
         Public Function ShowPrinterSettings(owner As IWin32Window) As Boolean
-            Using dlg As New PrintDialog With {.PrinterSettings = PrinterSettings.Clone(), .UseEXDialog = True, .AllowSomePages = False}
+            Using dlg As New PrintDialog With {.PrinterSettings = PrinterSettings, .UseEXDialog = True, .AllowSomePages = False}
                 If dlg.ShowDialog(owner) <> DialogResult.OK Then Return False
                 PrinterSettings = dlg.PrinterSettings
                 Return True
