@@ -91,6 +91,7 @@ Partial Class mrTmpl_InvoiceOptionList
         '
         Me.Btn_Cell8.Location = New System.Drawing.Point(820, 0)
         Me.Btn_Cell8.Name = "Btn_Cell8"
+        Me.Btn_Cell8.Value = "送信"
         Me.Btn_Cell8.Size = New System.Drawing.Size(100, 25)
         Me.Btn_Cell8.TabIndex = 1
         '
