@@ -1,5 +1,5 @@
 '画面定義XML (Info.DIR_CHAIN_XML\DISP_<画面>.xml) を読み、画面部品の表示設定とDB読込・バインドを行う。
-'形式 (属性は省略可。真偽は TRUE/FALSE、TYPE は 0=文字 1=数値(整数) 2=数値(小数)):
+'形式 (属性は省略可。真偽は TRUE/FALSE、TYPE は 0=文字 1=数値(Decimal。空は0) 2=整数(Integer。日付 yyyyMMdd も)):
 ' <SCREEN>
 '   <TITLE>画面タイトル</TITLE>
 '   <OBJECT NAME="lblCode" [KEY="ラジオ名等"] TEXT="見出し" VISIBLE= ENABLED= READONLY= MUST= JPNAME="必須メッセージ名" MAXLENGTH= />

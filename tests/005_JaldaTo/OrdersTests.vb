@@ -482,7 +482,10 @@ Public Class OrdersTests
         TestRoot.Press(f, "ToolBar1", 1)
         Assert.Equal("4901000000011/4901000000012/", Ctl(Of ComboBox)(f, "cboDetailA1").Text.Split(":"c)(0) & "/" & Ctl(Of ComboBox)(f, "cboDetailA2").Text.Split(":"c)(0) & "/" & Ctl(Of ComboBox)(f, "cboDetailA3").Text)
         Assert.Equal("11/1600/2400", totals())
-        Ctl(Of TextBox)(f, "txtDetailL1").Text = "4"
+        ' 出荷数量は消してから打ち直す（空の間は 0 として明細に入る）
+        For Each t As String In {"", "4"}
+            Ctl(Of TextBox)(f, "txtDetailL1").Text = t
+        Next
         TestRoot.Press(f, "toolbtnRec", 0)
         Assert.Equal("2/9/1400/01:4.000,02:5.000", Scalar(root, "SELECT CONCAT_WS('/', COUNT(*), MAX(OL_SHIP_QUANT_TOTAL), MAX(OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL), GROUP_CONCAT(OD_LINE_NO, ':', OD_SHIP_QUANT ORDER BY OD_LINE_NO))" & SLIP))
         ' 取消: 入れた値が画面から消える

@@ -165,6 +165,16 @@ Public Class ReceiveTests
         End Using
         Assert.False(ans.Steps.ContainsKey("frmResult"))
         Assert.Equal(2L, Count("SELECT COUNT(*) FROM ORDERSHIP_DETAILS WHERE OD_CHAIN_CD = '" & V6 & "' AND OD_USER_CD = 'RCVTEST'"))
+        '受注・出荷業務の「電話受注入力」は電話で受けた伝票を直す画面で、受信した伝票の変更・削除は断り、伝票はそのまま
+        Using f As Form = New ITXP.ClsITX000(LauncherTests.Launcher(root)).CreateFromButton("MENU_ORDERSHIP", "Button3", New clsShareInfo(root, V6, USR))
+            f.Show()
+            For Each mode As Integer In {1, 2}
+                TestRoot.Ctl(Of ComboBox)(f, "cboKeyNo").Text = "4001"
+                TestRoot.Press(f, "ToolBar1", mode)
+            Next
+        End Using
+        Assert.Equal({"入力・選択した取引番号は存在しないため、変更処理は行えません", "入力・選択した取引番号は存在しないため、削除処理は行えません"}, ans.Said.Skip(1).ToArray)
+        Assert.Equal("1/2", TestRoot.Scalar(root, "SELECT CONCAT((SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'RCVTEST'), '/', COUNT(*)) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'RCVTEST'"))
     End Sub
 
     <Fact>
