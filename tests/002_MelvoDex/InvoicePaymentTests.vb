@@ -83,6 +83,8 @@ Public Class InvoicePaymentTests
         Ctl(Of Button)(f, "btnEDIGA").PerformClick()
         Assert.True(lines.Length = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRInvoiceList").RowCount, String.Join("|", ans.Said))
         Ctl(Of Button)(f, "btnTotalChek").PerformClick()
+        Ctl(Of Button)(f, "btnInvoiceAdd").PerformClick()
+        Assert.True(lines.Length.ToString = Ctl(Of TextBox)(f, "txtColA").Text, String.Join("|", ans.Said))
         TestRoot.Press(f, "ToolBar1", 1)
         f.Close()
     End Sub
