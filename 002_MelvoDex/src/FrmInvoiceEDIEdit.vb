@@ -137,8 +137,9 @@ Public Class FrmInvoiceEDIEdit
                     MsgBox("保存が完了しました", MsgBoxStyle.Information, Me.Text)
                     GetEditData()
                 Case 1
+                    'Mono の DataGridView は Rows.Remove で一覧の行だけを除き、結び付けた表の行は残すので、表の行を削除する
                     For Each r As DataGridViewRow In grdEdit.SelectedRows
-                        If Not r.IsNewRow Then grdEdit.Rows.Remove(r)
+                        If Not r.IsNewRow Then CType(r.DataBoundItem, DataRowView).Delete()
                     Next
                 Case 2
                     Me.Close()

@@ -629,6 +629,8 @@ Public Class InvoicePaymentTests
                                                                                       Next
                                                                                       g.CurrentCell = g.Rows(g.NewRowIndex).Cells("CL_TRADE_NUMBER")   ' 空のまま残す行は保存しない
                                                                                       shown &= " " & g.RowCount & " " & g.Rows(at).Cells("CL_TRADE_NUMBER").Value
+                                                                                      g.Rows.Cast(Of DataGridViewRow).First(Function(r) "T1".Equals(r.Cells("CL_TRADE_NUMBER").Value)).Selected = True
+                                                                                      TestRoot.Press(e, "ToolBar1", 1)   ' T1 の行を選んで行削除
                                                                                       TestRoot.Press(e, "ToolBar1", 0)
                                                                                   Finally
                                                                                       e.Close()
@@ -640,8 +642,9 @@ Public Class InvoicePaymentTests
         Ctl(Of Button)(f, "btnColA1").PerformClick()
         Assert.Equal("P01 S01 2 5 N9", shown)
         Assert.Equal("N9|+|7000|700|1|1", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(CL_TRADE_NUMBER, '|', COALESCE(CL_CLAIM_SIGN, ''), '|', CAST(CL_CLAIM_PRICE AS SIGNED), '|', CAST(CL_TOTAL_TAX AS SIGNED), '|', COALESCE(CL_ACCEPT_TYPE, ''), '|', CL_ONLINE_TYPE)) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_TRADE_NUMBER NOT IN ('T1', 'T2')"))
-        ' 請求予定一覧に 1 度だけ、その金額で載る
-        Assert.Equal("S01 3 17500 1750", String.Join(" ", {"txtColB1", "txtColD1", "txtColE1", "txtColF1"}.Select(Function(n) Ctl(Of TextBox)(f, n).Text)))
+        ' 請求予定一覧に 1 度だけ、その金額で載り、削除した T1 は無い
+        Assert.Equal("N9,T2", Scalar(root, "SELECT GROUP_CONCAT(CL_TRADE_NUMBER ORDER BY CL_TRADE_NUMBER) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "'"))
+        Assert.Equal("S01 2 7500 750", String.Join(" ", {"txtColB1", "txtColD1", "txtColE1", "txtColF1"}.Select(Function(n) Ctl(Of TextBox)(f, n).Text)))
         f.Close()
     End Sub
 
