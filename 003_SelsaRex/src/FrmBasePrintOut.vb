@@ -113,9 +113,11 @@ Public Class FrmBasePrintOut
             setRptRadioButton()
             setDataRadioButton()
             ' This must follow the radio setup above. Setting Checked raises
-            ' rdoRpt_CheckedChanged, which loads the filter layout of the first report. The
-            ' designer leaves rdoRpt1 unchecked, so the event always fires here.
-            rdoRpt1.Checked = True
+            ' rdoRpt_CheckedChanged, which loads the filter layout of the first report the screen
+            ' definition shows (rdoRpt1 unless it is hidden). The designer leaves the radios
+            ' unchecked, so the event always fires here.
+            Dim rdoFirst As RadioButton = If(New RadioButton() {rdoRpt1, rdoRpt2, rdoRpt3, rdoRpt4, rdoRpt5}.FirstOrDefault(Function(r) r.Visible), rdoRpt1)
+            rdoFirst.Checked = True
             Info.setProcHistory(DISPLAY_NAME, "画面開始", 0)
 
         Catch ex As Exception

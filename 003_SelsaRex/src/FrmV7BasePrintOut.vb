@@ -91,9 +91,11 @@ Public Class FrmV7BasePrintOut
             setDataRadioButton()
 
             ' The designer leaves every report radio unchecked, so this assignment raises
-            ' CheckedChanged and loads report 1's conditions. scr and the radio definitions must
-            ' already be set up at this point.
-            Me.rdoRpt1.Checked = True
+            ' CheckedChanged and loads the first shown report's conditions (report 1, or the first
+            ' one the screen definition shows when it hides report 1). scr and the radio
+            ' definitions must already be set up at this point.
+            Dim rdoFirst As RadioButton = If(New RadioButton() {Me.rdoRpt1, Me.rdoRpt2, Me.rdoRpt3, Me.rdoRpt4, Me.rdoRpt5}.FirstOrDefault(Function(r) r.Visible), Me.rdoRpt1)
+            rdoFirst.Checked = True
 
             Info.setProcHistory(Me.DISPLAY_NAME, "画面開始", 0)
 

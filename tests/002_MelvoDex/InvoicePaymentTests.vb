@@ -40,10 +40,10 @@ Public Class InvoicePaymentTests
                                    End Sub
     End Sub
 
-    ' 支払リストの照合の一覧 (rdoRpt3) をプレビューし、その行の「取引番号:照合」を返す
+    ' 支払リストの照合の一覧 (画面に出る帳票は rdoRpt3 だけ。開いたときにチェックが付いている) を初めの一押しでプレビューし、その行の「取引番号:照合」を返す
     Private Function MatchList(ByVal f As Form) As String()
         f.Show()
-        Ctl(Of RadioButton)(f, "rdoRpt3").Checked = True
+        Assert.True(Ctl(Of RadioButton)(f, "rdoRpt3").Checked, "支払リストにチェックが無い")
         CatchPreview()
         TestRoot.Press(f, "ctlToolBar", 1)
         f.Close()
@@ -215,7 +215,6 @@ Public Class InvoicePaymentTests
         Claim("INVOICE_LIST", "T5", 5000, "S02")
         Dim f As New FrmV7PrintOutPayment(Info(V7))
         f.Show()
-        Ctl(Of RadioButton)(f, "rdoRpt3").Checked = True
         Dim days As ComboBox = Ctl(Of ComboBox)(f, "cboWhere1"), stores As ComboBox = Ctl(Of ComboBox)(f, "cboWhere3")
         Assert.Contains("20261130", days.Items.Cast(Of Object).Select(Function(o) o.ToString))
         Assert.Contains("S01:ﾃﾝ", stores.Items.Cast(Of Object).Select(Function(o) o.ToString))
