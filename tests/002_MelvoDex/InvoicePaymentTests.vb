@@ -40,10 +40,10 @@ Public Class InvoicePaymentTests
                                    End Sub
     End Sub
 
-    ' 支払リストの照合の一覧 (rdoRpt3) をプレビューし、その行の「取引番号:照合」を返す
+    ' 支払リストの照合の一覧 (画面に出る帳票は rdoRpt3 だけ。開いたときにチェックが付いている) を初めの一押しでプレビューし、その行の「取引番号:照合」を返す
     Private Function MatchList(ByVal f As Form) As String()
         f.Show()
-        Ctl(Of RadioButton)(f, "rdoRpt3").Checked = True
+        Assert.True(Ctl(Of RadioButton)(f, "rdoRpt3").Checked, "支払リストにチェックが無い")
         CatchPreview()
         TestRoot.Press(f, "ctlToolBar", 1)
         f.Close()
@@ -82,6 +82,8 @@ Public Class InvoicePaymentTests
         Ctl(Of Button)(f, "btnEDIGA").PerformClick()
         Assert.True(lines.Length = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRInvoiceList").RowCount, String.Join("|", ans.Said))
         Ctl(Of Button)(f, "btnTotalChek").PerformClick()
+        Ctl(Of Button)(f, "btnInvoiceAdd").PerformClick()
+        Assert.True(lines.Length.ToString = Ctl(Of TextBox)(f, "txtColA").Text, String.Join("|", ans.Said))
         TestRoot.Press(f, "ToolBar1", 1)
         f.Close()
     End Sub
@@ -212,7 +214,6 @@ Public Class InvoicePaymentTests
         Claim("INVOICE_LIST", "T5", 5000, "S02")
         Dim f As New FrmV7PrintOutPayment(Info(V7))
         f.Show()
-        Ctl(Of RadioButton)(f, "rdoRpt3").Checked = True
         Dim days As ComboBox = Ctl(Of ComboBox)(f, "cboWhere1"), stores As ComboBox = Ctl(Of ComboBox)(f, "cboWhere3")
         Assert.Contains("20261130", days.Items.Cast(Of Object).Select(Function(o) o.ToString))
         Assert.Contains("S01:ﾃﾝ", stores.Items.Cast(Of Object).Select(Function(o) o.ToString))
@@ -670,6 +671,8 @@ Public Class InvoicePaymentTests
                                                                                       Next
                                                                                       g.CurrentCell = g.Rows(g.NewRowIndex).Cells("CL_TRADE_NUMBER")   ' 空のまま残す行は保存しない
                                                                                       shown &= " " & g.RowCount & " " & g.Rows(at).Cells("CL_TRADE_NUMBER").Value
+                                                                                      g.Rows.Cast(Of DataGridViewRow).First(Function(r) "T1".Equals(r.Cells("CL_TRADE_NUMBER").Value)).Selected = True
+                                                                                      TestRoot.Press(e, "ToolBar1", 1)   ' T1 の行を選んで行削除
                                                                                       TestRoot.Press(e, "ToolBar1", 0)
                                                                                   Finally
                                                                                       e.Close()
@@ -681,8 +684,9 @@ Public Class InvoicePaymentTests
         Ctl(Of Button)(f, "btnColA1").PerformClick()
         Assert.Equal("P01 S01 2 5 N9", shown)
         Assert.Equal("N9|+|7000|700|1|1", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(CL_TRADE_NUMBER, '|', COALESCE(CL_CLAIM_SIGN, ''), '|', CAST(CL_CLAIM_PRICE AS SIGNED), '|', CAST(CL_TOTAL_TAX AS SIGNED), '|', COALESCE(CL_ACCEPT_TYPE, ''), '|', CL_ONLINE_TYPE)) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_TRADE_NUMBER NOT IN ('T1', 'T2')"))
-        ' 請求予定一覧に 1 度だけ、その金額で載る
-        Assert.Equal("S01 3 17500 1750", String.Join(" ", {"txtColB1", "txtColD1", "txtColE1", "txtColF1"}.Select(Function(n) Ctl(Of TextBox)(f, n).Text)))
+        ' 請求予定一覧に 1 度だけ、その金額で載り、削除した T1 は無い
+        Assert.Equal("N9,T2", Scalar(root, "SELECT GROUP_CONCAT(CL_TRADE_NUMBER ORDER BY CL_TRADE_NUMBER) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "'"))
+        Assert.Equal("S01 2 7500 750", String.Join(" ", {"txtColB1", "txtColD1", "txtColE1", "txtColF1"}.Select(Function(n) Ctl(Of TextBox)(f, n).Text)))
         f.Close()
     End Sub
 
