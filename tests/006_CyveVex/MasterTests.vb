@@ -171,7 +171,7 @@ Public Class MasterTests
         Type(f, "txtSellerNM", "卸A", "txtSellerKANA", "ｵﾛｼA")
         '複数取引先コード設定で2つ目の取引先を足す
         answer.Steps("FrmV7TwoOrMoreSellerMaster") = Sub(d)
-                                                         Cell(d, 1, "Column2").Value = "100002" : Cell(d, 1, "Column3").Value = "4912345000002"
+                                                         Cell(d, 1, "Column2").Value = "100002" : Cell(d, 1, "Column3").Value = "4912345000002" : Cell(d, 1, "Column4").Value = "卸B"
                                                          CType(C(d, "btnSetting"), Button).PerformClick()
                                                      End Sub
         CType(C(f, "btnSellerSet"), Button).PerformClick()
@@ -189,13 +189,21 @@ Public Class MasterTests
         answer.Steps("FrmV7TwoOrMoreSellerMaster") = Sub(d)
                                                          Dim g As GrapeCity.Win.MultiRow.GcMultiRow = CType(C(d, "GcMultiRow1"), GrapeCity.Win.MultiRow.GcMultiRow)
                                                          codes = String.Join("|", g.Rows.Cast(Of GrapeCity.Win.MultiRow.Row).Select(Function(r) r.Cells.Cast(Of GrapeCity.Win.MultiRow.Cell).First(Function(x) x.DataField = "Column2").Value & ""))
-                                                         d.Close()
+                                                         Cell(d, 1, "Column4").Value = "卸B2"
+                                                         CType(C(d, "btnSetting"), Button).PerformClick()
                                                      End Sub
         CType(C(f, "btnSellerSet"), Button).PerformClick()
         Assert.Equal("100001|100002|", codes)
         Type(f, "txtSellerNM", "卸A2")
         Press(f, "tbbCommit")
-        Assert.Equal("卸A2,100001|卸A2,100002", Scalar("SELECT SM_CLAIM_NAME, SM_SELLER_CD FROM SELLER_MASTER WHERE SM_CHAIN_CD = '" & V7 & "' ORDER BY SM_SELLER_CD"))
+        Assert.Equal("卸A2,卸A,100001|卸A2,卸B2,100002", Scalar("SELECT SM_CLAIM_NAME, SM_SELLER_NAME, SM_SELLER_CD FROM SELLER_MASTER WHERE SM_CHAIN_CD = '" & V7 & "' ORDER BY SM_SELLER_CD"))
+        '複数取引先コード設定を開かずにカナだけ変更しても、取引先それぞれの名前は変わらない
+        f = Menu("FrmV7SellerMaster")
+        CType(C(f, "cmbSellerCd"), ComboBox).SelectedItem = "100001"
+        Press(f, "tbbUpdate")
+        Type(f, "txtSellerKANA", "ｵﾛｼA2")
+        Press(f, "tbbCommit")
+        Assert.Equal("ｵﾛｼA2,卸A,100001|ｵﾛｼA2,卸B2,100002", Scalar("SELECT SM_CLAIM_KANA, SM_SELLER_NAME, SM_SELLER_CD FROM SELLER_MASTER WHERE SM_CHAIN_CD = '" & V7 & "' ORDER BY SM_SELLER_CD"))
     End Sub
 
     <Fact>
