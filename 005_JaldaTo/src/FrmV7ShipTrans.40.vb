@@ -86,7 +86,7 @@ Partial Public Class FrmV7ShipTrans
                 ' The value is stored as the text "TRUE" or "FALSE", which is what
                 ' setCheckBoxCheck reads back.
                 Call GnXml.setEditValue(CheckB.Name, c_CHECKED, "TRUE")
-            Else
+            ElseIf CheckB.Visible Then
                 Call GnXml.setEditValue(CheckB.Name, c_CHECKED, "FALSE")
             End If
         Catch ex As Exception

@@ -202,6 +202,11 @@ Public Class ShipTests
         Assert.Equal("""B"",""T000000001""", String.Join(",", l.First(Function(s) s.StartsWith("""B""")).Split(","c).Take(2)))
         Assert.Equal(2, l.Count(Function(s) s.StartsWith("""C""")))
         Assert.Equal("1", Scalar(root, "SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'SHPTEST' AND POL_SHIPTRANS_DATE IS NOT NULL"))
+        ' 集計表出荷送信を閉じても、出荷送信の受注プルーフリストのチェックは覚えたまま
+        UserSetting(root, USR, V7, "<CHAIN_SEND_TYPE_SHIPMENT>0</CHAIN_SEND_TYPE_SHIPMENT>")
+        shi = New FrmV7ShipTrans(New clsShareInfo(root, V7, USR)) : shi.Show()
+        Assert.True(Ctl(Of CheckBox)(shi, "chkRpt1").Checked)
+        shi.Close()
     End Sub
 
     <Fact>
