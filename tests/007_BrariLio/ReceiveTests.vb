@@ -187,6 +187,23 @@ Public Class ReceiveTests
         End Using
         Assert.Equal({"入力・選択した取引番号は存在しないため、変更処理は行えません", "入力・選択した取引番号は存在しないため、削除処理は行えません"}, ans.Said.Skip(1).ToArray)
         Assert.Equal("1/2", TestRoot.Scalar(root, "SELECT CONCAT((SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'RCVTEST'), '/', COUNT(*)) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'RCVTEST'"))
+        '受信した伝票は「受注一覧」の「詳細」で開く伝票訂正で直す：1行目の出荷数量を消して 5 を入れ、保存する
+        ans.Steps("FrmTradeCorrect") = Sub(d)
+                                           TestRoot.Ctl(Of TextBox)(d, "txtDetailL1").Text = ""
+                                           TestRoot.Ctl(Of TextBox)(d, "txtDetailL1").Text = "5"
+                                           TestRoot.Press(d, "toolbtnRec", 0)
+                                           d.Close()
+                                       End Sub
+        Using f As Form = New ITXP.ClsITX000(LauncherTests.Launcher(root)).CreateFromButton("MENU_ORDERSHIP", "Button1", New clsShareInfo(root, V6, USR))
+            f.Show()
+            TestRoot.Ctl(Of TextBox)(f, "txtDateFrom").Text = "20261217"
+            TestRoot.Ctl(Of Button)(f, "btnSearch").PerformClick()
+            Assert.Equal("24", TestRoot.Ctl(Of TextBox)(f, "txtColH1").Text)
+            TestRoot.Ctl(Of Button)(f, "btnColA1").PerformClick()
+        End Using
+        Assert.Equal({"保存が完了しました"}, ans.Said.Skip(3).ToArray)
+        Assert.Equal("5.000/5.000/7.000/500/750", TestRoot.Scalar(root, "SELECT CONCAT(OD_SHIP_QUANT, '/', OD_SHIP_UNIT_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE, '/', OD_SHIP_AMOUNT_SELL_PRICE) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'RCVTEST' AND OD_LINE_NO = '1'"))
+        Assert.Equal("17/1700/2550", TestRoot.Scalar(root, "SELECT CONCAT(OL_SHIP_QUANT_TOTAL, '/', OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, '/', OL_SHIP_AMOUNT_SELL_PRICE_TOTAL) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'RCVTEST'"))
     End Sub
 
     <Fact>
