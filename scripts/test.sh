@@ -11,11 +11,12 @@ bash scripts/db.sh start >/dev/null
 runner=$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472)/xunit.console.exe
 # libgdiplus now and then frees a font twice on Mono's finalizer thread (double free in GdipDeleteFont); the runner then
 # aborts or hangs in Mono's crash report without a summary. Such a run (no summary, or none within 10 minutes) is run
-# again, at most three times; a run that ends with failed tests is not.
+# again, at most three times; a run that ends with failed tests is not. The hung runner blocks SIGTERM, so the whole run
+# (runner and virtual display) is killed.
 for try in 1 2 3; do
   bash scripts/db.sh reset >/dev/null
   set +e
-  timeout -k 10 600 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" tests/bin/Debug/Tests.dll -noshadow -parallel none | tee /tmp/ae-test.log
+  timeout -s KILL 600 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" tests/bin/Debug/Tests.dll -noshadow -parallel none | tee /tmp/ae-test.log
   rc=${PIPESTATUS[0]}
   set -e
   grep -qE 'Total: [0-9]+' /tmp/ae-test.log && break
