@@ -311,7 +311,7 @@ Public Class FrameworkTests
         Using m As New MelvoDex.FrmV7SubMenu(Info)
             m.ShowDialog()
         End Using
-        Assert.Equal("100001", payer)
+        Assert.Equal("100001:本部支払", payer)
         Assert.Equal(2, stores)
         Assert.Empty(blank)
     End Sub
