@@ -76,7 +76,6 @@ Partial Class frmPrintSet
         'listReport
         '
         Me.listReport.Font = New System.Drawing.Font("MS UI Gothic", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.listReport.ItemHeight = 19
         Me.listReport.Items.AddRange(New Object() {"帳票１"})
         Me.listReport.Location = New System.Drawing.Point(32, 50)
         Me.listReport.Name = "listReport"
