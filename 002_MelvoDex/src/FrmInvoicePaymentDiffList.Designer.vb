@@ -423,6 +423,7 @@ Partial Public Class FrmInvoicePaymentDiffList
         'lblColF
         '
         Me.lblColF.Name = "lblColF"
+        Me.lblColF.Size = New System.Drawing.Size(170, 20)
         '
         'lblColG
         '

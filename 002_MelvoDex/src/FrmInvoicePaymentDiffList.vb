@@ -425,7 +425,6 @@ Public Class FrmInvoicePaymentDiffList
                     cmbStart.SelectedItem = startDate
                     cmbEnd.SelectedItem = endDate
 
-                    Me.SetVisible(lblStart, False)
                     Me.SetVisible(cmbStart, False)
                     Me.SetEnabled(cmbStart, False)
                     Me.SetEnabled(cmbEnd, True)

@@ -411,6 +411,7 @@ Public Class InvoicePaymentTests
         '請求支払差異一覧：支払法人ごとの支払・請求
         Dim d As New FrmInvoicePaymentDiffList(Info(V6))
         d.Show()
+        Assert.True(Ctl(Of Label)(d, "lblStart").Visible) '対象期間の見出し
         Ctl(Of Button)(d, "btnSearch").PerformClick()
         Assert.Equal("P01 7100 7500", String.Join(" ", {"txtColB1", "txtColD1", "txtColE1"}.Select(Function(n) Ctl(Of TextBox)(d, n).Text)))
         d.Close()
