@@ -106,10 +106,11 @@ Public Class InvoicePaymentTests
     <Fact>
     Public Sub V7FixSendSendsPrintsAndStampsItsPeriod()
         StartServer()
-        Scheduled({Src("T0000001", 10000, 1000, 10), Src("T0000002", 5400, 432, 8)})
+        ' 請求予定にした -1000 は符号 - と 1000 で残り、請求金額は差し引く
+        Scheduled({Src("T0000001", 10000, 1000, 10), Src("T0000002", 5400, 432, 8), Src("T0000004", -1000, -100, 10)})
         Import(New FrmV7InvoiceDataInput(Info(V7)), Src("T0000003", 3000, 300, 10))
         Dim f As FrmV7InvoiceFixSend = FixSendConfirmed()
-        Assert.Equal("15400", Ctl(Of TextBox)(f, "txtColC").Text)
+        Assert.Equal("14400", Ctl(Of TextBox)(f, "txtColC").Text)
         Ctl(Of CheckBox)(f, "chkRpt1").Checked = True
         Ctl(Of CheckBox)(f, "chkRpt2").Checked = True
         Ctl(Of CheckBox)(f, "chkConfirm").Checked = True
@@ -124,9 +125,9 @@ Public Class InvoicePaymentTests
         Dim c As String = File.ReadAllLines(sent(0), sjis).Single(Function(l) l.Contains("T0000002"))
         Assert.Contains(",""" & monthEnd.ToString("yyyyMM01") & """,432,", c)
         Assert.EndsWith(",""08"",8", c)
-        Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_SEND_DATE IS NOT NULL AND IS_CLAIM_ADD_DATE IS NULL AND IS_EXTRA_TEXT1 = '" & monthEnd.ToString("yyyyMMdd") & "'"))
+        Assert.Equal("3", Scalar(root, "SELECT COUNT(*) FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_SEND_DATE IS NOT NULL AND IS_CLAIM_ADD_DATE IS NULL AND IS_EXTRA_TEXT1 = '" & monthEnd.ToString("yyyyMMdd") & "'"))
         ' 対象期間は前の締め日（前月末）の翌日から
-        Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "' AND IL_PAYER_CD = 'P01' AND IL_START_DATE = '" & monthEnd.ToString("yyyyMM01") & "' AND IL_END_DATE = '" & monthEnd.ToString("yyyyMMdd") & "'"))
+        Assert.Equal("3", Scalar(root, "SELECT COUNT(*) FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "' AND IL_PAYER_CD = 'P01' AND IL_START_DATE = '" & monthEnd.ToString("yyyyMM01") & "' AND IL_END_DATE = '" & monthEnd.ToString("yyyyMMdd") & "'"))
     End Sub
 
     <Fact>
@@ -257,8 +258,22 @@ Public Class InvoicePaymentTests
 
     <Fact>
     Public Sub V7InvoiceScheduleMarksCheckedLinesForInvoicing()
-        Scheduled({Src("T0000001", 10000, 1000, 10), Src("T0000003", 3000, 300, 10)})
-        Assert.Equal("2 13000", Scalar(root, "SELECT CONCAT(COUNT(*), ' ', CAST(SUM(IS_CLAIM_PRICE) AS SIGNED)) FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_CLAIM_ADD_DATE IS NOT NULL"))
+        Scheduled({Src("T0000001", 10000, 1000, 10), Src("T0000003", -3000, -300, 10)})
+        Assert.Equal("2 + 10000|- 3000", Scalar(root, "SELECT CONCAT(COUNT(*), ' ', GROUP_CONCAT(CONCAT(IS_CLAIM_SIGN, ' ', CAST(IS_CLAIM_PRICE AS SIGNED)) ORDER BY IS_TRADE_NUMBER SEPARATOR '|')) FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_CLAIM_ADD_DATE IS NOT NULL"))
+        ' 開き直すと予定の金額は符号を付けて出る。全解除・全選択で差し引き・足し戻し、登録しても - のまま
+        Dim f As New frmV7InvoiceListGeneral(Info(V7))
+        f.Show()
+        Assert.Equal("7000", Ctl(Of TextBox)(f, "txtColB").Text)
+        TestRoot.Press(f, "ToolBar1", 0)
+        Ctl(Of Button)(f, "btnEDIGA").PerformClick()
+        Ctl(Of Button)(f, "btnTotalUnChek").PerformClick()
+        Ctl(Of Button)(f, "btnInvoiceAdd").PerformClick()
+        Ctl(Of Button)(f, "btnTotalChek").PerformClick()
+        Ctl(Of Button)(f, "btnInvoiceAdd").PerformClick()
+        Assert.Equal("7000", Ctl(Of TextBox)(f, "txtColB").Text)
+        TestRoot.Press(f, "ToolBar1", 1)
+        f.Close()
+        Assert.Equal("- 3000 300", Scalar(root, "SELECT CONCAT(IS_CLAIM_SIGN, ' ', CAST(IS_CLAIM_PRICE AS SIGNED), ' ', CAST(IS_TOTAL_TAX AS SIGNED)) FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_TRADE_NUMBER = 'T0000003'"))
     End Sub
 
     <Fact>
@@ -455,8 +470,8 @@ Public Class InvoicePaymentTests
     <Fact>
     Public Sub V7InvoiceOptionSendWritesTheTaxRatesWithoutDecimals()
         StartServer()
-        For Each r As String In {"'L1', 10000, 1000, '10', 10", "'L2', 5400, 432, '08', 8"}
-            TestRoot.Sql(root, "INSERT INTO INVOICE_LIST (IL_CHAIN_CD, IL_USER_CD, IL_PAYER_CD, IL_BUYER_CD, IL_END_DATE, IL_TRANS_DATE, IL_INDEX, IL_CLAIM_PRICE, IL_TOTAL_TAX, IL_TAXTYPE_CD, IL_TAX_RATE) VALUES ('" & V7 & "', '" & USR & "', 'P01', 'S01', '20261130', NOW(), " & r & ")")
+        For Each r As String In {"'L1', 10000, 1000, '10', 10, '+'", "'L2', 5400, 432, '08', 8, '+'", "'L3', 1000, 80, '08', 8, '-'"}
+            TestRoot.Sql(root, "INSERT INTO INVOICE_LIST (IL_CHAIN_CD, IL_USER_CD, IL_PAYER_CD, IL_BUYER_CD, IL_END_DATE, IL_TRANS_DATE, IL_INDEX, IL_CLAIM_PRICE, IL_TOTAL_TAX, IL_TAXTYPE_CD, IL_TAX_RATE, IL_CLAIM_SIGN) VALUES ('" & V7 & "', '" & USR & "', 'P01', 'S01', '20261130', NOW(), " & r & ")")
         Next
         Dim f As New FrmV7InvoiceOptionFixSend(Info(V7))
         f.Show()
@@ -464,9 +479,9 @@ Public Class InvoicePaymentTests
         TestRoot.Fire(grid, "OnCellContentClick", New GrapeCity.Win.MultiRow.CellEventArgs(0, grid.Rows(0).Cells("Btn_Cell8").CellIndex, "Btn_Cell8", GrapeCity.Win.MultiRow.CellScope.Row))
         f.Close()
         Assert.Contains("請求鑑データ送信が完了しました", ans.Said)
-        ' C レコード：税率は小数桁なし
+        ' C レコード：税率は小数桁なし。符号 - の請求 (L3) は差し引く
         Dim c = File.ReadAllLines(Directory.GetFiles(Path.Combine(edi, "inbox", "INVO"))(0), sjis).Where(Function(l) l.StartsWith("""C""")).OrderBy(Function(l) l)
-        Assert.Equal({"""C"",""08"",8,""02"",5400,""+"",432,""+""", """C"",""10"",10,""01"",10000,""+"",1000,""+"""}, c)
+        Assert.Equal({"""C"",""08"",8,""02"",4400,""+"",352,""+""", """C"",""10"",10,""01"",10000,""+"",1000,""+"""}, c)
     End Sub
 
     <Fact>
@@ -571,16 +586,22 @@ Public Class InvoicePaymentTests
         Dim f As New FrmInvoiceList(Info(V6))
         f.Show()
         Ctl(Of Button)(f, "btnSearch").PerformClick()
+        ' 訂正画面の合計欄は符号を付けた金額・税額の計 (打ち直した金額で計り直す)
+        Dim totals As String = ""
         ans.Steps("FrmInvoiceCorrect") = Sub(c)
                                              Dim amount As TextBox = Ctl(Of TextBox)(c, "txtColF1"), tick As CheckBox = Ctl(Of CheckBox)(c, "chkColA2")
+                                             Dim sums As Func(Of String) = Function() Ctl(Of TextBox)(c, "txtTotal1").Text & " " & Ctl(Of TextBox)(c, "txtTotal2").Text
+                                             totals = sums()
                                              TestRoot.Fire(amount, "OnKeyDown", New KeyEventArgs(Keys.D2))
                                              amount.Text = "-2500"
+                                             totals &= "|" & sums()
                                              TestRoot.Fire(tick, "OnKeyDown", New KeyEventArgs(Keys.Space))
                                              tick.Checked = False
                                              TestRoot.Press(c, "ToolBar4", 0)
                                              c.Close()
                                          End Sub
         Ctl(Of Button)(f, "btnColA1").PerformClick()
+        Assert.Equal("12400 1132|-100 1132", totals)
         Dim row As Func(Of Form, String) = Function(g) String.Join(" ", {"txtColB1", "txtColD1", "txtColE1", "txtColF1"}.Select(Function(n) Ctl(Of TextBox)(g, n).Text))
         Assert.Equal("S01 2 -5500 -550", row(f))
         ' 請求予定明細リストも「請求」を外した T2 を載せない
