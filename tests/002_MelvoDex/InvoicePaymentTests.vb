@@ -436,6 +436,13 @@ Public Class InvoicePaymentTests
         Ctl(Of Button)(l, "btnSearch").PerformClick()
         Assert.Equal("3 2500 3", Ctl(Of TextBox)(l, "txtColA").Text & " " & Ctl(Of TextBox)(l, "txtColB").Text & " " & Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(l, "GcMRPayDataList").RowCount)
         Assert.Equal("-500", CStr(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(l, "GcMRPaySumInfoList").Rows(0).Cells.Cast(Of GrapeCity.Win.MultiRow.Cell).First(Function(c) c.DataField = "Column4").Value))
+        ' 支払法人の行 (法人・件数・金額・選択) の「選択」で計上部署ごとの行。支払の一覧は見出しの無い列を持たない
+        Dim row = Function(g As String) String.Join("|", Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(l, g).Rows(0).Cells.Cast(Of GrapeCity.Win.MultiRow.Cell).OrderBy(Function(c) c.DataField).Select(Function(c) c.DisplayText))
+        Assert.Equal("P01|3|2500|選択", row("GcMRHojinList"))
+        Dim payer As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(l, "GcMRHojinList")
+        TestRoot.Fire(payer, "OnCellContentClick", New GrapeCity.Win.MultiRow.CellEventArgs(0, 3, "Btn_Cell4", GrapeCity.Win.MultiRow.CellScope.Row))
+        Assert.Equal("|3|2500|選択", row("GcMRKeizyoList"))
+        Assert.DoesNotContain(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(l, "GcMRPayDataList").Template.ColumnHeaders(0).Cells.Cast(Of GrapeCity.Win.MultiRow.Cell), Function(h) CStr(h.Value) = "")
         l.Close()
         '支払リスト：一致と差異と支払のみ
         Assert.Equal({":3", "T1:0", "T2:1", "T4:3"}, MatchList(New FrmV7PrintOutPayment(Info(V7))))
