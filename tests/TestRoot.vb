@@ -132,10 +132,10 @@ Public Module TestRoot
         Press(tb, tb.Buttons.IndexOf(b))
     End Sub
 
-    ''' <summary>画面の、見えているボタンのうち、画面に映った枠の内に見出しの字がないもの（地の色でない点が 10 未満）の見出し</summary>
+    ''' <summary>画面の、見えているボタンと枠付きのラベルのうち、画面に映った枠の内に字がないもの（地の色でない点が 10 未満）の文字</summary>
     Public Function Blank(ByVal f As Form) As String()
         For i = 1 To 5 : Application.DoEvents() : Next
-        Dim shown = Function(b As Button) As Boolean
+        Dim shown = Function(b As Control) As Boolean
                         Using bm As New Bitmap(b.Width, b.Height), g As Graphics = Graphics.FromImage(bm)
                             g.CopyFromScreen(b.PointToScreen(Point.Empty), Point.Empty, b.Size)
                             Dim inner = (From x In Enumerable.Range(5, Math.Max(0, b.Width - 10)) From y In Enumerable.Range(5, Math.Max(0, b.Height - 10)) Select bm.GetPixel(x, y).ToArgb).ToList
@@ -146,8 +146,8 @@ Public Module TestRoot
         Return Buttons(f).Where(Function(b) b.Visible AndAlso b.Text <> "" AndAlso Not shown(b)).Select(Function(b) b.Text).ToArray
     End Function
 
-    Private Function Buttons(ByVal c As Control) As IEnumerable(Of Button)
-        Return c.Controls.OfType(Of Button).Concat(c.Controls.Cast(Of Control).SelectMany(AddressOf Buttons))
+    Private Function Buttons(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).Where(Function(b) TypeOf b Is Button OrElse (TypeOf b Is Label AndAlso CType(b, Label).BorderStyle <> BorderStyle.None)).Concat(c.Controls.Cast(Of Control).SelectMany(AddressOf Buttons))
     End Function
 
     ''' <summary>画面のキー操作（KeyPreview の KeyDown）としてキーを押す</summary>

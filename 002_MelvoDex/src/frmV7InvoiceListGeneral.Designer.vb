@@ -150,7 +150,7 @@ Partial Public Class frmV7InvoiceListGeneral
         Me.lblHojin.Name = "lblHojin" : Me.lblHojin.Text = "法人"
         Me.lblHojinNM.Location = New System.Drawing.Point(4, 24) : Me.lblHojinNM.Size = New System.Drawing.Size(60, 18)
         Me.lblHojinNM.Name = "lblHojinNM" : Me.lblHojinNM.Text = "選択法人"
-        Me.lblHojinCDNM.Location = New System.Drawing.Point(66, 24) : Me.lblHojinCDNM.Size = New System.Drawing.Size(310, 18)
+        Me.lblHojinCDNM.Location = New System.Drawing.Point(66, 24) : Me.lblHojinCDNM.Size = New System.Drawing.Size(310, 20)
         Me.lblHojinCDNM.Name = "lblHojinCDNM" : Me.lblHojinCDNM.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.GcMRHojinList.Location = New System.Drawing.Point(4, 46) : Me.GcMRHojinList.Size = New System.Drawing.Size(390, 240)
         Me.GcMRHojinList.Name = "GcMRHojinList" : Me.GcMRHojinList.Template = Me.mrTmpl_HojinList
