@@ -128,6 +128,13 @@ Public Class InvoicePaymentTests
         Assert.Equal("3", Scalar(root, "SELECT COUNT(*) FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_SEND_DATE IS NOT NULL AND IS_CLAIM_ADD_DATE IS NULL AND IS_EXTRA_TEXT1 = '" & monthEnd.ToString("yyyyMMdd") & "'"))
         ' 対象期間は前の締め日（前月末）の翌日から
         Assert.Equal("3", Scalar(root, "SELECT COUNT(*) FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "' AND IL_PAYER_CD = 'P01' AND IL_START_DATE = '" & monthEnd.ToString("yyyyMM01") & "' AND IL_END_DATE = '" & monthEnd.ToString("yyyyMMdd") & "'"))
+        ' 得意先の無い (ファイル入力の) 請求も請求鑑データ送信の行から送れる
+        Dim o As New FrmV7InvoiceOptionFixSend(Info(V7))
+        o.Show()
+        Dim grid = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(o, "GcMRInvoiceList")
+        TestRoot.Fire(grid, "OnCellContentClick", New GrapeCity.Win.MultiRow.CellEventArgs(0, grid.Rows(0).Cells("Btn_Cell8").CellIndex, "Btn_Cell8", GrapeCity.Win.MultiRow.CellScope.Row))
+        o.Close()
+        Assert.Contains("請求鑑データ送信が完了しました", ans.Said)
     End Sub
 
     <Fact>
