@@ -279,7 +279,7 @@ Public Class OrdersTests
         grid.EndEdit()
     End Sub
 
-    ' 電話受注の前提: 納品先 201、商品 4901000000011（利用者と同じく V7 の納品先マスタ・商品マスタ画面で登録する）、自動採番は 500 から
+    ' 電話受注の前提: 納品先 201、商品 4901000000011 入数 2（利用者と同じく V7 の納品先マスタ・商品マスタ画面で登録する）、自動採番は 500 から
     Private Sub Masters()
         For Each t As String In {"RECEIVER_MASTER WHERE RM", "ITEM_MASTER WHERE IM"}
             TestRoot.Sql(root, "DELETE FROM " & t & "_CHAIN_CD = '" & V7 & "'")
@@ -296,7 +296,7 @@ Public Class OrdersTests
             m.Show()
             Ctl(Of Control)(m, "cmbOrd_Itmcd").Text = "4901000000011" : Ctl(Of Control)(m, "cmbGtin").Text = "4901234567894"
             TestRoot.Press(m, "ctlToolBar", "tbbNew")
-            Ctl(Of Control)(m, "txtItemNM").Text = "りんごジュース" : Ctl(Of Control)(m, "txtOrgnlPrice").Text = "100"
+            Ctl(Of Control)(m, "txtItemNM").Text = "りんごジュース" : Ctl(Of Control)(m, "txtOrgnlPrice").Text = "100" : Ctl(Of Control)(m, "txtUnitNumber").Text = "2"
             Ctl(Of ComboBox)(m, "cmbItem_Cdtype").SelectedIndex = 0 : Ctl(Of ComboBox)(m, "cmbUnitCD").SelectedIndex = 0
             TestRoot.Press(m, "ctlToolBar", "tbbCommit")
         End Using
@@ -353,7 +353,7 @@ Public Class OrdersTests
         f.Close()
         Assert.Contains("保存が完了しました", said)
         Assert.Equal("501", Scalar(root, "SELECT AT_NXT_TRADENUM FROM AUTO_TRADENUMBER WHERE AT_USER_CD = 'ORDTEST'"))
-        Assert.Equal("201/青山店/20261218/6.000/4.000", Scalar(root, "SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT, '/', OD_SHIP_QUANT) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX AND OD_TRADE_NUMBER = OL_TRADE_NUMBER WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500' AND OL_TEL_DATE IS NOT NULL"))
+        Assert.Equal("201/青山店/20261218/6.000/4.000/3.000/2.000", Scalar(root, "SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT, '/', OD_SHIP_QUANT, '/', OD_ORDER_UNIT_QUANT, '/', OD_SHIP_UNIT_QUANT) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX AND OD_TRADE_NUMBER = OL_TRADE_NUMBER WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500' AND OL_TEL_DATE IS NOT NULL"))
         Assert.Equal("0000000500/青山店/201:6.000/4.000", Scalar(root, "SELECT CONCAT(POL_TRADE_NUMBER, '/', POL_DIRCT_DELV_NAME, '/', POD_FINL_DELV_CD, ':', POD_DELV_ORDER_QUANT, '/', POD_DELV_SHIP_QUANT) FROM PICKING_ORDERSHIP_LIST INNER JOIN PICKING_ORDERSHIP_DETAILS ON POD_INDEX = POL_INDEX WHERE POL_USER_CD = 'ORDTEST'"))
         Assert.Equal("L1/4", Scalar(root, "SELECT CONCAT(SP_LOT_NUMBER, '/', CAST(SP_SHIP_PACK_QUANT AS SIGNED)) FROM SHIP_PACKAGE_STYLE INNER JOIN ORDERSHIP_LIST ON OL_INDEX = SP_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
         ' 変更: 店別を持ったまま開き、原単価を直して保存しても集計表は増えない
