@@ -107,6 +107,14 @@ Public Class ReceiveTests
         Assert.Equal(2L, Count("SELECT COUNT(*) FROM ORDERSHIP_DETAILS d JOIN ORDERSHIP_LIST l ON l.OL_INDEX = d.OD_INDEX WHERE l.OL_TRADE_NUMBER = '1001' AND d.OD_USER_CD = 'RCVTEST'"))
         Assert.True(File.Exists(Path.Combine(root, "wk", "data", "Backup", "ORD_B.csv")))
         Assert.False(File.Exists(Path.Combine(root, "xml", "CHECK_POINT.xml")))
+        '受注一覧は受信したままの伝票（見出しに合計が無い）を発注どおりの出荷の合計で示す
+        Using l As New JaldaTo.FrmV7OrderShipList(New clsShareInfo(root, V7, USR))
+            l.Show()
+            TestRoot.Ctl(Of TextBox)(l, "txtDateFrom").Text = "20261217"
+            TestRoot.Ctl(Of Button)(l, "btnSearch").PerformClick()
+            Dim row As GrapeCity.Win.MultiRow.Row = TestRoot.Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(l, "GcMultiRow1").Rows(0)
+            Assert.Equal("1001:24/2400", row.Cells("Txt_Cell4").Value & ":" & row.Cells("Txt_Cell9").Value & "/" & row.Cells("Txt_Cell10").Value)
+        End Using
     End Sub
 
     <Fact>
