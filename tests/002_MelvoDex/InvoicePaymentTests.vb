@@ -129,11 +129,7 @@ Public Class InvoicePaymentTests
         ' 対象期間は前の締め日（前月末）の翌日から
         Assert.Equal("3", Scalar(root, "SELECT COUNT(*) FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "' AND IL_PAYER_CD = 'P01' AND IL_START_DATE = '" & monthEnd.ToString("yyyyMM01") & "' AND IL_END_DATE = '" & monthEnd.ToString("yyyyMMdd") & "'"))
         ' 得意先の無い (ファイル入力の) 請求も請求鑑データ送信の行から送れる
-        Dim o As New FrmV7InvoiceOptionFixSend(Info(V7))
-        o.Show()
-        Dim grid = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(o, "GcMRInvoiceList")
-        TestRoot.Fire(grid, "OnCellContentClick", New GrapeCity.Win.MultiRow.CellEventArgs(0, grid.Rows(0).Cells("Btn_Cell8").CellIndex, "Btn_Cell8", GrapeCity.Win.MultiRow.CellScope.Row))
-        o.Close()
+        SendFirstInvoiceOption()
         Assert.Contains("請求鑑データ送信が完了しました", ans.Said)
     End Sub
 
@@ -482,17 +478,22 @@ Public Class InvoicePaymentTests
         Assert.Equal("P01,,,20261130,15400,5400,432,8,", IO.File.ReadAllLines(file, sjis)(1))
     End Sub
 
+    ' 請求鑑データ送信の画面で 1 行目の「送信」を押す
+    Private Sub SendFirstInvoiceOption()
+        Dim f As New FrmV7InvoiceOptionFixSend(Info(V7))
+        f.Show()
+        Dim grid = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRInvoiceList")
+        TestRoot.Fire(grid, "OnCellContentClick", New GrapeCity.Win.MultiRow.CellEventArgs(0, grid.Rows(0).Cells("Btn_Cell8").CellIndex, "Btn_Cell8", GrapeCity.Win.MultiRow.CellScope.Row))
+        f.Close()
+    End Sub
+
     <Fact>
     Public Sub V7InvoiceOptionSendWritesTheTaxRatesWithoutDecimals()
         StartServer()
         For Each r As String In {"'L1', 10000, 1000, '10', 10, '+'", "'L2', 5400, 432, '08', 8, '+'", "'L3', 1000, 80, '08', 8, '-'"}
             TestRoot.Sql(root, "INSERT INTO INVOICE_LIST (IL_CHAIN_CD, IL_USER_CD, IL_PAYER_CD, IL_BUYER_CD, IL_END_DATE, IL_TRANS_DATE, IL_INDEX, IL_CLAIM_PRICE, IL_TOTAL_TAX, IL_TAXTYPE_CD, IL_TAX_RATE, IL_CLAIM_SIGN) VALUES ('" & V7 & "', '" & USR & "', 'P01', 'S01', '20261130', NOW(), " & r & ")")
         Next
-        Dim f As New FrmV7InvoiceOptionFixSend(Info(V7))
-        f.Show()
-        Dim grid = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRInvoiceList")
-        TestRoot.Fire(grid, "OnCellContentClick", New GrapeCity.Win.MultiRow.CellEventArgs(0, grid.Rows(0).Cells("Btn_Cell8").CellIndex, "Btn_Cell8", GrapeCity.Win.MultiRow.CellScope.Row))
-        f.Close()
+        SendFirstInvoiceOption()
         Assert.Contains("請求鑑データ送信が完了しました", ans.Said)
         ' C レコード：税率は小数桁なし。符号 - の請求 (L3) は差し引く
         Dim c = File.ReadAllLines(Directory.GetFiles(Path.Combine(edi, "inbox", "INVO"))(0), sjis).Where(Function(l) l.StartsWith("""C""")).OrderBy(Function(l) l)
