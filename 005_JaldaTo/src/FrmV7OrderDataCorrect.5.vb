@@ -641,11 +641,10 @@ Partial Public Class FrmV7OrderDataCorrect
                     Next
 
                     scr.setSingleDBData(grpPickingIndex, wHash)
-                    Try
-                        scr.getSingleDBDataRow(PickingIndexOBJ, grpPickingIndex, 0)
-                    Catch
+                    scr.getSingleDBDataRow(PickingIndexOBJ, grpPickingIndex, 0)
+                    If IsNothing(PickingIndexOBJ) Then
                         Throw New Exception("該当データと紐づく集計表データが存在しません")
-                    End Try
+                    End If
                     KeyIndexPickList = GetStringItem(PickingIndexOBJ(scr.getExtraValue("P_INDEX")))
 
                     ' A fresh hash keeps the match keys out of the store-info query, which filters

@@ -325,6 +325,14 @@ Public Class OrdersTests
     Public Sub PhoneOrderEntrySavesChangesAndDeletesASlipWithItsStoresAndPackages()
         Masters()
         Dim info As New clsShareInfo(root, V7, USR)
+        ' 受信した伝票（集計表なし）の変更は画面自身の文言で断られる
+        answer.Expected.Add("該当データと紐づく集計表データが存在しません")
+        Dim recv As New FrmV7OrderDataCorrect(info, 1)
+        recv.Show()
+        Ctl(Of ComboBox)(recv, "cboKeyItem1").Text = "0000000101"
+        Ctl(Of ComboBox)(recv, "cboKeyItem2").Text = "100:東センター"
+        TestRoot.Press(recv, "ToolBar3", 0)
+        Assert.EndsWith("該当データと紐づく集計表データが存在しません", said.Single)
         Dim f As New FrmV7OrderDataCorrect(info, 1)
         f.Show()
         Ctl(Of ComboBox)(f, "cboKeyItem2").Text = "201:青山店"
