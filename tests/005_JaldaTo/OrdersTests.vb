@@ -24,7 +24,7 @@ Public Class OrdersTests
         answer.Dispose()
     End Sub
 
-    ' 受注 1 伝票（外税10%、明細の発注数量を quants の順に、出荷は発注どおり、原単価100 売単価150。V7 の出荷単価は受信と同じく空、V6 の訂正は出荷原単価で計算する）
+    ' 受注 1 伝票（外税10%、明細の発注数量を quants の順に、出荷は発注どおり、原単価100 売単価150。V7 の出荷原単価は受信と同じく空、V6 の訂正は出荷原単価で計算する）
     Private Sub Order(ByVal chain As String, ByVal idx As String, ByVal no As String, ByVal ParamArray quants() As Integer)
         TestRoot.Sql(root, String.Format("INSERT INTO ORDERSHIP_LIST (OL_CHAIN_CD, OL_USER_CD, OL_INDEX, OL_TRADE_NUMBER, OL_ORDER_DATE, OL_DIRCT_DELV_CD, OL_DIRCT_DELV_NAME, OL_DIRCT_DELV_DATE, OL_FINL_DELV_CD, OL_FINL_DELV_NAME, OL_FINL_DELV_DATE, OL_BUYER_CD, OL_BUYER_NAME, OL_SELLER_CD, OL_TAXTYPE_CD, OL_TAX_RATE, OL_SHIP_QUANT_TOTAL, OL_ADD_DATE) VALUES ('{0}', '{1}', '{2}', '{3}', '2026-12-15', '100', '東センター', '2026-12-18', '201', '青山店', '2026-12-18', '0001', '本部', 'S01', '02', 10, {4}, NOW())", chain, USR, idx, no, quants.Sum()))
         For i As Integer = 0 To quants.Length - 1
@@ -33,7 +33,7 @@ Public Class OrdersTests
     End Sub
 
     ' 一覧のボタンセルを押す（グリッドの CellContentClick を起こす）
-    Private Sub ClickCell(ByVal grid As GrapeCity.Win.MultiRow.GcMultiRow, ByVal row As Integer, ByVal name As String)
+    Friend Shared Sub ClickCell(ByVal grid As GrapeCity.Win.MultiRow.GcMultiRow, ByVal row As Integer, ByVal name As String)
         Dim cell As GrapeCity.Win.MultiRow.Cell = grid.Rows(row).Cells(name)
         TestRoot.Fire(grid, "OnCellContentClick", New GrapeCity.Win.MultiRow.CellEventArgs(row, cell.CellIndex, cell.Name, GrapeCity.Win.MultiRow.CellScope.Row))
     End Sub
@@ -148,7 +148,8 @@ Public Class OrdersTests
         Ctl(Of TextBox)(g, "txtInFile").Text = out
         Ctl(Of Button)(g, "Button1").PerformClick()
         g.Close()
-        Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_TRADE_NUMBER = '0000000301'"))
+        ' 入れた行は出荷を発注どおりに持つ（売価金額は 出荷数量×売単価）
+        Assert.Equal("1500,750", Scalar(root, "SELECT GROUP_CONCAT(OD_SHIP_AMOUNT_SELL_PRICE ORDER BY OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_TRADE_NUMBER = '0000000301'"))
     End Sub
 
     <Fact>
@@ -270,7 +271,7 @@ Public Class OrdersTests
     End Sub
 
     ' 明細 row 行目（既定は 1 行目）のセルを編集して確定する（利用者の入力と同じ経路）
-    Private Sub Type_(ByVal grid As GrapeCity.Win.MultiRow.GcMultiRow, ByVal cell As String, ByVal text As String, Optional ByVal row As Integer = 0)
+    Friend Shared Sub Type_(ByVal grid As GrapeCity.Win.MultiRow.GcMultiRow, ByVal cell As String, ByVal text As String, Optional ByVal row As Integer = 0)
         Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance, gt As Type = GetType(GrapeCity.Win.MultiRow.GcMultiRow)
         grid.CurrentCellPosition = New GrapeCity.Win.MultiRow.CellPosition(row, grid.Rows(row).Cells(cell).CellIndex)
         gt.GetMethod("BeginEdit", fl).Invoke(grid, New Object() {True})
@@ -307,11 +308,13 @@ Public Class OrdersTests
     Public Sub SlipCorrectionRecalculatesTheTotalsAndRefusesAnUnknownSlip()
         Dim f As New FrmV7OrderDataCorrect(New clsShareInfo(root, V7, USR), 0)
         f.Show()
-        Ctl(Of ComboBox)(f, "cboKeyItem1").Text = "0000000199"
-        TestRoot.Press(f, "ToolBar3", 0)
+        ' 伝票訂正は伝票番号を一覧から選んで開く（変更ボタンは出ない）。一覧を作った後に消された伝票は断る
+        Dim key As ComboBox = Ctl(Of ComboBox)(f, "cboKeyItem1")
+        Assert.False(Ctl(Of ToolBar)(f, "ToolBar3").Visible)
+        TestRoot.Sql(root, "DELETE FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT2'")
+        key.SelectedItem = "0000000102"
         Assert.Equal({"選択された伝票データは存在しません"}, said.ToArray)
-        Ctl(Of ComboBox)(f, "cboKeyItem1").Text = "0000000101"
-        TestRoot.Press(f, "ToolBar3", 0)
+        key.SelectedItem = "0000000101"
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
         Type_(grid, "Txt_Cell12", "2", 1)
         Assert.Equal("12/1200", Ctl(Of TextBox)(f, "txtTotal1").Text & "/" & Ctl(Of TextBox)(f, "txtTotal2").Text)

@@ -114,7 +114,18 @@ Public Class ReceiveTests
             TestRoot.Ctl(Of Button)(l, "btnSearch").PerformClick()
             Dim row As GrapeCity.Win.MultiRow.Row = TestRoot.Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(l, "GcMultiRow1").Rows(0)
             Assert.Equal("1001:24/2400", row.Cells("Txt_Cell4").Value & ":" & row.Cells("Txt_Cell9").Value & "/" & row.Cells("Txt_Cell10").Value)
+            '明細で開く取引番号別数量訂正で1行目の出荷数量だけを 9 にして保存する：売価金額計は両方の行の計（9×150 + 12×150）
+            Dim sell As String = ""
+            ans.Steps("FrmV7TradeCorrect") = Sub(d)
+                                                 OrdersTests.Type_(TestRoot.Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(d, "GcMultiRow1"), "Txt_Cell8", "9")
+                                                 sell = TestRoot.Ctl(Of TextBox)(d, "txtTotal3").Text
+                                                 TestRoot.Press(d, "toolbtnRec", 0)
+                                                 d.Close()
+                                             End Sub
+            OrdersTests.ClickCell(TestRoot.Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(l, "GcMultiRow1"), 0, "Txt_Cell1")
+            Assert.Equal("3150", sell)
         End Using
+        Assert.Equal("21/3150", TestRoot.Scalar(root, "SELECT CONCAT(OL_SHIP_QUANT_TOTAL, '/', OL_SHIP_AMOUNT_SELL_PRICE_TOTAL) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'RCVTEST' AND OL_TRADE_NUMBER = '1001'"))
     End Sub
 
     <Fact>
