@@ -10,6 +10,7 @@ Public Class PrintListTests
     Private Const V7 As String = "4540000000002", V6 As String = "4540000000001", USR As String = "PRTTEST"
     Private ReadOnly root As String = TestRoot.Lay("printlist")
     Private ReadOnly answer As New Answerer
+    Private server As Process
 
     Public Sub New()
         For Each t As String In {"ORDERSHIP_LIST WHERE OL", "ORDERSHIP_DETAILS WHERE OD", "PICKING_ORDERSHIP_LIST WHERE POL", "PICKING_ORDERSHIP_DETAILS WHERE POD", "PACKING_INFO WHERE PI", "PACKING_DETAIL_RELATION WHERE PR"}
@@ -29,6 +30,7 @@ Public Class PrintListTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        If server IsNot Nothing AndAlso Not server.HasExited Then server.Kill()
         answer.Dispose()
     End Sub
 
@@ -80,6 +82,27 @@ Public Class PrintListTests
         Return shown
     End Function
 
+    ' データ受信の画面の [受信] で、EDI サーバー代替の発注ファイル（R4001 りんご 12・ぶどう 5、R4002 なし 3）を受ける
+    Private Sub Receive(ByVal chain As String)
+        Dim port As Integer = TestRoot.FreePort(), f = Path.Combine(root, "edi", "outbox", If(chain = V6, "", "ORD"), "ORD_R.csv"), recv As Form
+        server = TestRoot.StartEdiServer(Path.Combine(root, "edi"), port)
+        TestRoot.PointAt(root, port, chain)
+        Directory.CreateDirectory(Path.GetDirectoryName(f))
+        File.WriteAllLines(f, {"R4001,20261215,0001,センター,20261217,0101,本店,20261218,S01,1,4901234567894,りんご,12,100,1200,150", "R4001,20261215,0001,センター,20261217,0101,本店,20261218,S01,2,4901234567900,ぶどう,5,100,500,150",
+                               "R4002,20261215,0001,センター,20261217,0102,二号店,20261218,S01,1,4901234567917,なし,3,100,300,150"}, System.Text.Encoding.GetEncoding("shift_jis"))
+        answer.Steps(If(chain = V6, "frmResult", "FrmV7Result")) = Sub(r) TestRoot.Press(r, "ToolBar1", 0)
+        If chain = V6 Then
+            recv = New ITXP.ClsITX000(LauncherTests.Launcher(root)).CreateFromButton("quateRenGM", "Button2", Info(V6))
+        Else
+            Dim scr As New IT2ScreenCtl.clsScreenCtl(Info(V7).DBECTL, V7, USR)
+            scr.initScreen(Path.Combine(Info(V7).DIR_CHAIN_XML, "DISP_FrmMenuV7.xml"))
+            recv = IT2BmsMenu.BmsMenu.CreateScreen("RECEIVE", Info(V7), scr)
+        End If
+        recv.Show()
+        TestRoot.Ctl(Of Button)(recv, "Button1").PerformClick()
+        recv.Close()
+    End Sub
+
     Private Shared Function Col(ByVal t As DataTable, ByVal name As String) As String()
         Return t.Rows.Cast(Of DataRow).Select(Function(r As DataRow) CStr(r(name) & "")).ToArray
     End Function
@@ -96,6 +119,10 @@ Public Class PrintListTests
         Assert.Equal(1, t.Rows.Count)
         Assert.Equal({"F1", "F2", "13.000"}, {t.Rows(0)("OL_FINL_DELV_CD_1") & "", t.Rows(0)("OL_FINL_DELV_CD_2") & "", t.Rows(0)("ITEM_TOTAL_QUANT") & ""})
         Assert.Equal(1, Preview(New FrmV7PrintOutOrderPickNeo(Info(V7)), 1).Rows.Count)
+        Receive(V7)   ' 受信した発注の商品は、それぞれの行に立つ
+        t = Preview(New FrmV7PrintOutOrderPick(Info(V7)), 2)
+        Assert.Equal({"りんご 13.000", "りんご 12.000", "ぶどう 5.000", "なし 3.000"}, t.Rows.Cast(Of DataRow).Select(Function(r) r("OD_ITEM_NAME") & " " & r("ITEM_TOTAL_QUANT")))
+        Assert.Equal(4, Preview(New FrmV7PrintOutOrderPickNeo(Info(V7)), 1).Rows.Count)
     End Sub
 
     <Fact>
@@ -131,6 +158,8 @@ Public Class PrintListTests
         Assert.Equal(1, Preview(New frmPrintOutOrderPick(Info(V6)), 2).Rows.Count)
         Assert.Equal({"T1", "T2"}, Col(Preview(New frmPrintOutDelvList(Info(V6)), 1), "OL_TRADE_NUMBER"))
         Assert.Equal(2, Preview(New frmPrintOutProof(Info(V6)), 1).Rows.Count)
+        Receive(V6)   ' 受信した発注の商品は、それぞれの行に立つ
+        Assert.Equal({"りんご", "りんご", "ぶどう", "なし"}, Col(Preview(New frmPrintOutOrderPick(Info(V6)), 2), "OD_ITEM_NAME"))
     End Sub
 
     ' 印刷条件は帳票の種別 (KEY) ごとの列で WHERE 句になり、未発行/再発行は状態列の NULL / NOT NULL になる
