@@ -12,6 +12,7 @@
 '   PrinterSettings As PrinterSettings   次の印刷に使う設定
 '   Printed As Boolean   一度でも印刷したか (呼び出し側の PrintOutFlg)
 '   ErrorMessage As String   印刷できなかった理由
+'   Shared LastPrint As DataTable   最後にすぐ印刷へ渡した表 (印刷できたかによらず。プリンタの無い所でも、直接印刷の帳票のデータを見られる)
 Imports System.Drawing.Printing
 
 Namespace ReportViewerStub
@@ -23,6 +24,7 @@ Namespace ReportViewerStub
         Public Property PrinterSettings As New PrinterSettings
         Public ReadOnly Property Printed As Boolean
         Public ReadOnly Property ErrorMessage As String = ""
+        Public Shared Property LastPrint As DataTable
         Private _rowPos As Integer
         Private _page As Integer
         Private Shared ReadOnly OnMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
@@ -61,6 +63,7 @@ Namespace ReportViewerStub
         End Function
 
         Public Function Print(printerName As String, copies As Integer) As Boolean
+            LastPrint = Table
             Dim ps = PrinterSettings.Clone()
             If Not String.IsNullOrEmpty(printerName) Then ps.PrinterName = printerName
             If copies > 0 Then ps.Copies = CShort(copies)

@@ -119,6 +119,8 @@ Public Class InvoicePaymentTests
         Ctl(Of Button)(f, "btnSend").PerformClick()
         f.Close()
         Assert.Contains("送信が完了しました", ans.Said)
+        ' 合計・明細リスト (直接印刷。プリンタが無ければ合計だけ) も - の請求を負の金額・税額で載せる
+        Assert.Equal("-1000 -100|10000 1000|5400 432", String.Join("|", ReportViewerStub.ReportDocument.LastPrint.Rows.Cast(Of DataRow).Select(Function(r) r("IL_CLAIM_PRICE") & " " & r("IL_TOTAL_TAX")).OrderBy(Function(s) s, StringComparer.Ordinal)))
         Dim sent() As String = Directory.GetFiles(Path.Combine(edi, "inbox", "INV"))
         Assert.Single(sent)
         ' C レコード：計上日は yyyyMMdd、税率は小数桁なし
@@ -131,6 +133,10 @@ Public Class InvoicePaymentTests
         ' 得意先の無い (ファイル入力の) 請求も請求鑑データ送信の行から送れる
         SendFirstInvoiceOption()
         Assert.Contains("請求鑑データ送信が完了しました", ans.Said)
+        ' 請求ファイル出力も - の請求を負の金額・税額で書く
+        Dim out As String = File.ReadAllText(Output(New FrmV7InvoiceDataOutput(Info(V7)), "inv.csv"), sjis)
+        Assert.Contains(",T0000001," & monthEnd.ToString("yyyyMM01") & ",10000,1000,", out)
+        Assert.Contains(",T0000004," & monthEnd.ToString("yyyyMM01") & ",-1000,-100,", out)
     End Sub
 
     <Fact>
@@ -267,6 +273,10 @@ Public Class InvoicePaymentTests
         Dim f As New frmV7InvoiceListGeneral(Info(V7))
         f.Show()
         Assert.Equal("7000", Ctl(Of TextBox)(f, "txtColB").Text)
+        ' 一覧印刷 (請求予定明細) も - の請求を負の金額・税額で載せる
+        CatchPreview()
+        TestRoot.Press(f, "ToolBar4", 0)
+        Assert.Equal("T0000001 10000 1000|T0000003 -3000 -300", String.Join("|", printed.Select("", "IS_TRADE_NUMBER").Select(Function(r) r("IS_TRADE_NUMBER") & " " & r("IS_CLAIM_PRICE") & " " & r("IS_TOTAL_TAX"))))
         TestRoot.Press(f, "ToolBar1", 0)
         Ctl(Of Button)(f, "btnEDIGA").PerformClick()
         Ctl(Of Button)(f, "btnTotalUnChek").PerformClick()
