@@ -843,15 +843,7 @@ Partial Class FrmV7TradeTelephone
         Me.ctlPanel.ResumeLayout(False)
         Me.ctlPanel.PerformLayout()
         Me.grpWhere.ResumeLayout(False)
-        '見出しの名札はそれぞれのコンボの上に、日付と税率は 2 段目に置く
-        Me.lblListColA.SetBounds(10, 44, 100, 16)
-        Me.lblListColC.SetBounds(110, 44, 100, 16)
-        Me.lblListColE.SetBounds(210, 44, 100, 16)
-        Me.lblListColI.SetBounds(410, 44, 100, 16)
-        Me.lblListColK.SetBounds(510, 44, 100, 16)
-        Me.lblListColM.SetBounds(630, 44, 100, 16)
-        Me.lblListColO.SetBounds(752, 44, 100, 16)
-        Me.lblListColQ.SetBounds(860, 44, 100, 16)
+        '日付と税率は 2 段目に置く
         Me.lblListColU.SetBounds(10, 110, 80, 20)
         Me.txtListColU.SetBounds(92, 110, 108, 20)
         Me.lblListColV.SetBounds(230, 110, 80, 20)

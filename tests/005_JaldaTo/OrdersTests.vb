@@ -87,6 +87,7 @@ Public Class OrdersTests
     Public Sub TradeCorrectionPricesTheShipQuantityAtTheOrderPriceAndSaves()
         Dim f As New FrmV7TradeCorrect(New clsShareInfo(root, V7, USR), "0000000101")
         f.Show()
+        Assert.True(Ctl(Of Label)(f, "lblListCol1").Bottom <= Ctl(Of Label)(f, "lblListCol2").Top) '取引番号の名札が発注日の上
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
         Assert.Equal("100.000/150.000", grid.Rows(0).Cells("Txt_Cell12").Value & "/" & grid.Rows(0).Cells("Txt_Cell13").Value)
         Type_(grid, "Txt_Cell8", "8")
@@ -382,6 +383,7 @@ Public Class OrdersTests
         Masters()
         Dim f As New FrmV7TradeTelephone(New clsShareInfo(root, V7, USR))
         f.Show()
+        Assert.True(Ctl(Of Label)(f, "lblListColA").Bottom <= Ctl(Of Label)(f, "lblListColB").Top) '最終納品先の名札が最終納品先名の上
         TestRoot.Press(f, "ToolBar1", 1)
         TestRoot.Press(f, "ToolBar1", 0)
         Assert.Equal("0000000500", Ctl(Of ComboBox)(f, "cboKeyNo").Text)
@@ -450,6 +452,7 @@ Public Class OrdersTests
         TestRoot.Sql(root, "INSERT INTO AUTO_TRADENUMBER (AT_CHAIN_CD, AT_USER_CD, AT_NXT_TRADENUM, AT_MIN_NUM, AT_MAX_NUM, AT_FORMAT, AT_CHECK_DISIT) VALUES ('" & V6 & "', 'ORDTEST', 700, 1, 9999999999, '0000000000', '0')")
         Dim f As New FrmTradeTelephone(New clsShareInfo(root, V6, USR))
         f.Show()
+        Assert.True(Ctl(Of Label)(f, "lblListColA").Bottom <= Ctl(Of Label)(f, "lblListColB").Top) '取引先の名札が取引先名の上
         TestRoot.Press(f, "ToolBar1", 0)
         Assert.Equal("0000000700", Ctl(Of ComboBox)(f, "cboKeyNo").Text)
         Ctl(Of ComboBox)(f, "cboListColA").SelectedIndex = 0
