@@ -606,8 +606,13 @@ QUIT_CONT:
 
             ' A duplicate trade code, branch and ship code violates the grid's primary key. The
             ' row is not added, and the inputs are kept so they can be corrected.
+            ' Under Mono a read-only DataGrid moves to the first row of its empty table before it
+            ' has that row, fails and can no longer move its current row, so the first row is
+            ' added unbound.
             Try
+                If dt.Rows.Count = 0 Then dgdTrdCd.DataSource = Nothing
                 dt.Rows.Add(newDr)
+                If dgdTrdCd.DataSource Is Nothing Then dgdTrdCd.SetDataBinding(dt.DataSet, GRID_NAME)
             Catch ex As ConstraintException
                 MsgBox("取引先コード一覧に既に同一の取引先コード、枝番、出荷先コードが存在します。" + ControlChars.CrLf + _
                        "追加対象データを確認して下さい", MsgBoxStyle.Exclamation)
@@ -785,6 +790,9 @@ QUIT_CONT:
 
                 Try
 
+                    ' Under Mono deleting the current last row leaves the position past the end, and
+                    ' the grid can no longer move its current row, so the row above becomes current.
+                    If intRow > 0 And intRow = dt.Rows.Count - 1 Then dgdTrdCd.CurrentRowIndex = intRow - 1
                     dt.Rows(intRow).Delete()
                     ' Delete only marks an unchanged row as Deleted, and it stays in Rows.
                     ' Accepting the change removes it, so Rows.Count and the index loops at commit
@@ -930,6 +938,9 @@ QUIT_CONT:
     '画面項目の初期化処理
     Private Sub LP_InitForm()
 
+        ' Mono's DataGrid keeps its selected row over the next table it shows and fails on it when
+        ' that table is shorter, so the current row is unselected while it is still shown.
+        If dgdTrdCd.DataSource IsNot Nothing AndAlso getDataGridCount() > 0 Then dgdTrdCd.UnSelect(dgdTrdCd.CurrentRowIndex)
         ' Both branches reset the same fields. Mode 0 keeps the claim code list and reselects it,
         ' while other modes clear the combo text.
         If intInMode = 0 Then

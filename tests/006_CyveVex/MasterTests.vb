@@ -328,6 +328,16 @@ Public Class MasterTests
         Return Scalar("SELECT SM_USER_CD, SM_CLAIM_CD, SM_CLAIM_NAME, SM_SELLER_CD FROM SELLER_MASTER WHERE SM_CHAIN_CD = '" & V6 & "' ORDER BY 2, 4")
     End Function
 
+    ''' 取引先コード一覧 dgdTrdCd の行 row のセルをマウスで押す
+    Private Sub ClickRow(ByVal f As Form, ByVal row As Integer)
+        Dim g As DataGrid = CType(C(f, "dgdTrdCd"), DataGrid)
+        Dim b As Rectangle = g.GetCellBounds(row, 0)
+        Dim at As New MouseEventArgs(MouseButtons.Left, 1, b.X + 5, b.Y + 5, 0)
+        Assert.Equal(row, g.HitTest(at.X, at.Y).Row)
+        TestRoot.Fire(g, "OnMouseDown", at)
+        TestRoot.Fire(g, "OnMouseUp", at)
+    End Sub
+
     <Fact>
     Public Sub V6SellerMasterCreatesChangesAndDeletesClaimCodesWithTheirPartners()
         Dim f As Form = MenuV6("FrmSellerMaster")
@@ -335,14 +345,28 @@ Public Class MasterTests
         Press(f, "tbbNew")
         Type(f, "txtClaimGln", "4910000000001", "txtClaimNAME", "卸A")
         CType(C(f, "chbMultiFlg"), CheckBox).Checked = True
-        For Each cd As String In {"200001", "200002"}
+        For Each cd As String In {"200001", "200002", "200008", "200009"}
             Type(f, "txtTrdCd", cd, "txtTrdGln", "49200000" & cd.Substring(1))
             CType(C(f, "btnInsert"), Button).PerformClick()
         Next
+        '一覧で4行目、3行目を押して 削除 し、2行目を押して 変更データを選択 で名前を変える
+        For Each r As Integer In {3, 2}
+            ClickRow(f, r)
+            CType(C(f, "btnDelete"), Button).PerformClick()
+        Next
+        ClickRow(f, 1)
+        CType(C(f, "btnUpdate"), Button).PerformClick()
+        Type(f, "txtTrdNAME", "卸A支店")
+        CType(C(f, "btnUpdate"), Button).PerformClick()
         Press(f, "tbbCommit")
+        Assert.Equal("200001,4920000000001,|200002,4920000000002,卸A支店", Scalar("SELECT SM_SELLER_CD, SM_SELLER_GLN, SM_SELLER_NAME FROM SELLER_MASTER WHERE SM_CHAIN_CD = '" & V6 & "' ORDER BY 1"))
         Type(f, "cmbClaimCd", "100002")
         Press(f, "tbbNew")
         Type(f, "txtClaimGln", "4910000000002", "txtClaimNAME", "卸B", "txtTrdCd", "200003", "txtTrdGln", "4920000000003")
+        '次の請求取引先でも一覧に足した行を押せる
+        CType(C(f, "chbMultiFlg"), CheckBox).Checked = True
+        CType(C(f, "btnInsert"), Button).PerformClick()
+        ClickRow(f, 0)
         Press(f, "tbbCommit")
         Assert.Equal(USR & ",100001,卸A,200001|" & USR & ",100001,卸A,200002|" & USR & ",100002,卸B,200003", Sellers())
         '開き直すと両方の請求取引先コードがあり、変更は取引先の行ごと書き直す
