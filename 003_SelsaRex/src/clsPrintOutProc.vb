@@ -69,10 +69,12 @@ Public Class clsPrintOutProc
     ''' <summary>
     ''' This is the same object the caller passed to getDBdata, including the user and chain code
     ''' conditions added there. PrintUpDate uses it, with the where text getDBdata was given
-    ''' (UpdateWhere), so the time stamp goes to the rows that were selected.
+    ''' (UpdateWhere) and the tables and conditions of its data query (UpdateSelectDR), so the
+    ''' time stamp goes to the rows that were selected.
     ''' </summary>
     Public UpdateWhereHash As IT2EXHashTable
     Private UpdateWhere As String = String.Empty
+    Private UpdateSelectDR As DataRow
 
     Private CodeListHash As Hashtable
 
@@ -221,6 +223,7 @@ Public Class clsPrintOutProc
             ' conditions PrintUpDate will use.
             UpdateWhereHash = whereHash
             UpdateWhere = strWhere
+            UpdateSelectDR = selectDR
             If SELECT_SQL = String.Empty Then
                 ERR_MSG = "SQL作成に失敗しました：" & selectEngine.ERR_MSG
                 Return False
@@ -298,6 +301,7 @@ Public Class clsPrintOutProc
 
             UpdateWhereHash = whereHash
             UpdateWhere = String.Empty
+            UpdateSelectDR = selectDR
             If SELECT_SQL = String.Empty Then
                 ERR_MSG = "SQL作成に失敗しました：" & selectEngine.ERR_MSG
                 Return False
@@ -593,7 +597,8 @@ Public Class clsPrintOutProc
 
     ''' <summary>
     ''' Sets the configured update column to the current time. The WHERE comes from UpdateWhereHash
-    ''' and UpdateWhere, so this must follow a getDBdata call for the same report.
+    ''' and UpdateWhere, and after a getDBdata call for the same report the UPDATE takes the tables
+    ''' and own conditions of its data query, so only the rows that query selected are stamped.
     ''' </summary>
     Public Function PrintUpDate() As Boolean
         Try
@@ -630,6 +635,11 @@ Public Class clsPrintOutProc
             updateHash.Add(updateColumnName, Now)
 
             UpdateSQL = EditSQL.makeSQLUpdate(updateDR, updateHash, UpdateWhereHash, selectHash, UpdateWhere)
+            ' The data query "SELECT ... FROM tables WHERE ... ORDER BY ..." becomes "UPDATE tables SET ... WHERE ...".
+            If Not IsNothing(UpdateSelectDR) Then
+                UpdateSQL = Text.RegularExpressions.Regex.Replace(EditSQL.makeSQLSelect(UpdateSelectDR, UpdateWhereHash, selectHash, UpdateWhere), _
+                    "^SELECT .*? FROM (.*?)( WHERE .*?)?( GROUP BY .*| ORDER BY .*)?$", "UPDATE $1" & EditSQL.makeSQLUpdateSet(updateHash) & "$2", Text.RegularExpressions.RegexOptions.Singleline)
+            End If
             If UpdateSQL = String.Empty Then
                 ERR_MSG = "SQL作成に失敗しました：" & updateEngine.ERR_MSG
                 Return False

@@ -624,6 +624,10 @@ Public Class InvoicePaymentTests
         CatchPreview()
         TestRoot.Press(f, "ToolBar2", 0)
         Assert.Equal("T1 -2500|T3 -3000", String.Join("|", printed.Select("", "CL_TRADE_NUMBER").Select(Function(r) r("CL_TRADE_NUMBER") & " " & r("CL_CLAIM_PRICE"))))
+        ' 印刷日 (印刷できたとき startPrintOut が呼ぶ PrintUpDate) も載せた T1・T3 だけに付く
+        Dim p As New SelsaRex.clsPrintOutProc(Info(V6))
+        Assert.True(p.initPrint("INVOICE_PLAN_DETAILS") AndAlso f.makeListDataSet(p) AndAlso p.PrintUpDate(), p.ERR_MSG)
+        Assert.Equal("T1,T3", Scalar(root, "SELECT GROUP_CONCAT(CL_TRADE_NUMBER ORDER BY CL_TRADE_NUMBER) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_PRINT_CLAIM_DETAILS_LIST_DATE IS NOT NULL"))
         f.Close()
         FixV6()
         Assert.Equal("T1 - 2500|T3 - 3000", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(IL_TRADE_NUMBER, ' ', IL_CLAIM_SIGN, ' ', CAST(IL_CLAIM_PRICE AS SIGNED)) ORDER BY IL_TRADE_NUMBER SEPARATOR '|') FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "'"))

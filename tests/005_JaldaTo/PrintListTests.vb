@@ -118,6 +118,15 @@ Public Class PrintListTests
     Public Sub ProofsAndPickingLists()
         Assert.Equal(2, Preview(New FrmV7PrintOutProof(Info(V7)), 1).Rows.Count)
         Assert.Equal({"PK1"}, Col(Preview(New FrmV7PrintOutPackingProof(Info(V7)), 1), "PI_PACKAGE_NUMBER"))
+        ' 未発行の印刷の印刷日 (印刷できたとき startPrintOut が呼ぶ PrintUpDate) は載せた梱包済みの T1 だけに付き、後で梱包した T2 が次の未発行に出る
+        Dim pac As New FrmV7PrintOutPackingProof(Info(V7)), p As New SelsaRex.clsPrintOutProc(Info(V7))
+        pac.Show()
+        Assert.True(p.initPrint("PACKING_PROOF") AndAlso pac.makePrintDataSet(p) AndAlso p.PrintUpDate(), p.ERR_MSG)
+        Assert.Equal("T1", TestRoot.Scalar(root, "SELECT GROUP_CONCAT(OL_TRADE_NUMBER) FROM ORDERSHIP_LIST WHERE OL_PRINT_SHIP_PROOF_DATE IS NOT NULL AND OL_USER_CD = '" & USR & "'"))
+        TestRoot.Sql(root, String.Format("INSERT INTO PACKING_DETAIL_RELATION (PR_CHAIN_CD, PR_USER_CD, PR_OL_INDEX, PR_OD_INDEX_CHILD, PR_PI_PACKING_MGR_NO, PR_QUANT) VALUES ('{0}', '{1}', '{0}2', '1', '101', 3)", V7, USR))
+        Assert.True(pac.makePrintDataSet(p))
+        Assert.Equal({"T2"}, Col(pac.ParentDs.Tables(0), "OL_TRADE_NUMBER"))
+        pac.Close()
         Assert.Contains("PK1", Col(Preview(New FrmV7PrintOutNonPackingProof(Info(V7)), 1), "PI_PACKAGE_NUMBER"))
         For Each f As Form In {New FrmV7PrintOutPickProof(Info(V7)), New FrmV7PrintOutPickList(Info(V7))}   ' 集計表：店舗を横に並べる
             Dim r = Preview(f, 1).Rows(0)
