@@ -114,6 +114,16 @@ Public Module TestRoot
         Return e
     End Function
 
+    ''' <summary>画面の、名前で指す一覧（DataGrid）の行 row のセルをマウスで押す</summary>
+    Public Sub ClickRow(ByVal f As Form, ByVal grid As String, ByVal row As Integer)
+        Dim g As DataGrid = Ctl(Of DataGrid)(f, grid)
+        Dim b As Rectangle = g.GetCellBounds(row, 0)
+        Dim at As New MouseEventArgs(MouseButtons.Left, 1, b.X + 5, b.Y + 5, 0)
+        Xunit.Assert.Equal(row, g.HitTest(at.X, at.Y).Row)
+        Fire(g, "OnMouseDown", at)
+        Fire(g, "OnMouseUp", at)
+    End Sub
+
     ''' <summary>ツールバーのボタンを押す（ToolBar.ButtonClick を、そのボタンで起こす）</summary>
     Public Sub Press(ByVal bar As ToolBar, ByVal index As Integer)
         Fire(bar, "OnButtonClick", New ToolBarButtonClickEventArgs(bar.Buttons(index)))

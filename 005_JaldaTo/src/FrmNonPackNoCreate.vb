@@ -584,7 +584,12 @@ Public Class FrmNonPackNoCreate
             
                 ' On a duplicate nothing is counted and the inputs keep their values, so the user
                 ' can correct the number.
+                ' Under Mono a read-only DataGrid moves to the first row of its empty table before
+                ' it has that row, fails and can no longer move its current row, so the first row
+                ' is added unbound.
+                If dt.Rows.Count = 0 Then dgdPackageList.DataSource = Nothing
                 dt.Rows.Add(drow)
+                If dgdPackageList.DataSource Is Nothing Then dgdPackageList.SetDataBinding(dt.DataSet, GRID_NAME)
 
                 '追加件数のカウントアップ
                 intCount = intCount + 1
@@ -798,6 +803,10 @@ Public Class FrmNonPackNoCreate
                 Try
                     '選択行を削除対象リストに該当行を移行して一覧から削除
 
+                    ' Under Mono deleting the current last row leaves the position past the end,
+                    ' and the grid can no longer move its current row, so the row above becomes
+                    ' current.
+                    If rowIndex > 0 And rowIndex = dt.Rows.Count - 1 Then dgdPackageList.CurrentRowIndex = rowIndex - 1
                     dt.Rows(rowIndex).Delete()
                     dt.AcceptChanges()
 
@@ -1259,6 +1268,9 @@ Public Class FrmNonPackNoCreate
         intCount = 0
         Call DispClear()
         ' The grid is rebuilt from the shared data, so grid edits not yet confirmed are dropped.
+        ' Mono's DataGrid keeps its selected row over the next table it shows and fails on it when
+        ' that table is shorter, so the current row is unselected while it is still shown.
+        If dgdPackageList.DataSource IsNot Nothing AndAlso CType(dgdPackageList.DataSource, DataSet).Tables(GRID_NAME).Rows.Count > 0 Then dgdPackageList.UnSelect(dgdPackageList.CurrentRowIndex)
         Call DataReadProc()
 
         '開始基準日付の選択肢をデフォルト設定

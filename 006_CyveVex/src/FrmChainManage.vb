@@ -392,8 +392,13 @@ Public Class FrmChainManage
             drBuyerList(BUYER_GLN) = txtBuyerGln.Text
             drBuyerList(BUYER_NAME) = txtBuyerNAME.Text
             drBuyerList(BUYER_KANA) = txtBuyerKANA.Text
+            ' Under Mono a read-only DataGrid moves to the first row of its empty table before it
+            ' has that row, fails and can no longer move its current row, so the first row is
+            ' added unbound.
             Try
+                If shipTbl.Rows.Count = 0 Then dgdBuyerCd.DataSource = Nothing
                 shipTbl.Rows.Add(drBuyerList)
+                If dgdBuyerCd.DataSource Is Nothing Then dgdBuyerCd.SetDataBinding(shipTbl.DataSet, GRID_NAME)
             Catch ex As System.Data.ConstraintException
                 MsgBox("発注者コード一覧に既に同一の発注者コードが存在します。" & vbCrLf & _
                        "追加対象データを確認して下さい", 48)
@@ -538,6 +543,9 @@ Public Class FrmChainManage
                       "よろしいですか", MsgBoxStyle.YesNo Or MsgBoxStyle.Information, _
                       "一覧削除確認") = MsgBoxResult.Yes Then
                 Try
+                    ' Under Mono deleting the current last row leaves the position past the end, and
+                    ' the grid can no longer move its current row, so the row above becomes current.
+                    If delIndex > 0 And delIndex = dtBuyerCodeList.Rows.Count - 1 Then dgdBuyerCd.CurrentRowIndex = delIndex - 1
                     '削除データ行の削除
                     dtBuyerCodeList.Rows(delIndex).Delete()
                     ' AcceptChanges after Delete removes the row from Rows for good. Rows.Count
@@ -674,6 +682,9 @@ Public Class FrmChainManage
         txtBuyerKANA.Text = ""
         '発注者コード一覧項目の初期化
         '発注者コード一覧のデータソースからﾃｰﾌﾞﾙ及び、明細項目の削除
+        ' Mono's DataGrid keeps its selected row over the next table it shows and fails on it when
+        ' that table is shorter, so the current row is unselected while it is still shown.
+        If dgdBuyerCd.DataSource IsNot Nothing AndAlso getDataGridCount() > 0 Then dgdBuyerCd.UnSelect(dgdBuyerCd.CurrentRowIndex)
         dgdBuyerCd.DataSource = Nothing
         '発注者コード一覧の初期化
         blnSelectMode = False

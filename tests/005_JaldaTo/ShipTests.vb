@@ -527,8 +527,16 @@ Public Class ShipTests
                                          End Sub
         answer.Steps("FrmNonPackNoCreate") = Sub(f)
                                           captions.Add(Ctl(Of GroupBox)(f, "grpTarget").Text & "/" & Ctl(Of GroupBox)(f, "grpPackage").Text)
-                                          Ctl(Of TextBox)(f, "txtPackageNo").Text = "PK7001"
-                                          Ctl(Of Button)(f, "btnInsert").PerformClick()
+                                          '2つ足して2行目を押し、取消 で戻す。4つ足し、4行目、2行目を押して 削除 する
+                                          For Each no As String In {"PK7008", "PK7009", "PK7001", "PK7002", "PK7003", "PK7004"}
+                                              Ctl(Of TextBox)(f, "txtPackageNo").Text = no
+                                              Ctl(Of Button)(f, "btnInsert").PerformClick()
+                                              If no = "PK7009" Then TestRoot.ClickRow(f, "dgdPackageList", 1) : TestRoot.Press(f, "ToolBar1", 0)
+                                          Next
+                                          For Each r As Integer In {3, 1}
+                                              TestRoot.ClickRow(f, "dgdPackageList", r)
+                                              Ctl(Of Button)(f, "btnDelete").PerformClick()
+                                          Next
                                           TestRoot.Press(f, "ToolBar2", 0)
                                       End Sub
         answer.Steps("FrmNonPackFixation") = Sub(f)
@@ -542,7 +550,7 @@ Public Class ShipTests
         s.Close()
         Assert.Contains("確定しました", said)
         Assert.Equal({"処理日/取引先情報", "対象/梱包情報", "出荷対象"}, captions.ToArray)
-        Assert.Equal("T000000007:PK7001", Scalar(root, "SELECT CONCAT(OL_TRADE_NUMBER, ':', NP_PACKAGE_NO) FROM ORDERSHIP_LIST INNER JOIN NONPACK_INFO ON NP_PACKING_INDEX = OL_PACKING_INDEX AND NP_USER_CD = OL_USER_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
+        Assert.Equal("T000000007:PK7001,T000000007:PK7003", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OL_TRADE_NUMBER, ':', NP_PACKAGE_NO) ORDER BY NP_PACKAGE_NO) FROM ORDERSHIP_LIST INNER JOIN NONPACK_INFO ON NP_PACKING_INDEX = OL_PACKING_INDEX AND NP_USER_CD = OL_USER_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
     End Sub
 
 End Class

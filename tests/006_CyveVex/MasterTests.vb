@@ -328,16 +328,6 @@ Public Class MasterTests
         Return Scalar("SELECT SM_USER_CD, SM_CLAIM_CD, SM_CLAIM_NAME, SM_SELLER_CD FROM SELLER_MASTER WHERE SM_CHAIN_CD = '" & V6 & "' ORDER BY 2, 4")
     End Function
 
-    ''' 取引先コード一覧 dgdTrdCd の行 row のセルをマウスで押す
-    Private Sub ClickRow(ByVal f As Form, ByVal row As Integer)
-        Dim g As DataGrid = CType(C(f, "dgdTrdCd"), DataGrid)
-        Dim b As Rectangle = g.GetCellBounds(row, 0)
-        Dim at As New MouseEventArgs(MouseButtons.Left, 1, b.X + 5, b.Y + 5, 0)
-        Assert.Equal(row, g.HitTest(at.X, at.Y).Row)
-        TestRoot.Fire(g, "OnMouseDown", at)
-        TestRoot.Fire(g, "OnMouseUp", at)
-    End Sub
-
     <Fact>
     Public Sub V6SellerMasterCreatesChangesAndDeletesClaimCodesWithTheirPartners()
         Dim f As Form = MenuV6("FrmSellerMaster")
@@ -351,10 +341,10 @@ Public Class MasterTests
         Next
         '一覧で4行目、3行目を押して 削除 し、2行目を押して 変更データを選択 で名前を変える
         For Each r As Integer In {3, 2}
-            ClickRow(f, r)
+            ClickRow(f, "dgdTrdCd", r)
             CType(C(f, "btnDelete"), Button).PerformClick()
         Next
-        ClickRow(f, 1)
+        ClickRow(f, "dgdTrdCd", 1)
         CType(C(f, "btnUpdate"), Button).PerformClick()
         Type(f, "txtTrdNAME", "卸A支店")
         CType(C(f, "btnUpdate"), Button).PerformClick()
@@ -366,7 +356,7 @@ Public Class MasterTests
         '次の請求取引先でも一覧に足した行を押せる
         CType(C(f, "chbMultiFlg"), CheckBox).Checked = True
         CType(C(f, "btnInsert"), Button).PerformClick()
-        ClickRow(f, 0)
+        ClickRow(f, "dgdTrdCd", 0)
         Press(f, "tbbCommit")
         Assert.Equal(USR & ",100001,卸A,200001|" & USR & ",100001,卸A,200002|" & USR & ",100002,卸B,200003", Sellers())
         '開き直すと両方の請求取引先コードがあり、変更は取引先の行ごと書き直す
@@ -409,9 +399,29 @@ Public Class MasterTests
         Dim f As Form = MenuV6("FrmChainManage")
         Type(f, "cmbPayerCd", "P01")
         Press(f, "tbbNew")
-        Type(f, "txtPayerGln", "4900000000001", "txtPayerNAME", "支払法人", "txtBuyerCd", "B01", "txtBuyerGln", "4900000000002", "txtBuyerNAME", "発注者")
-        CType(C(f, "btnInsert"), Button).PerformClick()
+        Type(f, "txtPayerGln", "4900000000001", "txtPayerNAME", "支払法人")
+        Dim btn As Action(Of String) = Sub(b) CType(C(f, b), Button).PerformClick()
+        Dim add As Action(Of String()) = Sub(cds)
+                                             For Each cd As String In cds
+                                                 Type(f, "txtBuyerCd", cd, "txtBuyerGln", "49000000001" & cd.Substring(1), "txtBuyerNAME", "発注者" & cd)
+                                                 btn("btnInsert")
+                                             Next
+                                         End Sub
+        '一覧に足した4行目を押して 削除 し、3行目を押して 変更データを選択 で名前を変える
+        add({"B01", "B02", "B03", "B04"})
+        ClickRow(f, "dgdBuyerCd", 3) : btn("btnDelete")
+        ClickRow(f, "dgdBuyerCd", 2) : btn("btnUpdate")
+        Type(f, "txtBuyerNAME", "発注者C") : btn("btnUpdate")
         Press(f, "tbbCommit")
+        '次の支払法人でも2行目を押して 削除 する
+        Type(f, "cmbPayerCd", "P02")
+        Press(f, "tbbNew")
+        Type(f, "txtPayerGln", "4900000000002", "txtPayerNAME", "支払法人2")
+        add({"B05", "B06", "B07"})
+        ClickRow(f, "dgdBuyerCd", 1) : btn("btnDelete")
+        Press(f, "tbbCommit")
+        Dim ds As New DataSet : ds.ReadXml(Path.Combine(root, "xml", V6, "GN_ChainManage.xml"))
+        Assert.Equal("P01:B01:発注者B01,P01:B02:発注者B02,P01:B03:発注者C,P02:B05:発注者B05,P02:B07:発注者B07", String.Join(",", ds.Tables(0).Select("KEY1 = 'BUYER_NAME'", "KEY3, KEY2").Select(Function(r) r("KEY3") & ":" & r("KEY2") & ":" & r("VALUE"))))
         Assert.Contains("<VALUE>支払法人</VALUE>", Gn(V6, "GN_ChainManage.xml"))
         f = MenuV6("FrmAutoNumberingMaster")
         Type(f, "txtMin", "1", "txtMax", "999", "txtNextNum", "7", "txtFormat", "000")
