@@ -8,7 +8,8 @@ conf=${AE_DB_CONF:-$top/runtime/conf/IT2DBConf.xml}
 get() { sed -n "s:.*<$1>\(.*\)</$1>.*:\1:p" "$conf" | head -1; }
 port=$(get PORT); data=$(get DATADIR); db=$(get DATABASE); user=$(get USER); pass=$(get PASSWORD)
 sock="$data/mysqld.sock"
-sql() { mariadb --protocol=socket -S "$sock" -uroot "$@"; }
+# the schema files are UTF-8: without this the client takes the locale's charset (latin1 where LANG names a locale that is not installed)
+sql() { mariadb --protocol=socket -S "$sock" -uroot --default-character-set=utf8mb4 "$@"; }
 case "$1" in
 start)
   if ! sql -e 'select 1' >/dev/null 2>&1; then

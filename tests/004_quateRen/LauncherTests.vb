@@ -65,6 +65,7 @@ Public Class LauncherTests
                 Dim iBms As Integer = items.FindIndex(Function(s) s.Contains("◇◇◇"))
                 Assert.Equal(0, cbo.SelectedIndex)
                 Assert.Contains("◆◆◆", items(0))
+                Assert.Contains("4540000000001:サンプルストア", items.Take(iBms)) 'スキーマ (db/schema) から読み込んだ名前
                 Assert.Contains("4549999999901:テスト非BMS", items.Take(iBms))
                 Assert.Contains("4549999999902:テストBMS  [BMS対応システム]", items.Skip(iBms))
                 Assert.DoesNotContain(items, Function(s) s.StartsWith("4549999999903"))
