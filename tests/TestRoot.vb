@@ -180,12 +180,13 @@ Public Class Answerer
     Public Button As Integer = 0
     Private WithEvents tick As New Timer With {.Interval = 50, .Enabled = True}
     Private Shared ReadOnly Errors() As String = {"失敗", "予期せぬ", "エラー", "Exception"}
+    Private ReadOnly handed As New HashSet(Of Form) '操作を渡した画面（その操作が動くまでに来た次の刻みでは答えない）
 
     Private Sub tick_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tick.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
-            If Not f.Visible Then Continue For
+            If Not f.Visible OrElse handed.Contains(f) Then Continue For
             If Steps.ContainsKey(f.GetType.Name) Then
-                Dim a As Action(Of Form) = Steps(f.GetType.Name) : Steps.Remove(f.GetType.Name) : f.BeginInvoke(a, f) : Continue For
+                Dim a As Action(Of Form) = Steps(f.GetType.Name) : Steps.Remove(f.GetType.Name) : handed.Add(f) : f.BeginInvoke(a, f) : Continue For
             End If
             If f.GetType.Name <> "MessageBoxForm" Then Continue For
             Dim fl As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
