@@ -285,11 +285,7 @@ Public Class FrmInvoiceDataSend
             MsgBox("送信が完了しました", MsgBoxStyle.Information, Me.Text)
             Dim printDs As DataSet = Me.OutDs.Copy
             ' 合計・明細リストでは符号 "-" の請求を負の金額・税額で載せる（送信ファイルは符号と金額のまま）
-            For Each r As DataRow In printDs.Tables(0).Select("IL_CLAIM_SIGN = '-'")
-                For Each c As String In {"IL_CLAIM_PRICE", "IL_TOTAL_TAX"}
-                    If Not IsDBNull(r(c)) Then r(c) = -r(c)
-                Next
-            Next
+            Call New IT2CommonLib.ClsFuncDataSet().negateMinusRows(printDs.Tables(0), "IL_CLAIM_SIGN", "IL_CLAIM_PRICE", "IL_TOTAL_TAX")
 
             '印刷処理
             Dim printProc As New SelsaRex.clsPrintOutProc(Info)

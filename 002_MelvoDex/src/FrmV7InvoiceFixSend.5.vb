@@ -301,11 +301,7 @@ Partial Public Class FrmV7InvoiceFixSend
             & "WHERE " & ex_IL_TRANS_DATE & " = #" & updateDate & "#"
             engine.getDataDataSet(TmpDs, ex_INVOICE_LIST, SelectSQL)
             ' 合計・明細リストでは符号 "-" の請求を負の金額・税額で載せる（INVOICE_LIST は符号と金額のまま）
-            For Each r As DataRow In TmpDs.Tables(0).Select(ex_IL_CLAIM_SIGN & " = '-'")
-                For Each c As String In {ex_IL_CLAIM_PRICE, ex_IL_TOTAL_TAX}
-                    If Not IsDBNull(r(c)) Then r(c) = -r(c)
-                Next
-            Next
+            Call New IT2CommonLib.ClsFuncDataSet().negateMinusRows(TmpDs.Tables(0), ex_IL_CLAIM_SIGN, ex_IL_CLAIM_PRICE, ex_IL_TOTAL_TAX)
 
             '印刷処理
             If reportIDAry.Count > 0 Then

@@ -25,6 +25,15 @@ Namespace IT2CommonLib
             dr(columnName) = obj
         End Sub
 
+        ''' <summary>符号の列が "-" の行の、名前を挙げた列（DBNull でないもの）を負の値にする</summary>
+        Public Sub negateMinusRows(ByVal dt As DataTable, ByVal signColumn As String, ByVal ParamArray columnNames() As String)
+            For Each r As DataRow In dt.Select(signColumn & " = '-'")
+                For Each c As String In columnNames
+                    If Not IsDBNull(r(c)) Then r(c) = -r(c)
+                Next
+            Next
+        End Sub
+
     End Class
 
 End Namespace
