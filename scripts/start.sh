@@ -7,12 +7,14 @@ top=$(cd "$(dirname "$0")/.." && pwd)
 [ -f "$top/004_quateRen/src/bin/Debug/quateRen.exe" ] || dotnet build "$top/AE.sln" -nologo -v:q
 bash "$top/scripts/db.sh" start
 root=$(bash "$top/scripts/lay.sh")
-# The chain's EDI server stand-in (stubs/EdiServer) on 127.0.0.1, at the port that the run's COMM_SETTING.xml names
-# (the chain's, else the first; default 18900), unless a server listens there already.
-port=$(sed -n 's:.*<PORT>\(.*\)</PORT>.*:\1:p' "$root"/xml/${1:-*}/COMM_SETTING.xml 2>/dev/null | head -1)
-if ! (exec 3<>"/dev/tcp/127.0.0.1/${port:=18900}") 2>/dev/null; then
-  (mono "$top/stubs/EdiServer/bin/Debug/EdiServer.exe" "${AE_EDI_ROOT:-$top/out/edi}" "$port" >/dev/null 2>&1 &)
-fi
+# Each chain's own EDI server stand-in (stubs/EdiServer) on 127.0.0.1, at the port that the run's xml/<chain>/COMM_SETTING.xml
+# names (default 18900), rooted at out/edi/<chain>, unless a server listens there already.
+for conf in "$root"/xml/*/COMM_SETTING.xml; do
+  port=$(sed -n 's:.*<PORT>\(.*\)</PORT>.*:\1:p' "$conf" | head -1)
+  if ! (exec 3<>"/dev/tcp/127.0.0.1/${port:=18900}") 2>/dev/null; then
+    (mono "$top/stubs/EdiServer/bin/Debug/EdiServer.exe" "${AE_EDI_ROOT:-$top/out/edi}/$(basename "$(dirname "$conf")")" "$port" >/dev/null 2>&1 &)
+  fi
+done
 export MONO_IOMAP=all LANG=ja_JP.UTF-8
 cd "$root/bin"
 if [ -n "$DISPLAY" ]; then exec mono quateRen.exe "$@"; fi
