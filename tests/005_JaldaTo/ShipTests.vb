@@ -52,17 +52,53 @@ Public Class ShipTests
         Return File.ReadAllLines(Path.Combine(edi, "inbox", dataId, name), Encoding.GetEncoding("shift_jis"))
     End Function
 
+    ' データ受信（BMS対応メニューの受信画面の [受信]）で EDI サーバー代替の発注を受ける：7101 は 10 × 原単価 100・売単価 150 と 4 × 100・200、7102 は 3 × 100・130
+    Private Sub Receive()
+        StartServer()
+        Dim file As String = Path.Combine(edi, "outbox", "ORD", "ORD_S.csv")
+        Directory.CreateDirectory(Path.GetDirectoryName(file))
+        IO.File.WriteAllLines(file, {"7101,20261215,0001,センター,20261217,0101,本店,20261218,S01,1,4901234567894,りんご,10,100,1000,150", "7101,20261215,0001,センター,20261217,0101,本店,20261218,S01,2,4901234567900,ぶどう,4,100,400,200",
+                                     "7102,20261215,0001,センター,20261217,0102,二号店,20261218,S01,1,4901234567917,なし,3,100,300,130"}, Encoding.GetEncoding("shift_jis"))
+        answer.Steps("FrmV7Result") = Sub(r) TestRoot.Press(r, "ToolBar1", 0)
+        Dim info As New clsShareInfo(root, V7, USR), scr As New IT2ScreenCtl.clsScreenCtl(info.DBECTL, V7, USR)
+        scr.initScreen(Path.Combine(info.DIR_CHAIN_XML, "DISP_FrmMenuV7.xml"))
+        Using recv As Form = IT2BmsMenu.BmsMenu.CreateScreen("RECEIVE", info, scr)
+            recv.Show()
+            Ctl(Of Button)(recv, "Button1").PerformClick()
+        End Using
+        said.Clear()
+    End Sub
+
+    ' 受信した伝票の明細（行:出荷数量:原価金額:売価金額）と伝票の出荷合計（数量:原価:売価）
+    Private Function Shipped(ByVal no As String) As String
+        Return Scalar(root, "SELECT CONCAT(GROUP_CONCAT(CONCAT_WS(':', OD_LINE_NO, OD_SHIP_QUANT, OD_SHIP_AMOUNT_ORIGNL_PRICE, OD_SHIP_AMOUNT_SELL_PRICE) ORDER BY OD_LINE_NO), ' / ', CONCAT_WS(':', OL_SHIP_QUANT_TOTAL, OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, OL_SHIP_AMOUNT_SELL_PRICE_TOTAL)) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX AND OD_USER_CD = OL_USER_CD AND OD_CHAIN_CD = OL_CHAIN_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_TRADE_NUMBER = '" & no & "' GROUP BY OL_INDEX")
+    End Function
+
     <Fact>
     Public Sub ShipmentFileInputUpdatesTheMatchingOrderLines()
+        Receive()
         answer.Expected.Add("ファイル入力が完了しました")   ' 件数の一覧に「エラー件数」がある
         Dim f As New FrmV7ShipmentDataInput(New clsShareInfo(root, V7, USR))
         f.Show()
-        Ctl(Of TextBox)(f, "txtInFile").Text = Csv("T000000001,1,10,2,01", "T000000001,2,6,,")
+        Ctl(Of TextBox)(f, "txtInFile").Text = Csv("T000000001,1,10,2,01", "T000000001,2,6,,", "7101,1,8,2,01", "7102,1,2,1,01")
         Ctl(Of Button)(f, "Button1").PerformClick()
         f.Close()
         Assert.Equal("10.000/2.000/01", Scalar(root, "SELECT CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_STOCKOUT_CD) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I1' AND OD_LINE_NO = '1'"))
         Assert.Equal("6.000", Scalar(root, "SELECT OD_SHIP_QUANT FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I1' AND OD_LINE_NO = '2'"))
-        Assert.Contains("更新件数(明細) ： 2 件", said(0))
+        Assert.Contains("更新件数(明細) ： 4 件", said(0))
+        ' 出荷金額は 出荷数量 × 単価（出荷原単価は受信では空：発注の原単価）、伝票の合計は明細の合計。出荷送信もその金額を送る
+        Assert.Equal("1:8.000:800:1200,2:4.000:400:800 / 12:1200:2000", Shipped("7101"))
+        Assert.Equal("1:2.000:200:260 / 2:200:260", Shipped("7102"))
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW() WHERE OL_USER_CD = 'SHPTEST' AND OL_TRADE_NUMBER LIKE '710_'")
+        Dim t As New FrmV7ShipTrans(New clsShareInfo(root, V7, USR))
+        t.Show()
+        Ctl(Of CheckBox)(t, "chkRpt1").Checked = False
+        Ctl(Of Button)(t, "btnTrans").PerformClick()
+        t.Close()
+        Assert.Contains("送信が完了しました", said)
+        ' C レコード：明細番号、原価明細金額（49 項目め）、売上明細金額（51 項目め）
+        Dim c = Sent("SHI", "ShipTrans.dat").Where(Function(l) l.StartsWith("""C""")).Select(Function(l) l.Replace("""", "").Split(","c))
+        Assert.Equal({"1:800:1200", "2:400:800", "1:200:260"}, c.Select(Function(v) v(1) & ":" & v(48) & ":" & v(50)))
     End Sub
 
     <Fact>
@@ -148,18 +184,22 @@ Public Class ShipTests
 
     <Fact>
     Public Sub PickShipmentFixMergesThePickRowsIntoTheOrders()
-        Pick("P1", "T000000001", 9, 5)
+        Receive()
+        Pick("P1", "T000000001", 9, 5) : Pick("P2", "7101", 9, 3)
         Dim f As New FrmV7PickShipmentFixation(New clsShareInfo(root, V7, USR))
         f.Show()
         Ctl(Of Button)(f, "btnSearch").PerformClick()
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
-        grid.Rows(0).Cells("Chk_Cell1").Value = True
+        Assert.Equal(2, grid.RowCount)
+        grid.Rows(0).Cells("Chk_Cell1").Value = True : grid.Rows(1).Cells("Chk_Cell1").Value = True
         TestRoot.Press(f, "ctlToolBer", 0)
         answer.Button = 1
         f.Close()
         Assert.Equal({"確定しました", "出荷送信対象のデータがあります" & vbCrLf & "集計表出荷送信画面を開きますか？"}, said.ToArray)
         Assert.Equal("9.000,5.000", Scalar(root, "SELECT GROUP_CONCAT(OD_SHIP_QUANT ORDER BY OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I1'"))
         Assert.Equal("14", Scalar(root, "SELECT OL_SHIP_QUANT_TOTAL FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1' AND OL_FIX_DATE IS NOT NULL"))
+        ' 受信した伝票：集計表の出荷数量を写した明細の金額は 出荷数量 × 単価（集計表は金額を持たない）、伝票の合計は明細の合計
+        Assert.Equal("1:9.000:900:1350,2:3.000:300:600 / 12:1200:1950", Shipped("7101"))
     End Sub
 
     <Fact>
