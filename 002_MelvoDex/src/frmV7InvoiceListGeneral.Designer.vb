@@ -222,10 +222,10 @@ Partial Public Class frmV7InvoiceListGeneral
         Me.GcMRInvoiceList.Location = New System.Drawing.Point(8, 44) : Me.GcMRInvoiceList.Size = New System.Drawing.Size(588, 370)
         Me.GcMRInvoiceList.Name = "GcMRInvoiceList" : Me.GcMRInvoiceList.Template = Me.mrTmpl_EDIList
         Me.GcMRInvoiceList.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right
+        Me.grpInvoiceList.Size = New System.Drawing.Size(604, 420)
         Me.grpInvoiceList.Controls.AddRange(New System.Windows.Forms.Control() {Me.btnEDI, Me.btnEDIGA, Me.btnTotalChek, Me.btnTotalUnChek, Me.btnInvoiceAdd, Me.btnRowAdd, Me.GcMRInvoiceList})
         Me.grpInvoiceList.Location = New System.Drawing.Point(404, 108)
         Me.grpInvoiceList.Name = "grpInvoiceList"
-        Me.grpInvoiceList.Size = New System.Drawing.Size(604, 420)
         Me.grpInvoiceList.Text = "請求予定一覧"
         '
         '集計 GrpInvoiceSumList

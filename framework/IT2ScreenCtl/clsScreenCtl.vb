@@ -34,6 +34,7 @@ Namespace IT2ScreenCtl
         Private blockData As New Dictionary(Of String, DataSet)(StringComparer.OrdinalIgnoreCase)
         Private comboGroups As New Dictionary(Of String, List(Of IT2CommonLib.IT2EXCcmbBox))(StringComparer.OrdinalIgnoreCase)
         Private groupCtls As New Dictionary(Of String, Dictionary(Of String, Control))(StringComparer.OrdinalIgnoreCase)
+        Private gridViews As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)   '一覧ごとに setMultiRow で出した表示ID (必須チェックはその表示の列)
 
         Public Sub New()
         End Sub
@@ -256,7 +257,7 @@ Namespace IT2ScreenCtl
 
         Public Function checkInputMultiRowMustBe(ByVal grid As GrapeCity.Win.MultiRow.GcMultiRow, ByVal gridName As String) As ArrayList
             Dim msg As New ArrayList
-            For Each c As XElement In gridCols(gridName, Nothing)
+            For Each c As XElement In gridCols(gridName, If(gridViews.ContainsKey(gridName), gridViews(gridName), Nothing))
                 If Not isTrue(A(c, "MUST")) Then Continue For
                 For r As Integer = 0 To grid.RowCount - 1
                     '列 NO を表示している (DataField が Column&NO の見えている) セルの値
@@ -867,6 +868,7 @@ Namespace IT2ScreenCtl
 #Region "MultiRow"
         ''' 表示用DataTableに列 (Column&NO) を用意し、テンプレートと共にグリッドに設定する
         Public Sub setMultiRow(ByVal grid As GrapeCity.Win.MultiRow.GcMultiRow, ByVal tmpl As GrapeCity.Win.MultiRow.Template, ByVal dt As DataTable, ByVal gridName As String, Optional ByVal view As String = "")
+            gridViews(gridName) = view
             For Each c As XElement In gridCols(gridName, view)
                 Dim n As String = "Column" & A(c, "NO")
                 If Not dt.Columns.Contains(n) Then dt.Columns.Add(n)

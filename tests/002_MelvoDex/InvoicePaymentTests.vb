@@ -287,6 +287,29 @@ Public Class InvoicePaymentTests
         TestRoot.Press(f, "ToolBar1", 1)
         f.Close()
         Assert.Equal("- 3000 300", Scalar(root, "SELECT CONCAT(IS_CLAIM_SIGN, ' ', CAST(IS_CLAIM_PRICE AS SIGNED), ' ', CAST(IS_TOTAL_TAX AS SIGNED)) FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_TRADE_NUMBER = 'T0000003'"))
+        ' EDI外の行追加 2 行 (計上日・取引番号・支払法人・得意先・金額を打つ)。取引番号を空けた行は必須入力で止まり、打てば支払法人ごとに載って登録される
+        f = New frmV7InvoiceListGeneral(Info(V7))
+        f.Show()
+        TestRoot.Press(f, "ToolBar1", 0)
+        Ctl(Of Button)(f, "btnEDIGA").PerformClick()
+        Dim grid = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRInvoiceList")
+        For Each v As String() In {({"T0000005", "P01", "600"}), ({"", "P02", "400"})}
+            Ctl(Of Button)(f, "btnRowAdd").PerformClick()
+            For Each c As String() In {({"2", Now.ToString("yyyyMM01")}), ({"3", v(0)}), ({"4", v(1)}), ({"6", "S01"}), ({"12", v(2)})}
+                OrdersTests.Type_(grid, "Txt_Cell" & c(0), c(1), grid.RowCount - 1)
+            Next
+        Next
+        Ctl(Of Button)(f, "btnTotalChek").PerformClick()
+        Assert.Equal("4行目 取引番号は必須入力です", ans.Said.Last)
+        OrdersTests.Type_(grid, "Txt_Cell3", "T0000006", 3)
+        Ctl(Of Button)(f, "btnTotalChek").PerformClick()
+        Ctl(Of Button)(f, "btnInvoiceAdd").PerformClick()
+        Dim payers = Function() String.Join("|", Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRHojinList").Rows.Cast(Of GrapeCity.Win.MultiRow.Row).Select(Function(r) r.Cells.Cast(Of GrapeCity.Win.MultiRow.Cell).Where(Function(c) c.DataField <> "Column4").OrderBy(Function(c) c.DataField).Select(Function(c) c.DisplayText)).Select(Function(r) String.Join(" ", r)))
+        Assert.Equal("P01:本部支払 3 7600|P02: 1 400", payers())
+        TestRoot.Press(f, "ToolBar1", 1)
+        Assert.Equal("P01 S01 T0000005 " & Now.ToString("yyyyMM01") & " 600|P02 S01 T0000006 " & Now.ToString("yyyyMM01") & " 400", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(IS_PAYER_CD, ' ', IS_SHIPLOC_CD, ' ', IS_TRADE_NUMBER, ' ', DATE_FORMAT(IS_TRANS_OWNERSHIP_DATE, '%Y%m%d'), ' ', CAST(IS_CLAIM_PRICE AS SIGNED)) ORDER BY IS_TRADE_NUMBER SEPARATOR '|') FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_TRADE_NUMBER > 'T0000004' AND IS_CLAIM_ADD_DATE IS NOT NULL"))
+        Assert.Equal("P01:本部支払 3 7600|P02: 1 400", payers())
+        f.Close()
     End Sub
 
     <Fact>
