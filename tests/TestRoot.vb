@@ -105,6 +105,29 @@ Public Module TestRoot
         Next
     End Sub
 
+    ''' <summary>データ受信の画面の [受信] で、EDI サーバー代替（root\edi に起こす）の outbox に置いた発注ファイルの行（Shift_JIS）を受け、サーバーを返す。
+    ''' BMS のチェーンは BMS 対応メニューの、他はメインメニューのボタンの受信画面</summary>
+    Public Function ReceiveOrders(ByVal root As String, ByVal answer As Answerer, ByVal chain As String, ByVal user As String, ByVal ParamArray lines() As String) As Process
+        Dim port As Integer = FreePort(), bms As String = Path.Combine(root, "xml", chain, "DISP_FrmMenuV7.xml"), recv As Form
+        Dim f As String = Path.Combine(root, "edi", "outbox", If(File.Exists(bms), "ORD", ""), "ORD_R.csv"), info As New IT2ShareInfo.clsShareInfo(root, chain, user)
+        Dim server As Process = StartEdiServer(Path.Combine(root, "edi"), port)
+        PointAt(root, port, chain)
+        Directory.CreateDirectory(Path.GetDirectoryName(f))
+        File.WriteAllLines(f, lines, System.Text.Encoding.GetEncoding("shift_jis"))
+        answer.Steps(If(File.Exists(bms), "FrmV7Result", "frmResult")) = Sub(r) Press(r, "ToolBar1", 0)
+        If File.Exists(bms) Then
+            Dim scr As New IT2ScreenCtl.clsScreenCtl(info.DBECTL, chain, user)
+            scr.initScreen(bms)
+            recv = IT2BmsMenu.BmsMenu.CreateScreen("RECEIVE", info, scr)
+        Else
+            recv = New ITXP.ClsITX000(LauncherTests.Launcher(root)).CreateFromButton("quateRenGM", "Button2", info)
+        End If
+        recv.Show()
+        Ctl(Of Button)(recv, "Button1").PerformClick()
+        recv.Close()
+        Return server
+    End Function
+
     ''' <summary>部品のイベントを利用者の操作として起こす（OnButtonClick, OnClick, OnKeyDown ... を名前で）</summary>
     Public Function Fire(ByVal c As Object, ByVal name As String, ByVal e As EventArgs) As EventArgs
         Dim fl As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public

@@ -831,7 +831,7 @@ Namespace IT2ScreenCtl
             End If
         End Sub
 
-        ''' 行の、部品にバインドされた列の値 (重複なし) を項目にする
+        ''' 行の、部品にバインドされた列の値 (重複なし、NULL は空の項目) を項目にする
         Public Sub setComboBoxItemFromDataRow(ByVal rows() As DataRow, ByVal cbo As IT2CommonLib.IT2EXCcmbBox, ByVal addBlank As Boolean)
             Dim b As XElement = findBind("SINGLE", cbo.Name)
             If b Is Nothing Then b = findBind("GROUP", cbo.Name)
@@ -841,8 +841,8 @@ Namespace IT2ScreenCtl
             Dim col As String = A(b, "COLUMN"), txt As String = A(b, "TEXT")
             Dim sp As String = splitOf(cbo)
             For Each r As DataRow In If(rows, New DataRow() {})
-                If Not r.Table.Columns.Contains(col) OrElse IsDBNull(r(col)) Then Continue For
-                Dim v As String = CStr(r(col))
+                If Not r.Table.Columns.Contains(col) Then Continue For
+                Dim v As String = CStr(If(IsDBNull(r(col)), "", r(col)))
                 If txt <> "" AndAlso v <> "" AndAlso r.Table.Columns.Contains(txt) Then v &= sp & CStr(If(IsDBNull(r(txt)), "", r(txt)))
                 If Not cbo.Items.Contains(v) Then cbo.Items.Add(v)
             Next

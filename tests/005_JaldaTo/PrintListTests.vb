@@ -84,23 +84,8 @@ Public Class PrintListTests
 
     ' データ受信の画面の [受信] で、EDI サーバー代替の発注ファイル（R4001 りんご 12・ぶどう 5、R4002 なし 3）を受ける
     Private Sub Receive(ByVal chain As String)
-        Dim port As Integer = TestRoot.FreePort(), f = Path.Combine(root, "edi", "outbox", If(chain = V6, "", "ORD"), "ORD_R.csv"), recv As Form
-        server = TestRoot.StartEdiServer(Path.Combine(root, "edi"), port)
-        TestRoot.PointAt(root, port, chain)
-        Directory.CreateDirectory(Path.GetDirectoryName(f))
-        File.WriteAllLines(f, {"R4001,20261215,0001,センター,20261217,0101,本店,20261218,S01,1,4901234567894,りんご,12,100,1200,150", "R4001,20261215,0001,センター,20261217,0101,本店,20261218,S01,2,4901234567900,ぶどう,5,100,500,150",
-                               "R4002,20261215,0001,センター,20261217,0102,二号店,20261218,S01,1,4901234567917,なし,3,100,300,150"}, System.Text.Encoding.GetEncoding("shift_jis"))
-        answer.Steps(If(chain = V6, "frmResult", "FrmV7Result")) = Sub(r) TestRoot.Press(r, "ToolBar1", 0)
-        If chain = V6 Then
-            recv = New ITXP.ClsITX000(LauncherTests.Launcher(root)).CreateFromButton("quateRenGM", "Button2", Info(V6))
-        Else
-            Dim scr As New IT2ScreenCtl.clsScreenCtl(Info(V7).DBECTL, V7, USR)
-            scr.initScreen(Path.Combine(Info(V7).DIR_CHAIN_XML, "DISP_FrmMenuV7.xml"))
-            recv = IT2BmsMenu.BmsMenu.CreateScreen("RECEIVE", Info(V7), scr)
-        End If
-        recv.Show()
-        TestRoot.Ctl(Of Button)(recv, "Button1").PerformClick()
-        recv.Close()
+        server = TestRoot.ReceiveOrders(root, answer, chain, USR, "R4001,20261215,0001,センター,20261217,0101,本店,20261218,S01,1,4901234567894,りんご,12,100,1200,150", "R4001,20261215,0001,センター,20261217,0101,本店,20261218,S01,2,4901234567900,ぶどう,5,100,500,150",
+                                        "R4002,20261215,0001,センター,20261217,0102,二号店,20261218,S01,1,4901234567917,なし,3,100,300,150")
     End Sub
 
     Private Shared Function Col(ByVal t As DataTable, ByVal name As String) As String()

@@ -512,13 +512,14 @@ Public Class ShipTests
 
     <Fact>
     Public Sub V6NonPackFlowDrawsAndCommitsPackageNumbers()
-        Order(V6, "N1", "T000000007", 4) : Order(V6, "N2", "T000000008", 2)
-        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_BUYER_CD = OL_CHAIN_CD WHERE OL_USER_CD = 'SHPTEST'")
-        TestRoot.Sql(root, "INSERT INTO SELLER_MASTER (SM_CHAIN_CD, SM_USER_CD, SM_SELLER_CD, SM_SELLER_NAME, SM_SELLER_BRANCH) VALUES ('" & V6 & "', 'SHPTEST', 'S01', '卸', '01')")
+        ' データ受信で受けた伝票（発注ファイルに便は無く、便は空）
+        server = TestRoot.ReceiveOrders(root, answer, V6, USR, "T000000007,20261215,0001,本店,20261218,0101,一号店,20261218,S01,1,4901234567894,りんご,4,100,400,150", "T000000008,20261215,0001,本店,20261218,0101,一号店,20261218,S01,1,4901234567900,ぶどう,2,100,200,150")
+        TestRoot.Sql(root, "INSERT INTO SELLER_MASTER (SM_CHAIN_CD, SM_USER_CD, SM_SELLER_CD, SM_SELLER_NAME) VALUES ('" & V6 & "', 'SHPTEST', 'S01', '卸')")
         UserSetting(root, USR, V6, "<USER_SHIP_CONDITION>1</USER_SHIP_CONDITION>")
         Dim captions As New List(Of String)
         answer.Steps("FrmNonPackPreFixation") = Sub(f)
                                              Ctl(Of ComboBox)(f, "cboDirectDelv").SelectedIndex = 0
+                                             If answer.Unexpected.Any Then f.Close() : Return   ' 直納先で画面の作成に失敗した（便の項目が無い）
                                              Ctl(Of ComboBox)(f, "cboFinalDelv").SelectedIndex = 0
                                              Ctl(Of CheckBox)(f, "chkColA1").Checked = True
                                              Ctl(Of Button)(f, "btnPackingAdd").PerformClick()
