@@ -179,10 +179,10 @@ Namespace IT2InOutCtl
         Public Function getInputType(ByVal dr As DataRow) As Integer
             Return Col2Int(dr, "INPUT_TYPE")
         End Function
+        ''' <summary>固定値。FIXED_VALUE の無い項目は NULL、空の FIXED_VALUE は空文字</summary>
         Public Function getFixedValue(ByVal dr As DataRow) As Object
-            Dim s As String = Col2Str(dr, "FIXED_VALUE")
-            If s = String.Empty Then Return DBNull.Value
-            Return s
+            If Not dr.Table.Columns.Contains("FIXED_VALUE") Then Return DBNull.Value
+            Return dr("FIXED_VALUE")
         End Function
         Public Function getItemMust(ByVal dr As DataRow) As Integer
             Return Col2Int(dr, "ITEM_MUST")

@@ -211,13 +211,17 @@ Public Class ShipTests
 
     <Fact>
     Public Sub PackingSendBuildsThePacFileFromThePackages()
-        StartServer()
+        ' データ受信で受けた伝票（発注ファイルに請求先・発注者・GLN は無い）を、梱包ファイル入力で梱包して送る
+        server = TestRoot.ReceiveOrders(root, answer, V7, USR, "R5001,20261215,0001,センター,20261217,0101,本店,20261218,S01,1,4901234567894,りんご,12,100,1200,150", "R5001,20261215,0001,センター,20261217,0101,本店,20261218,S01,2,4901234567900,ぶどう,6,100,600,150",
+                                        "R5002,20261215,0001,センター,20261217,0102,二号店,20261218,S01,1,4901234567917,なし,3,100,300,150")
         UserSetting(root, USR, V7, "<USER_SHIPTYPE>2</USER_SHIPTYPE>")
-        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW(), OL_CLAIM_CD = 'C1', OL_CLAIM_GLN = '0', OL_SELLER_GLN = '0', OL_BUYER_CD = 'B1', OL_BUYER_GLN = '0', OL_FINL_DELV_GLN = '0' WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1'")
-        TestRoot.Sql(root, "INSERT INTO PACKING_INFO (PI_CHAIN_CD, PI_USER_CD, PI_PACKING_MGR_NO, PI_PACKAGE_NUMBER, PI_SHIP_DATE, PI_PACKING_SUM) VALUES ('" & V7 & "', 'SHPTEST', '102', 'PK0001', '2026-12-17', 1)")
-        For Each l As Integer In {1, 2}
-            TestRoot.Sql(root, "INSERT INTO PACKING_DETAIL_RELATION (PR_CHAIN_CD, PR_USER_CD, PR_PI_PACKING_MGR_NO, PR_OL_INDEX, PR_OD_INDEX_CHILD, PR_PACKING_SEQ, PR_QUANT) VALUES ('" & V7 & "', 'SHPTEST', '102', 'I1', '" & l & "', '" & l & "', 6)")
-        Next
+        Dim p As New FrmV7PackingDataInput(New clsShareInfo(root, V7, USR))
+        p.Show()
+        Ctl(Of TextBox)(p, "txtInFile").Text = Csv("20261217,PK01,R5001,1,12,", "20261217,PK02,R5001,2,6,", "20261217,PK02,R5002,1,3,")
+        answer.Button = 1
+        Ctl(Of Button)(p, "Button1").PerformClick()
+        p.Close()
+        answer.Button = 0
         Dim f As New FrmV7ShipTrans(New clsShareInfo(root, V7, USR))
         f.Show()
         Ctl(Of Button)(f, "btnTrans").PerformClick()
@@ -225,8 +229,8 @@ Public Class ShipTests
         Assert.Contains("送信が完了しました", said)
         Dim kinds() As String = Sent("PAC", "PackingTrans.dat").Select(Function(s) s.Split(","c)(0).Trim(""""c)).ToArray
         Assert.Equal("H,A,B", String.Join(",", kinds.Take(3)))
-        Assert.Contains("C", kinds) : Assert.Contains("D", kinds)
-        Assert.Equal("1", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
+        Assert.Equal("C3,D3", "C" & kinds.Count(Function(k) k = "C") & ",D" & kinds.Count(Function(k) k = "D"))
+        Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
     End Sub
 
     <Fact>
