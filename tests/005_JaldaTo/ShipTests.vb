@@ -54,18 +54,8 @@ Public Class ShipTests
 
     ' データ受信（BMS対応メニューの受信画面の [受信]）で EDI サーバー代替の発注を受ける：7101 は 10 × 原単価 100・売単価 150 と 4 × 100・200、7102 は 3 × 100・130
     Private Sub Receive()
-        StartServer()
-        Dim file As String = Path.Combine(edi, "outbox", "ORD", "ORD_S.csv")
-        Directory.CreateDirectory(Path.GetDirectoryName(file))
-        IO.File.WriteAllLines(file, {"7101,20261215,0001,センター,20261217,0101,本店,20261218,S01,1,4901234567894,りんご,10,100,1000,150", "7101,20261215,0001,センター,20261217,0101,本店,20261218,S01,2,4901234567900,ぶどう,4,100,400,200",
-                                     "7102,20261215,0001,センター,20261217,0102,二号店,20261218,S01,1,4901234567917,なし,3,100,300,130"}, Encoding.GetEncoding("shift_jis"))
-        answer.Steps("FrmV7Result") = Sub(r) TestRoot.Press(r, "ToolBar1", 0)
-        Dim info As New clsShareInfo(root, V7, USR), scr As New IT2ScreenCtl.clsScreenCtl(info.DBECTL, V7, USR)
-        scr.initScreen(Path.Combine(info.DIR_CHAIN_XML, "DISP_FrmMenuV7.xml"))
-        Using recv As Form = IT2BmsMenu.BmsMenu.CreateScreen("RECEIVE", info, scr)
-            recv.Show()
-            Ctl(Of Button)(recv, "Button1").PerformClick()
-        End Using
+        server = TestRoot.ReceiveOrders(root, answer, V7, USR, "7101,20261215,0001,センター,20261217,0101,本店,20261218,S01,1,4901234567894,りんご,10,100,1000,150", "7101,20261215,0001,センター,20261217,0101,本店,20261218,S01,2,4901234567900,ぶどう,4,100,400,200",
+                                        "7102,20261215,0001,センター,20261217,0102,二号店,20261218,S01,1,4901234567917,なし,3,100,300,130")
         said.Clear()
     End Sub
 
