@@ -79,6 +79,7 @@ Public Class ShipTests
         ' 出荷金額は 出荷数量 × 単価（出荷原単価は受信では空：発注の原単価）、伝票の合計は明細の合計。出荷送信もその金額を送る
         Assert.Equal("1:8.000:800:1200,2:4.000:400:800 / 12:1200:2000", Shipped("7101"))
         Assert.Equal("1:2.000:200:260 / 2:200:260", Shipped("7102"))
+        Assert.Equal("8.000,4.000,2.000", Scalar(root, "SELECT GROUP_CONCAT(OD_SHIP_UNIT_QUANT ORDER BY OD_TRADE_NUMBER, OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_TRADE_NUMBER LIKE '710_'"))
         TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW() WHERE OL_USER_CD = 'SHPTEST' AND OL_TRADE_NUMBER LIKE '710_'")
         Dim t As New FrmV7ShipTrans(New clsShareInfo(root, V7, USR))
         t.Show()
