@@ -252,6 +252,26 @@ Namespace IT2CommonLib
             End Try
         End Sub
 
+        ' Windows は入力部を消すと選択も外す (SelectedIndexChanged は起こさない)。Mono は選択を残し、同じ項目を
+        ' 選び直しても入力部が空のままの SelectedIndexChanged しか起きない: ここで黙って外す
+        Private m_Deselecting As Boolean
+        Public Overrides Property Text As String
+            Get
+                Return MyBase.Text
+            End Get
+            Set(ByVal value As String)
+                MyBase.Text = value
+                If value <> "" OrElse Me.SelectedIndex < 0 OrElse Me.DropDownStyle = ComboBoxStyle.DropDownList OrElse Me.FindStringExact("") >= 0 Then Exit Property
+                m_Deselecting = True
+                Me.SelectedIndex = -1
+                m_Deselecting = False
+            End Set
+        End Property
+
+        Protected Overrides Sub OnSelectedIndexChanged(ByVal e As EventArgs)
+            If Not m_Deselecting Then MyBase.OnSelectedIndexChanged(e)
+        End Sub
+
         Protected Overrides Sub OnKeyPress(ByVal e As KeyPressEventArgs)
             m_Typed = False
             If Not Char.IsControl(e.KeyChar) AndAlso Me.DropDownStyle <> ComboBoxStyle.DropDownList Then

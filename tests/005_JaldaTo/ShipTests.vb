@@ -547,7 +547,7 @@ Public Class ShipTests
     <Fact>
     Public Sub V6NonPackFlowDrawsAndCommitsPackageNumbers()
         ' データ受信で受けた伝票（発注ファイルに便は無く、便は空）
-        server = TestRoot.ReceiveOrders(root, answer, V6, USR, "T000000007,20261215,0001,本店,20261218,0101,一号店,20261218,S01,1,4901234567894,りんご,4,100,400,150", "T000000008,20261215,0001,本店,20261218,0101,一号店,20261218,S01,1,4901234567900,ぶどう,2,100,200,150")
+        server = TestRoot.ReceiveOrders(root, answer, V6, USR, "T000000007,20261215,0001,本店,20261218,0101,一号店,20261218,S01,1,4901234567894,りんご,4,100,400,150", "T000000008,20261215,0001,本店,20261218,0102,二号店,20261218,S01,1,4901234567900,ぶどう,2,100,200,150", "T000000009,20261215,0001,本店,20261218,0101,一号店,20261218,S01,1,4901234567900,ぶどう,1,100,100,150")
         TestRoot.Sql(root, "INSERT INTO SELLER_MASTER (SM_CHAIN_CD, SM_USER_CD, SM_SELLER_CD, SM_SELLER_NAME) VALUES ('" & V6 & "', 'SHPTEST', 'S01', '卸')")
         UserSetting(root, USR, V6, "<USER_SHIP_CONDITION>1</USER_SHIP_CONDITION>")
         Dim captions As New List(Of String)
@@ -555,6 +555,17 @@ Public Class ShipTests
                                              Ctl(Of ComboBox)(f, "cboDirectDelv").SelectedIndex = 0
                                              If answer.Unexpected.Any Then f.Close() : Return   ' 直納先で画面の作成に失敗した（便の項目が無い）
                                              Ctl(Of ComboBox)(f, "cboFinalDelv").SelectedIndex = 0
+                                             Ctl(Of CheckBox)(f, "chkColA1").Checked = True
+                                             Ctl(Of Button)(f, "btnPackingAdd").PerformClick()
+                                             TestRoot.Press(f, "ctlToolBer", 0)
+                                             '同じ直納先をもう一度選び、二つ目の最終納品先を梱包する（仮確定で消えた直納先は選び直せる）
+                                             answer.Steps("FrmNonPackNoCreate") = Sub(n)
+                                                                                       Ctl(Of TextBox)(n, "txtPackageNo").Text = "PK7005"
+                                                                                       Ctl(Of Button)(n, "btnInsert").PerformClick()
+                                                                                       TestRoot.Press(n, "ToolBar2", 0)
+                                                                                   End Sub
+                                             Ctl(Of ComboBox)(f, "cboDirectDelv").SelectedIndex = 0
+                                             Ctl(Of ComboBox)(f, "cboFinalDelv").SelectedIndex = Ctl(Of ComboBox)(f, "cboFinalDelv").FindString("0102")
                                              Ctl(Of CheckBox)(f, "chkColA1").Checked = True
                                              Ctl(Of Button)(f, "btnPackingAdd").PerformClick()
                                              TestRoot.Press(f, "ctlToolBer", 0)
@@ -585,7 +596,7 @@ Public Class ShipTests
         s.Close()
         Assert.Contains("確定しました", said)
         Assert.Equal({"処理日/取引先情報", "対象/梱包情報", "出荷対象"}, captions.ToArray)
-        Assert.Equal("T000000007:PK7001,T000000007:PK7003", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OL_TRADE_NUMBER, ':', NP_PACKAGE_NO) ORDER BY NP_PACKAGE_NO) FROM ORDERSHIP_LIST INNER JOIN NONPACK_INFO ON NP_PACKING_INDEX = OL_PACKING_INDEX AND NP_USER_CD = OL_USER_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
+        Assert.Equal("T000000007:PK7001,T000000007:PK7003,T000000008:PK7005", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OL_TRADE_NUMBER, ':', NP_PACKAGE_NO) ORDER BY NP_PACKAGE_NO) FROM ORDERSHIP_LIST INNER JOIN NONPACK_INFO ON NP_PACKING_INDEX = OL_PACKING_INDEX AND NP_USER_CD = OL_USER_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
     End Sub
 
 End Class
