@@ -268,6 +268,18 @@ Namespace IT2CommonLib
             End Set
         End Property
 
+        ' Windows は選択で入った文字を選択状態にするので、SelectedText はそれを置き換える。Mono は何も選択せず、
+        ' 文字は元の文字の横に入る: 選択で入ったままの文字はここで選択してから置き換える
+        Public Shadows Property SelectedText As String
+            Get
+                Return MyBase.SelectedText
+            End Get
+            Set(ByVal value As String)
+                If Me.SelectionLength = 0 AndAlso Me.SelectedIndex >= 0 AndAlso Me.Text = Me.GetItemText(Me.SelectedItem) Then Me.SelectAll()
+                MyBase.SelectedText = value
+            End Set
+        End Property
+
         Protected Overrides Sub OnSelectedIndexChanged(ByVal e As EventArgs)
             If Not m_Deselecting Then MyBase.OnSelectedIndexChanged(e)
         End Sub

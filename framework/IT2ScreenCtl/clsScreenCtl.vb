@@ -691,7 +691,8 @@ Namespace IT2ScreenCtl
                     Dim it As String = CStr(cb.Items(i))
                     If it = s OrElse it.StartsWith(s & splitOf(cb)) Then idx = i : Exit For
                 Next
-                If idx >= 0 Then cb.SelectedIndex = idx Else cb.SelectedIndex = -1 : cb.Text = s
+                '項目は表示も項目のものにする (同じ項目が選ばれたままなら、Mono は書き換えられた表示を残す)
+                If idx >= 0 Then cb.SelectedIndex = idx : cb.Text = CStr(cb.Items(idx)) Else cb.SelectedIndex = -1 : cb.Text = s
             Else
                 c.Text = s
             End If

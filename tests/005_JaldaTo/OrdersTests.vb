@@ -491,20 +491,24 @@ Public Class OrdersTests
         Assert.Equal({"保存が完了しました"}, answer.Said.ToArray)
         Assert.Equal("0000000701//0/0/0", Ctl(Of ComboBox)(f, "cboKeyNo").Text & "/" & Ctl(Of ComboBox)(f, "cboDetailA1").Text & "/" & totals())
         TestRoot.Press(f, "toolbtnCancel", 0)
-        ' 変更: その伝票の2行と、その計が出て、直した数量で保存される
+        ' 変更: その伝票の2行と、その計と欠品区分が出て、直した数量で保存される
+        Dim shortage As Func(Of String) = Function() Ctl(Of ComboBox)(f, "cboDetailS1").Text & "/" & Ctl(Of ComboBox)(f, "cboDetailS2").Text
         Ctl(Of ComboBox)(f, "cboKeyNo").Text = "0000000700"
         TestRoot.Press(f, "ToolBar1", 1)
         Assert.Equal("4901000000011/4901000000012/", Ctl(Of ComboBox)(f, "cboDetailA1").Text.Split(":"c)(0) & "/" & Ctl(Of ComboBox)(f, "cboDetailA2").Text.Split(":"c)(0) & "/" & Ctl(Of ComboBox)(f, "cboDetailA3").Text)
         Assert.Equal("11/1600/2400", totals())
-        ' 出荷数量は消してから打ち直す（空の間は 0 として明細に入る）
+        Assert.Equal("00/00", shortage())
+        ' 出荷数量は消してから打ち直す（空の間は 0 として明細に入る）。1行目は欠品区分 01
         For Each t As String In {"", "4"}
             Ctl(Of TextBox)(f, "txtDetailL1").Text = t
         Next
+        Ctl(Of ComboBox)(f, "cboDetailS1").SelectedIndex = 1
         TestRoot.Press(f, "toolbtnRec", 0)
-        Assert.Equal("2/9/1400/01:4.000,02:5.000", Scalar(root, "SELECT CONCAT_WS('/', COUNT(*), MAX(OL_SHIP_QUANT_TOTAL), MAX(OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL), GROUP_CONCAT(OD_LINE_NO, ':', OD_SHIP_QUANT ORDER BY OD_LINE_NO))" & SLIP))
-        ' 取消: 入れた値が画面から消える
+        Assert.Equal("2/9/1400/01:4.000:01,02:5.000:00", Scalar(root, "SELECT CONCAT_WS('/', COUNT(*), MAX(OL_SHIP_QUANT_TOTAL), MAX(OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL), GROUP_CONCAT(OD_LINE_NO, ':', OD_SHIP_QUANT, ':', OD_STOCKOUT_CD ORDER BY OD_LINE_NO))" & SLIP))
+        ' 取消: 入れた値が画面から消える（もう一度の変更でも欠品区分はそのまま）
         Ctl(Of ComboBox)(f, "cboKeyNo").Text = "0000000700"
         TestRoot.Press(f, "ToolBar1", 1)
+        Assert.Equal("01/00", shortage())
         TestRoot.Press(f, "toolbtnCancel", 0)
         Assert.Equal("/False/", Ctl(Of ComboBox)(f, "cboKeyNo").Text & "/" & Ctl(Of TextBox)(f, "txtDetailL1").Visible & "/" & Ctl(Of TextBox)(f, "txtListColU").Text)
         ' 商品訂正: 1行目の商品を欠品にしても、2行目はそのまま
