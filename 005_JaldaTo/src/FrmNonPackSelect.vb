@@ -177,7 +177,7 @@ Public Class FrmNonPackSelect
 
             'コンボボックスの初期フォーカス
             If cboTargetDate.Items.Count <> 0 Then
-                ' Preselects the first date so that a date is always chosen when any exist.
+                ' Selects the first entry, which is blank: the user chooses the date (else 納品日は必須入力です).
                 cboTargetDate.SelectedIndex() = 0
             End If
 

@@ -833,13 +833,13 @@ Namespace IT2ScreenCtl
             End If
         End Sub
 
-        ''' 行の、部品にバインドされた列の値 (重複なし、NULL は空の項目) を項目にする
-        Public Sub setComboBoxItemFromDataRow(ByVal rows() As DataRow, ByVal cbo As IT2CommonLib.IT2EXCcmbBox, ByVal addBlank As Boolean)
+        ''' 行の、部品にバインドされた列の値 (重複なし、NULL は空の項目) を項目にする。先頭は空の項目 (noBlank が True なら無し)
+        Public Sub setComboBoxItemFromDataRow(ByVal rows() As DataRow, ByVal cbo As IT2CommonLib.IT2EXCcmbBox, ByVal noBlank As Boolean)
             Dim b As XElement = findBind("SINGLE", cbo.Name)
             If b Is Nothing Then b = findBind("GROUP", cbo.Name)
             If b Is Nothing Then Exit Sub
             cbo.Items.Clear()
-            If addBlank Then cbo.Items.Add("")
+            If Not noBlank Then cbo.Items.Add("")
             Dim col As String = A(b, "COLUMN"), txt As String = A(b, "TEXT")
             Dim sp As String = splitOf(cbo)
             For Each r As DataRow In If(rows, New DataRow() {})
@@ -854,7 +854,7 @@ Namespace IT2ScreenCtl
         Public Sub setComboBoxItemFromDataRowGroup(ByVal grp As String, ByVal rows() As DataRow)
             For Each cb As IT2CommonLib.IT2EXCcmbBox In whereCombos(grp)
                 Dim keep As String = cb.Text
-                setComboBoxItemFromDataRow(rows, cb, True)
+                setComboBoxItemFromDataRow(rows, cb, False)
                 If cb.Items.Contains(keep) Then cb.Text = keep
             Next
         End Sub

@@ -97,7 +97,7 @@ Public Class InvoicePaymentTests
         File.WriteAllText(Path.Combine(root, "xml", V7, "GN_PayerManage.xml"), "<GENERAL_XML><DATA><KEY1>PAYER_CD</KEY1><VALUE>P01</VALUE></DATA><DATA><KEY1>CLAIM_DAY</KEY1><KEY2>P01</KEY2><VALUE>99</VALUE></DATA></GENERAL_XML>")
         Dim f As New FrmV7InvoiceFixSend(Info(V7))
         f.Show()
-        Ctl(Of ComboBox)(f, "cboWhere1").SelectedIndex = 0
+        Ctl(Of ComboBox)(f, "cboWhere1").SelectedIndex = 1   ' 先頭は空
         Ctl(Of ComboBox)(f, "cboWhere2").SelectedItem = monthEnd.ToString("yyyyMMdd")
         Ctl(Of Button)(f, "btnConfirm").PerformClick()
         Return f

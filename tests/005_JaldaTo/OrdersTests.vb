@@ -503,6 +503,12 @@ Public Class OrdersTests
             Ctl(Of TextBox)(f, "txtDetailL1").Text = t
         Next
         Ctl(Of ComboBox)(f, "cboDetailS1").SelectedIndex = 1
+        ' 3行目に選んだ商品を消すと、行は商品ごと消える
+        Dim a3 As ComboBox = Ctl(Of ComboBox)(f, "cboDetailA3")
+        a3.SelectedIndex = a3.FindString("4901000000012")
+        Assert.Equal("4901000000012:みかんジュース", a3.Text)
+        a3.Text = ""
+        Assert.Equal("", a3.Text)
         TestRoot.Press(f, "toolbtnRec", 0)
         Assert.Equal("2/9/1400/01:4.000:01,02:5.000:00", Scalar(root, "SELECT CONCAT_WS('/', COUNT(*), MAX(OL_SHIP_QUANT_TOTAL), MAX(OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL), GROUP_CONCAT(OD_LINE_NO, ':', OD_SHIP_QUANT, ':', OD_STOCKOUT_CD ORDER BY OD_LINE_NO))" & SLIP))
         ' 取消: 入れた値が画面から消える（もう一度の変更でも欠品区分はそのまま）

@@ -553,9 +553,9 @@ Public Class ShipTests
         UserSetting(root, USR, V6, "<USER_SHIP_CONDITION>1</USER_SHIP_CONDITION>")
         Dim captions As New List(Of String)
         answer.Steps("FrmNonPackPreFixation") = Sub(f)
-                                             Ctl(Of ComboBox)(f, "cboDirectDelv").SelectedIndex = 0
+                                             Ctl(Of ComboBox)(f, "cboDirectDelv").SelectedIndex = 1
                                              If answer.Unexpected.Any Then f.Close() : Return   ' 直納先で画面の作成に失敗した（便の項目が無い）
-                                             Ctl(Of ComboBox)(f, "cboFinalDelv").SelectedIndex = 0
+                                             Ctl(Of ComboBox)(f, "cboFinalDelv").SelectedIndex = 1
                                              Ctl(Of CheckBox)(f, "chkColA1").Checked = True
                                              Ctl(Of Button)(f, "btnPackingAdd").PerformClick()
                                              TestRoot.Press(f, "ctlToolBer", 0)
@@ -565,7 +565,7 @@ Public Class ShipTests
                                                                                        Ctl(Of Button)(n, "btnInsert").PerformClick()
                                                                                        TestRoot.Press(n, "ToolBar2", 0)
                                                                                    End Sub
-                                             Ctl(Of ComboBox)(f, "cboDirectDelv").SelectedIndex = 0
+                                             Ctl(Of ComboBox)(f, "cboDirectDelv").SelectedIndex = 1
                                              Ctl(Of ComboBox)(f, "cboFinalDelv").SelectedIndex = Ctl(Of ComboBox)(f, "cboFinalDelv").FindString("0102")
                                              Ctl(Of CheckBox)(f, "chkColA1").Checked = True
                                              Ctl(Of Button)(f, "btnPackingAdd").PerformClick()
@@ -593,6 +593,7 @@ Public Class ShipTests
         Dim s As New FrmNonPackSelect(New clsShareInfo(root, V6, USR))
         s.Show()
         captions.Add(Ctl(Of GroupBox)(s, "grpProcDate").Text & "/" & Ctl(Of GroupBox)(s, "grpSellerInfo").Text)
+        Ctl(Of ComboBox)(s, "cboTargetDate").SelectedIndex = 1   ' 納品日 (先頭は空)
         Ctl(Of Button)(s, "btnNew").PerformClick()
         s.Close()
         Assert.Contains("確定しました", said)

@@ -359,9 +359,9 @@ Public Class MasterTests
         ClickRow(f, "dgdTrdCd", 0)
         Press(f, "tbbCommit")
         Assert.Equal(USR & ",100001,卸A,200001|" & USR & ",100001,卸A,200002|" & USR & ",100002,卸B,200003", Sellers())
-        '開き直すと両方の請求取引先コードがあり、変更は取引先の行ごと書き直す
+        '開き直すと (先頭の空に続いて) 両方の請求取引先コードがあり、変更は取引先の行ごと書き直す
         f = MenuV6("FrmSellerMaster")
-        Assert.Equal(2, CType(C(f, "cmbClaimCd"), ComboBox).Items.Count)
+        Assert.Equal(3, CType(C(f, "cmbClaimCd"), ComboBox).Items.Count)
         Type(f, "cmbClaimCd", "100001")
         Press(f, "tbbUpdate")
         Assert.Equal(2, CType(CType(C(f, "dgdTrdCd"), DataGrid).DataSource, DataSet).Tables(0).Rows.Count)
