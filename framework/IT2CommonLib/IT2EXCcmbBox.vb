@@ -6,7 +6,7 @@ Namespace IT2CommonLib
     ' 「コード：名称」形式の項目を扱うコンボボックス
     '   TextMode        : 0=コード＋名称 1=名称のみ 2=コードのみ
     '   SplitMode       : 0=分離なし 1=コード＋SplitChr＋名称
-    '   PressSearchMode : 0=検索なし 1=キー入力で前方一致の項目を選択
+    '   PressSearchMode : 0=検索なし 1=キー入力が項目かそのコードと揃ったら選択
     Public Class IT2EXCcmbBox
         Inherits ComboBox
 
@@ -296,12 +296,14 @@ Namespace IT2CommonLib
             MyBase.OnKeyPress(e)
         End Sub
 
-        ' キー入力検索 : 入力した文字で始まる最初の項目を選び、補った部分を選択状態にする
+        ' キー入力検索 : 入力した文字が項目かそのコードと揃ったら、その項目を選び、補った部分を選択状態にする
+        ' (打ちかけの文字で前方一致の項目を選ぶと、画面は SelectedIndexChanged でそれが選ばれたものとする)
         Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
             If m_Typed AndAlso PressSearchMode = SEARCH_ON AndAlso Me.DropDownStyle <> ComboBoxStyle.DropDownList Then
                 m_Typed = False
                 Dim typed As String = Me.Text
-                Dim idx As Integer = If(typed = "", -1, Me.FindString(typed))
+                Dim idx As Integer = If(typed = "", -1, Me.FindStringExact(typed))
+                If idx < 0 AndAlso typed <> "" Then idx = Me.FindString(typed & SplitChr)
                 If idx >= 0 AndAlso idx <> Me.SelectedIndex Then
                     Me.SelectedIndex = idx
                     Me.SelectionStart = typed.Length

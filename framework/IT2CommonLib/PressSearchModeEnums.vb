@@ -1,6 +1,6 @@
 Namespace IT2CommonLib
 
-    ' PressSearchMode の値 : 0=検索なし 1=キー入力で前方一致の項目を選択
+    ' PressSearchMode の値 : 0=検索なし 1=キー入力が項目かそのコードと揃ったら選択
     Public Enum IComboPressSearchMode
         StringSearch = 0
     End Enum

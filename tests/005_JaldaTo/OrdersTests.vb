@@ -503,9 +503,13 @@ Public Class OrdersTests
             Ctl(Of TextBox)(f, "txtDetailL1").Text = t
         Next
         Ctl(Of ComboBox)(f, "cboDetailS1").SelectedIndex = 1
-        ' 3行目に選んだ商品を消すと、行は商品ごと消える
+        ' 3行目に商品コードを打つ: 打ちかけでは選ばれず、打ち終えるとその商品になる。それを消すと行は商品ごと消える
         Dim a3 As ComboBox = Ctl(Of ComboBox)(f, "cboDetailA3")
-        a3.SelectedIndex = a3.FindString("4901000000012")
+        For i As Integer = 1 To 13
+            TestRoot.Fire(a3, "OnKeyPress", New KeyPressEventArgs("4901000000012"(i - 1)))
+            a3.Text = "4901000000012".Substring(0, i)
+            If i = 1 Then Assert.Equal("4", a3.Text)
+        Next
         Assert.Equal("4901000000012:みかんジュース", a3.Text)
         a3.Text = ""
         Assert.Equal("", a3.Text)
