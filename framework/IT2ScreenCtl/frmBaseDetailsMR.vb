@@ -332,10 +332,10 @@ Namespace IT2ScreenCtl
             Return MsgBox("編集中です。編集中の情報を破棄してもよろしいですか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, Me.Text) = MsgBoxResult.Yes
         End Function
 
-        ''' 前(0)/次(1)の伝票へ
+        ''' 前(0)/次(1)の伝票へ（先頭は空の項目：前へは 1 番目より前へ行かない）
         Protected Sub MoveData(ByVal direction As Integer)
-            Dim i As Integer = cboKeyNo.SelectedIndex + If(direction = 0, -1, 1)
-            If i >= 0 AndAlso i < cboKeyNo.Items.Count Then cboKeyNo.SelectedIndex = i
+            Dim i As Integer = Math.Max(cboKeyNo.SelectedIndex, 0) + If(direction = 0, -1, 1)
+            If i >= 1 AndAlso i < cboKeyNo.Items.Count Then cboKeyNo.SelectedIndex = i
         End Sub
 
         Private Sub toolbtnB_ButtonClick(ByVal sender As Object, ByVal e As ToolBarButtonClickEventArgs) Handles toolbtnB.ButtonClick
@@ -345,7 +345,7 @@ Namespace IT2ScreenCtl
         Protected Sub setBackNextButton()
             setBackNextButtonEnabled(cboKeyNo.Items.Count > 0)
             If toolbtnB.Buttons.Count >= 2 Then
-                toolbtnB.Buttons(0).Enabled = cboKeyNo.SelectedIndex > 0
+                toolbtnB.Buttons(0).Enabled = cboKeyNo.SelectedIndex > 1
                 toolbtnB.Buttons(1).Enabled = cboKeyNo.SelectedIndex < cboKeyNo.Items.Count - 1
             End If
         End Sub
