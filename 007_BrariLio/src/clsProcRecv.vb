@@ -342,6 +342,7 @@ Public Class clsProcRecv
 
                     '入力処理クラス実行
                     Dim InputCtl As clsInputProcMain = New clsInputProcMain(Info.DBECTL, Info.CHAIN_CODE, Info.USER_CODE, Info.DIR_CHAIN_XML, Info.HISTORY_OBJECT)
+                    InputCtl.Info = Info
 
                     ' Here a skipped file gets the overall communication error message. The V7
                     ' branch leaves it unset.

@@ -12,6 +12,8 @@ Namespace IT2InOutCtl
         Protected ReadOnly DBECTL As IT2DBEngine.clsDBEngineCtl
         Protected ReadOnly chainCode, userCode, dirXml As String
         Protected ReadOnly history As IT2History.clsRegistHistory
+        ''' <summary>チェーンの計算区分と最大値（定義が伝票の出荷合計の列 HEADER_QUANT_TOTAL 等を持つ取込で使う）</summary>
+        Public Info As IT2ShareInfo.clsShareInfo
 
         Public ErrMsg As String = String.Empty
         Public errParentCount, errChildCount As Integer
@@ -285,6 +287,48 @@ Namespace IT2InOutCtl
                         insertChildCount += 1
                     End If
                 End If
+            Next
+            If ixml.Basic("HEADER_QUANT_TOTAL") <> String.Empty Then ShipTotals(ixml, eng, pTable, pIndexCol, cTable, cParentCol, cLineCol, parents.Values.Distinct)
+        End Sub
+
+        ''' <summary>
+        ''' 取り込んだ伝票の出荷金額と合計（列名は定義の BASIC_INFO、梱包取込 FrmV7PackingDataInput の HEADER_*・DETAIL_* と同じ名）：
+        ''' 伝票の明細ごとに出荷原価・売価金額 = 出荷数量 × 単価（DETAIL_ORIGNL_PRICE / DETAIL_SELL_PRICE）、税額は原価金額から、
+        ''' DETAIL_SHIP_ORDER_UNIT（入数）があれば出荷単位数 = 出荷数量 ÷ 入数の切り上げ（入数が無ければ 0）。
+        ''' 伝票の出荷数量・単位数・原価・売価・税の合計は明細の合計（訂正画面の AutoCalcTotalProc と同じ）
+        ''' </summary>
+        Private Sub ShipTotals(ByVal ixml As clsInputXml, ByVal eng As IT2DBEngine.clsBaseEngine, ByVal pTable As String, ByVal pIndexCol As String,
+                               ByVal cTable As String, ByVal cParentCol As String, ByVal cLineCol As String, ByVal indexes As IEnumerable(Of Object))
+            Dim calc As New IT2CommonLib.ClsFuncCalculation
+            Dim n As Func(Of DataRow, String, Decimal) = Function(r, k) If(ixml.Basic(k) = String.Empty OrElse IsDBNull(r(ixml.Basic(k))), 0D, CDec(r(ixml.Basic(k))))
+            For Each idx As Object In indexes
+                Dim head As DataRow = Find(eng, pTable, New ArrayList From {pIndexCol}, New Dictionary(Of String, Object) From {{pIndexCol, idx}})
+                Dim taxType As String = head(ixml.Basic("HEADER_TAXTYPE")) & "", taxRate As Decimal = n(head, "HEADER_TAX_RATE")
+                Dim where As IT2CommonLib.IT2EXHashTable = CodeWhere(eng, cTable, Nothing)
+                where.Add(cParentCol, idx)
+                Dim ds As New DataSet
+                If Not eng.getDataDataSet(ds, cTable, "SELECT * FROM " & cTable & New IT2DBEngine.clsSQLEdit().makeSQLWhere(where, "")) Then Throw New IT2InOutException(eng.ERR_MSG)
+                Dim t(4) As Decimal
+                For Each r As DataRow In ds.Tables(0).Rows
+                    Dim q As Decimal = n(r, "DETAIL_SHIP_QUANT"), unit As Decimal = n(r, "DETAIL_SHIP_UNIT_QUANT")
+                    Dim cost As Decimal = calc.GetMoneyOfCost(q, n(r, "DETAIL_ORIGNL_PRICE"), Info.CHAIN_CAL_ORIGNL_PRICE, Info.MAX_AMOUNT_ORIGNL_PRICE)
+                    Dim sell As Decimal = calc.GetMoneyOfSalePrice(q, n(r, "DETAIL_SELL_PRICE"), Info.CHAIN_CAL_SELL_PRICE, Info.MAX_AMOUNT_SELL_PRICE)
+                    Dim tax As Decimal = calc.GetShipmentAmountOfTax(cost, taxType, taxRate, CDec(Info.CHAIN_TAX_RATE), Info.CHAIN_DECIMAL_TAX_CALC, Info.MAX_ITEM_TAX)
+                    If ixml.Basic("DETAIL_SHIP_ORDER_UNIT") <> String.Empty Then unit = If(n(r, "DETAIL_SHIP_ORDER_UNIT") = 0D, 0D, calc.VerificationMaxValue(Math.Ceiling(q / n(r, "DETAIL_SHIP_ORDER_UNIT")), Info.MAX_UNIT_QUANT))
+                    Dim lineSet As New Dictionary(Of String, Object) From {{cParentCol, idx}, {cLineCol, r(cLineCol)}, {ixml.Basic("DETAIL_SA_ORG_PRICE"), cost}, {ixml.Basic("DETAIL_SA_SELL_PRICE"), sell}, {ixml.Basic("DETAIL_SHIP_TAX"), tax}, {ixml.Basic("DETAIL_SHIP_UNIT_QUANT"), unit}}
+                    Update(ixml, eng, cTable, {cParentCol, cLineCol}, lineSet, New ArrayList, New ArrayList, Nothing, "CHILD_UPDATE_SQL_ID")
+                    t(0) += q : t(1) += unit : t(2) += cost : t(3) += sell : t(4) += tax
+                Next
+                Select Case Info.CHAIN_CAL_QUANT_TOTAL
+                    Case 1 : t(0) = Math.Floor(t(0))
+                    Case 2 : t(0) = Math.Ceiling(t(0))
+                    Case Else : t(0) = Math.Round(t(0), MidpointRounding.AwayFromZero)
+                End Select
+                Dim headSet As New Dictionary(Of String, Object) From {{pIndexCol, idx}, {ixml.Basic("HEADER_QUANT_TOTAL"), calc.VerificationMaxValue(t(0), Info.MAX_QUANT_TOTAL)},
+                    {ixml.Basic("HEADER_UNITQUANT_TOTAL"), calc.VerificationMaxValue(t(1), Info.MAX_ORDERUNIT_QUANT_TOTAL)}, {ixml.Basic("HEADER_ORIGNL_PRICE_TOTAL"), calc.VerificationMaxValue(t(2), Info.MAX_AMOUNT_ORIGNL_PRICE_TOTAL)},
+                    {ixml.Basic("HEADER_SELL_PRICE_TOTAL"), calc.VerificationMaxValue(t(3), Info.MAX_AMOUNT_SELL_PRICE_TOTAL)},
+                    {ixml.Basic("HEADER_SHIP_TAX_TOTAL"), calc.GetShipmentAmountOfTaxTotal(t(2), t(4), taxType, taxRate, CDec(Info.CHAIN_TAX_RATE), Info.CHAIN_DECIMAL_TAXSUM_CALC, Info.MAX_TAX_TOTAL)}}
+                Update(ixml, eng, pTable, {pIndexCol}, headSet, New ArrayList, New ArrayList, Nothing, "PARENT_UPDATE_SQL_ID")
             Next
         End Sub
 

@@ -10,6 +10,7 @@ Namespace IT2InOutCtl
 
         Public Sub New(ByVal paraInfo As IT2ShareInfo.clsShareInfo)
             MyBase.New(paraInfo.DBECTL, paraInfo.CHAIN_CODE, paraInfo.USER_CODE, paraInfo.DIR_CHAIN_XML, paraInfo.HISTORY_OBJECT)
+            Info = paraInfo
         End Sub
     End Class
 End Namespace

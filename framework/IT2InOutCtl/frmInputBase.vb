@@ -122,7 +122,7 @@ Namespace IT2InOutCtl
                 End If
                 Me.Enabled = False
                 disp = clsThreadDisplay.StartFor(info)
-                InputMain = New clsInputProcMain(info.DBECTL, info.CHAIN_CODE, info.USER_CODE, info.DIR_CHAIN_XML, info.HISTORY_OBJECT)
+                InputMain = New clsInputProcMain(info.DBECTL, info.CHAIN_CODE, info.USER_CODE, info.DIR_CHAIN_XML, info.HISTORY_OBJECT) With {.Info = info}
                 Dim ok As Boolean = InputMain.DataInput(DataID, def, file, InputType = 2)
                 clsThreadDisplay.EndFor(info, disp)
                 disp = Nothing

@@ -67,6 +67,8 @@ Public Class ShipTests
     <Fact>
     Public Sub ShipmentFileInputUpdatesTheMatchingOrderLines()
         Receive()
+        ' 受信した伝票：出荷金額は 出荷数量 × 出荷単価、伝票の出荷合計は明細の合計
+        Assert.Equal("1:3.000:300:390 / 3:300:390", Shipped("7102"))
         answer.Expected.Add("ファイル入力が完了しました")   ' 件数の一覧に「エラー件数」がある
         Dim f As New FrmV7ShipmentDataInput(New clsShareInfo(root, V7, USR))
         f.Show()
