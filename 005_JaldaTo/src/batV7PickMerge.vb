@@ -423,6 +423,9 @@ Public Class batV7PickMerge
             If UpdateOrderShipDetailTable(PickDetailIndex, ShipDetailIndex) = False Then
               Return False
             End If
+            ' 写した出荷数量から明細の出荷金額・単位数と伝票の出荷合計（出荷確定ファイル入力の定義の列）
+            Dim shipTotal As New IT2InOutCtl.clsV7InputProcMain(info)
+            shipTotal.ShipTotals(System.IO.Path.Combine(info.DIR_CHAIN_XML, "SHI_IN_DEF.xml"), BaseEngine, {ShipDetailIndex})
           End If
         End If
       Next

@@ -288,7 +288,14 @@ Namespace IT2InOutCtl
                     End If
                 End If
             Next
-            If ixml.Basic("HEADER_QUANT_TOTAL") <> String.Empty Then ShipTotals(ixml, eng, pTable, pIndexCol, cTable, cParentCol, cLineCol, parents.Values.Distinct)
+            ShipTotals(ixml, eng, parents.Values.Distinct)
+        End Sub
+
+        ''' <summary>索引 indexes の伝票の出荷金額と合計を定義 defFile の列名で計算する（集計表マージが出荷数量を写した伝票に）</summary>
+        Public Sub ShipTotals(ByVal defFile As String, ByVal eng As IT2DBEngine.clsBaseEngine, ByVal indexes As IEnumerable(Of Object))
+            Dim ixml As New clsInputXml(defFile)
+            If Not ixml.initInputXml() Then Throw New IT2InOutException("入力定義情報がありませんでした" & vbCrLf & defFile)
+            ShipTotals(ixml, eng, indexes)
         End Sub
 
         ''' <summary>
@@ -297,8 +304,10 @@ Namespace IT2InOutCtl
         ''' DETAIL_SHIP_ORDER_UNIT（入数）があれば出荷単位数 = 出荷数量 ÷ 入数の切り上げ（入数が無ければ 0）。
         ''' 伝票の出荷数量・単位数・原価・売価・税の合計は明細の合計（訂正画面の AutoCalcTotalProc と同じ）
         ''' </summary>
-        Private Sub ShipTotals(ByVal ixml As clsInputXml, ByVal eng As IT2DBEngine.clsBaseEngine, ByVal pTable As String, ByVal pIndexCol As String,
-                               ByVal cTable As String, ByVal cParentCol As String, ByVal cLineCol As String, ByVal indexes As IEnumerable(Of Object))
+        Private Sub ShipTotals(ByVal ixml As clsInputXml, ByVal eng As IT2DBEngine.clsBaseEngine, ByVal indexes As IEnumerable(Of Object))
+            If ixml.Basic("HEADER_QUANT_TOTAL") = String.Empty Then Return
+            Dim pTable As String = ixml.getParentTable, cTable As String = ixml.getChildTable, cParentCol As String = ixml.getChildSEQcol, cLineCol As String = ixml.getChildSEQChildCol
+            Dim pIndexCol As String = If(ixml.getParentSEQCol <> String.Empty, ixml.getParentSEQCol, KeyCols(ixml.getParentKey).First)
             Dim calc As New IT2CommonLib.ClsFuncCalculation
             Dim n As Func(Of DataRow, String, Decimal) = Function(r, k) If(ixml.Basic(k) = String.Empty OrElse IsDBNull(r(ixml.Basic(k))), 0D, CDec(r(ixml.Basic(k))))
             For Each idx As Object In indexes

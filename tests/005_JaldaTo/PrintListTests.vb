@@ -153,7 +153,17 @@ Public Class PrintListTests
         Assert.Equal({"T1", "T2"}, Col(Preview(New frmPrintOutDelvList(Info(V6)), 1), "OL_TRADE_NUMBER"))
         Assert.Equal(2, Preview(New frmPrintOutProof(Info(V6)), 1).Rows.Count)
         Receive(V6)   ' 受信した発注の商品は、それぞれの行に立つ
-        Assert.Equal({"りんご", "りんご", "ぶどう", "なし"}, Col(Preview(New frmPrintOutOrderPick(Info(V6)), 2), "OD_ITEM_NAME"))
+        ' 出荷確定ファイル入力で R4002 のなしを 3 のうち 2 出荷：出荷単位数は 出荷数量 ÷ 入数 1 で 2
+        answer.Expected.Add("ファイル入力が完了しました")   ' 件数の一覧に「エラー件数」がある
+        Dim csv As String = Path.Combine(root, "wk", "ship.csv")
+        File.WriteAllLines(csv, {"R4002,1,2,1,"}, System.Text.Encoding.GetEncoding("shift_jis"))
+        Dim f As New frmShipmentDataInput(Info(V6))
+        f.Show()
+        TestRoot.Ctl(Of TextBox)(f, "txtInFile").Text = csv
+        TestRoot.Ctl(Of Button)(f, "Button1").PerformClick()
+        f.Close()
+        Dim t = Preview(New frmPrintOutOrderPick(Info(V6)), 2)
+        Assert.Equal({"りんご", "りんご", "ぶどう", "なし 2.000"}, t.Rows.Cast(Of DataRow).Select(Function(r) r("OD_ITEM_NAME") & If(r("OD_ITEM_NAME").Equals("なし"), " " & r("ITEM_TOTAL_UNIT_QUANT"), "")))
     End Sub
 
     ' 印刷条件は帳票の種別 (KEY) ごとの列で WHERE 句になり、未発行/再発行は状態列の NULL / NOT NULL になる

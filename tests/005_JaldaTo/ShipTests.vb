@@ -78,7 +78,7 @@ Public Class ShipTests
         Assert.Equal("10.000/2.000/01", Scalar(root, "SELECT CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_STOCKOUT_CD) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I1' AND OD_LINE_NO = '1'"))
         Assert.Equal("6.000", Scalar(root, "SELECT OD_SHIP_QUANT FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I1' AND OD_LINE_NO = '2'"))
         Assert.Contains("更新件数(明細) ： 4 件", said(0))
-        ' 出荷金額は 出荷数量 × 単価（出荷原単価は受信では空：発注の原単価）、伝票の合計は明細の合計。出荷送信もその金額を送る
+        ' 出荷金額・出荷単位数は 出荷数量 × 出荷単価・÷ 出荷入数、伝票の合計は明細の合計。出荷送信もその金額と合計を送る
         Assert.Equal("1:8.000:800:1200,2:4.000:400:800 / 12:1200:2000", Shipped("7101"))
         Assert.Equal("1:2.000:200:260 / 2:200:260", Shipped("7102"))
         Assert.Equal("8.000,4.000,2.000", Scalar(root, "SELECT GROUP_CONCAT(OD_SHIP_UNIT_QUANT ORDER BY OD_TRADE_NUMBER, OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_TRADE_NUMBER LIKE '710_'"))
@@ -92,6 +92,9 @@ Public Class ShipTests
         ' C レコード：明細番号、原価明細金額（49 項目め）、売上明細金額（51 項目め）
         Dim c = Sent("SHI", "ShipTrans.dat").Where(Function(l) l.StartsWith("""C""")).Select(Function(l) l.Replace("""", "").Split(","c))
         Assert.Equal({"1:800:1200", "2:400:800", "1:200:260"}, c.Select(Function(v) v(1) & ":" & v(48) & ":" & v(50)))
+        ' B レコードの終わり（最後の空の項目の前）：原価金額・売価金額・税額・数量・単位数の合計
+        Dim b = Sent("SHI", "ShipTrans.dat").Where(Function(l) l.StartsWith("""B""")).Select(Function(l) String.Join(":", l.Replace("""", "").Split(","c).Reverse.Skip(1).Take(5).Reverse))
+        Assert.Equal({"1200:2000:0:12:12", "200:260:0:2:2"}, b)
     End Sub
 
     <Fact>
