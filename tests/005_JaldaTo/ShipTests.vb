@@ -89,9 +89,9 @@ Public Class ShipTests
         Ctl(Of Button)(t, "btnTrans").PerformClick()
         t.Close()
         Assert.Contains("送信が完了しました", said)
-        ' C レコード：明細番号、原価明細金額（49 項目め）、売上明細金額（51 項目め）
+        ' C レコード：明細番号、原単価（48 項目め）、原価明細金額、売単価、売上明細金額（51 項目め）
         Dim c = Sent("SHI", "ShipTrans.dat").Where(Function(l) l.StartsWith("""C""")).Select(Function(l) l.Replace("""", "").Split(","c))
-        Assert.Equal({"1:800:1200", "2:400:800", "1:200:260"}, c.Select(Function(v) v(1) & ":" & v(48) & ":" & v(50)))
+        Assert.Equal({"1:100.000:800:150.000:1200", "2:100.000:400:200.000:800", "1:100.000:200:130.000:260"}, c.Select(Function(v) String.Join(":", v(1), v(47), v(48), v(49), v(50))))
         ' B レコードの終わり（最後の空の項目の前）：原価金額・売価金額・税額・数量・単位数の合計
         Dim b = Sent("SHI", "ShipTrans.dat").Where(Function(l) l.StartsWith("""B""")).Select(Function(l) String.Join(":", l.Replace("""", "").Split(","c).Reverse.Skip(1).Take(5).Reverse))
         Assert.Equal({"1200:2000:0:12:12", "200:260:0:2:2"}, b)
