@@ -19,8 +19,8 @@ Public Class PrintListTests
         For Each c In {V7, V6}
             TestRoot.Sql(root, String.Format("INSERT INTO ORDERSHIP_LIST (OL_CHAIN_CD, OL_USER_CD, OL_INDEX, OL_TRADE_NUMBER, OL_SELLER_CD, OL_FINL_DELV_DATE, OL_DIRCT_DELV_CD, OL_FINL_DELV_CD, OL_FINL_DELV_NAME, OL_DISP_SPACE_CD, OL_EXTRA_TEXT1) VALUES " &
                 "('{0}', '{1}', '{0}1', 'T1', 'S01', '2026-12-15', 'D1', 'F1', '一号店', '01', '{0}1'), ('{0}', '{1}', '{0}2', 'T2', 'S01', '2026-12-15', 'D1', 'F2', '二号店', '05', '{0}2');" &
-                "INSERT INTO ORDERSHIP_DETAILS (OD_CHAIN_CD, OD_USER_CD, OD_INDEX, OD_INDEX_CHILD, OD_LINE_NO, OD_ORDER_ITEM_CD, OD_GTIN, OD_ITEM_NAME, OD_ORDER_QUANT, OD_SHIP_QUANT, OD_STOCKOUT_QUANT) VALUES " &
-                "('{0}', '{1}', '{0}1', '1', '1', '4901234567894', '4901234567894', 'りんご', 10, 10, 0), ('{0}', '{1}', '{0}2', '1', '1', '4901234567894', '4901234567894', 'りんご', 3, 3, 0)", c, USR))
+                "INSERT INTO ORDERSHIP_DETAILS (OD_CHAIN_CD, OD_USER_CD, OD_INDEX, OD_INDEX_CHILD, OD_LINE_NO, OD_ORDER_ITEM_CD, OD_GTIN, OD_ITEM_NAME, OD_ORDER_QUANT, OD_SHIP_QUANT, OD_STOCKOUT_QUANT, OD_AMOUNT_ORIGNL_PRICE, OD_SHIP_AMOUNT_ORIGNL_PRICE) VALUES " &
+                "('{0}', '{1}', '{0}1', '1', '1', '4901234567894', '4901234567894', 'りんご', 10, 10, 0, 1000, 900), ('{0}', '{1}', '{0}2', '1', '1', '4901234567894', '4901234567894', 'りんご', 3, 3, 0, 300, 300)", c, USR))
         Next
         TestRoot.Sql(root, String.Format("INSERT INTO PICKING_ORDERSHIP_LIST (POL_CHAIN_CD, POL_USER_CD, POL_INDEX, POL_TRADE_NUMBER, POL_ADD_TRADE_NUMBER, POL_SELLER_CD, POL_FINL_DELV_DATE) VALUES ('{0}', '{1}', 'PP1', 'K1', '07', 'S01', '2026-12-15');" &
             "INSERT INTO PICKING_ORDERSHIP_DETAILS (POD_CHAIN_CD, POD_USER_CD, POD_INDEX, POD_INDEX_CHILD, POD_LINE_NO, POD_DELV_LINE_NO, POD_ORDER_ITEM_CD, POD_GTIN, POD_ITEM_NAME, POD_ITEM_KANA, POD_FINL_DELV_CD, POD_DELV_ORDER_QUANT, POD_DELV_SHIP_QUANT) VALUES " &
@@ -88,6 +88,12 @@ Public Class PrintListTests
                                         "R4002,20261215,0001,センター,20261217,0102,二号店,20261218,S01,1,4901234567917,なし,3,100,300,150")
     End Sub
 
+    ' 帳票の行の 取引番号:出荷数:原価金額（見出し「原価金額」の列。T1 は出荷の原価金額 900、発注の 1000 でない）
+    Private Shared Function Shipped(ByVal t As DataTable) As String()
+        Dim cost As String = t.Columns.Cast(Of DataColumn).First(Function(c) c.Caption = "原価金額").ColumnName
+        Return t.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("OL_TRADE_NUMBER") & ":" & r("OD_SHIP_QUANT") & ":" & r(cost))).ToArray
+    End Function
+
     Private Shared Function Col(ByVal t As DataTable, ByVal name As String) As String()
         Return t.Rows.Cast(Of DataRow).Select(Function(r As DataRow) CStr(r(name) & "")).ToArray
     End Function
@@ -115,6 +121,7 @@ Public Class PrintListTests
         Assert.Equal({"一号店", "二号店"}, Col(Preview(New FrmV7PrintOutDelvList(Info(V7)), 1), "OL_FINL_DELV_NAME"))
         Dim t = Preview(New FrmV7PrintOutDelvList(Info(V7)), 2)
         Assert.Equal({"01  青果", "05  日配"}, Col(t, "OL_DISP_SPACE_CD").OrderBy(Function(s) s).ToArray)
+        Assert.Equal({"T1:10.000:900", "T2:3.000:300"}, Shipped(t).OrderBy(Function(s) s))
         Dim img = CType(t.Rows(0)("BARCODE_IMAGE"), Byte())
         Assert.Equal("BM", System.Text.Encoding.ASCII.GetString(img, 0, 2))
     End Sub
@@ -139,7 +146,9 @@ Public Class PrintListTests
         Assert.True(pac.makePrintDataSet(p))
         Assert.Equal({"T2"}, Col(pac.ParentDs.Tables(0), "OL_TRADE_NUMBER"))
         pac.Close()
-        Assert.Contains("PK1", Col(Preview(New FrmV7PrintOutNonPackingProof(Info(V7)), 1), "PI_PACKAGE_NUMBER"))
+        Dim np = Preview(New FrmV7PrintOutNonPackingProof(Info(V7)), 1)
+        Assert.Contains("PK1", Col(np, "PI_PACKAGE_NUMBER"))
+        Assert.Contains("T1:10.000:900", Shipped(np))
         For Each f As Form In {New FrmV7PrintOutPickProof(Info(V7)), New FrmV7PrintOutPickList(Info(V7))}   ' 集計表：店舗を横に並べる
             Dim r = Preview(f, 1).Rows(0)
             Assert.Equal({"F1", "F2"}, {r("POD_FINL_DELV_CD_1") & "", r("POD_FINL_DELV_CD_2") & ""})
