@@ -147,6 +147,12 @@ Namespace IT2DBEngine
             Return fill(ds, tableName, sql, Nothing)
         End Function
 
+        ' 生の SQL に条件（whereHash の値はパラメータ）を付けた結果を ds のテーブル tableName へ
+        Public Function getDataDataSet(ByRef ds As DataSet, ByVal tableName As String, ByVal sql As String, ByVal whereHash As IT2EXHashTable) As Boolean
+            Dim ed As New clsSQLEdit With {.Params = New List(Of MySqlParameter)}
+            Return fill(ds, tableName, sql & ed.whereClause(whereHash, Nothing, ""), ed.Params)
+        End Function
+
         ' SQL ID の SQL に条件（whereHash・addWhereHash）を付けて実行。テーブル名は定義の TABLE（無ければ SQL ID）
         Public Function getDataDataSet(ByRef ds As DataSet, ByVal sqlId As String, ByVal whereHash As IT2EXHashTable, _
                                        Optional ByVal addWhereHash As IT2EXHashTable = Nothing) As Boolean

@@ -316,7 +316,7 @@ Namespace IT2InOutCtl
                 Dim where As IT2CommonLib.IT2EXHashTable = CodeWhere(eng, cTable, Nothing)
                 where.Add(cParentCol, idx)
                 Dim ds As New DataSet
-                If Not eng.getDataDataSet(ds, cTable, "SELECT * FROM " & cTable & New IT2DBEngine.clsSQLEdit().makeSQLWhere(where, "")) Then Throw New IT2InOutException(eng.ERR_MSG)
+                If Not eng.getDataDataSet(ds, cTable, "SELECT * FROM " & cTable, where) Then Throw New IT2InOutException(eng.ERR_MSG)
                 Dim t(4) As Decimal
                 For Each r As DataRow In ds.Tables(0).Rows
                     Dim q As Decimal = n(r, "DETAIL_SHIP_QUANT"), unit As Decimal = n(r, "DETAIL_SHIP_UNIT_QUANT")
