@@ -312,6 +312,48 @@ Public Class InvoicePaymentTests
         f.Close()
     End Sub
 
+    ' データ受信した 2 店の伝票を出荷確定・出荷送信すると、請求・支払業務の請求元データになり、当月請求作成の EDI の一覧に支払法人・得意先・計上日を持って載り、支払法人ごとにまとまる
+    <Fact>
+    Public Sub V7ReceivedShippedSlipsBecomeClaimsUnderTheirPayer()
+        For Each t As String In {"ORDERSHIP_LIST WHERE OL", "ORDERSHIP_DETAILS WHERE OD"}
+            TestRoot.Sql(root, "DELETE FROM " & t & "_USER_CD = '" & USR & "'")
+        Next
+        Dim day As String = Now.ToString("yyyyMMdd")
+        server = TestRoot.ReceiveOrders(root, ans, V7, USR, "8801," & day & ",0001,センター," & day & ",0101,本店," & day & ",S01,1,4901234567894,りんご,10,100,1000,150", "8801," & day & ",0001,センター," & day & ",0101,本店," & day & ",S01,2,4901234567900,ぶどう,4,100,400,200",
+                                        "8802," & day & ",0001,センター," & day & ",0102,二号店," & day & ",S01,1,4901234567917,なし,3,100,300,130")
+        Dim fix As New JaldaTo.FrmV7ShipmentFixation(Info(V7))
+        fix.Show()
+        Ctl(Of Button)(fix, "btnSearch").PerformClick()
+        Dim slips = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(fix, "GcMultiRow1")
+        Assert.Equal(2, slips.RowCount)
+        For i As Integer = 0 To 1
+            slips.Rows(i).Cells("Chk_Cell1").Value = True
+        Next
+        TestRoot.Press(fix, "ctlToolBer", 0)
+        fix.Dispose()
+        Dim send As New JaldaTo.FrmV7ShipTrans(Info(V7))
+        send.Show()
+        Ctl(Of CheckBox)(send, "chkRpt1").Checked = False
+        Ctl(Of Button)(send, "btnTrans").PerformClick()
+        send.Close()
+        Assert.Equal({"確定しました", "送信が完了しました"}, ans.Said.Where(Function(m) Not m.EndsWith("よろしいですか？")).ToArray)
+        Dim scr As New IT2ScreenCtl.clsScreenCtl(Info(V7).DBECTL, V7, USR)
+        scr.initScreen(Path.Combine(root, "xml", V7, "DISP_FrmMenuV7.xml"))
+        IT2BmsMenu.BmsMenu.CreateScreen("INVOICEPAYMENT", Info(V7), scr).Show()
+        Dim f As New frmV7InvoiceListGeneral(Info(V7))
+        f.Show()
+        TestRoot.Press(f, "ToolBar1", 0)
+        Ctl(Of Button)(f, "btnEDI").PerformClick()
+        Dim grid = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRInvoiceList")
+        Dim shown = String.Join("|", grid.Rows.Cast(Of GrapeCity.Win.MultiRow.Row).Select(Function(r) String.Join(" ", {2, 3, 4, 5, 6, 7}.Select(Function(c) r.Cells("Txt_Cell" & c).DisplayText))).OrderBy(Function(l) l, StringComparer.Ordinal))
+        Assert.Equal(day & " 8801 4540000000002 BMSマート 0101 本店|" & day & " 8802 4540000000002 BMSマート 0102 二号店", shown)
+        Ctl(Of Button)(f, "btnTotalChek").PerformClick()
+        Ctl(Of Button)(f, "btnInvoiceAdd").PerformClick()
+        Dim payers = String.Join("|", Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRHojinList").Rows.Cast(Of GrapeCity.Win.MultiRow.Row).Select(Function(r) r.Cells.Cast(Of GrapeCity.Win.MultiRow.Cell).Where(Function(c) c.DataField <> "Column4").OrderBy(Function(c) c.DataField).Select(Function(c) c.DisplayText)).Select(Function(r) String.Join(" ", r)))
+        Assert.StartsWith("4540000000002:BMSマート 2 ", payers)
+        f.Close()
+    End Sub
+
     <Fact>
     Public Sub V7OldInvoiceScheduleMarksLinesAndKeepsTheirAmounts()
         Scheduled({Src("T0000001", 10000, 1000, 10), Src("T0000003", 3000, 300, 10)}, New frmV7InvoiceList(Info(V7)))
