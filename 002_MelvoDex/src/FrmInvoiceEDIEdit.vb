@@ -127,6 +127,11 @@ Public Class FrmInvoiceEDIEdit
         Try
             Select Case Me.ToolBar1.Buttons.IndexOf(e.Button)
                 Case 0
+                    Dim mustMsg As String = CheckMustInput()
+                    If mustMsg <> String.Empty Then
+                        MsgBox(mustMsg, MsgBoxStyle.Exclamation, Me.Text)
+                        Exit Sub
+                    End If
                     If MsgBox("保存してもよろしいですか？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.No Then
                         Exit Sub
                     End If
@@ -151,6 +156,27 @@ Public Class FrmInvoiceEDIEdit
 #End Region
 
 #Region "データ更新"
+    ''' <summary>
+    ''' 追加・修正した行の必須項目（MUST_COLUMNS：請求ファイル入力の EDI外新規で必須の項目）を確かめ、最初に欠けている
+    ''' 項目を「n行目 項目名は必須入力です」で返す（欠けが無ければ空）。何も入れなかった新しい行は保存しないので見ない
+    ''' </summary>
+    Private Function CheckMustInput() As String
+        Dim editCols As ArrayList = getList("EDIT_COLUMNS"), titles As ArrayList = getList("EDIT_TITLES")
+        grdEdit.EndEdit()
+        For Each r As DataGridViewRow In grdEdit.Rows
+            If r.IsNewRow Then Continue For
+            Dim dr As DataRow = CType(r.DataBoundItem, DataRowView).Row
+            If dr.RowState <> DataRowState.Added AndAlso dr.RowState <> DataRowState.Modified Then Continue For
+            If editCols.Cast(Of String).All(Function(col) IsDBNull(dr(col))) Then Continue For
+            For Each col As String In getList("MUST_COLUMNS")
+                If IsDBNull(dr(col)) OrElse CStr(dr(col)).Trim = String.Empty Then
+                    Return (r.Index + 1).ToString & "行目 " & If(editCols.IndexOf(col) < titles.Count, titles(editCols.IndexOf(col)), col) & "は必須入力です"
+                End If
+            Next
+        Next
+        Return String.Empty
+    End Function
+
     ''' <summary>
     ''' 追加・修正・削除された行を１トランザクションで反映する
     ''' </summary>

@@ -770,7 +770,7 @@ Public Class InvoicePaymentTests
         Dim f As New FrmInvoiceList(Info(V6))
         f.Show()
         Ctl(Of Button)(f, "btnSearch").PerformClick()
-        Dim shown As String = ""
+        Dim shown As String = "", refused As String = ""
         ' 請求訂正の「EDI外編集」で開き、新しい行 (*) に 1 伝票を打ち込み (セルを選んで編集して次のセルへ)、もう一度 * の行を選んで行を離れ、保存
         ans.Steps("FrmInvoiceCorrect") = Sub(c)
                                              ans.Steps("FrmInvoiceEDIEdit") = Sub(e)
@@ -780,6 +780,8 @@ Public Class InvoicePaymentTests
                                                                                       g.CurrentCell = g.Rows(g.NewRowIndex).Cells("CL_CLAIM_PRICE")
                                                                                       Dim at As Integer = g.CurrentCell.RowIndex
                                                                                       For Each cv As String() In {New String() {"CL_CLAIM_PRICE", "7000"}, New String() {"CL_TAXTYPE_CD", "02"}, New String() {"CL_TAX_RATE", "10"}, New String() {"CL_TOTAL_TAX", "700"}, New String() {"CL_TRADE_NUMBER", "N9"}, New String() {"CL_TRANS_OWNERSHIP_DATE", day}}
+                                                                                          ' 取引番号・計上日の無いうちの保存は、欠けた項目を名指しして断る
+                                                                                          If cv(0).StartsWith("CL_TR") Then TestRoot.Press(e, "ToolBar1", 0) : refused &= ans.Said.Last & "|"
                                                                                           g.CurrentCell = g.Rows(at).Cells(cv(0))
                                                                                           g.BeginEdit(True)
                                                                                           g.EditingControl.Text = cv(1)
@@ -799,6 +801,7 @@ Public Class InvoicePaymentTests
                                          End Sub
         Ctl(Of Button)(f, "btnColA1").PerformClick()
         Assert.Equal("P01 S01 2 5 N9", shown)
+        Assert.Equal("3行目 取引番号は必須入力です|3行目 計上日は必須入力です|", refused)
         Assert.Equal("N9|+|7000|700|1|1", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(CL_TRADE_NUMBER, '|', COALESCE(CL_CLAIM_SIGN, ''), '|', CAST(CL_CLAIM_PRICE AS SIGNED), '|', CAST(CL_TOTAL_TAX AS SIGNED), '|', COALESCE(CL_ACCEPT_TYPE, ''), '|', CL_ONLINE_TYPE)) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_TRADE_NUMBER NOT IN ('T1', 'T2')"))
         ' 請求予定一覧に 1 度だけ、その金額で載り、削除した T1 は無い
         Assert.Equal("N9,T2", Scalar(root, "SELECT GROUP_CONCAT(CL_TRADE_NUMBER ORDER BY CL_TRADE_NUMBER) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "'"))
