@@ -392,6 +392,7 @@ Public Class OrdersTests
     <Fact>
     Public Sub V7PhoneOrderScreenSavesChangesAndDeletesASlipUnderTheNextAutoNumber()
         Masters()
+        File.WriteAllText(Path.Combine(root, "xml", V7, "GN_PayerManage.xml"), "<GENERAL_XML><DATA><KEY1>PAYER_CD</KEY1><VALUE>P01</VALUE></DATA><DATA><KEY1>PAYER_NAME</KEY1><KEY2>P01</KEY2><VALUE>本部支払</VALUE></DATA></GENERAL_XML>")
         Dim f As New FrmV7TradeTelephone(New clsShareInfo(root, V7, USR))
         f.Show()
         Assert.True(Ctl(Of Label)(f, "lblListColA").Bottom <= Ctl(Of Label)(f, "lblListColB").Top) '最終納品先の名札が最終納品先名の上
@@ -400,6 +401,10 @@ Public Class OrdersTests
         Assert.Equal("0000000500", Ctl(Of ComboBox)(f, "cboKeyNo").Text)
         Ctl(Of ComboBox)(f, "cboListColC").Text = "201:青山店"
         Ctl(Of TextBox)(f, "txtListColU").Text = "20261218"
+        ' 請求の支払者 (支払法人マスタの一覧)・得意先 (店舗の一覧)・計上日
+        Ctl(Of ComboBox)(f, "cboListColM").SelectedItem = "P01"
+        Ctl(Of ComboBox)(f, "cboListColE").SelectedIndex = 0
+        Ctl(Of TextBox)(f, "txtListColW").Text = "20261218"
         Ctl(Of Button)(f, "btnInputChange").PerformClick()
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
         Assert.Equal(1, grid.RowCount)
@@ -410,6 +415,7 @@ Public Class OrdersTests
         Assert.Equal("100/500/500", CDec(grid.Rows(0).Cells("Txt_Cell12").Value).ToString("0") & "/" & CDec(grid.Rows(0).Cells("Txt_Cell18").Value).ToString("0") & "/" & Ctl(Of TextBox)(f, "txtTotal2").Text)
         TestRoot.Press(f, "toolbtnRec", 0)
         Assert.Equal({"取引番号が入力されていません", "保存が完了しました"}, said.ToArray)
+        Assert.Equal("P01/本部支払/201/青山店/20261218", Scalar(root, "SELECT CONCAT_WS('/', OL_PAYER_CD, OL_PAYER_NAME, OL_SHIPLOC_CD, OL_SHIPLOC_NAME, DATE_FORMAT(OL_TRANS_OWNERSHIP_DATE, '%Y%m%d')) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
         Assert.Equal("201/青山店/20261218/6.000/5.000/100.000/500/500", Scalar(root, "SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT, '/', OD_SHIP_QUANT, '/', OD_ORIGNL_PRICE, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE, '/', OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
         Ctl(Of ComboBox)(f, "cboKeyNo").Text = "0000000500"
         TestRoot.Press(f, "ToolBar1", 2)
