@@ -339,7 +339,9 @@ Public Class InvoicePaymentTests
         Assert.Equal({"確定しました", "送信が完了しました"}, ans.Said.Where(Function(m) Not m.EndsWith("よろしいですか？")).ToArray)
         Dim scr As New IT2ScreenCtl.clsScreenCtl(Info(V7).DBECTL, V7, USR)
         scr.initScreen(Path.Combine(root, "xml", V7, "DISP_FrmMenuV7.xml"))
-        IT2BmsMenu.BmsMenu.CreateScreen("INVOICEPAYMENT", Info(V7), scr).Show()
+        Using m As Form = IT2BmsMenu.BmsMenu.CreateScreen("INVOICEPAYMENT", Info(V7), scr)
+            m.Show()
+        End Using
         Dim f As New frmV7InvoiceListGeneral(Info(V7))
         f.Show()
         TestRoot.Press(f, "ToolBar1", 0)
