@@ -347,12 +347,12 @@ Public Class InvoicePaymentTests
         TestRoot.Press(f, "ToolBar1", 0)
         Ctl(Of Button)(f, "btnEDI").PerformClick()
         Dim grid = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRInvoiceList")
-        Dim shown = String.Join("|", grid.Rows.Cast(Of GrapeCity.Win.MultiRow.Row).Select(Function(r) String.Join(" ", {2, 3, 4, 5, 6, 7}.Select(Function(c) r.Cells("Txt_Cell" & c).DisplayText))).OrderBy(Function(l) l, StringComparer.Ordinal))
-        Assert.Equal(day & " 8801 4540000000002 BMSマート 0101 本店|" & day & " 8802 4540000000002 BMSマート 0102 二号店", shown)
+        Dim shown = String.Join("|", grid.Rows.Cast(Of GrapeCity.Win.MultiRow.Row).Select(Function(r) String.Join(" ", {2, 3, 4, 5, 6, 7, 12}.Select(Function(c) r.Cells("Txt_Cell" & c).DisplayText))).OrderBy(Function(l) l, StringComparer.Ordinal))
+        Assert.Equal(day & " 8801 4540000000002 BMSマート 0101 本店 1400|" & day & " 8802 4540000000002 BMSマート 0102 二号店 300", shown)
         Ctl(Of Button)(f, "btnTotalChek").PerformClick()
         Ctl(Of Button)(f, "btnInvoiceAdd").PerformClick()
         Dim payers = String.Join("|", Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRHojinList").Rows.Cast(Of GrapeCity.Win.MultiRow.Row).Select(Function(r) r.Cells.Cast(Of GrapeCity.Win.MultiRow.Cell).Where(Function(c) c.DataField <> "Column4").OrderBy(Function(c) c.DataField).Select(Function(c) c.DisplayText)).Select(Function(r) String.Join(" ", r)))
-        Assert.StartsWith("4540000000002:BMSマート 2 ", payers)
+        Assert.Equal("4540000000002:BMSマート 2 1700", payers)
         f.Close()
     End Sub
 
