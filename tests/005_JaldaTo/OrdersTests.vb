@@ -337,6 +337,7 @@ Public Class OrdersTests
         Ctl(Of ComboBox)(recv, "cboKeyItem2").Text = "100:東センター"
         TestRoot.Press(recv, "ToolBar3", 0)
         Assert.EndsWith("該当データと紐づく集計表データが存在しません", said.Single)
+        File.WriteAllText(Path.Combine(root, "xml", V7, "GN_PayerManage.xml"), "<GENERAL_XML><DATA><KEY1>PAYER_CD</KEY1><KEY2>P01</KEY2><VALUE>P01</VALUE></DATA><DATA><KEY1>PAYER_NAME</KEY1><KEY2>P01</KEY2><VALUE>本部支払</VALUE></DATA></GENERAL_XML>")
         Dim f As New FrmV7OrderDataCorrect(info, 1)
         f.Show()
         Ctl(Of ComboBox)(f, "cboKeyItem2").Text = "201:青山店"
@@ -344,6 +345,10 @@ Public Class OrdersTests
         Assert.Equal("0000000500", Ctl(Of ComboBox)(f, "cboKeyItem1").Text)
         Edit(Ctl(Of TextBox)(f, "txtListCol1"), "20261215")
         Edit(Ctl(Of TextBox)(f, "txtListCol2"), "20261218")
+        ' 請求の支払法人 (支払法人マスタの一覧、名称も付く)・得意先 (店の一覧、名称も付く)・計上日
+        Ctl(Of ComboBox)(f, "cboListCol11").SelectedItem = "P01"
+        Ctl(Of ComboBox)(f, "cboListCol13").SelectedItem = "201:青山店"
+        Edit(Ctl(Of TextBox)(f, "txtListCol15"), "20261218")
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
         Type_(grid, "Cbo_Cell1", "4901000000011")
         Type_(grid, "Txt_Cell6", "6")
@@ -365,6 +370,7 @@ Public Class OrdersTests
         f.Close()
         Assert.Contains("保存が完了しました", said)
         Assert.Equal("501", Scalar(root, "SELECT AT_NXT_TRADENUM FROM AUTO_TRADENUMBER WHERE AT_USER_CD = 'ORDTEST'"))
+        Assert.Equal("P01/本部支払/201/青山店/20261218", Scalar(root, "SELECT CONCAT_WS('/', OL_PAYER_CD, OL_PAYER_NAME, OL_SHIPLOC_CD, OL_SHIPLOC_NAME, DATE_FORMAT(OL_TRANS_OWNERSHIP_DATE, '%Y%m%d')) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
         Assert.Equal("201/青山店/20261218/6.000/4.000/3.000/2.000", Scalar(root, "SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT, '/', OD_SHIP_QUANT, '/', OD_ORDER_UNIT_QUANT, '/', OD_SHIP_UNIT_QUANT) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX AND OD_TRADE_NUMBER = OL_TRADE_NUMBER WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500' AND OL_TEL_DATE IS NOT NULL"))
         Assert.Equal("0000000500/青山店/201:6.000/4.000", Scalar(root, "SELECT CONCAT(POL_TRADE_NUMBER, '/', POL_DIRCT_DELV_NAME, '/', POD_FINL_DELV_CD, ':', POD_DELV_ORDER_QUANT, '/', POD_DELV_SHIP_QUANT) FROM PICKING_ORDERSHIP_LIST INNER JOIN PICKING_ORDERSHIP_DETAILS ON POD_INDEX = POL_INDEX WHERE POL_USER_CD = 'ORDTEST'"))
         Assert.Equal("L1/4", Scalar(root, "SELECT CONCAT(SP_LOT_NUMBER, '/', CAST(SP_SHIP_PACK_QUANT AS SIGNED)) FROM SHIP_PACKAGE_STYLE INNER JOIN ORDERSHIP_LIST ON OL_INDEX = SP_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
