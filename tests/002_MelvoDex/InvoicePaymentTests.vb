@@ -312,6 +312,50 @@ Public Class InvoicePaymentTests
         f.Close()
     End Sub
 
+    ' データ受信した 2 店の伝票を出荷確定・出荷送信すると、請求・支払業務の請求元データになり、当月請求作成の EDI の一覧に支払法人・得意先・計上日を持って載り、支払法人ごとにまとまる
+    <Fact>
+    Public Sub V7ReceivedShippedSlipsBecomeClaimsUnderTheirPayer()
+        For Each t As String In {"ORDERSHIP_LIST WHERE OL", "ORDERSHIP_DETAILS WHERE OD"}
+            TestRoot.Sql(root, "DELETE FROM " & t & "_USER_CD = '" & USR & "'")
+        Next
+        Dim day As String = Now.ToString("yyyyMMdd")
+        server = TestRoot.ReceiveOrders(root, ans, V7, USR, "8801," & day & ",0001,センター," & day & ",0101,本店," & day & ",S01,1,4901234567894,りんご,10,100,1000,150", "8801," & day & ",0001,センター," & day & ",0101,本店," & day & ",S01,2,4901234567900,ぶどう,4,100,400,200",
+                                        "8802," & day & ",0001,センター," & day & ",0102,二号店," & day & ",S01,1,4901234567917,なし,3,100,300,130")
+        Dim fix As New JaldaTo.FrmV7ShipmentFixation(Info(V7))
+        fix.Show()
+        Ctl(Of Button)(fix, "btnSearch").PerformClick()
+        Dim slips = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(fix, "GcMultiRow1")
+        Assert.Equal(2, slips.RowCount)
+        For i As Integer = 0 To 1
+            slips.Rows(i).Cells("Chk_Cell1").Value = True
+        Next
+        TestRoot.Press(fix, "ctlToolBer", 0)
+        fix.Dispose()
+        Dim send As New JaldaTo.FrmV7ShipTrans(Info(V7))
+        send.Show()
+        Ctl(Of CheckBox)(send, "chkRpt1").Checked = False
+        Ctl(Of Button)(send, "btnTrans").PerformClick()
+        send.Close()
+        Assert.Equal({"確定しました", "送信が完了しました"}, ans.Said.Where(Function(m) Not m.EndsWith("よろしいですか？")).ToArray)
+        Dim scr As New IT2ScreenCtl.clsScreenCtl(Info(V7).DBECTL, V7, USR)
+        scr.initScreen(Path.Combine(root, "xml", V7, "DISP_FrmMenuV7.xml"))
+        Using m As Form = IT2BmsMenu.BmsMenu.CreateScreen("INVOICEPAYMENT", Info(V7), scr)
+            m.Show()
+        End Using
+        Dim f As New frmV7InvoiceListGeneral(Info(V7))
+        f.Show()
+        TestRoot.Press(f, "ToolBar1", 0)
+        Ctl(Of Button)(f, "btnEDI").PerformClick()
+        Dim grid = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRInvoiceList")
+        Dim shown = String.Join("|", grid.Rows.Cast(Of GrapeCity.Win.MultiRow.Row).Select(Function(r) String.Join(" ", {2, 3, 4, 5, 6, 7, 12}.Select(Function(c) r.Cells("Txt_Cell" & c).DisplayText))).OrderBy(Function(l) l, StringComparer.Ordinal))
+        Assert.Equal(day & " 8801 4540000000002 BMSマート 0101 本店 1400|" & day & " 8802 4540000000002 BMSマート 0102 二号店 300", shown)
+        Ctl(Of Button)(f, "btnTotalChek").PerformClick()
+        Ctl(Of Button)(f, "btnInvoiceAdd").PerformClick()
+        Dim payers = String.Join("|", Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRHojinList").Rows.Cast(Of GrapeCity.Win.MultiRow.Row).Select(Function(r) r.Cells.Cast(Of GrapeCity.Win.MultiRow.Cell).Where(Function(c) c.DataField <> "Column4").OrderBy(Function(c) c.DataField).Select(Function(c) c.DisplayText)).Select(Function(r) String.Join(" ", r)))
+        Assert.Equal("4540000000002:BMSマート 2 1700", payers)
+        f.Close()
+    End Sub
+
     <Fact>
     Public Sub V7OldInvoiceScheduleMarksLinesAndKeepsTheirAmounts()
         Scheduled({Src("T0000001", 10000, 1000, 10), Src("T0000003", 3000, 300, 10)}, New frmV7InvoiceList(Info(V7)))
@@ -728,7 +772,7 @@ Public Class InvoicePaymentTests
         Dim f As New FrmInvoiceList(Info(V6))
         f.Show()
         Ctl(Of Button)(f, "btnSearch").PerformClick()
-        Dim shown As String = ""
+        Dim shown As String = "", refused As String = ""
         ' 請求訂正の「EDI外編集」で開き、新しい行 (*) に 1 伝票を打ち込み (セルを選んで編集して次のセルへ)、もう一度 * の行を選んで行を離れ、保存
         ans.Steps("FrmInvoiceCorrect") = Sub(c)
                                              ans.Steps("FrmInvoiceEDIEdit") = Sub(e)
@@ -738,6 +782,8 @@ Public Class InvoicePaymentTests
                                                                                       g.CurrentCell = g.Rows(g.NewRowIndex).Cells("CL_CLAIM_PRICE")
                                                                                       Dim at As Integer = g.CurrentCell.RowIndex
                                                                                       For Each cv As String() In {New String() {"CL_CLAIM_PRICE", "7000"}, New String() {"CL_TAXTYPE_CD", "02"}, New String() {"CL_TAX_RATE", "10"}, New String() {"CL_TOTAL_TAX", "700"}, New String() {"CL_TRADE_NUMBER", "N9"}, New String() {"CL_TRANS_OWNERSHIP_DATE", day}}
+                                                                                          ' 取引番号・計上日の無いうちの保存は、欠けた項目を名指しして断る
+                                                                                          If cv(0).StartsWith("CL_TR") Then TestRoot.Press(e, "ToolBar1", 0) : refused &= ans.Said.Last & "|"
                                                                                           g.CurrentCell = g.Rows(at).Cells(cv(0))
                                                                                           g.BeginEdit(True)
                                                                                           g.EditingControl.Text = cv(1)
@@ -757,6 +803,7 @@ Public Class InvoicePaymentTests
                                          End Sub
         Ctl(Of Button)(f, "btnColA1").PerformClick()
         Assert.Equal("P01 S01 2 5 N9", shown)
+        Assert.Equal("3行目 取引番号は必須入力です|3行目 計上日は必須入力です|", refused)
         Assert.Equal("N9|+|7000|700|1|1", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(CL_TRADE_NUMBER, '|', COALESCE(CL_CLAIM_SIGN, ''), '|', CAST(CL_CLAIM_PRICE AS SIGNED), '|', CAST(CL_TOTAL_TAX AS SIGNED), '|', COALESCE(CL_ACCEPT_TYPE, ''), '|', CL_ONLINE_TYPE)) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_TRADE_NUMBER NOT IN ('T1', 'T2')"))
         ' 請求予定一覧に 1 度だけ、その金額で載り、削除した T1 は無い
         Assert.Equal("N9,T2", Scalar(root, "SELECT GROUP_CONCAT(CL_TRADE_NUMBER ORDER BY CL_TRADE_NUMBER) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "'"))
