@@ -527,6 +527,8 @@ Partial Public Class FrmV7OrderDataCorrect
     '***********************************************************
     Private Sub ToolBar5_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar5.ButtonClick
         Try
+            '日付項目チェック（F4 と同じく、日付の誤りは保存せずに画面の文言で知らせる）
+            If Not grpListTextBoxDateCheck() Then Exit Sub
             ProcSaveButton()
         Catch ex As Exception
             MsgBox("保存ボタン処理にて例外エラー発生" & vbCrLf & ex.Message, MsgBoxStyle.Critical, Me.Text)

@@ -843,13 +843,15 @@ Partial Class FrmV7TradeTelephone
         Me.ctlPanel.ResumeLayout(False)
         Me.ctlPanel.PerformLayout()
         Me.grpWhere.ResumeLayout(False)
-        '日付と税率は 2 段目に置く
+        '日付・税率・計上日は 2 段目に置く
         Me.lblListColU.SetBounds(10, 110, 80, 20)
         Me.txtListColU.SetBounds(92, 110, 108, 20)
         Me.lblListColV.SetBounds(230, 110, 80, 20)
         Me.txtListColV.SetBounds(312, 110, 108, 20)
         Me.lblListCol2.SetBounds(450, 110, 80, 20)
         Me.txtListCol2.SetBounds(532, 110, 108, 20)
+        Me.lblListColW.SetBounds(670, 110, 80, 20)
+        Me.txtListColW.SetBounds(752, 110, 108, 20)
         Me.grpList.ResumeLayout(False)
         Me.grpList.PerformLayout()
         Me.grpDetails.ResumeLayout(False)

@@ -99,7 +99,7 @@ Namespace IT2CommonLib
             End Set
         End Property
 
-        ' 入力値の数値（数値モードでは別の値を設定すると書式付きで表示）
+        ' 入力値の数値（別の値を設定すると書式付きで表示。文字モードの箱にも書く：画面は TextMode 0 の箱に計算値を入れる）
         Public Property ValueText As Decimal
             Get
                 Dim v As Decimal
@@ -107,7 +107,7 @@ Namespace IT2CommonLib
                 Return 0
             End Get
             Set(ByVal value As Decimal)
-                If TextMode = MODE_NUMERIC AndAlso value <> ValueText Then Me.Text = IT2InputRule.FormatValue(value, FormatText)
+                If value <> ValueText Then Me.Text = IT2InputRule.FormatValue(value, FormatText)
             End Set
         End Property
 #End Region

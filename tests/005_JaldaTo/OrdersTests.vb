@@ -321,6 +321,12 @@ Public Class OrdersTests
         Type_(grid, "Txt_Cell12", "8", 0)
         Type_(grid, "Txt_Cell9", "140", 1)
         Assert.Equal("13/1300/1900", Ctl(Of TextBox)(f, "txtTotal1").Text & "/" & Ctl(Of TextBox)(f, "txtTotal2").Text & "/" & Ctl(Of TextBox)(f, "txtTotal3").Text)
+        ' ありえない発注日は画面の日付の文言で断られ、何も保存されない
+        Edit(Ctl(Of TextBox)(f, "txtListCol1"), "20261399")
+        TestRoot.Press(f, "ToolBar5", 0)
+        Assert.StartsWith("日付の入力形式が正しくありません", said.Last)
+        Assert.Equal("15", Scalar(root, "SELECT OL_SHIP_QUANT_TOTAL FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT1'"))
+        Edit(Ctl(Of TextBox)(f, "txtListCol1"), "20261215")
         TestRoot.Press(f, "ToolBar5", 0)
         f.Close()
         Assert.Contains("保存が完了しました", said)
@@ -349,7 +355,7 @@ Public Class OrdersTests
         Edit(Ctl(Of TextBox)(f, "txtListCol2"), "20261218")
         ' 請求の支払法人 (支払法人マスタの一覧、名称も付く)・得意先 (店の一覧、名称も付く)・計上日
         Ctl(Of ComboBox)(f, "cboListCol11").SelectedItem = "P01"
-        Ctl(Of ComboBox)(f, "cboListCol13").SelectedItem = "201:青山店"
+        Ctl(Of ComboBox)(f, "cboListCol13").Text = "201" '得意先はコードを打つ
         Edit(Ctl(Of TextBox)(f, "txtListCol15"), "20261218")
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
         Type_(grid, "Cbo_Cell1", "4901000000011")
@@ -368,6 +374,12 @@ Public Class OrdersTests
         Assert.Equal("4", CDec(grid.Rows(0).Cells("Txt_Cell12").Value).ToString("0"))
         PackOnce("L1", "4")
         ClickCell(grid, 0, "Btn_Cell19")
+        ' ありえない計上日は画面の日付の文言で断られ、何も保存されない
+        Edit(Ctl(Of TextBox)(f, "txtListCol15"), "20261340")
+        TestRoot.Press(f, "ToolBar5", 0)
+        Assert.StartsWith("日付の入力形式が正しくありません", said.Last)
+        Assert.Equal("0", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
+        Edit(Ctl(Of TextBox)(f, "txtListCol15"), "20261218")
         TestRoot.Press(f, "ToolBar5", 0)
         f.Close()
         Assert.Contains("保存が完了しました", said)
@@ -404,6 +416,8 @@ Public Class OrdersTests
         Dim f As New FrmV7TradeTelephone(New clsShareInfo(root, V7, USR))
         f.Show()
         Assert.True(Ctl(Of Label)(f, "lblListColA").Bottom <= Ctl(Of Label)(f, "lblListColB").Top) '最終納品先の名札が最終納品先名の上
+        Dim booked As Label = Ctl(Of Label)(f, "lblListColW") '計上日の名札はほかの部品に重ならない
+        Assert.Empty(booked.Parent.Controls.Cast(Of Control).Where(Function(c) c IsNot booked AndAlso c.Visible AndAlso c.Bounds.IntersectsWith(booked.Bounds)).Select(Function(c) c.Name))
         TestRoot.Press(f, "ToolBar1", 1)
         TestRoot.Press(f, "ToolBar1", 0)
         Assert.Equal("0000000500", Ctl(Of ComboBox)(f, "cboKeyNo").Text)
@@ -473,7 +487,7 @@ Public Class OrdersTests
         Next
         TestRoot.Sql(root, "INSERT INTO RECEIVER_MASTER (RM_CHAIN_CD, RM_USER_CD, RM_DELV_CD, RM_DELV_NAME, RM_DELV_KANA) VALUES ('" & V6 & "', 'ORDTEST', '201', '青山店', 'ｱｵﾔﾏ')")
         TestRoot.Sql(root, "INSERT INTO SELLER_MASTER (SM_CHAIN_CD, SM_USER_CD, SM_SELLER_CD, SM_SELLER_NAME, SM_SELLER_KANA) VALUES ('" & V6 & "', 'ORDTEST', 'S01', '商事', 'ｼｮｳｼﾞ')")
-        TestRoot.Sql(root, "INSERT INTO ITEM_MASTER (IM_CHAIN_CD, IM_USER_CD, IM_DATA_CD, IM_ITEM_CD, IM_ITEM_NAME, IM_ORIGNL_PRICE, IM_SELL_PRICE, IM_UNIT_QUANT) VALUES ('" & V6 & "', 'ORDTEST', '0', '4901000000011', 'りんごジュース', 100, 150, 1), ('" & V6 & "', 'ORDTEST', '0', '4901000000012', 'みかんジュース', 200, 300, 1)")
+        TestRoot.Sql(root, "INSERT INTO ITEM_MASTER (IM_CHAIN_CD, IM_USER_CD, IM_DATA_CD, IM_ITEM_CD, IM_ITEM_NAME, IM_ORIGNL_PRICE, IM_SELL_PRICE, IM_UNIT_QUANT) VALUES ('" & V6 & "', 'ORDTEST', '0', '4901000000011', 'りんごジュース', 100, 150, 2), ('" & V6 & "', 'ORDTEST', '0', '4901000000012', 'みかんジュース', 200, 300, 1)")
         TestRoot.Sql(root, "INSERT INTO AUTO_TRADENUMBER (AT_CHAIN_CD, AT_USER_CD, AT_NXT_TRADENUM, AT_MIN_NUM, AT_MAX_NUM, AT_FORMAT, AT_CHECK_DISIT) VALUES ('" & V6 & "', 'ORDTEST', 700, 1, 9999999999, '0000000000', '0')")
         Dim f As New FrmTradeTelephone(New clsShareInfo(root, V6, USR))
         f.Show()
@@ -484,7 +498,7 @@ Public Class OrdersTests
         Ctl(Of ComboBox)(f, "cboListColK").SelectedIndex = 0
         Ctl(Of TextBox)(f, "txtListColU").Text = "2026/12/18"
         Ctl(Of TextBox)(f, "txtListColV").Text = "2026/12/18"
-        ' 2行: 発注 10 と 6、出荷 6 と 5（出荷の計は 11 / 1600 / 2400、発注の計は 16 / 2200 / 3300）
+        ' 2行: 発注 10 と 6、出荷 6 と 5、入数 2 と 1（出荷の計は 11 / 1600 / 2400、発注の計は 16 / 2200 / 3300）
         For Each l As String() In {New String() {"1", "4901000000011", "10", "6"}, New String() {"2", "4901000000012", "6", "5"}}
             Dim item As ComboBox = Ctl(Of ComboBox)(f, "cboDetailA" & l(0))
             item.SelectedItem = item.Items.Cast(Of Object).First(Function(i) CStr(i).StartsWith(l(1)))
@@ -499,6 +513,8 @@ Public Class OrdersTests
         Assert.Equal("S01/商事/201/青山店/20261218/6.000/600", Scalar(root, "SELECT CONCAT(OL_SELLER_CD, '/', OL_SELLER_NAME, '/', OL_FINL_DELV_CD, '/', OL_FINL_DELV_NAME, '/', DATE_FORMAT(OL_FINL_DELV_DATE, '%Y%m%d'), '/', OD_SHIP_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE)" & SLIP & " AND OD_LINE_NO = '01'"))
         ' 見出しには画面の出荷の計、発注の計はその列に、行には行番号
         Assert.Equal("11/1600/2400/16/2200/3300/01,02", Scalar(root, "SELECT CONCAT_WS('/', OL_SHIP_QUANT_TOTAL, OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, OL_SHIP_AMOUNT_SELL_PRICE_TOTAL, OL_ORDER_QUANT_TOTAL, OL_ORDER_AMOUNT_ORIGNL_PRICE_TOTAL, OL_ORDER_AMOUNT_SELL_PRICE_TOTAL, GROUP_CONCAT(OD_LINE_NO ORDER BY OD_LINE_NO))" & SLIP & " GROUP BY OL_INDEX"))
+        ' 出荷単位数は 出荷数量÷入数（3 と 5、計 8）、欠品単位数は 発注単位数（5 と 6）からその差
+        Assert.Equal("3.000:2.000,5.000:1.000/8", Scalar(root, "SELECT CONCAT(GROUP_CONCAT(OD_SHIP_UNIT_QUANT, ':', OD_STOCKOUT_UNIT_QUANT ORDER BY OD_LINE_NO), '/', MAX(OL_SHIP_UNITQUANT_TOTAL))" & SLIP))
         Assert.Equal("701", Scalar(root, "SELECT AT_NXT_TRADENUM FROM AUTO_TRADENUMBER WHERE AT_CHAIN_CD = '" & V6 & "' AND AT_USER_CD = 'ORDTEST'"))
         ' 保存のあとの新規: 次の番号で空の伝票が開く
         TestRoot.Press(f, "ToolBar1", 0)
@@ -507,8 +523,11 @@ Public Class OrdersTests
         TestRoot.Press(f, "toolbtnCancel", 0)
         ' 変更: その伝票の2行と、その計と欠品区分が出て、直した数量で保存される
         Dim shortage As Func(Of String) = Function() Ctl(Of ComboBox)(f, "cboDetailS1").Text & "/" & Ctl(Of ComboBox)(f, "cboDetailS2").Text
+        Dim day As ComboBox = Ctl(Of ComboBox)(f, "cboWhere1") '直接納品日を選んでから（その日の伝票の見出しと行だけが出る）
+        day.SelectedIndex = day.FindString("2026")
         Ctl(Of ComboBox)(f, "cboKeyNo").Text = "0000000700"
         TestRoot.Press(f, "ToolBar1", 1)
+        Assert.Equal("2026/12/18", Ctl(Of TextBox)(f, "txtListColU").Text)
         Assert.Equal("4901000000011/4901000000012/", Ctl(Of ComboBox)(f, "cboDetailA1").Text.Split(":"c)(0) & "/" & Ctl(Of ComboBox)(f, "cboDetailA2").Text.Split(":"c)(0) & "/" & Ctl(Of ComboBox)(f, "cboDetailA3").Text)
         Assert.Equal("11/1600/2400", totals())
         Assert.Equal("00/00", shortage())
