@@ -163,6 +163,8 @@ Public Class FrmInvoiceEDIEdit
     Private Function CheckMustInput() As String
         Dim editCols As ArrayList = getList("EDIT_COLUMNS"), titles As ArrayList = getList("EDIT_TITLES")
         grdEdit.EndEdit()
+        '今の行の編集も表の行へ確定する（確定しないと、今の行で直した・消した値は行の状態を変えず、保存されない）
+        BindingContext(grdEdit.DataSource).EndCurrentEdit()
         For Each r As DataGridViewRow In grdEdit.Rows
             If r.IsNewRow Then Continue For
             Dim dr As DataRow = CType(r.DataBoundItem, DataRowView).Row
@@ -205,10 +207,10 @@ Public Class FrmInvoiceEDIEdit
                 keyHash = New IT2CommonLib.IT2EXHashTable
                 Select Case dr.RowState
                     Case DataRowState.Added
-                        '明細キー・EDI外区分・計上区分・キー番号は請求修正の対象から設定
+                        '明細キーとその名前・EDI外区分・計上区分・キー番号は請求修正の対象から設定
                         dr(engine.getChainCodeDBColumn(c_TABLE)) = info.CHAIN_CODE
                         dr(engine.getUserCodeDBColumn(c_TABLE)) = info.USER_CODE
-                        For Each col As String In getList("KEY_COLUMNS")
+                        For Each col As String In getList("KEY_COLUMNS").Cast(Of String).Concat(getList("NAME_COLUMNS").Cast(Of String))
                             dr(col) = keyListDataRow(0)(col)
                         Next
                         dr(scr.getExtraValue("ONLINE_TYPE_COLUMN")) = c_EDI_OUT
@@ -255,7 +257,7 @@ Public Class FrmInvoiceEDIEdit
     ''' <summary>
     ''' 一覧。Mono の DataGridView は、表に結び付けた新しい行 (*) に入ると AddNew の行を作ってそれを新しい行とし、セルを
     ''' 確定するたびに次の新しい行へ移り、行を離れると取り消し、確定すると一覧に行を二重に足す。新しい行に入ったら表に
-    ''' 行を足して今のセルをその行へ移し、* の行は残す
+    ''' 行を足して今のセルをその行へ移し、* の行は残す。テキストボックスの列のセルは EditCell
     ''' </summary>
     Friend Class EditGrid
         Inherits DataGridView
@@ -264,6 +266,22 @@ Public Class FrmInvoiceEDIEdit
             tbl.Rows.Add(tbl.NewRow())
             CurrentCell = Rows(NewRowIndex - 1).Cells(CurrentCell.ColumnIndex)
         End Sub
+        Protected Overrides Sub OnColumnAdded(ByVal e As DataGridViewColumnEventArgs)
+            If TypeOf e.Column Is DataGridViewTextBoxColumn Then e.Column.CellTemplate = New EditCell
+            MyBase.OnColumnAdded(e)
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' 一覧のセル。空にしたセルは .NET の DataGridView と同じく DataSourceNullValue (DBNull) にする（Mono は空の文字を
+    ''' 列の型の変換にそのまま渡し、日付は 0001/01/01 になる）
+    ''' </summary>
+    Friend Class EditCell
+        Inherits DataGridViewTextBoxCell
+        Public Overrides Function ParseFormattedValue(ByVal formattedValue As Object, ByVal cellStyle As DataGridViewCellStyle, ByVal formattedValueTypeConverter As System.ComponentModel.TypeConverter, ByVal valueTypeConverter As System.ComponentModel.TypeConverter) As Object
+            If String.Empty.Equals(formattedValue) Then Return cellStyle.DataSourceNullValue
+            Return MyBase.ParseFormattedValue(formattedValue, cellStyle, formattedValueTypeConverter, valueTypeConverter)
+        End Function
     End Class
 
     ''' <summary>

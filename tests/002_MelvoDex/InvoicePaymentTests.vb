@@ -61,17 +61,19 @@ Public Class InvoicePaymentTests
         Port(True)
     End Sub
 
-    ' 請求ファイル入力（EDI外新規）：行 = 支払法人,名,得意先,名,取引番号,計上日,金額,税額,税区分,税率。開いてある画面は選んだ入力区分のまま
-    Private Sub Import(ByVal f As Form, ByVal ParamArray lines() As String)
+    ' 請求ファイル入力（EDI外新規）：行 = 支払法人,名,得意先,名,取引番号,計上日,金額,税額,税区分,税率。開いてある画面は選んだ入力区分のまま。終わりの文言を返す
+    Private Function Import(ByVal f As Form, ByVal ParamArray lines() As String) As String
         Dim file As String = Path.Combine(root, "wk", "invn.csv")
         IO.File.WriteAllLines(file, lines, sjis)
         If Not f.Visible Then f.Show() : Ctl(Of RadioButton)(f, "rdoNonEDINew").Checked = True
         Ctl(Of TextBox)(f, "txtInFile").Text = file
         Ctl(Of Button)(f, "Button1").PerformClick()
         f.Close()
-        Assert.StartsWith("ファイル入力が完了しました", ans.Said.Last)
+        Dim said As String = ans.Said.Last
+        Assert.StartsWith("ファイル入力が完了しました", said)
         ans.Said.Clear()
-    End Sub
+        Return said
+    End Function
 
     ' V7 の請求元データ：取り込んで、請求予定データ作成の画面 (既定は今の画面) で EDI外の全行を請求対象にする
     Private Sub Scheduled(ByVal lines() As String, Optional ByVal f As Form = Nothing)
@@ -620,11 +622,13 @@ Public Class InvoicePaymentTests
         TestRoot.Sql(root, "INSERT INTO CREDITSALE_LIST (CL_CHAIN_CD, CL_USER_CD, CL_INDEX, CL_TRADE_NUMBER, CL_CLAIM_SIGN, CL_CLAIM_PRICE) VALUES ('" & V6 & "', '" & USR & "2', 'O1', 'N9', '+', -100), ('" & V7 & "', '" & USR & "', 'O2', 'N9', '+', -100)")
         ImportV6("P01,本部,S02,二号店,N1,20261110,8000,640,08,8")
         Assert.Equal("8000|640|1|+", Scalar(root, "SELECT CONCAT(CAST(CL_CLAIM_PRICE AS SIGNED), '|', CL_TOTAL_TAX, '|', CL_ONLINE_TYPE, '|', CL_CLAIM_SIGN) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_TRADE_NUMBER = 'N1' AND CL_INDEX IS NOT NULL"))
-        ' 訂正ファイル (INVC) の -700 も符号 - と 700
+        ' 訂正ファイル (INVC) の -700 も符号 - と 700。売掛データの無い取引番号の行は誤りの行で、売掛データを作らない
         Dim f As New FrmInvoiceFixDataInput(Info(V6))
         f.Show()
         Ctl(Of RadioButton)(f, "rdoEDICorrect").Checked = True
-        Import(f, "N1,-700,-70,08,8")
+        Dim said As String = Import(f, "N1,-700,-70,08,8", "T699999999,500,50,08,10")
+        ' 新規 (伝票・明細)・更新 (伝票・明細)・エラー明細・入力の件数
+        Assert.Equal("0 0 1 1 1 2", String.Join(" ", Text.RegularExpressions.Regex.Matches(said, "(\d+) 件").Cast(Of Text.RegularExpressions.Match).Select(Function(m) m.Groups(1).Value)))
         Assert.Equal("V6 INVTEST - 700 70|V6 INVTEST2 + -100 |V7 INVTEST + -100 ", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(IF(CL_CHAIN_CD = '" & V6 & "', 'V6', 'V7'), ' ', CL_USER_CD, ' ', CL_CLAIM_SIGN, ' ', CAST(CL_CLAIM_PRICE AS SIGNED), ' ', COALESCE(CAST(CL_TOTAL_TAX AS SIGNED), '')) ORDER BY CL_CHAIN_CD, CL_USER_CD SEPARATOR '|') FROM CREDITSALE_LIST WHERE CL_USER_CD LIKE '" & USR & "%'"))
     End Sub
 
@@ -765,6 +769,14 @@ Public Class InvoicePaymentTests
         f.Close()
     End Sub
 
+    ' EDI外編集の一覧の行 row・列 col のセルを選び、編集して text を打つ (確定はセルを離れるか保存のとき)
+    Private Sub TypeIn(ByVal g As DataGridView, ByVal row As Integer, ByVal col As String, ByVal text As String)
+        g.CurrentCell = g.Rows(row).Cells(col)
+        g.BeginEdit(True)
+        g.EditingControl.Text = text
+        g.NotifyCurrentCellDirty(True)
+    End Sub
+
     <Fact>
     Public Sub V6InvoiceEdiEditAddsASlipListedOnceWithItsValues()
         ImportV6(Sale("T1", 10000, 1000, 5), Sale("T2", 500, 50, 6))
@@ -773,7 +785,7 @@ Public Class InvoicePaymentTests
         f.Show()
         Ctl(Of Button)(f, "btnSearch").PerformClick()
         Dim shown As String = "", refused As String = ""
-        ' 請求訂正の「EDI外編集」で開き、新しい行 (*) に 1 伝票を打ち込み (セルを選んで編集して次のセルへ)、もう一度 * の行を選んで行を離れ、保存
+        ' 請求訂正の「EDI外編集」で開き、新しい行 (*) に 1 伝票を打ち込み (セルを選んで編集して次のセルへ。計上日は一度消して打ち直す)、もう一度 * の行を選んで行を離れ、保存
         ans.Steps("FrmInvoiceCorrect") = Sub(c)
                                              ans.Steps("FrmInvoiceEDIEdit") = Sub(e)
                                                                                   Dim g As DataGridView = Ctl(Of DataGridView)(e, "grdEdit")
@@ -781,19 +793,23 @@ Public Class InvoicePaymentTests
                                                                                   Try
                                                                                       g.CurrentCell = g.Rows(g.NewRowIndex).Cells("CL_CLAIM_PRICE")
                                                                                       Dim at As Integer = g.CurrentCell.RowIndex
-                                                                                      For Each cv As String() In {New String() {"CL_CLAIM_PRICE", "7000"}, New String() {"CL_TAXTYPE_CD", "02"}, New String() {"CL_TAX_RATE", "10"}, New String() {"CL_TOTAL_TAX", "700"}, New String() {"CL_TRADE_NUMBER", "N9"}, New String() {"CL_TRANS_OWNERSHIP_DATE", day}}
-                                                                                          ' 取引番号・計上日の無いうちの保存は、欠けた項目を名指しして断る
-                                                                                          If cv(0).StartsWith("CL_TR") Then TestRoot.Press(e, "ToolBar1", 0) : refused &= ans.Said.Last & "|"
-                                                                                          g.CurrentCell = g.Rows(at).Cells(cv(0))
-                                                                                          g.BeginEdit(True)
-                                                                                          g.EditingControl.Text = cv(1)
-                                                                                          g.NotifyCurrentCellDirty(True)
+                                                                                      For Each cv As String() In {New String() {"CL_CLAIM_PRICE", "7000"}, New String() {"CL_TAXTYPE_CD", "02"}, New String() {"CL_TAX_RATE", "10"}, New String() {"CL_TOTAL_TAX", "700"}, New String() {"CL_TRADE_NUMBER", "N9"}, New String() {"CL_TRANS_OWNERSHIP_DATE", day}, New String() {"CL_TRANS_OWNERSHIP_DATE", ""}, New String() {"CL_TRANS_OWNERSHIP_DATE", day}}
+                                                                                          ' 取引番号・計上日の無いうち (消した計上日も) の保存は、欠けた項目を名指しして断る
+                                                                                          If cv(0).StartsWith("CL_TR") AndAlso cv(1) <> "" Then TestRoot.Press(e, "ToolBar1", 0) : refused &= ans.Said.Last & "|"
+                                                                                          TypeIn(g, at, cv(0), cv(1))
                                                                                       Next
                                                                                       g.CurrentCell = g.Rows(g.NewRowIndex).Cells("CL_TRADE_NUMBER")   ' 空のまま残す行は保存しない
                                                                                       shown &= " " & g.RowCount & " " & g.Rows(at).Cells("CL_TRADE_NUMBER").Value
                                                                                       g.Rows.Cast(Of DataGridViewRow).First(Function(r) "T1".Equals(r.Cells("CL_TRADE_NUMBER").Value)).Selected = True
                                                                                       TestRoot.Press(e, "ToolBar1", 1)   ' T1 の行を選んで行削除
                                                                                       TestRoot.Press(e, "ToolBar1", 0)
+                                                                                      ' 保存済みの T2 (1 行目) の取引番号・計上日を消して、その行のまま保存しても断る
+                                                                                      For Each col As String In {"CL_TRADE_NUMBER", "CL_TRANS_OWNERSHIP_DATE"}
+                                                                                          Dim was As String = g.Rows(0).Cells(col).FormattedValue
+                                                                                          TypeIn(g, 0, col, "")
+                                                                                          TestRoot.Press(e, "ToolBar1", 0) : refused &= ans.Said.Last & "|"
+                                                                                          TypeIn(g, 0, col, was)
+                                                                                      Next
                                                                                   Finally
                                                                                       e.Close()
                                                                                   End Try
@@ -803,10 +819,11 @@ Public Class InvoicePaymentTests
                                          End Sub
         Ctl(Of Button)(f, "btnColA1").PerformClick()
         Assert.Equal("P01 S01 2 5 N9", shown)
-        Assert.Equal("3行目 取引番号は必須入力です|3行目 計上日は必須入力です|", refused)
-        Assert.Equal("N9|+|7000|700|1|1", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(CL_TRADE_NUMBER, '|', COALESCE(CL_CLAIM_SIGN, ''), '|', CAST(CL_CLAIM_PRICE AS SIGNED), '|', CAST(CL_TOTAL_TAX AS SIGNED), '|', COALESCE(CL_ACCEPT_TYPE, ''), '|', CL_ONLINE_TYPE)) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_TRADE_NUMBER NOT IN ('T1', 'T2')"))
-        ' 請求予定一覧に 1 度だけ、その金額で載り、削除した T1 は無い
-        Assert.Equal("N9,T2", Scalar(root, "SELECT GROUP_CONCAT(CL_TRADE_NUMBER ORDER BY CL_TRADE_NUMBER) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "'"))
+        Assert.Equal("3行目 取引番号は必須入力です|3行目 計上日は必須入力です|3行目 計上日は必須入力です|1行目 取引番号は必須入力です|1行目 計上日は必須入力です|", refused)
+        ' 支払法人名・店舗名は請求訂正の支払法人・店舗のもの
+        Assert.Equal("N9|+|7000|700|1|1|本部|店S01", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(CL_TRADE_NUMBER, '|', COALESCE(CL_CLAIM_SIGN, ''), '|', CAST(CL_CLAIM_PRICE AS SIGNED), '|', CAST(CL_TOTAL_TAX AS SIGNED), '|', COALESCE(CL_ACCEPT_TYPE, ''), '|', CL_ONLINE_TYPE, '|', COALESCE(CL_PAYER_NAME, ''), '|', COALESCE(CL_SHIPLOC_NAME, ''))) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_TRADE_NUMBER NOT IN ('T1', 'T2')"))
+        ' 請求予定一覧に 1 度だけ、その金額で載り、削除した T1 は無い。断った T2 は元の計上日のまま
+        Assert.Equal("N9 20,T2 06", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(CL_TRADE_NUMBER, ' ', DATE_FORMAT(CL_TRANS_OWNERSHIP_DATE, '%d')) ORDER BY CL_TRADE_NUMBER) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "'"))
         Assert.Equal("S01 2 7500 750", String.Join(" ", {"txtColB1", "txtColD1", "txtColE1", "txtColF1"}.Select(Function(n) Ctl(Of TextBox)(f, n).Text)))
         f.Close()
     End Sub
