@@ -73,8 +73,8 @@ Namespace GrapeCity.Win.MultiRow
                 Dim drv = BoundRow()
                 If drv Is Nothing Then Return _value
                 If drv.Row.RowState = DataRowState.Detached OrElse drv.Row.RowState = DataRowState.Deleted Then Return _value
-                Dim v = drv.Row(DataField)
-                Return If(IsDBNull(v), Nothing, v)
+                ' 空の列は本物と同じく DBNull のまま返す
+                Return drv.Row(DataField)
             End Get
             Set(v As Object)
                 Dim drv = BoundRow()

@@ -185,12 +185,16 @@ Public Class MasterTests
         Assert.Equal("100001", C(f, "cmbSellerCd").Text)
         Press(f, "tbbUpdate")
         Assert.Equal("卸A", C(f, "txtSellerNM").Text)
-        Dim codes As String = Nothing
+        '取消してから開き直しても、保存した取引先に空白行は1行だけ付き、設定で保存できる
+        answer.Steps("FrmV7TwoOrMoreSellerMaster") = Sub(d) CType(C(d, "btnCancel"), Button).PerformClick()
+        CType(C(f, "btnSellerSet"), Button).PerformClick()
+        Dim codes As String = Nothing, said As Integer = answer.Said.Count
         answer.Steps("FrmV7TwoOrMoreSellerMaster") = Sub(d)
                                                          Dim g As GrapeCity.Win.MultiRow.GcMultiRow = CType(C(d, "GcMultiRow1"), GrapeCity.Win.MultiRow.GcMultiRow)
                                                          codes = String.Join("|", g.Rows.Cast(Of GrapeCity.Win.MultiRow.Row).Select(Function(r) r.Cells.Cast(Of GrapeCity.Win.MultiRow.Cell).First(Function(x) x.DataField = "Column2").Value & ""))
                                                          Cell(d, 1, "Column4").Value = "卸B2"
                                                          CType(C(d, "btnSetting"), Button).PerformClick()
+                                                         If answer.Said.Count > said Then d.Close() '設定が断られたら閉じる
                                                      End Sub
         CType(C(f, "btnSellerSet"), Button).PerformClick()
         Assert.Equal("100001|100002|", codes)
