@@ -864,7 +864,7 @@ QUIT_CONT:
 
             scr.setComboBoxItemFromDataRow(DR1, cmbClaimCd, False)
             If cmbClaimCd.Items.Count > 0 Then
-                cmbClaimCd.SelectedIndex = 0
+                cmbClaimCd.SelectedIndex = 1
             End If
 
         Else
@@ -975,7 +975,7 @@ QUIT_CONT:
             scr.initInputMustBe(grpTargetData.Controls)
 
             If cmbClaimCd.Items.Count > 0 Then
-                cmbClaimCd.SelectedIndex = 0
+                cmbClaimCd.SelectedIndex = 1
             End If
             cmbChain_Issue.SelectedIndex = -1
             txtChain_SBDH.Text = ""
