@@ -1729,6 +1729,9 @@ NextLine:
             If UpdateHeaderDataProc() = False Then Return False
             '明細更新
             If UpdateDetailDataProc() = False Then Return False
+            '更新した伝票の明細の出荷金額・出荷単位数と伝票の出荷合計（出荷確定ファイル入力と同じく定義の列で）
+            Dim shipTotal As New clsV7InputProcMain(info)
+            shipTotal.ShipTotals(If(intInputType = 2, XmlUserFixedFile, XmlUserFile), BaseDBE, ParentDs.Tables(0).Rows.Cast(Of DataRow).Select(Function(r) r(PARENT_INDEX_COL)))
             '荷姿情報登録
             If InsertPackInfoDataProc() = False Then Return False
 

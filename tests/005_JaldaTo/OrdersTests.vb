@@ -325,6 +325,16 @@ Public Class OrdersTests
         f.Close()
         Assert.Contains("保存が完了しました", said)
         Assert.Equal("13/1300/1900/140.000:700", Scalar(root, "SELECT CONCAT(OL_SHIP_QUANT_TOTAL, '/', OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, '/', OL_SHIP_AMOUNT_SELL_PRICE_TOTAL, '/', OD_SHIP_SELL_PRICE, ':', OD_SHIP_AMOUNT_SELL_PRICE) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_USER_CD = OL_USER_CD AND OD_INDEX = OL_INDEX AND OD_LINE_NO = '2' WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT1'"))
+        ' 商品別数量訂正で 2 行目の商品を 5 から 3 に：訂正した売単価 140 で 3 × 140
+        Dim g As New FrmV7TradeGoodsCorrect(New clsShareInfo(root, V7, USR))
+        g.Show()
+        Ctl(Of ComboBox)(g, "cboKeyNo").SelectedItem = "4901000000002"
+        Dim lines As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(g, "GcMultiRow1")
+        Assert.Equal("140.000", CStr(lines.Rows(0).Cells("Txt_Cell13").Value))
+        Type_(lines, "Txt_Cell25", "3")
+        TestRoot.Press(g, "toolbtnRec", 0)
+        g.Close()
+        Assert.Equal("300:420/1100/1620", Scalar(root, "SELECT CONCAT(OD_SHIP_AMOUNT_ORIGNL_PRICE, ':', OD_SHIP_AMOUNT_SELL_PRICE, '/', OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, '/', OL_SHIP_AMOUNT_SELL_PRICE_TOTAL) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_USER_CD = OL_USER_CD AND OD_INDEX = OL_INDEX AND OD_LINE_NO = '2' WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT1'"))
     End Sub
 
     <Fact>
@@ -354,6 +364,7 @@ Public Class OrdersTests
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
         Type_(grid, "Cbo_Cell1", "4901000000011")
         Type_(grid, "Txt_Cell6", "6")
+        Type_(grid, "Txt_Cell9", "150")
         TestRoot.Press(f, "ToolBar5", 0)
         Assert.Contains("直接納品先名", said.Last)
         Edit(Ctl(Of TextBox)(f, "txtListCol6"), "青山店")
@@ -386,6 +397,14 @@ Public Class OrdersTests
         TestRoot.Press(again, "ToolBar5", 0)
         again.Close()
         Assert.Equal("1/1/4.000/120.000", Scalar(root, "SELECT CONCAT((SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST'), '/', COUNT(*), '/', MAX(POD_DELV_SHIP_QUANT), '/', (SELECT OD_ORIGNL_PRICE FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_TRADE_NUMBER = '0000000500')) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'"))
+        ' 入力した単価は出荷の単価でもあり、伝票訂正で出荷数量を 3 にすると 3 × 120、3 × 150
+        Dim fix As New FrmV7OrderDataCorrect(info, 0)
+        fix.Show()
+        Ctl(Of ComboBox)(fix, "cboKeyItem1").SelectedItem = "0000000500"
+        Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(fix, "GcMultiRow1"), "Txt_Cell12", "3")
+        TestRoot.Press(fix, "ToolBar5", 0)
+        fix.Close()
+        Assert.Equal("120.000/150.000/360/450", Scalar(root, "SELECT CONCAT_WS('/', OD_SHIP_ORIGNL_PRICE, OD_SHIP_SELL_PRICE, OD_SHIP_AMOUNT_ORIGNL_PRICE, OD_SHIP_AMOUNT_SELL_PRICE) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_TRADE_NUMBER = '0000000500'"))
         Dim slip As String = Scalar(root, "SELECT OL_INDEX FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'")
         Dim gone As New FrmV7OrderDataCorrect(info, 1)
         gone.Show()

@@ -457,6 +457,8 @@ Public Class ShipTests
     <Fact>
     Public Sub PackingFileInputStoresThePackagesAndOffersTheSend()
         TestRoot.Sql(root, "DELETE FROM ORDERSHIP_DETAILS WHERE OD_INDEX IN ('I1', 'I2') AND COALESCE(OD_USER_CD, '') <> 'SHPTEST'")
+        ' 伝票訂正で出荷の単価を原単価 90・売単価 140 に直した伝票：梱包の出荷金額はその単価で計算する
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_DETAILS SET OD_SHIP_ORIGNL_PRICE = 90, OD_SHIP_SELL_PRICE = 140 WHERE OD_USER_CD = 'SHPTEST'")
         Dim f As New FrmV7PackingDataInput(New clsShareInfo(root, V7, USR))
         f.Show()
         Ctl(Of TextBox)(f, "txtInFile").Text = Csv("20261217,PK01,T000000001,1,12,", "20261217,PK02,T000000001,2,6,", "20261217,PK02,T000000002,1,3,")
@@ -465,7 +467,7 @@ Public Class ShipTests
         f.Close()
         Assert.Contains("送信画面を表示しますか？", said(0))
         Assert.Equal("I1:1:PK01:20261217:12.000,I1:2:PK02:20261217:6.000,I2:1:PK02:20261217:3.000", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(PR_OL_INDEX, ':', PR_OD_INDEX_CHILD, ':', PI_PACKAGE_NUMBER, ':', DATE_FORMAT(PI_SHIP_DATE, '%Y%m%d'), ':', PR_QUANT) ORDER BY PR_OL_INDEX, PR_OD_INDEX_CHILD) FROM PACKING_DETAIL_RELATION INNER JOIN PACKING_INFO ON PI_PACKING_MGR_NO = PR_PI_PACKING_MGR_NO WHERE PR_USER_CD = 'SHPTEST'"))
-        Assert.Equal("18", Scalar(root, "SELECT OL_SHIP_QUANT_TOTAL FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1' AND OL_FIX_DATE IS NOT NULL"))
+        Assert.Equal("18/1620/2520", Scalar(root, "SELECT CONCAT_WS('/', OL_SHIP_QUANT_TOTAL, OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, OL_SHIP_AMOUNT_SELL_PRICE_TOTAL) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1' AND OL_FIX_DATE IS NOT NULL"))
     End Sub
 
     <Fact>
@@ -537,17 +539,21 @@ Public Class ShipTests
 
     <Fact>
     Public Sub ShipmentFileInputV2StoresTheLabelAndThePackagesOnTheMatchingLines()
+        Receive()
         Dim x As String = Path.Combine(root, "xml", V7)
         File.WriteAllText(Path.Combine(x, "CHAIN_INFO.xml"), File.ReadAllText(Path.Combine(x, "CHAIN_INFO.xml")).Replace("<CHAIN_MODE>0<", "<CHAIN_MODE>22001<"))
         File.WriteAllText(Path.Combine(x, "SHI_IN_USR.xml"), File.ReadAllText(Path.Combine(x, "SHI_IN_DEF.xml")).Replace("<USER_USED>0<", "<USER_USED>1<").Replace("<CSV_LENGTH>5<", "<CSV_LENGTH>8<"))
         Dim f As New FrmV7ShipmentDataInputV2(New clsShareInfo(root, V7, USR))
         f.Show()
-        Ctl(Of TextBox)(f, "txtInFile").Text = Csv("T000000001,2,6,,,20261217ﾃｽﾄ,ｹｰｽ,2", "T000000001,1,10,2,01,20261217ﾃｽﾄ,,")
+        Ctl(Of TextBox)(f, "txtInFile").Text = Csv("T000000001,2,6,,,20261217ﾃｽﾄ,ｹｰｽ,2", "T000000001,1,10,2,01,20261217ﾃｽﾄ,,", "7101,1,6,4,01,20261217ﾃｽﾄ,,", "7101,2,4,,,20261217ﾃｽﾄ,,")
         Ctl(Of Button)(f, "Button1").PerformClick()
         f.Close()
         Assert.Contains("更新件数(荷姿) ： 1 件", said(0))
         Assert.Equal("1:20261217:10.000:01,2:20261217:6.000:", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OD_LINE_NO, ':', OL_EXTRA_TEXT1, ':', OD_SHIP_QUANT, ':', COALESCE(OD_STOCKOUT_CD, '')) ORDER BY OD_LINE_NO) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX AND OD_USER_CD = OL_USER_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1'"))
         Assert.Equal("2:ｹｰｽ:2.000", Scalar(root, "SELECT CONCAT(SP_INDEX_CHILD, ':', SP_SHIP_UNIT_PACKAGE, ':', SP_SHIP_PACK_QUANT) FROM SHIP_PACKAGE_STYLE WHERE SP_INDEX = 'I1' AND SP_USER_CD = 'SHPTEST'"))
+        ' 受信した 7101 の 1 行目を 10 から 6 に：出荷金額・出荷単位数と伝票の出荷合計は出荷確定ファイル入力と同じく計算する
+        Assert.Equal("1:6.000:600:900,2:4.000:400:800 / 10:1000:1700", Shipped("7101"))
+        Assert.Equal("6.000,4.000/10", Scalar(root, "SELECT CONCAT(GROUP_CONCAT(OD_SHIP_UNIT_QUANT ORDER BY OD_LINE_NO), '/', MAX(OL_SHIP_UNITQUANT_TOTAL)) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX AND OD_USER_CD = OL_USER_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_TRADE_NUMBER = '7101'"))
     End Sub
 
     <Fact>
