@@ -768,8 +768,14 @@ Namespace IT2ScreenCtl
 
         ''' グループの部品値とDB行を比べ、変わった列を更新ハッシュに入れる
         ''' グループの部品にバインドされた列の値で UPDATE の SET ハッシュを作る (値は行 dr、行に無い列は部品の値)
+        ''' 空の値は文字の列には空文字 (受信の空の固定値と同じ。電話受注の保存も行の空文字をそのまま書く)、日付・数値の列には NULL。行の NULL は NULL のまま
         Public Sub setSingleUpdateSet(ByVal dr As DataRow, ByVal grp As GroupBox, ByRef hash As IT2CommonLib.IT2EXHashTable)
             If hash Is Nothing Then hash = New IT2CommonLib.IT2EXHashTable
+            Dim texts As New List(Of String), info As DataTable = Nothing
+            Dim g As XElement = els("SINGLE").Concat(els("GROUP")).FirstOrDefault(Function(e) String.Compare(A(e, "NAME"), grp.Name, True) = 0 AndAlso A(e, "TABLE") <> "")
+            If g IsNot Nothing AndAlso engineForTable(A(g, "TABLE")).getDBctl().GetMDBTableInfo(A(g, "TABLE"), info) Then
+                texts = info.Rows.Cast(Of DataRow).Where(Function(r) r("DataType") Is GetType(String)).Select(Function(r) CStr(r("ColumnName")).ToUpper).ToList()
+            End If
             For Each c As Control In grp.Controls
                 Dim b As XElement = findBind("GROUP", c.Name)
                 If b Is Nothing Then b = findBind("SINGLE", c.Name)
@@ -781,7 +787,8 @@ Namespace IT2ScreenCtl
                 Else
                     v = If(TypeOf c Is IT2CommonLib.IT2EXCcmbBox, comboValue(CType(c, IT2CommonLib.IT2EXCcmbBox)), If(TypeOf c Is CheckBox, If(CType(c, CheckBox).Checked, "1", "0"), c.Text))
                 End If
-                addHash(hash, col, If(v Is Nothing OrElse CStr(If(IsDBNull(v), "", v)) = "", CObj(DBNull.Value), v))
+                If v Is Nothing OrElse CStr(If(IsDBNull(v), "", v)) = "" AndAlso Not texts.Contains(col.ToUpper) Then v = DBNull.Value
+                addHash(hash, col, v)
             Next
         End Sub
 #End Region

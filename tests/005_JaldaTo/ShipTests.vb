@@ -250,6 +250,14 @@ Public Class ShipTests
         ' データ受信で受けた伝票（発注ファイルに請求先・発注者・GLN は無い）を、梱包ファイル入力で梱包して送る
         server = TestRoot.ReceiveOrders(root, answer, V7, USR, "R5001,20261215,0001,センター,20261217,0101,本店,20261218,S01,1,4901234567894,りんご,12,100,1200,150", "R5001,20261215,0001,センター,20261217,0101,本店,20261218,S01,2,4901234567900,ぶどう,6,100,600,150",
                                         "R5002,20261215,0001,センター,20261217,0102,二号店,20261218,S01,1,4901234567917,なし,3,100,300,150")
+        ' R5001 は伝票訂正で発注者名を直して保存する（発注者コードは空のまま、受信と同じ空で残る）
+        Dim c As New FrmV7OrderDataCorrect(New clsShareInfo(root, V7, USR), 0)
+        c.Show()
+        Ctl(Of ComboBox)(c, "cboKeyItem1").SelectedItem = "R5001"
+        Ctl(Of TextBox)(c, "txtListCol5").Text = "本部"
+        TestRoot.Press(c, "ToolBar5", 0)
+        c.Close()
+        Assert.Contains("保存が完了しました", said)
         UserSetting(root, USR, V7, "<USER_SHIPTYPE>2</USER_SHIPTYPE>")
         Dim p As New FrmV7PackingDataInput(New clsShareInfo(root, V7, USR))
         p.Show()
