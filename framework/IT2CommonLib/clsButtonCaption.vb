@@ -7,6 +7,7 @@ Namespace IT2CommonLib
     ''' 日本語のフォント（Noto Sans CJK JP）の行は Font.Height より 1 ピクセル高いことがあり（既定のフォント 8.25pt で 17 と 16）、
     ''' 高さ 25 未満のボタン（メッセージボックスのものも）が見出しなしになる（Windows の MS UI Gothic の行は枠に入る）。
     ''' 描く前に、そのボタンの見出しの書式から TextBoxControl と LineLimit を除く。起動時に Use で全画面のボタンに掛ける。
+    ''' ラベルも同じ（Mono のラベルは LineLimit の書式で描き、行より低いラベル、例えば太字の見出しは字なしになる）。
     ''' </summary>
     Public Class clsButtonCaption
         Implements IMessageFilter
@@ -15,6 +16,8 @@ Namespace IT2CommonLib
         'Mono の ButtonBase が見出しを描く書式（Windows にはない）
         Private Shared ReadOnly Format As Reflection.FieldInfo = GetType(ButtonBase).GetField("text_format_flags", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         Private Shared ReadOnly DrawFormat As Reflection.FieldInfo = GetType(ButtonBase).GetField("text_format", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        'Mono の Label が字を描く書式
+        Private Shared ReadOnly LabelFormat As Reflection.FieldInfo = GetType(Label).GetField("string_format", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
 
         ''' <summary>このプロセスの全画面のボタンに掛ける</summary>
         Public Shared Sub Use()
@@ -23,7 +26,13 @@ Namespace IT2CommonLib
 
         Public Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
             If m.Msg = WM_PAINT Then
-                Dim b As ButtonBase = TryCast(Control.FromHandle(m.HWnd), ButtonBase)
+                Dim c As Control = Control.FromHandle(m.HWnd)
+                If TypeOf c Is Label AndAlso LabelFormat IsNot Nothing Then
+                    With CType(LabelFormat.GetValue(c), StringFormat)
+                        .FormatFlags = .FormatFlags And Not StringFormatFlags.LineLimit
+                    End With
+                End If
+                Dim b As ButtonBase = TryCast(c, ButtonBase)
                 If b Is Nothing Then Return False
                 Format.SetValue(b, CType(Format.GetValue(b), TextFormatFlags) And Not TextFormatFlags.TextBoxControl)
                 With CType(DrawFormat.GetValue(b), StringFormat)

@@ -80,14 +80,25 @@ Public Class LauncherTests
     Public Sub ChainLicenceDialogOnceAfterInitialSetting()
         quateRen.quateRen.ITZ99Z = Launcher(root)
         Dim shown As Integer = 0
+        Dim title As Integer = 0
         Dim trial As Action(Of Form) = Sub(f)
                                            shown += 1 : ans.Steps("frmChainLicenseInput") = trial
+                                           '見出し（太字、ラベルは行より低い）が描かれている
+                                           Dim l As Label = TestRoot.Ctl(Of Label)(f, "Label2")
+                                           l.Invalidate() : Application.DoEvents()
+                                           Using b As New Bitmap(l.Width, l.Height)
+                                               l.DrawToBitmap(b, New Rectangle(Point.Empty, l.Size))
+                                               For x As Integer = 0 To b.Width - 1 : For y As Integer = 0 To b.Height - 1
+                                                   If b.GetPixel(x, y).GetBrightness < 0.3 Then title += 1
+                                               Next : Next
+                                           End Using
                                            TestRoot.Ctl(Of Button)(f, "btnClose").PerformClick()
                                        End Sub
         ans.Steps("frmChainLicenseInput") = trial
         Using gm As New quateRen.quateRenGM(V6)
             gm.Show()
             Assert.Equal(1, shown)
+            Assert.True(title > 50, "見出しの字の点 " & title)
             '初期設定を閉じると、作り直したチェーン一覧の選択でライセンス画面が一度出る
             ans.Steps("ClsITX091") = Sub(f) f.Controls.OfType(Of Button).First(Function(b) b.Text = "閉じる").PerformClick()
             TestRoot.Press(gm, "ctlToolBar", 3)
