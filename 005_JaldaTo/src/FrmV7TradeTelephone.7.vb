@@ -414,6 +414,8 @@ Partial Public Class FrmV7TradeTelephone
                     MsgBox(errMsg, MsgBoxStyle.Exclamation, Me.Text)
                     Return True
                 End If
+                '日付項目チェック（日付の誤りは保存せずに画面の文言で知らせる）
+                If Not grpListTextBoxDateCheck() Then Return True
 
                 '明細入力範囲チェック
                 Dim dcWork As Decimal = 0.0

@@ -2,7 +2,7 @@
 '形式 (属性は省略可。真偽は TRUE/FALSE、TYPE は 0=文字 1=数値(Decimal。空は0) 2=整数(Integer。日付 yyyyMMdd も)):
 ' <SCREEN>
 '   <TITLE>画面タイトル</TITLE>
-'   <OBJECT NAME="lblCode" [KEY="ラジオ名等"] TEXT="見出し" VISIBLE= ENABLED= READONLY= MUST= JPNAME="必須メッセージ名" MAXLENGTH= TEXTMODE="入力種別(2=日付)" />
+'   <OBJECT NAME="lblCode" [KEY="ラジオ名等"] TEXT="見出し" VISIBLE= ENABLED= READONLY= MUST= JPNAME="必須メッセージ名" MAXLENGTH= TEXTMODE="入力種別(2=日付)" SPLITMODE="1=コード:名称 (コンボ。コードだけ打って抜けるとその項目を選ぶ)" />
 '   <PROPERTY OBJECT="論理名" NAME="DB列名" VALUE="値" [KEY="組"] />      … getObjectPropertyAry (第3引数は NAME か KEY に当たる)
 '   <EXTRA KEY="TABLE_NAME" VALUE="RECEIVER_MASTER" />                      … getExtraValue
 '   <SINGLE NAME="GRP1" ENGINE="MASTER" SQLID="SELECT_STORE" TABLE="RECEIVER_MASTER" [CHAIN="TRUE"] [USER="TRUE"]>   … 単一(クエリ)グループ。CHAIN/USER: 読込にチェーン/ユーザコードの条件を付ける
@@ -158,6 +158,7 @@ Namespace IT2ScreenCtl
                 If d.Attribute("MUST") IsNot Nothing Then ctl.MustBe = isTrue(A(d, "MUST"))
                 If d.Attribute("JPNAME") IsNot Nothing Then ctl.ObjectJpName = A(d, "JPNAME")
                 If d.Attribute("TEXTMODE") IsNot Nothing Then ctl.TextMode = CInt(A(d, "TEXTMODE"))
+                If d.Attribute("SPLITMODE") IsNot Nothing AndAlso TypeOf ctl Is IT2CommonLib.IT2EXCcmbBox Then ctl.SplitMode = CInt(A(d, "SPLITMODE"))
             End If
         End Sub
 

@@ -440,11 +440,20 @@ Public Class OrdersTests
         TestRoot.Press(f, "ToolBar1", 1)
         TestRoot.Press(f, "ToolBar1", 0)
         Assert.Equal("0000000500", Ctl(Of ComboBox)(f, "cboKeyNo").Text)
-        Ctl(Of ComboBox)(f, "cboListColC").Text = "201:青山店"
+        ' 直接納品先・最終納品先・得意先 (店舗の一覧) はコードを打って抜ける：名称が付く
+        For Each store As ComboBox In {Ctl(Of ComboBox)(f, "cboListColC"), Ctl(Of ComboBox)(f, "cboListColA"), Ctl(Of ComboBox)(f, "cboListColE")}
+            store.Text = "201"
+            TestRoot.Fire(store, "OnLeave", EventArgs.Empty)
+        Next
+        Assert.Equal("青山店/青山店/青山店", String.Join("/", {"txtListColD", "txtListColB", "txtListColF"}.Select(Function(n) Ctl(Of TextBox)(f, n).Text)))
         Ctl(Of TextBox)(f, "txtListColU").Text = "20261218"
-        ' 請求の支払者 (支払法人マスタの一覧)・得意先 (店舗の一覧)・計上日
+        ' 請求の支払者 (支払法人マスタの一覧)・計上日 (ありえない日は画面の日付の文言で断られ、何も保存されない)
         Ctl(Of ComboBox)(f, "cboListColM").SelectedItem = "P01"
-        Ctl(Of ComboBox)(f, "cboListColE").SelectedIndex = 0
+        Ctl(Of TextBox)(f, "txtListColW").Text = "20261340"
+        Ctl(Of Button)(f, "btnInputChange").PerformClick()
+        TestRoot.Press(f, "toolbtnRec", 0)
+        Assert.Equal(2, said.Where(Function(m) m.StartsWith("日付の入力形式が正しくありません")).Count)
+        Assert.Equal("0", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
         Ctl(Of TextBox)(f, "txtListColW").Text = "20261218"
         Ctl(Of Button)(f, "btnInputChange").PerformClick()
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
@@ -455,8 +464,7 @@ Public Class OrdersTests
         ' 商品マスタの原単価 100 で出荷数量を計算する
         Assert.Equal("100/500/500", CDec(grid.Rows(0).Cells("Txt_Cell12").Value).ToString("0") & "/" & CDec(grid.Rows(0).Cells("Txt_Cell18").Value).ToString("0") & "/" & Ctl(Of TextBox)(f, "txtTotal2").Text)
         TestRoot.Press(f, "toolbtnRec", 0)
-        Assert.Equal({"取引番号が入力されていません", "保存が完了しました"}, said.ToArray)
-        Assert.Equal("P01/本部支払/201/青山店/20261218", Scalar(root, "SELECT CONCAT_WS('/', OL_PAYER_CD, OL_PAYER_NAME, OL_SHIPLOC_CD, OL_SHIPLOC_NAME, DATE_FORMAT(OL_TRANS_OWNERSHIP_DATE, '%Y%m%d')) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
+        Assert.Equal("P01/本部支払/201/青山店/20261218/201/青山店", Scalar(root, "SELECT CONCAT_WS('/', OL_PAYER_CD, OL_PAYER_NAME, OL_SHIPLOC_CD, OL_SHIPLOC_NAME, DATE_FORMAT(OL_TRANS_OWNERSHIP_DATE, '%Y%m%d'), OL_FINL_DELV_CD, OL_FINL_DELV_NAME) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
         Assert.Equal("201/青山店/20261218/6.000/5.000/100.000/500/500", Scalar(root, "SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT, '/', OD_SHIP_QUANT, '/', OD_ORIGNL_PRICE, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE, '/', OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
         Ctl(Of ComboBox)(f, "cboKeyNo").Text = "0000000500"
         TestRoot.Press(f, "ToolBar1", 2)
@@ -467,7 +475,7 @@ Public Class OrdersTests
         TestRoot.Press(f, "ToolBar1", 3)
         TestRoot.Press(f, "toolbtnRec", 0)
         f.Close()
-        Assert.Equal({"取引番号が入力されていません", "保存が完了しました", "保存が完了しました", "削除が完了しました"}, said.ToArray)
+        Assert.Equal({"保存が完了しました", "保存が完了しました", "削除が完了しました"}, said.Skip(3).ToArray)
         Assert.Equal("0/3", Scalar(root, "SELECT CONCAT(SUM(OD_TRADE_NUMBER = '0000000500'), '/', COUNT(*)) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST'"))
     End Sub
 
