@@ -377,9 +377,14 @@ Partial Public Class FrmV7OrderDataCorrect
             End If
 
             ' Null columns are skipped, but empty strings are copied. Detail rows skip both.
+            ' 行が NULL のままの文字の列で画面の部品が空のもの (新規の伝票で触らない発注者コードなど) は、受信と同じく空文字
+            Dim boxHash As IT2CommonLib.IT2EXHashTable = Nothing
+            scr.setSingleUpdateSet(Nothing, grpList, boxHash)
             For ColCount As Integer = 0 To ListDr.Table.Columns.Count - 1
                 If ListDr(ListDr.Table.Columns(ColCount).ColumnName) IsNot DBNull.Value Then
                     setHashTable(setHash, ListDr.Table.Columns(ColCount).ColumnName, ListDr(ListDr.Table.Columns(ColCount).ColumnName))
+                ElseIf "".Equals(boxHash(ListDr.Table.Columns(ColCount).ColumnName)) AndAlso Not setHash.ContainsKey(ListDr.Table.Columns(ColCount).ColumnName) Then
+                    setHashTable(setHash, ListDr.Table.Columns(ColCount).ColumnName, String.Empty)
                 End If
             Next
 

@@ -219,6 +219,12 @@ Partial Public Class FrmV7TradeTelephone
 
                 '集約ＤＳにセットする(ユーザーが入力した値以外で自動で変わるもの)
                 Call setListData(detailHash, listWDs, PROC_MODE, strDateNow, strIndex)
+                ' 画面の部品が空の文字の列 (選ばない発注者など) は、setListData が NULL にした後で受信と同じく空文字にする
+                Dim boxHash As IT2CommonLib.IT2EXHashTable = Nothing
+                scr.setSingleUpdateSet(Nothing, grpList, boxHash)
+                For intCnt As Integer = 0 To boxHash.Count - 1
+                    If "".Equals(boxHash.getItem(intCnt)) AndAlso IsDBNull(detailHash(boxHash.getKey(intCnt))) Then detailHash(boxHash.getKey(intCnt)) = String.Empty
+                Next
 
                 'ヘッダ部書込処理
                 MyEngine.makeDataRowInsert(insertDr, LIST_SQLID_INSERT)

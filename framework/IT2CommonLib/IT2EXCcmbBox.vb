@@ -280,8 +280,12 @@ Namespace IT2CommonLib
             End Set
         End Property
 
+        ' Mono は入力部が項目に無い文字 (空を含む) になっても内部の文字を前のままにし、その項目を選び直しても
+        ' TextChanged を起こさない (空にした支払法人に同じ支払法人を選んでも画面に届かない)。Windows と同じく表示が変われば起こす
+        Private m_RaisedText As String = ""
         Protected Overrides Sub OnSelectedIndexChanged(ByVal e As EventArgs)
             If Not m_Deselecting Then MyBase.OnSelectedIndexChanged(e)
+            If Me.DropDownStyle <> ComboBoxStyle.DropDownList AndAlso Me.Text <> m_RaisedText Then Me.OnTextChanged(EventArgs.Empty)
         End Sub
 
         Protected Overrides Sub OnKeyPress(ByVal e As KeyPressEventArgs)
@@ -311,6 +315,7 @@ Namespace IT2CommonLib
                 End If
             End If
             m_Typed = False
+            m_RaisedText = Me.Text
             MyBase.OnTextChanged(e)
         End Sub
 

@@ -392,8 +392,20 @@ Public Class OrdersTests
         Assert.Equal("0", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
         Edit(Ctl(Of TextBox)(f, "txtListCol15"), "20261218")
         TestRoot.Press(f, "ToolBar5", 0)
+        ' 次の伝票: 新規では支払法人も空になり、同じ支払法人を選び直すと名称も付く。触らない発注者コードは受信と同じく空文字
+        Ctl(Of ComboBox)(f, "cboKeyItem1").Text = "0000000501"
+        Ctl(Of ComboBox)(f, "cboKeyItem2").Text = "201:青山店"
+        TestRoot.Press(f, "ToolBar1", 0)
+        Ctl(Of ComboBox)(f, "cboListCol11").SelectedItem = "P01"
+        Edit(Ctl(Of TextBox)(f, "txtListCol1"), "20261215")
+        Edit(Ctl(Of TextBox)(f, "txtListCol2"), "20261218")
+        Edit(Ctl(Of TextBox)(f, "txtListCol6"), "青山店")
+        Type_(grid, "Cbo_Cell1", "4901000000011")
+        Type_(grid, "Txt_Cell6", "2")
+        TestRoot.Press(f, "ToolBar5", 0)
         f.Close()
         Assert.Contains("保存が完了しました", said)
+        Assert.Equal("0000000500:P01/本部支払/,0000000501:P01/本部支払/", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OL_TRADE_NUMBER, ':', CONCAT_WS('/', OL_PAYER_CD, OL_PAYER_NAME, OL_BUYER_CD)) ORDER BY OL_TRADE_NUMBER) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TEL_DATE IS NOT NULL"))
         Assert.Equal("501", Scalar(root, "SELECT AT_NXT_TRADENUM FROM AUTO_TRADENUMBER WHERE AT_USER_CD = 'ORDTEST'"))
         Assert.Equal("P01/本部支払/201/青山店/20261218", Scalar(root, "SELECT CONCAT_WS('/', OL_PAYER_CD, OL_PAYER_NAME, OL_SHIPLOC_CD, OL_SHIPLOC_NAME, DATE_FORMAT(OL_TRANS_OWNERSHIP_DATE, '%Y%m%d')) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
         Assert.Equal("201/青山店/20261218/6.000/4.000/3.000/2.000", Scalar(root, "SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT, '/', OD_SHIP_QUANT, '/', OD_ORDER_UNIT_QUANT, '/', OD_SHIP_UNIT_QUANT) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX AND OD_TRADE_NUMBER = OL_TRADE_NUMBER WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500' AND OL_TEL_DATE IS NOT NULL"))
@@ -408,7 +420,7 @@ Public Class OrdersTests
         Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(again, "GcMultiRow1"), "Txt_Cell8", "120")
         TestRoot.Press(again, "ToolBar5", 0)
         again.Close()
-        Assert.Equal("1/1/4.000/120.000", Scalar(root, "SELECT CONCAT((SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST'), '/', COUNT(*), '/', MAX(POD_DELV_SHIP_QUANT), '/', (SELECT OD_ORIGNL_PRICE FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_TRADE_NUMBER = '0000000500')) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'"))
+        Assert.Equal("1/1/4.000/120.000", Scalar(root, "SELECT CONCAT((SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST' AND POL_TRADE_NUMBER = '0000000500'), '/', COUNT(*), '/', MAX(POD_DELV_SHIP_QUANT), '/', (SELECT OD_ORIGNL_PRICE FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_TRADE_NUMBER = '0000000500')) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'"))
         ' 入力した単価は出荷の単価でもあり、伝票訂正で出荷数量を 3 にすると 3 × 120、3 × 150
         Dim fix As New FrmV7OrderDataCorrect(info, 0)
         fix.Show()
@@ -425,7 +437,7 @@ Public Class OrdersTests
         TestRoot.Press(gone, "ToolBar4", 0)
         TestRoot.Press(gone, "ToolBar5", 0)
         gone.Close()
-        Assert.Equal("0/0/0/0", Scalar(root, "SELECT CONCAT((SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'), '/', (SELECT COUNT(*) FROM SHIP_PACKAGE_STYLE WHERE SP_INDEX = '" & slip & "'), '/', (SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST'), '/', (SELECT COUNT(*) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'))"))
+        Assert.Equal("0/0/0/0", Scalar(root, "SELECT CONCAT((SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'), '/', (SELECT COUNT(*) FROM SHIP_PACKAGE_STYLE WHERE SP_INDEX = '" & slip & "'), '/', (SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST' AND POL_TRADE_NUMBER = '0000000500'), '/', (SELECT COUNT(*) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'))"))
     End Sub
 
     <Fact>
@@ -456,7 +468,8 @@ Public Class OrdersTests
         Assert.Equal("100/500/500", CDec(grid.Rows(0).Cells("Txt_Cell12").Value).ToString("0") & "/" & CDec(grid.Rows(0).Cells("Txt_Cell18").Value).ToString("0") & "/" & Ctl(Of TextBox)(f, "txtTotal2").Text)
         TestRoot.Press(f, "toolbtnRec", 0)
         Assert.Equal({"取引番号が入力されていません", "保存が完了しました"}, said.ToArray)
-        Assert.Equal("P01/本部支払/201/青山店/20261218", Scalar(root, "SELECT CONCAT_WS('/', OL_PAYER_CD, OL_PAYER_NAME, OL_SHIPLOC_CD, OL_SHIPLOC_NAME, DATE_FORMAT(OL_TRANS_OWNERSHIP_DATE, '%Y%m%d')) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
+        ' 選ばない発注者は受信と同じく空文字
+        Assert.Equal("P01/本部支払/201/青山店/20261218/", Scalar(root, "SELECT CONCAT_WS('/', OL_PAYER_CD, OL_PAYER_NAME, OL_SHIPLOC_CD, OL_SHIPLOC_NAME, DATE_FORMAT(OL_TRANS_OWNERSHIP_DATE, '%Y%m%d'), OL_BUYER_CD) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
         Assert.Equal("201/青山店/20261218/6.000/5.000/100.000/500/500", Scalar(root, "SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT, '/', OD_SHIP_QUANT, '/', OD_ORIGNL_PRICE, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE, '/', OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
         Ctl(Of ComboBox)(f, "cboKeyNo").Text = "0000000500"
         TestRoot.Press(f, "ToolBar1", 2)
