@@ -32,7 +32,7 @@ Partial Public Class FrmNonPackPreFixation
         Me.pnlList = New Panel With {.Name = "pnlList", .Dock = DockStyle.Fill}
         Me.grpSearchCondition = New GroupBox With {.Name = "grpSearchCondition", .Text = "検索条件", .Location = New Point(8, 40), .Size = New Size(470, 104)}
         Me.grpShipmentPackingInfo = New GroupBox With {.Name = "grpShipmentPackingInfo", .Text = "出荷梱包情報", .Location = New Point(486, 40), .Size = New Size(420, 104)}
-        Me.grpList = New GroupBox With {.Name = "grpList", .Text = "明細", .Location = New Point(8, 4), .Size = New Size(898, 300)}
+        Me.grpList = New GroupBox With {.Name = "grpList", .Text = "明細", .Location = New Point(8, 4), .Size = New Size(898, 316)}
         Me.pnlWhere.Controls.AddRange(New Control() {Me.grpSearchCondition, Me.grpShipmentPackingInfo})
         Me.pnlList.Controls.Add(Me.grpList)
 
@@ -89,6 +89,7 @@ Partial Public Class FrmNonPackPreFixation
         Me.lblColD = L(g, "lblColD", "", 28 + W * 3, 16, W) : Me.lblColE = L(g, "lblColE", "", 28 + W * 4, 16, W) : Me.lblColF = L(g, "lblColF", "", 28 + W * 5, 16, W)
         Me.lblColG = L(g, "lblColG", "", 28 + W * 6, 16, W) : Me.lblColH = L(g, "lblColH", "", 28 + W * 7, 16, W) : Me.lblColI = L(g, "lblColI", "", 28 + W * 8, 16, W)
         Me.lblColJ = L(g, "lblColJ", "", 28 + W * 9, 16, W) : Me.lblColK = L(g, "lblColK", "", 28 + W * 10, 16, W)
+        For Each h As Control In g.Controls : h.Height = 35 : Next   '見出しは二行（直接納品先名称 などは列の幅に一行で入らない）
         Me.chkColA1 = C(1) : Me.chkColA2 = C(2) : Me.chkColA3 = C(3) : Me.chkColA4 = C(4) : Me.chkColA5 = C(5) : Me.chkColA6 = C(6)
         Me.chkColA7 = C(7) : Me.chkColA8 = C(8) : Me.chkColA9 = C(9) : Me.chkColA10 = C(10) : Me.chkColA11 = C(11) : Me.chkColA12 = C(12)
         Me.txtColA1 = X("A", 1) : Me.txtColB1 = X("B", 1) : Me.txtColC1 = X("C", 1) : Me.txtColD1 = X("D", 1) : Me.txtColE1 = X("E", 1) : Me.txtColF1 = X("F", 1) : Me.txtColG1 = X("G", 1) : Me.txtColH1 = X("H", 1) : Me.txtColI1 = X("I", 1) : Me.txtColJ1 = X("J", 1) : Me.txtColK1 = X("K", 1)
@@ -103,18 +104,18 @@ Partial Public Class FrmNonPackPreFixation
         Me.txtColA10 = X("A", 10) : Me.txtColB10 = X("B", 10) : Me.txtColC10 = X("C", 10) : Me.txtColD10 = X("D", 10) : Me.txtColE10 = X("E", 10) : Me.txtColF10 = X("F", 10) : Me.txtColG10 = X("G", 10) : Me.txtColH10 = X("H", 10) : Me.txtColI10 = X("I", 10) : Me.txtColJ10 = X("J", 10) : Me.txtColK10 = X("K", 10)
         Me.txtColA11 = X("A", 11) : Me.txtColB11 = X("B", 11) : Me.txtColC11 = X("C", 11) : Me.txtColD11 = X("D", 11) : Me.txtColE11 = X("E", 11) : Me.txtColF11 = X("F", 11) : Me.txtColG11 = X("G", 11) : Me.txtColH11 = X("H", 11) : Me.txtColI11 = X("I", 11) : Me.txtColJ11 = X("J", 11) : Me.txtColK11 = X("K", 11)
         Me.txtColA12 = X("A", 12) : Me.txtColB12 = X("B", 12) : Me.txtColC12 = X("C", 12) : Me.txtColD12 = X("D", 12) : Me.txtColE12 = X("E", 12) : Me.txtColF12 = X("F", 12) : Me.txtColG12 = X("G", 12) : Me.txtColH12 = X("H", 12) : Me.txtColI12 = X("I", 12) : Me.txtColJ12 = X("J", 12) : Me.txtColK12 = X("K", 12)
-        Me.ScrollBar = New System.Windows.Forms.VScrollBar With {.Name = "ScrollBar", .Location = New Point(28 + W * 11 + 4, 36), .Size = New Size(17, 252), .Maximum = 30, .LargeChange = 12, .Visible = False}
+        Me.ScrollBar = New System.Windows.Forms.VScrollBar With {.Name = "ScrollBar", .Location = New Point(28 + W * 11 + 4, 52), .Size = New Size(17, 252), .Maximum = 30, .LargeChange = 12, .Visible = False}
         g.Controls.Add(Me.ScrollBar)
-        Me.picBefore = New PictureBox With {.Name = "picBefore", .Location = New Point(616, 308), .Size = New Size(32, 16), .BorderStyle = BorderStyle.FixedSingle, .Visible = False}
-        Me.txtPageNow = T(Me.pnlList, "txtPageNow", 656, 308, 32, True)
-        Me.lblPaging = L(Me.pnlList, "lblPaging", "／", 688, 308, 16)
-        Me.txtPageMax = T(Me.pnlList, "txtPageMax", 704, 308, 32, True)
+        Me.picBefore = New PictureBox With {.Name = "picBefore", .Location = New Point(616, 324), .Size = New Size(32, 16), .BorderStyle = BorderStyle.FixedSingle, .Visible = False}
+        Me.txtPageNow = T(Me.pnlList, "txtPageNow", 656, 324, 32, True)
+        Me.lblPaging = L(Me.pnlList, "lblPaging", "／", 688, 324, 16)
+        Me.txtPageMax = T(Me.pnlList, "txtPageMax", 704, 324, 32, True)
         Me.txtPageNow.TextMode = 1 : Me.txtPageNow.Text = "1" : Me.txtPageMax.TextMode = 1 : Me.txtPageMax.Text = "1"
         Me.txtPageNow.Visible = False : Me.txtPageMax.Visible = False : Me.lblPaging.Visible = False
-        Me.picNext = New PictureBox With {.Name = "picNext", .Location = New Point(744, 308), .Size = New Size(32, 16), .BorderStyle = BorderStyle.FixedSingle, .Visible = False}
+        Me.picNext = New PictureBox With {.Name = "picNext", .Location = New Point(744, 324), .Size = New Size(32, 16), .BorderStyle = BorderStyle.FixedSingle, .Visible = False}
         Me.pnlList.Controls.AddRange(New Control() {Me.picBefore, Me.picNext})
 
-        Me.ClientSize = New Size(914, 500)
+        Me.ClientSize = New Size(914, 516)
         Me.Controls.Add(Me.pnlList)
         Me.Controls.Add(Me.pnlWhere)
         Me.Name = "FrmNonPackPreFixation"
@@ -125,13 +126,13 @@ Partial Public Class FrmNonPackPreFixation
 
     Private Function C(ByVal n As Integer) As CheckBox
         Dim c1 As New CheckBox
-        c1.Name = "chkColA" & n : c1.Tag = "chkColA" : c1.Location = New Point(8, 36 + (n - 1) * 21) : c1.Size = New Size(16, 19)
+        c1.Name = "chkColA" & n : c1.Tag = "chkColA" : c1.Location = New Point(8, 52 + (n - 1) * 21) : c1.Size = New Size(16, 19)
         grpList.Controls.Add(c1)
         Return c1
     End Function
 
     Private Function X(ByVal col As String, ByVal n As Integer) As IT2CommonLib.IT2EXCtextBox
-        Return T(grpList, "txtCol" & col & n, 28 + (Asc(col) - Asc("A")) * 76, 36 + (n - 1) * 21, 76, True)
+        Return T(grpList, "txtCol" & col & n, 28 + (Asc(col) - Asc("A")) * 76, 52 + (n - 1) * 21, 76, True)
     End Function
 
 End Class

@@ -7,7 +7,8 @@ Namespace IT2CommonLib
     ''' 日本語のフォント（Noto Sans CJK JP）の行は Font.Height より 1 ピクセル高いことがあり（既定のフォント 8.25pt で 17 と 16）、
     ''' 高さ 25 未満のボタン（メッセージボックスのものも）が見出しなしになる（Windows の MS UI Gothic の行は枠に入る）。
     ''' 描く前に、そのボタンの見出しの書式から TextBoxControl と LineLimit を除く。起動時に Use で全画面のボタンに掛ける。
-    ''' ラベルも同じ（Mono のラベルは LineLimit の書式で描き、行より低いラベル、例えば太字の見出しは字なしになる）。
+    ''' ラベルは、一行も丸ごとは入らないものだけ同じにする（Mono のラベルは LineLimit の書式で描き、行より低いラベル、例えば太字の見出しは字なしになる。
+    ''' Windows もラベルの字は丸ごと入る行だけ描くが、最初の行は入らなくても切って描く）。
     ''' </summary>
     Public Class clsButtonCaption
         Implements IMessageFilter
@@ -28,9 +29,12 @@ Namespace IT2CommonLib
             If m.Msg = WM_PAINT Then
                 Dim c As Control = Control.FromHandle(m.HWnd)
                 If TypeOf c Is Label AndAlso LabelFormat IsNot Nothing Then
-                    With CType(LabelFormat.GetValue(c), StringFormat)
-                        .FormatFlags = .FormatFlags And Not StringFormatFlags.LineLimit
-                    End With
+                    Dim f As StringFormat = CType(LabelFormat.GetValue(c), StringFormat), lines As Integer
+                    f.FormatFlags = f.FormatFlags Or StringFormatFlags.LineLimit
+                    Using g As Graphics = c.CreateGraphics
+                        g.MeasureString(c.Text, c.Font, c.ClientSize - c.Padding.Size, f, 0, lines)
+                    End Using
+                    If lines = 0 Then f.FormatFlags = f.FormatFlags And Not StringFormatFlags.LineLimit
                 End If
                 Dim b As ButtonBase = TryCast(c, ButtonBase)
                 If b Is Nothing Then Return False

@@ -570,11 +570,21 @@ Public Class ShipTests
         server = TestRoot.ReceiveOrders(root, answer, V6, USR, "T000000007,20261215,0001,本店,20261218,0101,一号店,20261218,S01,1,4901234567894,りんご,4,100,400,150", "T000000008,20261215,0001,本店,20261218,0102,二号店,20261218,S01,1,4901234567900,ぶどう,2,100,200,150", "T000000009,20261215,0001,本店,20261218,0101,一号店,20261218,S01,1,4901234567900,ぶどう,1,100,100,150")
         TestRoot.Sql(root, "INSERT INTO SELLER_MASTER (SM_CHAIN_CD, SM_USER_CD, SM_SELLER_CD, SM_SELLER_NAME) VALUES ('" & V6 & "', 'SHPTEST', 'S01', '卸')")
         UserSetting(root, USR, V6, "<USER_SHIP_CONDITION>1</USER_SHIP_CONDITION>")
-        Dim captions As New List(Of String)
+        Dim captions As New List(Of String), heads As New List(Of String)
+        Dim dark As Func(Of Bitmap, Integer) = Function(b) Enumerable.Range(0, b.Width * b.Height).Count(Function(i) b.GetPixel(i Mod b.Width, i \ b.Width).GetBrightness < 0.3)
         answer.Steps("FrmNonPackPreFixation") = Sub(f)
                                              Ctl(Of ComboBox)(f, "cboDirectDelv").SelectedIndex = 1
                                              If answer.Unexpected.Any Then f.Close() : Return   ' 直納先で画面の作成に失敗した（便の項目が無い）
                                              Ctl(Of ComboBox)(f, "cboFinalDelv").SelectedIndex = 1
+                                             '明細の見出し 直接納品先名称・最終納品先名称 は字が丸ごと描かれる（一行に描いたのと同じだけの字の点）
+                                             For Each h As Label In {Ctl(Of Label)(f, "lblColC"), Ctl(Of Label)(f, "lblColE")}
+                                                 h.Invalidate() : Application.DoEvents()
+                                                 Using b As New Bitmap(h.Width, h.Height), w As New Bitmap(200, 40), g As Graphics = Graphics.FromImage(w)
+                                                     h.DrawToBitmap(b, New Rectangle(Point.Empty, h.Size))
+                                                     g.Clear(Color.White) : g.DrawString(h.Text, h.Font, Brushes.Black, 0, 0)
+                                                     heads.Add(h.Text & ":" & (dark(b) >= dark(w)))
+                                                 End Using
+                                             Next
                                              Ctl(Of CheckBox)(f, "chkColA1").Checked = True
                                              Ctl(Of Button)(f, "btnPackingAdd").PerformClick()
                                              TestRoot.Press(f, "ctlToolBer", 0)
@@ -617,6 +627,7 @@ Public Class ShipTests
         s.Close()
         Assert.Contains("確定しました", said)
         Assert.Equal({"処理日/取引先情報", "対象/梱包情報", "出荷対象"}, captions.ToArray)
+        Assert.Equal({"直接納品先名称:True", "最終納品先名称:True"}, heads.ToArray)
         Assert.Equal("T000000007:PK7001,T000000007:PK7003,T000000008:PK7005", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OL_TRADE_NUMBER, ':', NP_PACKAGE_NO) ORDER BY NP_PACKAGE_NO) FROM ORDERSHIP_LIST INNER JOIN NONPACK_INFO ON NP_PACKING_INDEX = OL_PACKING_INDEX AND NP_USER_CD = OL_USER_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
     End Sub
 

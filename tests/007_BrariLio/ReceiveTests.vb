@@ -129,6 +129,30 @@ Public Class ReceiveTests
     End Sub
 
     <Fact>
+    Public Sub ReceiptChainResultNoticeIsDrawnInWholeLines()
+        '受領のチェーン（22001）の結果画面の注意書き（4行、ラベルに丸ごと入るのは3行）：丸ごと入る行だけが描かれ、下の縁に切れた行の字が無い
+        Dim x As String = Path.Combine(root, "xml", V7, "CHAIN_INFO.xml")
+        File.WriteAllText(x, File.ReadAllText(x).Replace("<CHAIN_MODE>0<", "<CHAIN_MODE>22001<"))
+        StartServer()
+        Put("ORD/ORD_A.csv", Order("1001", 1))
+        Dim dots As String = ""
+        ans.Steps("FrmV7Result") = Sub(f)
+                                       Dim l As Label = TestRoot.Ctl(Of Label)(f, "lblMsg")
+                                       l.Invalidate() : Application.DoEvents()
+                                       Using b As New Bitmap(l.Width, l.Height)
+                                           l.DrawToBitmap(b, New Rectangle(Point.Empty, l.Size))
+                                           Dim ink As Func(Of Integer, Integer) = Function(rows) Enumerable.Range(0, b.Width * rows).Count(Function(i) b.GetPixel(i Mod b.Width, b.Height - 1 - i \ b.Width).ToArgb = l.ForeColor.ToArgb)
+                                           dots = ink(2) & "/" & (ink(b.Height) > 1000)
+                                       End Using
+                                       TestRoot.Press(f, "ToolBar1", 0)
+                                   End Sub
+        Dim recv As FrmV7Receive = V7Screen()
+        TestRoot.Ctl(Of Button)(recv, "Button1").PerformClick()
+        recv.Dispose()
+        Assert.Equal("0/True", dots)
+    End Sub
+
+    <Fact>
     Public Sub NothingWaitingReturnsNotFile()
         StartServer()
         Assert.Equal(RECEIVE_RTN.NOT_FILE, CType(New clsProcRecv(New clsShareInfo(root, V7, USR)).ReceiveProc(False), RECEIVE_RTN))
