@@ -313,12 +313,14 @@ Public Class ShipTests
     Public Sub PickShipmentFileInputAndOutputUseThePickTables()
         answer.Expected.Add("ファイル入力が完了しました")   ' 件数の一覧に「エラー件数」がある
         Pick("P1", "T000000001", 0, 0)
+        TestRoot.Sql(root, "UPDATE PICKING_ORDERSHIP_DETAILS SET POD_SHIP_ORIGNL_PRICE = 100, POD_SHIP_SELL_PRICE = 150, POD_SHIP_ORDER_UNIT = '4' WHERE POD_USER_CD = 'SHPTEST'")
         Dim i As New FrmV7PickShipmentDataInput(New clsShareInfo(root, V7, USR))
         i.Show()
         Ctl(Of TextBox)(i, "txtInFile").Text = Csv("T000000001,2,7,5,02")
         Ctl(Of Button)(i, "Button1").PerformClick()
         i.Close()
-        Assert.Equal("7.000", Scalar(root, "SELECT POD_SHIP_QUANT FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'SHPTEST' AND POD_LINE_NO = '2'"))
+        ' 明細の出荷金額は 出荷数量 × 出荷単価、出荷単位数は ÷ 出荷入数の切り上げ、集計表の出荷合計は明細の合計
+        Assert.Equal("7.000:700:1050:2.000 / 7:2:700:1050", Scalar(root, "SELECT CONCAT_WS(' / ', CONCAT_WS(':', POD_SHIP_QUANT, POD_SHIP_AMOUNT_ORIGNL_PRICE, POD_SHIP_AMOUNT_SELL_PRICE, POD_SHIP_UNIT_QUANT), CONCAT_WS(':', POL_SHIP_QUANT_TOTAL, POL_SHIP_UNITQUANT_TOTAL, POL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, POL_SHIP_AMOUNT_SELL_PRICE_TOTAL)) FROM PICKING_ORDERSHIP_LIST INNER JOIN PICKING_ORDERSHIP_DETAILS ON POD_INDEX = POL_INDEX WHERE POD_USER_CD = 'SHPTEST' AND POD_LINE_NO = '2'"))
         Dim o As New FrmV7PickShipmentDataOutput(New clsShareInfo(root, V7, USR))
         o.Show()
         Dim out As String = Path.Combine(root, "wk", "pick.csv")
