@@ -570,7 +570,8 @@ Public Class InvoicePaymentTests
     Public Sub V7InvoiceOptionSendWritesTheTaxRatesWithoutDecimals()
         StartServer()
         ' 得意先の空は、受信した伝票の請求では空文字、ファイル入力の請求では NULL (L3)：一つの支払法人・締め日として一行に出る
-        For Each r As String In {"'', 'L1', 10000, 1000, '10', 10, '+'", "'', 'L2', 5400, 432, '08', 8, '+'", "NULL, 'L3', 1000, 80, '08', 8, '-'"}
+        ' 税区分の空は、打ち込んだ伝票の請求では空文字 (L2)、受信した伝票・ファイル入力の請求では NULL (L3)：一つの C レコードになる
+        For Each r As String In {"'', 'L1', 10000, 1000, '10', 10, '+'", "'', 'L2', 5400, 432, '', 8, '+'", "NULL, 'L3', 1000, 80, NULL, 8, '-'"}
             TestRoot.Sql(root, "INSERT INTO INVOICE_LIST (IL_CHAIN_CD, IL_USER_CD, IL_PAYER_CD, IL_END_DATE, IL_TRANS_DATE, IL_BUYER_CD, IL_INDEX, IL_CLAIM_PRICE, IL_TOTAL_TAX, IL_TAXTYPE_CD, IL_TAX_RATE, IL_CLAIM_SIGN) VALUES ('" & V7 & "', '" & USR & "', 'P01', '20261130', NOW(), " & r & ")")
         Next
         SendFirstInvoiceOption()
@@ -578,7 +579,7 @@ Public Class InvoicePaymentTests
         ' C レコード：税率は小数桁なし。符号 - の請求 (L3) は差し引く。B レコードの請求金額は C の計
         Dim l() As String = File.ReadAllLines(Directory.GetFiles(Path.Combine(edi, "inbox", "INVO"))(0), sjis)
         Dim c = l.Where(Function(x) x.StartsWith("""C""")).OrderBy(Function(x) x)
-        Assert.Equal({"""C"",""08"",8,""02"",4400,""+"",352,""+""", """C"",""10"",10,""01"",10000,""+"",1000,""+"""}, c)
+        Assert.Equal({"""C"","""",8,""02"",4400,""+"",352,""+""", """C"",""10"",10,""01"",10000,""+"",1000,""+"""}, c)
         Assert.EndsWith(",""20261130"",14400,""+""", l.Single(Function(x) x.StartsWith("""B""")))
     End Sub
 
