@@ -165,6 +165,9 @@ Public Class FrmInvoiceEDIEdit
         grdEdit.EndEdit()
         '今の行の編集も表の行へ確定する（確定しないと、今の行で直した・消した値は行の状態を変えず、保存されない）
         BindingContext(grdEdit.DataSource).EndCurrentEdit()
+        '値にならない文字 (計上日 2026/13/45 など) を打ったセルは EndEdit の後も編集中のままで、行には前の値が残る。新しい行と同じく欠けた項目とする
+        Dim bad As String = If(grdEdit.IsCurrentCellInEditMode AndAlso grdEdit.EditingControl.Text <> grdEdit.CurrentCell.FormattedValue & "", grdEdit.CurrentCell.OwningColumn.DataPropertyName, "")
+        If getList("MUST_COLUMNS").Contains(bad) Then Return (grdEdit.CurrentCell.RowIndex + 1).ToString & "行目 " & If(editCols.IndexOf(bad) < titles.Count, titles(editCols.IndexOf(bad)), bad) & "は必須入力です"
         For Each r As DataGridViewRow In grdEdit.Rows
             If r.IsNewRow Then Continue For
             Dim dr As DataRow = CType(r.DataBoundItem, DataRowView).Row

@@ -807,6 +807,11 @@ Public Class InvoicePaymentTests
                                                                                       g.Rows.Cast(Of DataGridViewRow).First(Function(r) "T1".Equals(r.Cells("CL_TRADE_NUMBER").Value)).Selected = True
                                                                                       TestRoot.Press(e, "ToolBar1", 1)   ' T1 の行を選んで行削除
                                                                                       TestRoot.Press(e, "ToolBar1", 0)
+                                                                                      ' 保存済みの T2 (1 行目) の計上日に日付にならない文字を上書きして保存しても断り、正しい日付への変更は保存する
+                                                                                      TypeIn(g, 0, "CL_TRANS_OWNERSHIP_DATE", "2026/13/45")
+                                                                                      TestRoot.Press(e, "ToolBar1", 0) : refused &= ans.Said.Last & "|"
+                                                                                      TypeIn(g, 0, "CL_TRANS_OWNERSHIP_DATE", day.Substring(0, 8) & "07")
+                                                                                      TestRoot.Press(e, "ToolBar1", 0)
                                                                                       ' 保存済みの T2 (1 行目) の取引番号・計上日を消して、その行のまま保存しても断る
                                                                                       For Each col As String In {"CL_TRADE_NUMBER", "CL_TRANS_OWNERSHIP_DATE"}
                                                                                           Dim was As String = g.Rows(0).Cells(col).FormattedValue
@@ -823,11 +828,11 @@ Public Class InvoicePaymentTests
                                          End Sub
         Ctl(Of Button)(f, "btnColA1").PerformClick()
         Assert.Equal("P01 S01 2 5 N9", shown)
-        Assert.Equal("3行目 取引番号は必須入力です|3行目 計上日は必須入力です|3行目 計上日は必須入力です|1行目 取引番号は必須入力です|1行目 計上日は必須入力です|", refused)
+        Assert.Equal("3行目 取引番号は必須入力です|3行目 計上日は必須入力です|3行目 計上日は必須入力です|1行目 計上日は必須入力です|1行目 取引番号は必須入力です|1行目 計上日は必須入力です|", refused)
         ' 支払法人名・店舗名は請求訂正の支払法人・店舗のもの
         Assert.Equal("N9|+|7000|700|1|1|本部|店S01", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(CL_TRADE_NUMBER, '|', COALESCE(CL_CLAIM_SIGN, ''), '|', CAST(CL_CLAIM_PRICE AS SIGNED), '|', CAST(CL_TOTAL_TAX AS SIGNED), '|', COALESCE(CL_ACCEPT_TYPE, ''), '|', CL_ONLINE_TYPE, '|', COALESCE(CL_PAYER_NAME, ''), '|', COALESCE(CL_SHIPLOC_NAME, ''))) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_TRADE_NUMBER NOT IN ('T1', 'T2')"))
-        ' 請求予定一覧に 1 度だけ、その金額で載り、削除した T1 は無い。断った T2 は元の計上日のまま
-        Assert.Equal("N9 20,T2 06", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(CL_TRADE_NUMBER, ' ', DATE_FORMAT(CL_TRANS_OWNERSHIP_DATE, '%d')) ORDER BY CL_TRADE_NUMBER) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "'"))
+        ' 請求予定一覧に 1 度だけ、その金額で載り、削除した T1 は無い。T2 は断った計上日ではなく、打ち直した日付
+        Assert.Equal("N9 20,T2 07", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(CL_TRADE_NUMBER, ' ', DATE_FORMAT(CL_TRANS_OWNERSHIP_DATE, '%d')) ORDER BY CL_TRADE_NUMBER) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "'"))
         Assert.Equal("S01 2 7500 750", String.Join(" ", {"txtColB1", "txtColD1", "txtColE1", "txtColF1"}.Select(Function(n) Ctl(Of TextBox)(f, n).Text)))
         f.Close()
     End Sub
