@@ -570,7 +570,8 @@ Public Class InvoicePaymentTests
     Public Sub V7InvoiceOptionSendWritesTheTaxRatesWithoutDecimals()
         StartServer()
         ' 得意先の空は、受信した伝票の請求では空文字、ファイル入力の請求では NULL (L3)：一つの支払法人・締め日として一行に出る
-        For Each r As String In {"'', 'L1', 10000, 1000, '10', 10, '+'", "'', 'L2', 5400, 432, '08', 8, '+'", "NULL, 'L3', 1000, 80, '08', 8, '-'"}
+        ' 税区分の空は、打ち込んだ伝票の請求では空文字 (L2)、受信した伝票・ファイル入力の請求では NULL (L3)：一つの C レコードになる
+        For Each r As String In {"'', 'L1', 10000, 1000, '10', 10, '+'", "'', 'L2', 5400, 432, '', 8, '+'", "NULL, 'L3', 1000, 80, NULL, 8, '-'"}
             TestRoot.Sql(root, "INSERT INTO INVOICE_LIST (IL_CHAIN_CD, IL_USER_CD, IL_PAYER_CD, IL_END_DATE, IL_TRANS_DATE, IL_BUYER_CD, IL_INDEX, IL_CLAIM_PRICE, IL_TOTAL_TAX, IL_TAXTYPE_CD, IL_TAX_RATE, IL_CLAIM_SIGN) VALUES ('" & V7 & "', '" & USR & "', 'P01', '20261130', NOW(), " & r & ")")
         Next
         SendFirstInvoiceOption()
@@ -578,7 +579,7 @@ Public Class InvoicePaymentTests
         ' C レコード：税率は小数桁なし。符号 - の請求 (L3) は差し引く。B レコードの請求金額は C の計
         Dim l() As String = File.ReadAllLines(Directory.GetFiles(Path.Combine(edi, "inbox", "INVO"))(0), sjis)
         Dim c = l.Where(Function(x) x.StartsWith("""C""")).OrderBy(Function(x) x)
-        Assert.Equal({"""C"",""08"",8,""02"",4400,""+"",352,""+""", """C"",""10"",10,""01"",10000,""+"",1000,""+"""}, c)
+        Assert.Equal({"""C"","""",8,""02"",4400,""+"",352,""+""", """C"",""10"",10,""01"",10000,""+"",1000,""+"""}, c)
         Assert.EndsWith(",""20261130"",14400,""+""", l.Single(Function(x) x.StartsWith("""B""")))
     End Sub
 
@@ -806,6 +807,11 @@ Public Class InvoicePaymentTests
                                                                                       g.Rows.Cast(Of DataGridViewRow).First(Function(r) "T1".Equals(r.Cells("CL_TRADE_NUMBER").Value)).Selected = True
                                                                                       TestRoot.Press(e, "ToolBar1", 1)   ' T1 の行を選んで行削除
                                                                                       TestRoot.Press(e, "ToolBar1", 0)
+                                                                                      ' 保存済みの T2 (1 行目) の計上日に日付にならない文字を上書きして保存しても断り、正しい日付への変更は保存する
+                                                                                      TypeIn(g, 0, "CL_TRANS_OWNERSHIP_DATE", "2026/13/45")
+                                                                                      TestRoot.Press(e, "ToolBar1", 0) : refused &= ans.Said.Last & "|"
+                                                                                      TypeIn(g, 0, "CL_TRANS_OWNERSHIP_DATE", day.Substring(0, 8) & "07")
+                                                                                      TestRoot.Press(e, "ToolBar1", 0)
                                                                                       ' 保存済みの T2 (1 行目) の取引番号・計上日を消して、その行のまま保存しても断る
                                                                                       For Each col As String In {"CL_TRADE_NUMBER", "CL_TRANS_OWNERSHIP_DATE"}
                                                                                           Dim was As String = g.Rows(0).Cells(col).FormattedValue
@@ -822,11 +828,11 @@ Public Class InvoicePaymentTests
                                          End Sub
         Ctl(Of Button)(f, "btnColA1").PerformClick()
         Assert.Equal("P01 S01 2 5 N9", shown)
-        Assert.Equal("3行目 取引番号は必須入力です|3行目 計上日は必須入力です|3行目 計上日は必須入力です|1行目 取引番号は必須入力です|1行目 計上日は必須入力です|", refused)
+        Assert.Equal("3行目 取引番号は必須入力です|3行目 計上日は必須入力です|3行目 計上日は必須入力です|1行目 計上日は必須入力です|1行目 取引番号は必須入力です|1行目 計上日は必須入力です|", refused)
         ' 支払法人名・店舗名は請求訂正の支払法人・店舗のもの
         Assert.Equal("N9|+|7000|700|1|1|本部|店S01", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(CL_TRADE_NUMBER, '|', COALESCE(CL_CLAIM_SIGN, ''), '|', CAST(CL_CLAIM_PRICE AS SIGNED), '|', CAST(CL_TOTAL_TAX AS SIGNED), '|', COALESCE(CL_ACCEPT_TYPE, ''), '|', CL_ONLINE_TYPE, '|', COALESCE(CL_PAYER_NAME, ''), '|', COALESCE(CL_SHIPLOC_NAME, ''))) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_TRADE_NUMBER NOT IN ('T1', 'T2')"))
-        ' 請求予定一覧に 1 度だけ、その金額で載り、削除した T1 は無い。断った T2 は元の計上日のまま
-        Assert.Equal("N9 20,T2 06", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(CL_TRADE_NUMBER, ' ', DATE_FORMAT(CL_TRANS_OWNERSHIP_DATE, '%d')) ORDER BY CL_TRADE_NUMBER) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "'"))
+        ' 請求予定一覧に 1 度だけ、その金額で載り、削除した T1 は無い。T2 は断った計上日ではなく、打ち直した日付
+        Assert.Equal("N9 20,T2 07", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(CL_TRADE_NUMBER, ' ', DATE_FORMAT(CL_TRANS_OWNERSHIP_DATE, '%d')) ORDER BY CL_TRADE_NUMBER) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "'"))
         Assert.Equal("S01 2 7500 750", String.Join(" ", {"txtColB1", "txtColD1", "txtColE1", "txtColF1"}.Select(Function(n) Ctl(Of TextBox)(f, n).Text)))
         f.Close()
     End Sub
