@@ -42,7 +42,8 @@ Partial Public Class FrmV7NonPackShipTrans
             shipQuantCol = scr.getExtraValue("SHIP_QUANT_COL")
 
             ' Up to seven filter columns come from the screen settings, and unset keys are
-            ' skipped. An empty row value is added as DBNull, not as an empty string.
+            ' skipped. An empty row value takes the slips that hold the column as NULL or as ''
+            ' alike (the phone saves store an empty box as ''), as the list groups them as one.
             For i As Integer = 1 To 7
                 whereValue = scr.getExtraValueNonErr(whereKey & i.ToString)
                 If whereValue.Equals(String.Empty) Then
@@ -52,7 +53,7 @@ Partial Public Class FrmV7NonPackShipTrans
                 If Not tmpStr.Equals(String.Empty) Then
                     where.Add(whereValue, tmpStr)
                 Else
-                    where.Add(whereValue, DBNull.Value)
+                    where.Add("COALESCE(" & whereValue & ", '')", String.Empty)
                 End If
             Next
 

@@ -392,13 +392,15 @@ Public Class ShipTests
     <Fact>
     Public Sub NonPackSendCommitsItsPackageNumbers()
         StartServer()
-        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW() WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1'")
+        ' 最終納品先が空の 2 伝票：I1 は電話受注の保存と同じ空文字、I2 はそれより前の NULL。一覧の 1 行で 2 伝票とも選ばれ、送られる
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW(), OL_FINL_DELV_CD = IF(OL_INDEX = 'I1', '', NULL) WHERE OL_USER_CD = 'SHPTEST'")
         TestRoot.Sql(root, "UPDATE ORDERSHIP_DETAILS SET OD_SHIP_QUANT = OD_ORDER_QUANT WHERE OD_USER_CD = 'SHPTEST'")
         Dim f As New FrmV7NonPackShipTrans(New clsShareInfo(root, V7, USR))
         f.Show()
         Dim list As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRSendDataList")
         Dim pick As GrapeCity.Win.MultiRow.Cell = list.Rows(0).Cells.Cast(Of GrapeCity.Win.MultiRow.Cell).First(Function(c) TypeOf c Is GrapeCity.Win.MultiRow.ButtonCell)
         TestRoot.Fire(list, "OnCellContentClick", New GrapeCity.Win.MultiRow.CellEventArgs(0, pick.CellIndex, pick.Name, GrapeCity.Win.MultiRow.CellScope.Row))
+        Assert.Equal("2/2", list.Rows(0).Cells("Txt_Cell8").Value & "/" & Ctl(Of TextBox)(f, "txtTotal").Text)
         Ctl(Of TextBox)(f, "txtListCol1").Text = "20261217"
         ' 梱包No自動採番：行を足すたびに採番マスタの次の番号が入り、送信で次回番号が進む
         TestRoot.Sql(root, "DELETE FROM PACKING_AUTONUM_MASTER WHERE PAM_USER_CD = 'SHPTEST'")
@@ -414,7 +416,7 @@ Public Class ShipTests
         Dim l() As String = Sent("NPA", "NonPackingTrans.dat")
         Assert.Contains(l, Function(s) s.StartsWith("""C"","""",""PK0001"""))
         Assert.Equal("3", Scalar(root, "SELECT PAM_NXT_TRADENUM FROM PACKING_AUTONUM_MASTER WHERE PAM_USER_CD = 'SHPTEST'"))
-        Assert.Equal("PK0001:20261217,PK0002:20261217", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(PI_PACKAGE_NUMBER, ':', DATE_FORMAT(PI_SHIP_DATE, '%Y%m%d')) ORDER BY PI_PACKAGE_NUMBER) FROM PACKING_INFO INNER JOIN PACKING_DETAIL_RELATION ON PR_PI_PACKING_MGR_NO = PI_PACKING_MGR_NO INNER JOIN ORDERSHIP_LIST ON OL_EXTRA_TEXT1 = PR_OL_INDEX WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
+        Assert.Equal("I1:PK0001:20261217,I1:PK0002:20261217,I2:PK0001:20261217,I2:PK0002:20261217", Scalar(root, "SELECT GROUP_CONCAT(CONCAT_WS(':', OL_INDEX, PI_PACKAGE_NUMBER, DATE_FORMAT(PI_SHIP_DATE, '%Y%m%d')) ORDER BY OL_INDEX, PI_PACKAGE_NUMBER) FROM PACKING_INFO INNER JOIN PACKING_DETAIL_RELATION ON PR_PI_PACKING_MGR_NO = PI_PACKING_MGR_NO INNER JOIN ORDERSHIP_LIST ON OL_EXTRA_TEXT1 = PR_OL_INDEX WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
         ' 送った梱包は出荷梱包紐付無プルーフリストに梱包番号で出る（プレビューの表）
         Dim shown As DataTable = Nothing
         answer.Steps("PreviewForm") = Sub(p As Form)
