@@ -162,12 +162,13 @@ Public Class FrmInvoiceEDIEdit
     ''' </summary>
     Private Function CheckMustInput() As String
         Dim editCols As ArrayList = getList("EDIT_COLUMNS"), titles As ArrayList = getList("EDIT_TITLES")
+        Dim missing As Func(Of Integer, String, String) = Function(i, col) (i + 1).ToString & "行目 " & If(editCols.IndexOf(col) < titles.Count, titles(editCols.IndexOf(col)), col) & "は必須入力です"
         grdEdit.EndEdit()
         '今の行の編集も表の行へ確定する（確定しないと、今の行で直した・消した値は行の状態を変えず、保存されない）
         BindingContext(grdEdit.DataSource).EndCurrentEdit()
         '値にならない文字 (計上日 2026/13/45 など) を打ったセルは EndEdit の後も編集中のままで、行には前の値が残る。新しい行と同じく欠けた項目とする
         Dim bad As String = If(grdEdit.IsCurrentCellInEditMode AndAlso grdEdit.EditingControl.Text <> grdEdit.CurrentCell.FormattedValue & "", grdEdit.CurrentCell.OwningColumn.DataPropertyName, "")
-        If getList("MUST_COLUMNS").Contains(bad) Then Return (grdEdit.CurrentCell.RowIndex + 1).ToString & "行目 " & If(editCols.IndexOf(bad) < titles.Count, titles(editCols.IndexOf(bad)), bad) & "は必須入力です"
+        If getList("MUST_COLUMNS").Contains(bad) Then Return missing(grdEdit.CurrentCell.RowIndex, bad)
         For Each r As DataGridViewRow In grdEdit.Rows
             If r.IsNewRow Then Continue For
             Dim dr As DataRow = CType(r.DataBoundItem, DataRowView).Row
@@ -175,7 +176,7 @@ Public Class FrmInvoiceEDIEdit
             If editCols.Cast(Of String).All(Function(col) IsDBNull(dr(col))) Then Continue For
             For Each col As String In getList("MUST_COLUMNS")
                 If IsDBNull(dr(col)) OrElse CStr(dr(col)).Trim = String.Empty Then
-                    Return (r.Index + 1).ToString & "行目 " & If(editCols.IndexOf(col) < titles.Count, titles(editCols.IndexOf(col)), col) & "は必須入力です"
+                    Return missing(r.Index, col)
                 End If
             Next
         Next
