@@ -29,22 +29,22 @@ Partial Public Class FrmV7ShipTrans
             Dim packingselectDr As DataRow = Nothing
             sWhere &= "OL_CLAIM_CD = '" & cf.DB2String(dr("OL_CLAIM_CD")) & "' "
             sWhere &= "AND OL_SELLER_CD = '" & cf.DB2String(dr("OL_SELLER_CD")) & "' "
-            ' An empty value is matched with IS NULL and not with = '', so rows that share a
-            ' missing code stay in one group.
+            ' An empty code takes the rows that hold it as NULL or as '' alike (the phone saves
+            ' store an empty box as ''), as the A and B keys group them as one.
             If cf.DB2String(dr("OL_SELLER_BRANCH")) <> String.Empty Then
                 sWhere &= "AND OL_SELLER_BRANCH = '" & cf.DB2String(dr("OL_SELLER_BRANCH")) & "' "
             Else
-                sWhere &= "AND OL_SELLER_BRANCH IS NULL "
+                sWhere &= "AND ISNULL(OL_SELLER_BRANCH, '') = '' "
             End If
             If cf.DB2String(dr("OL_SHIP_CD")) <> String.Empty Then
                 sWhere &= "AND OL_SHIP_CD = '" & cf.DB2String(dr("OL_SHIP_CD")) & "' "
             Else
-                sWhere &= "AND OL_SHIP_CD IS NULL "
+                sWhere &= "AND ISNULL(OL_SHIP_CD, '') = '' "
             End If
             If cf.DB2String(dr("OL_DIRCT_DELV_CD")) <> String.Empty Then
                 sWhere &= "AND OL_DIRCT_DELV_CD = '" & cf.DB2String(dr("OL_DIRCT_DELV_CD")) & "' "
             Else
-                sWhere &= "AND OL_DIRCT_DELV_CD IS NULL "
+                sWhere &= "AND ISNULL(OL_DIRCT_DELV_CD, '') = '' "
             End If
             If cf.DB2String(dr("OL_DIRCT_DELV_DATE")) <> String.Empty Then
                 sWhere &= "AND OL_DIRCT_DELV_DATE = '" & cf.DB2String(dr("OL_DIRCT_DELV_DATE")) & "' "
@@ -55,12 +55,12 @@ Partial Public Class FrmV7ShipTrans
             If cf.DB2String(dr("OL_DELV_SHIP_NUMBER")) <> String.Empty Then
                 sWhere &= "AND OL_DELV_SHIP_NUMBER = '" & cf.DB2String(dr("OL_DELV_SHIP_NUMBER")) & "' "
             Else
-                sWhere &= "AND OL_DELV_SHIP_NUMBER IS NULL "
+                sWhere &= "AND ISNULL(OL_DELV_SHIP_NUMBER, '') = '' "
             End If
             If cf.DB2String(dr("OL_DELV_SERVICE_CD")) <> String.Empty Then
                 sWhere &= "AND OL_DELV_SERVICE_CD = '" & cf.DB2String(dr("OL_DELV_SERVICE_CD")) & "' "
             Else
-                sWhere &= "AND OL_DELV_SERVICE_CD IS NULL "
+                sWhere &= "AND ISNULL(OL_DELV_SERVICE_CD, '') = '' "
             End If
             sWhere &= "AND OL_BUYER_CD = '" & cf.DB2String(dr("OL_BUYER_CD")) & "' "
             sWhere &= "AND OL_FINL_DELV_CD = '" & cf.DB2String(dr("OL_FINL_DELV_CD")) & "' "

@@ -245,11 +245,15 @@ Public Class ShipTests
         shi.Close()
     End Sub
 
-    <Fact>
-    Public Sub PackingSendBuildsThePacFileFromThePackages()
+    <Theory>
+    <InlineData(0)>
+    <InlineData(20001)>
+    Public Sub PackingSendBuildsThePacFileFromThePackages(ByVal chainMode As Integer)
         ' データ受信で受けた伝票（発注ファイルに請求先・発注者・GLN は無い）を、梱包ファイル入力で梱包して送る
         server = TestRoot.ReceiveOrders(root, answer, V7, USR, "R5001,20261215,0001,センター,20261217,0101,本店,20261218,S01,1,4901234567894,りんご,12,100,1200,150", "R5001,20261215,0001,センター,20261217,0101,本店,20261218,S01,2,4901234567900,ぶどう,6,100,600,150",
                                         "R5002,20261215,0001,センター,20261217,0102,二号店,20261218,S01,1,4901234567917,なし,3,100,300,150")
+        ' R5002 は電話受注の保存のように、空の取引先枝番・出荷先コードを空文字で持つ（受信は NULL）
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_SELLER_BRANCH = '', OL_SHIP_CD = '' WHERE OL_USER_CD = 'SHPTEST' AND OL_TRADE_NUMBER = 'R5002'")
         ' R5001 は伝票訂正で発注者名を直して保存する（発注者コードは空のまま、受信と同じ空で残る）
         Dim c As New FrmV7OrderDataCorrect(New clsShareInfo(root, V7, USR), 0)
         c.Show()
@@ -258,7 +262,7 @@ Public Class ShipTests
         TestRoot.Press(c, "ToolBar5", 0)
         c.Close()
         Assert.Contains("保存が完了しました", said)
-        UserSetting(root, USR, V7, "<USER_SHIPTYPE>2</USER_SHIPTYPE>")
+        UserSetting(root, USR, V7, "<USER_SHIPTYPE>2</USER_SHIPTYPE><CHAIN_MODE>" & chainMode & "</CHAIN_MODE>")
         Dim p As New FrmV7PackingDataInput(New clsShareInfo(root, V7, USR))
         p.Show()
         Ctl(Of TextBox)(p, "txtInFile").Text = Csv("20261217,PK01,R5001,1,12,", "20261217,PK02,R5001,2,6,", "20261217,PK02,R5002,1,3,")
@@ -274,6 +278,8 @@ Public Class ShipTests
         Dim kinds() As String = Sent("PAC", "PackingTrans.dat").Select(Function(s) s.Split(","c)(0).Trim(""""c)).ToArray
         Assert.Equal("H,A,B", String.Join(",", kinds.Take(3)))
         Assert.Equal("C3,D3", "C" & kinds.Count(Function(k) k = "C") & ",D" & kinds.Count(Function(k) k = "D"))
+        ' 両方の伝票の明細が D で送られ、送信日時はその 2 伝票に付く
+        Assert.Equal("R5001,R5001,R5002", String.Join(",", Sent("PAC", "PackingTrans.dat").Where(Function(l) l.StartsWith("""D""")).Select(Function(l) l.Split(","c)(1).Trim(""""c)).OrderBy(Function(n) n)))
         Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
     End Sub
 
