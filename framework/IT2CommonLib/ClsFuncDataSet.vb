@@ -19,9 +19,9 @@ Namespace IT2CommonLib
             End Select
         End Function
 
-        ''' <summary>値を DataRow の列に入れる。値が DBNull・Nothing のときは入れない</summary>
+        ''' <summary>値を DataRow の列に入れる。DBNull は入れて列を空にする。Nothing のときは入れない</summary>
         Public Sub setObj2DrNoNull(ByVal dr As DataRow, ByVal columnName As String, ByVal obj As Object)
-            If obj Is Nothing OrElse IsDBNull(obj) Then Exit Sub
+            If obj Is Nothing Then Exit Sub
             dr(columnName) = obj
         End Sub
 

@@ -155,6 +155,15 @@ Public Class PrintListTests
         Next
     End Sub
 
+    ' 出荷(梱包なし)プルーフリスト：T1 は 10 のうち 6 出荷・欠品 4 (理由 01)、T2 は全欠品。一部欠品の行は出荷の行 (DUMMY) と欠品の行の 2 行になり、
+    ' 出荷の行は欠品を、欠品の行は出荷数・出荷単位数・梱包番号を載せない（行:梱包番号:出荷数:出荷単位数:欠品数:欠品理由）
+    <Fact>
+    Public Sub NonPackingProofSplitsAPartShippedLine()
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_DETAILS SET OD_SHIP_QUANT = IF(OD_INDEX LIKE '%1', 6, 0), OD_SHIP_UNIT_QUANT = IF(OD_INDEX LIKE '%1', 3, 0), OD_STOCKOUT_QUANT = IF(OD_INDEX LIKE '%1', 4, 3), OD_STOCKOUT_CD = '01' WHERE OD_USER_CD = '" & USR & "'")
+        Dim t = Preview(New FrmV7PrintOutNonPackingProof(Info(V7)), 1)
+        Assert.Equal({"T1:DUMMY:6.000:3.000::", "T1::::4.000:01", "T2::::3.000:01"}, t.Rows.Cast(Of DataRow).Where(Function(r) r("OD_LINE_NO") & "" <> "").Select(Function(r) String.Join(":", {"OL_TRADE_NUMBER", "PI_PACKAGE_NUMBER", "OD_SHIP_QUANT", "OD_SHIP_UNIT_QUANT", "OD_STOCKOUT_QUANT", "OD_STOCKOUT_CD"}.Select(Function(c) r(c) & ""))))
+    End Sub
+
     <Fact>
     Public Sub V6PickingDeliveryAndProofLists()
         Assert.Equal(2, Preview(New frmPrintOutOrderPick(Info(V6)), 1).Rows.Count)
