@@ -195,7 +195,7 @@ Namespace IT2InOutCtl
         ''' <summary>
         ''' 行を親子へ振り分けて登録する。親は照合列（SEARCH_KEY=1, DB_RELATION 0）の値が同じ行を1伝票とし、
         ''' 既存の伝票があればその索引（PARENT_SEQ_COL、無ければ PARENT_KEY）で更新、無ければ新しい索引で登録する。
-        ''' 子は親の索引を CHILD_SEQ_COL に、伝票内の連番を CHILD_SEQ_CHILD_COL に持つ。
+        ''' 子は親の索引を CHILD_SEQ_COL に、伝票内の連番を CHILD_SEQ_CHILD_COL に持つ。照合列の合う既存の子はすべて更新する（集計表の明細は店舗ごとの行に同じ値を持つ）。
         ''' 子表の無い定義（1行1伝票、例 支払）では伝票の行がその明細でもあり、明細の件数にも数える（受信結果の誤り件数 = 行数 − 格納明細件数）。
         ''' </summary>
         Private Sub Store(ByVal ixml As clsInputXml, ByVal eng As IT2DBEngine.clsBaseEngine, ByVal lines As List(Of String()))
@@ -270,10 +270,6 @@ Namespace IT2InOutCtl
                     If cParentCol <> String.Empty AndAlso Not keys.Contains(cParentCol) Then keys.Add(cParentCol)
                     Dim found As DataRow = If(cSearch.Count = 0, Nothing, Find(eng, cTable, New ArrayList(keys), c))
                     If found IsNot Nothing Then
-                        If cLineCol <> String.Empty Then
-                            c(cLineCol) = found(cLineCol)
-                            keys.Add(cLineCol)
-                        End If
                         Update(ixml, eng, cTable, keys.ToArray, c, cAdd, cUp, stamp, "CHILD_UPDATE_SQL_ID")
                         updateChildCount += 1
                     Else
@@ -302,13 +298,14 @@ Namespace IT2InOutCtl
         ''' 取り込んだ伝票の出荷金額と合計（列名は定義の BASIC_INFO、梱包取込 FrmV7PackingDataInput の HEADER_*・DETAIL_* と同じ名）：
         ''' 伝票の明細ごとに出荷原価・売価金額 = 出荷数量 × 単価（DETAIL_ORIGNL_PRICE / DETAIL_SELL_PRICE）、税額は原価金額から、
         ''' DETAIL_SHIP_ORDER_UNIT（入数）があれば出荷単位数 = 出荷数量 ÷ 入数の切り上げ（入数が無ければ 0）。
-        ''' 伝票の出荷数量・単位数・原価・売価・税の合計は明細の合計（訂正画面の AutoCalcTotalProc と同じ）
+        ''' 伝票の出荷数量・単位数・原価・売価・税の合計は明細の合計（訂正画面の AutoCalcTotalProc と同じ）。照合列（取引明細番号）の同じ行は 1 明細として 1 度だけ数える（集計表の店舗ごとの行）
         ''' </summary>
         Private Sub ShipTotals(ByVal ixml As clsInputXml, ByVal eng As IT2DBEngine.clsBaseEngine, ByVal indexes As IEnumerable(Of Object))
             If ixml.Basic("HEADER_QUANT_TOTAL") = String.Empty Then Return
             Dim pTable As String = ixml.getParentTable, cTable As String = ixml.getChildTable, cParentCol As String = ixml.getChildSEQcol, cLineCol As String = ixml.getChildSEQChildCol
             Dim pIndexCol As String = If(ixml.getParentSEQCol <> String.Empty, ixml.getParentSEQCol, KeyCols(ixml.getParentKey).First)
-            Dim calc As New IT2CommonLib.ClsFuncCalculation
+            Dim calc As New IT2CommonLib.ClsFuncCalculation, cSearch As New ArrayList
+            ixml.getChildSearchDBColumn(cSearch)
             Dim n As Func(Of DataRow, String, Decimal) = Function(r, k) If(ixml.Basic(k) = String.Empty OrElse IsDBNull(r(ixml.Basic(k))), 0D, CDec(r(ixml.Basic(k))))
             For Each idx As Object In indexes
                 Dim head As DataRow = Find(eng, pTable, New ArrayList From {pIndexCol}, New Dictionary(Of String, Object) From {{pIndexCol, idx}})
@@ -317,7 +314,7 @@ Namespace IT2InOutCtl
                 where.Add(cParentCol, idx)
                 Dim ds As New DataSet
                 If Not eng.getDataDataSet(ds, cTable, "SELECT * FROM " & cTable, where) Then Throw New IT2InOutException(eng.ERR_MSG)
-                Dim t(4) As Decimal
+                Dim t(4) As Decimal, lines As New HashSet(Of String)
                 For Each r As DataRow In ds.Tables(0).Rows
                     Dim q As Decimal = n(r, "DETAIL_SHIP_QUANT"), unit As Decimal = n(r, "DETAIL_SHIP_UNIT_QUANT")
                     Dim cost As Decimal = calc.GetMoneyOfCost(q, n(r, "DETAIL_ORIGNL_PRICE"), Info.CHAIN_CAL_ORIGNL_PRICE, Info.MAX_AMOUNT_ORIGNL_PRICE)
@@ -326,6 +323,7 @@ Namespace IT2InOutCtl
                     If ixml.Basic("DETAIL_SHIP_ORDER_UNIT") <> String.Empty Then unit = If(n(r, "DETAIL_SHIP_ORDER_UNIT") = 0D, 0D, calc.VerificationMaxValue(Math.Ceiling(q / n(r, "DETAIL_SHIP_ORDER_UNIT")), Info.MAX_UNIT_QUANT))
                     Dim lineSet As New Dictionary(Of String, Object) From {{cParentCol, idx}, {cLineCol, r(cLineCol)}, {ixml.Basic("DETAIL_SA_ORG_PRICE"), cost}, {ixml.Basic("DETAIL_SA_SELL_PRICE"), sell}, {ixml.Basic("DETAIL_SHIP_TAX"), tax}, {ixml.Basic("DETAIL_SHIP_UNIT_QUANT"), unit}}
                     Update(ixml, eng, cTable, {cParentCol, cLineCol}, lineSet, New ArrayList, New ArrayList, Nothing, "CHILD_UPDATE_SQL_ID")
+                    If cSearch.Count > 0 AndAlso Not lines.Add(String.Join(vbTab, cSearch.Cast(Of String).Select(Function(k) r(k) & "").ToArray)) Then Continue For
                     t(0) += q : t(1) += unit : t(2) += cost : t(3) += sell : t(4) += tax
                 Next
                 Select Case Info.CHAIN_CAL_QUANT_TOTAL

@@ -178,15 +178,22 @@ Public Class ShipTests
         Next
     End Sub
 
+    ' 集計表 P1 の明細 line を 2 店目 0102 にも（店別の行はどれも明細の数量・単価を持つ）
+    Private Sub SecondStore(ByVal line As Integer)
+        TestRoot.Sql(root, "INSERT INTO PICKING_ORDERSHIP_DETAILS (POD_CHAIN_CD, POD_USER_CD, POD_INDEX, POD_INDEX_CHILD, POD_LINE_NO, POD_ORDER_ITEM_CD, POD_ORDER_QUANT, POD_SHIP_QUANT, POD_FINL_DELV_CD) SELECT POD_CHAIN_CD, POD_USER_CD, POD_INDEX, '9', POD_LINE_NO, POD_ORDER_ITEM_CD, POD_ORDER_QUANT, POD_SHIP_QUANT, '0102' FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'SHPTEST' AND POD_INDEX = 'P1' AND POD_LINE_NO = '" & line & "'")
+    End Sub
+
     <Fact>
     Public Sub PickShipmentFixMergesThePickRowsIntoTheOrders()
         Receive()
-        Pick("P1", "T000000001", 9, 5) : Pick("P2", "7101", 9, 3)
+        Pick("P1", "T000000001", 9, 5) : Pick("P2", "7101", 9, 3) : SecondStore(1)
         Dim f As New FrmV7PickShipmentFixation(New clsShareInfo(root, V7, USR))
         f.Show()
         Ctl(Of Button)(f, "btnSearch").PerformClick()
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
         Assert.Equal(2, grid.RowCount)
+        ' 一覧の出荷数量（7101, T000000001）は明細ごとに 1 度（2 店に分けた明細 1 も 9）
+        Assert.Equal("12,14", String.Join(",", grid.Rows.Select(Function(r) CDec(r.Cells("Txt_Cell8").Value).ToString("0"))))
         grid.Rows(0).Cells("Chk_Cell1").Value = True : grid.Rows(1).Cells("Chk_Cell1").Value = True
         TestRoot.Press(f, "ctlToolBer", 0)
         answer.Button = 1
@@ -312,15 +319,15 @@ Public Class ShipTests
     <Fact>
     Public Sub PickShipmentFileInputAndOutputUseThePickTables()
         answer.Expected.Add("ファイル入力が完了しました")   ' 件数の一覧に「エラー件数」がある
-        Pick("P1", "T000000001", 0, 0)
+        Pick("P1", "T000000001", 0, 9) : SecondStore(2)
         TestRoot.Sql(root, "UPDATE PICKING_ORDERSHIP_DETAILS SET POD_SHIP_ORIGNL_PRICE = 100, POD_SHIP_SELL_PRICE = 150, POD_SHIP_ORDER_UNIT = '4' WHERE POD_USER_CD = 'SHPTEST'")
         Dim i As New FrmV7PickShipmentDataInput(New clsShareInfo(root, V7, USR))
         i.Show()
         Ctl(Of TextBox)(i, "txtInFile").Text = Csv("T000000001,2,7,5,02")
         Ctl(Of Button)(i, "Button1").PerformClick()
         i.Close()
-        ' 明細の出荷金額は 出荷数量 × 出荷単価、出荷単位数は ÷ 出荷入数の切り上げ、集計表の出荷合計は明細の合計
-        Assert.Equal("7.000:700:1050:2.000 / 7:2:700:1050", Scalar(root, "SELECT CONCAT_WS(' / ', CONCAT_WS(':', POD_SHIP_QUANT, POD_SHIP_AMOUNT_ORIGNL_PRICE, POD_SHIP_AMOUNT_SELL_PRICE, POD_SHIP_UNIT_QUANT), CONCAT_WS(':', POL_SHIP_QUANT_TOTAL, POL_SHIP_UNITQUANT_TOTAL, POL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, POL_SHIP_AMOUNT_SELL_PRICE_TOTAL)) FROM PICKING_ORDERSHIP_LIST INNER JOIN PICKING_ORDERSHIP_DETAILS ON POD_INDEX = POL_INDEX WHERE POD_USER_CD = 'SHPTEST' AND POD_LINE_NO = '2'"))
+        ' 明細の出荷金額は 出荷数量 × 出荷単価、出荷単位数は ÷ 出荷入数の切り上げ（2 店の行とも）、集計表の出荷合計は明細の合計（明細ごとに 1 度）
+        Assert.Equal("2x 7.000:700:1050:2.000 / 7:2:700:1050", Scalar(root, "SELECT CONCAT_WS(' / ', CONCAT(COUNT(*), 'x ', GROUP_CONCAT(DISTINCT CONCAT_WS(':', POD_SHIP_QUANT, POD_SHIP_AMOUNT_ORIGNL_PRICE, POD_SHIP_AMOUNT_SELL_PRICE, POD_SHIP_UNIT_QUANT))), CONCAT_WS(':', POL_SHIP_QUANT_TOTAL, POL_SHIP_UNITQUANT_TOTAL, POL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, POL_SHIP_AMOUNT_SELL_PRICE_TOTAL)) FROM PICKING_ORDERSHIP_LIST INNER JOIN PICKING_ORDERSHIP_DETAILS ON POD_INDEX = POL_INDEX WHERE POD_USER_CD = 'SHPTEST' AND POD_LINE_NO = '2'"))
         Dim o As New FrmV7PickShipmentDataOutput(New clsShareInfo(root, V7, USR))
         o.Show()
         Dim out As String = Path.Combine(root, "wk", "pick.csv")
