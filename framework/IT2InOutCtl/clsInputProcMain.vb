@@ -197,6 +197,7 @@ Namespace IT2InOutCtl
         ''' 既存の伝票があればその索引（PARENT_SEQ_COL、無ければ PARENT_KEY）で更新、無ければ新しい索引で登録する。
         ''' 子は親の索引を CHILD_SEQ_COL に、伝票内の連番を CHILD_SEQ_CHILD_COL に持つ。照合列の合う既存の子はすべて更新する（集計表の明細は店舗ごとの行に同じ値を持つ）。
         ''' 子表の無い定義（1行1伝票、例 支払）では伝票の行がその明細でもあり、明細の件数にも数える（受信結果の誤り件数 = 行数 − 格納明細件数）。
+        ''' その定義ではこのファイルで先に登録した伝票と照合列の同じ行も、既存の伝票と同じく後の行の値で更新して数える。
         ''' </summary>
         Private Sub Store(ByVal ixml As clsInputXml, ByVal eng As IT2DBEngine.clsBaseEngine, ByVal lines As List(Of String()))
             Dim items() As DataRow = Nothing
@@ -240,7 +241,7 @@ Namespace IT2InOutCtl
                 Dim parentIndex As Object = Nothing
                 If pTable <> String.Empty Then
                     Dim gk As String = If(pSearch.Count = 0, "#" & seq, String.Join(vbTab, pSearch.Cast(Of String).Select(Function(k) If(p.ContainsKey(k), p(k) & "", "")).ToArray))
-                    If parents.ContainsKey(gk) Then
+                    If parents.ContainsKey(gk) AndAlso cTable <> String.Empty Then
                         parentIndex = parents(gk)
                     Else
                         seq += 1

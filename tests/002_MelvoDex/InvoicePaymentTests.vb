@@ -175,10 +175,23 @@ Public Class InvoicePaymentTests
         Assert.Equal({"該当データはありません"}, ans.Said.ToArray)
     End Sub
 
+    ' 取込の終わりの文言の件数：新規 (伝票・明細)・更新 (伝票・明細)・エラー・入力
+    Private Function Counts(ByVal said As String) As String
+        Return String.Join(" ", Text.RegularExpressions.Regex.Matches(said, "(\d+) 件").Cast(Of Text.RegularExpressions.Match).Select(Function(m) m.Groups(1).Value))
+    End Function
+
     <Fact>
     Public Sub V7InvoiceFileInputAddsNonEdiInvoices()
-        Import(New FrmV7InvoiceDataInput(Info(V7)), "P01,本部支払,S02,二号店,N0000001,20261201,8000,640,08,8")
+        ' 同じ取引番号の2行目は、登録済みの行と同じくその行を後の値で更新し、更新に数える
+        Assert.Equal("2 2 1 1 0 3", Counts(Import(New FrmV7InvoiceDataInput(Info(V7)), "P01,本部支払,S02,二号店,N0000001,20261201,7000,560,08,8", "P01,本部支払,S02,二号店,N0000001,20261201,8000,640,08,8", Src("N0000002", 500, 40, 8))))
         Assert.Equal("8000|640|9", Scalar(root, "SELECT CONCAT(CAST(IS_CLAIM_PRICE AS SIGNED), '|', IS_TOTAL_TAX, '|', IS_SRC_DATA) FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_TRADE_NUMBER = 'N0000001'"))
+        ' 訂正ファイル (INVC)：請求元データの無い取引番号の行は誤りの行で、請求元データを作らない
+        Dim f As New FrmV7InvoiceDataInput(Info(V7))
+        f.Show()
+        Dim said As String = Import(f, "N0000001,8100,810,08,8", "N0000002,600,48,08,8", "N0000001,8200,820,08,8", "9999,100,10,08,8")
+        Assert.Equal("0 0 3 3 1 4", Counts(said))
+        Assert.EndsWith("4行目:取引番号の値[9999]は使用できません", said)
+        Assert.Equal("N0000001 8200 820|N0000002 600 48", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(IS_TRADE_NUMBER, ' ', CAST(IS_CLAIM_PRICE AS SIGNED), ' ', CAST(IS_TOTAL_TAX AS SIGNED)) ORDER BY IS_TRADE_NUMBER SEPARATOR '|') FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "'"))
     End Sub
 
     <Fact>
@@ -525,8 +538,8 @@ Public Class InvoicePaymentTests
     Public Sub V7ReceivedPaymentsListMatchTheirInvoicesAndAreWrittenOut()
         Claim("INVOICE_LIST", "T1", 1000) : Claim("INVOICE_LIST", "T2", 2000)
         Dim owned As New Date(2026, 11, 10)
-        ' 2伝票と、締め日の無い1行と、符号 - の1伝票・取引番号の無い1行 (手数料など)
-        Assert.Equal("4|4|1|3行目:締め日が入力されていません", ReceivePayments(V7, Pay("T1", owned, "1000", 100, "20261101", "20261130", "00", "B01", "C01"), Pay("T2", owned, "1800", 180, "20261101", "20261130", "04", "B01", "C01"), Pay("T3", owned, "500", 50, "20261101", "", "00", "B01", "C01"), Pay("T4", owned, "-300", -30, "20261101", "20261130", "00", "B01", "C01"), Pay("", owned, "-500", 0, "20261101", "20261130", "", "B01", "C01")))
+        ' 2伝票 (T1 は2行。後の行の値で1行に)と、締め日の無い1行と、符号 - の1伝票・取引番号の無い1行 (手数料など)
+        Assert.Equal("5|5|1|4行目:締め日が入力されていません", ReceivePayments(V7, Pay("T1", owned, "900", 90, "20261101", "20261130", "04", "B01", "C01"), Pay("T1", owned, "1000", 100, "20261101", "20261130", "00", "B01", "C01"), Pay("T2", owned, "1800", 180, "20261101", "20261130", "04", "B01", "C01"), Pay("T3", owned, "500", 50, "20261101", "", "00", "B01", "C01"), Pay("T4", owned, "-300", -30, "20261101", "20261130", "00", "B01", "C01"), Pay("", owned, "-500", 0, "20261101", "20261130", "", "B01", "C01")))
         '支払一覧：受信日で検索し、伝票件数・支払金額の計と支払の行、支払合計情報の行
         Dim l As New FrmV7PaymentList(Info(V7))
         l.Show()
@@ -624,15 +637,14 @@ Public Class InvoicePaymentTests
     Public Sub V6InvoiceFileInputAddsNonEdiCreditSales()
         ' ほかの利用者・チェーンの行 (負の金額のまま) は、どちらの取込も変えない
         TestRoot.Sql(root, "INSERT INTO CREDITSALE_LIST (CL_CHAIN_CD, CL_USER_CD, CL_INDEX, CL_TRADE_NUMBER, CL_CLAIM_SIGN, CL_CLAIM_PRICE) VALUES ('" & V6 & "', '" & USR & "2', 'O1', 'N9', '+', -100), ('" & V7 & "', '" & USR & "', 'O2', 'N9', '+', -100)")
-        ImportV6("P01,本部,S02,二号店,N1,20261110,8000,640,08,8")
+        ' 同じ取引番号の2行目はその行を後の値で更新し、更新に数える
+        Assert.Equal("1 1 1 1 0 2", Counts(Import(New FrmInvoiceFixDataInput(Info(V6)), "P01,本部,S02,二号店,N1,20261110,7500,600,08,8", "P01,本部,S02,二号店,N1,20261110,8000,640,08,8")))
         Assert.Equal("8000|640|1|+", Scalar(root, "SELECT CONCAT(CAST(CL_CLAIM_PRICE AS SIGNED), '|', CL_TOTAL_TAX, '|', CL_ONLINE_TYPE, '|', CL_CLAIM_SIGN) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "' AND CL_TRADE_NUMBER = 'N1' AND CL_INDEX IS NOT NULL"))
-        ' 訂正ファイル (INVC) の -700 も符号 - と 700。売掛データの無い取引番号の行は誤りの行で、売掛データを作らない
+        ' 訂正ファイル (INVC) の N1 の2行 (-600, -700) は後の -700 を符号 - と 700 で持つ。売掛データの無い取引番号の行は誤りの行で、売掛データを作らない
         Dim f As New FrmInvoiceFixDataInput(Info(V6))
         f.Show()
         Ctl(Of RadioButton)(f, "rdoEDICorrect").Checked = True
-        Dim said As String = Import(f, "N1,-700,-70,08,8", "T699999999,500,50,08,10")
-        ' 新規 (伝票・明細)・更新 (伝票・明細)・エラー明細・入力の件数
-        Assert.Equal("0 0 1 1 1 2", String.Join(" ", Text.RegularExpressions.Regex.Matches(said, "(\d+) 件").Cast(Of Text.RegularExpressions.Match).Select(Function(m) m.Groups(1).Value)))
+        Assert.Equal("0 0 2 2 1 3", Counts(Import(f, "N1,-600,-60,08,8", "N1,-700,-70,08,8", "T699999999,500,50,08,10")))
         Assert.Equal("V6 INVTEST - 700 70|V6 INVTEST2 + -100 |V7 INVTEST + -100 ", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(IF(CL_CHAIN_CD = '" & V6 & "', 'V6', 'V7'), ' ', CL_USER_CD, ' ', CL_CLAIM_SIGN, ' ', CAST(CL_CLAIM_PRICE AS SIGNED), ' ', COALESCE(CAST(CL_TOTAL_TAX AS SIGNED), '')) ORDER BY CL_CHAIN_CD, CL_USER_CD SEPARATOR '|') FROM CREDITSALE_LIST WHERE CL_USER_CD LIKE '" & USR & "%'"))
     End Sub
 
