@@ -156,6 +156,17 @@ Namespace IT2CommonLib
         End Property
 #End Region
 
+        ' 一覧の行の高さ。Windows は DrawMode が Normal なら設定を使わず文字の高さで描く (デザイナが書く ItemHeight = 12 は
+        ' MS UI Gothic の高さ)。Mono はその高さで描き、文字の高い日本語フォントでは行が空になる: Normal では Windows と同じく使わない
+        Public Shadows Property ItemHeight As Integer
+            Get
+                Return MyBase.ItemHeight
+            End Get
+            Set(ByVal value As Integer)
+                If Me.DrawMode <> DrawMode.Normal Then MyBase.ItemHeight = value
+            End Set
+        End Property
+
         ' 取込先で Imports したとき Format が ListControl.Format イベントを指さないように
         Public Shared Shadows Function Format(ByVal Expression As Object, Optional ByVal Style As String = "") As String
             Return Strings.Format(Expression, Style)

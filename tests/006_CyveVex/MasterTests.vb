@@ -137,14 +137,28 @@ Public Class MasterTests
     <Fact>
     Public Sub ItemMasterSavesAnItemForAllBuyersAndItsListDeletes()
         Dim f As Form = Open(New FrmV7ItemMaster(Info))
-        For Each it As String() In {New String() {"1001", "4901234567894", "りんご"}, New String() {"1002", "4901234567900", "みかん"}}
+        Dim measure As ComboBox = CType(C(f, "cmbMeasureCd"), ComboBox)
+        Assert.Equal(CType(C(f, "cmbWeightCd"), ComboBox).ItemHeight, measure.ItemHeight)   '不定貫区分の一覧の行は、ほかのコンボと同じく文字の高さ
+        'りんごは新規の既定の定貫のまま、みかんは不定貫にして単価登録単位と商品重量を入れる
+        For Each it As String() In {New String() {"1001", "4901234567894", "りんご", ""}, New String() {"1002", "4901234567900", "みかん", "01:不定貫"}}
             Type(f, "cmbOrd_Itmcd", it(0), "cmbGtin", it(1))
             Press(f, "tbbNew")
+            Assert.Equal("00:定貫", measure.Text)
             Type(f, "txtItemNM", it(2), "txtOrgnlPrice", "120")
             CType(C(f, "cmbItem_Cdtype"), ComboBox).SelectedIndex = 0 : CType(C(f, "cmbUnitCD"), ComboBox).SelectedIndex = 0
+            If it(3) <> "" Then
+                measure.SelectedItem = it(3)
+                Type(f, "txtItemWeight", "2.5")
+                CType(C(f, "cmbWeightCd"), ComboBox).SelectedItem = "02:重量"
+            End If
             Press(f, "tbbCommit")
         Next
-        Assert.Equal("0,0,1001,4901234567894,りんご,120.00|0,0,1002,4901234567900,みかん,120.00", Scalar("SELECT IM_DATA_CD, IM_ORD_CD, IM_ITEM_CD, IM_GTIN, IM_ITEM_NAME, IM_ORIGNL_PRICE FROM ITEM_MASTER WHERE IM_CHAIN_CD = '" & V7 & "' ORDER BY 3"))
+        Assert.Equal("0,0,1001,4901234567894,りんご,120.00,00,01,|0,0,1002,4901234567900,みかん,120.00,01,02,2.500", Scalar("SELECT IM_DATA_CD, IM_ORD_CD, IM_ITEM_CD, IM_GTIN, IM_ITEM_NAME, IM_ORIGNL_PRICE, IM_VAR_MEASURE, IM_WEIGHT_CD, IM_ITEM_WEIGHT FROM ITEM_MASTER WHERE IM_CHAIN_CD = '" & V7 & "' ORDER BY 3"))
+        Type(f, "cmbOrd_Itmcd", "1002", "cmbGtin", "4901234567900")
+        Press(f, "tbbUpdate")
+        Assert.Equal("01:不定貫 2.5", measure.Text & " " & Val(C(f, "txtItemWeight").Text))
+        Assert.True(C(f, "txtItemWeight").Enabled)
+        Press(f, "tbbHome")
         Type(f, "cmbOrd_Itmcd", "1001", "cmbGtin", "4901234567894")
         Press(f, "tbbUpdate")
         Assert.Equal("りんご", C(f, "txtItemNM").Text)
