@@ -14,7 +14,7 @@
 '   <GRID NAME="MrTmpl_List2" ENGINE= SQLID= TABLE= VIEWS="1" [KEY="行キー列"]>              … MultiRow。列NOは表示DataTableの "Column"&NO
 '     <COLUMN NO="2" NAME="RM_DELV_CD" TYPE="0" [VIEW="0"] [READONLY] [MUST] [JPNAME] [INPUT="0,1"] [CODELIST]
 '             [COMBO_LINK COMBO_CD COMBO_NAME COMBO_KANA COMBO_GLN COMBO_FILE]
-'             [WIDTH="90"] [BUTTON="明細"] [CELL="Txt|Cbo|Btn|Chk"] />                                    … WIDTH/BUTTON: テンプレートの無い一覧の列幅・ボタン列
+'             [WIDTH="90"] [BUTTON="明細"] [CELL="Txt|Cbo|Btn|Chk"] [VISIBLE="FALSE"] />                  … WIDTH/BUTTON: テンプレートの無い一覧の列幅・ボタン列、VISIBLE: テンプレートの列を見出しごと隠す
 '   </GRID>
 '   <COMBO OBJECT="cmbTypeCd" [KEY=] [ENGINE= SQLID= VALUE= TEXT= TABLE= CHAIN= USER=] [SPLIT=":"]><ITEM VALUE="0" TEXT="店舗" /></COMBO>
 '   <CODELIST NAME="STATUS_CODE_LIST"><CODE VALUE="0" NAME="未送信" /></CODELIST>
@@ -187,6 +187,9 @@ Namespace IT2ScreenCtl
             For Each c As Control In grp.Controls
                 registCtl(grp.Name, c)
                 applyProps(c, objDef(c.Name))
+                '画面定義が列 (txtColH) ごと隠す部品は、どの行も隠す (setGroupObjectVisibleFlase と同じ)
+                Dim col As String = c.Name.TrimEnd("0123456789".ToCharArray)
+                If col <> c.Name AndAlso A(objDef(col), "VISIBLE").ToUpper = "FALSE" Then c.Visible = False
             Next
         End Sub
 
@@ -882,10 +885,12 @@ Namespace IT2ScreenCtl
             For Each c As XElement In gridCols(gridName, view)
                 Dim n As String = "Column" & A(c, "NO")
                 If Not dt.Columns.Contains(n) Then dt.Columns.Add(n)
-                '見出し: HeaderCell&NO に JPNAME
-                If tmpl IsNot Nothing AndAlso tmpl.ColumnHeaders.Count > 0 AndAlso A(c, "JPNAME") <> "" Then
+                '見出し: HeaderCell&NO に JPNAME (VISIBLE="FALSE" の列は見出しも隠す)
+                If tmpl IsNot Nothing AndAlso tmpl.ColumnHeaders.Count > 0 AndAlso (A(c, "JPNAME") <> "" OrElse c.Attribute("VISIBLE") IsNot Nothing) Then
                     For Each h As GrapeCity.Win.MultiRow.Cell In tmpl.ColumnHeaders(0).Cells
-                        If String.Compare(h.Name, "HeaderCell" & A(c, "NO"), True) = 0 Then h.Value = A(c, "JPNAME")
+                        If String.Compare(h.Name, "HeaderCell" & A(c, "NO"), True) <> 0 Then Continue For
+                        If A(c, "JPNAME") <> "" Then h.Value = A(c, "JPNAME")
+                        If c.Attribute("VISIBLE") IsNot Nothing Then h.Visible = isTrue(A(c, "VISIBLE"))
                     Next
                 End If
             Next
@@ -899,7 +904,7 @@ Namespace IT2ScreenCtl
         End Sub
 
         ''' テンプレートのセル Txt_/Cbo_/Btn_/Chk_CellN を列 N に結ぶ。同じ N に種類が重なれば定義の CELL (既定 Txt) の種類だけを出し、
-        ''' 定義の無い N は隠す。READONLY は定義どおり
+        ''' 定義の無い N は隠す。READONLY は定義どおり、VISIBLE="FALSE" の列は隠す
         Private Sub bindTemplateCells(ByVal tmpl As GrapeCity.Win.MultiRow.Template, ByVal gridName As String, ByVal view As String)
             Dim cells As New List(Of KeyValuePair(Of Integer, GrapeCity.Win.MultiRow.Cell)), kinds As New Dictionary(Of Integer, Integer)
             For Each cell As GrapeCity.Win.MultiRow.Cell In tmpl.Row.Cells
@@ -914,6 +919,7 @@ Namespace IT2ScreenCtl
                 Dim c As XElement = gridCol(gridName, p.Key, view)
                 If kinds(p.Key) > 1 Then p.Value.Visible = c IsNot Nothing AndAlso p.Value.Name.StartsWith(If(A(c, "CELL") = "", "Txt", A(c, "CELL")) & "_", StringComparison.OrdinalIgnoreCase)
                 If c IsNot Nothing AndAlso c.Attribute("READONLY") IsNot Nothing Then p.Value.ReadOnly = isTrue(A(c, "READONLY"))
+                If c IsNot Nothing AndAlso A(c, "VISIBLE").ToUpper = "FALSE" Then p.Value.Visible = False
                 'コードリスト列のコンボは「コード:名称」を項目にする
                 If c IsNot Nothing AndAlso A(c, "CODELIST") <> "" AndAlso TypeOf p.Value Is GrapeCity.Win.MultiRow.ComboBoxCell Then
                     Dim items As List(Of Object) = CType(p.Value, GrapeCity.Win.MultiRow.ComboBoxCell).Items

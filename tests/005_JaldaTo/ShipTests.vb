@@ -422,6 +422,7 @@ Public Class ShipTests
         Ctl(Of CheckBox)(f, "chkPackNoAuto").Checked = True
         Ctl(Of Button)(f, "btnAddRow").PerformClick()
         Ctl(Of Button)(f, "btnAddRow").PerformClick()
+        Assert.DoesNotContain(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRInputPackNoData").Template.ColumnHeaders(0).Cells.Cast(Of GrapeCity.Win.MultiRow.Cell), Function(h) h.Visible AndAlso h.Value & "" = "")   '梱包情報の見える列には見出しがある
         Ctl(Of CheckBox)(f, "chkAgree").Checked = True
         Ctl(Of Button)(f, "btnTrans").PerformClick()
         f.Close()
@@ -590,9 +591,13 @@ Public Class ShipTests
         Dim captions As New List(Of String), heads As New List(Of String)
         Dim dark As Func(Of Bitmap, Integer) = Function(b) Enumerable.Range(0, b.Width * b.Height).Count(Function(i) b.GetPixel(i Mod b.Width, i \ b.Width).GetBrightness < 0.3)
         answer.Steps("FrmNonPackPreFixation") = Sub(f)
+                                             '見える列に見出しの無いもの（開いたとき、直納先を選んだとき）
+                                             Dim headless As Func(Of String) = Function() String.Join("", "ABCDEFGHIJK".Where(Function(x) Ctl(Of TextBox)(f, "txtCol" & x & "1").Visible AndAlso Ctl(Of Label)(f, "lblCol" & x).Text = ""))
+                                             heads.Add(headless())
                                              Ctl(Of ComboBox)(f, "cboDirectDelv").SelectedIndex = 1
                                              If answer.Unexpected.Any Then f.Close() : Return   ' 直納先で画面の作成に失敗した（便の項目が無い）
                                              Ctl(Of ComboBox)(f, "cboFinalDelv").SelectedIndex = 1
+                                             heads.Add(headless())
                                              '明細の見出し 直接納品先名称・最終納品先名称 は字が丸ごと描かれる（一行に描いたのと同じだけの字の点）
                                              For Each h As Label In {Ctl(Of Label)(f, "lblColC"), Ctl(Of Label)(f, "lblColE")}
                                                  h.Invalidate() : Application.DoEvents()
@@ -644,7 +649,7 @@ Public Class ShipTests
         s.Close()
         Assert.Contains("確定しました", said)
         Assert.Equal({"処理日/取引先情報", "対象/梱包情報", "出荷対象"}, captions.ToArray)
-        Assert.Equal({"直接納品先名称:True", "最終納品先名称:True"}, heads.ToArray)
+        Assert.Equal({"", "", "直接納品先名称:True", "最終納品先名称:True"}, heads.ToArray)
         Assert.Equal("T000000007:PK7001,T000000007:PK7003,T000000008:PK7005", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OL_TRADE_NUMBER, ':', NP_PACKAGE_NO) ORDER BY NP_PACKAGE_NO) FROM ORDERSHIP_LIST INNER JOIN NONPACK_INFO ON NP_PACKING_INDEX = OL_PACKING_INDEX AND NP_USER_CD = OL_USER_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
     End Sub
 
