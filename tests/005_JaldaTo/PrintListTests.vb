@@ -78,6 +78,7 @@ Public Class PrintListTests
         Dim filled = all.Columns.Cast(Of DataColumn).Where(Function(c) all.Rows.Cast(Of DataRow).Any(Function(r) r(c).ToString <> "")).Select(Function(c) c.ColumnName)
         Assert.Equal(filled.OrderBy(Function(c) c), shown.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName).OrderBy(Function(c) c))
         Assert.DoesNotContain(shown.Columns.Cast(Of DataColumn), Function(c) c.Caption = c.ColumnName AndAlso c.ColumnName Like "*_*")   ' 見出しは生の列名でない
+        Assert.DoesNotContain(shown.Rows.Cast(Of DataRow).SelectMany(Function(r) r.ItemArray), Function(v) TypeOf v Is String AndAlso CStr(v) Like "*/*/* 0:00:00")   ' 日付は時刻を付けない
         f.Close()
         Return shown
     End Function
