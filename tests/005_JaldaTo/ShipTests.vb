@@ -221,8 +221,10 @@ Public Class ShipTests
         Assert.Equal("", Scalar(root, "SELECT COALESCE(OD_SHIP_QUANT, '') FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I2'"))
     End Sub
 
-    <Fact>
-    Public Sub PickShipmentSendBuildsTheShsFile()
+    <Theory>
+    <InlineData(1)>
+    <InlineData(2)>
+    Public Sub PickShipmentSendBuildsTheShsFile(ByVal sendType As Integer)
         StartServer()
         ' 出荷送信 (SHI) で受注プルーフリストにチェックしたまま閉じる。集計表出荷送信ではその欄は出ず、印刷もしない
         Dim shi As New FrmV7ShipTrans(New clsShareInfo(root, V7, USR))
@@ -232,9 +234,11 @@ Public Class ShipTests
         shi = New FrmV7ShipTrans(New clsShareInfo(root, V7, USR)) : shi.Show()
         Assert.True(Ctl(Of CheckBox)(shi, "chkRpt1").Checked)
         shi.Close()
-        UserSetting(root, USR, V7, "<USER_SHIPTYPE>0</USER_SHIPTYPE><CHAIN_SEND_TYPE_SHIPMENT>1</CHAIN_SEND_TYPE_SHIPMENT>")
+        UserSetting(root, USR, V7, "<USER_SHIPTYPE>0</USER_SHIPTYPE><CHAIN_SEND_TYPE_SHIPMENT>" & sendType & "</CHAIN_SEND_TYPE_SHIPMENT>")
         Pick("P1", "T000000001", 9, 5)
         TestRoot.Sql(root, "UPDATE PICKING_ORDERSHIP_LIST SET POL_FIX_DATE = NOW() WHERE POL_USER_CD = 'SHPTEST'")
+        ' 出荷確定した伝票 I1：2 は出荷伝票 (SHI) を送ってから集計表を送り、1 は集計表だけを送る
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW() WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1'")
         Dim f As New FrmV7ShipTrans(New clsShareInfo(root, V7, USR))
         f.Show()
         Assert.False(Ctl(Of CheckBox)(f, "chkRpt1").Visible Or Ctl(Of CheckBox)(f, "chkRpt1").Checked)
@@ -245,6 +249,9 @@ Public Class ShipTests
         Assert.Equal("""B"",""T000000001""", String.Join(",", l.First(Function(s) s.StartsWith("""B""")).Split(","c).Take(2)))
         Assert.Equal(2, l.Count(Function(s) s.StartsWith("""C""")))
         Assert.Equal("1", Scalar(root, "SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'SHPTEST' AND POL_SHIPTRANS_DATE IS NOT NULL"))
+        Dim shiSent As Boolean = File.Exists(Path.Combine(edi, "inbox", "SHI", "ShipTrans.dat"))
+        Assert.Equal(If(sendType = 2, "H,A,B:T000000001,C,C", ""), If(shiSent, String.Join(",", Sent("SHI", "ShipTrans.dat").Select(Function(s) String.Join(":", s.Replace("""", "").Split(","c).Take(If(s.StartsWith("""B"""), 2, 1))))), ""))
+        Assert.Equal(If(sendType = 2, "I1", ""), Scalar(root, "SELECT COALESCE(GROUP_CONCAT(OL_INDEX), '') FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
         ' 集計表出荷送信を閉じても、出荷送信の受注プルーフリストのチェックは覚えたまま
         UserSetting(root, USR, V7, "<CHAIN_SEND_TYPE_SHIPMENT>0</CHAIN_SEND_TYPE_SHIPMENT>")
         shi = New FrmV7ShipTrans(New clsShareInfo(root, V7, USR)) : shi.Show()
