@@ -466,6 +466,9 @@ Partial Public Class FrmV7OrderDataCorrect
             If blnDataStatus = 2 Then demProcMode = GeneralProcMode.Update
             If blnDataStatus <> 2 Then demProcMode = procMode
 
+            ' 店舗行の単価・金額を明細の今の売単価で揃えてから開く
+            Dim drStoreAry() As DataRow = Nothing
+            If dsExistData(dsPickingData) AndAlso getTargetStoreInfo(demDetailDr, drStoreAry) Then For Each drStore As DataRow In drStoreAry : setStorePriceData(demDetailDr, drStore) : Next
             '店別ピッキング情報登録フォームオープン
             Dim frmstInfo As New FrmV7StoreInfoInput(Info, ListDr, demDetailDr, dsPickingData, scrMode, demProcMode, hashStoreInfo)
             Dim dlgResult As DialogResult = frmstInfo.ShowDialog()

@@ -286,6 +286,7 @@ Partial Public Class FrmV7OrderDataCorrect
                         For Each drStore As DataRow In drStoreInfoAry
                             UpdateSVHash.Clear()
                             NewRow = Nothing
+                            setStorePriceData(dr, drStore)
                             setPickingDetailData(UpdateSVHash, dr, RowCount.ToString)
                             setStoreInfoData(UpdateSVHash, dr, drStore, RowCount.ToString, pickChildIndex)
                             pickChildIndex += 1

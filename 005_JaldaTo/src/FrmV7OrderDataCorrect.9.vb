@@ -177,6 +177,22 @@ Partial Public Class FrmV7OrderDataCorrect
         End Try
     End Function
 
+    ''' <summary>
+    ''' 店舗単価・金額設定処理
+    ''' 店ごとの単価を持たない定義（PD_DELV_SELL_PRICE のあるもの）は、店舗行の売単価・出荷売単価を明細の売単価にし、
+    ''' 納品売価金額・納品出荷売価金額を店の発注・出荷数量 × それで出し直す（明細の売単価を変えた後も店別が揃う）
+    ''' </summary>
+    ''' <param name="dr">データロウ</param>
+    ''' <param name="drStoreInfo">データロウ(集計表の店舗行)</param>
+    Private Sub setStorePriceData(ByVal dr As DataRow, ByVal drStoreInfo As DataRow)
+        If scr.getExtraValueNonErr("PD_DELV_SELL_PRICE") = String.Empty Then Exit Sub
+        Dim sellPrice As Decimal = GetDecimalItem(dr(scr.getExtraValue("SHIP_SELL_PRICE")), 0)
+        drStoreInfo(scr.getExtraValue("PD_DELV_SELL_PRICE")) = sellPrice
+        drStoreInfo(scr.getExtraValue("PD_DELV_SHIP_SELL_PRICE")) = sellPrice
+        drStoreInfo(scr.getExtraValue("PD_DELV_AMOUNT_SELL_PRICE")) = calc.GetMoneyOfSalePrice(GetDecimalItem(drStoreInfo(scr.getExtraValue("PD_DELV_ORDER_QUANT")), 0), sellPrice, Info.CHAIN_CAL_SELL_PRICE_TEL, Info.MAX_AMOUNT_SELL_PRICE)
+        drStoreInfo(scr.getExtraValue("PD_DELV_SHIP_AMOUNT_SELL_PRICE")) = calc.GetMoneyOfSalePrice(GetDecimalItem(drStoreInfo(scr.getExtraValue("PD_DELV_SHIP_QUANT")), 0), sellPrice, Info.CHAIN_CAL_SELL_PRICE_TEL, Info.MAX_AMOUNT_SELL_PRICE)
+    End Sub
+
 #End Region
 
 #Region "オンライン情報更新処理"

@@ -801,8 +801,11 @@ Public Class FrmV7StoreInfoInput
             Dim tmpTgtCaseQuant As Decimal = GetDecimalItem(dadr(tmpTgtCaseQuant_ColName), 0)           '発注ケース数
             Dim tmpSendQuantB As Decimal = GetDecimalItem(dadr(tmpSendQuantLineNo), 0)                  '出荷数
             Dim tmpSendCaseQuantB As Decimal = GetDecimalItem(dadr(tmpSendCaseQuant_ColName), 0)        '出荷ケース数
-            ' DETAIL_SELL_PRICE のある定義（店ごとの単価を持たない、電話受注で打つ店舗）は、明細の売単価を店の売単価・出荷売単価として金額を出す
-            If SRC.getExtraValueNonErr("DETAIL_SELL_PRICE") <> String.Empty Then dadr(tmpSalePriceColName) = drDetail(SRC.getExtraValue("DETAIL_SELL_PRICE")) : dadr(tmpSendPriceColName) = dadr(tmpSalePriceColName)
+            ' DETAIL_SELL_PRICE のある定義（店ごとの単価を持たない、電話受注で打つ店舗）は、明細の売単価を店の売単価・出荷売単価として（一覧にも出し）金額を出す
+            If SRC.getExtraValueNonErr("DETAIL_SELL_PRICE") <> String.Empty Then
+                dadr(tmpSalePriceColName) = drDetail(SRC.getExtraValue("DETAIL_SELL_PRICE")) : dadr(tmpSendPriceColName) = dadr(tmpSalePriceColName)
+                Call DataSetUpdate(dsdr, tmpSalePriceColName, GetDecimalItem(dadr(tmpSalePriceColName), 0)) : Call DataSetUpdate(dsdr, tmpSendPriceColName, GetDecimalItem(dadr(tmpSendPriceColName), 0))
+            End If
             Dim tmpSalePriceValue As Decimal = GetDecimalItem(dadr(tmpSalePriceColName), 0)             '売単価
             Dim tmpSendPriceValue As Decimal = GetDecimalItem(dadr(tmpSendPriceColName), 0)             '出荷売単価
             ' Parsed as Integer, so a pack size that is not a whole number gives 0, and every case

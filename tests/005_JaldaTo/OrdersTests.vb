@@ -419,24 +419,28 @@ Public Class OrdersTests
         trade.Close()
         Assert.Equal("1.000/1", Scalar(root, "SELECT CONCAT(OD_SHIP_UNIT_QUANT, '/', OL_SHIP_UNITQUANT_TOTAL) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000501'"))
         Assert.Equal("L1/4", Scalar(root, "SELECT CONCAT(SP_LOT_NUMBER, '/', CAST(SP_SHIP_PACK_QUANT AS SIGNED)) FROM SHIP_PACKAGE_STYLE INNER JOIN ORDERSHIP_LIST ON OL_INDEX = SP_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
-        ' 変更: 店別を持ったまま開き、原単価を直して保存しても集計表は増えない
+        ' 変更: 店別を持ったまま開き、原単価・売単価・出荷数量を直して保存しても集計表は増えない
         Dim again As New FrmV7OrderDataCorrect(info, 1)
         again.Show()
         Ctl(Of ComboBox)(again, "cboKeyItem1").Text = "0000000500"
         Ctl(Of ComboBox)(again, "cboKeyItem2").Text = "201:青山店"
         TestRoot.Press(again, "ToolBar3", 0)
         Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(again, "GcMultiRow1"), "Txt_Cell8", "120")
+        Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(again, "GcMultiRow1"), "Txt_Cell9", "160")
+        Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(again, "GcMultiRow1"), "Txt_Cell12", "5")
         TestRoot.Press(again, "ToolBar5", 0)
         again.Close()
         Assert.Equal("1/1/4.000/120.000", Scalar(root, "SELECT CONCAT((SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST' AND POL_TRADE_NUMBER = '0000000500'), '/', COUNT(*), '/', MAX(POD_DELV_SHIP_QUANT), '/', (SELECT OD_ORIGNL_PRICE FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_TRADE_NUMBER = '0000000500')) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'"))
-        ' 入力した単価は出荷の単価でもあり、伝票訂正で出荷数量を 3 にすると 3 × 120、3 × 150
+        ' 店別を開き直さなくても、集計表の行は明細の今の出荷数量・単価・金額、店の売単価は 160、金額は店の発注 6・出荷 4 × 160
+        Assert.Equal("5.000/3.000/120.000/160.000/600/800:160.000/160.000/960/640", Scalar(root, "SELECT CONCAT(CONCAT_WS('/', POD_SHIP_QUANT, POD_SHIP_UNIT_QUANT, POD_SHIP_ORIGNL_PRICE, POD_SHIP_SELL_PRICE, POD_SHIP_AMOUNT_ORIGNL_PRICE, POD_SHIP_AMOUNT_SELL_PRICE), ':', CONCAT_WS('/', POD_DELV_SELL_PRICE, POD_DELV_SHIP_SELL_PRICE, POD_DELV_AMOUNT_SELL_PRICE, POD_DELV_SHIP_AMOUNT_SELL_PRICE)) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'"))
+        ' 入力した単価は出荷の単価でもあり、伝票訂正で出荷数量を 3 にすると 3 × 120、3 × 160
         Dim fix As New FrmV7OrderDataCorrect(info, 0)
         fix.Show()
         Ctl(Of ComboBox)(fix, "cboKeyItem1").SelectedItem = "0000000500"
         Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(fix, "GcMultiRow1"), "Txt_Cell12", "3")
         TestRoot.Press(fix, "ToolBar5", 0)
         fix.Close()
-        Assert.Equal("120.000/150.000/360/450", Scalar(root, "SELECT CONCAT_WS('/', OD_SHIP_ORIGNL_PRICE, OD_SHIP_SELL_PRICE, OD_SHIP_AMOUNT_ORIGNL_PRICE, OD_SHIP_AMOUNT_SELL_PRICE) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_TRADE_NUMBER = '0000000500'"))
+        Assert.Equal("120.000/160.000/360/480", Scalar(root, "SELECT CONCAT_WS('/', OD_SHIP_ORIGNL_PRICE, OD_SHIP_SELL_PRICE, OD_SHIP_AMOUNT_ORIGNL_PRICE, OD_SHIP_AMOUNT_SELL_PRICE) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_TRADE_NUMBER = '0000000500'"))
         Dim slip As String = Scalar(root, "SELECT OL_INDEX FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'")
         Dim gone As New FrmV7OrderDataCorrect(info, 1)
         gone.Show()
