@@ -248,7 +248,14 @@ Partial Public Class FrmV7OrderDataCorrect
                     Return False
                 End If
             End If
+            ' 店舗行の明細番号: 読み込んだ行は setStoreInfoData が自分の番号 (PD_INDEX_CHILD) を書くので、足した行には伝票の行が持つ番号の最大の次から振る
             Dim pickChildIndex As Integer = 1
+            Dim pickChildColumn As String = scr.getExtraValueNonErr("PD_INDEX_CHILD")
+            If flagPickDataUse AndAlso dsExistData(dsPickingData) AndAlso dsPickingData.Tables(0).Columns.Contains(pickChildColumn) Then
+                For Each drHeld As DataRow In dsPickingData.Tables(0).Select()
+                    pickChildIndex = Math.Max(pickChildIndex, GetIntegerItem(drHeld(pickChildColumn)) + 1)
+                Next
+            End If
             Dim drStoreInfoAry() As DataRow = Nothing
 
             For Each dr As DataRow In DetailDrAry
@@ -289,7 +296,7 @@ Partial Public Class FrmV7OrderDataCorrect
                             setStorePriceData(dr, drStore)
                             setPickingDetailData(UpdateSVHash, dr, RowCount.ToString)
                             setStoreInfoData(UpdateSVHash, dr, drStore, RowCount.ToString, pickChildIndex)
-                            pickChildIndex += 1
+                            If Not drStore.Table.Columns.Contains(pickChildColumn) OrElse GetStringItem(drStore(pickChildColumn)).Equals(String.Empty) Then pickChildIndex += 1
                             MyEngine.makeDataRowInsert(NewRow, "PICKING_ORDERSHIP_DETAILS_INSERT")
                             SQL = MySQLEdit.makeSQLInsert(NewRow, UpdateSVHash)
                             If MyEngine.executeSQL(SQL) > 0 Then

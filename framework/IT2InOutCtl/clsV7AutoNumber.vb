@@ -8,6 +8,7 @@ Namespace IT2InOutCtl
         Private nextNo As Decimal = -1
         Private minNo, maxNo As Decimal
         Private fmt As String
+        Private checkDigit As String
 
         Public Sub New(ByVal paraInfo As IT2ShareInfo.clsShareInfo)
             info = paraInfo
@@ -26,7 +27,7 @@ Namespace IT2InOutCtl
             Return h
         End Function
 
-        ''' <summary>次の番号（書式 AT_FORMAT で0埋め）。マスタが無ければ空文字</summary>
+        ''' <summary>次の番号（書式 AT_FORMAT で0埋め。チェックデジットあり (AT_CHECK_DISIT 1) なら後ろにチェックデジット）。マスタが無ければ空文字</summary>
         Public Function GetNextAutoNumber(ByVal paraUserCode As Object) As String
             If nextNo < 0 OrElse userCode <> CStr(paraUserCode) Then
                 userCode = CStr(paraUserCode)
@@ -37,6 +38,7 @@ Namespace IT2InOutCtl
                 minNo = CDec(Val(r("AT_MIN_NUM") & ""))
                 maxNo = CDec(Val(r("AT_MAX_NUM") & ""))
                 fmt = r("AT_FORMAT") & ""
+                checkDigit = r("AT_CHECK_DISIT") & ""
                 nextNo = CDec(Val(r("AT_NXT_TRADENUM") & ""))
                 If nextNo < minNo Then nextNo = minNo
             Else
@@ -44,7 +46,8 @@ Namespace IT2InOutCtl
             End If
             If maxNo > 0 AndAlso nextNo > maxNo Then nextNo = minNo
             Dim width As Integer = If(fmt = String.Empty, maxNo.ToString.Length, fmt.Length)
-            Return nextNo.ToString("0").PadLeft(width, "0"c)
+            'チェックデジットは自動採番マスタ (FrmV7AutoNumberingMaster.GetNextTradeNumber / CheckDidit_Calculation) と同じく番号を 7 で割った余り
+            Return nextNo.ToString("0").PadLeft(width, "0"c) & If(Val(checkDigit) = 1, (nextNo Mod 7).ToString("0"), "")
         End Function
 
         ''' <summary>払い出した番号の次を AT_NXT_TRADENUM に書き戻す</summary>

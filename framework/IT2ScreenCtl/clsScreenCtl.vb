@@ -35,6 +35,8 @@ Namespace IT2ScreenCtl
         Private comboGroups As New Dictionary(Of String, List(Of IT2CommonLib.IT2EXCcmbBox))(StringComparer.OrdinalIgnoreCase)
         Private groupCtls As New Dictionary(Of String, Dictionary(Of String, Control))(StringComparer.OrdinalIgnoreCase)
         Private gridViews As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)   '一覧ごとに setMultiRow で出した表示ID (必須チェックはその表示の列)
+        Private groupsSet As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)   'setGroupBoxAllObjectProperty を済ませたグループ
+        Private firstReadOnly As New Dictionary(Of Control, Boolean)                      'その入力欄の、初めの呼出しの時の読取専用
 
         Public Sub New()
         End Sub
@@ -182,11 +184,18 @@ Namespace IT2ScreenCtl
         End Sub
 
         ''' グループ枠とその中の全部品に表示設定を行い、グループの部品として覚える
+        ''' 同じグループへの2度目からの呼出しは画面が掛けたロック (入力欄の読取専用、コンボを隠して出したテキスト) を解く:
+        ''' 入力欄は初めの呼出しの時の読取専用に、定義が VISIBLE を書かない部品は既定の表示に戻してから定義を当てる
         Public Sub setGroupBoxAllObjectProperty(ByVal grp As GroupBox, Optional ByVal flg As Boolean = True)
+            Dim again As Boolean = Not groupsSet.Add(grp.Name)
             applyProps(grp, objDef(grp.Name))
             For Each c As Control In grp.Controls
                 registCtl(grp.Name, c)
-                applyProps(c, objDef(c.Name))
+                Dim d As XElement = objDef(c.Name)
+                If TypeOf c Is TextBoxBase AndAlso Not firstReadOnly.ContainsKey(c) Then firstReadOnly(c) = CType(c, TextBoxBase).ReadOnly
+                If again AndAlso TypeOf c Is TextBoxBase Then CType(c, TextBoxBase).ReadOnly = firstReadOnly(c)
+                If again AndAlso d IsNot Nothing AndAlso d.Attribute("VISIBLE") Is Nothing Then c.Visible = True
+                applyProps(c, d)
                 '画面定義が列 (txtColH) ごと隠す部品は、どの行も隠す (setGroupObjectVisibleFlase と同じ)
                 Dim col As String = c.Name.TrimEnd("0123456789".ToCharArray)
                 If col <> c.Name AndAlso A(objDef(col), "VISIBLE").ToUpper = "FALSE" Then c.Visible = False

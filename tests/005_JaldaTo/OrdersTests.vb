@@ -1,4 +1,4 @@
-Imports System.IO
+﻿Imports System.IO
 Imports System.Reflection
 Imports System.Text
 Imports IT2ShareInfo
@@ -448,8 +448,91 @@ Public Class OrdersTests
         Ctl(Of ComboBox)(gone, "cboKeyItem2").Text = "201:青山店"
         TestRoot.Press(gone, "ToolBar4", 0)
         TestRoot.Press(gone, "ToolBar5", 0)
-        gone.Close()
         Assert.Equal("0/0/0/0", Scalar(root, "SELECT CONCAT((SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'), '/', (SELECT COUNT(*) FROM SHIP_PACKAGE_STYLE WHERE SP_INDEX = '" & slip & "'), '/', (SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST' AND POL_TRADE_NUMBER = '0000000500'), '/', (SELECT COUNT(*) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'))"))
+        ' 削除の後も同じ画面の自動採番で次の伝票を打てる：支払法人・得意先はコンボ、発注日・直接納品先名・計上日は書ける
+        Ctl(Of ComboBox)(gone, "cboKeyItem2").Text = "201:青山店"
+        TestRoot.Press(gone, "ToolBar1", 0)
+        Assert.Equal("0000000502/True/True", Ctl(Of ComboBox)(gone, "cboKeyItem1").Text & "/" & Ctl(Of ComboBox)(gone, "cboListCol11").Visible & "/" & Ctl(Of ComboBox)(gone, "cboListCol13").Visible)
+        Ctl(Of ComboBox)(gone, "cboListCol11").SelectedItem = "P01"
+        Edit(Ctl(Of TextBox)(gone, "txtListCol1"), "20261216")
+        Edit(Ctl(Of TextBox)(gone, "txtListCol2"), "20261219")
+        Edit(Ctl(Of TextBox)(gone, "txtListCol6"), "青山店")
+        Edit(Ctl(Of TextBox)(gone, "txtListCol15"), "20261219")
+        Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(gone, "GcMultiRow1"), "Cbo_Cell1", "4901000000011")
+        Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(gone, "GcMultiRow1"), "Txt_Cell6", "3")
+        TestRoot.Press(gone, "ToolBar5", 0)
+        gone.Close()
+        Assert.Equal("P01/20261216/20261219/3.000", Scalar(root, "SELECT CONCAT_WS('/', OL_PAYER_CD, DATE_FORMAT(OL_ORDER_DATE, '%Y%m%d'), DATE_FORMAT(OL_TRANS_OWNERSHIP_DATE, '%Y%m%d'), OD_ORDER_QUANT) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000502'"))
+    End Sub
+
+    <Fact>
+    Public Sub V7PhoneOrderAutoNumberCarriesTheCheckDigitOfTheAutoNumberMaster()
+        Masters()
+        Dim info As New clsShareInfo(root, V7, USR)
+        ' 自動採番マスタで次回 15・フォーマット 00000・チェックデジットあり：マスタの規則では 15 の後ろに 15 を 7 で割った余り 1
+        Using m As New CyveVex.FrmV7AutoNumberingMaster(info)
+            m.Show()
+            Ctl(Of Control)(m, "txtNextNum").Text = "15" : Ctl(Of Control)(m, "txtFormat").Text = "00000"
+            Ctl(Of ComboBox)(m, "cmbCheckDigit").SelectedIndex = 1
+            TestRoot.Press(m, "ctlToolBar", "tbbCommit")
+        End Using
+        Dim f As New FrmV7OrderDataCorrect(info, 1)
+        f.Show()
+        Ctl(Of ComboBox)(f, "cboKeyItem2").Text = "201:青山店"
+        TestRoot.Press(f, "ToolBar1", 0)
+        Assert.Equal("000151/000151", Ctl(Of ComboBox)(f, "cboKeyItem1").Text & "/" & New CyveVex.FrmV7AutoNumberingMaster(info).GetNextTradeNumber())
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub V7PhoneOrderStoreAddedOnChangeTakesADetailNumberNoOtherRowHolds()
+        Masters()
+        TestRoot.Sql(root, "INSERT INTO RECEIVER_MASTER (RM_CHAIN_CD, RM_USER_CD, RM_DELV_CD, RM_DELV_GLN, RM_DELV_TYPE, RM_DELV_NAME) SELECT RM_CHAIN_CD, RM_USER_CD, '202', '4500000000028', RM_DELV_TYPE, '赤坂店' FROM RECEIVER_MASTER WHERE RM_CHAIN_CD = '" & V7 & "' AND RM_DELV_CD = '201';" &
+                       "INSERT INTO RECEIVER_MASTER (RM_CHAIN_CD, RM_USER_CD, RM_DELV_CD, RM_DELV_GLN, RM_DELV_TYPE, RM_DELV_NAME) SELECT RM_CHAIN_CD, RM_USER_CD, '203', '4500000000035', RM_DELV_TYPE, '渋谷店' FROM RECEIVER_MASTER WHERE RM_CHAIN_CD = '" & V7 & "' AND RM_DELV_CD = '201';" &
+                       "CREATE TEMPORARY TABLE IM2 SELECT * FROM ITEM_MASTER WHERE IM_CHAIN_CD = '" & V7 & "';" &
+                       "UPDATE IM2 SET IM_ITEM_CD = '4901000000028', IM_GTIN = '4901234567801', IM_ITEM_NAME = 'ほうじ茶'; INSERT INTO ITEM_MASTER SELECT * FROM IM2")
+        Dim info As New clsShareInfo(root, V7, USR)
+        ' 店別: 1 行目は 201・202、2 行目は 201 (明細番号 00001・00002・00003)
+        Dim stores As Action(Of String()) = Sub(codes) answer.Steps("FrmV7StoreInfoInput") = Sub(d)
+                                                                                                 Dim g As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(d, "GcMultiRow1")
+                                                                                                 For Each cd As String In codes
+                                                                                                     If g.RowCount > 0 AndAlso CStr(g.Rows(g.RowCount - 1).Cells("Cbo_Cell2").Value & "") <> "" Then Ctl(Of Button)(d, "btnRowAdd").PerformClick()
+                                                                                                     Type_(g, "Cbo_Cell2", cd, g.RowCount - 1)
+                                                                                                     Type_(g, "Txt_Cell4", "2", g.RowCount - 1)
+                                                                                                     Type_(g, "Txt_Cell5", "2", g.RowCount - 1)
+                                                                                                 Next
+                                                                                                 TestRoot.Press(d, "ToolBar1", 0)
+                                                                                             End Sub
+        Dim f As New FrmV7OrderDataCorrect(info, 1)
+        f.Show()
+        Ctl(Of ComboBox)(f, "cboKeyItem2").Text = "201:青山店"
+        TestRoot.Press(f, "ToolBar1", 0)
+        Edit(Ctl(Of TextBox)(f, "txtListCol1"), "20261215")
+        Edit(Ctl(Of TextBox)(f, "txtListCol2"), "20261218")
+        Edit(Ctl(Of TextBox)(f, "txtListCol6"), "青山店")
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        Type_(grid, "Cbo_Cell1", "4901000000011")
+        Type_(grid, "Txt_Cell6", "4")
+        stores({"201", "202"})
+        ClickCell(grid, 0, "Btn_Cell18")
+        Ctl(Of Button)(f, "btnRowAdd").PerformClick()
+        Type_(grid, "Cbo_Cell1", "4901000000028", 1)
+        Type_(grid, "Txt_Cell6", "2", 1)
+        stores({"201"})
+        ClickCell(grid, 1, "Btn_Cell18")
+        TestRoot.Press(f, "ToolBar5", 0)
+        f.Close()
+        ' 変更で 1 行目に 203 を足す：足した行は伝票のどの行も持たない番号、前からの行は自分の番号のまま
+        Dim again As New FrmV7OrderDataCorrect(info, 1)
+        again.Show()
+        Ctl(Of ComboBox)(again, "cboKeyItem1").Text = "0000000500"
+        Ctl(Of ComboBox)(again, "cboKeyItem2").Text = "201:青山店"
+        TestRoot.Press(again, "ToolBar3", 0)
+        stores({"203"})
+        ClickCell(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(again, "GcMultiRow1"), 0, "Btn_Cell18")
+        TestRoot.Press(again, "ToolBar5", 0)
+        again.Close()
+        Assert.Equal("00001:4901000000011/201,00002:4901000000011/202,00003:4901000000028/201,00004:4901000000011/203", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(POD_INDEX_CHILD, ':', POD_ORDER_ITEM_CD, '/', POD_FINL_DELV_CD) ORDER BY POD_INDEX_CHILD, POD_FINL_DELV_CD) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'"))
     End Sub
 
     <Fact>
@@ -500,8 +583,11 @@ Public Class OrdersTests
         Ctl(Of ComboBox)(f, "cboKeyNo").Text = "0000000500"
         TestRoot.Press(f, "ToolBar1", 3)
         TestRoot.Press(f, "toolbtnRec", 0)
-        f.Close()
         Assert.Equal({"保存が完了しました", "保存が完了しました", "削除が完了しました"}, said.Skip(3).ToArray)
+        ' 削除の後も同じ画面の自動採番で次の伝票の取引情報を書ける
+        TestRoot.Press(f, "ToolBar1", 0)
+        Edit(Ctl(Of TextBox)(f, "txtListColU"), "20261219")
+        f.Close()
         Assert.Equal("0/3", Scalar(root, "SELECT CONCAT(SUM(OD_TRADE_NUMBER = '0000000500'), '/', COUNT(*)) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST'"))
     End Sub
 
