@@ -107,6 +107,24 @@ Public Class FrmV7InvoiceDataInput
         DataID = "INVN"
     End Sub
 #End Region
+
+    ''' <summary>
+    ''' 新規 (INVN)・訂正 (INVC) とも、取り込んだ負の金額は請求予定データ作成の登録と同じく符号 "-" と正の金額・税額にしてから終わりを示す
+    ''' (取り込んだチェーン・利用者の行だけ。ほかに負の金額を持つ行は無い)
+    ''' </summary>
+    Protected Overrides Sub ShowEndMessage()
+        Dim engine As IT2DBEngine.clsBaseEngine = info.DBECTL.getEngine(scr.getExtraValue("ENGINE"))
+        Dim hashCD As New IT2CommonLib.IT2EXHashTable
+        Dim price As String = scr.getExtraValue("CLAIM_PRICE"), tax As String = scr.getExtraValue("TOTAL_TAX")
+        scr.setDBWhereHashChainCode(scr.getExtraValue("TABLE"), hashCD)
+        scr.setDBWhereHashUserCode(scr.getExtraValue("TABLE"), hashCD)
+        If engine.executeSQL("UPDATE " & scr.getExtraValue("TABLE") & " SET " & scr.getExtraValue("CLAIM_SIGN") & " = '-', " & price & " = -" & price & ", " & tax & " = ABS(" & tax & ")", hashCD, price & " < 0") <> 0 Then
+            MsgBox("更新処理に失敗しました" & vbCrLf & engine.ERR_MSG, MsgBoxStyle.Critical, Me.Text)
+            Exit Sub
+        End If
+        MyBase.ShowEndMessage()
+    End Sub
+
     ''' <summary>
     ''' Reads the shared "INV" section first and falls back to the section named by DataID. An empty
     ''' or unknown IN_TYPE becomes CSV, and read errors are swallowed so the defaults stay in place.

@@ -194,6 +194,31 @@ Public Class InvoicePaymentTests
         Assert.Equal("N0000001 8200 820|N0000002 600 48", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(IS_TRADE_NUMBER, ' ', CAST(IS_CLAIM_PRICE AS SIGNED), ' ', CAST(IS_TOTAL_TAX AS SIGNED)) ORDER BY IS_TRADE_NUMBER SEPARATOR '|') FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "'"))
     End Sub
 
+    ' 請求予定にした F1 (+1000)・F2 (-400)・F3 (+1000) を訂正ファイル (INVC) で F1 -500・F2 -410・F3 1200 に、EDI外新規 (INVN) で F2 を -420 にする：
+    ' 負の金額は + の請求でも - の請求でも符号 - と正の金額・税額になり、請求予定金額は差し引き、登録しても - のまま。正の金額は今までどおり
+    <Fact>
+    Public Sub V7InvoiceFileInputKeepsAMinusAmountAsAMinusClaim()
+        Scheduled({Src("F1", 1000, 100, 10), Src("F2", -400, -40, 10), Src("F3", 1000, 100, 10)})
+        Dim f As New FrmV7InvoiceDataInput(Info(V7))
+        f.Show()
+        Import(f, "F1,-500,-50,10,10", "F2,-410,-41,10,10", "F3,1200,120,10,10")
+        Import(New FrmV7InvoiceDataInput(Info(V7)), Src("F2", -420, -42, 10))
+        Dim stored As Func(Of String) = Function() Scalar(root, "SELECT GROUP_CONCAT(CONCAT(IS_TRADE_NUMBER, ' ', IS_CLAIM_SIGN, ' ', CAST(IS_CLAIM_PRICE AS SIGNED), ' ', CAST(IS_TOTAL_TAX AS SIGNED)) ORDER BY IS_TRADE_NUMBER SEPARATOR '|') FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_CLAIM_ADD_DATE IS NOT NULL")
+        Assert.Equal("F1 - 500 50|F2 - 420 42|F3 + 1200 120", stored())
+        Dim g As New frmV7InvoiceListGeneral(Info(V7))
+        g.Show()
+        Assert.Equal("280", Ctl(Of TextBox)(g, "txtColB").Text)
+        TestRoot.Press(g, "ToolBar1", 0)
+        Ctl(Of Button)(g, "btnEDIGA").PerformClick()
+        Ctl(Of Button)(g, "btnTotalUnChek").PerformClick()
+        Ctl(Of Button)(g, "btnInvoiceAdd").PerformClick()
+        Ctl(Of Button)(g, "btnTotalChek").PerformClick()
+        Ctl(Of Button)(g, "btnInvoiceAdd").PerformClick()
+        TestRoot.Press(g, "ToolBar1", 1)
+        g.Close()
+        Assert.Equal("F1 - 500 50|F2 - 420 42|F3 + 1200 120", stored())
+    End Sub
+
     <Fact>
     Public Sub V7CamtFileOutputCopiesReceivedNotice()
         Dim camt As String = Path.Combine(root, "wk", "CamtData")
