@@ -298,6 +298,29 @@ Public Class ShipTests
     End Sub
 
     <Fact>
+    Public Sub PackingSendDatesTheSlipWithAStockOutLine()
+        ' R5001 のぶどうは出荷 0（欠品レコードを自動作成）、R5002 は全部出荷：梱包ファイル入力の後、その送信画面で送る
+        server = TestRoot.ReceiveOrders(root, answer, V7, USR, "R5001,20261215,0001,センター,20261217,0101,本店,20261218,S01,1,4901234567894,りんご,12,100,1200,150", "R5001,20261215,0001,センター,20261217,0101,本店,20261218,S01,2,4901234567900,ぶどう,6,100,600,150",
+                                        "R5002,20261215,0001,センター,20261217,0102,二号店,20261218,S01,1,4901234567917,なし,3,100,300,150")
+        UserSetting(root, USR, V7, "<USER_SHIPTYPE>2</USER_SHIPTYPE>")
+        answer.Steps("FrmV7ShipTrans") = Sub(f)
+                                             Ctl(Of Button)(f, "btnTrans").PerformClick()
+                                             f.Close()
+                                         End Sub
+        Dim p As New FrmV7PackingDataInput(New clsShareInfo(root, V7, USR))
+        p.Show()
+        Ctl(Of TextBox)(p, "txtInFile").Text = Csv("20261217,PK01,R5001,1,12,", "20261217,PK01,R5001,2,0,", "20261219,PK02,R5002,1,3,")
+        Ctl(Of Button)(p, "Button1").PerformClick()
+        p.Close()
+        Assert.Contains("欠品レコードを作成しました", said)
+        Assert.Contains("送信が完了しました", said)
+        ' A は伝票ごとにその出荷日（欠品行には梱包番号も出荷日も無い）、B〜F は今のまま（ぶどうは PK01 の D と欠品の F）
+        Dim lines() As String = Sent("PAC", "PackingTrans.dat")
+        Assert.Equal("2026/12/17,2026/12/19", String.Join(",", lines.Where(Function(l) l.StartsWith("""A""")).Select(Function(l) l.Split(","c)(20).Trim(""""c).Split(" "c)(0))))
+        Assert.Equal("H,A,B,C,D,D,F,A,B,C,D", String.Join(",", lines.Select(Function(l) l.Split(","c)(0).Trim(""""c))))
+    End Sub
+
+    <Fact>
     Public Sub InspectionFileOutputWritesOddAndTrgInTheChainFolder()
         Dim f As New FrmV7PellelioFileOutput(New clsShareInfo(root, V7, USR))
         f.Show()
