@@ -19,9 +19,10 @@ Namespace IT2CommonLib
             End Select
         End Function
 
-        ''' <summary>値を DataRow の列に入れる。DBNull は入れて列を空にする。Nothing のときは入れない</summary>
+        ''' <summary>値を DataRow の列に入れる。DBNull は入れて列を空にする。文字列でない列 (日付など) への空文字も列を空にする。Nothing のときは入れない</summary>
         Public Sub setObj2DrNoNull(ByVal dr As DataRow, ByVal columnName As String, ByVal obj As Object)
             If obj Is Nothing Then Exit Sub
+            If "".Equals(obj) AndAlso dr.Table.Columns(columnName)?.DataType IsNot GetType(String) Then obj = DBNull.Value
             dr(columnName) = obj
         End Sub
 

@@ -54,7 +54,7 @@ Public Class InvoicePaymentTests
     Private Sub Port(ByVal serve As Boolean)
         Dim p As Integer = TestRoot.FreePort()
         If serve Then server = TestRoot.StartEdiServer(edi, p)
-        TestRoot.PointAt(root, p, V7, V6)
+        TestRoot.PointAt(root, p, V7, V6, "DC")
     End Sub
 
     Private Sub StartServer()
@@ -456,6 +456,35 @@ Public Class InvoicePaymentTests
         Assert.EndsWith(",10", lines(3))
         ' 送信の合計・明細リストを印刷し、印刷日を付ける（プリンタの無い所では付けない）
         Assert.Equal(If(printer, "1", "0"), Scalar(root, "SELECT COUNT(*) FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "' AND IL_TRANS_DATE IS NOT NULL AND IL_PRINT_CLAIM_SUM_LIST_DATE IS NOT NULL AND IL_PRINT_CLAIM_DETAILS_LIST_DATE IS NOT NULL"))
+    End Sub
+
+    ' 送信の画面 (V6 請求送信、quateRenTM の請求データ送信、V7 請求確定/送信) で明細リストだけにチェックして送ると、明細リスト (直接印刷) は計上日を時刻の無い日付で載せる
+    <Fact>
+    Public Sub SendScreensPrintTheClaimDateOfTheirDetailList()
+        StartServer()
+        If Not New Drawing.Printing.PrinterSettings().IsValid Then ans.Expected.Add("帳票出力に失敗しました")
+        ImportV6(Sale("T1", 7000, 700, 18))
+        FixV6()
+        TestRoot.Sql(root, "UPDATE INVOICE_LIST SET IL_CHAIN_CD = 'DC' WHERE IL_USER_CD = '" & USR & "'")   ' quateRenTM に確定の画面は無い：V6 で確定した請求を DC のものにする
+        ImportV6(Sale("T2", 5400, 432, 20))
+        FixV6()
+        Dim owned As Func(Of String, Object) = Function(no) ReportViewerStub.ReportDocument.LastPrint.Select("IL_TRADE_NUMBER = '" & no & "'")(0)("IL_TRANS_OWNERSHIP_DATE")
+        For Each c As String In {"DC", V6}
+            Dim f As New FrmInvoiceDataSend(Info(c))
+            f.Show()
+            Ctl(Of CheckBox)(f, "chkRpt1").Checked = False
+            Ctl(Of CheckBox)(f, "chkRpt2").Checked = True
+            Ctl(Of Button)(f, "btnSend").PerformClick()
+            f.Close()
+            Assert.Equal(Of Object)(New Date(Now.Year, Now.Month, 1).AddMonths(-1).AddDays(If(c = V6, 19, 17)), owned(If(c = V6, "T2", "T1")))
+        Next
+        Scheduled({Src("T0000001", 10000, 1000, 10)})
+        Dim v7f As FrmV7InvoiceFixSend = FixSendConfirmed()
+        Ctl(Of CheckBox)(v7f, "chkRpt2").Checked = True
+        Ctl(Of CheckBox)(v7f, "chkConfirm").Checked = True
+        Ctl(Of Button)(v7f, "btnSend").PerformClick()
+        v7f.Close()
+        Assert.Equal(Of Object)(New Date(Now.Year, Now.Month, 1), owned("T0000001"))
     End Sub
 
     ' 支払データ (PAY) の行 = 支払法人,発注者,請求取引先,計上部署,店舗,店舗名カナ,取引番号,計上日,支払内容,符号,支払金額,消費税額,期間開始,締め日,照合結果。price の - は符号に

@@ -127,11 +127,27 @@ Public Class PrintListTests
         Assert.Equal("BM", System.Text.Encoding.ASCII.GetString(img, 0, 2))
     End Sub
 
+    ' 最終納品日の無い伝票 K2 (電話受注で空のまま) も伝票になり、納品日を空で載せる
     <Fact>
     Public Sub DeliverySlipOfChain16001()
+        TestRoot.Sql(root, String.Format("INSERT INTO PICKING_ORDERSHIP_LIST (POL_CHAIN_CD, POL_USER_CD, POL_INDEX, POL_TRADE_NUMBER, POL_ADD_TRADE_NUMBER, POL_SELLER_CD) VALUES ('{0}', '{1}', 'PP2', 'K2', '07', 'S01');" &
+            "INSERT INTO PICKING_ORDERSHIP_DETAILS (POD_CHAIN_CD, POD_USER_CD, POD_INDEX, POD_INDEX_CHILD, POD_LINE_NO, POD_DELV_LINE_NO, POD_ORDER_ITEM_CD, POD_GTIN, POD_ITEM_NAME, POD_ITEM_KANA, POD_FINL_DELV_CD, POD_DELV_ORDER_QUANT, POD_DELV_SHIP_QUANT) VALUES " &
+            "('{0}', '{1}', 'PP2', '1', '1', '1', '4901234567900', '4901234567900', 'ぶどう', 'ﾌﾞﾄﾞｳ', 'F3', 2, 2)", V7, USR))
         Dim t = Preview(New FrmV7PrintOutDelvListForAlvofen(Info(V7, "16001")), 3)
-        Assert.Equal({"F1", "F2"}, Col(t, "POD_FINL_DELV_CD"))
-        Assert.Equal({"ﾘﾝｺﾞ", "ﾘﾝｺﾞ"}, Col(t, "SHO_NM_A_1"))
+        Assert.Equal({"F1", "F2", "F3"}, Col(t, "POD_FINL_DELV_CD"))
+        Assert.Equal({"ﾘﾝｺﾞ", "ﾘﾝｺﾞ", "ﾌﾞﾄﾞｳ"}, Col(t, "SHO_NM_A_1"))
+        Assert.Equal(New Object() {#12/15/2026#, #12/15/2026#, DBNull.Value}, t.Rows.Cast(Of DataRow).Select(Function(r) r("POL_FINL_DELV_DATE")).ToArray)
+    End Sub
+
+    ' 16001 のチェーンの集計表プルーフリスト・集計表ピッキングリストは、直接納品先・訂正直接納品日・便・追加伝票番号の別に商品を集計し、それを載せる
+    <Fact>
+    Public Sub PickingListsOfChain16001()
+        TestRoot.Sql(root, "UPDATE PICKING_ORDERSHIP_LIST SET POL_DIRCT_DELV_CD = 'D1', POL_CORRECT_DIRCT_DELV_DATE = '2026-12-16', POL_DELV_SERVICE_CD = '1' WHERE POL_USER_CD = '" & USR & "'")
+        For Each f As Form In {New FrmV7PrintOutPickProof(Info(V7, "16001")), New FrmV7PrintOutPickList(Info(V7, "16001"))}
+            Dim r = Preview(f, 1).Rows(0)
+            Assert.Equal(New Object() {"D1", #12/16/2026#, "07", "F1", "F2", "10.000"}, {r("POL_DIRCT_DELV_CD"), r("POL_CORRECT_DIRCT_DELV_DATE"), r("POL_ADD_TRADE_NUMBER"), r("POD_FINL_DELV_CD_1"), r("POD_FINL_DELV_CD_2"), r("ITEM_TOTAL_QUANT")})
+            Assert.StartsWith("1", CStr(r("POL_DELV_SERVICE_CD")))
+        Next
     End Sub
 
     <Fact>

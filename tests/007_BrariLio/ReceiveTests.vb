@@ -22,7 +22,7 @@ Public Class ReceiveTests
     Private Sub StartServer()
         Dim port As Integer = TestRoot.FreePort()
         server = TestRoot.StartEdiServer(edi, port)
-        TestRoot.PointAt(root, port, V7, V6)
+        TestRoot.PointAt(root, port, V7, V6, "DC")
     End Sub
 
     Private Sub Put(ByVal name As String, ByVal ParamArray lines() As String)
@@ -247,6 +247,23 @@ Public Class ReceiveTests
         Assert.Equal({"保存が完了しました"}, ans.Said.Skip(3).ToArray)
         Assert.Equal("5.000/5.000/7.000/500/750", TestRoot.Scalar(root, "SELECT CONCAT(OD_SHIP_QUANT, '/', OD_SHIP_UNIT_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE, '/', OD_SHIP_AMOUNT_SELL_PRICE) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'RCVTEST' AND OD_LINE_NO = '1'"))
         Assert.Equal("17/1700/2550", TestRoot.Scalar(root, "SELECT CONCAT(OL_SHIP_QUANT_TOTAL, '/', OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, '/', OL_SHIP_AMOUNT_SELL_PRICE_TOTAL) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'RCVTEST'"))
+    End Sub
+
+    ' 通信メニュー (quateRenTM) の「データ受信」で受注プルーフリストにチェックして受けると、プルーフリスト (直接印刷) は納品日を時刻の無い日付で載せる
+    <Fact>
+    Public Sub CommunicationMenuReceivePrintsTheOrderProof()
+        StartServer()
+        Put("ORD_DC.csv", Order("7001", 1), Order("7001", 2))
+        ans.Steps("frmResult") = Sub(f) TestRoot.Press(f, "ToolBar1", 0)
+        If Not New Drawing.Printing.PrinterSettings().IsValid Then ans.Expected.Add("帳票出力に失敗しました")
+        Using f As Form = New ITXP.ClsITX000(LauncherTests.Launcher(root)).CreateFromButton("quateRenTM", "Button1", New clsShareInfo(root, "DC", USR))
+            f.Show()
+            TestRoot.Ctl(Of CheckBox)(f, "chkRPT1").Checked = True
+            TestRoot.Ctl(Of Button)(f, "Button1").PerformClick()
+        End Using
+        Dim proof As DataTable = ReportViewerStub.ReportDocument.LastPrint
+        Assert.Equal({"7001", "7001"}, proof.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("OL_TRADE_NUMBER"))))
+        Assert.Equal(New Object() {#12/18/2026#, #12/18/2026#}, proof.Rows.Cast(Of DataRow).Select(Function(r) r("OL_FINL_DELV_DATE")).ToArray)
     End Sub
 
     <Fact>
