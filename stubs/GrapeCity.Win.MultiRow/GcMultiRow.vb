@@ -426,20 +426,19 @@ Namespace GrapeCity.Win.MultiRow
             Return If(_template Is Nothing, 0, _template.Row.LayoutHeight())
         End Function
 
+        ' 横の広さ: 見えるセル (行と見出し) の右端まで。隠した列の分は数えない (見えるセルが無ければテンプレートの幅)
         Private Function ContentWidth() As Integer
             If _template Is Nothing Then Return 0
-            Dim w = _template.Width
-            If w <= 0 Then
-                For Each c In _template.Row.Cells
+            Dim w = 0
+            For Each c In _template.Row.Cells
+                If c.Visible Then w = Math.Max(w, c.Right)
+            Next
+            For Each s In Headers()
+                For Each c In s.Cells
                     If c.Visible Then w = Math.Max(w, c.Right)
                 Next
-                For Each s In Headers()
-                    For Each c In s.Cells
-                        If c.Visible Then w = Math.Max(w, c.Right)
-                    Next
-                Next
-            End If
-            Return w
+            Next
+            Return If(w > 0, w, Math.Max(0, _template.Width))
         End Function
 
         Private Function FrozenWidth() As Integer

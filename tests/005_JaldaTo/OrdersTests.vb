@@ -38,6 +38,11 @@ Public Class OrdersTests
         TestRoot.Fire(grid, "OnCellContentClick", New GrapeCity.Win.MultiRow.CellEventArgs(row, cell.CellIndex, cell.Name, GrapeCity.Win.MultiRow.CellScope.Row))
     End Sub
 
+    ' 一覧の見える見出しのうち文字の無いもの（名前を並べる。集計表の納品先の枠 HeaderReceiverCell は納品先の無い枠が空のまま）
+    Friend Shared Function Headless(ByVal grid As GrapeCity.Win.MultiRow.GcMultiRow) As String
+        Return String.Join(",", grid.Template.ColumnHeaders(0).Cells.Cast(Of GrapeCity.Win.MultiRow.Cell).Where(Function(h) h.Visible AndAlso h.Name Like "HeaderCell*" AndAlso h.Value & "" = "").Select(Function(h) h.Name))
+    End Function
+
     ' 次に開く荷姿情報入力で、行を足してロット番号と荷姿数を入れ保存する
     Private Sub PackOnce(ByVal lot As String, ByVal quant As String)
         answer.Steps("FrmV7ShipPackStyleInfoInput") = Sub(d)
@@ -252,13 +257,16 @@ Public Class OrdersTests
         Dim f As New FrmV7PickTradeCorrect(New clsShareInfo(root, V7, USR), "0000000902")
         f.Show()
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        Dim heads As New List(Of String) From {Headless(grid)}
         Type_(grid, "Txt_Cell17", "5")
         Assert.Equal("12/10/100", String.Join("/", {"Txt_Cell5", "Txt_Cell7", "Txt_Cell9"}.Select(Function(c) CDec(grid.Rows(0).Cells(c).Value).ToString("0"))))
         TestRoot.Press(f, "toolbtnRec", 0)
         ' 明細切替の 2 ページ目は原価金額・売価金額（店別の集計表は店ごとの単位数・売価金額を持たない：電話受注の店別と同じ）
         Ctl(Of Button)(f, "btnSwitch").PerformClick()
         Assert.Equal("1000/1500", CDec(grid.Rows(0).Cells("Txt_Cell6").Value).ToString("0") & "/" & CDec(grid.Rows(0).Cells("Txt_Cell7").Value).ToString("0"))
+        heads.Add(Headless(grid))
         f.Close()
+        Assert.Equal({"", ""}, heads.ToArray)   'どちらの表示でも見える列には見出しがある
         Assert.Equal({"保存が完了しました"}, said.ToArray)
         Assert.Equal("10/1000/1500", Scalar(root, "SELECT CONCAT(POL_SHIP_UNITQUANT_TOTAL, '/', POL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, '/', POL_SHIP_AMOUNT_SELL_PRICE_TOTAL) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST' AND POL_INDEX = 'OP2'"))
         Assert.Equal("201:5.000/2.000,202:5.000/0.000", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(POD_FINL_DELV_CD, ':', POD_DELV_SHIP_QUANT, '/', COALESCE(POD_DELV_STOCKOUT_QUANT, 0)) ORDER BY POD_FINL_DELV_CD) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST' AND POD_INDEX = 'OP2'"))
@@ -317,6 +325,7 @@ Public Class OrdersTests
         Assert.Equal({"選択された伝票データは存在しません"}, said.ToArray)
         key.SelectedItem = "0000000101"
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        Assert.Equal("", Headless(grid))   '明細の見える列には見出しがある
         ' 1行目の出荷数量を 8 に、2行目の売単価を 140 に：合計は明細の計（8×100 + 5×100、8×150 + 5×140）、その売単価を出荷の売単価（送信が書くもの）として保存する
         Type_(grid, "Txt_Cell12", "8", 0)
         Type_(grid, "Txt_Cell9", "140", 1)
@@ -641,6 +650,11 @@ Public Class OrdersTests
         g.Show()
         Ctl(Of ComboBox)(g, "cboKeyNo").SelectedItem = "4901000000001"
         PackOnce("L1", "10")
+        Dim pack As Action(Of Form) = answer.Steps("FrmV7ShipPackStyleInfoInput")
+        answer.Steps("FrmV7ShipPackStyleInfoInput") = Sub(d)
+                                                          opened.Add(Headless(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(d, "GcMultiRow1")))
+                                                          pack(d)
+                                                      End Sub
         ClickCell(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(g, "GcMultiRow1"), 0, "Btn_Cell30")
         TestRoot.Press(g, "toolbtnRec", 0)
         g.Close()
@@ -651,13 +665,15 @@ Public Class OrdersTests
         f.Show()
         answer.Steps("FrmV7ShipPackageStyle") = Sub(d)
                                                     opened.Add(Ctl(Of TextBox)(d, "txtListColA").Text & "/" & Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(d, "GcMultiRow1").RowCount & "/" & CDec(Ctl(Of TextBox)(d, "txtTotalQuant").Text).ToString("0"))
+                                                    opened.Add(Headless(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(d, "GcMultiRow1")))
                                                     d.Close()
                                                 End Sub
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
         Assert.False(grid.Rows(1).Cells("Btn_Cell20").Enabled)
         ClickCell(grid, 0, "Btn_Cell20")
         f.Close()
-        Assert.Equal({"0000000101/1/10"}, opened.ToArray)
+        '荷姿情報入力・荷姿情報の見える列には見出しがある
+        Assert.Equal({"", "0000000101/1/10", ""}, opened.ToArray)
     End Sub
 
     <Fact>

@@ -392,7 +392,12 @@ Public Class ShipTests
         Order(V6, "J1", "T000000005", 4) : Order(V6, "J2", "T000000006", 2)
         Dim f As New FrmShipmentFixation(New clsShareInfo(root, V6, USR))
         f.Show()
+        '見える列に見出しの無いもの（開いたとき、表示したとき）
+        Dim headless As Func(Of String) = Function() String.Join("", "ABCDEFGHIJK".Where(Function(x) Ctl(Of TextBox)(f, "txtCol" & x & "1").Visible AndAlso Ctl(Of Label)(f, "lblCol" & x).Text = ""))
+        Dim heads As New List(Of String) From {headless()}
         Ctl(Of Button)(f, "btnSearch").PerformClick()
+        heads.Add(headless())
+        Assert.Equal({"", ""}, heads.ToArray)
         Ctl(Of CheckBox)(f, "chkColA1").Checked = True
         Ctl(Of CheckBox)(f, "chkColA2").Checked = True
         TestRoot.Press(f, "ctlToolBer", 0)
@@ -429,7 +434,11 @@ Public Class ShipTests
         Ctl(Of CheckBox)(f, "chkPackNoAuto").Checked = True
         Ctl(Of Button)(f, "btnAddRow").PerformClick()
         Ctl(Of Button)(f, "btnAddRow").PerformClick()
-        Assert.DoesNotContain(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRInputPackNoData").Template.ColumnHeaders(0).Cells.Cast(Of GrapeCity.Win.MultiRow.Cell), Function(h) h.Visible AndAlso h.Value & "" = "")   '梱包情報の見える列には見出しがある
+        Dim pack As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRInputPackNoData")
+        Assert.DoesNotContain(pack.Template.ColumnHeaders(0).Cells.Cast(Of GrapeCity.Win.MultiRow.Cell), Function(h) h.Visible AndAlso h.Value & "" = "")   '梱包情報の見える列には見出しがある
+        ' 横に送れるのは見える列の右端まで（隠した拡張項目の列の分は無い）
+        Dim across As HScrollBar = CType(GetType(GrapeCity.Win.MultiRow.GcMultiRow).GetField("_hs", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(pack), HScrollBar)
+        Assert.Equal(pack.Template.ColumnHeaders(0).Cells.Cast(Of GrapeCity.Win.MultiRow.Cell).Where(Function(h) h.Visible).Max(Function(h) h.Right), across.Maximum + 1)
         Ctl(Of CheckBox)(f, "chkAgree").Checked = True
         Ctl(Of Button)(f, "btnTrans").PerformClick()
         f.Close()
