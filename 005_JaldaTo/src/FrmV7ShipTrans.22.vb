@@ -147,13 +147,13 @@ Partial Public Class FrmV7ShipTrans
 
 
                     '出荷予定日[22:8]
-                    strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(packDr.Item("PI_SHIP_DATE")), 0)
+                    strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(packDr.Item("PI_SHIP_DATE"), "yyyyMMdd"), 0)
 
                     '直送予定日[23:8]
-                    strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OL_DIRCT_DELV_DATE")), 0)
+                    strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OL_DIRCT_DELV_DATE"), "yyyyMMdd"), 0)
 
                     '訂正直送日[24:8]
-                    strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OL_CORRECT_DIRCT_DELV_DATE")), 0)
+                    strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OL_CORRECT_DIRCT_DELV_DATE"), "yyyyMMdd"), 0)
 
                     '出荷便名[25:1]
                     strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OL_DELV_SHIP_NUMBER")), 0)
@@ -246,7 +246,7 @@ Partial Public Class FrmV7ShipTrans
 
 
                     '商品陳列場所用販売開始日[49:8]
-                    strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OL_CAMPAIGN_START_DATE")), 0)
+                    strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OL_CAMPAIGN_START_DATE"), "yyyyMMdd"), 0)
 
                     'バーコード印字[50]
                     strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OL_BAR_PRINT")), 0)
@@ -282,10 +282,10 @@ Partial Public Class FrmV7ShipTrans
                     strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OD_LINE_NO")), 0)
 
                     '出荷指示日[56:8]
-                    strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OL_ORDER_DATE")), 0)
+                    strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OL_ORDER_DATE"), "yyyyMMdd"), 0)
 
                     '納品予定日[57:8]
-                    strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OL_FINL_DELV_DATE")), 0)
+                    strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OL_FINL_DELV_DATE"), "yyyyMMdd"), 0)
 
                     'GTIN[58:20]
                     strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OD_GTIN")), 0)
@@ -312,10 +312,10 @@ Partial Public Class FrmV7ShipTrans
                     strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OD_DETAIL_CATEG")), 0)
 
                     '賞味期限[62:6]
-                    strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(packDr.Item("PR_SELL_BY_DATE")), 0)
+                    strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(packDr.Item("PR_SELL_BY_DATE"), "yyyyMMdd"), 0)
 
                     '製造年月[63:6]
-                    strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(packDr.Item("PR_PRODUCTION_DATE")), 0)
+                    strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(packDr.Item("PR_PRODUCTION_DATE"), "yyyyMMdd"), 0)
 
                     'ロット番号[64:20]
                     strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(packDr.Item("PR_LOT_NUMBER")), 0)
@@ -407,7 +407,7 @@ Partial Public Class FrmV7ShipTrans
                     End Select
 
                     '商品陳列場所用販売開始日[87:8]
-                    strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OL_CAMPAIGN_START_DATE")), 0)
+                    strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OL_CAMPAIGN_START_DATE"), "yyyyMMdd"), 0)
 
                     '取引番号[88:40]
                     strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OL_TRADE_NUMBER")), 0)
@@ -416,10 +416,10 @@ Partial Public Class FrmV7ShipTrans
                     strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OD_LINE_NO")), 0)
 
                     '出荷指示日[90:8]
-                    strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OL_ORDER_DATE")), 0)
+                    strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OL_ORDER_DATE"), "yyyyMMdd"), 0)
 
                     '納品予定日[91:8]
-                    strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OL_FINL_DELV_DATE")), 0)
+                    strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OL_FINL_DELV_DATE"), "yyyyMMdd"), 0)
 
                     'GTIN[92:20]
                     strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OD_GTIN")), 0)
@@ -446,10 +446,10 @@ Partial Public Class FrmV7ShipTrans
                     strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OD_DETAIL_CATEG")), 0)
 
                     '賞味期限[96:6]
-                    strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(packDr.Item("PR_SELL_BY_DATE")), 0)
+                    strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(packDr.Item("PR_SELL_BY_DATE"), "yyyyMMdd"), 0)
 
                     '製造年月[97:6]
-                    strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(packDr.Item("PR_PRODUCTION_DATE")), 0)
+                    strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(packDr.Item("PR_PRODUCTION_DATE"), "yyyyMMdd"), 0)
 
                     'ロット番号[98:20]
                     strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(packDr.Item("PR_LOT_NUMBER")), 0)
@@ -518,10 +518,10 @@ Partial Public Class FrmV7ShipTrans
                     strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OD_LINE_NO")), 0)
 
                     '出荷指示日[127:8]
-                    strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OL_ORDER_DATE")), 0)
+                    strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OL_ORDER_DATE"), "yyyyMMdd"), 0)
 
                     '納品予定日[128:8]
-                    strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OL_FINL_DELV_DATE")), 0)
+                    strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OL_FINL_DELV_DATE"), "yyyyMMdd"), 0)
 
                     'GTIN[129:20]
                     strSetData = strSetData & makeCSVColumn(Db2Func.DB2String(dr.Item("OD_GTIN")), 0)

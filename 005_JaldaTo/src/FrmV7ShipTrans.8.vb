@@ -356,28 +356,28 @@ Partial Public Class FrmV7ShipTrans
                     '中分類
                     strCsv = strCsv & makeCSVColumn(CFuncDataSet.DB2String(drow.Item("OL_SUB_MAJOR_CATEG")), 0)
                     '発注日
-                    strCsv = strCsv & makeCSVColumn(CFuncDataSet.DB2String(drow.Item("OL_ORDER_DATE")), 0)
+                    strCsv = strCsv & makeCSVColumn(CFuncDataSet.DB2String(drow.Item("OL_ORDER_DATE"), "yyyyMMdd"), 0)
                     '直接納品日
-                    strCsv = strCsv & makeCSVColumn(CFuncDataSet.DB2String(drow.Item("OL_DIRCT_DELV_DATE")), 0)
+                    strCsv = strCsv & makeCSVColumn(CFuncDataSet.DB2String(drow.Item("OL_DIRCT_DELV_DATE"), "yyyyMMdd"), 0)
                     '確定納品日
-                    strCsv = strCsv & makeCSVColumn(CFuncDataSet.DB2String(drow.Item("OL_FINL_DELV_DATE")), 0)
+                    strCsv = strCsv & makeCSVColumn(CFuncDataSet.DB2String(drow.Item("OL_FINL_DELV_DATE"), "yyyyMMdd"), 0)
                     '校正配送日
-                    strCsv = strCsv & makeCSVColumn(CFuncDataSet.DB2String(drow.Item("OL_CORRECT_DIRCT_DELV_DATE")), 0)
+                    strCsv = strCsv & makeCSVColumn(CFuncDataSet.DB2String(drow.Item("OL_CORRECT_DIRCT_DELV_DATE"), "yyyyMMdd"), 0)
                     '所有権確定日
-                    strCsv = strCsv & makeCSVColumn(CFuncDataSet.DB2String(drow.Item("OL_TRANS_OWNERSHIP_DATE")), 0)
+                    strCsv = strCsv & makeCSVColumn(CFuncDataSet.DB2String(drow.Item("OL_TRANS_OWNERSHIP_DATE"), "yyyyMMdd"), 0)
                     'キャンペーン開始日
                     If CFuncDataSet.DB2String(drow.Item("OL_CAMPAIGN_START_DATE")) = "0" Then
                         ' Only "0" is blanked here, not an empty value. Any other value,
                         ' including empty, is written unchanged.
                         strCsv = strCsv & makeCSVColumn("", 0)
                     Else
-                        strCsv = strCsv & makeCSVColumn(CFuncDataSet.DB2String(drow.Item("OL_CAMPAIGN_START_DATE")), 0)
+                        strCsv = strCsv & makeCSVColumn(CFuncDataSet.DB2String(drow.Item("OL_CAMPAIGN_START_DATE"), "yyyyMMdd"), 0)
                     End If
                     'キャンペーン終了日
                     If CFuncDataSet.DB2String(drow.Item("OL_CAMPAIGN_END_DATE")) = "0" Then
                         strCsv = strCsv & makeCSVColumn("", 0)
                     Else
-                        strCsv = strCsv & makeCSVColumn(CFuncDataSet.DB2String(drow.Item("OL_CAMPAIGN_END_DATE")), 0)
+                        strCsv = strCsv & makeCSVColumn(CFuncDataSet.DB2String(drow.Item("OL_CAMPAIGN_END_DATE"), "yyyyMMdd"), 0)
                     End If
                     '商品分類コード
                     strCsv = strCsv & makeCSVColumn(CFuncDataSet.DB2String(drow.Item("OL_GOODS_CATEG_CD")), 0)
@@ -468,9 +468,9 @@ Partial Public Class FrmV7ShipTrans
                     '細分類
                     strCsv = strCsv & makeCSVColumn(CFuncDataSet.DB2String(drow.Item("OD_DETAIL_CATEG")), 0)
                     '予定日
-                    strCsv = strCsv & makeCSVColumn(CFuncDataSet.DB2String(drow.Item("OD_SCHEDUL_DATE")), 0)
+                    strCsv = strCsv & makeCSVColumn(CFuncDataSet.DB2String(drow.Item("OD_SCHEDUL_DATE"), "yyyyMMdd"), 0)
                     '締め日
-                    strCsv = strCsv & makeCSVColumn(CFuncDataSet.DB2String(drow.Item("OD_DEADLINE_DATE")), 0)
+                    strCsv = strCsv & makeCSVColumn(CFuncDataSet.DB2String(drow.Item("OD_DEADLINE_DATE"), "yyyyMMdd"), 0)
                     '包括納品場所(コード)
                     strCsv = strCsv & makeCSVColumn(CFuncDataSet.DB2String(drow.Item("OD_CENTER_DELV_CD")), 0)
                     '中間(コード)

@@ -3,8 +3,9 @@ Namespace IT2CommonLib
     ''' <summary>DB の値と DataRow の受け渡し</summary>
     Public Class ClsFuncDataSet
 
-        ''' <summary>DB の値を文字列にする(DBNull・Nothing は空文字)</summary>
-        Public Function DB2String(ByVal obj As Object) As String
+        ''' <summary>DB の値を文字列にする(DBNull・Nothing は空文字)。dateFormat を渡すと日付はその書式 (送信ファイルの "yyyyMMdd" など)</summary>
+        Public Function DB2String(ByVal obj As Object, Optional ByVal dateFormat As String = Nothing) As String
+            If dateFormat IsNot Nothing AndAlso TypeOf obj Is Date Then Return CDate(obj).ToString(dateFormat)
             Return GetStringItem(obj)
         End Function
 

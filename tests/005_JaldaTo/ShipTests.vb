@@ -95,6 +95,8 @@ Public Class ShipTests
         ' B レコードの終わり（最後の空の項目の前）：原価金額・売価金額・税額・数量・単位数の合計
         Dim b = Sent("SHI", "ShipTrans.dat").Where(Function(l) l.StartsWith("""B""")).Select(Function(l) String.Join(":", l.Replace("""", "").Split(","c).Reverse.Skip(1).Take(5).Reverse))
         Assert.Equal({"1200:2000:0:12:12", "200:260:0:2:2"}, b)
+        ' B の発注日・直接納品日・最終納品日・訂正直接納品日・所有権移転日は発注ファイルと同じ yyyyMMdd
+        Assert.Equal({"20261215:20261217:20261218::20261217", "20261215:20261217:20261218::20261217"}, Sent("SHI", "ShipTrans.dat").Where(Function(l) l.StartsWith("""B""")).Select(Function(l) String.Join(":", l.Replace("""", "").Split(","c).Skip(46).Take(5))))
     End Sub
 
     <Fact>
@@ -248,6 +250,7 @@ Public Class ShipTests
         Dim l() As String = Sent("SHS", "PickShipTrans.dat")
         Assert.Equal("""B"",""T000000001""", String.Join(",", l.First(Function(s) s.StartsWith("""B""")).Split(","c).Take(2)))
         Assert.Equal(2, l.Count(Function(s) s.StartsWith("""C""")))
+        Assert.Equal(":20261218:20261218", String.Join(":", l.First(Function(s) s.StartsWith("""B""")).Replace("""", "").Split(","c).Skip(25).Take(3)))   ' 発注日（無し）・直接納品日・最終納品日
         Assert.Equal("1", Scalar(root, "SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'SHPTEST' AND POL_SHIPTRANS_DATE IS NOT NULL"))
         Dim shiSent As Boolean = File.Exists(Path.Combine(edi, "inbox", "SHI", "ShipTrans.dat"))
         Assert.Equal(If(sendType = 2, "H,A,B:T000000001,C,C", ""), If(shiSent, String.Join(",", Sent("SHI", "ShipTrans.dat").Select(Function(s) String.Join(":", s.Replace("""", "").Split(","c).Take(If(s.StartsWith("""B"""), 2, 1))))), ""))
@@ -314,9 +317,12 @@ Public Class ShipTests
         p.Close()
         Assert.Contains("欠品レコードを作成しました", said)
         Assert.Contains("送信が完了しました", said)
-        ' A は伝票ごとにその出荷日（欠品行には梱包番号も出荷日も無い）、B〜F は今のまま（ぶどうは PK01 の D と欠品の F）
+        ' A は伝票ごとにその出荷日（欠品行には梱包番号も出荷日も無い）と直送予定日、B〜F は今のまま（ぶどうは PK01 の D と欠品の F）
+        ' DB の日付はどれも発注ファイル・梱包ファイルと同じ yyyyMMdd（D・F は発注日と納品日）
         Dim lines() As String = Sent("PAC", "PackingTrans.dat")
-        Assert.Equal("2026/12/17,2026/12/19", String.Join(",", lines.Where(Function(l) l.StartsWith("""A""")).Select(Function(l) l.Split(","c)(20).Trim(""""c).Split(" "c)(0))))
+        Dim dates = Function(kind As String, i As Integer) String.Join(",", lines.Where(Function(l) l.StartsWith("""" & kind & """")).Select(Function(l) String.Join(":", l.Replace("""", "").Split(","c).Skip(i).Take(2))))
+        Assert.Equal("20261217:20261217,20261219:20261217", dates("A", 20))
+        Assert.Equal("20261215:20261218,20261215:20261218,20261215:20261218/20261215:20261218", dates("D", 3) & "/" & dates("F", 6))
         Assert.Equal("H,A,B,C,D,D,F,A,B,C,D", String.Join(",", lines.Select(Function(l) l.Split(","c)(0).Trim(""""c))))
     End Sub
 
@@ -468,6 +474,8 @@ Public Class ShipTests
         Assert.Contains("出荷梱包紐付無データ送信が完了しました", said)
         Dim l() As String = Sent("NPA", "NonPackingTrans.dat")
         Assert.Contains(l, Function(s) s.StartsWith("""C"","""",""PK0001"""))
+        ' 入れた出荷日と DB の日付（A の直送予定日、D の発注日・納品日）は同じ yyyyMMdd
+        Assert.Equal({"A:20261217:20261218", "D:20261215:20261218"}, l.Where(Function(s) s.StartsWith("""A""") Or s.StartsWith("""D""")).Select(Function(s) s.Replace("""", "").Split(","c)).Select(Function(v) String.Join(":", v(0), v(If(v(0) = "A", 20, 3)), v(If(v(0) = "A", 21, 4)))).Distinct)
         Assert.Equal("3", Scalar(root, "SELECT PAM_NXT_TRADENUM FROM PACKING_AUTONUM_MASTER WHERE PAM_USER_CD = 'SHPTEST'"))
         Assert.Equal("I1:PK0001:20261217,I1:PK0002:20261217,I2:PK0001:20261217,I2:PK0002:20261217", Scalar(root, "SELECT GROUP_CONCAT(CONCAT_WS(':', OL_INDEX, PI_PACKAGE_NUMBER, DATE_FORMAT(PI_SHIP_DATE, '%Y%m%d')) ORDER BY OL_INDEX, PI_PACKAGE_NUMBER) FROM PACKING_INFO INNER JOIN PACKING_DETAIL_RELATION ON PR_PI_PACKING_MGR_NO = PI_PACKING_MGR_NO INNER JOIN ORDERSHIP_LIST ON OL_EXTRA_TEXT1 = PR_OL_INDEX WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
         ' 送った梱包は出荷梱包紐付無プルーフリストに梱包番号で出る（プレビューの表）
