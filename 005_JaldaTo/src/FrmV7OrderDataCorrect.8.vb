@@ -288,8 +288,9 @@ Partial Public Class FrmV7OrderDataCorrect
                         End If
                     End If
 
-                    '店別情報が存在すれば集計表明細として登録。
-                    If flagPickDataUse AndAlso dsExistData(dsPickingData) AndAlso getTargetStoreInfo(dr, drStoreInfoAry) Then
+                    '集計表明細として登録。店別情報が存在しない明細は伝票の最終納品先を店舗とする。
+                    If flagPickDataUse AndAlso dsPickingData.Tables.Count > 0 Then
+                        If Not getTargetStoreInfo(dr, drStoreInfoAry) Then drStoreInfoAry = New DataRow() {getFinlDelvStoreInfo(dr)}
                         For Each drStore As DataRow In drStoreInfoAry
                             UpdateSVHash.Clear()
                             NewRow = Nothing

@@ -193,6 +193,26 @@ Partial Public Class FrmV7OrderDataCorrect
         drStoreInfo(scr.getExtraValue("PD_DELV_SHIP_AMOUNT_SELL_PRICE")) = calc.GetMoneyOfSalePrice(GetDecimalItem(drStoreInfo(scr.getExtraValue("PD_DELV_SHIP_QUANT")), 0), sellPrice, Info.CHAIN_CAL_SELL_PRICE_TEL, Info.MAX_AMOUNT_SELL_PRICE)
     End Sub
 
+    ''' <summary>
+    ''' 最終納品先店舗情報作成処理
+    ''' 店別情報の無い明細の店舗行（集計表データには加えない）：店舗は伝票の最終納品先、店の数量は明細の数量
+    ''' </summary>
+    ''' <param name="dr">データロウ</param>
+    ''' <returns>店舗行</returns>
+    Private Function getFinlDelvStoreInfo(ByVal dr As DataRow) As DataRow
+        Dim drStoreInfo As DataRow = dsPickingData.Tables(0).NewRow
+        drStoreInfo(scr.getExtraValue("SORT_KEY")) = "1".PadLeft(GetIntegerItem(scr.getExtraValue("LINE_NO_LENGTH")), "0"c)
+        drStoreInfo("POD_FINL_DELV_CD") = ListDr("OL_FINL_DELV_CD")
+        drStoreInfo("POD_FINL_DELV_NAME") = ListDr("OL_FINL_DELV_NAME")
+        drStoreInfo("POD_DELV_ORDER_QUANT") = dr("OD_ORDER_QUANT")
+        drStoreInfo("POD_DELV_ORDER_UNIT_QUANT") = dr("OD_ORDER_UNIT_QUANT")
+        drStoreInfo("POD_DELV_SHIP_QUANT") = dr("OD_SHIP_QUANT")
+        drStoreInfo("POD_DELV_SHIP_UNIT_QUANT") = dr("OD_SHIP_UNIT_QUANT")
+        drStoreInfo("POD_DELV_STOCKOUT_QUANT") = dr("OD_STOCKOUT_QUANT")
+        drStoreInfo("POD_DELV_STOCKOUT_UNIT_QUANT") = dr("OD_STOCKOUT_UNIT_QUANT")
+        Return drStoreInfo
+    End Function
+
 #End Region
 
 #Region "オンライン情報更新処理"

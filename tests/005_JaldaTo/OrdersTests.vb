@@ -419,7 +419,7 @@ Public Class OrdersTests
         Assert.Equal("P01/本部支払/201/青山店/20261218", Scalar(root, "SELECT CONCAT_WS('/', OL_PAYER_CD, OL_PAYER_NAME, OL_SHIPLOC_CD, OL_SHIPLOC_NAME, DATE_FORMAT(OL_TRANS_OWNERSHIP_DATE, '%Y%m%d')) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
         Assert.Equal("201/青山店/20261218/6.000/4.000/3.000/2.000", Scalar(root, "SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT, '/', OD_SHIP_QUANT, '/', OD_ORDER_UNIT_QUANT, '/', OD_SHIP_UNIT_QUANT) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX AND OD_TRADE_NUMBER = OL_TRADE_NUMBER WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500' AND OL_TEL_DATE IS NOT NULL"))
         ' 店の売単価は明細の売単価、納品売価金額・出荷売価金額は店の発注・出荷数量 × それ
-        Assert.Equal("0000000500/青山店/201:6.000/4.000/2/100.000/150.000/150.000/900/600", Scalar(root, "SELECT CONCAT_WS('/', CONCAT(POL_TRADE_NUMBER, '/', POL_DIRCT_DELV_NAME, '/', POD_FINL_DELV_CD, ':', POD_DELV_ORDER_QUANT, '/', POD_DELV_SHIP_QUANT), POD_SHIP_ORDER_UNIT, POD_SHIP_ORIGNL_PRICE, POD_SHIP_SELL_PRICE, POD_DELV_SELL_PRICE, POD_DELV_AMOUNT_SELL_PRICE, POD_DELV_SHIP_AMOUNT_SELL_PRICE) FROM PICKING_ORDERSHIP_LIST INNER JOIN PICKING_ORDERSHIP_DETAILS ON POD_INDEX = POL_INDEX WHERE POL_USER_CD = 'ORDTEST'"))
+        Assert.Equal("0000000500/青山店/201:6.000/4.000/2/100.000/150.000/150.000/900/600", Scalar(root, "SELECT CONCAT_WS('/', CONCAT(POL_TRADE_NUMBER, '/', POL_DIRCT_DELV_NAME, '/', POD_FINL_DELV_CD, ':', POD_DELV_ORDER_QUANT, '/', POD_DELV_SHIP_QUANT), POD_SHIP_ORDER_UNIT, POD_SHIP_ORIGNL_PRICE, POD_SHIP_SELL_PRICE, POD_DELV_SELL_PRICE, POD_DELV_AMOUNT_SELL_PRICE, POD_DELV_SHIP_AMOUNT_SELL_PRICE) FROM PICKING_ORDERSHIP_LIST INNER JOIN PICKING_ORDERSHIP_DETAILS ON POD_INDEX = POL_INDEX WHERE POL_USER_CD = 'ORDTEST' AND POL_TRADE_NUMBER = '0000000500'"))
         ' 受注一覧の明細（取引番号別数量訂正）で入数 2 の 0000000501 を 2 → 1：出荷単位数は 1 ÷ 2 の切り上げ、伝票の単位数合計も 1
         Dim trade As New FrmV7TradeCorrect(info, "0000000501")
         trade.Show()
@@ -439,9 +439,9 @@ Public Class OrdersTests
         Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(again, "GcMultiRow1"), "Txt_Cell12", "5")
         TestRoot.Press(again, "ToolBar5", 0)
         again.Close()
-        Assert.Equal("1/1/4.000/120.000", Scalar(root, "SELECT CONCAT((SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST' AND POL_TRADE_NUMBER = '0000000500'), '/', COUNT(*), '/', MAX(POD_DELV_SHIP_QUANT), '/', (SELECT OD_ORIGNL_PRICE FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_TRADE_NUMBER = '0000000500')) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'"))
+        Assert.Equal("1/1/4.000/120.000", Scalar(root, "SELECT CONCAT((SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST' AND POL_TRADE_NUMBER = '0000000500'), '/', COUNT(*), '/', MAX(POD_DELV_SHIP_QUANT), '/', (SELECT OD_ORIGNL_PRICE FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_TRADE_NUMBER = '0000000500')) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST' AND POD_TRADE_NUMBER = '0000000500'"))
         ' 店別を開き直さなくても、集計表の行は明細の今の出荷数量・単価・金額、店の売単価は 160、金額は店の発注 6・出荷 4 × 160
-        Assert.Equal("5.000/3.000/120.000/160.000/600/800:160.000/160.000/960/640", Scalar(root, "SELECT CONCAT(CONCAT_WS('/', POD_SHIP_QUANT, POD_SHIP_UNIT_QUANT, POD_SHIP_ORIGNL_PRICE, POD_SHIP_SELL_PRICE, POD_SHIP_AMOUNT_ORIGNL_PRICE, POD_SHIP_AMOUNT_SELL_PRICE), ':', CONCAT_WS('/', POD_DELV_SELL_PRICE, POD_DELV_SHIP_SELL_PRICE, POD_DELV_AMOUNT_SELL_PRICE, POD_DELV_SHIP_AMOUNT_SELL_PRICE)) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'"))
+        Assert.Equal("5.000/3.000/120.000/160.000/600/800:160.000/160.000/960/640", Scalar(root, "SELECT CONCAT(CONCAT_WS('/', POD_SHIP_QUANT, POD_SHIP_UNIT_QUANT, POD_SHIP_ORIGNL_PRICE, POD_SHIP_SELL_PRICE, POD_SHIP_AMOUNT_ORIGNL_PRICE, POD_SHIP_AMOUNT_SELL_PRICE), ':', CONCAT_WS('/', POD_DELV_SELL_PRICE, POD_DELV_SHIP_SELL_PRICE, POD_DELV_AMOUNT_SELL_PRICE, POD_DELV_SHIP_AMOUNT_SELL_PRICE)) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST' AND POD_TRADE_NUMBER = '0000000500'"))
         ' 入力した単価は出荷の単価でもあり、伝票訂正で出荷数量を 3 にすると 3 × 120、3 × 160
         Dim fix As New FrmV7OrderDataCorrect(info, 0)
         fix.Show()
@@ -457,7 +457,7 @@ Public Class OrdersTests
         Ctl(Of ComboBox)(gone, "cboKeyItem2").Text = "201:青山店"
         TestRoot.Press(gone, "ToolBar4", 0)
         TestRoot.Press(gone, "ToolBar5", 0)
-        Assert.Equal("0/0/0/0", Scalar(root, "SELECT CONCAT((SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'), '/', (SELECT COUNT(*) FROM SHIP_PACKAGE_STYLE WHERE SP_INDEX = '" & slip & "'), '/', (SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST' AND POL_TRADE_NUMBER = '0000000500'), '/', (SELECT COUNT(*) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'))"))
+        Assert.Equal("0/0/0/0", Scalar(root, "SELECT CONCAT((SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'), '/', (SELECT COUNT(*) FROM SHIP_PACKAGE_STYLE WHERE SP_INDEX = '" & slip & "'), '/', (SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST' AND POL_TRADE_NUMBER = '0000000500'), '/', (SELECT COUNT(*) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST' AND POD_TRADE_NUMBER = '0000000500'))"))
         ' 削除の後も同じ画面の自動採番で次の伝票を打てる：支払法人・得意先はコンボ、発注日・直接納品先名・計上日は書ける
         Ctl(Of ComboBox)(gone, "cboKeyItem2").Text = "201:青山店"
         TestRoot.Press(gone, "ToolBar1", 0)
@@ -542,6 +542,64 @@ Public Class OrdersTests
         TestRoot.Press(again, "ToolBar5", 0)
         again.Close()
         Assert.Equal("00001:4901000000011/201,00002:4901000000011/202,00003:4901000000028/201,00004:4901000000011/203", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(POD_INDEX_CHILD, ':', POD_ORDER_ITEM_CD, '/', POD_FINL_DELV_CD) ORDER BY POD_INDEX_CHILD, POD_FINL_DELV_CD) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'"))
+    End Sub
+
+    <Fact>
+    Public Sub V7PhoneOrderLineWithoutStoresGoesToTheSlipsFinalStoreThroughThePickFlow()
+        Masters()
+        Dim info As New clsShareInfo(root, V7, USR)
+        ' 0000000500 は店別の無い 1 行（最終納品先 201）、0000000501 は 1 行目が店別 201 の 4、2 行目が店別なしの 2（最終納品先 202）。出荷数量は発注どおり
+        Dim f As New FrmV7OrderDataCorrect(info, 1)
+        f.Show()
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        For Each slip As String() In {New String() {"0000000500", "201", "青山店", "6"}, New String() {"0000000501", "202", "赤坂店", "4", "2"}}
+            Ctl(Of ComboBox)(f, "cboKeyItem1").Text = slip(0)
+            Ctl(Of ComboBox)(f, "cboKeyItem2").Text = "201:青山店"
+            TestRoot.Press(f, "ToolBar1", 0)
+            Edit(Ctl(Of TextBox)(f, "txtListCol1"), "20261215")
+            Edit(Ctl(Of TextBox)(f, "txtListCol2"), "20261218")
+            Edit(Ctl(Of TextBox)(f, "txtListCol6"), "青山店")
+            Edit(Ctl(Of TextBox)(f, "txtListCol7"), slip(1))
+            Edit(Ctl(Of TextBox)(f, "txtListCol8"), slip(2))
+            For l As Integer = 0 To slip.Length - 4
+                If l > 0 Then Ctl(Of Button)(f, "btnRowAdd").PerformClick()
+                Type_(grid, "Cbo_Cell1", "4901000000011", l)
+                Type_(grid, "Txt_Cell6", slip(l + 3), l)
+                Type_(grid, "Txt_Cell12", slip(l + 3), l)
+            Next
+            If slip.Length > 4 Then
+                answer.Steps("FrmV7StoreInfoInput") = Sub(d)
+                                                          Dim g As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(d, "GcMultiRow1")
+                                                          Type_(g, "Cbo_Cell2", "201")
+                                                          Type_(g, "Txt_Cell4", "4")
+                                                          Type_(g, "Txt_Cell5", "4")
+                                                          TestRoot.Press(d, "ToolBar1", 0)
+                                                      End Sub
+                ClickCell(grid, 0, "Btn_Cell18")
+            End If
+            TestRoot.Press(f, "ToolBar5", 0)
+        Next
+        f.Close()
+        ' 店別の無い明細は伝票の最終納品先の店の行として集計表に載る（店の数量は明細の数量）
+        Assert.Equal("0000000500:01:201:6.000/6.000,0000000501:01:201:4.000/4.000,0000000501:02:202:2.000/2.000", Scalar(root, "SELECT GROUP_CONCAT(CONCAT_WS(':', POD_TRADE_NUMBER, POD_LINE_NO, POD_FINL_DELV_CD, CONCAT(POD_DELV_ORDER_QUANT, '/', POD_DELV_SHIP_QUANT)) ORDER BY POD_TRADE_NUMBER, POD_LINE_NO) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'"))
+        ' 集計表の取引番号別数量訂正で 0000000500 の店 201（納品先マスタの 1 列目）の出荷を 6 → 5
+        Dim trade As New FrmV7PickTradeCorrect(info, "0000000500")
+        trade.Show()
+        Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(trade, "GcMultiRow1"), "Txt_Cell17", "5")
+        TestRoot.Press(trade, "toolbtnRec", 0)
+        trade.Close()
+        ' 集計表 出荷確定で両方を確定：出荷伝票の明細は集計表の出荷数量 × 原単価 100
+        Dim fix As New FrmV7PickShipmentFixation(info)
+        fix.Show()
+        Ctl(Of Button)(fix, "btnSearch").PerformClick()
+        Dim list As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(fix, "GcMultiRow1")
+        Assert.Equal("5,6", String.Join(",", list.Rows.Select(Function(r) CDec(r.Cells("Txt_Cell8").Value).ToString("0"))))
+        For Each r As GrapeCity.Win.MultiRow.Row In list.Rows : r.Cells("Chk_Cell1").Value = True : Next
+        TestRoot.Press(fix, "ctlToolBer", 0)
+        answer.Button = 1
+        fix.Close()
+        Assert.Contains("確定しました", said)
+        Assert.Equal("0000000500:01:5.000:500,0000000501:01:4.000:400,0000000501:02:2.000:200", Scalar(root, "SELECT GROUP_CONCAT(CONCAT_WS(':', OL_TRADE_NUMBER, OD_LINE_NO, OD_SHIP_QUANT, CAST(OD_SHIP_AMOUNT_ORIGNL_PRICE AS SIGNED)) ORDER BY OL_TRADE_NUMBER, OD_LINE_NO) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_FIX_DATE IS NOT NULL"))
     End Sub
 
     <Fact>
