@@ -162,7 +162,7 @@ Partial Public Class FrmV7NonPackShipTrans
                 buff = buff & makeCSVColumn(comFunc.DB2String(dr.Item("OL_DISP_SPACE_CD")), 0)
                 buff = buff & makeCSVColumn("", 0)
                 buff = buff & makeCSVColumn(getDataFromInputDataSet(drItem, "PI_EXTRA_TEXT1"), 0)
-                buff = buff & makeCSVColumn(comFunc.DB2String(dr.Item("OL_FINL_DELV_DATE")), 0)
+                buff = buff & makeCSVColumn(comFunc.DB2String(dr.Item("OL_FINL_DELV_DATE"), "yyyyMMdd"), 0)
                 buff = buff & makeCSVColumn("", 0)
                 buff = buff & makeCSVColumn("", 0)
                 buff = buff & makeCSVColumn("", 0)
@@ -190,8 +190,8 @@ Partial Public Class FrmV7NonPackShipTrans
                 buff = makeCSVColumn("D", 0)
                 buff = buff & makeCSVColumn(comFunc.DB2String(_item.Item("OL_TRADE_NUMBER")), 0)
                 buff = buff & makeCSVColumn(comFunc.DB2String(_item.Item("OD_LINE_NO")), 0)
-                buff = buff & makeCSVColumn(comFunc.DB2String(_item.Item("OL_ORDER_DATE")), 0)
-                buff = buff & makeCSVColumn(comFunc.DB2String(_item.Item("OL_FINL_DELV_DATE")), 0)
+                buff = buff & makeCSVColumn(comFunc.DB2String(_item.Item("OL_ORDER_DATE"), "yyyyMMdd"), 0)
+                buff = buff & makeCSVColumn(comFunc.DB2String(_item.Item("OL_FINL_DELV_DATE"), "yyyyMMdd"), 0)
                 buff = buff & makeCSVColumn(comFunc.DB2String(_item.Item("OD_GTIN")), 0)
                 ' Drops the first character of the GTIN, so a 14-character code gives its last 13
                 ' characters.
@@ -237,8 +237,8 @@ Partial Public Class FrmV7NonPackShipTrans
                     buff = buff & makeCSVColumn(comFunc.DB2String(_dr.Item("OD_STOCKOUT_CD")), 0)   '在庫状態CD
                     buff = buff & makeCSVColumn(comFunc.DB2String(_dr.Item("OL_TRADE_NUMBER")), 0)
                     buff = buff & makeCSVColumn(comFunc.DB2String(_dr.Item("OD_LINE_NO")), 0)
-                    buff = buff & makeCSVColumn(comFunc.DB2String(_dr.Item("OL_ORDER_DATE")), 0)
-                    buff = buff & makeCSVColumn(comFunc.DB2String(_dr.Item("OL_FINL_DELV_DATE")), 0)
+                    buff = buff & makeCSVColumn(comFunc.DB2String(_dr.Item("OL_ORDER_DATE"), "yyyyMMdd"), 0)
+                    buff = buff & makeCSVColumn(comFunc.DB2String(_dr.Item("OL_FINL_DELV_DATE"), "yyyyMMdd"), 0)
 
                     buff = buff & makeCSVColumn(comFunc.DB2String(_dr.Item("OD_GTIN")), 0)
                     buff = buff & makeCSVColumn(Mid(comFunc.DB2String(_dr.Item("OD_GTIN")), 2), 0)

@@ -243,12 +243,12 @@ Partial Public Class FrmV7ShipTrans
                     strA &= makeCSVColumn(clsDs.DB2String(dr.Item("OL_DELV_SHIP_NUMBER")))                         '納品出荷者管理番号（検収）
                     strA &= makeCSVColumn(clsDs.DB2String(dr.Item("OL_MAJOR_CATEG")))                           '中分類（菓子・チルド）
                     strA &= makeCSVColumn(clsDs.DB2String(dr.Item("OL_SUB_MAJOR_CATEG")))                       '小分類
-                    strA &= makeCSVColumn(clsDs.DB2String(dr.Item("OL_ORDER_DATE")))                            '受発注日（必須)
+                    strA &= makeCSVColumn(clsDs.DB2String(dr.Item("OL_ORDER_DATE"), "yyyyMMdd"))                            '受発注日（必須)
                     strA &= makeCSVColumn("")                                         '納品予定日
-                    strA &= makeCSVColumn(clsDs.DB2String(dr.Item("OL_FINL_DELV_DATE")))                        '納品日（必須)
+                    strA &= makeCSVColumn(clsDs.DB2String(dr.Item("OL_FINL_DELV_DATE"), "yyyyMMdd"))                        '納品日（必須)
                     strA &= makeCSVColumn("")                                         '納品時間
                     strA &= makeCSVColumn("")                                         '検収日
-                    strA &= makeCSVColumn(clsDs.DB2String(dr.Item("OL_CAMPAIGN_START_DATE")))                   'キャンペーン期間（開始日)
+                    strA &= makeCSVColumn(clsDs.DB2String(dr.Item("OL_CAMPAIGN_START_DATE"), "yyyyMMdd"))                   'キャンペーン期間（開始日)
                     strA &= makeCSVColumn("")                                         'キャンペーン期間（終了日)
                     strA &= makeCSVColumn(clsDs.DB2String(dr.Item("OL_GOODS_CATEG_CD")))                        '商品流通区分コード
                     strA &= makeCSVColumn("")                                        '便（配送ルート）

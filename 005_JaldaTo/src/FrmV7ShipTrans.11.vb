@@ -245,10 +245,10 @@ Partial Public Class FrmV7ShipTrans
 
                     strTmp = strTmp + makeCSVColumn(DB.DB2String(row("OL_MAJOR_CATEG")), 0)
                     strTmp = strTmp + makeCSVColumn("0", 0)
-                    strTmp = strTmp + makeCSVColumn(DB.DB2String(row("OL_ORDER_DATE")), 0)
+                    strTmp = strTmp + makeCSVColumn(DB.DB2String(row("OL_ORDER_DATE"), "yyyyMMdd"), 0)
                     strTmp = strTmp + makeCSVColumn("", 0)
-                    strTmp = strTmp + makeCSVColumn(DB.DB2String(row("OL_FINL_DELV_DATE")), 0)
-                    strTmp = strTmp + makeCSVColumn(DB.DB2String(row("OL_CORRECT_DIRCT_DELV_DATE")), 0)  '51無し
+                    strTmp = strTmp + makeCSVColumn(DB.DB2String(row("OL_FINL_DELV_DATE"), "yyyyMMdd"), 0)
+                    strTmp = strTmp + makeCSVColumn(DB.DB2String(row("OL_CORRECT_DIRCT_DELV_DATE"), "yyyyMMdd"), 0)  '51無し
                     strTmp = strTmp + makeCSVColumn("", 0)
                     strTmp = strTmp + makeCSVColumn("", 0)
                     strTmp = strTmp + makeCSVColumn("", 0)

@@ -244,10 +244,10 @@ Partial Public Class FrmV7ShipTrans
                     strCsvBuf &= makeCSVColumn(dbconv.DB2String(dr("OL_MAJOR_CATEG")), 0)    '大分類コード
                     strCsvBuf &= makeCSVColumn(dbconv.DB2String(dr("OL_SUB_MAJOR_CATEG")), 0)    '中分類コード
 
-                    strCsvBuf &= makeCSVColumn(dbconv.DB2String(dr("OL_ORDER_DATE")), 0)  '受領日付　　　　・・・・本来はnullなので、注文日付をセット
+                    strCsvBuf &= makeCSVColumn(dbconv.DB2String(dr("OL_ORDER_DATE"), "yyyyMMdd"), 0)  '受領日付　　　　・・・・本来はnullなので、注文日付をセット
                     strCsvBuf &= makeCSVColumn("", 0)   '計上日付（自社から標準納品日） 
-                    strCsvBuf &= makeCSVColumn(dbconv.DB2String(dr("OL_FINL_DELV_DATE")), 0)  '最終納品日
-                    strCsvBuf &= makeCSVColumn(dbconv.DB2String(dr("OL_CORRECT_DIRCT_DELV_DATE")), 0)  '直送希望納品日　　・・・・本来はnullなので、直送納品日をセット
+                    strCsvBuf &= makeCSVColumn(dbconv.DB2String(dr("OL_FINL_DELV_DATE"), "yyyyMMdd"), 0)  '最終納品日
+                    strCsvBuf &= makeCSVColumn(dbconv.DB2String(dr("OL_CORRECT_DIRCT_DELV_DATE"), "yyyyMMdd"), 0)  '直送希望納品日　　・・・・本来はnullなので、直送納品日をセット
                     strCsvBuf &= makeCSVColumn("", 0)   '納品先指定時間
                     strCsvBuf &= makeCSVColumn("", 0)   '直送先指定時間
                     strCsvBuf &= makeCSVColumn("", 0)   '発送日時

@@ -363,11 +363,11 @@ Partial Public Class FrmV7ShipTrans
                     '56. 伝票付属品数（総数） 件数入力
                     csvLine += makeCSVColumn("0", 0)
                     '57. 受注日付
-                    csvLine += makeCSVColumn(FDS.DB2String(DR("OL_ORDER_DATE")), 0)
+                    csvLine += makeCSVColumn(FDS.DB2String(DR("OL_ORDER_DATE"), "yyyyMMdd"), 0)
                     '納品予定日
-                    csvLine += makeCSVColumn(FDS.DB2String(DR("OL_DIRCT_DELV_DATE")), 0)
+                    csvLine += makeCSVColumn(FDS.DB2String(DR("OL_DIRCT_DELV_DATE"), "yyyyMMdd"), 0)
                     '実施日　必須
-                    csvLine += makeCSVColumn(FDS.DB2String(DR("OL_FINL_DELV_DATE")), 0)
+                    csvLine += makeCSVColumn(FDS.DB2String(DR("OL_FINL_DELV_DATE"), "yyyyMMdd"), 0)
 
                     ' Code 02 blanks the four date fields, keeps the goods category in the same
                     ' position and blanks the order category.
@@ -381,9 +381,9 @@ Partial Public Class FrmV7ShipTrans
                         csvLine += makeCSVColumn("", 0)
                     Else
                         '訂正納品日付
-                        csvLine += makeCSVColumn(FDS.DB2String(DR("OL_CORRECT_DIRCT_DELV_DATE")), 0)
+                        csvLine += makeCSVColumn(FDS.DB2String(DR("OL_CORRECT_DIRCT_DELV_DATE"), "yyyyMMdd"), 0)
                         '所有権移転日付
-                        csvLine += makeCSVColumn(FDS.DB2String(DR("OL_TRANS_OWNERSHIP_DATE")), 0)
+                        csvLine += makeCSVColumn(FDS.DB2String(DR("OL_TRANS_OWNERSHIP_DATE"), "yyyyMMdd"), 0)
                         csvLine += makeCSVColumn("", 0)
                         csvLine += makeCSVColumn("", 0)
                         '65. グッズカテゴリーコード

@@ -279,10 +279,10 @@ Partial Public Class FrmV7ShipTrans
                     outString = outString & makeCSVColumn("", 0)      ' アパレル固有（承認日）
                     outString = outString & makeCSVColumn(KeyDs.DB2String(outDsRow.Item("OL_MAJOR_CATEG")), 0)      ' パレット回収（大分類）
                     outString = outString & makeCSVColumn(KeyDs.DB2String(outDsRow.Item("OL_SUB_MAJOR_CATEG")), 0)      ' パレット回収（中分類）
-                    outString = outString & makeCSVColumn(KeyDs.DB2String(outDsRow.Item("OL_ORDER_DATE")), 0)      ' 発注日
-                    outString = outString & makeCSVColumn(KeyDs.DB2String(outDsRow.Item("OL_DIRCT_DELV_DATE")), 0)      ' 直納品日
-                    outString = outString & makeCSVColumn(KeyDs.DB2String(outDsRow.Item("OL_FINL_DELV_DATE")), 0)      ' 最終納品日
-                    outString = outString & makeCSVColumn(KeyDs.DB2String(outDsRow.Item("OL_CORRECT_DIRCT_DELV_DATE")), 0)      ' 訂正直納品日
+                    outString = outString & makeCSVColumn(KeyDs.DB2String(outDsRow.Item("OL_ORDER_DATE"), "yyyyMMdd"), 0)      ' 発注日
+                    outString = outString & makeCSVColumn(KeyDs.DB2String(outDsRow.Item("OL_DIRCT_DELV_DATE"), "yyyyMMdd"), 0)      ' 直納品日
+                    outString = outString & makeCSVColumn(KeyDs.DB2String(outDsRow.Item("OL_FINL_DELV_DATE"), "yyyyMMdd"), 0)      ' 最終納品日
+                    outString = outString & makeCSVColumn(KeyDs.DB2String(outDsRow.Item("OL_CORRECT_DIRCT_DELV_DATE"), "yyyyMMdd"), 0)      ' 訂正直納品日
                     outString = outString & makeCSVColumn("", 0)               '訂正出荷作業日
 
                     outString = outString & makeCSVColumn("", 0)               '指定納品日
@@ -427,7 +427,7 @@ Partial Public Class FrmV7ShipTrans
                     outString = outString & makeCSVColumn(KeyDs.DB2String(outDsRow.Item("SP_SHIP_UNIT_PACKAGE")), 0)  '　出荷数量単位パッケージの種類
                     outString = outString & makeCSVColumn(KeyDs.DB2String(outDsRow.Item("SP_SHIP_PACK_QUANT")), 0)  '出荷数量単位パック数
                     outString = outString & makeCSVColumn(KeyDs.DB2String(outDsRow.Item("SP_DELICIOUS_LIMIT")), 0)  '消費期限
-                    outString = outString & makeCSVColumn(KeyDs.DB2String(outDsRow.Item("SP_PRODUCTION_DATE")), 0)  '生産日
+                    outString = outString & makeCSVColumn(KeyDs.DB2String(outDsRow.Item("SP_PRODUCTION_DATE"), "yyyyMMdd"), 0)  '生産日
                     outString = outString & makeCSVColumn(KeyDs.DB2String(outDsRow.Item("SP_LOT_NUMBER")), 0)  'ロット
 
                     csvStreamWriter.WriteLine(removeC(outString))

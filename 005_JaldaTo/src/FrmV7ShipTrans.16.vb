@@ -233,11 +233,11 @@ Partial Public Class FrmV7ShipTrans
                     strCsvWk &= makeCSVColumn("", 0)
                     strCsvWk &= makeCSVColumn(clsFuncDs.DB2String(rec("OL_MAJOR_CATEG")), 0)          'G-B10-11 商品大分類コード
                     strCsvWk &= makeCSVColumn(clsFuncDs.DB2String(rec("OL_SUB_MAJOR_CATEG")), 0)          'G-B10-12 商品中分類コード
-                    strCsvWk &= makeCSVColumn(clsFuncDs.DB2String(rec("OL_ORDER_DATE")), 0)          'G-B11-1 発注日
-                    strCsvWk &= makeCSVColumn(clsFuncDs.DB2String(rec("OL_DIRCT_DELV_DATE")), 0)          'G-B11-2 直納品先到着予定（希望）日 XXXヘッダー部だけと思われるがデータ設計書の誤り。
-                    strCsvWk &= makeCSVColumn(clsFuncDs.DB2String(rec("OL_FINL_DELV_DATE")), 0)          'G-B11-3 最終納品先到着予定（希望）日
+                    strCsvWk &= makeCSVColumn(clsFuncDs.DB2String(rec("OL_ORDER_DATE"), "yyyyMMdd"), 0)          'G-B11-1 発注日
+                    strCsvWk &= makeCSVColumn(clsFuncDs.DB2String(rec("OL_DIRCT_DELV_DATE"), "yyyyMMdd"), 0)          'G-B11-2 直納品先到着予定（希望）日 XXXヘッダー部だけと思われるがデータ設計書の誤り。
+                    strCsvWk &= makeCSVColumn(clsFuncDs.DB2String(rec("OL_FINL_DELV_DATE"), "yyyyMMdd"), 0)          'G-B11-3 最終納品先到着予定（希望）日
                     strCsvWk &= makeCSVColumn("", 0)                'G-B11-4 消費使用期限日
-                    strCsvWk &= makeCSVColumn(clsFuncDs.DB2String(rec("OL_TRANS_OWNERSHIP_DATE")), 0)          'G-B12-1 所有権移転日
+                    strCsvWk &= makeCSVColumn(clsFuncDs.DB2String(rec("OL_TRANS_OWNERSHIP_DATE"), "yyyyMMdd"), 0)          'G-B12-1 所有権移転日
                     strCsvWk &= makeCSVColumn("", 0)                'G-B13-11 取引条件_支払期日
                     strCsvWk &= makeCSVColumn("", 0)                'G-B13-12 取引条件_対象年
                     strCsvWk &= makeCSVColumn("", 0)                'G-B13-13 取引条件_対象月

@@ -235,11 +235,11 @@ Partial Public Class FrmV7ShipTrans
                     strRetLine = strRetLine & makeCSVColumn("", UtoQ)                   '直送先電話番号
                     strRetLine = strRetLine & makeCSVColumn(objFuncDS.DB2String(dr("OL_MAJOR_CATEG")), UtoQ)    '部門コード
                     strRetLine = strRetLine & makeCSVColumn("0", UtoQ)                  'ゼロ
-                    strRetLine = strRetLine & makeCSVColumn(objFuncDS.DB2String(dr("OL_ORDER_DATE")), UtoQ)    '受注日
-                    strRetLine = strRetLine & makeCSVColumn(objFuncDS.DB2String(dr("OL_DIRCT_DELV_DATE")), UtoQ)    '直送納品予定日
-                    strRetLine = strRetLine & makeCSVColumn(objFuncDS.DB2String(dr("OL_FINL_DELV_DATE")), UtoQ)    '最終納品予定日
-                    strRetLine = strRetLine & makeCSVColumn(objFuncDS.DB2String(dr("OL_CORRECT_DIRCT_DELV_DATE")), UtoQ)    '訂正最終納品予定日
-                    strRetLine = strRetLine & makeCSVColumn(objFuncDS.DB2String(dr("OL_TRANS_OWNERSHIP_DATE")), UtoQ)    '所有権移転日
+                    strRetLine = strRetLine & makeCSVColumn(objFuncDS.DB2String(dr("OL_ORDER_DATE"), "yyyyMMdd"), UtoQ)    '受注日
+                    strRetLine = strRetLine & makeCSVColumn(objFuncDS.DB2String(dr("OL_DIRCT_DELV_DATE"), "yyyyMMdd"), UtoQ)    '直送納品予定日
+                    strRetLine = strRetLine & makeCSVColumn(objFuncDS.DB2String(dr("OL_FINL_DELV_DATE"), "yyyyMMdd"), UtoQ)    '最終納品予定日
+                    strRetLine = strRetLine & makeCSVColumn(objFuncDS.DB2String(dr("OL_CORRECT_DIRCT_DELV_DATE"), "yyyyMMdd"), UtoQ)    '訂正最終納品予定日
+                    strRetLine = strRetLine & makeCSVColumn(objFuncDS.DB2String(dr("OL_TRANS_OWNERSHIP_DATE"), "yyyyMMdd"), UtoQ)    '所有権移転日
                     strRetLine = strRetLine & makeCSVColumn("", UtoQ)                   '有効期限警告日数
                     strRetLine = strRetLine & makeCSVColumn("", UtoQ)                   '特殊処理コード１
                     strRetLine = strRetLine & makeCSVColumn("", UtoQ)                   '特殊処理コード２

@@ -248,19 +248,19 @@ Partial Public Class FrmV7ShipTrans
 
                 ' The second argument follows the column kind: 3 on date columns, 1 on amounts,
                 ' quantities and rates, 0 on codes and text.
-                writeCsv = writeCsv & makeCSVColumn(fn.DB2String(rowat(i)("OL_ORDER_DATE")), 3)
+                writeCsv = writeCsv & makeCSVColumn(fn.DB2String(rowat(i)("OL_ORDER_DATE"), "yyyyMMdd"), 3)
 
-                writeCsv = writeCsv & makeCSVColumn(fn.DB2String(rowat(i)("OL_DIRCT_DELV_DATE")), 3)
+                writeCsv = writeCsv & makeCSVColumn(fn.DB2String(rowat(i)("OL_DIRCT_DELV_DATE"), "yyyyMMdd"), 3)
 
-                writeCsv = writeCsv & makeCSVColumn(fn.DB2String(rowat(i)("OL_FINL_DELV_DATE")), 3)
+                writeCsv = writeCsv & makeCSVColumn(fn.DB2String(rowat(i)("OL_FINL_DELV_DATE"), "yyyyMMdd"), 3)
 
-                writeCsv = writeCsv & makeCSVColumn(fn.DB2String(rowat(i)("OL_CORRECT_DIRCT_DELV_DATE")), 3)
+                writeCsv = writeCsv & makeCSVColumn(fn.DB2String(rowat(i)("OL_CORRECT_DIRCT_DELV_DATE"), "yyyyMMdd"), 3)
 
-                writeCsv = writeCsv & makeCSVColumn(fn.DB2String(rowat(i)("OL_TRANS_OWNERSHIP_DATE")), 3)
+                writeCsv = writeCsv & makeCSVColumn(fn.DB2String(rowat(i)("OL_TRANS_OWNERSHIP_DATE"), "yyyyMMdd"), 3)
 
-                writeCsv = writeCsv & makeCSVColumn(fn.DB2String(rowat(i)("OL_CAMPAIGN_START_DATE")), 3)
+                writeCsv = writeCsv & makeCSVColumn(fn.DB2String(rowat(i)("OL_CAMPAIGN_START_DATE"), "yyyyMMdd"), 3)
 
-                writeCsv = writeCsv & makeCSVColumn(fn.DB2String(rowat(i)("OL_CAMPAIGN_END_DATE")), 3)
+                writeCsv = writeCsv & makeCSVColumn(fn.DB2String(rowat(i)("OL_CAMPAIGN_END_DATE"), "yyyyMMdd"), 3)
 
                 writeCsv = writeCsv & makeCSVColumn(fn.DB2String(rowat(i)("OL_GOODS_CATEG_CD")), 0)
 
@@ -306,9 +306,9 @@ Partial Public Class FrmV7ShipTrans
 
                 writeCsv = writeCsv & makeCSVColumn(fn.DB2String(rowat(i)("OD_DETAIL_CATEG")), 0)
 
-                writeCsv = writeCsv & makeCSVColumn(fn.DB2String(rowat(i)("OD_SCHEDUL_DATE")), 3)
+                writeCsv = writeCsv & makeCSVColumn(fn.DB2String(rowat(i)("OD_SCHEDUL_DATE"), "yyyyMMdd"), 3)
 
-                writeCsv = writeCsv & makeCSVColumn(fn.DB2String(rowat(i)("OD_DEADLINE_DATE")), 3)
+                writeCsv = writeCsv & makeCSVColumn(fn.DB2String(rowat(i)("OD_DEADLINE_DATE"), "yyyyMMdd"), 3)
 
                 writeCsv = writeCsv & makeCSVColumn(fn.DB2String(rowat(i)("OD_CENTER_DELV_CD")), 0)
 

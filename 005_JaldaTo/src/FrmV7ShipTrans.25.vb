@@ -53,7 +53,7 @@ Partial Public Class FrmV7ShipTrans
                     cell += makeCSVColumn("")          '20:届先名(英字)
                     ' The delivery date and total package count come from the packing row, not the
                     ' order row. A header record therefore needs both rows.
-                    cell += makeCSVColumn(setAry.DB2String(packDr("PI_SHIP_DATE")))   '21:納品日
+                    cell += makeCSVColumn(setAry.DB2String(packDr("PI_SHIP_DATE"), "yyyyMMdd"))   '21:納品日
                     cell += makeCSVColumn("")            '22:納品時刻
                     cell += makeCSVColumn("")           '23:完納区分
                     cell += makeCSVColumn("")               '24:梱包区分
@@ -108,8 +108,8 @@ Partial Public Class FrmV7ShipTrans
                     cell = makeCSVColumn("D", 0)                                                             'レコード識別
                     cell += makeCSVColumn(setAry.DB2String(dr("OL_TRADE_NUMBER")))                           '2:伝票番号
                     cell += makeCSVColumn(setAry.DB2String(dr("OD_LINE_NO")))                                '3:伝票行番号
-                    cell += makeCSVColumn(setAry.DB2String(dr("OL_ORDER_DATE")))                             '4:発注日
-                    cell += makeCSVColumn(setAry.DB2String(dr("OL_FINL_DELV_DATE")))                        '5:予定納品日
+                    cell += makeCSVColumn(setAry.DB2String(dr("OL_ORDER_DATE"), "yyyyMMdd"))                             '4:発注日
+                    cell += makeCSVColumn(setAry.DB2String(dr("OL_FINL_DELV_DATE"), "yyyyMMdd"))                        '5:予定納品日
                     cell += makeCSVColumn("0")                                   '6:予定納品時間
                     cell += makeCSVColumn(setAry.DB2String(dr("OD_ORDER_ITEM_CD")))                          '7:商品コード
                     cell += makeCSVColumn("")                                 '8:予備域
@@ -167,11 +167,11 @@ Partial Public Class FrmV7ShipTrans
                     cell += makeCSVColumn(setAry.DB2String(dr("OL_DISP_SPACE_CD")))                          '5:陳列区域コード
                     cell += makeCSVColumn(setAry.DB2String(dr("OL_DISP_SPACE_NAME")))                        '6:陳列区域名 
                     cell += makeCSVColumn(setAry.DB2String(dr("OL_DISP_SPACE_KANA")))                        '7:陳列区域名カナ 
-                    cell += makeCSVColumn(setAry.DB2String(dr("OL_CAMPAIGN_START_DATE")))                    '8:納品期間フロム 
+                    cell += makeCSVColumn(setAry.DB2String(dr("OL_CAMPAIGN_START_DATE"), "yyyyMMdd"))                    '8:納品期間フロム 
                     cell += makeCSVColumn(setAry.DB2String(dr("OL_TRADE_NUMBER")))                            '9:伝票番号   
                     cell += makeCSVColumn(setAry.DB2String(dr("OD_LINE_NO")))                                '10:ラインNO 
-                    cell += makeCSVColumn(setAry.DB2String(dr("OL_ORDER_DATE")))                             '11:発注日 
-                    cell += makeCSVColumn(setAry.DB2String(dr("OL_FINL_DELV_DATE")))                        '12:納品日
+                    cell += makeCSVColumn(setAry.DB2String(dr("OL_ORDER_DATE"), "yyyyMMdd"))                             '11:発注日 
+                    cell += makeCSVColumn(setAry.DB2String(dr("OL_FINL_DELV_DATE"), "yyyyMMdd"))                        '12:納品日
                     cell += makeCSVColumn(setAry.DB2String(dr("OD_GTIN")))                                  '13:GTIN        
                     cell += makeCSVColumn(setAry.DB2String(dr("OD_ORDER_ITEM_CD")))                          '14:発注品番    
                     cell += makeCSVColumn(setAry.DB2String(dr("OD_SUPP_ITEM_CD")))                          '15:卸品番 
@@ -180,10 +180,10 @@ Partial Public Class FrmV7ShipTrans
                     cell += makeCSVColumn(setAry.DB2String(dr("OL_SUB_MAJOR_CATEG")))                        '18:中分類コード  
                     cell += makeCSVColumn(setAry.DB2String(dr("OD_MINOR_CATEG")))                        '19:小分類（売場）コード  
                     cell += makeCSVColumn(setAry.DB2String(dr("OD_DETAIL_CATEG")))                           '20:用途コード
-                    cell += makeCSVColumn(setAry.DB2String(packDr("PR_SELL_BY_DATE")))                         '21:消費期限
+                    cell += makeCSVColumn(setAry.DB2String(packDr("PR_SELL_BY_DATE"), "yyyyMMdd"))                         '21:消費期限
                     ' Production date and lot number sit right after the sell-by date and carry no
                     ' numbered comment. Moving them shifts every later column of record E.
-                    cell += makeCSVColumn(setAry.DB2String(packDr("PR_PRODUCTION_DATE")))
+                    cell += makeCSVColumn(setAry.DB2String(packDr("PR_PRODUCTION_DATE"), "yyyyMMdd"))
                     cell += makeCSVColumn(setAry.DB2String(packDr("PR_LOT_NUMBER")))
                     cell += makeCSVColumn(setAry.DB2String(dr("OL_GOODS_CATEG_CD")))                         '22:対象区分コード
                     cell += makeCSVColumn(setAry.DB2String(dr("OL_ORDER_CATEG_CD")))                         '23:発注区分 
@@ -211,8 +211,8 @@ Partial Public Class FrmV7ShipTrans
                     cell += makeCSVColumn("")             '4:発注単位ヨウスウ
                     cell += makeCSVColumn(setAry.DB2String(dr("OL_TRADE_NUMBER")))           '5:伝票番号
                     cell += makeCSVColumn(setAry.DB2String(dr("OD_LINE_NO")))               '6:伝票行番号
-                    cell += makeCSVColumn(setAry.DB2String(dr("OL_ORDER_DATE")))                            '7:発注日
-                    cell += makeCSVColumn(setAry.DB2String(dr("OL_FINL_DELV_DATE")))                       '8:納品日
+                    cell += makeCSVColumn(setAry.DB2String(dr("OL_ORDER_DATE"), "yyyyMMdd"))                            '7:発注日
+                    cell += makeCSVColumn(setAry.DB2String(dr("OL_FINL_DELV_DATE"), "yyyyMMdd"))                       '8:納品日
                     cell += makeCSVColumn("0")                             '9:納品時間
                     cell += makeCSVColumn(setAry.DB2String(dr("OD_ORDER_ITEM_CD")))                         '10:商品コード
                     cell += makeCSVColumn("")                                 '11:予備

@@ -74,9 +74,9 @@ Partial Public Class FrmV7ShipTrans
                     strBuf &= makeCSVColumn("", 0)
 
                     '--出荷日
-                    strBuf &= makeCSVColumn(fncDataset.DB2String(packDr("PI_SHIP_DATE")), 0)
+                    strBuf &= makeCSVColumn(fncDataset.DB2String(packDr("PI_SHIP_DATE"), "yyyyMMdd"), 0)
                     '--着日
-                    strBuf &= makeCSVColumn(fncDataset.DB2String(dr("OL_DIRCT_DELV_DATE")), 0)
+                    strBuf &= makeCSVColumn(fncDataset.DB2String(dr("OL_DIRCT_DELV_DATE"), "yyyyMMdd"), 0)
                     '--納品予定
                     strBuf &= makeCSVColumn("", 0)
                     '納品時間
@@ -157,9 +157,9 @@ Partial Public Class FrmV7ShipTrans
                     strBuf &= makeCSVColumn(fncDataset.DB2String(dr("OD_LINE_NO")), 0)
 
                     '--発注日
-                    strBuf &= makeCSVColumn(fncDataset.DB2String(dr("OL_ORDER_DATE")), 0)
+                    strBuf &= makeCSVColumn(fncDataset.DB2String(dr("OL_ORDER_DATE"), "yyyyMMdd"), 0)
                     '--納品日
-                    strBuf &= makeCSVColumn(fncDataset.DB2String(dr("OL_FINL_DELV_DATE")), 0)
+                    strBuf &= makeCSVColumn(fncDataset.DB2String(dr("OL_FINL_DELV_DATE"), "yyyyMMdd"), 0)
 
                     '--数字コード
                     strBuf &= makeCSVColumn(fncDataset.DB2String(dr("OD_GTIN")), 0)
@@ -249,9 +249,9 @@ Partial Public Class FrmV7ShipTrans
                     strBuf &= makeCSVColumn(fncDataset.DB2String(dr("OD_LINE_NO")), 0)
 
                     '--発注日
-                    strBuf &= makeCSVColumn(fncDataset.DB2String(dr("OL_ORDER_DATE")), 0)
+                    strBuf &= makeCSVColumn(fncDataset.DB2String(dr("OL_ORDER_DATE"), "yyyyMMdd"), 0)
                     '--納品日
-                    strBuf &= makeCSVColumn(fncDataset.DB2String(dr("OL_FINL_DELV_DATE")), 0)
+                    strBuf &= makeCSVColumn(fncDataset.DB2String(dr("OL_FINL_DELV_DATE"), "yyyyMMdd"), 0)
 
                     '--数字コード
                     strBuf &= makeCSVColumn(fncDataset.DB2String(dr("OD_GTIN")), 0)
@@ -321,9 +321,9 @@ Partial Public Class FrmV7ShipTrans
                     '--明細NO
                     strBuf &= makeCSVColumn(fncDataset.DB2String(dr("OD_LINE_NO")), 0)
                     '--発注日
-                    strBuf &= makeCSVColumn(fncDataset.DB2String(dr("OL_ORDER_DATE")), 0)
+                    strBuf &= makeCSVColumn(fncDataset.DB2String(dr("OL_ORDER_DATE"), "yyyyMMdd"), 0)
                     '--納品日
-                    strBuf &= makeCSVColumn(fncDataset.DB2String(dr("OL_FINL_DELV_DATE")), 0)
+                    strBuf &= makeCSVColumn(fncDataset.DB2String(dr("OL_FINL_DELV_DATE"), "yyyyMMdd"), 0)
                     '--数字コード
                     strBuf &= makeCSVColumn(fncDataset.DB2String(dr("OD_GTIN")), 0)
                     '--発注者品番

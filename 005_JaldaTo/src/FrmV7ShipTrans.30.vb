@@ -59,7 +59,7 @@ Partial Public Class FrmV7ShipTrans
                     ' The A record reads ship date and package total from packDr and everything
                     ' else from dr, so both rows must carry their columns even for this header
                     ' record.
-                    workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(packDr("PI_SHIP_DATE")), 0) '送荷日
+                    workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(packDr("PI_SHIP_DATE"), "yyyyMMdd"), 0) '送荷日
                     workStr = workStr & makeCSVColumn("", 0)                             '送荷時間
                     workStr = workStr & makeCSVColumn("", 0)                             '運送時間
                     workStr = workStr & makeCSVColumn("", 0)                             '配送コース
@@ -119,8 +119,8 @@ Partial Public Class FrmV7ShipTrans
                     ' トレーディング番号 and 行番号 together tie this line to one order detail row. The E and
                     ' F records repeat the same pair.
                     workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OD_LINE_NO")), 0) '（属性）行番号
-                    workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OL_ORDER_DATE")), 0) '発注日
-                    workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OL_FINL_DELV_DATE")), 0) '納品日
+                    workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OL_ORDER_DATE"), "yyyyMMdd"), 0) '発注日
+                    workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OL_FINL_DELV_DATE"), "yyyyMMdd"), 0) '納品日
                     workStr = workStr & makeCSVColumn("0", 0)                            '納品時刻
                     workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OD_ORDER_ITEM_CD")), 0) '発注商品コード
                     workStr = workStr & makeCSVColumn("", 0)                             '発注商品枝番コード
@@ -184,11 +184,11 @@ Partial Public Class FrmV7ShipTrans
                     workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OL_DISP_SPACE_CD")), 0) '(属性）棚割り商品コード
                     workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OL_DISP_SPACE_NAME")), 0) '(属性）棚割り商品名称
                     workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OL_DISP_SPACE_KANA")), 0) '(属性）棚割り商品名称カナ
-                    workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OL_CAMPAIGN_START_DATE")), 0) 'キャンペーン開始日付
+                    workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OL_CAMPAIGN_START_DATE"), "yyyyMMdd"), 0) 'キャンペーン開始日付
                     workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OL_TRADE_NUMBER")), 0) '（属性）トレーディング番号
                     workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OD_LINE_NO")), 0) '（属性）行番号
-                    workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OL_ORDER_DATE")), 0) '発注日
-                    workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OL_FINL_DELV_DATE")), 0) '納品日
+                    workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OL_ORDER_DATE"), "yyyyMMdd"), 0) '発注日
+                    workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OL_FINL_DELV_DATE"), "yyyyMMdd"), 0) '納品日
                     workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OD_GTIN")), 0) '( Global Trade Item Number) 国際標準商品コードGTIN形式
                     workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OD_ORDER_ITEM_CD")), 0) '発注商品コード
                     workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OD_SUPP_ITEM_CD")), 0) '(ユーザー定義項目）製造者コード
@@ -197,8 +197,8 @@ Partial Public Class FrmV7ShipTrans
                     workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OL_SUB_MAJOR_CATEG")), 0) '中分類コード
                     workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OD_MINOR_CATEG")), 0) '小分類コード
                     workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OD_DETAIL_CATEG")), 0) '詳細分類コード
-                    workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(packDr("PR_SELL_BY_DATE")), 0) '推奨販売期限
-                    workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(packDr("PR_PRODUCTION_DATE")), 0) '製造日付
+                    workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(packDr("PR_SELL_BY_DATE"), "yyyyMMdd"), 0) '推奨販売期限
+                    workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(packDr("PR_PRODUCTION_DATE"), "yyyyMMdd"), 0) '製造日付
                     workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(packDr("PR_LOT_NUMBER")), 0) 'ロットナンバー
                     workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OL_GOODS_CATEG_CD")), 0) '商品カテゴリーコード
                     workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OL_ORDER_CATEG_CD")), 0) '発注カテゴリーコード
@@ -232,8 +232,8 @@ Partial Public Class FrmV7ShipTrans
                     '# 2015.10.30 add start 明細行対応
                     workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OL_TRADE_NUMBER")), 0) '（属性）トレーディング番号
                     workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OD_LINE_NO")), 0) '（属性）行番号
-                    workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OL_ORDER_DATE")), 0) '発注日
-                    workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OL_FINL_DELV_DATE")), 0) '納品日
+                    workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OL_ORDER_DATE"), "yyyyMMdd"), 0) '発注日
+                    workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OL_FINL_DELV_DATE"), "yyyyMMdd"), 0) '納品日
                     workStr = workStr & makeCSVColumn("0", 0)                            '納品時刻
                     workStr = workStr & makeCSVColumn(WF_FUNCDATASET.DB2String(dr("OD_ORDER_ITEM_CD")), 0) '発注商品コード
                     workStr = workStr & makeCSVColumn("", 0)                             '発注商品枝番コード

@@ -71,8 +71,8 @@ Partial Public Class FrmV7ShipTrans
                     strCSV &= makeCSVColumn(getInputString(dr, "0", True, "OL_DIRCT_DELV_CD"), 0)  '直送場所データ区分
                     strCSV &= makeCSVColumn(getInputString(dr, "OL_DIRCT_DELV_NAME", False, "OL_DIRCT_DELV_CD"), 0)    '直送場所名
                     strCSV &= makeCSVColumn(getInputString(dr, "OL_DIRCT_DELV_KANA", False, "OL_DIRCT_DELV_CD"), 0)    ' 直送場所名（カナ）
-                    strCSV &= makeCSVColumn(objFds.DB2String(packDr("PI_SHIP_DATE")), 0)       '出荷日
-                    strCSV &= makeCSVColumn(objFds.DB2String(dr("OL_DIRCT_DELV_DATE")), 0)     '直送日
+                    strCSV &= makeCSVColumn(objFds.DB2String(packDr("PI_SHIP_DATE"), "yyyyMMdd"), 0)       '出荷日
+                    strCSV &= makeCSVColumn(objFds.DB2String(dr("OL_DIRCT_DELV_DATE"), "yyyyMMdd"), 0)     '直送日
                     strCSV &= makeCSVColumn("", 0)     '納品場所・梱包場所コード 直送の時に必須
                     strCSV &= makeCSVColumn(objFds.DB2String(dr("OL_DELV_SHIP_NUMBER")), 0)    '納品場所対象伝票
                     strCSV &= makeCSVColumn(objFds.DB2String(packDr("PI_PACKING_SUM")), 0)     '梱包作業総数
@@ -116,8 +116,8 @@ Partial Public Class FrmV7ShipTrans
                     ' date and arrival date columns from dr.
                     strCSV &= makeCSVColumn(objFds.DB2String(dr("OL_TRADE_NUMBER")), 0)               '取引番号（伝票番号）
                     strCSV &= makeCSVColumn(objFds.DB2String(dr("OD_LINE_NO")), 0)                    '取引明細番号（行番号）
-                    strCSV &= makeCSVColumn(objFds.DB2String(dr("OL_ORDER_DATE")), 0)                 '注文日
-                    strCSV &= makeCSVColumn(objFds.DB2String(dr("OL_FINL_DELV_DATE")), 0)             '入荷日
+                    strCSV &= makeCSVColumn(objFds.DB2String(dr("OL_ORDER_DATE"), "yyyyMMdd"), 0)                 '注文日
+                    strCSV &= makeCSVColumn(objFds.DB2String(dr("OL_FINL_DELV_DATE"), "yyyyMMdd"), 0)             '入荷日
                     strCSV &= makeCSVColumn(objFds.DB2String(dr("OD_GTIN")), 0)    'GTIN（単品管理番号）
                     strCSV &= makeCSVColumn(objFds.DB2String(dr("OD_ORDER_ITEM_CD")), 0)                   '品目コード（お客様単品番号）
                     strCSV &= makeCSVColumn("0", 0)   '品目コードデータ区分（商品マスター整合性区分）
@@ -168,11 +168,11 @@ Partial Public Class FrmV7ShipTrans
                     strCSV &= makeCSVColumn(objFds.DB2String(dr("OL_DISP_SPACE_CD")), 0)           '陳列場所コード
                     strCSV &= makeCSVColumn(objFds.DB2String(dr("OL_DISP_SPACE_NAME")), 0)         '陳列場所名
                     strCSV &= makeCSVColumn(objFds.DB2String(dr("OL_DISP_SPACE_KANA")), 0)         '陳列場所カナ
-                    strCSV &= makeCSVColumn(objFds.DB2String(dr("OL_CAMPAIGN_START_DATE")), 0)     'キャンペーン対象開始日
+                    strCSV &= makeCSVColumn(objFds.DB2String(dr("OL_CAMPAIGN_START_DATE"), "yyyyMMdd"), 0)     'キャンペーン対象開始日
                     strCSV &= makeCSVColumn(objFds.DB2String(dr("OL_TRADE_NUMBER")), 0)            '取引番号（伝票番号）
                     strCSV &= makeCSVColumn(objFds.DB2String(dr("OD_LINE_NO")), 0)                 '取引明細番号（行番号）
-                    strCSV &= makeCSVColumn(objFds.DB2String(dr("OL_ORDER_DATE")), 0)              '注文日
-                    strCSV &= makeCSVColumn(objFds.DB2String(dr("OL_FINL_DELV_DATE")), 0)          '入荷日
+                    strCSV &= makeCSVColumn(objFds.DB2String(dr("OL_ORDER_DATE"), "yyyyMMdd"), 0)              '注文日
+                    strCSV &= makeCSVColumn(objFds.DB2String(dr("OL_FINL_DELV_DATE"), "yyyyMMdd"), 0)          '入荷日
                     strCSV &= makeCSVColumn(objFds.DB2String(dr("OD_GTIN")), 0)                    'GTIN（単品管理番号）
                     strCSV &= makeCSVColumn(objFds.DB2String(dr("OD_ORDER_ITEM_CD")), 0)           '品目コード（お客様単品番号）
                     strCSV &= makeCSVColumn(objFds.DB2String(dr("OD_SUPP_ITEM_CD")), 0)        '供給者単品コード
@@ -181,8 +181,8 @@ Partial Public Class FrmV7ShipTrans
                     strCSV &= makeCSVColumn(objFds.DB2String(dr("OL_SUB_MAJOR_CATEG")), 0)         '商品クラス（中分類）
                     strCSV &= makeCSVColumn(objFds.DB2String(dr("OD_MINOR_CATEG")), 0)             '商品クラス（小分類）
                     strCSV &= makeCSVColumn(objFds.DB2String(dr("OD_DETAIL_CATEG")), 0)            '商品クラス（細分類）
-                    strCSV &= makeCSVColumn(objFds.DB2String(packDr("PR_SELL_BY_DATE")), 0)        '品目 販売期限日
-                    strCSV &= makeCSVColumn(objFds.DB2String(packDr("PR_PRODUCTION_DATE")), 0)     '品目 製造日付
+                    strCSV &= makeCSVColumn(objFds.DB2String(packDr("PR_SELL_BY_DATE"), "yyyyMMdd"), 0)        '品目 販売期限日
+                    strCSV &= makeCSVColumn(objFds.DB2String(packDr("PR_PRODUCTION_DATE"), "yyyyMMdd"), 0)     '品目 製造日付
                     strCSV &= makeCSVColumn(objFds.DB2String(packDr("PR_LOT_NUMBER")), 0)          '品目 生産/製造番号
                     strCSV &= makeCSVColumn(objFds.DB2String(dr("OL_GOODS_CATEG_CD")), 0)          '商物分類コード
                     strCSV &= makeCSVColumn(objFds.DB2String(dr("OL_ORDER_CATEG_CD")), 0)          '注文分類コード
@@ -210,8 +210,8 @@ Partial Public Class FrmV7ShipTrans
                     strCSV &= makeCSVColumn(objFds.DB2String(packDr("PR_STOCKOUT_REASON_CODE")), 0)        '欠品事由コード
                     strCSV &= makeCSVColumn(objFds.DB2String(dr("OL_TRADE_NUMBER")), 0)            '取引番号（伝票番号）
                     strCSV &= makeCSVColumn(objFds.DB2String(dr("OD_LINE_NO")), 0)                 '取引明細番号（行番号）
-                    strCSV &= makeCSVColumn(objFds.DB2String(dr("OL_ORDER_DATE")), 0)              '注文日
-                    strCSV &= makeCSVColumn(objFds.DB2String(dr("OL_FINL_DELV_DATE")), 0)          '入荷日
+                    strCSV &= makeCSVColumn(objFds.DB2String(dr("OL_ORDER_DATE"), "yyyyMMdd"), 0)              '注文日
+                    strCSV &= makeCSVColumn(objFds.DB2String(dr("OL_FINL_DELV_DATE"), "yyyyMMdd"), 0)          '入荷日
                     strCSV &= makeCSVColumn(objFds.DB2String(dr("OD_GTIN")), 0)                    'GTIN（単品管理番号）
                     strCSV &= makeCSVColumn(objFds.DB2String(dr("OD_ORDER_ITEM_CD")), 0)           '品目コード（お客様単品番号）
                     strCSV &= makeCSVColumn("0", 0)       '品目コードデータ区分（商品マスター整合性区分）

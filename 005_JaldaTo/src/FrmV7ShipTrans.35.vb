@@ -49,7 +49,7 @@ Partial Public Class FrmV7ShipTrans
                     strRecord &= makeCSVColumn(getInputString(dr, "0", True, "OL_DIRCT_DELV_CD"), 0)    '<== 明細区分
                     strRecord &= makeCSVColumn(getInputString(dr, "OL_DIRCT_DELV_NAME", False, "OL_DIRCT_DELV_CD"), 0)    '<== 部店名
                     strRecord &= makeCSVColumn("", 0)
-                    strRecord &= makeCSVColumn(wkFunc.DB2String(packDr("PI_SHIP_DATE")), 0)    '<== 本納品年月日
+                    strRecord &= makeCSVColumn(wkFunc.DB2String(packDr("PI_SHIP_DATE"), "yyyyMMdd"), 0)    '<== 本納品年月日
                     strRecord &= makeCSVColumn("", 0)
                     strRecord &= makeCSVColumn("", 0)
                     strRecord &= makeCSVColumn("", 0)
@@ -107,8 +107,8 @@ Partial Public Class FrmV7ShipTrans
                     ' same order in types D, E and F.
                     strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OL_TRADE_NUMBER")), 0) '<== 送り状番号
                     strRecord &= makeCSVColumn(wkFunc.DB2String(dr.Item("OD_LINE_NO")), 0) '<== 行No
-                    strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OL_ORDER_DATE")), 0) '<== 発注日
-                    strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OL_FINL_DELV_DATE")), 0) '<== 最終納品日
+                    strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OL_ORDER_DATE"), "yyyyMMdd"), 0) '<== 発注日
+                    strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OL_FINL_DELV_DATE"), "yyyyMMdd"), 0) '<== 最終納品日
                     strRecord &= makeCSVColumn("0", 0)
                     strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OD_ORDER_ITEM_CD")), 0)    '<== お客様品番
                     strRecord &= makeCSVColumn("", 0)
@@ -161,11 +161,11 @@ Partial Public Class FrmV7ShipTrans
                     strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OL_DISP_SPACE_CD")), 0) '<== 売り場コード
                     strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OL_DISP_SPACE_NAME")), 0) '<== 売り場名
                     strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OL_DISP_SPACE_KANA")), 0) '<== 売り場カナ
-                    strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OL_CAMPAIGN_START_DATE")), 0) '<== 催事開始日
+                    strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OL_CAMPAIGN_START_DATE"), "yyyyMMdd"), 0) '<== 催事開始日
                     strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OL_TRADE_NUMBER")), 0) '<== 送り状番号
                     strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OD_LINE_NO")), 0)   '<== 行No
-                    strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OL_ORDER_DATE")), 0) '<== 発注日
-                    strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OL_FINL_DELV_DATE")), 0) '<== 最終納品日
+                    strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OL_ORDER_DATE"), "yyyyMMdd"), 0) '<== 発注日
+                    strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OL_FINL_DELV_DATE"), "yyyyMMdd"), 0) '<== 最終納品日
                     strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OD_GTIN")), 0) '<== GTIN
                     strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OD_ORDER_ITEM_CD")), 0) '<== お客様品番
                     strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OD_SUPP_ITEM_CD")), 0) '<== 当社品番
@@ -174,8 +174,8 @@ Partial Public Class FrmV7ShipTrans
                     strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OL_SUB_MAJOR_CATEG")), 0) '<== 中分類
                     strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OD_MINOR_CATEG")), 0) '<== 小分類
                     strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OD_DETAIL_CATEG")), 0) '<== 細分類
-                    strRecord &= makeCSVColumn(wkFunc.DB2String(packDr("PR_SELL_BY_DATE")), 0) '<== 賞味期限
-                    strRecord &= makeCSVColumn(wkFunc.DB2String(packDr("PR_PRODUCTION_DATE")), 0) '<== 製造年月日
+                    strRecord &= makeCSVColumn(wkFunc.DB2String(packDr("PR_SELL_BY_DATE"), "yyyyMMdd"), 0) '<== 賞味期限
+                    strRecord &= makeCSVColumn(wkFunc.DB2String(packDr("PR_PRODUCTION_DATE"), "yyyyMMdd"), 0) '<== 製造年月日
                     strRecord &= makeCSVColumn(wkFunc.DB2String(packDr("PR_LOT_NUMBER")), 0) '<== ロットNO
                     strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OL_GOODS_CATEG_CD")), 0)   '<== 商品グループ
                     strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OL_ORDER_CATEG_CD")), 0) '<== 商品種別
@@ -204,8 +204,8 @@ Partial Public Class FrmV7ShipTrans
                     strRecord &= makeCSVColumn("", 0)
                     strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OL_TRADE_NUMBER")), 0)     '<== 送り状番号
                     strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OD_LINE_NO")), 0)          '<== 行NO
-                    strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OL_ORDER_DATE")), 0) '<== 発注日
-                    strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OL_FINL_DELV_DATE")), 0) '<== 最終納品日
+                    strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OL_ORDER_DATE"), "yyyyMMdd"), 0) '<== 発注日
+                    strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OL_FINL_DELV_DATE"), "yyyyMMdd"), 0) '<== 最終納品日
                     strRecord &= makeCSVColumn("0", 0)                                 '<== 単項目区分
                     strRecord &= makeCSVColumn(wkFunc.DB2String(dr("OD_ORDER_ITEM_CD")), 0)    '<== お客様品番
                     strRecord &= makeCSVColumn("", 0)                                  '<== 枝番

@@ -91,8 +91,8 @@ Partial Public Class FrmV7ShipTrans
 
                     ' Ship date comes from packDr, but planned delivery date in column 22 comes
                     ' from dr, so the two dates can come from different sources.
-                    SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(packDr("PI_SHIP_DATE")), 0)                 '21:出荷日
-                    SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POL_DIRCT_DELV_DATE")), 0)              '22:納品予定日
+                    SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(packDr("PI_SHIP_DATE"), "yyyyMMdd"), 0)                 '21:出荷日
+                    SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POL_DIRCT_DELV_DATE"), "yyyyMMdd"), 0)              '22:納品予定日
                     SetPackingRecord_ALVOFEN += makeCSVColumn("", 0)                                                         '23:最終納品日
                     SetPackingRecord_ALVOFEN += makeCSVColumn("", 0)                                                         '24:時間指定サブコード
                     SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(packDr("PI_PACKING_SUM")), 0)               '25:梱包数（総選果数）
@@ -138,8 +138,8 @@ Partial Public Class FrmV7ShipTrans
                     ' and 05 to 10 of F, in the same order.
                     SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POL_TRADE_NUMBER")), 0)                '02:取引番号
                     SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POD_LINE_NO")), 0)                      '03:行No
-                    SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POL_ORDER_DATE")), 0)                   '04:発注日
-                    SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POL_FINL_DELV_DATE")), 0)               '05:最終納品日
+                    SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POL_ORDER_DATE"), "yyyyMMdd"), 0)                   '04:発注日
+                    SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POL_FINL_DELV_DATE"), "yyyyMMdd"), 0)               '05:最終納品日
                     SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POD_GTIN")), 0)                         '06:ＧＴＩＮコード
                     SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POD_ORDER_ITEM_CD")), 0)                '07:発注商品コード
                     SetPackingRecord_ALVOFEN += makeCSVColumn("", 0)                                                         '08:取引先商品コード
@@ -185,11 +185,11 @@ Partial Public Class FrmV7ShipTrans
                     SetPackingRecord_ALVOFEN += makeCSVColumn("", 0)                                                         '07:キャンペーン区分
                     ' Only the campaign start date is filled here. The campaign type in column 07
                     ' stays blank.
-                    SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POL_CAMPAIGN_START_DATE")), 0)         '08:キャンペーン開始日
+                    SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POL_CAMPAIGN_START_DATE"), "yyyyMMdd"), 0)         '08:キャンペーン開始日
                     SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POL_TRADE_NUMBER")), 0)                 '09:取引番号
                     SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POD_LINE_NO")), 0)                      '10:行No
-                    SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POL_ORDER_DATE")), 0)                   '11:発注日
-                    SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POL_FINL_DELV_DATE")), 0)               '12:最終納品日
+                    SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POL_ORDER_DATE"), "yyyyMMdd"), 0)                   '11:発注日
+                    SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POL_FINL_DELV_DATE"), "yyyyMMdd"), 0)               '12:最終納品日
                     SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POD_GTIN")), 0)                         '13:ＧＴＩＮコード
                     SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POD_ORDER_ITEM_CD")), 0)                '14:発注商品コード
                     SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POD_SUPP_ITEM_CD")), 0)                 '15:取引先商品コード
@@ -200,8 +200,8 @@ Partial Public Class FrmV7ShipTrans
                     SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POD_DETAIL_CATEG")), 0)                 '20:商品分類コード（細分類）
                     ' Columns 21 to 23 take dates and the lot number from packDr. D leaves its lot
                     ' number column 19 blank.
-                    SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(packDr("PR_SELL_BY_DATE")), 0)              '21:賞味期限
-                    SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(packDr("PR_PRODUCTION_DATE")), 0)           '22:製造年月日
+                    SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(packDr("PR_SELL_BY_DATE"), "yyyyMMdd"), 0)              '21:賞味期限
+                    SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(packDr("PR_PRODUCTION_DATE"), "yyyyMMdd"), 0)           '22:製造年月日
                     SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(packDr("PR_LOT_NUMBER")), 0)                '23:ロットナンバー
                     SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POL_GOODS_CATEG_CD")), 0)               '24:商品区分コード
                     SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POL_ORDER_CATEG_CD")), 0)               '25:発注区分コード
@@ -228,8 +228,8 @@ Partial Public Class FrmV7ShipTrans
                     SetPackingRecord_ALVOFEN += makeCSVColumn("", 0)                                                         '04:原価単価（非課税）
                     SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POL_TRADE_NUMBER")), 0)                '05:取引番号
                     SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POD_LINE_NO")), 0)                      '06:行No
-                    SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POL_ORDER_DATE")), 0)                   '07:発注日
-                    SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POL_FINL_DELV_DATE")), 0)               '08:最終納品日
+                    SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POL_ORDER_DATE"), "yyyyMMdd"), 0)                   '07:発注日
+                    SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POL_FINL_DELV_DATE"), "yyyyMMdd"), 0)               '08:最終納品日
                     SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POD_GTIN")), 0)                         '09:ＧＴＩＮコード
                     SetPackingRecord_ALVOFEN += makeCSVColumn(fDataSet.DB2String(dr("POD_ORDER_ITEM_CD")), 0)                '10:発注商品コード
                     SetPackingRecord_ALVOFEN += makeCSVColumn("", 0)                                                         '11:取引先商品コード

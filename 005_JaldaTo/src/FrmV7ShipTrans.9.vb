@@ -232,10 +232,10 @@ Partial Public Class FrmV7ShipTrans
                     strOutputLine = strOutputLine & makeCSVColumn("", 0) 'ダミー
                     strOutputLine = strOutputLine & makeCSVColumn(clsFS.DB2String(dr("OL_MAJOR_CATEG")), 0)  '注文区分(部門コード)
                     strOutputLine = strOutputLine & makeCSVColumn("0", 0) 'ダミー
-                    strOutputLine = strOutputLine & makeCSVColumn(clsFS.DB2String(dr("OL_ORDER_DATE")), 0) '要求納品日
+                    strOutputLine = strOutputLine & makeCSVColumn(clsFS.DB2String(dr("OL_ORDER_DATE"), "yyyyMMdd"), 0) '要求納品日
                     strOutputLine = strOutputLine & makeCSVColumn("", 0) 'ダミー
-                    strOutputLine = strOutputLine & makeCSVColumn(clsFS.DB2String(dr("OL_FINL_DELV_DATE")), 0) '確定納品日
-                    strOutputLine = strOutputLine & makeCSVColumn(clsFS.DB2String(dr("OL_CORRECT_DIRCT_DELV_DATE")), 0) '直出先確定納品日
+                    strOutputLine = strOutputLine & makeCSVColumn(clsFS.DB2String(dr("OL_FINL_DELV_DATE"), "yyyyMMdd"), 0) '確定納品日
+                    strOutputLine = strOutputLine & makeCSVColumn(clsFS.DB2String(dr("OL_CORRECT_DIRCT_DELV_DATE"), "yyyyMMdd"), 0) '直出先確定納品日
                     strOutputLine = strOutputLine & makeCSVColumn("", 0) 'ダミー
                     strOutputLine = strOutputLine & makeCSVColumn("", 0) 'ダミー
                     strOutputLine = strOutputLine & makeCSVColumn("", 0) 'ダミー

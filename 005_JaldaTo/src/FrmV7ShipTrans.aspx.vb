@@ -225,9 +225,9 @@ Partial Public Class FrmV7ShipTrans
                     strBuf = strBuf & makeCSVColumn("", 0) 'V4.行事詳細情報
                     strBuf = strBuf & makeCSVColumn(ClsExExcel.DB2String(dr("OL_MAJOR_CATEG")), 0) 'V4.大分類
                     strBuf = strBuf & makeCSVColumn(ClsExExcel.DB2String(dr("OL_SUB_MAJOR_CATEG")), 0) 'V4.中分類
-                    strBuf = strBuf & makeCSVColumn(ClsExExcel.DB2String(dr("OL_ORDER_DATE")), 0) 'V4.発注締日時
-                    strBuf = strBuf & makeCSVColumn(ClsExExcel.DB2String(dr("OL_DIRCT_DELV_DATE")), 0) 'V4.直配送先発注時刻
-                    strBuf = strBuf & makeCSVColumn(ClsExExcel.DB2String(dr("OL_FINL_DELV_DATE")), 0) 'V4.最終配送先納品日時
+                    strBuf = strBuf & makeCSVColumn(ClsExExcel.DB2String(dr("OL_ORDER_DATE"), "yyyyMMdd"), 0) 'V4.発注締日時
+                    strBuf = strBuf & makeCSVColumn(ClsExExcel.DB2String(dr("OL_DIRCT_DELV_DATE"), "yyyyMMdd"), 0) 'V4.直配送先発注時刻
+                    strBuf = strBuf & makeCSVColumn(ClsExExcel.DB2String(dr("OL_FINL_DELV_DATE"), "yyyyMMdd"), 0) 'V4.最終配送先納品日時
                     strBuf = strBuf & makeCSVColumn("", 0) 'V4.タグ１
                     strBuf = strBuf & makeCSVColumn("", 0) 'V4.タグ２
                     strBuf = strBuf & makeCSVColumn("", 0) 'V4.タグ３

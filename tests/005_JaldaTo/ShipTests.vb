@@ -172,6 +172,23 @@ Public Class ShipTests
         f.Close()
     End Sub
 
+    <Theory>
+    <InlineData(17001)>
+    <InlineData(20001)>
+    <InlineData(23001)>
+    Public Sub ChainShipmentSendWritesTheStoredDates(ByVal chainMode As Integer)
+        ' チェーン別の出荷送信（17001・20001・23001 の書式）も DB の発注日・納品日を yyyyMMdd で書く（20001 は 10 桁の出荷便名が要る）
+        StartServer()
+        UserSetting(root, USR, V7, "<CHAIN_MODE>" & chainMode & "</CHAIN_MODE>")
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW(), OL_DELV_SHIP_NUMBER = '0000000001' WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1'")
+        Dim f As New FrmV7ShipTrans(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Ctl(Of Button)(f, "btnTrans").PerformClick()
+        f.Close()
+        Assert.Contains("送信が完了しました", said)
+        Assert.Equal("20261215,20261218", StoredDates(Sent("SHI", "ShipTrans.dat")))
+    End Sub
+
     ' 集計表 1 伝票（取引番号 no、明細の出荷数量）
     Private Sub Pick(ByVal idx As String, ByVal no As String, ByVal ParamArray ships() As Integer)
         TestRoot.Sql(root, String.Format("INSERT INTO PICKING_ORDERSHIP_LIST (POL_CHAIN_CD, POL_USER_CD, POL_INDEX, POL_TRADE_NUMBER, POL_DIRCT_DELV_CD, POL_DIRCT_DELV_DATE, POL_FINL_DELV_DATE, POL_SHIP_QUANT_TOTAL) VALUES ('{0}', '{1}', '{2}', '{3}', '0001', '2026-12-18', '2026-12-18', {4})", V7, USR, idx, no, ships.Sum()))
@@ -265,6 +282,7 @@ Public Class ShipTests
     <Theory>
     <InlineData(0)>
     <InlineData(20001)>
+    <InlineData(14003)>
     Public Sub PackingSendBuildsThePacFileFromThePackages(ByVal chainMode As Integer)
         ' データ受信で受けた伝票（発注ファイルに請求先・発注者・GLN は無い）を、梱包ファイル入力で梱包して送る
         server = TestRoot.ReceiveOrders(root, answer, V7, USR, "R5001,20261215,0001,センター,20261217,0101,本店,20261218,S01,1,4901234567894,りんご,12,100,1200,150", "R5001,20261215,0001,センター,20261217,0101,本店,20261218,S01,2,4901234567900,ぶどう,6,100,600,150",
@@ -298,7 +316,13 @@ Public Class ShipTests
         ' 両方の伝票の明細が D で送られ、送信日時はその 2 伝票に付く
         Assert.Equal("R5001,R5001,R5002", String.Join(",", Sent("PAC", "PackingTrans.dat").Where(Function(l) l.StartsWith("""D""")).Select(Function(l) l.Split(","c)(1).Trim(""""c)).OrderBy(Function(n) n)))
         Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
+        Assert.Equal("20261215,20261217,20261218", StoredDates(Sent("PAC", "PackingTrans.dat")))
     End Sub
+
+    ' 送信ファイルにある DB の日付（発注日 12/15・出荷日や直送日 12/17・納品日 12/18）：発注ファイルと同じ yyyyMMdd のはず
+    Private Function StoredDates(ByVal lines() As String) As String
+        Return String.Join(",", lines.SelectMany(Function(l) l.Replace("""", "").Split(","c)).Where(Function(v) v Like "2026/12/1[578]*" Or v Like "2026121[578]").Distinct.OrderBy(Function(v) v))
+    End Function
 
     <Fact>
     Public Sub PackingSendDatesTheSlipWithAStockOutLine()
