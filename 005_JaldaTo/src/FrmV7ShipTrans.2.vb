@@ -113,6 +113,11 @@ Partial Public Class FrmV7ShipTrans
             Call setCheckBoxCheck(chkRpt4)
             Call setCheckBoxCheck(chkRpt5)
 
+            ' 25001・30001 は下で rdbWhere1（直接納品先）を、18001 は rdbWhere2（最終納品日）を選ぶので、
+            ' 画面定義が隠していてもその欄を出し、値の一覧を入れる
+            If info.CHAIN_MODE = 25001 OrElse info.CHAIN_MODE = 30001 Then rdbWhere1.Visible = True : cboWhere1.Visible = True
+            If info.CHAIN_MODE = 18001 Then rdbWhere2.Visible = True : cboWhere2.Visible = True
+
             ' Combo items are loaded here, before the chain-specific code below changes Enabled;
             ' moving this later would leave the disabled combos unfilled.
             If cboWhere1.Visible And cboWhere1.Enabled Then

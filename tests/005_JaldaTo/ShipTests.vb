@@ -700,4 +700,27 @@ Public Class ShipTests
         Assert.Equal("T000000007:PK7001,T000000007:PK7003,T000000008:PK7005", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OL_TRADE_NUMBER, ':', NP_PACKAGE_NO) ORDER BY NP_PACKAGE_NO) FROM ORDERSHIP_LIST INNER JOIN NONPACK_INFO ON NP_PACKING_INDEX = OL_PACKING_INDEX AND NP_USER_CD = OL_USER_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
     End Sub
 
+    ' CHAIN_MODE 25001・30001 は直接納品先、18001 は最終納品日を画面を開いた時に選んでいる：その値を選び、その伝票だけを送る
+    <Theory>
+    <InlineData(25001, "cboWhere1", "0002")>
+    <InlineData(30001, "cboWhere1", "0002")>
+    <InlineData(18001, "cboWhere2", "20261219")>
+    Public Sub ChainShipmentSendSendsTheChosenSlips(ByVal chainMode As Integer, ByVal combo As String, ByVal chosen As String)
+        server = TestRoot.ReceiveOrders(root, answer, V7, USR, "R6001,20261215,0001,センター,20261217,0101,本店,20261218,S01,1,4901234567894,りんご,2,100,200,150", "R6002,20261215,0002,西センター,20261217,0102,二号店,20261219,S01,1,4901234567900,ぶどう,3,100,300,150")
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW(), OL_MAJOR_CATEG = '0101', OL_TAXTYPE_CD = '1', OL_TAX_RATE = 10 WHERE OL_USER_CD = 'SHPTEST' AND OL_TRADE_NUMBER LIKE 'R600_'")
+        UserSetting(root, USR, V7, "<CHAIN_MODE>" & chainMode & "</CHAIN_MODE>")
+        Dim f As New FrmV7ShipTrans(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Dim c As ComboBox = Ctl(Of ComboBox)(f, combo)
+        c.SelectedItem = chosen
+        Ctl(Of CheckBox)(f, "chkRpt1").Checked = False
+        Ctl(Of Button)(f, "btnTrans").PerformClick()
+        Assert.Contains("送信が完了しました", said)
+        Assert.True(c.Visible)
+        f.Close()
+        Dim l As String = String.Join(vbLf, Sent("SHI", "ShipTrans.dat"))
+        Assert.True(l.Contains("R6002") And Not l.Contains("R6001"), l)
+        Assert.Equal("R6002", Scalar(root, "SELECT GROUP_CONCAT(OL_TRADE_NUMBER) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
+    End Sub
+
 End Class
