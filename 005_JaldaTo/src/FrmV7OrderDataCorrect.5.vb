@@ -654,6 +654,13 @@ Partial Public Class FrmV7OrderDataCorrect
                     scr.setSingleDBData(grpStoreInfo, wHash)
                     scr.getSingleDBDataSet(dsPickingData, grpStoreInfo.ToUpper)
                     scr.setGridDBDataSet(dsPickingData, grpStoreInfo.ToUpper)
+                    ' 店別の無い明細に保存が作った店舗行（伝票の最終納品先に明細の発注数量で 1 行）は打った店別ではないので読まない。保存がその時の明細から作り直す
+                    If Not blnFileInputData Then
+                        For Each drDetail As DataRow In DetailDrAry
+                            Dim drStoreAry() As DataRow = Nothing
+                            If getTargetStoreInfo(drDetail, drStoreAry) AndAlso drStoreAry.Length = 1 AndAlso GetStringItem(drStoreAry(0)("POD_FINL_DELV_CD")) = GetStringItem(ListDr("OL_FINL_DELV_CD")) AndAlso GetStringItem(drStoreAry(0)("POD_FINL_DELV_NAME")) = GetStringItem(ListDr("OL_FINL_DELV_NAME")) AndAlso GetDecimalItem(drStoreAry(0)("POD_DELV_ORDER_QUANT"), 0) = GetDecimalItem(drDetail("OD_ORDER_QUANT"), 0) Then dsPickingData.Tables(0).Rows.Remove(drStoreAry(0))
+                        Next
+                    End If
 
             End Select
         Catch ex As Exception

@@ -202,7 +202,7 @@ Partial Public Class FrmV7OrderDataCorrect
     Private Function getFinlDelvStoreInfo(ByVal dr As DataRow) As DataRow
         Dim drStoreInfo As DataRow = dsPickingData.Tables(0).NewRow
         drStoreInfo(scr.getExtraValue("SORT_KEY")) = "1".PadLeft(GetIntegerItem(scr.getExtraValue("LINE_NO_LENGTH")), "0"c)
-        drStoreInfo("POD_FINL_DELV_CD") = ListDr("OL_FINL_DELV_CD")
+        drStoreInfo("POD_FINL_DELV_CD") = GetStringItem(ListDr("OL_FINL_DELV_CD"))
         drStoreInfo("POD_FINL_DELV_NAME") = ListDr("OL_FINL_DELV_NAME")
         drStoreInfo("POD_DELV_ORDER_QUANT") = dr("OD_ORDER_QUANT")
         drStoreInfo("POD_DELV_ORDER_UNIT_QUANT") = dr("OD_ORDER_UNIT_QUANT")

@@ -579,10 +579,24 @@ Public Class OrdersTests
             End If
             TestRoot.Press(f, "ToolBar5", 0)
         Next
+        ' 変更で 0000000500 を開くと店別には何も打たれていない。明細を 8 にして保存すると店の行も 8
+        Ctl(Of ComboBox)(f, "cboKeyItem1").Text = "0000000500"
+        Ctl(Of ComboBox)(f, "cboKeyItem2").Text = "201:青山店"
+        TestRoot.Press(f, "ToolBar3", 0)
+        Dim typed As String = Nothing
+        answer.Steps("FrmV7StoreInfoInput") = Sub(d)
+                                                  typed = String.Join(",", Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(d, "GcMultiRow1").Rows.Select(Function(r) CStr(r.Cells("Cbo_Cell2").Value & "")))
+                                                  TestRoot.Press(d, "ToolBar4", 0)
+                                              End Sub
+        ClickCell(grid, 0, "Btn_Cell18")
+        Assert.Equal("", typed)
+        Type_(grid, "Txt_Cell6", "8")
+        Type_(grid, "Txt_Cell12", "8")
+        TestRoot.Press(f, "ToolBar5", 0)
         f.Close()
         ' 店別の無い明細は伝票の最終納品先の店の行として集計表に載る（店の数量は明細の数量）
-        Assert.Equal("0000000500:01:201:6.000/6.000,0000000501:01:201:4.000/4.000,0000000501:02:202:2.000/2.000", Scalar(root, "SELECT GROUP_CONCAT(CONCAT_WS(':', POD_TRADE_NUMBER, POD_LINE_NO, POD_FINL_DELV_CD, CONCAT(POD_DELV_ORDER_QUANT, '/', POD_DELV_SHIP_QUANT)) ORDER BY POD_TRADE_NUMBER, POD_LINE_NO) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'"))
-        ' 集計表の取引番号別数量訂正で 0000000500 の店 201（納品先マスタの 1 列目）の出荷を 6 → 5
+        Assert.Equal("0000000500:01:201:8.000/8.000,0000000501:01:201:4.000/4.000,0000000501:02:202:2.000/2.000", Scalar(root, "SELECT GROUP_CONCAT(CONCAT_WS(':', POD_TRADE_NUMBER, POD_LINE_NO, POD_FINL_DELV_CD, CONCAT(POD_DELV_ORDER_QUANT, '/', POD_DELV_SHIP_QUANT)) ORDER BY POD_TRADE_NUMBER, POD_LINE_NO) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'"))
+        ' 集計表の取引番号別数量訂正で 0000000500 の店 201（納品先マスタの 1 列目）の出荷を 8 → 5
         Dim trade As New FrmV7PickTradeCorrect(info, "0000000500")
         trade.Show()
         Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(trade, "GcMultiRow1"), "Txt_Cell17", "5")
@@ -600,6 +614,40 @@ Public Class OrdersTests
         fix.Close()
         Assert.Contains("確定しました", said)
         Assert.Equal("0000000500:01:5.000:500,0000000501:01:4.000:400,0000000501:02:2.000:200", Scalar(root, "SELECT GROUP_CONCAT(CONCAT_WS(':', OL_TRADE_NUMBER, OD_LINE_NO, OD_SHIP_QUANT, CAST(OD_SHIP_AMOUNT_ORIGNL_PRICE AS SIGNED)) ORDER BY OL_TRADE_NUMBER, OD_LINE_NO) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_FIX_DATE IS NOT NULL"))
+    End Sub
+
+    <Fact>
+    Public Sub V7PhoneOrderLineWithoutStoresOnASlipWithoutFinalStoreIsCorrectedThroughThePickFlow()
+        Masters()
+        Dim info As New clsShareInfo(root, V7, USR)
+        ' 最終納品先コードを空けた 0000000500、店別の無い 1 行 2：店の行のコードは伝票と同じく空文字
+        Dim f As New FrmV7OrderDataCorrect(info, 1)
+        f.Show()
+        Ctl(Of ComboBox)(f, "cboKeyItem2").Text = "201:青山店"
+        TestRoot.Press(f, "ToolBar1", 0)
+        Edit(Ctl(Of TextBox)(f, "txtListCol1"), "20261215")
+        Edit(Ctl(Of TextBox)(f, "txtListCol2"), "20261218")
+        Edit(Ctl(Of TextBox)(f, "txtListCol6"), "青山店")
+        Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1"), "Cbo_Cell1", "4901000000011")
+        Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1"), "Txt_Cell6", "2")
+        TestRoot.Press(f, "ToolBar5", 0)
+        f.Close()
+        Assert.Equal("''/''", Scalar(root, "SELECT CONCAT(QUOTE(OL_FINL_DELV_CD), '/', QUOTE(POD_FINL_DELV_CD)) FROM ORDERSHIP_LIST INNER JOIN PICKING_ORDERSHIP_DETAILS ON POD_USER_CD = OL_USER_CD AND POD_TRADE_NUMBER = OL_TRADE_NUMBER WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
+        ' 集計表取引番号別数量訂正で空の店（納品先マスタの 201 の次の列）を 2 → 1、集計表 出荷確定で明細も 1
+        Dim trade As New FrmV7PickTradeCorrect(info, "0000000500")
+        trade.Show()
+        Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(trade, "GcMultiRow1"), "Txt_Cell20", "1")
+        TestRoot.Press(trade, "toolbtnRec", 0)
+        trade.Close()
+        Dim fix As New FrmV7PickShipmentFixation(info)
+        fix.Show()
+        Ctl(Of Button)(fix, "btnSearch").PerformClick()
+        Dim list As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(fix, "GcMultiRow1")
+        For Each r As GrapeCity.Win.MultiRow.Row In list.Rows : r.Cells("Chk_Cell1").Value = True : Next
+        TestRoot.Press(fix, "ctlToolBer", 0)
+        answer.Button = 1
+        fix.Close()
+        Assert.Equal("1.000/1.000", Scalar(root, "SELECT CONCAT(POD_DELV_SHIP_QUANT, '/', OD_SHIP_QUANT) FROM PICKING_ORDERSHIP_DETAILS INNER JOIN ORDERSHIP_DETAILS ON OD_USER_CD = POD_USER_CD AND OD_TRADE_NUMBER = POD_TRADE_NUMBER WHERE POD_USER_CD = 'ORDTEST'"))
     End Sub
 
     <Fact>
