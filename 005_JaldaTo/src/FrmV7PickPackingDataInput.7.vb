@@ -684,6 +684,8 @@ Partial Public Class FrmV7PickPackingDataInput
                                 '  少数型(Double, Decimal)
                                 valDEC = GetDecimalItem(keyword)
                                 drPackInfo(DbColname) = valDEC
+                            ElseIf stype = Type.GetType("System.DateTime").ToString Then
+                                drPackInfo(DbColname) = Date.ParseExact(keyword, "yyyyMMdd", Nothing)
                             End If
                         End If
                     End If

@@ -110,9 +110,9 @@ Partial Public Class FrmV7ShipTrans
             Else
                 selWhere = selWhere & "AND POL_DIRCT_DELV_KANA IS NULL "
             End If
-            selWhere = selWhere & "AND POL_BUYER_CD = '" & cnvDs.DB2String(dr.Item("POL_BUYER_CD")) & "' "
-            selWhere = selWhere & "AND POL_BUYER_GLN = '" & cnvDs.DB2String(dr.Item("POL_BUYER_GLN")) & "' "
-            selWhere = selWhere & "AND POD_FINL_DELV_CD = '" & cnvDs.DB2String(dr.Item("POD_FINL_DELV_CD")) & "' "
+            selWhere = selWhere & "AND ISNULL(POL_BUYER_CD, '') = '" & cnvDs.DB2String(dr.Item("POL_BUYER_CD")) & "' "
+            selWhere = selWhere & "AND ISNULL(POL_BUYER_GLN, '') = '" & cnvDs.DB2String(dr.Item("POL_BUYER_GLN")) & "' "
+            selWhere = selWhere & "AND ISNULL(POD_FINL_DELV_CD, '') = '" & cnvDs.DB2String(dr.Item("POD_FINL_DELV_CD")) & "' "
 
             ' The sort brings rows of the same delivery, ship date and package count together.
             ' Order date, final delivery date, label name and delivery line number come last

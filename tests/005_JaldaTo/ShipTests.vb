@@ -700,4 +700,30 @@ Public Class ShipTests
         Assert.Equal("T000000007:PK7001,T000000007:PK7003,T000000008:PK7005", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OL_TRADE_NUMBER, ':', NP_PACKAGE_NO) ORDER BY NP_PACKAGE_NO) FROM ORDERSHIP_LIST INNER JOIN NONPACK_INFO ON NP_PACKING_INDEX = OL_PACKING_INDEX AND NP_USER_CD = OL_USER_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
     End Sub
 
+    <Fact>
+    Public Sub PickPackingSendUnder16001SendsThePackagesOfThePickList()
+        ' 16001・出荷方式 2・CHAIN_SEND_TYPE_PACKING 2：検品システム連携入力で集計表に梱包を入れ、続けて開く集計表出荷梱包送信で送る
+        StartServer()
+        TestRoot.Sql(root, "DELETE FROM PICKING_ORDERSHIP_DETAILS WHERE POD_INDEX = 'P1' AND COALESCE(POD_USER_CD, '') <> 'SHPTEST'")
+        Pick("P1", "T000000001", 0, 0)
+        UserSetting(root, USR, V7, "<USER_SHIPTYPE>2</USER_SHIPTYPE><CHAIN_SEND_TYPE_PACKING>2</CHAIN_SEND_TYPE_PACKING><CHAIN_MODE>16001</CHAIN_MODE>")
+        Dim dir As String = Path.Combine(root, "Pellelio", V7)
+        Directory.CreateDirectory(dir)
+        File.Copy(Csv("20261217,PK01,T000000001,1,12,", "20261217,PK02,T000000001,2,12,"), Path.Combine(dir, "PSD.0001"))
+        Dim title As String = Nothing
+        answer.Steps("FrmV7ShipTrans") = Sub(t)
+                                             title = t.Text
+                                             Ctl(Of Button)(t, "btnTrans").PerformClick()
+                                             t.Close()
+                                         End Sub
+        RunFromPickInspectionMenu("Button16", "FrmV7PickPellelioDataInput")
+        Assert.Equal("集計表出荷梱包送信", title)
+        Assert.Contains("送信が完了しました", said)
+        ' 発注者コード・GLN の無い集計表（電話受注の集計表は GLN を持たない）も、梱包ごとに C とその明細の D を持つ。A の出荷日は梱包ファイルの出荷日
+        Dim l()() As String = Sent("PAC", "PackingTrans.dat").Select(Function(s) s.Replace("""", "").Split(","c)).ToArray
+        Assert.Equal("H,A,B,C:PK01,D:T000000001:1,C:PK02,D:T000000001:2", String.Join(",", l.Select(Function(v) If(v(0) = "C", "C:" & v(2), If(v(0) = "D", "D:" & v(1) & ":" & v(2), v(0))))))
+        Assert.StartsWith("20261217", New String(l(1)(20).Where(AddressOf Char.IsDigit).ToArray))
+        Assert.Equal("1", Scalar(root, "SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'SHPTEST' AND POL_SHIPTRANS_DATE IS NOT NULL"))
+    End Sub
+
 End Class
