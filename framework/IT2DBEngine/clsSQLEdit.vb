@@ -14,10 +14,11 @@ Namespace IT2DBEngine
             Return whereClause(hash, Nothing, strWhere)
         End Function
 
+        ' 列=値 は空白なしで並べる（納品経路の自動更新は 列='01' を 列='02' に置き換えて二つ目の文を作る）
         Public Function makeSQLUpdateSet(ByVal hash As IT2EXHashTable, Optional ByVal strSet As String = "") As String
             Dim l As New List(Of String)
             For i As Integer = 0 To count(hash) - 1
-                l.Add(hash.getKey(i) & " = " & value(hash.getItem(i)))
+                l.Add(hash.getKey(i) & "=" & value(hash.getItem(i)))
             Next
             If strSet <> "" Then l.Add(strSet)
             Return " SET " & String.Join(", ", l)

@@ -265,6 +265,7 @@ Public Class ShipTests
     <Theory>
     <InlineData(0)>
     <InlineData(20001)>
+    <InlineData(17001)>
     Public Sub PackingSendBuildsThePacFileFromThePackages(ByVal chainMode As Integer)
         ' データ受信で受けた伝票（発注ファイルに請求先・発注者・GLN は無い）を、梱包ファイル入力で梱包して送る
         server = TestRoot.ReceiveOrders(root, answer, V7, USR, "R5001,20261215,0001,センター,20261217,0101,本店,20261218,S01,1,4901234567894,りんご,12,100,1200,150", "R5001,20261215,0001,センター,20261217,0101,本店,20261218,S01,2,4901234567900,ぶどう,6,100,600,150",
@@ -298,6 +299,8 @@ Public Class ShipTests
         ' 両方の伝票の明細が D で送られ、送信日時はその 2 伝票に付く
         Assert.Equal("R5001,R5001,R5002", String.Join(",", Sent("PAC", "PackingTrans.dat").Where(Function(l) l.StartsWith("""D""")).Select(Function(l) l.Split(","c)(1).Trim(""""c)).OrderBy(Function(n) n)))
         Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
+        ' 17001 の梱包ファイル入力は確定した伝票に納品経路を付ける：直接納品先と最終納品先が違えば 02
+        If chainMode = 17001 Then Assert.Equal("02,02", Scalar(root, "SELECT GROUP_CONCAT(OL_ROUTE_CD ORDER BY OL_TRADE_NUMBER) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_TRADE_NUMBER LIKE 'R500_'"))
     End Sub
 
     <Fact>

@@ -53,7 +53,7 @@ Public Class FrameworkTests
         Const v As String = "'O''Neil', NULL, '2024-03-05 14:30:00'"
         Const w As String = " WHERE RM_DELV_CD >= '001' AND RM_DELV_TYPE IS NOT NULL AND RM_DELV_GLN <> '9'"
         Assert.Equal("INSERT INTO RECEIVER_MASTER (RM_DELV_NAME, RM_DELV_KANA, RM_ADD_DATE) VALUES (" & v & ")", ed.makeSQLInsert(def, vals))
-        Assert.Equal("UPDATE RECEIVER_MASTER SET RM_DELV_NAME = 'O''Neil', RM_DELV_KANA = NULL, RM_ADD_DATE = '2024-03-05 14:30:00'" & w, ed.makeSQLUpdate(def, vals, where))
+        Assert.Equal("UPDATE RECEIVER_MASTER SET RM_DELV_NAME='O''Neil', RM_DELV_KANA=NULL, RM_ADD_DATE='2024-03-05 14:30:00'" & w, ed.makeSQLUpdate(def, vals, where))
         Assert.Equal(w & " AND (RM_USER_CD = 'X')", ed.makeSQLWhere(where, "RM_USER_CD = 'X'"))
         Dim ds As New DataSet
         ds.Tables.Add("RECEIVER_MASTER")
