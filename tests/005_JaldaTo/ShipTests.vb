@@ -64,12 +64,16 @@ Public Class ShipTests
         Return Scalar(root, "SELECT CONCAT(GROUP_CONCAT(CONCAT_WS(':', OD_LINE_NO, OD_SHIP_QUANT, OD_SHIP_AMOUNT_ORIGNL_PRICE, OD_SHIP_AMOUNT_SELL_PRICE) ORDER BY OD_LINE_NO), ' / ', CONCAT_WS(':', OL_SHIP_QUANT_TOTAL, OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, OL_SHIP_AMOUNT_SELL_PRICE_TOTAL)) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX AND OD_USER_CD = OL_USER_CD AND OD_CHAIN_CD = OL_CHAIN_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_TRADE_NUMBER = '" & no & "' GROUP BY OL_INDEX")
     End Function
 
-    <Fact>
-    Public Sub ShipmentFileInputUpdatesTheMatchingOrderLines()
+    <Theory>
+    <InlineData(0)>
+    <InlineData(17001)>
+    Public Sub ShipmentFileInputUpdatesTheMatchingOrderLines(ByVal chainMode As Integer)
         Receive()
         ' 受信した伝票：出荷金額は 出荷数量 × 出荷単価、伝票の出荷合計は明細の合計
         Assert.Equal("1:3.000:300:390 / 3:300:390", Shipped("7102"))
         answer.Expected.Add("ファイル入力が完了しました")   ' 件数の一覧に「エラー件数」がある
+        UserSetting(root, USR, V7, "<CHAIN_MODE>" & chainMode & "</CHAIN_MODE>")
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW() WHERE OL_USER_CD = 'SHPTEST' AND OL_TRADE_NUMBER LIKE '710_'")
         Dim f As New FrmV7ShipmentDataInput(New clsShareInfo(root, V7, USR))
         f.Show()
         Ctl(Of TextBox)(f, "txtInFile").Text = Csv("T000000001,1,10,2,01", "T000000001,2,6,,", "7101,1,8,2,01", "7102,1,2,1,01")
@@ -82,7 +86,8 @@ Public Class ShipTests
         Assert.Equal("1:8.000:800:1200,2:4.000:400:800 / 12:1200:2000", Shipped("7101"))
         Assert.Equal("1:2.000:200:260 / 2:200:260", Shipped("7102"))
         Assert.Equal("8.000,4.000,2.000", Scalar(root, "SELECT GROUP_CONCAT(OD_SHIP_UNIT_QUANT ORDER BY OD_TRADE_NUMBER, OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_TRADE_NUMBER LIKE '710_'"))
-        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW() WHERE OL_USER_CD = 'SHPTEST' AND OL_TRADE_NUMBER LIKE '710_'")
+        ' 17001 は確定済・未送信の伝票に納品経路を付ける（直接納品先と最終納品先が違えば 02）。未確定の伝票には付けない
+        Assert.Equal(If(chainMode = 17001, "02,02", ""), Scalar(root, "SELECT COALESCE(GROUP_CONCAT(OL_ROUTE_CD ORDER BY OL_TRADE_NUMBER), '') FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST'"))
         Dim t As New FrmV7ShipTrans(New clsShareInfo(root, V7, USR))
         t.Show()
         Ctl(Of CheckBox)(t, "chkRpt1").Checked = False
@@ -92,6 +97,11 @@ Public Class ShipTests
         ' C レコード：明細番号、原単価（48 項目め）、原価明細金額、売単価、売上明細金額（51 項目め）
         Dim c = Sent("SHI", "ShipTrans.dat").Where(Function(l) l.StartsWith("""C""")).Select(Function(l) l.Replace("""", "").Split(","c))
         Assert.Equal({"1:100.000:800:150.000:1200", "2:100.000:400:200.000:800", "1:100.000:200:130.000:260"}, c.Select(Function(v) String.Join(":", v(1), v(47), v(48), v(49), v(50))))
+        If chainMode = 17001 Then
+            ' 17001 の書式は B の 31 項目めにその納品経路を送る（B の合計・日付の位置は既定の書式と違う）
+            Assert.Equal({"02", "02"}, Sent("SHI", "ShipTrans.dat").Where(Function(l) l.StartsWith("""B""")).Select(Function(l) l.Replace("""", "").Split(","c)(30)))
+            Return
+        End If
         ' B レコードの終わり（最後の空の項目の前）：原価金額・売価金額・税額・数量・単位数の合計
         Dim b = Sent("SHI", "ShipTrans.dat").Where(Function(l) l.StartsWith("""B""")).Select(Function(l) String.Join(":", l.Replace("""", "").Split(","c).Reverse.Skip(1).Take(5).Reverse))
         Assert.Equal({"1200:2000:0:12:12", "200:260:0:2:2"}, b)
