@@ -806,7 +806,7 @@ Public Class ShipTests
         ' 発注者コード・GLN の無い集計表（電話受注の集計表は GLN を持たない）も、梱包ごとに C とその明細の D を持つ。A の出荷日は梱包ファイルの出荷日
         Dim l()() As String = Sent("PAC", "PackingTrans.dat").Select(Function(s) s.Replace("""", "").Split(","c)).ToArray
         Assert.Equal("H,A,B,C:PK01,D:T000000001:1,C:PK02,D:T000000001:2", String.Join(",", l.Select(Function(v) If(v(0) = "C", "C:" & v(2), If(v(0) = "D", "D:" & v(1) & ":" & v(2), v(0))))))
-        Assert.StartsWith("20261217", New String(l(1)(20).Where(AddressOf Char.IsDigit).ToArray))
+        Assert.Equal("20261217", l(1)(20))
         Assert.Equal("1", Scalar(root, "SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'SHPTEST' AND POL_SHIPTRANS_DATE IS NOT NULL"))
     End Sub
 
