@@ -124,6 +124,8 @@ Partial Public Class FrmV7NonPackShipTrans
             Select Case info.CHAIN_MODE
                 ' This uses GnRadioBTXml, which exists only in this mode.
                 Case IT2ShareInfo.ChainMode.GARDETEC
+                    ' 行追加はこのモードだけ常温・低温で採番し自動採番を使わないので、画面定義が隠していても選択を出し、同じ位置の自動採番を隠す
+                    rdbNomal.Visible = True : rdbLaw.Visible = True : chkPackNoAuto.Visible = False
                     Call setRadioButtonCheck(rdbNomal, rdbLaw, GnRadioBTXml)
             End Select
 

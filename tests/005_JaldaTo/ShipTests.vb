@@ -737,9 +737,12 @@ Public Class ShipTests
         Assert.Equal("T000000007:PK7001,T000000007:PK7003,T000000008:PK7005", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OL_TRADE_NUMBER, ':', NP_PACKAGE_NO) ORDER BY NP_PACKAGE_NO) FROM ORDERSHIP_LIST INNER JOIN NONPACK_INFO ON NP_PACKING_INDEX = OL_PACKING_INDEX AND NP_USER_CD = OL_USER_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
     End Sub
 
-    <Fact>
-    Public Sub NonPackSendUnder19001NumbersThePackagesByTheDelivery()
-        ' 19001：一覧の行から梱包No の元（3＋ユーザー＋0＋最終納品先＋便）を作り、行を足すと連番が入り、2 伝票がそのファイルで送られる
+    <Theory>
+    <InlineData("rdbNomal", "3SHPTEST00101A00010")>
+    <InlineData("rdbLaw", "SHPTEST010101A10001")>
+    Public Sub NonPackSendUnder19001NumbersThePackagesByTheDelivery(ByVal series As String, ByVal packNo As String)
+        ' 19001：常温（初期値）・低温 を選べ（自動採番の欄は使わないので出ない）、一覧の行から選んだ系列の梱包No の元
+        '（常温 3＋ユーザー＋0＋最終納品先＋便、低温 ユーザー＋インショップ＋最終納品先＋便＋サービス）を作り、行を足すと連番が入り、2 伝票がそのファイルで送られる
         StartServer()
         UserSetting(root, USR, V7, "<CHAIN_MODE>19001</CHAIN_MODE>")
         TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW() WHERE OL_USER_CD = 'SHPTEST'")
@@ -750,6 +753,9 @@ Public Class ShipTests
         Dim pick As GrapeCity.Win.MultiRow.Cell = list.Rows(0).Cells.Cast(Of GrapeCity.Win.MultiRow.Cell).First(Function(c) TypeOf c Is GrapeCity.Win.MultiRow.ButtonCell)
         TestRoot.Fire(list, "OnCellContentClick", New GrapeCity.Win.MultiRow.CellEventArgs(0, pick.CellIndex, pick.Name, GrapeCity.Win.MultiRow.CellScope.Row))
         Ctl(Of TextBox)(f, "txtListCol1").Text = "20261217"
+        Assert.Equal({"常温:True:True", "低温:True:False"}, {"rdbNomal", "rdbLaw"}.Select(Function(n) Ctl(Of RadioButton)(f, n)).Select(Function(r) r.Text & ":" & r.Visible & ":" & r.Checked))
+        Assert.False(Ctl(Of CheckBox)(f, "chkPackNoAuto").Visible)
+        Ctl(Of RadioButton)(f, series).PerformClick()
         Ctl(Of Button)(f, "btnAddRow").PerformClick()
         Ctl(Of CheckBox)(f, "chkAgree").Checked = True
         Ctl(Of Button)(f, "btnTrans").PerformClick()
@@ -757,7 +763,7 @@ Public Class ShipTests
         Assert.Contains("出荷梱包紐付無データ送信が完了しました", said)
         Dim l() As String = Sent("NPA", "NonPackingTrans.dat")
         Assert.Equal("H,A,B,C,D,D,D", String.Join(",", l.Select(Function(s) s.Split(","c)(0).Trim(""""c))))
-        Assert.StartsWith("""C"","""",""3SHPTEST00101A00010"",""A""", l(3))
+        Assert.StartsWith("""C"","""",""" & packNo & """,""A""", l(3))
         Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
     End Sub
 
