@@ -90,6 +90,8 @@ Public Class FrmV7SubMenuSHI
             End If
             '20130507　出荷処理　出荷送信ボタン処理 End
 
+            ' 14003・20001 は Button18 でセンター納品書番号設定を開くので、画面定義が隠していてもボタンを出す
+            If Info.CHAIN_MODE = 14003 OrElse Info.CHAIN_MODE = 20001 Then Button18.Visible = True
 
             '20130906 業務発注画面を制御
             GroupBoxCheck()

@@ -62,6 +62,25 @@ Public Class MenuTests
         Next
     End Sub
 
+    ' ｾﾝﾀｰ納品書番号設定（Button18）：14003・20001 ではボタンと枠を出してその画面を開き、他のモードでは枠ごと隠す
+    <Theory>
+    <InlineData(14003, "FrmV7SetDeliverySlipNumberForNewTorleren")>
+    <InlineData(20001, "FrmV7SetDeliverySlipNumber")>
+    <InlineData(0, "")>
+    Public Sub CenterSlipNumberButtonShowsUnderItsChainModes(ByVal chainMode As Integer, ByVal screen As String)
+        Dim ci = Path.Combine(root, "xml", V7, "CHAIN_INFO.xml")
+        File.WriteAllText(ci, System.Text.RegularExpressions.Regex.Replace(File.ReadAllText(ci), "<CHAIN_MODE>.*</CHAIN_MODE>", "<CHAIN_MODE>" & chainMode & "</CHAIN_MODE>"))
+        Using f = Menu("FrmV7SubMenuSHI", 0, 0)
+            Dim b = TestRoot.Ctl(Of Button)(f, "Button18")
+            Assert.Equal(screen <> "", b.Visible)
+            Assert.Equal(screen <> "", TestRoot.Ctl(Of GroupBox)(f, "GroupBox9").Visible)
+            If screen <> "" Then
+                CloseOnOpen(screen) : b.PerformClick()
+                Assert.Equal({screen}, opened)
+            End If
+        End Using
+    End Sub
+
     <Theory>
     <InlineData("FrmV7SubMenuSHI")> <InlineData("FrmV7SubMenuSHIPELLELIO")> <InlineData("FrmV7SubMenuSHIGENBARYOKU")> <InlineData("FrmV7SubMenuNPA")> <InlineData("FrmV7SubMenuPAC")>
     <InlineData("FrmV7SubMenuSHIandSHP")> <InlineData("FrmV7SubMenuSHO")> <InlineData("FrmV7SubMenuSHP")> <InlineData("FrmV7SubMenuSHPPELLELIO")> <InlineData("FrmV7SubMenuSHPGENBARYOKU")>
