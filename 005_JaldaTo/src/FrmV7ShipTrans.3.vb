@@ -253,8 +253,8 @@ Partial Public Class FrmV7ShipTrans
             Else
                 ' Only this branch runs the per-partner checks below. The first failing row stops
                 ' the run, so no file is written and no history is recorded for a validation
-                ' failure.
-                If getOutData(c_DATA_OUT_SQL_ID, c_DATA_OUT_TABLE, 0) = False Then
+                ' failure. CHAIN_MODE 22001 reads the lines with their 荷姿 rows (one row each) for its D records.
+                If getOutData(If(info.CHAIN_MODE = 22001, c_DATA_OUT_PACK_STYLE_SQL_ID, c_DATA_OUT_SQL_ID), c_DATA_OUT_TABLE, 0) = False Then
                     MsgBox("送信ファイル作成処理にてエラーが発生しました", MsgBoxStyle.Exclamation, Me.Text)
                     CreateCSVFile = False
                     Exit Function

@@ -41,6 +41,7 @@ Partial Public Class FrmV7ShipTrans
     Private Const c_DATA_OUT_SQL_ID As String = "DATA_OUT_SQL_ID"
     Private Const c_DATA_OUT_TABLE As String = "DATA_OUT_TABLE"
     Private Const c_DATA_OUT_SHIP_SQL_ID As String = "DATA_OUT_SHIPMENT_SQL_ID"
+    Private Const c_DATA_OUT_PACK_STYLE_SQL_ID As String = "DATA_OUT_PACK_STYLE_SQL_ID"
     Private Const c_DATA_OUT_SHIP_TABLE As String = "DATA_OUT_SHIPMENT_TABLE"
     Private Const c_DATA_OUT_PACKING_SQL_ID As String = "DATA_OUT_PACKING_SQL_ID"
     Private Const c_DATA_OUT_PACKING_TABLE As String = "DATA_OUT_PACKING_TABLE"

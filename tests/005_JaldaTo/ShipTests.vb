@@ -16,7 +16,7 @@ Public Class ShipTests
     Private server As Process
 
     Public Sub New()
-        For Each t As String In {"ORDERSHIP_LIST WHERE OL", "ORDERSHIP_DETAILS WHERE OD", "PICKING_ORDERSHIP_LIST WHERE POL", "PICKING_ORDERSHIP_DETAILS WHERE POD", "PACKING_INFO WHERE PI", "PACKING_DETAIL_RELATION WHERE PR", "NONPACK_INFO WHERE NP", "SELLER_MASTER WHERE SM"}
+        For Each t As String In {"ORDERSHIP_LIST WHERE OL", "ORDERSHIP_DETAILS WHERE OD", "PICKING_ORDERSHIP_LIST WHERE POL", "PICKING_ORDERSHIP_DETAILS WHERE POD", "PACKING_INFO WHERE PI", "PACKING_DETAIL_RELATION WHERE PR", "NONPACK_INFO WHERE NP", "SELLER_MASTER WHERE SM", "SHIP_PACKAGE_STYLE WHERE SP"}
             TestRoot.Sql(root, "DELETE FROM " & t & "_USER_CD = '" & USR & "'")
         Next
         Order(V7, "I1", "T000000001", 12, 6) : Order(V7, "I2", "T000000002", 3)
@@ -197,6 +197,26 @@ Public Class ShipTests
         f.Close()
         Assert.Contains("送信が完了しました", said)
         Assert.Equal("20261215,20261218", StoredDates(Sent("SHI", "ShipTrans.dat")))
+    End Sub
+
+    <Fact>
+    Public Sub CoopShipmentSendWritesTheTraceRecordsOfTheLinesWithPackages()
+        ' 22001：荷姿（SHIP_PACKAGE_STYLE）のある明細だけが、その C の後に荷姿の行ごとの D（荷姿・荷姿数・賞味期限・生産日・ロット）を持つ
+        StartServer()
+        UserSetting(root, USR, V7, "<CHAIN_MODE>22001</CHAIN_MODE>")
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW(), OL_DIRCT_DELV_CD = '00000001', OL_FINL_DELV_CD = '00000101', OL_FINL_DELV_GLN = '0', OL_SHIP_NOTIFI_REQ_CD = '01' WHERE OL_USER_CD = 'SHPTEST'")
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_DETAILS SET OD_GTIN = '0' WHERE OD_USER_CD = 'SHPTEST'")
+        TestRoot.Sql(root, "INSERT INTO SHIP_PACKAGE_STYLE (SP_CHAIN_CD, SP_USER_CD, SP_INDEX, SP_INDEX_CHILD, SP_LINE_NO, SP_SHIP_UNIT_PACKAGE, SP_SHIP_PACK_QUANT, SP_DELICIOUS_LIMIT, SP_PRODUCTION_DATE, SP_LOT_NUMBER) VALUES ('" & V7 & "', 'SHPTEST', 'I1', '2', '1', 'ｹｰｽ', 2, '20270110', '2026-12-10', 'L1'), ('" & V7 & "', 'SHPTEST', 'I1', '2', '2', 'ﾊﾞﾗ', 1, '20270111', '2026-12-11', 'L2')")
+        Dim f As New FrmV7ShipTrans(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Ctl(Of CheckBox)(f, "chkRpt1").Checked = False
+        Ctl(Of Button)(f, "btnTrans").PerformClick()
+        f.Close()
+        Assert.Contains("送信が完了しました", said)
+        Dim l()() As String = Sent("SHI", "ShipTrans.dat").Select(Function(s) s.Replace("""", "").Split(","c)).ToArray
+        Assert.Equal("H,A,B:T000000001,C:1,C:2,D,D,B:T000000002,C:1", String.Join(",", l.Select(Function(v) If(v(0) = "B" Or v(0) = "C", v(0) & ":" & v(1), v(0)))))
+        Assert.Equal({"0:ｹｰｽ:2.000:20270110:20261210:L1", "0:ﾊﾞﾗ:1.000:20270111:20261211:L2"}, l.Where(Function(v) v(0) = "D").Select(Function(v) String.Join(":", v.Skip(1))))
+        Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
     End Sub
 
     ' 集計表 1 伝票（取引番号 no、明細の出荷数量）
