@@ -106,13 +106,13 @@ Partial Public Class FrmNonPackPreFixation
         Me.txtColA12 = X("A", 12) : Me.txtColB12 = X("B", 12) : Me.txtColC12 = X("C", 12) : Me.txtColD12 = X("D", 12) : Me.txtColE12 = X("E", 12) : Me.txtColF12 = X("F", 12) : Me.txtColG12 = X("G", 12) : Me.txtColH12 = X("H", 12) : Me.txtColI12 = X("I", 12) : Me.txtColJ12 = X("J", 12) : Me.txtColK12 = X("K", 12)
         Me.ScrollBar = New System.Windows.Forms.VScrollBar With {.Name = "ScrollBar", .Location = New Point(28 + W * 11 + 4, 52), .Size = New Size(17, 252), .Maximum = 30, .LargeChange = 12, .Visible = False}
         g.Controls.Add(Me.ScrollBar)
-        Me.picBefore = New PictureBox With {.Name = "picBefore", .Location = New Point(616, 324), .Size = New Size(32, 16), .BorderStyle = BorderStyle.FixedSingle, .Visible = False}
+        Me.picBefore = New PictureBox With {.Name = "picBefore", .Location = New Point(616, 324), .Size = New Size(32, 16), .BorderStyle = BorderStyle.FixedSingle, .Image = IT2ScreenCtl.PageArrowImage(False), .SizeMode = PictureBoxSizeMode.StretchImage, .Visible = False}
         Me.txtPageNow = T(Me.pnlList, "txtPageNow", 656, 324, 32, True)
         Me.lblPaging = L(Me.pnlList, "lblPaging", "／", 688, 324, 16)
         Me.txtPageMax = T(Me.pnlList, "txtPageMax", 704, 324, 32, True)
         Me.txtPageNow.TextMode = 1 : Me.txtPageNow.Text = "1" : Me.txtPageMax.TextMode = 1 : Me.txtPageMax.Text = "1"
         Me.txtPageNow.Visible = False : Me.txtPageMax.Visible = False : Me.lblPaging.Visible = False
-        Me.picNext = New PictureBox With {.Name = "picNext", .Location = New Point(744, 324), .Size = New Size(32, 16), .BorderStyle = BorderStyle.FixedSingle, .Visible = False}
+        Me.picNext = New PictureBox With {.Name = "picNext", .Location = New Point(744, 324), .Size = New Size(32, 16), .BorderStyle = BorderStyle.FixedSingle, .Image = IT2ScreenCtl.PageArrowImage(True), .SizeMode = PictureBoxSizeMode.StretchImage, .Visible = False}
         Me.pnlList.Controls.AddRange(New Control() {Me.picBefore, Me.picNext})
 
         Me.ClientSize = New Size(914, 516)

@@ -145,8 +145,8 @@ Namespace IT2ScreenCtl
             lblTotal3 = Put(New Label, "lblTotal3", grpDetails, 428, 275, 88, 20)
             ctlImageList = New ImageList(components)
             oemImageList = New ImageList(components)
-            picBefore = Put(New PictureBox, "picBefore", ctlPanel, 248, 604, 24, 20)
-            picNext = Put(New PictureBox, "picNext", ctlPanel, 280, 604, 24, 20)
+            picBefore = Put(New PictureBox With {.Image = PageArrowImage(False)}, "picBefore", ctlPanel, 248, 604, 24, 20)
+            picNext = Put(New PictureBox With {.Image = PageArrowImage(True)}, "picNext", ctlPanel, 280, 604, 24, 20)
             toolbtnRec = Bar("toolbtnRec", 216)
             GcMultiRow1.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right Or AnchorStyles.Bottom
             tbbExit = New ToolBarButton("終了") : toolBtn1.Buttons.Add(tbbExit)
