@@ -352,6 +352,28 @@ Public Class OrdersTests
         Assert.Equal("300:420/1100/1620", Scalar(root, "SELECT CONCAT(OD_SHIP_AMOUNT_ORIGNL_PRICE, ':', OD_SHIP_AMOUNT_SELL_PRICE, '/', OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, '/', OL_SHIP_AMOUNT_SELL_PRICE_TOTAL) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_USER_CD = OL_USER_CD AND OD_INDEX = OL_INDEX AND OD_LINE_NO = '2' WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT1'"))
     End Sub
 
+    ' CHAIN_MODE 22001・25001 の伝票訂正は選んだ伝票を開いて訂正・保存し、一覧の行の OL_EXTRA_DATE1（訂正で写した出荷送信日）があれば送信済として開く
+    <Theory>
+    <InlineData(22001)>
+    <InlineData(25001)>
+    Public Sub ChainSlipCorrectionOpensTheChosenSlipAndSavesIt(ByVal chainMode As Integer)
+        UserSetting(root, USR, V7, "<CHAIN_MODE>" & chainMode & "</CHAIN_MODE>")
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_EXTRA_DATE1 = NOW() WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT2'")
+        Dim f As New FrmV7OrderDataCorrect(New clsShareInfo(root, V7, USR), 0)
+        f.Show()
+        Ctl(Of ComboBox)(f, "cboKeyItem1").SelectedItem = "0000000101"
+        Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1"), "Txt_Cell12", "8", 0)
+        TestRoot.Press(f, "ToolBar5", 0)
+        f.Close()
+        Assert.Contains("保存が完了しました", said)
+        Assert.Equal("13", Scalar(root, "SELECT OL_SHIP_QUANT_TOTAL FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT1'"))
+        Dim sent As New FrmV7OrderDataCorrect(New clsShareInfo(root, V7, USR), 0)
+        sent.Show()
+        Ctl(Of ComboBox)(sent, "cboKeyItem1").SelectedItem = "0000000102"
+        sent.Close()
+        Assert.Equal("該当データは出荷送信済データです", said.Last)
+    End Sub
+
     <Fact>
     Public Sub PhoneOrderEntrySavesChangesAndDeletesASlipWithItsStoresAndPackages()
         Masters()
