@@ -618,6 +618,7 @@ Partial Public Class FrmV7OrderDataCorrect
 
             '集計表データをNew
             dsPickingData = New DataSet
+            hFinlDelvStoreInfo = New Hashtable
 
             If Info.CHAIN_MODE = 24001 AndAlso DATA_MODE = DATA_MODE_STORE Then
                 Exit Sub
@@ -654,11 +655,17 @@ Partial Public Class FrmV7OrderDataCorrect
                     scr.setSingleDBData(grpStoreInfo, wHash)
                     scr.getSingleDBDataSet(dsPickingData, grpStoreInfo.ToUpper)
                     scr.setGridDBDataSet(dsPickingData, grpStoreInfo.ToUpper)
-                    ' 店別の無い明細に保存が作った店舗行（伝票の最終納品先に明細の発注数量で 1 行）は打った店別ではないので読まない。保存がその時の明細から作り直す
+                    ' 店別の無い明細に保存が作った店舗行（伝票の最終納品先に明細の発注数量で 1 行）は打った店別ではないので読まない。
+                    ' 控えておき、保存は明細が読んだ時のままならこの行を（集計表の訂正ごと）、変わっていればその時の明細から作り直す
                     If Not blnFileInputData Then
+                        Dim dtHeld As DataTable = dsPickingData.Tables(0).Clone
                         For Each drDetail As DataRow In DetailDrAry
                             Dim drStoreAry() As DataRow = Nothing
-                            If getTargetStoreInfo(drDetail, drStoreAry) AndAlso drStoreAry.Length = 1 AndAlso GetStringItem(drStoreAry(0)("POD_FINL_DELV_CD")) = GetStringItem(ListDr("OL_FINL_DELV_CD")) AndAlso GetStringItem(drStoreAry(0)("POD_FINL_DELV_NAME")) = GetStringItem(ListDr("OL_FINL_DELV_NAME")) AndAlso GetDecimalItem(drStoreAry(0)("POD_DELV_ORDER_QUANT"), 0) = GetDecimalItem(drDetail("OD_ORDER_QUANT"), 0) Then dsPickingData.Tables(0).Rows.Remove(drStoreAry(0))
+                            If getTargetStoreInfo(drDetail, drStoreAry) AndAlso drStoreAry.Length = 1 AndAlso GetStringItem(drStoreAry(0)("POD_FINL_DELV_CD")) = GetStringItem(ListDr("OL_FINL_DELV_CD")) AndAlso GetStringItem(drStoreAry(0)("POD_FINL_DELV_NAME")) = GetStringItem(ListDr("OL_FINL_DELV_NAME")) AndAlso GetDecimalItem(drStoreAry(0)("POD_DELV_ORDER_QUANT"), 0) = GetDecimalItem(drDetail("OD_ORDER_QUANT"), 0) Then
+                                dtHeld.ImportRow(drStoreAry(0))
+                                hFinlDelvStoreInfo(GetStringItem(drDetail(colLineNo))) = New Object() {dtHeld.Rows(dtHeld.Rows.Count - 1), drDetail.ItemArray}
+                                dsPickingData.Tables(0).Rows.Remove(drStoreAry(0))
+                            End If
                         Next
                     End If
 

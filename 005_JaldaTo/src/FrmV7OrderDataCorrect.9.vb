@@ -5,7 +5,8 @@ Partial Public Class FrmV7OrderDataCorrect
     Inherits System.Windows.Forms.Form
 
 #Region " 変数領域 "
-
+    ' 店別の無い明細に保存が作った店舗行（getPickingData が集計表データから除いて控える）：明細番号 → {店舗行, 読んだ時の明細の値 (ItemArray)}
+    Private hFinlDelvStoreInfo As New Hashtable
 #End Region
 
 #Region "集計表テーブル情報設定処理"
@@ -158,7 +159,8 @@ Partial Public Class FrmV7OrderDataCorrect
             '**************************************
             ' データ項目設定処理（取引明細情報）
             '**************************************
-            Call setHashDataSetting(setHash, "SAVE_NEW_DETAIL_LINK", "SAVE_STORE_INFO", dr)
+            ' 控えた店舗行（getFinlDelvStoreInfo：明細は読んだ時のまま）は集計表取引番号別数量訂正が書いた明細の出荷・欠品・金額ごと残すので、明細の値を入れ直さない
+            If drStoreInfo.Table Is dsPickingData.Tables(0) Then Call setHashDataSetting(setHash, "SAVE_NEW_DETAIL_LINK", "SAVE_STORE_INFO", dr)
 
 
             '*************************************
@@ -195,11 +197,23 @@ Partial Public Class FrmV7OrderDataCorrect
 
     ''' <summary>
     ''' 最終納品先店舗情報作成処理
-    ''' 店別情報の無い明細の店舗行（集計表データには加えない）：店舗は伝票の最終納品先、店の数量は明細の数量
+    ''' 店別情報の無い明細の店舗行（集計表データには加えない）：店舗は伝票の最終納品先、店の数量は明細の数量。
+    ''' 最終納品先も、店舗行が明細から取る値 (SAVE_NEW_DETAIL_LINK) も読んだ時のままなら、控えた店舗行（集計表取引番号別数量訂正の出荷・欠品を持つ）をそのまま使う（明細番号は振り直す）
     ''' </summary>
     ''' <param name="dr">データロウ</param>
     ''' <returns>店舗行</returns>
     Private Function getFinlDelvStoreInfo(ByVal dr As DataRow) As DataRow
+        Dim held() As Object = hFinlDelvStoreInfo(GetStringItem(dr(colLineNo)))
+        Dim linkAry() As DataRow = Nothing
+        scr.getObjectPropertyAry(linkAry, "SAVE_NEW_DETAIL_LINK", "SAVE_STORE_INFO")
+        If held IsNot Nothing AndAlso (GetStringItem(held(0)("POD_FINL_DELV_CD")) <> GetStringItem(ListDr("OL_FINL_DELV_CD")) OrElse GetStringItem(held(0)("POD_FINL_DELV_NAME")) <> GetStringItem(ListDr("OL_FINL_DELV_NAME"))) Then held = Nothing
+        For Each link As DataRow In linkAry
+            If held IsNot Nothing AndAlso Not Object.Equals(dr(scr.getObjectPropertyValue(link)), held(1)(dr.Table.Columns(scr.getObjectPropertyValue(link)).Ordinal)) Then held = Nothing
+        Next
+        If held IsNot Nothing Then
+            held(0)(scr.getExtraValue("PD_INDEX_CHILD")) = DBNull.Value
+            Return held(0)
+        End If
         Dim drStoreInfo As DataRow = dsPickingData.Tables(0).NewRow
         drStoreInfo(scr.getExtraValue("SORT_KEY")) = "1".PadLeft(GetIntegerItem(scr.getExtraValue("LINE_NO_LENGTH")), "0"c)
         drStoreInfo("POD_FINL_DELV_CD") = GetStringItem(ListDr("OL_FINL_DELV_CD"))

@@ -602,6 +602,16 @@ Public Class OrdersTests
         Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(trade, "GcMultiRow1"), "Txt_Cell17", "5")
         TestRoot.Press(trade, "toolbtnRec", 0)
         trade.Close()
+        ' 変更で発注日だけ変えて保存：明細がそのままなら店の行は訂正のまま (出荷 5・欠品 3)
+        Dim again As New FrmV7OrderDataCorrect(info, 1)
+        again.Show()
+        Ctl(Of ComboBox)(again, "cboKeyItem1").Text = "0000000500"
+        Ctl(Of ComboBox)(again, "cboKeyItem2").Text = "201:青山店"
+        TestRoot.Press(again, "ToolBar3", 0)
+        Edit(Ctl(Of TextBox)(again, "txtListCol1"), "20261216")
+        TestRoot.Press(again, "ToolBar5", 0)
+        again.Close()
+        Assert.Equal("20261216:201:8.000/5.000/3.000", Scalar(root, "SELECT CONCAT(DATE_FORMAT(OL_ORDER_DATE, '%Y%m%d'), ':', POD_FINL_DELV_CD, ':', POD_DELV_ORDER_QUANT, '/', POD_DELV_SHIP_QUANT, '/', POD_DELV_STOCKOUT_QUANT) FROM ORDERSHIP_LIST INNER JOIN PICKING_ORDERSHIP_DETAILS ON POD_USER_CD = OL_USER_CD AND POD_TRADE_NUMBER = OL_TRADE_NUMBER WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
         ' 集計表 出荷確定で両方を確定：出荷伝票の明細は集計表の出荷数量 × 原単価 100
         Dim fix As New FrmV7PickShipmentFixation(info)
         fix.Show()
