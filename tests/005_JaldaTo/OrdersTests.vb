@@ -544,9 +544,13 @@ Public Class OrdersTests
         Assert.Equal("00001:4901000000011/201,00002:4901000000011/202,00003:4901000000028/201,00004:4901000000011/203", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(POD_INDEX_CHILD, ':', POD_ORDER_ITEM_CD, '/', POD_FINL_DELV_CD) ORDER BY POD_INDEX_CHILD, POD_FINL_DELV_CD) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'"))
     End Sub
 
-    <Fact>
-    Public Sub V7PhoneOrderLineWithoutStoresGoesToTheSlipsFinalStoreThroughThePickFlow()
+    <Theory>
+    <InlineData(0)>
+    <InlineData(22001)>
+    Public Sub V7PhoneOrderLineWithoutStoresGoesToTheSlipsFinalStoreThroughThePickFlow(ByVal chainMode As Integer)
         Masters()
+        ' CHAIN_MODE 22001 の電話受注は明細を TEL_DATA_GRID で出し、伝票の 22001 の列（OL_EXTRA_DATE1 など）を読む
+        UserSetting(root, USR, V7, "<CHAIN_MODE>" & chainMode & "</CHAIN_MODE>")
         Dim info As New clsShareInfo(root, V7, USR)
         ' 0000000500 は店別の無い 1 行（最終納品先 201）、0000000501 は 1 行目が店別 201 の 4、2 行目が店別なしの 2（最終納品先 202）。出荷数量は発注どおり
         Dim f As New FrmV7OrderDataCorrect(info, 1)
