@@ -358,7 +358,7 @@ Public Class OrdersTests
     <InlineData(25001)>
     Public Sub ChainSlipCorrectionOpensTheChosenSlipAndSavesIt(ByVal chainMode As Integer)
         UserSetting(root, USR, V7, "<CHAIN_MODE>" & chainMode & "</CHAIN_MODE>")
-        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_EXTRA_DATE1 = NOW() WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT2'")
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_EXTRA_DATE1 = NOW(), OL_MAJOR_CATEG = '0101' WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT2'")
         Dim f As New FrmV7OrderDataCorrect(New clsShareInfo(root, V7, USR), 0)
         f.Show()
         Ctl(Of ComboBox)(f, "cboKeyItem1").SelectedItem = "0000000101"
@@ -370,8 +370,31 @@ Public Class OrdersTests
         Dim sent As New FrmV7OrderDataCorrect(New clsShareInfo(root, V7, USR), 0)
         sent.Show()
         Ctl(Of ComboBox)(sent, "cboKeyItem1").SelectedItem = "0000000102"
-        sent.Close()
         Assert.Equal("該当データは出荷送信済データです", said.Last)
+        ' 送信済の伝票の削除（「削除を実行しますか？」に「はい」）は伝票を消し、その履歴を書く（削除ボタンは電話受注入力の画面が出す。保存の処理は同じなのでここでは ToolBar4 を直に押す）
+        TestRoot.Press(sent, "ToolBar4", 0)
+        TestRoot.Press(sent, "ToolBar5", 0)
+        sent.Close()
+        Assert.Contains("削除が完了しました", said)
+        Assert.Equal("0", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT2'"))
+    End Sub
+
+    ' 出荷確定済の伝票を伝票訂正で直し、確定解除の問いに「はい」と答えると確定を解いて保存する（22001 の送信済は未送信に戻り、送信日は OL_EXTRA_DATE1 に残る）
+    <Theory>
+    <InlineData(0, "出荷確定解除を行い、変更を保存しますか？")>
+    <InlineData(22001, "出荷確定解除及び出荷未送信の状態に戻す必要があります")>
+    Public Sub SlipCorrectionOfAFixedSlipReleasesTheFixOnSave(ByVal chainMode As Integer, ByVal asked As String)
+        If chainMode <> 0 Then UserSetting(root, USR, V7, "<CHAIN_MODE>" & chainMode & "</CHAIN_MODE>")
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = '2026-12-16 09:00:00'" & If(chainMode = 0, "", ", OL_SHIPTRANS_DATE = '2026-12-16 10:00:00'") & " WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT1'")
+        Dim f As New FrmV7OrderDataCorrect(New clsShareInfo(root, V7, USR), 0)
+        f.Show()
+        Ctl(Of ComboBox)(f, "cboKeyItem1").SelectedItem = "0000000101"
+        Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1"), "Txt_Cell12", "8", 0)
+        TestRoot.Press(f, "ToolBar5", 0)
+        f.Close()
+        Assert.Contains(said, Function(m) m.Contains(asked))
+        Assert.Contains("保存が完了しました", said)
+        Assert.Equal("13/-/-/" & If(chainMode = 0, "-", "2026-12-16 10:00:00"), Scalar(root, "SELECT CONCAT_WS('/', OL_SHIP_QUANT_TOTAL, COALESCE(OL_FIX_DATE, '-'), COALESCE(OL_SHIPTRANS_DATE, '-'), COALESCE(OL_EXTRA_DATE1, '-')) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT1'"))
     End Sub
 
     <Fact>
