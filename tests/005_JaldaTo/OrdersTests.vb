@@ -397,6 +397,31 @@ Public Class OrdersTests
         Assert.Equal("13/-/-/" & If(chainMode = 0, "-", "2026-12-16 10:00:00"), Scalar(root, "SELECT CONCAT_WS('/', OL_SHIP_QUANT_TOTAL, COALESCE(OL_FIX_DATE, '-'), COALESCE(OL_SHIPTRANS_DATE, '-'), COALESCE(OL_EXTRA_DATE1, '-')) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT1'"))
     End Sub
 
+    ' 電話受注入力で打った伝票が出荷確定済（集計表も確定済）のとき、変更して確定解除の問いに「はい」と答えると伝票も集計表も確定を解いて保存する
+    <Fact>
+    Public Sub PhoneOrderChangeOfAFixedSlipReleasesTheFixOnSave()
+        Masters()
+        Dim f As New FrmV7OrderDataCorrect(New clsShareInfo(root, V7, USR), 1)
+        f.Show()
+        Ctl(Of ComboBox)(f, "cboKeyItem2").Text = "201:青山店"
+        TestRoot.Press(f, "ToolBar1", 0)
+        Edit(Ctl(Of TextBox)(f, "txtListCol1"), "20261215")
+        Edit(Ctl(Of TextBox)(f, "txtListCol2"), "20261218")
+        Edit(Ctl(Of TextBox)(f, "txtListCol6"), "青山店")
+        Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1"), "Cbo_Cell1", "4901000000011")
+        Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1"), "Txt_Cell6", "6")
+        TestRoot.Press(f, "ToolBar5", 0)
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = '2026-12-16 09:00:00' WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'; UPDATE PICKING_ORDERSHIP_LIST SET POL_FIX_DATE = '2026-12-16 09:00:00' WHERE POL_USER_CD = 'ORDTEST' AND POL_TRADE_NUMBER = '0000000500'")
+        Ctl(Of ComboBox)(f, "cboKeyItem1").Text = "0000000500"
+        Ctl(Of ComboBox)(f, "cboKeyItem2").Text = "201:青山店"
+        TestRoot.Press(f, "ToolBar3", 0)
+        Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1"), "Txt_Cell12", "5")
+        TestRoot.Press(f, "ToolBar5", 0)
+        f.Close()
+        Assert.Contains("出荷確定済データの変更を行うには、出荷確定解除を行なう必要があります" & vbCrLf & "出荷確定解除を行い、変更を保存しますか？", said)
+        Assert.Equal("5/-/-:-", Scalar(root, "SELECT CONCAT(CONCAT_WS('/', OL_SHIP_QUANT_TOTAL, COALESCE(OL_FIX_DATE, '-'), COALESCE(OL_SHIPTRANS_DATE, '-')), ':', (SELECT COALESCE(MAX(POL_FIX_DATE), '-') FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST' AND POL_TRADE_NUMBER = '0000000500')) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
+    End Sub
+
     <Fact>
     Public Sub PhoneOrderEntrySavesChangesAndDeletesASlipWithItsStoresAndPackages()
         Masters()
