@@ -422,6 +422,39 @@ Public Class OrdersTests
         Assert.Equal("5/-/-:-", Scalar(root, "SELECT CONCAT(CONCAT_WS('/', OL_SHIP_QUANT_TOTAL, COALESCE(OL_FIX_DATE, '-'), COALESCE(OL_SHIPTRANS_DATE, '-')), ':', (SELECT COALESCE(MAX(POL_FIX_DATE), '-') FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST' AND POL_TRADE_NUMBER = '0000000500')) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
     End Sub
 
+    ' 25001 の電話受注の変更は税率を項目30で打ち、画面自身の範囲チェックを通して OL_TAX_RATE に保存する（25001 の新規は画面定義が隠す項目3 が止めるので伝票は CHAIN_MODE 0 で打ち、部門コード OL_MAJOR_CATEG の 4 桁チェックは箱が無いので SQL で置く）
+    <Fact>
+    Public Sub PhoneOrderChangeUnder25001SavesTheTypedTaxRate()
+        Masters()
+        Dim f As New FrmV7OrderDataCorrect(New clsShareInfo(root, V7, USR), 1)
+        f.Show()
+        Ctl(Of ComboBox)(f, "cboKeyItem2").Text = "201:青山店"
+        TestRoot.Press(f, "ToolBar1", 0)
+        Edit(Ctl(Of TextBox)(f, "txtListCol1"), "20261215")
+        Edit(Ctl(Of TextBox)(f, "txtListCol2"), "20261218")
+        Edit(Ctl(Of TextBox)(f, "txtListCol6"), "青山店")
+        Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1"), "Cbo_Cell1", "4901000000011")
+        Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1"), "Txt_Cell6", "6")
+        TestRoot.Press(f, "ToolBar5", 0)
+        f.Close()
+        UserSetting(root, USR, V7, "<CHAIN_MODE>25001</CHAIN_MODE>")
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_MAJOR_CATEG = '0101' WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'")
+        Dim g As New FrmV7OrderDataCorrect(New clsShareInfo(root, V7, USR), 1)
+        g.Show()
+        Ctl(Of ComboBox)(g, "cboKeyItem1").Text = "0000000500"
+        Ctl(Of ComboBox)(g, "cboKeyItem2").Text = "201:青山店"
+        TestRoot.Press(g, "ToolBar3", 0)
+        Assert.Equal("税率:False", Ctl(Of Label)(g, "lblListCol30").Text & ":" & Ctl(Of TextBox)(g, "txtListCol10").Visible)
+        Edit(Ctl(Of TextBox)(g, "txtListCol30"), "100")
+        TestRoot.Press(g, "ToolBar5", 0)
+        Assert.Equal("「税率」は0～99.9の間で設定してください。", said.Last)
+        Edit(Ctl(Of TextBox)(g, "txtListCol30"), "8")
+        TestRoot.Press(g, "ToolBar5", 0)
+        g.Close()
+        Assert.Equal("保存が完了しました", said.Last)
+        Assert.Equal("8.000", Scalar(root, "SELECT OL_TAX_RATE FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
+    End Sub
+
     <Fact>
     Public Sub PhoneOrderEntrySavesChangesAndDeletesASlipWithItsStoresAndPackages()
         Masters()
