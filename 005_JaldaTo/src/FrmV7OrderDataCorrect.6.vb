@@ -231,7 +231,7 @@ Partial Public Class FrmV7OrderDataCorrect
             ' For chains 26001 and 25001 the tax rate is rewritten from ListDr after the list
             ' display, so the stored rate is what is shown.
             ' 25001・26001 の電話受注は税率を項目30で表示・入力チェック・保存するので、画面定義が隠していても出し、同じ列の項目10を隠す
-            If scrMode = 1 AndAlso (Info.CHAIN_MODE = Info.CHAIN_CODE_25001 OrElse Info.CHAIN_MODE = Info.CHAIN_CODE_26001) Then lblListCol30.Text = "税率" : lblListCol30.Visible = True : txtListCol30.Visible = True : lblListCol10.Visible = False : txtListCol10.Visible = False
+            If scrMode = 1 AndAlso (Info.CHAIN_MODE = Info.CHAIN_CODE_25001 OrElse Info.CHAIN_MODE = Info.CHAIN_CODE_26001) Then lblListCol30.Visible = True : txtListCol30.Visible = True : lblListCol10.Visible = False : txtListCol10.Visible = False
             If Info.CHAIN_MODE = Info.CHAIN_CODE_26001 AndAlso scrMode = 1 Then
                 '消費税率を表示に戻す
                 txtListCol30.Text = ListDr("OL_TAX_RATE").ToString
