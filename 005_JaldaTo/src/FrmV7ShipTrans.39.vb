@@ -351,6 +351,8 @@ Partial Public Class FrmV7ShipTrans
             If ErrFlg Then
                 ' The file is written only when at least one error was found. It uses
                 ' Shift_JIS, and messages appear in the row order of OutDs.
+                'フォルダがなければ作成する必要あり
+                If Not Directory.Exists(Path.GetDirectoryName(FileOut)) Then Directory.CreateDirectory(Path.GetDirectoryName(FileOut))
                 writer = New StreamWriter(FileOut, False, System.Text.Encoding.GetEncoding("Shift_JIS"))
                 writer.AutoFlush = True
                 writer.WriteLine("--------------------------------------------------------------------------------------------------------------------------------------")

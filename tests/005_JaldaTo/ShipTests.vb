@@ -219,6 +219,38 @@ Public Class ShipTests
         Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
     End Sub
 
+    <Theory>
+    <InlineData(14003)>
+    <InlineData(18001)>
+    Public Sub ReceivedSlipsAreSentAsOnlineOrders(ByVal chainMode As Integer)
+        ' 受信した伝票は制作元区分 0（オンライン受注データ）：14003 の出荷データチェックも 18001 の税区分・税率チェックも、陳列場所コードや税率を求めない
+        Receive()
+        UserSetting(root, USR, V7, "<CHAIN_MODE>" & chainMode & "</CHAIN_MODE>")
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW() WHERE OL_USER_CD = 'SHPTEST' AND OL_TRADE_NUMBER IN ('7101', '7102')")
+        Dim f As New FrmV7ShipTrans(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Ctl(Of CheckBox)(f, "chkRpt1").Checked = False
+        If chainMode = 18001 Then Ctl(Of ComboBox)(f, "cboWhere2").SelectedIndex = Ctl(Of ComboBox)(f, "cboWhere2").Items.Count - 1
+        Ctl(Of Button)(f, "btnTrans").PerformClick()
+        Assert.Contains("送信が完了しました", said)
+        Assert.Equal("7101,7102", Scalar(root, "SELECT GROUP_CONCAT(OL_TRADE_NUMBER ORDER BY OL_TRADE_NUMBER) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
+        ' 電話受注入力の伝票（制作元区分 1）は税区分・税率や陳列場所コードを求められ、欠けば送らない。14003 はエラーの一覧をデスクトップ（無ければ作る）に書く
+        Dim desk As String = Path.Combine(root, "desk")
+        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", desk)
+        answer.Expected.Add("出荷データに項目エラーが存在します")
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW(), OL_MAKING_ORIGIN = '1' WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1'")
+        Ctl(Of Button)(f, "btnTrans").PerformClick()
+        f.Close()
+        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", Nothing)
+        If chainMode = 14003 Then
+            Assert.StartsWith("出荷データに項目エラーが存在します", said.Last)
+            Assert.Contains("[電話受注入力データ]　 取引番号[T000000001] [陳列場所コード]には4桁以上で値を設定してください。", File.ReadAllText(Directory.GetFiles(desk).Single, Encoding.GetEncoding("shift_jis")))
+        Else
+            Assert.StartsWith("出荷管理番号[]の[税区分][税率]が未設定です。", said.Last)
+        End If
+        Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
+    End Sub
+
     ' 集計表 1 伝票（取引番号 no、明細の出荷数量）
     Private Sub Pick(ByVal idx As String, ByVal no As String, ByVal ParamArray ships() As Integer)
         TestRoot.Sql(root, String.Format("INSERT INTO PICKING_ORDERSHIP_LIST (POL_CHAIN_CD, POL_USER_CD, POL_INDEX, POL_TRADE_NUMBER, POL_DIRCT_DELV_CD, POL_DIRCT_DELV_DATE, POL_FINL_DELV_DATE, POL_SHIP_QUANT_TOTAL) VALUES ('{0}', '{1}', '{2}', '{3}', '0001', '2026-12-18', '2026-12-18', {4})", V7, USR, idx, no, ships.Sum()))

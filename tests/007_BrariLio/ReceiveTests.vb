@@ -102,8 +102,8 @@ Public Class ReceiveTests
         Assert.Equal(2, shown)
         Assert.Equal(2, recv.commInfo.RESULT(0).INPUT_P_COUNT)
         Assert.Equal(3, recv.commInfo.RESULT(0).INPUT_C_COUNT)
-        ' 今回の受信分は受信開始日時の登録日時（受信画面の帳票はこれで絞る）と受信のデータ区分を持つ
-        Assert.Equal(3L, Count("SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'RCVTEST' AND OL_CHAIN_CD = '" & V7 & "' AND OL_DATA_KIND = '0' AND OL_ADD_DATE = '" & recv.commInfo.R_PROC_START_DATE & "'"))
+        ' 今回の受信分は受信開始日時の登録日時（受信画面の帳票はこれで絞る）と制作元区分 0（オンライン受注データ）を持つ
+        Assert.Equal(3L, Count("SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'RCVTEST' AND OL_CHAIN_CD = '" & V7 & "' AND OL_MAKING_ORIGIN = '0' AND OL_ADD_DATE = '" & recv.commInfo.R_PROC_START_DATE & "'"))
         Assert.Equal(2L, Count("SELECT COUNT(*) FROM ORDERSHIP_DETAILS d JOIN ORDERSHIP_LIST l ON l.OL_INDEX = d.OD_INDEX WHERE l.OL_TRADE_NUMBER = '1001' AND d.OD_USER_CD = 'RCVTEST'"))
         Assert.True(File.Exists(Path.Combine(root, "wk", "data", "Backup", "ORD_B.csv")))
         Assert.False(File.Exists(Path.Combine(root, "xml", "CHECK_POINT.xml")))
