@@ -395,6 +395,7 @@ Public Class FrmShipmentFixation
             Dim ctl As Control 'イベントをセット/開放すべきコントロールを示す作業用変数
             For Each ctl In grpList.Controls
                 If ctl.Name.ToString.IndexOf("chkColA") >= 0 Then
+                    RemoveHandler DirectCast(ctl, CheckBox).CheckedChanged, AddressOf chkColA_CheckedChanged '二重に付けない
                     AddHandler DirectCast(ctl, CheckBox).CheckedChanged, AddressOf chkColA_CheckedChanged
                 End If
             Next
@@ -419,6 +420,8 @@ Public Class FrmShipmentFixation
 
     Public Overrides Sub setListShow(ByVal TopDataRowNo As Integer)
         Try
+            '再表示（検索・ページ移動・絞込）でチェックを付け外しする間は、CheckBox操作イベントを外す
+            setHandleOff()
             ListRowNo = TopDataRowNo
 
             '取得したデータを一覧へ表示する
@@ -436,6 +439,7 @@ Public Class FrmShipmentFixation
         Catch ex As Exception
             MsgBox("画面の作成に失敗しました" & vbCrLf & ex.Message & vbCrLf & ex.StackTrace, MsgBoxStyle.Exclamation, Me.Text)
         End Try
+        setHandleOn()
     End Sub
 
 #End Region

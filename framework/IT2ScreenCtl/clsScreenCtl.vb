@@ -697,7 +697,8 @@ Namespace IT2ScreenCtl
         Private Sub setCtlValue(ByVal c As Object, ByVal v As Object)
             Dim s As String = If(v Is Nothing OrElse IsDBNull(v), String.Empty, CStr(v))
             If TypeOf c Is CheckBox Then
-                CType(c, CheckBox).Checked = (s = "1" OrElse s.ToUpper = "TRUE")
+                '日時の列（出荷確定日時など）は、日時があればチェック付き
+                CType(c, CheckBox).Checked = (s = "1" OrElse s.ToUpper = "TRUE" OrElse TypeOf v Is Date)
             ElseIf TypeOf c Is ComboBox Then
                 Dim cb As ComboBox = CType(c, ComboBox)
                 Dim idx As Integer = -1

@@ -474,30 +474,58 @@ Public Class ShipTests
     End Sub
 
     <Fact>
-    Public Sub V6ShipmentFixFixesTwoSlipsAndReleasesOne()
-        Order(V6, "J1", "T000000005", 4) : Order(V6, "J2", "T000000006", 2)
+    Public Sub V6ShipmentFixActsOnTheTicksOfEveryPage()
+        ' 18 伝票で 2 ページ（J01..J15 と J16..J18）
+        For i As Integer = 1 To 18
+            Order(V6, "J" & i.ToString("00"), "T0000001" & i.ToString("00"), 4)
+        Next
         Dim f As New FrmShipmentFixation(New clsShareInfo(root, V6, USR))
         f.Show()
+        Dim chk1 As CheckBox = Ctl(Of CheckBox)(f, "chkColA1")
+        Dim page As Action(Of String) = Sub(arrow) TestRoot.Fire(Ctl(Of PictureBox)(f, arrow), "OnClick", EventArgs.Empty)
+        Dim search As Action(Of String) = Sub(view)
+                                              Ctl(Of RadioButton)(f, view).Checked = True
+                                              Ctl(Of Button)(f, "btnSearch").PerformClick()
+                                          End Sub
+        Dim fixedOnes As Func(Of String) = Function() Scalar(root, "SELECT GROUP_CONCAT(OL_INDEX ORDER BY OL_INDEX) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_CHAIN_CD = '" & V6 & "' AND OL_FIX_DATE IS NOT NULL")
         '見える列に見出しの無いもの（開いたとき、表示したとき）
         Dim headless As Func(Of String) = Function() String.Join("", "ABCDEFGHIJK".Where(Function(x) Ctl(Of TextBox)(f, "txtCol" & x & "1").Visible AndAlso Ctl(Of Label)(f, "lblCol" & x).Text = ""))
         Dim heads As New List(Of String) From {headless()}
-        Ctl(Of Button)(f, "btnSearch").PerformClick()
+        search("rdbNoFix")
         heads.Add(headless())
         Assert.Equal({"", ""}, heads.ToArray)
-        Ctl(Of CheckBox)(f, "chkColA1").Checked = True
-        Ctl(Of CheckBox)(f, "chkColA2").Checked = True
+        ' 未確定：1 ページ目の J01 と 2 ページ目の J16 に付けたチェックは、ページを行き来しても残り、その 2 伝票を確定する
+        chk1.Checked = True
+        page("picNext")
+        chk1.Checked = True
+        page("picBefore")
+        Assert.True(chk1.Checked, "J01")
+        page("picNext")
+        Assert.True(chk1.Checked, "J16")
         TestRoot.Press(f, "ctlToolBer", 0)
-        Assert.Equal("J1,J2", Scalar(root, "SELECT GROUP_CONCAT(OL_INDEX ORDER BY OL_INDEX) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
-        ' 確定済の一覧では確定した伝票がチェック付き：外したものを解除する
-        Ctl(Of RadioButton)(f, "rdbFixed").Checked = True
-        Ctl(Of Button)(f, "btnSearch").PerformClick()
-        Assert.True(Ctl(Of CheckBox)(f, "chkColA1").Checked AndAlso Ctl(Of CheckBox)(f, "chkColA2").Checked)
-        Ctl(Of CheckBox)(f, "chkColA2").Checked = False
+        Assert.Equal("J01,J16", fixedOnes())
+        ' 全選択して次のページへ：残りの伝票がみな確定される
+        search("rdbNoFix")
+        TestRoot.Press(f, "ctlToolBer2", 0)
+        page("picNext")
+        Assert.True(chk1.Checked, "J18")
+        TestRoot.Press(f, "ctlToolBer", 0)
+        Assert.Equal(18, fixedOnes().Split(","c).Length)
+        ' 確定済：2 ページ目で J16 を外し、行き来しても J01 は付いたまま。解除は J16 だけ
+        search("rdbFixed")
+        page("picNext")
+        chk1.Checked = False
+        page("picBefore")
+        page("picNext")
+        Assert.False(chk1.Checked, "J16")
+        page("picBefore")
+        Assert.True(chk1.Checked, "J01")
         TestRoot.Press(f, "ctlToolBer", 1)
         Assert.False(f.IsDisposed)
         f.Close()
-        Assert.Equal({"確定しました", "確定解除しました"}, said.ToArray)
-        Assert.Equal("J1", Scalar(root, "SELECT GROUP_CONCAT(OL_INDEX) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
+        Assert.Equal({"確定しました", "確定しました", "確定解除しました"}, said.ToArray)
+        Assert.DoesNotContain("J16", fixedOnes())
+        Assert.Equal(17, fixedOnes().Split(","c).Length)
     End Sub
 
     <Fact>
