@@ -1005,6 +1005,10 @@ Public Class OrdersTests
         ' 行の 詳細 は見えている（その真ん中をクリックすると、取引番号の欄でなくボタンに当たる）
         Dim detail As Button = Ctl(Of Button)(f, "btnColA1")
         Assert.Same(detail, detail.Parent.GetChildAtPoint(New Point(detail.Left + detail.Width \ 2, detail.Top + detail.Height \ 2)))
+        ' 取引番号はボタンの左に全部見え、ボタンの 詳細 も幅に収まる
+        Dim no As TextBox = Ctl(Of TextBox)(f, "txtColA1")
+        Assert.InRange(TextRenderer.MeasureText(no.Text, no.Font).Width, 1, detail.Left - no.Left)
+        Assert.InRange(TextRenderer.MeasureText(detail.Text, detail.Font).Width, 1, detail.Width)
         detail.PerformClick()
         f.Close()
         Assert.Equal({"8.000/True", "500"}, opened.ToArray)
