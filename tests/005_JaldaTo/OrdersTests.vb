@@ -313,8 +313,14 @@ Public Class OrdersTests
         TestRoot.Sql(root, "INSERT INTO AUTO_TRADENUMBER (AT_CHAIN_CD, AT_USER_CD, AT_NXT_TRADENUM, AT_MIN_NUM, AT_MAX_NUM, AT_FORMAT) VALUES ('" & V7 & "', 'ORDTEST', 500, 1, 9999999999, '0000000000')")
     End Sub
 
-    <Fact>
-    Public Sub SlipCorrectionRecalculatesTheTotalsAndRefusesAnUnknownSlip()
+    ' CHAIN_MODE 24001 の伝票訂正は伝票の経路（OL_ROUTE_CD 02 はセンター、他は店別）の一覧と保存の項目で開く
+    <Theory>
+    <InlineData(0, "")>
+    <InlineData(24001, "")>
+    <InlineData(24001, "02")>
+    Public Sub SlipCorrectionRecalculatesTheTotalsAndRefusesAnUnknownSlip(ByVal chainMode As Integer, ByVal route As String)
+        If chainMode <> 0 Then UserSetting(root, USR, V7, "<CHAIN_MODE>" & chainMode & "</CHAIN_MODE>")
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_ROUTE_CD = '" & route & "' WHERE OL_USER_CD = 'ORDTEST'")
         Dim f As New FrmV7OrderDataCorrect(New clsShareInfo(root, V7, USR), 0)
         f.Show()
         ' 伝票訂正は伝票番号を一覧から選んで開く（変更ボタンは出ない）。一覧を作った後に消された伝票は断る
