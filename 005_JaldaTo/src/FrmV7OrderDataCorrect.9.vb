@@ -39,8 +39,8 @@ Partial Public Class FrmV7OrderDataCorrect
             ' 追加日時情報設定処理
             Call setHashTable(setHash, scr.getExtraValue("P_ADD_DATE"), strDateNow)
 
-            ' データ項目設定処理（取引情報）
-            Call setHashDataSetting(setHash, "SAVE_NEW_LIST_LINK", "SAVE_PIK_LIST", ListDr)
+            ' データ項目設定処理（取引情報）：出荷の合計は集計表に載る明細の合計
+            Call setHashDataSetting(setHash, "SAVE_NEW_LIST_LINK", "SAVE_PIK_LIST", getPickingTotalListDr())
 
             ' 固定値項目設定処理
             Call setHashFixDataSetting(setHash, "SAVE_NEW_FIX", "SAVE_PIK_LIST")
@@ -225,6 +225,46 @@ Partial Public Class FrmV7OrderDataCorrect
         drStoreInfo("POD_DELV_STOCKOUT_QUANT") = dr("OD_STOCKOUT_QUANT")
         drStoreInfo("POD_DELV_STOCKOUT_UNIT_QUANT") = dr("OD_STOCKOUT_UNIT_QUANT")
         Return drStoreInfo
+    End Function
+
+    ''' <summary>
+    ''' 集計表取引情報の行：伝票の行の写しで、合計は集計表に載る明細の値で出す（伝票の合計と同じ AutoCalcTotalProc）。
+    ''' 控えた店舗行を使う明細 (getFinlDelvStoreInfo) は、その行が持つ明細の値（集計表取引番号別数量訂正の出荷・欠品・金額）で数える。そのような明細が無ければ伝票の行
+    ''' </summary>
+    ''' <returns>集計表取引情報に写す行</returns>
+    Private Function getPickingTotalListDr() As DataRow
+        If hFinlDelvStoreInfo.Count = 0 OrElse dsPickingData.Tables.Count = 0 Then Return ListDr
+        Dim linkAry() As DataRow = Nothing
+        scr.getObjectPropertyAry(linkAry, "SAVE_NEW_DETAIL_LINK", "SAVE_STORE_INFO")
+        Dim dtList As DataTable = ListDr.Table.Clone
+        dtList.ImportRow(ListDr)
+        Dim dtDetail As DataTable = Nothing
+        Dim blnHeld As Boolean = False
+        For Each dr As DataRow In DetailDrAry
+            If dtDetail Is Nothing Then dtDetail = dr.Table.Clone
+            dtDetail.ImportRow(dr)
+            Dim drStoreInfoAry() As DataRow = Nothing
+            If getTargetStoreInfo(dr, drStoreInfoAry) Then Continue For
+            Dim drStoreInfo As DataRow = getFinlDelvStoreInfo(dr)
+            If drStoreInfo.Table Is dsPickingData.Tables(0) Then Continue For
+            For Each link As DataRow In linkAry
+                dtDetail.Rows(dtDetail.Rows.Count - 1)(scr.getObjectPropertyValue(link)) = drStoreInfo(scr.getObjectPropertyName(link))
+            Next
+            blnHeld = True
+        Next
+        If Not blnHeld Then Return ListDr
+        Dim drList As DataRow = ListDr
+        Dim drDetailAry() As DataRow = DetailDrAry
+        Try
+            ListDr = dtList.Rows(0)
+            DetailDrAry = dtDetail.Select()
+            Call AutoCalcTotalProc()
+        Finally
+            ListDr = drList
+            DetailDrAry = drDetailAry
+            Call AutoCalcTotalProc()
+        End Try
+        Return dtList.Rows(0)
     End Function
 
 #End Region

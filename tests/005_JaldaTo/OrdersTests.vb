@@ -719,6 +719,8 @@ Public Class OrdersTests
         TestRoot.Press(again, "ToolBar5", 0)
         again.Close()
         Assert.Equal("20261216:201:8.000/5.000/3.000", Scalar(root, "SELECT CONCAT(DATE_FORMAT(OL_ORDER_DATE, '%Y%m%d'), ':', POD_FINL_DELV_CD, ':', POD_DELV_ORDER_QUANT, '/', POD_DELV_SHIP_QUANT, '/', POD_DELV_STOCKOUT_QUANT) FROM ORDERSHIP_LIST INNER JOIN PICKING_ORDERSHIP_DETAILS ON POD_USER_CD = OL_USER_CD AND POD_TRADE_NUMBER = OL_TRADE_NUMBER WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
+        ' 集計表の合計（集計表一覧・集計表出荷送信の B）も訂正の明細の合計（出荷 5・単位 3・原価 500）、店の行を作った 0000000501 は伝票の明細の合計
+        Assert.Equal("0000000500:5/3/500,0000000501:6/3/600", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(POL_TRADE_NUMBER, ':', CONCAT_WS('/', POL_SHIP_QUANT_TOTAL, POL_SHIP_UNITQUANT_TOTAL, POL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL)) ORDER BY POL_TRADE_NUMBER) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST'"))
         ' 集計表 出荷確定で両方を確定：出荷伝票の明細は集計表の出荷数量 × 原単価 100
         Dim fix As New FrmV7PickShipmentFixation(info)
         fix.Show()
