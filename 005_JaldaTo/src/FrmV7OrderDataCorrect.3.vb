@@ -77,6 +77,8 @@ Partial Public Class FrmV7OrderDataCorrect
         Try
             '変更があるためここからー
 
+            ' 25001・26001 の電話受注はキー項目が伝票番号・発注者・直接納品先（新規・自動採番のマスタチェックが読む項目2・3）の画面定義
+            If scrMode = 1 AndAlso (Info.CHAIN_MODE = Info.CHAIN_CODE_25001 OrElse Info.CHAIN_MODE = Info.CHAIN_CODE_26001) Then DISPLAY_ID = "DISP_FrmV7OrderDataCorrectTelephone25001"
             '画面制御クラス生成
             scr = New IT2ScreenCtl.clsScreenCtl(Info.DBECTL, Info.CHAIN_CODE, Info.USER_CODE)
 
@@ -101,6 +103,7 @@ Partial Public Class FrmV7OrderDataCorrect
                     ' XML replaces the one loaded above.
                     DISPLAY_ID = "DISP_FrmV7OrderDataCorrectTelephone"
                     scrMode = 1
+                    If Info.CHAIN_MODE = Info.CHAIN_CODE_25001 OrElse Info.CHAIN_MODE = Info.CHAIN_CODE_26001 Then DISPLAY_ID = "DISP_FrmV7OrderDataCorrectTelephone25001"
 
                     '画面制御クラス生成
                     scr = New IT2ScreenCtl.clsScreenCtl(Info.DBECTL, Info.CHAIN_CODE, Info.USER_CODE)

@@ -422,37 +422,76 @@ Public Class OrdersTests
         Assert.Equal("5/-/-:-", Scalar(root, "SELECT CONCAT(CONCAT_WS('/', OL_SHIP_QUANT_TOTAL, COALESCE(OL_FIX_DATE, '-'), COALESCE(OL_SHIPTRANS_DATE, '-')), ':', (SELECT COALESCE(MAX(POL_FIX_DATE), '-') FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST' AND POL_TRADE_NUMBER = '0000000500')) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
     End Sub
 
-    ' 25001 の電話受注の変更は税率を項目30で打ち、画面自身の範囲チェックを通して OL_TAX_RATE に保存する（25001 の新規は画面定義が隠す項目3 が止めるので伝票は CHAIN_MODE 0 で打ち、部門コード OL_MAJOR_CATEG の 4 桁チェックは箱が無いので SQL で置く）
+    ' 25001・26001 の電話受注: 新規は発注者・直接納品先のキー項目をマスタで調べ、部門コード（25001）と項目30の税率を画面で打って保存する。変更も同じキーで開く
     <Fact>
-    Public Sub PhoneOrderChangeUnder25001SavesTheTypedTaxRate()
+    Public Sub PhoneOrderUnder25001And26001IsTypedWithTheBuyerAndStoreKeysItsChecksRead()
         Masters()
+        ' 発注者マスタ（発注者マスタメンテが書く形: 発注者コード・GLN ごとの名称・カナ）
+        File.WriteAllText(Path.Combine(root, "xml", V7, "GN_BuyerManage.xml"), "<GENERAL_XML>" & String.Join("", {"BUYER_CD:0001", "BUYER_NAME:本部", "BUYER_KANA:ﾎﾝﾌﾞ"}.Select(Function(k) "<DATA><KEY1>" & k.Split(":"c)(0) & "</KEY1><KEY2>0001</KEY2><KEY3>4500000000099</KEY3><VALUE>" & k.Split(":"c)(1) & "</VALUE></DATA>")) & "</GENERAL_XML>")
+        UserSetting(root, USR, V7, "<CHAIN_MODE>25001</CHAIN_MODE>")
         Dim f As New FrmV7OrderDataCorrect(New clsShareInfo(root, V7, USR), 1)
         f.Show()
-        Ctl(Of ComboBox)(f, "cboKeyItem2").Text = "201:青山店"
-        TestRoot.Press(f, "ToolBar1", 0)
+        ' キー項目2は発注者マスタの発注者、3は納品先マスタの直接納品先（新規・自動採番のマスタチェックが読む項目）
+        Assert.Equal("発注者:True:True/直接納品先:True:True", String.Join("/", {"2:0001:本部", "3:201:青山店"}.Select(Function(k) Ctl(Of Label)(f, "lblKeyItem" & k(0)).Text & ":" & Ctl(Of ComboBox)(f, "cboKeyItem" & k(0)).Visible & ":" & Ctl(Of ComboBox)(f, "cboKeyItem" & k(0)).Items.Contains(k.Substring(2)))))
+        Ctl(Of ComboBox)(f, "cboKeyItem2").Text = "0001:本部"
+        Ctl(Of ComboBox)(f, "cboKeyItem1").Text = "0000000700"
+        Ctl(Of ComboBox)(f, "cboKeyItem3").Text = "999"
+        TestRoot.Press(f, "ToolBar2", 0)
+        Assert.StartsWith("直接納品先で選択されたコードは納品先マスタに登録されていないコードのため新規データの作成はできません", said.Last)
+        Ctl(Of ComboBox)(f, "cboKeyItem3").Text = "201:青山店"
+        TestRoot.Press(f, "ToolBar2", 0)
+        Dim no As String = "0000000700"
         Edit(Ctl(Of TextBox)(f, "txtListCol1"), "20261215")
         Edit(Ctl(Of TextBox)(f, "txtListCol2"), "20261218")
         Edit(Ctl(Of TextBox)(f, "txtListCol6"), "青山店")
+        Edit(Ctl(Of TextBox)(f, "txtListCol16"), "0101")
         Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1"), "Cbo_Cell1", "4901000000011")
         Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1"), "Txt_Cell6", "6")
+        ' 税率は項目30（項目10は隠れる）。範囲外は画面の文言で断られる
+        Assert.Equal("税率:部門コード:False", Ctl(Of Label)(f, "lblListCol30").Text & ":" & Ctl(Of Label)(f, "lblListCol16").Text & ":" & Ctl(Of TextBox)(f, "txtListCol10").Visible)
+        Edit(Ctl(Of TextBox)(f, "txtListCol30"), "100")
+        TestRoot.Press(f, "ToolBar5", 0)
+        Assert.Equal("「税率」は0～99.9の間で設定してください。", said.Last)
+        Edit(Ctl(Of TextBox)(f, "txtListCol30"), "8")
         TestRoot.Press(f, "ToolBar5", 0)
         f.Close()
-        UserSetting(root, USR, V7, "<CHAIN_MODE>25001</CHAIN_MODE>")
-        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_MAJOR_CATEG = '0101' WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'")
+        Assert.Equal("保存が完了しました", said.Last)
+        Assert.Equal("0001/201/青山店/0101/8.000", Scalar(root, "SELECT CONCAT_WS('/', OL_BUYER_CD, OL_DIRCT_DELV_CD, OL_DIRCT_DELV_NAME, OL_MAJOR_CATEG, OL_TAX_RATE) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '" & no & "'"))
+        ' 変更は同じキーで開き、項目30の税率を直して保存する
         Dim g As New FrmV7OrderDataCorrect(New clsShareInfo(root, V7, USR), 1)
         g.Show()
-        Ctl(Of ComboBox)(g, "cboKeyItem1").Text = "0000000500"
-        Ctl(Of ComboBox)(g, "cboKeyItem2").Text = "201:青山店"
+        Ctl(Of ComboBox)(g, "cboKeyItem1").Text = no
+        Ctl(Of ComboBox)(g, "cboKeyItem2").Text = "0001:本部"
+        Ctl(Of ComboBox)(g, "cboKeyItem3").Text = "201:青山店"
         TestRoot.Press(g, "ToolBar3", 0)
-        Assert.Equal("税率:False", Ctl(Of Label)(g, "lblListCol30").Text & ":" & Ctl(Of TextBox)(g, "txtListCol10").Visible)
-        Edit(Ctl(Of TextBox)(g, "txtListCol30"), "100")
-        TestRoot.Press(g, "ToolBar5", 0)
-        Assert.Equal("「税率」は0～99.9の間で設定してください。", said.Last)
-        Edit(Ctl(Of TextBox)(g, "txtListCol30"), "8")
+        Edit(Ctl(Of TextBox)(g, "txtListCol30"), "10")
         TestRoot.Press(g, "ToolBar5", 0)
         g.Close()
         Assert.Equal("保存が完了しました", said.Last)
-        Assert.Equal("8.000", Scalar(root, "SELECT OL_TAX_RATE FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
+        Assert.Equal("10.000", Scalar(root, "SELECT OL_TAX_RATE FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '" & no & "'"))
+        ' 26001 は発注者も発注者マスタで調べ、無いコードは断る。有れば作ってカナをマスタから入れる
+        Dim ci As String = Path.Combine(root, "xml", V7, "CHAIN_INFO.xml")
+        File.WriteAllText(ci, File.ReadAllText(ci).Replace("<CHAIN_MODE>25001</CHAIN_MODE>", "<CHAIN_MODE>26001</CHAIN_MODE>"))
+        Dim h As New FrmV7OrderDataCorrect(New clsShareInfo(root, V7, USR), 1)
+        h.Show()
+        Ctl(Of ComboBox)(h, "cboKeyItem1").Text = "0000000701"
+        Ctl(Of ComboBox)(h, "cboKeyItem2").Text = "0002"
+        Ctl(Of ComboBox)(h, "cboKeyItem3").Text = "201:青山店"
+        TestRoot.Press(h, "ToolBar2", 0)
+        Assert.StartsWith("発注者で選択されたコードは発注者マスタに登録されていないコードのため新規データの作成はできません", said.Last)
+        Ctl(Of ComboBox)(h, "cboKeyItem2").Text = "0001:本部"
+        TestRoot.Press(h, "ToolBar2", 0)
+        Dim no2 As String = "0000000701"
+        Edit(Ctl(Of TextBox)(h, "txtListCol1"), "20261215")
+        Edit(Ctl(Of TextBox)(h, "txtListCol2"), "20261218")
+        Edit(Ctl(Of TextBox)(h, "txtListCol6"), "青山店")
+        Edit(Ctl(Of TextBox)(h, "txtListCol30"), "10")
+        Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(h, "GcMultiRow1"), "Cbo_Cell1", "4901000000011")
+        Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(h, "GcMultiRow1"), "Txt_Cell6", "4")
+        TestRoot.Press(h, "ToolBar5", 0)
+        h.Close()
+        Assert.Equal("保存が完了しました", said.Last)
+        Assert.Equal("0001/ﾎﾝﾌﾞ/201", Scalar(root, "SELECT CONCAT_WS('/', OL_BUYER_CD, OL_BUYER_KANA, OL_DIRCT_DELV_CD) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '" & no2 & "'"))
     End Sub
 
     <Fact>
