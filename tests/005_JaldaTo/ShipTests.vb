@@ -525,7 +525,9 @@ Public Class ShipTests
         Dim heads As New List(Of String) From {headless()}
         search("rdbNoFix")
         heads.Add(headless())
-        Assert.Equal({"", ""}, heads.ToArray)
+        '先頭列は「選択」：チェック欄の下に見える文字の欄は無い
+        heads.Add(Ctl(Of Label)(f, "lblColA").Text & String.Join("", "ABCDEFGHIJK".Where(Function(x) Ctl(Of TextBox)(f, "txtCol" & x & "1").Visible AndAlso Ctl(Of TextBox)(f, "txtCol" & x & "1").Bounds.IntersectsWith(chk1.Bounds))))
+        Assert.Equal({"", "", "選択"}, heads.ToArray)
         ' 未確定：1 ページ目の J01 と 2 ページ目の J16 に付けたチェックは、ページを行き来しても残り、その 2 伝票を確定する
         chk1.Checked = True
         page("picNext")
