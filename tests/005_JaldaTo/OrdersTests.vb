@@ -321,11 +321,19 @@ Public Class OrdersTests
     Public Sub SlipCorrectionRecalculatesTheTotalsAndRefusesAnUnknownSlip(ByVal chainMode As Integer, ByVal route As String)
         If chainMode <> 0 Then UserSetting(root, USR, V7, "<CHAIN_MODE>" & chainMode & "</CHAIN_MODE>")
         TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_ROUTE_CD = '" & route & "' WHERE OL_USER_CD = 'ORDTEST'")
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_DIRCT_DELV_DATE = '2026-12-19' WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT2'")
         Dim f As New FrmV7OrderDataCorrect(New clsShareInfo(root, V7, USR), 0)
         f.Show()
         ' 伝票訂正は伝票番号を一覧から選んで開く（変更ボタンは出ない）。一覧を作った後に消された伝票は断る
         Dim key As ComboBox = Ctl(Of ComboBox)(f, "cboKeyItem1")
         Assert.False(Ctl(Of ToolBar)(f, "ToolBar3").Visible)
+        ' 伝票番号絞込条件の 直接納品日・直接納品先 は見出し付きで出て、選んだ値の伝票だけを伝票番号の一覧に残す
+        Dim whereDate As ComboBox = Ctl(Of ComboBox)(f, "cboWhere1")
+        Assert.Equal("直接納品日:True/直接納品先:True/True:2", Ctl(Of Label)(f, "lblWhere1").Text & ":" & Ctl(Of Label)(f, "lblWhere1").Visible & "/" & Ctl(Of Label)(f, "lblWhere2").Text & ":" & Ctl(Of Label)(f, "lblWhere2").Visible & "/" & Ctl(Of ComboBox)(f, "cboWhere2").Visible & ":" & Ctl(Of ComboBox)(f, "cboWhere2").Items.Count)
+        whereDate.SelectedItem = "20261219"
+        Assert.Equal({"0000000102"}, key.Items.Cast(Of Object).Select(Function(i) CStr(i)).Where(Function(s) s <> "").ToArray)
+        whereDate.SelectedIndex = 0
+        Assert.Equal(2, key.Items.Cast(Of Object).Count(Function(i) CStr(i) <> ""))
         TestRoot.Sql(root, "DELETE FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT2'")
         key.SelectedItem = "0000000102"
         Assert.Equal({"選択された伝票データは存在しません"}, said.ToArray)
