@@ -870,6 +870,35 @@ Public Class OrdersTests
         Assert.Equal("0/3", Scalar(root, "SELECT CONCAT(SUM(OD_TRADE_NUMBER = '0000000500'), '/', COUNT(*)) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST'"))
     End Sub
 
+    ' 14003 の電話受注入力は税率を項目R（txtListColR）で表示・入力チェック・保存する：画面定義が隠していても税率の所で打て（伝票を閉じた後もそこにある）、その税率と制作元区分 1 で保存される
+    <Fact>
+    Public Sub V7PhoneOrderUnder14003SavesTheTaxRateTypedInItsBox()
+        Masters()
+        UserSetting(root, USR, V7, "<CHAIN_MODE>14003</CHAIN_MODE>")
+        Dim f As New FrmV7TradeTelephone(New clsShareInfo(root, V7, USR))
+        f.Show()
+        TestRoot.Press(f, "ToolBar1", 0)
+        Dim store As ComboBox = Ctl(Of ComboBox)(f, "cboListColC")
+        store.Text = "201"
+        TestRoot.Fire(store, "OnLeave", EventArgs.Empty)
+        Edit(Ctl(Of TextBox)(f, "txtListColU"), "20261218")
+        Dim tax As TextBox = Ctl(Of TextBox)(f, "txtListColR")
+        Edit(tax, "100")
+        Ctl(Of Button)(f, "btnInputChange").PerformClick()
+        Assert.Equal("「税率」は0～99.9の間で設定してください。", said.Last)
+        Edit(tax, "10")
+        Ctl(Of Button)(f, "btnInputChange").PerformClick()
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        Type_(grid, "Cbo_Cell1", "4901000000011")
+        Type_(grid, "Txt_Cell6", "6")
+        Type_(grid, "Txt_Cell8", "5")
+        TestRoot.Press(f, "toolbtnRec", 0)
+        Assert.Equal("532,110:True:False", tax.Left & "," & tax.Top & ":" & tax.Visible & ":" & Ctl(Of TextBox)(f, "txtListCol2").Visible) '保存して伝票を閉じた後も税率の所
+        f.Close()
+        Assert.Equal("保存が完了しました", said.Last)
+        Assert.Equal("10.000/1", Scalar(root, "SELECT CONCAT(OL_TAX_RATE, '/', OL_MAKING_ORIGIN) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
+    End Sub
+
     <Fact>
     Public Sub NorritroPhoneOrderSavesTheSlipWithItsRoute()
         Masters()
