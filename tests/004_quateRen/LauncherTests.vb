@@ -117,6 +117,10 @@ Public Class LauncherTests
         Assert.False(File.Exists(marker))
         File.WriteAllText(marker, "99999999,0,0")
         Assert.Equal(20, ctl.quateRenStartProc(9, False, False))
+        '書き始めの（または書けずに残った）空の印：起動側の前面化も起動確認も、印なしと同じ
+        File.WriteAllText(marker, "")
+        ctl.setProcessActive("IT9")
+        Assert.Equal(0, ctl.quateRenStartProc(9, False, False))
         Using other As Process = Process.Start("sleep", "30")
             Try
                 File.WriteAllText(marker, other.Id & ",0," & other.StartTime.Ticks)

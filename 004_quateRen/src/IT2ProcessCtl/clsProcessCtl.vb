@@ -46,7 +46,10 @@ Namespace Global.IT2ProcessCtl
         Private Function ReadMarker(ByVal strFile As String, ByRef blnAlive As Boolean) As String()
             blnAlive = False
             If Not File.Exists(strFile) Then Return Nothing
-            Dim strItem() As String = File.ReadAllText(strFile).Trim.Split(","c)
+            Dim strText As String = File.ReadAllText(strFile).Trim
+            '書き始めの（または書けずに残った）空の印は、印なしと同じ
+            If strText = String.Empty Then Return Nothing
+            Dim strItem() As String = strText.Split(","c)
             Try
                 Dim proc As Process = Process.GetProcessById(CInt(strItem(0)))
                 '同じPIDの別プロセスでないことを起動日時で確かめる
