@@ -470,7 +470,7 @@ Public Class OrdersTests
         TestRoot.Press(f, "ToolBar5", 0)
         f.Close()
         Assert.Equal("保存が完了しました", said.Last)
-        Assert.Equal("0001/201/青山店/0101/8.000", Scalar(root, "SELECT CONCAT_WS('/', OL_BUYER_CD, OL_DIRCT_DELV_CD, OL_DIRCT_DELV_NAME, OL_MAJOR_CATEG, OL_TAX_RATE) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '" & no & "'"))
+        Assert.Equal("0001/201/青山店/0101/8.0", Scalar(root, "SELECT CONCAT_WS('/', OL_BUYER_CD, OL_DIRCT_DELV_CD, OL_DIRCT_DELV_NAME, OL_MAJOR_CATEG, OL_TAX_RATE) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '" & no & "'"))
         ' 変更は同じキーで開き、項目30の税率を直して保存する
         Dim g As New FrmV7OrderDataCorrect(New clsShareInfo(root, V7, USR), 1)
         g.Show()
@@ -482,7 +482,7 @@ Public Class OrdersTests
         TestRoot.Press(g, "ToolBar5", 0)
         g.Close()
         Assert.Equal("保存が完了しました", said.Last)
-        Assert.Equal("10.000", Scalar(root, "SELECT OL_TAX_RATE FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '" & no & "'"))
+        Assert.Equal("10.0", Scalar(root, "SELECT OL_TAX_RATE FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '" & no & "'"))
         ' 26001 は発注者も発注者マスタで調べ、無いコードは断る。有れば作ってカナをマスタから入れる
         Dim ci As String = Path.Combine(root, "xml", V7, "CHAIN_INFO.xml")
         File.WriteAllText(ci, File.ReadAllText(ci).Replace("<CHAIN_MODE>25001</CHAIN_MODE>", "<CHAIN_MODE>26001</CHAIN_MODE>"))
@@ -854,7 +854,7 @@ Public Class OrdersTests
         Assert.Equal(1, grid.RowCount)
         Type_(grid, "Cbo_Cell1", "4901000000011")
         Type_(grid, "Txt_Cell6", "6")
-        Type_(grid, "Txt_Cell8", "5")
+        Type_(grid, "Txt_Cell16", "5")
         ' 商品マスタの原単価 100 で出荷数量を計算する
         Assert.Equal("100/500/500", CDec(grid.Rows(0).Cells("Txt_Cell12").Value).ToString("0") & "/" & CDec(grid.Rows(0).Cells("Txt_Cell18").Value).ToString("0") & "/" & Ctl(Of TextBox)(f, "txtTotal2").Text)
         TestRoot.Press(f, "toolbtnRec", 0)
@@ -864,7 +864,7 @@ Public Class OrdersTests
         Assert.Equal("201/青山店/20261218/6.000/5.000/100.000/500/500", Scalar(root, "SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT, '/', OD_SHIP_QUANT, '/', OD_ORIGNL_PRICE, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE, '/', OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
         Ctl(Of ComboBox)(f, "cboKeyNo").Text = "0000000500"
         TestRoot.Press(f, "ToolBar1", 2)
-        Type_(grid, "Txt_Cell8", "4")
+        Type_(grid, "Txt_Cell16", "4")
         TestRoot.Press(f, "toolbtnRec", 0)
         Assert.Equal("1/4.000", Scalar(root, "SELECT CONCAT(COUNT(*), '/', MAX(OD_SHIP_QUANT)) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
         Ctl(Of ComboBox)(f, "cboKeyNo").Text = "0000000500"
@@ -899,12 +899,27 @@ Public Class OrdersTests
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
         Type_(grid, "Cbo_Cell1", "4901000000011")
         Type_(grid, "Txt_Cell6", "6")
-        Type_(grid, "Txt_Cell8", "5")
+        Type_(grid, "Txt_Cell16", "5")
         TestRoot.Press(f, "toolbtnRec", 0)
         Assert.Equal("532,110:True:False", tax.Left & "," & tax.Top & ":" & tax.Visible & ":" & Ctl(Of TextBox)(f, "txtListCol2").Visible) '保存して伝票を閉じた後も税率の所
         f.Close()
         Assert.Equal("保存が完了しました", said.Last)
-        Assert.Equal("10.000/1", Scalar(root, "SELECT CONCAT(OL_TAX_RATE, '/', OL_MAKING_ORIGIN) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
+        Assert.Equal("10.0/1", Scalar(root, "SELECT CONCAT(OL_TAX_RATE, '/', OL_MAKING_ORIGIN) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
+        ' 変更：保存した税率のまま通り、税率を打ち直して税額を計算し直しても発注数量・発注単位数は残る
+        f = New FrmV7TradeTelephone(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Ctl(Of ComboBox)(f, "cboKeyNo").Text = "0000000500"
+        TestRoot.Press(f, "ToolBar1", 2)
+        Edit(Ctl(Of TextBox)(f, "txtListColU"), "20261219")
+        TestRoot.Press(f, "toolbtnRec", 0)
+        Assert.Equal("保存が完了しました", said.Last)
+        Ctl(Of ComboBox)(f, "cboKeyNo").Text = "0000000500"
+        TestRoot.Press(f, "ToolBar1", 2)
+        Edit(Ctl(Of TextBox)(f, "txtListColR"), "8")
+        TestRoot.Press(f, "toolbtnRec", 0)
+        f.Close()
+        Assert.Equal("保存が完了しました", said.Last)
+        Assert.Equal("8.0/6.000/3.000/5.000", Scalar(root, "SELECT CONCAT(OL_TAX_RATE, '/', OD_ORDER_QUANT, '/', OD_ORDER_UNIT_QUANT, '/', OD_SHIP_QUANT) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
     End Sub
 
     <Fact>
