@@ -105,11 +105,12 @@ Namespace IT2ScreenCtl
             msDeleteMode = 3
         End Enum
         Protected Class ConstSys
+            ' 電話受注入力の保存がチェーン別の処理を選ぶ CHAIN_MODE（Info.CHAIN_MODE と比べる）
             Public Enum DiChainMode
-                XMAS = 1
-                TOBE = 2
-                METRO = 3
-                BELNERIX = 4
+                XMAS = 17001
+                TOBE = 18001
+                METRO = 21001
+                BELNERIX = 14003
             End Enum
             Public Enum DiNoAction
                 PARENT_DATA = 0

@@ -907,6 +907,37 @@ Public Class OrdersTests
         Assert.Equal("10.000/1", Scalar(root, "SELECT CONCAT(OL_TAX_RATE, '/', OL_MAKING_ORIGIN) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
     End Sub
 
+    ' 17001・18001・21001 の電話受注入力は保存でそのモードの値を書く（setListData / setDetailsData のチェーン別の処理）：17001 は出荷場所を最終納品先から、取引種別 00・フリー欄カナ DE、
+    ' 明細の品名コード体系 999・発注単位コード 00。18001 は一覧から選ぶ発注者（名称が要る）を 3006 にし、伝票種類 22 で取引番号 0、発注数量は出荷数量。21001 は空の税率を空のまま
+    <Theory>
+    <InlineData(17001, "10", "0000000500/-/3001/本部/201/00/DE/10.000:999/00/6.000")>
+    <InlineData(18001, "8", "0/22/3006/本部/-/-/-/8.000:-/-/5.000")>
+    <InlineData(21001, "", "0000000500/-/3001/本部/-/-/-/-:-/-/6.000")>
+    Public Sub V7PhoneOrderUnderAChainModeSavesTheSlipWithThatModesValues(ByVal chainMode As Integer, ByVal rate As String, ByVal saved As String)
+        Masters()
+        File.WriteAllText(Path.Combine(root, "xml", V7, "GN_BuyerManage.xml"), "<GENERAL_XML>" & String.Concat({"BUYER_CD:3001", "BUYER_GLN:4500000000099", "BUYER_NAME:本部"}.Select(Function(v) "<DATA><KEY1>" & v.Split(":"c)(0) & "</KEY1><KEY2>3001</KEY2><KEY3>4500000000099</KEY3><VALUE>" & v.Split(":"c)(1) & "</VALUE></DATA>")) & "</GENERAL_XML>")
+        UserSetting(root, USR, V7, "<CHAIN_MODE>" & chainMode & "</CHAIN_MODE>")
+        Dim f As New FrmV7TradeTelephone(New clsShareInfo(root, V7, USR))
+        f.Show()
+        TestRoot.Press(f, "ToolBar1", 0)
+        For Each store As ComboBox In {Ctl(Of ComboBox)(f, "cboListColC"), Ctl(Of ComboBox)(f, "cboListColA")}
+            store.Text = "201"
+            TestRoot.Fire(store, "OnLeave", EventArgs.Empty)
+        Next
+        Ctl(Of ComboBox)(f, "cboListColK").SelectedItem = "3001:本部"
+        Edit(Ctl(Of TextBox)(f, "txtListColU"), "20261218")
+        Edit(Ctl(Of TextBox)(f, "txtListCol2"), rate)
+        Ctl(Of Button)(f, "btnInputChange").PerformClick()
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        Type_(grid, "Cbo_Cell1", "4901000000011")
+        Type_(grid, "Txt_Cell6", "6")
+        Type_(grid, "Txt_Cell8", "5")
+        TestRoot.Press(f, "toolbtnRec", 0)
+        f.Close()
+        Assert.Equal("保存が完了しました", said.Last)
+        Assert.Equal(saved, Scalar(root, "SELECT CONCAT(CONCAT_WS('/', OL_TRADE_NUMBER, COALESCE(OL_TRADE_NUMBER_CD, '-'), OL_BUYER_CD, OL_BUYER_NAME, COALESCE(NULLIF(OL_SHIPLOC_CD, ''), '-'), COALESCE(OL_TRADETYPE_CD, '-'), COALESCE(OL_FREE_KANA, '-'), COALESCE(OL_TAX_RATE, '-')), ':', CONCAT_WS('/', COALESCE(OD_ITEM_CD_TYPE, '-'), COALESCE(OD_ORDER_UNIT_CD, '-'), OD_ORDER_QUANT)) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_MAKING_ORIGIN = '1'"))
+    End Sub
+
     <Fact>
     Public Sub NorritroPhoneOrderSavesTheSlipWithItsRoute()
         Masters()
