@@ -925,8 +925,8 @@ Public Class OrdersTests
     ' 17001・18001・21001 の電話受注入力は保存でそのモードの値を書く（setListData / setDetailsData のチェーン別の処理）：17001 は出荷場所を最終納品先から、取引種別 00・フリー欄カナ DE、
     ' 明細の品名コード体系 999・発注単位コード 00。18001 は一覧から選ぶ発注者（名称が要る）を 3006 にし、伝票種類 22 で取引番号 0、発注数量は出荷数量。21001 は空の税率を空のまま
     <Theory>
-    <InlineData(17001, "10", "0000000500/-/3001/本部/201/00/DE/10.000:999/00/6.000")>
-    <InlineData(18001, "8", "0/22/3006/本部/-/-/-/8.000:-/-/5.000")>
+    <InlineData(17001, "10", "0000000500/-/3001/本部/201/00/DE/10.0:999/00/6.000")>
+    <InlineData(18001, "8", "0/22/3006/本部/-/-/-/8.0:-/-/5.000")>
     <InlineData(21001, "", "0000000500/-/3001/本部/-/-/-/-:-/-/6.000")>
     Public Sub V7PhoneOrderUnderAChainModeSavesTheSlipWithThatModesValues(ByVal chainMode As Integer, ByVal rate As String, ByVal saved As String)
         Masters()
@@ -946,7 +946,7 @@ Public Class OrdersTests
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
         Type_(grid, "Cbo_Cell1", "4901000000011")
         Type_(grid, "Txt_Cell6", "6")
-        Type_(grid, "Txt_Cell8", "5")
+        Type_(grid, "Txt_Cell16", "5")
         TestRoot.Press(f, "toolbtnRec", 0)
         f.Close()
         Assert.Equal("保存が完了しました", said.Last)
