@@ -951,6 +951,8 @@ Public Class OrdersTests
         f.Close()
         Assert.Equal("保存が完了しました", said.Last)
         Assert.Equal(saved, Scalar(root, "SELECT CONCAT(CONCAT_WS('/', OL_TRADE_NUMBER, COALESCE(OL_TRADE_NUMBER_CD, '-'), OL_BUYER_CD, OL_BUYER_NAME, COALESCE(NULLIF(OL_SHIPLOC_CD, ''), '-'), COALESCE(OL_TRADETYPE_CD, '-'), COALESCE(OL_FREE_KANA, '-'), COALESCE(OL_TAX_RATE, '-')), ':', CONCAT_WS('/', COALESCE(OD_ITEM_CD_TYPE, '-'), COALESCE(OD_ORDER_UNIT_CD, '-'), OD_ORDER_QUANT)) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_MAKING_ORIGIN = '1'"))
+        ' 発注者の GLN はマスタの GLN（18001 は 0）、コードの無い支払者は null
+        Assert.Equal(If(chainMode = 18001, "0", "4500000000099") & "/-", Scalar(root, "SELECT CONCAT(OL_BUYER_GLN, '/', COALESCE(OL_PAYER_GLN, '-')) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_MAKING_ORIGIN = '1'"))
     End Sub
 
     <Fact>
