@@ -289,6 +289,11 @@ Public Class OrdersTests
         grid.EndEdit()
     End Sub
 
+    ' 発注者マスタ GN_BuyerManage.xml を発注者マスタメンテが書く形で 1 件書く（KEY1 項目・KEY2 発注者コード・KEY3 GLN 4500000000099・VALUE 値。items は 項目:値）
+    Private Sub BuyerMaster(ByVal code As String, ByVal ParamArray items() As String)
+        File.WriteAllText(Path.Combine(root, "xml", V7, "GN_BuyerManage.xml"), "<GENERAL_XML>" & String.Concat(items.Select(Function(k) "<DATA><KEY1>" & k.Split(":"c)(0) & "</KEY1><KEY2>" & code & "</KEY2><KEY3>4500000000099</KEY3><VALUE>" & k.Split(":"c)(1) & "</VALUE></DATA>")) & "</GENERAL_XML>")
+    End Sub
+
     ' 電話受注の前提: 納品先 201、商品 4901000000011 入数 2（利用者と同じく V7 の納品先マスタ・商品マスタ画面で登録する）、自動採番は 500 から
     Private Sub Masters()
         For Each t As String In {"RECEIVER_MASTER WHERE RM", "ITEM_MASTER WHERE IM"}
@@ -441,7 +446,7 @@ Public Class OrdersTests
     Public Sub PhoneOrderUnder25001And26001IsTypedWithTheBuyerAndStoreKeysItsChecksRead()
         Masters()
         ' 発注者マスタ（発注者マスタメンテが書く形: 発注者コード・GLN ごとの名称・カナ）
-        File.WriteAllText(Path.Combine(root, "xml", V7, "GN_BuyerManage.xml"), "<GENERAL_XML>" & String.Join("", {"BUYER_CD:0001", "BUYER_NAME:本部", "BUYER_KANA:ﾎﾝﾌﾞ"}.Select(Function(k) "<DATA><KEY1>" & k.Split(":"c)(0) & "</KEY1><KEY2>0001</KEY2><KEY3>4500000000099</KEY3><VALUE>" & k.Split(":"c)(1) & "</VALUE></DATA>")) & "</GENERAL_XML>")
+        BuyerMaster("0001", "BUYER_CD:0001", "BUYER_NAME:本部", "BUYER_KANA:ﾎﾝﾌﾞ")
         UserSetting(root, USR, V7, "<CHAIN_MODE>25001</CHAIN_MODE>")
         Dim f As New FrmV7OrderDataCorrect(New clsShareInfo(root, V7, USR), 1)
         f.Show()
@@ -930,7 +935,7 @@ Public Class OrdersTests
     <InlineData(21001, "", "0000000500/-/3001/本部/-/-/-/-:-/-/6.000")>
     Public Sub V7PhoneOrderUnderAChainModeSavesTheSlipWithThatModesValues(ByVal chainMode As Integer, ByVal rate As String, ByVal saved As String)
         Masters()
-        File.WriteAllText(Path.Combine(root, "xml", V7, "GN_BuyerManage.xml"), "<GENERAL_XML>" & String.Concat({"BUYER_CD:3001", "BUYER_GLN:4500000000099", "BUYER_NAME:本部"}.Select(Function(v) "<DATA><KEY1>" & v.Split(":"c)(0) & "</KEY1><KEY2>3001</KEY2><KEY3>4500000000099</KEY3><VALUE>" & v.Split(":"c)(1) & "</VALUE></DATA>")) & "</GENERAL_XML>")
+        BuyerMaster("3001", "BUYER_CD:3001", "BUYER_GLN:4500000000099", "BUYER_NAME:本部")
         UserSetting(root, USR, V7, "<CHAIN_MODE>" & chainMode & "</CHAIN_MODE>")
         Dim f As New FrmV7TradeTelephone(New clsShareInfo(root, V7, USR))
         f.Show()
