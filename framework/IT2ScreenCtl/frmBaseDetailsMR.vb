@@ -452,9 +452,8 @@ Namespace IT2ScreenCtl
             Return Math.Round(value, digits, MidpointRounding.AwayFromZero)
         End Function
 
-        ''' GLN列: コードが無ければ null、GLN が空なら "0"
+        ''' GLN列: コードが無ければ null、コードがあって GLN が空なら "0"（FrmV7TradeTelephoneForNorritro の GetGLNValue と同じ）
         Protected Function GetGLNValue(ByVal value As Object, ByVal keyCode As Object) As Object
-            ' コードが無ければ GLN は null、コードがあって GLN が無ければ "0"（FrmV7TradeTelephoneForNorritro の GetGLNValue と同じ）
             If GetStringItem(keyCode).Trim = "" Then Return DBNull.Value
             Dim s As String = GetStringItem(value).Trim
             Return If(s = "", "0", s)
