@@ -127,6 +127,21 @@ Public Class PrintListTests
         Assert.Equal("BM", System.Text.Encoding.ASCII.GetString(img, 0, 2))
     End Sub
 
+    ' 25001 の納品リスト：初めて開いても「店舗納品時自動検品ＯＫ」の定義ファイルを破損と言わず、付けたチェックは次に開いたときも付いている
+    <Fact>
+    Public Sub DeliveryListOfChain25001KeepsItsTick()
+        Dim f As New FrmV7PrintOutDelvList(Info(V7, "25001"))
+        f.Show()
+        Assert.False(TestRoot.Ctl(Of CheckBox)(f, "chkOption").Checked)
+        TestRoot.Ctl(Of CheckBox)(f, "chkOption").Checked = True
+        f.Close()
+        f = New FrmV7PrintOutDelvList(Info(V7))
+        f.Show()
+        Assert.True(TestRoot.Ctl(Of CheckBox)(f, "chkOption").Checked)
+        f.Close()
+        Assert.Empty(answer.Said)
+    End Sub
+
     ' 最終納品日の無い伝票 K2 (電話受注で空のまま) も伝票になり、納品日を空で載せる
     <Fact>
     Public Sub DeliverySlipOfChain16001()
