@@ -127,8 +127,8 @@ Public Class PrintTests
     Public Sub XsdDataFromOneDataSetTakesTheMappedColumns()
         Dim p As New SelsaRex.clsPrintOutProc(info)
         Assert.True(p.initPrint("ORDER_PROOF"))
-        Dim ds = Table("OL_TRADE_NUMBER,OL_FINL_DELV_DATE,OL_FINL_DELV_CD,OL_FINL_DELV_NAME,OD_LINE_NO,OD_ORDER_ITEM_CD,OD_ITEM_NAME,OD_ORDER_QUANT,OD_SHIP_QUANT,OD_ORIGNL_PRICE,OD_AMOUNT_ORIGNL_PRICE,OL_INDEX",
-                       New Object() {"1000001", "2026/12/20", "101", "東店", "1", "49", "りんご", "12", DBNull.Value, "98", "1176", "I1"})
+        Dim ds = Table("OL_TRADE_NUMBER,OL_FINL_DELV_DATE,OL_FINL_DELV_CD,OL_FINL_DELV_NAME,OD_LINE_NO,OD_ORDER_ITEM_CD,OD_ITEM_NAME,OD_ORDER_QUANT,OD_SHIP_QUANT,OD_ORIGNL_PRICE,OD_AMOUNT_ORIGNL_PRICE,PRINT_TAX_RATE,OL_INDEX",
+                       New Object() {"1000001", "2026/12/20", "101", "東店", "1", "49", "りんご", "12", DBNull.Value, "98", "1176", "8.0", "I1"})
         Assert.True(p.setXsdDsFromSimgleDs(ds), p.ERR_MSG)
         Dim r = p.printDs.Tables(0).Rows(0)
         Assert.Equal("りんご", r("OD_ITEM_NAME"))
@@ -140,8 +140,8 @@ Public Class PrintTests
     Public Sub XsdDataFromRelatedDataSetsJoinsEachChildToItsParent()
         Dim p As New SelsaRex.clsPrintOutProc(info)
         Assert.True(p.initPrint("ORDER_PROOF"))
-        Dim parent = Table("OL_INDEX,OL_TRADE_NUMBER,OL_FINL_DELV_DATE,OL_FINL_DELV_CD,OL_FINL_DELV_NAME",
-                           New Object() {"I1", "1000001", "2026/12/20", "101", "東店"}, New Object() {"I2", "1000002", "2026/12/21", "102", "西店"})
+        Dim parent = Table("OL_INDEX,OL_TRADE_NUMBER,OL_FINL_DELV_DATE,OL_FINL_DELV_CD,OL_FINL_DELV_NAME,PRINT_TAX_RATE",
+                           New Object() {"I1", "1000001", "2026/12/20", "101", "東店", "8.0"}, New Object() {"I2", "1000002", "2026/12/21", "102", "西店", "0.0"})
         Dim child = Table("OD_INDEX,OD_LINE_NO,OD_ORDER_ITEM_CD,OD_ITEM_NAME,OD_ORDER_QUANT,OD_SHIP_QUANT,OD_ORIGNL_PRICE,OD_AMOUNT_ORIGNL_PRICE",
                           New Object() {"I1", "1", "49", "りんご", "12", "12", "98", "1176"}, New Object() {"I1", "2", "48", "緑茶", "24", "20", "80", "1600"})
         Assert.True(p.setXsdDsFromRelationDs("OL_INDEX", parent, "OD_INDEX", child), p.ERR_MSG)

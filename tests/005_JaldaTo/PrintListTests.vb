@@ -172,6 +172,16 @@ Public Class PrintListTests
         Next
     End Sub
 
+    ' 受注プルーフリストは伝票の税率を載せ、税率の無い伝票 (T2) には、14003 の画面の注記のとおり "0.0"
+    <Fact>
+    Public Sub OrderProofPrintsTheTaxRateOfItsSlips()
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_TAX_RATE = 8 WHERE OL_INDEX = '" & V7 & "1'")
+        Dim f As New FrmV7PrintOutProof(Info(V7, "14003"))
+        f.Show()
+        Assert.Contains("""0.0""と印字されます", TestRoot.Ctl(Of Label)(f, "lblMsg").Text)
+        Assert.Equal({"8.0", "0.0"}, Col(Preview(f, 1), "OL_TAX_RATE"))
+    End Sub
+
     ' 出荷(梱包なし)プルーフリスト：T1 は 10 のうち 6 出荷・欠品 4 (理由 01)、T2 は全欠品。一部欠品の行は出荷の行 (DUMMY) と欠品の行の 2 行になり、
     ' 出荷の行は欠品を、欠品の行は出荷数・出荷単位数・梱包番号を載せない（行:梱包番号:出荷数:出荷単位数:欠品数:欠品理由）
     <Fact>
