@@ -85,7 +85,7 @@ Partial Public Class FrmNonPackPreFixation
         '一覧: 見出し lblColA..K、行 1..12、ページング
         g = Me.grpList
         Const W As Integer = 76
-        Me.lblColA = L(g, "lblColA", "", 28, 16, W) : Me.lblColB = L(g, "lblColB", "", 28 + W, 16, W) : Me.lblColC = L(g, "lblColC", "", 28 + W * 2, 16, W)
+        Me.lblColA = L(g, "lblColA", "", 8, 16, W) : Me.lblColB = L(g, "lblColB", "", 28 + W, 16, W) : Me.lblColC = L(g, "lblColC", "", 28 + W * 2, 16, W)
         Me.lblColD = L(g, "lblColD", "", 28 + W * 3, 16, W) : Me.lblColE = L(g, "lblColE", "", 28 + W * 4, 16, W) : Me.lblColF = L(g, "lblColF", "", 28 + W * 5, 16, W)
         Me.lblColG = L(g, "lblColG", "", 28 + W * 6, 16, W) : Me.lblColH = L(g, "lblColH", "", 28 + W * 7, 16, W) : Me.lblColI = L(g, "lblColI", "", 28 + W * 8, 16, W)
         Me.lblColJ = L(g, "lblColJ", "", 28 + W * 9, 16, W) : Me.lblColK = L(g, "lblColK", "", 28 + W * 10, 16, W)

@@ -1136,6 +1136,9 @@ Public Class OrdersTests
                                               opened.Add(q.Text & "/" & (q.Visible AndAlso q.Enabled AndAlso Not q.ReadOnly))
                                               q.Text = "5"
                                               opened.Add(Ctl(Of TextBox)(d, "txtDetailO1").Text)
+                                              '商品コードは 13 桁とも欄に収まる
+                                              Dim code As TextBox = Ctl(Of GroupBox)(d, "grpDetails").Controls.OfType(Of TextBox).Single(Function(t) t.Visible AndAlso t.Text = "4901000000001")
+                                              opened.Add(code.Text & ":" & (TextRenderer.MeasureText(code.Text, code.Font).Width <= code.ClientSize.Width))
                                               TestRoot.Press(d, "toolbtnRec", 0)
                                               d.Close()
                                           End Sub
@@ -1148,7 +1151,7 @@ Public Class OrdersTests
         Assert.InRange(TextRenderer.MeasureText(detail.Text, detail.Font).Width, 1, detail.Width)
         detail.PerformClick()
         f.Close()
-        Assert.Equal({"8.000/True", "500"}, opened.ToArray)
+        Assert.Equal({"8.000/True", "500", "4901000000001:True"}, opened.ToArray)
         Assert.Equal({"保存が完了しました"}, said.ToArray)
         Assert.Equal("5.000/3.000/500", Scalar(root, "SELECT CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = 'OV1'"))
     End Sub

@@ -764,6 +764,9 @@ Public Class ShipTests
                                              If answer.Unexpected.Any Then f.Close() : Return   ' 直納先で画面の作成に失敗した（便の項目が無い）
                                              Ctl(Of ComboBox)(f, "cboFinalDelv").SelectedIndex = 1
                                              heads.Add(headless())
+                                             '先頭列は「選択」（チェック欄の上の見出し）、伝票索引の欄は見せない
+                                             Dim a As Label = Ctl(Of Label)(f, "lblColA"), chk As CheckBox = Ctl(Of CheckBox)(f, "chkColA1")
+                                             heads.Add(a.Text & ":" & Ctl(Of TextBox)(f, "txtColA1").Visible & ":" & (a.Left <= chk.Left AndAlso chk.Right <= a.Right))
                                              '明細の見出し 直接納品先名称・最終納品先名称 は字が丸ごと描かれる（一行に描いたのと同じだけの字の点）
                                              For Each h As Label In {Ctl(Of Label)(f, "lblColC"), Ctl(Of Label)(f, "lblColE")}
                                                  h.Invalidate() : Application.DoEvents()
@@ -815,7 +818,7 @@ Public Class ShipTests
         s.Close()
         Assert.Contains("確定しました", said)
         Assert.Equal({"処理日/取引先情報", "対象/梱包情報", "出荷対象"}, captions.ToArray)
-        Assert.Equal({"", "", "直接納品先名称:True", "最終納品先名称:True"}, heads.ToArray)
+        Assert.Equal({"", "", "選択:False:True", "直接納品先名称:True", "最終納品先名称:True"}, heads.ToArray)
         Assert.Equal("T000000007:PK7001,T000000007:PK7003,T000000008:PK7005", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OL_TRADE_NUMBER, ':', NP_PACKAGE_NO) ORDER BY NP_PACKAGE_NO) FROM ORDERSHIP_LIST INNER JOIN NONPACK_INFO ON NP_PACKING_INDEX = OL_PACKING_INDEX AND NP_USER_CD = OL_USER_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
     End Sub
 
