@@ -852,6 +852,13 @@ Partial Class FrmV7TradeTelephone
         Me.txtListCol2.SetBounds(532, 110, 108, 20)
         Me.lblListColW.SetBounds(670, 110, 80, 20)
         Me.txtListColW.SetBounds(752, 110, 108, 20)
+        '陳列場所コード・発注区分・税区分は 3 段目に置く
+        Me.lblListCol5.SetBounds(10, 140, 80, 20)
+        Me.txtListCol5.SetBounds(92, 140, 108, 20)
+        Me.lblListCol3.SetBounds(230, 140, 80, 20)
+        Me.cboListCol3.SetBounds(312, 140, 108, 20)
+        Me.lblListCol4.SetBounds(450, 140, 80, 20)
+        Me.cboListCol4.SetBounds(532, 140, 108, 20)
         Me.grpList.ResumeLayout(False)
         Me.grpList.PerformLayout()
         Me.grpDetails.ResumeLayout(False)

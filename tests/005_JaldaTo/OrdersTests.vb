@@ -960,6 +960,64 @@ Public Class OrdersTests
         Assert.Equal(If(chainMode = 18001, "0", "4500000000099") & "/-", Scalar(root, "SELECT CONCAT(OL_BUYER_GLN, '/', COALESCE(OL_PAYER_GLN, '-')) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_MAKING_ORIGIN = '1'"))
     End Sub
 
+    ' 14003・18001 の出荷送信が電話受注の伝票に求める陳列場所コード・発注区分（14003）と税区分は電話受注入力で打てる：税区分の無い伝票は送信の税区分チェックで断られ、
+    ' 変更で税区分 01（内税）を選ぶと明細の税額がそれで計算し直され（500 円 税率 10 → 45）、確定した伝票が送られる
+    <Theory>
+    <InlineData(14003, "取引番号[1490001]の[税区分]が未設定です。")>
+    <InlineData(18001, "出荷管理番号[]の[税区分]が未設定です。")>
+    Public Sub V7PhoneOrderUnder14003And18001IsSentWithTheItemsItsSendAsksFor(ByVal chainMode As Integer, ByVal refused As String)
+        Masters()
+        TestRoot.Sql(root, "UPDATE RECEIVER_MASTER SET RM_DELV_CD = '1201' WHERE RM_CHAIN_CD = '" & V7 & "'")
+        BuyerMaster("3001", "BUYER_CD:3001", "BUYER_GLN:4500000000099", "BUYER_NAME:本部")
+        UserSetting(root, USR, V7, "<CHAIN_MODE>" & chainMode & "</CHAIN_MODE>")
+        Dim port As Integer = TestRoot.FreePort(), server As Process = TestRoot.StartEdiServer(Path.Combine(root, "edi"), port)
+        TestRoot.PointAt(root, port, V7)
+        Try
+            Dim f As New FrmV7TradeTelephone(New clsShareInfo(root, V7, USR))
+            f.Show()
+            Ctl(Of ComboBox)(f, "cboKeyNo").Text = "1490001"
+            TestRoot.Press(f, "ToolBar1", 1)
+            Dim store As ComboBox = Ctl(Of ComboBox)(f, "cboListColC")
+            store.Text = "1201"
+            TestRoot.Fire(store, "OnLeave", EventArgs.Empty)
+            Ctl(Of ComboBox)(f, "cboListColK").SelectedItem = "3001:本部"
+            Edit(Ctl(Of TextBox)(f, "txtListColU"), "20261218")
+            Edit(Ctl(Of TextBox)(f, "txtListColV"), "20261218")
+            Edit(Ctl(Of TextBox)(f, "txtListCol5"), "1001")
+            Ctl(Of ComboBox)(f, "cboListCol3").SelectedItem = "01:定番"
+            Ctl(Of Button)(f, "btnInputChange").PerformClick()
+            Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+            Type_(grid, "Cbo_Cell1", "4901000000011")
+            Type_(grid, "Txt_Cell6", "6")
+            Type_(grid, "Txt_Cell16", "5")
+            TestRoot.Press(f, "toolbtnRec", 0)
+            Assert.Equal("保存が完了しました", said.Last)
+            Dim send As Action = Sub()
+                                     TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW() WHERE OL_USER_CD = 'ORDTEST' AND OL_MAKING_ORIGIN = '1'")
+                                     Dim t As New FrmV7ShipTrans(New clsShareInfo(root, V7, USR))
+                                     t.Show()
+                                     Ctl(Of CheckBox)(t, "chkRpt1").Checked = False
+                                     If chainMode = 18001 Then Ctl(Of ComboBox)(t, "cboWhere2").SelectedIndex = Ctl(Of ComboBox)(t, "cboWhere2").Items.Count - 1
+                                     Ctl(Of Button)(t, "btnTrans").PerformClick()
+                                     t.Close()
+                                 End Sub
+            send()
+            Assert.StartsWith(refused, said.Last)
+            Ctl(Of ComboBox)(f, "cboKeyNo").Text = Scalar(root, "SELECT OL_TRADE_NUMBER FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_MAKING_ORIGIN = '1'")
+            TestRoot.Press(f, "ToolBar1", 2)
+            Ctl(Of ComboBox)(f, "cboListCol4").SelectedItem = "01:内税"
+            TestRoot.Press(f, "toolbtnRec", 0)
+            f.Close()
+            Assert.Equal("保存が完了しました", said.Last)
+            Assert.Equal("1001/01/01/45", Scalar(root, "SELECT CONCAT_WS('/', OL_DISP_SPACE_CD, OL_ORDER_CATEG_CD, OL_TAXTYPE_CD, OD_SHIP_ITEM_TAX) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_MAKING_ORIGIN = '1'"))
+            send()
+            Assert.Equal("送信が完了しました", said.Last)
+            Assert.Equal("1", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_MAKING_ORIGIN = '1' AND OL_SHIPTRANS_DATE IS NOT NULL"))
+        Finally
+            server.Kill()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub NorritroPhoneOrderSavesTheSlipWithItsRoute()
         Masters()
