@@ -603,7 +603,9 @@ Public Class clsBelreVik_TA_makeXSD
             If IsDBNull(obj) Then
                 Return String.Empty
             End If
-            ' Any non-null value is returned as its ToString text.
+            ' A date of the data (DATETIME) is the yyyyMMdd text its dates are cut from; any
+            ' other non-null value is returned as its ToString text.
+            If TypeOf obj Is Date Then Return CDate(obj).ToString("yyyyMMdd")
             Return obj.ToString
         Catch ex As Exception
             Return String.Empty

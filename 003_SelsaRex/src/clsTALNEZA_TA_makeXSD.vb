@@ -504,6 +504,8 @@ Public Class clsTALNEZA_TA_makeXSD
             If IsDBNull(obj) = True Then
                 Return String.Empty
             End If
+            ' A date of the data (DATETIME) is the yyyyMMdd text its dates are cut from.
+            If TypeOf obj Is Date Then Return CDate(obj).ToString("yyyyMMdd")
             ' A Nothing value raises inside the Try and also yields an empty string.
             Return obj.ToString
         Catch ex As Exception
