@@ -188,7 +188,7 @@ Public Class clsBelreVik_TA_makeXSD
                     Dim ymd As String = String.Empty
                     Dim ReducedTax As String = String.Empty
                     '20191001追加 ADD START
-                    ymd = dr("OL_FINL_DELV_DATE").ToString
+                    ymd = GetStringItem(dr("OL_FINL_DELV_DATE"))
                     If Not IsDBNull(dr("OL_TAX_RATE")) Then
                         Decimal.TryParse(dr("OL_TAX_RATE").ToString, TaxRate)
                         ' Both sides are fixed-width yyyymmdd text, so text comparison follows
