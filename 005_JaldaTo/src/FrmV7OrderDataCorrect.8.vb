@@ -347,6 +347,8 @@ Partial Public Class FrmV7OrderDataCorrect
                 setHashTable(setHash, scr.getExtraValue("TEL_DATE"), strDateNow)
                 setHashTable(setHash, scr.getExtraValue("UP_DATE"), strDateNow)
                 setHashTable(setHash, scr.getExtraValue("ADD_DATE"), strDateNow)
+                ' 新規は電話受注入力データ：制作元区分（表示形式の列 0 オンライン・1 電話受注入力・2 ファイル入力）は 1。変更は伝票の値のまま
+                setHashTable(setHash, scr.getExtraValue("DISPLAY_COLOMN"), "1")
 
             End If
 

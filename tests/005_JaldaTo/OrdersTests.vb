@@ -154,8 +154,9 @@ Public Class OrdersTests
         Ctl(Of TextBox)(g, "txtInFile").Text = out
         Ctl(Of Button)(g, "Button1").PerformClick()
         g.Close()
-        ' 入れた行は出荷を発注どおりに持つ（売価金額は 出荷数量×売単価）
+        ' 入れた行は出荷を発注どおりに持つ（売価金額は 出荷数量×売単価）。伝票は制作元区分 2（ファイル入力データ）
         Assert.Equal("1500,750", Scalar(root, "SELECT GROUP_CONCAT(OD_SHIP_AMOUNT_SELL_PRICE ORDER BY OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_TRADE_NUMBER = '0000000301'"))
+        Assert.Equal("2", Scalar(root, "SELECT OL_MAKING_ORIGIN FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000301'"))
     End Sub
 
     <Fact>
@@ -475,8 +476,8 @@ Public Class OrdersTests
         TestRoot.Press(f, "ToolBar5", 0)
         f.Close()
         Assert.Equal("保存が完了しました", said.Last)
-        Assert.Equal("0001/201/青山店/0101/8.0", Scalar(root, "SELECT CONCAT_WS('/', OL_BUYER_CD, OL_DIRCT_DELV_CD, OL_DIRCT_DELV_NAME, OL_MAJOR_CATEG, OL_TAX_RATE) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '" & no & "'"))
-        ' 変更は同じキーで開き、項目30の税率を直して保存する
+        Assert.Equal("0001/201/青山店/0101/8.0/1", Scalar(root, "SELECT CONCAT_WS('/', OL_BUYER_CD, OL_DIRCT_DELV_CD, OL_DIRCT_DELV_NAME, OL_MAJOR_CATEG, OL_TAX_RATE, OL_MAKING_ORIGIN) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '" & no & "'"))
+        ' 変更は同じキーで開き、項目30の税率を直して保存する（制作元区分は伝票のまま）
         Dim g As New FrmV7OrderDataCorrect(New clsShareInfo(root, V7, USR), 1)
         g.Show()
         Ctl(Of ComboBox)(g, "cboKeyItem1").Text = no
@@ -487,7 +488,7 @@ Public Class OrdersTests
         TestRoot.Press(g, "ToolBar5", 0)
         g.Close()
         Assert.Equal("保存が完了しました", said.Last)
-        Assert.Equal("10.0", Scalar(root, "SELECT OL_TAX_RATE FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '" & no & "'"))
+        Assert.Equal("10.0/1", Scalar(root, "SELECT CONCAT_WS('/', OL_TAX_RATE, OL_MAKING_ORIGIN) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '" & no & "'"))
         ' 26001 は発注者も発注者マスタで調べ、無いコードは断る。有れば作ってカナをマスタから入れる
         Dim ci As String = Path.Combine(root, "xml", V7, "CHAIN_INFO.xml")
         File.WriteAllText(ci, File.ReadAllText(ci).Replace("<CHAIN_MODE>25001</CHAIN_MODE>", "<CHAIN_MODE>26001</CHAIN_MODE>"))
@@ -562,7 +563,7 @@ Public Class OrdersTests
         Assert.Equal("0", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
         Edit(Ctl(Of TextBox)(f, "txtListCol15"), "20261218")
         TestRoot.Press(f, "ToolBar5", 0)
-        ' 次の伝票: 新規では支払法人も空になり、同じ支払法人を選び直すと名称も付く。触らない発注者コードは受信と同じく空文字
+        ' 次の伝票: 新規では支払法人も空になり、同じ支払法人を選び直すと名称も付く。触らない発注者コードは受信と同じく空文字。制作元区分は 1（電話受注入力データ）
         Ctl(Of ComboBox)(f, "cboKeyItem1").Text = "0000000501"
         Ctl(Of ComboBox)(f, "cboKeyItem2").Text = "201:青山店"
         TestRoot.Press(f, "ToolBar1", 0)
@@ -575,7 +576,7 @@ Public Class OrdersTests
         TestRoot.Press(f, "ToolBar5", 0)
         f.Close()
         Assert.Contains("保存が完了しました", said)
-        Assert.Equal("0000000500:P01/本部支払/,0000000501:P01/本部支払/", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OL_TRADE_NUMBER, ':', CONCAT_WS('/', OL_PAYER_CD, OL_PAYER_NAME, OL_BUYER_CD)) ORDER BY OL_TRADE_NUMBER) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TEL_DATE IS NOT NULL"))
+        Assert.Equal("0000000500:P01/本部支払//1,0000000501:P01/本部支払//1", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OL_TRADE_NUMBER, ':', CONCAT_WS('/', OL_PAYER_CD, OL_PAYER_NAME, OL_BUYER_CD, OL_MAKING_ORIGIN)) ORDER BY OL_TRADE_NUMBER) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TEL_DATE IS NOT NULL"))
         Assert.Equal("501", Scalar(root, "SELECT AT_NXT_TRADENUM FROM AUTO_TRADENUMBER WHERE AT_USER_CD = 'ORDTEST'"))
         Assert.Equal("P01/本部支払/201/青山店/20261218", Scalar(root, "SELECT CONCAT_WS('/', OL_PAYER_CD, OL_PAYER_NAME, OL_SHIPLOC_CD, OL_SHIPLOC_NAME, DATE_FORMAT(OL_TRANS_OWNERSHIP_DATE, '%Y%m%d')) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
         Assert.Equal("201/青山店/20261218/6.000/4.000/3.000/2.000", Scalar(root, "SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT, '/', OD_SHIP_QUANT, '/', OD_ORDER_UNIT_QUANT, '/', OD_SHIP_UNIT_QUANT) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX AND OD_TRADE_NUMBER = OL_TRADE_NUMBER WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500' AND OL_TEL_DATE IS NOT NULL"))
@@ -589,7 +590,7 @@ Public Class OrdersTests
         trade.Close()
         Assert.Equal("1.000/1", Scalar(root, "SELECT CONCAT(OD_SHIP_UNIT_QUANT, '/', OL_SHIP_UNITQUANT_TOTAL) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000501'"))
         Assert.Equal("L1/4", Scalar(root, "SELECT CONCAT(SP_LOT_NUMBER, '/', CAST(SP_SHIP_PACK_QUANT AS SIGNED)) FROM SHIP_PACKAGE_STYLE INNER JOIN ORDERSHIP_LIST ON OL_INDEX = SP_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
-        ' 変更: 店別を持ったまま開き、原単価・売単価・出荷数量を直して保存しても集計表は増えない
+        ' 変更: 店別を持ったまま開き、原単価・売単価・出荷数量を直して保存しても集計表は増えない（制作元区分は伝票のまま）
         Dim again As New FrmV7OrderDataCorrect(info, 1)
         again.Show()
         Ctl(Of ComboBox)(again, "cboKeyItem1").Text = "0000000500"
@@ -600,7 +601,7 @@ Public Class OrdersTests
         Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(again, "GcMultiRow1"), "Txt_Cell12", "5")
         TestRoot.Press(again, "ToolBar5", 0)
         again.Close()
-        Assert.Equal("1/1/4.000/120.000", Scalar(root, "SELECT CONCAT((SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST' AND POL_TRADE_NUMBER = '0000000500'), '/', COUNT(*), '/', MAX(POD_DELV_SHIP_QUANT), '/', (SELECT OD_ORIGNL_PRICE FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_TRADE_NUMBER = '0000000500')) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST' AND POD_TRADE_NUMBER = '0000000500'"))
+        Assert.Equal("1/1/4.000/120.000/1", Scalar(root, "SELECT CONCAT((SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST' AND POL_TRADE_NUMBER = '0000000500'), '/', COUNT(*), '/', MAX(POD_DELV_SHIP_QUANT), '/', (SELECT OD_ORIGNL_PRICE FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_TRADE_NUMBER = '0000000500'), '/', (SELECT OL_MAKING_ORIGIN FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500')) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST' AND POD_TRADE_NUMBER = '0000000500'"))
         ' 店別を開き直さなくても、集計表の行は明細の今の出荷数量・単価・金額、店の売単価は 160、金額は店の発注 6・出荷 4 × 160
         Assert.Equal("5.000/3.000/120.000/160.000/600/800:160.000/160.000/960/640", Scalar(root, "SELECT CONCAT(CONCAT_WS('/', POD_SHIP_QUANT, POD_SHIP_UNIT_QUANT, POD_SHIP_ORIGNL_PRICE, POD_SHIP_SELL_PRICE, POD_SHIP_AMOUNT_ORIGNL_PRICE, POD_SHIP_AMOUNT_SELL_PRICE), ':', CONCAT_WS('/', POD_DELV_SELL_PRICE, POD_DELV_SHIP_SELL_PRICE, POD_DELV_AMOUNT_SELL_PRICE, POD_DELV_SHIP_AMOUNT_SELL_PRICE)) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST' AND POD_TRADE_NUMBER = '0000000500'"))
         ' 入力した単価は出荷の単価でもあり、伝票訂正で出荷数量を 3 にすると 3 × 120、3 × 160

@@ -227,6 +227,13 @@ Public Class ShipTests
         Receive()
         UserSetting(root, USR, V7, "<CHAIN_MODE>" & chainMode & "</CHAIN_MODE>")
         TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW() WHERE OL_USER_CD = 'SHPTEST' AND OL_TRADE_NUMBER IN ('7101', '7102')")
+        ' 受注ファイル入力で入れた伝票 9301（まだ出荷確定しない）
+        answer.Expected.Add("ファイル入力が完了しました")
+        Dim g As New FrmV7OrderDataInput(New clsShareInfo(root, V7, USR))
+        g.Show()
+        Ctl(Of TextBox)(g, "txtInFile").Text = Csv("9301,20261215,0001,センター,20261217,0101,本店,20261218,S01,1,4901234567894,りんご,2,100,200,150")
+        Ctl(Of Button)(g, "Button1").PerformClick()
+        g.Close()
         Dim f As New FrmV7ShipTrans(New clsShareInfo(root, V7, USR))
         f.Show()
         Ctl(Of CheckBox)(f, "chkRpt1").Checked = False
@@ -234,17 +241,19 @@ Public Class ShipTests
         Ctl(Of Button)(f, "btnTrans").PerformClick()
         Assert.Contains("送信が完了しました", said)
         Assert.Equal("7101,7102", Scalar(root, "SELECT GROUP_CONCAT(OL_TRADE_NUMBER ORDER BY OL_TRADE_NUMBER) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
-        ' 電話受注入力の伝票（制作元区分 1）は税区分・税率や陳列場所コードを求められ、欠けば送らない。14003 はエラーの一覧をデスクトップ（無ければ作る）に書く
+        ' 電話受注入力の伝票（制作元区分 1）と受注ファイル入力の伝票（2）は税区分・税率や陳列場所コードを求められ、欠けば送らない。14003 はエラーの一覧をデスクトップ（無ければ作る）に書き、伝票を制作元区分で名指す
         Dim desk As String = Path.Combine(root, "desk")
         Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", desk)
         answer.Expected.Add("出荷データに項目エラーが存在します")
-        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW(), OL_MAKING_ORIGIN = '1' WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1'")
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW(), OL_MAKING_ORIGIN = '1' WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1'; UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW() WHERE OL_USER_CD = 'SHPTEST' AND OL_TRADE_NUMBER = '9301'")
         Ctl(Of Button)(f, "btnTrans").PerformClick()
         f.Close()
         Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", Nothing)
         If chainMode = 14003 Then
             Assert.StartsWith("出荷データに項目エラーが存在します", said.Last)
-            Assert.Contains("[電話受注入力データ]　 取引番号[T000000001] [陳列場所コード]には4桁以上で値を設定してください。", File.ReadAllText(Directory.GetFiles(desk).Single, Encoding.GetEncoding("shift_jis")))
+            Dim list As String = File.ReadAllText(Directory.GetFiles(desk).Single, Encoding.GetEncoding("shift_jis"))
+            Assert.Contains("[電話受注入力データ]　 取引番号[T000000001] [陳列場所コード]には4桁以上で値を設定してください。", list)
+            Assert.Contains("[ファイル入力データ]　 取引番号[9301] [陳列場所コード]は必須項目です。", list)
         Else
             Assert.StartsWith("出荷管理番号[]の[税区分][税率]が未設定です。", said.Last)
         End If
