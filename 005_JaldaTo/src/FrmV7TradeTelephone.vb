@@ -49,6 +49,8 @@ Partial Public Class FrmV7TradeTelephone
 
         '表示IDの設定
         DISPLAY_ID = "DISP_FrmV7TradeTelephone"
+        ' 18001 の伝票のキーは出荷管理番号（取引番号は伝票種類 22 の 0）なので、キーをその列に結ぶ画面定義
+        If info.CHAIN_MODE = 18001 Then DISPLAY_ID = "DISP_FrmV7TradeTelephone18001"
         DISPLAY_NAME = "TradeTelephone"
 
         AddHandler ToolBar1.ButtonClick, AddressOf ToolBar1_ButtonClick

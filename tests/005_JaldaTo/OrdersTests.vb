@@ -928,11 +928,11 @@ Public Class OrdersTests
     End Sub
 
     ' 17001・18001・21001 の電話受注入力は保存でそのモードの値を書く（setListData / setDetailsData のチェーン別の処理）：17001 は出荷場所を最終納品先から、取引種別 00・フリー欄カナ DE、
-    ' 明細の品名コード体系 999・発注単位コード 00。18001 は一覧から選ぶ発注者（名称が要る）を 3006 にし、伝票種類 22 で取引番号 0、発注数量は出荷数量。21001 は空の税率を空のまま
+    ' 明細の品名コード体系 999・発注単位コード 00。18001 は一覧から選ぶ発注者（名称が要る）を 3006 にし、伝票種類 22 で取引番号 0（採番した番号は出荷管理番号）、発注数量は出荷数量。21001 は空の税率を空のまま
     <Theory>
-    <InlineData(17001, "10", "0000000500/-/3001/本部/201/00/DE/10.0:999/00/6.000")>
-    <InlineData(18001, "8", "0/22/3006/本部/-/-/-/8.0:-/-/5.000")>
-    <InlineData(21001, "", "0000000500/-/3001/本部/-/-/-/-:-/-/6.000")>
+    <InlineData(17001, "10", "0000000500/-/-/3001/本部/201/00/DE/10.0:999/00/6.000")>
+    <InlineData(18001, "8", "0/0000000500/22/3006/本部/-/-/-/8.0:-/-/5.000")>
+    <InlineData(21001, "", "0000000500/-/-/3001/本部/-/-/-/-:-/-/6.000")>
     Public Sub V7PhoneOrderUnderAChainModeSavesTheSlipWithThatModesValues(ByVal chainMode As Integer, ByVal rate As String, ByVal saved As String)
         Masters()
         BuyerMaster("3001", "BUYER_CD:3001", "BUYER_GLN:4500000000099", "BUYER_NAME:本部")
@@ -955,16 +955,82 @@ Public Class OrdersTests
         TestRoot.Press(f, "toolbtnRec", 0)
         f.Close()
         Assert.Equal("保存が完了しました", said.Last)
-        Assert.Equal(saved, Scalar(root, "SELECT CONCAT(CONCAT_WS('/', OL_TRADE_NUMBER, COALESCE(OL_TRADE_NUMBER_CD, '-'), OL_BUYER_CD, OL_BUYER_NAME, COALESCE(NULLIF(OL_SHIPLOC_CD, ''), '-'), COALESCE(OL_TRADETYPE_CD, '-'), COALESCE(OL_FREE_KANA, '-'), COALESCE(OL_TAX_RATE, '-')), ':', CONCAT_WS('/', COALESCE(OD_ITEM_CD_TYPE, '-'), COALESCE(OD_ORDER_UNIT_CD, '-'), OD_ORDER_QUANT)) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_MAKING_ORIGIN = '1'"))
+        Assert.Equal(saved, Scalar(root, "SELECT CONCAT(CONCAT_WS('/', OL_TRADE_NUMBER, COALESCE(OL_SHIP_NUMBER, '-'), COALESCE(OL_TRADE_NUMBER_CD, '-'), OL_BUYER_CD, OL_BUYER_NAME, COALESCE(NULLIF(OL_SHIPLOC_CD, ''), '-'), COALESCE(OL_TRADETYPE_CD, '-'), COALESCE(OL_FREE_KANA, '-'), COALESCE(OL_TAX_RATE, '-')), ':', CONCAT_WS('/', COALESCE(OD_ITEM_CD_TYPE, '-'), COALESCE(OD_ORDER_UNIT_CD, '-'), OD_ORDER_QUANT)) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_MAKING_ORIGIN = '1'"))
         ' 発注者の GLN はマスタの GLN（18001 は 0）、コードの無い支払者は null
         Assert.Equal(If(chainMode = 18001, "0", "4500000000099") & "/-", Scalar(root, "SELECT CONCAT(OL_BUYER_GLN, '/', COALESCE(OL_PAYER_GLN, '-')) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_MAKING_ORIGIN = '1'"))
+    End Sub
+
+    ' 18001 の電話受注入力のキーは出荷管理番号：打った番号で伝票ごとに保存され（同じ番号の新規は断られる）、変更・削除はその番号の伝票を開く。
+    ' 送信は伝票種類 22 の伝票番号 0（B 行の伝票番号 0・C 行の品名コード体系 999、送信後の取引番号 0）を書き、出荷者管理番号にその番号を書く
+    <Fact>
+    Public Sub V7PhoneSlipsUnder18001OpenByTheirOwnNumbersAndAreSentAsSlipType22()
+        Masters()
+        BuyerMaster("3001", "BUYER_CD:3001", "BUYER_GLN:4500000000099", "BUYER_NAME:本部")
+        UserSetting(root, USR, V7, "<CHAIN_MODE>18001</CHAIN_MODE>")
+        Dim f As New FrmV7TradeTelephone(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Dim key As ComboBox = Ctl(Of ComboBox)(f, "cboKeyNo"), grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        For Each no As String In {"1000001", "1000002", "1000003"}
+            key.Text = no
+            TestRoot.Press(f, "ToolBar1", 1)
+            For Each store As ComboBox In {Ctl(Of ComboBox)(f, "cboListColC"), Ctl(Of ComboBox)(f, "cboListColA")}
+                store.Text = "201"
+                TestRoot.Fire(store, "OnLeave", EventArgs.Empty)
+            Next
+            Ctl(Of ComboBox)(f, "cboListColK").SelectedItem = "3001:本部"
+            Edit(Ctl(Of TextBox)(f, "txtListColU"), "20261218")
+            Edit(Ctl(Of TextBox)(f, "txtListColV"), "20261218")
+            Edit(Ctl(Of TextBox)(f, "txtListCol2"), "8")
+            Ctl(Of ComboBox)(f, "cboListCol4").SelectedItem = "01:内税"
+            Ctl(Of Button)(f, "btnInputChange").PerformClick()
+            Type_(grid, "Cbo_Cell1", "4901000000011")
+            Type_(grid, "Txt_Cell6", "6")
+            Type_(grid, "Txt_Cell16", no.Substring(6))
+            TestRoot.Press(f, "toolbtnRec", 0)
+            Assert.Equal("保存が完了しました", said.Last)
+        Next
+        Assert.Equal("1000001,1000002,1000003", String.Join(",", key.Items.Cast(Of String).Where(Function(k) k <> "")))
+        key.Text = "1000001"
+        TestRoot.Press(f, "ToolBar1", 1)
+        Assert.StartsWith("既に存在する取引番号です", said.Last)
+        key.Text = "1000002"
+        TestRoot.Press(f, "ToolBar1", 2)
+        Assert.Equal("2", CDec(grid.Rows(0).Cells("Txt_Cell16").Value).ToString("0"))
+        Type_(grid, "Txt_Cell16", "4")
+        TestRoot.Press(f, "toolbtnRec", 0)
+        key.Text = "1000001"
+        TestRoot.Press(f, "ToolBar1", 3)
+        Assert.Equal("1", CDec(grid.Rows(0).Cells("Txt_Cell16").Value).ToString("0"))
+        TestRoot.Press(f, "toolbtnRec", 0)
+        f.Close()
+        Assert.Equal("削除が完了しました", said.Last)
+        Assert.Equal("1000002:0:22:4.000:0,1000003:0:22:3.000:0", Scalar(root, "SELECT GROUP_CONCAT(CONCAT_WS(':', OL_SHIP_NUMBER, OL_TRADE_NUMBER, OL_TRADE_NUMBER_CD, OD_SHIP_QUANT, OD_TRADE_NUMBER) ORDER BY OL_SHIP_NUMBER) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_MAKING_ORIGIN = '1'"))
+        ' 出荷確定の後、最終納品日を選んで送る
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW() WHERE OL_USER_CD = 'ORDTEST' AND OL_MAKING_ORIGIN = '1'")
+        Dim edi As String = Path.Combine(root, "edi"), port As Integer = TestRoot.FreePort()
+        Dim server As Process = TestRoot.StartEdiServer(edi, port)
+        Try
+            TestRoot.PointAt(root, port, V7)
+            Dim s As New FrmV7ShipTrans(New clsShareInfo(root, V7, USR))
+            s.Show()
+            Ctl(Of CheckBox)(s, "chkRpt1").Checked = False
+            Ctl(Of ComboBox)(s, "cboWhere2").SelectedItem = "20261218"
+            Ctl(Of Button)(s, "btnTrans").PerformClick()
+            s.Close()
+        Finally
+            server.Kill()
+        End Try
+        Assert.Contains("送信が完了しました", said)
+        Dim l()() As String = File.ReadAllLines(Path.Combine(edi, "inbox", "SHI", "ShipTrans.dat"), Encoding.GetEncoding("shift_jis")).Select(Function(x) x.Replace("""", "").Split(","c)).ToArray
+        Assert.Equal("B:0:1000002:22,C:999,B:0:1000003:22,C:999", String.Join(",", l.Where(Function(v) v(0) = "B" Or v(0) = "C").Select(Function(v) v(0) & ":" & If(v(0) = "B", v(1) & ":" & v(3) & ":" & v(62), v(16)))))
+        Assert.Equal("1000002/0/0,1000003/0/0", Scalar(root, "SELECT GROUP_CONCAT(CONCAT_WS('/', OL_SHIP_NUMBER, OL_TRADE_NUMBER, OD_TRADE_NUMBER) ORDER BY OL_SHIP_NUMBER) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_MAKING_ORIGIN = '1' AND OL_SHIPTRANS_DATE IS NOT NULL"))
     End Sub
 
     ' 14003・18001 の出荷送信が電話受注の伝票に求める陳列場所コード・発注区分（14003）と税区分は電話受注入力で打てる：税区分の無い伝票は送信の税区分チェックで断られ、
     ' 変更で税区分 01（内税）を選ぶと明細の税額がそれで計算し直され（500 円 税率 10 → 45）、確定した伝票が送られる
     <Theory>
     <InlineData(14003, "取引番号[1490001]の[税区分]が未設定です。")>
-    <InlineData(18001, "出荷管理番号[]の[税区分]が未設定です。")>
+    <InlineData(18001, "出荷管理番号[1490001]の[税区分]が未設定です。")>
     Public Sub V7PhoneOrderUnder14003And18001IsSentWithTheItemsItsSendAsksFor(ByVal chainMode As Integer, ByVal refused As String)
         Masters()
         TestRoot.Sql(root, "UPDATE RECEIVER_MASTER SET RM_DELV_CD = '1201' WHERE RM_CHAIN_CD = '" & V7 & "'")
@@ -1003,7 +1069,7 @@ Public Class OrdersTests
                                  End Sub
             send()
             Assert.StartsWith(refused, said.Last)
-            Ctl(Of ComboBox)(f, "cboKeyNo").Text = Scalar(root, "SELECT OL_TRADE_NUMBER FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_MAKING_ORIGIN = '1'")
+            Ctl(Of ComboBox)(f, "cboKeyNo").Text = "1490001"
             TestRoot.Press(f, "ToolBar1", 2)
             Ctl(Of ComboBox)(f, "cboListCol4").SelectedItem = "01:内税"
             TestRoot.Press(f, "toolbtnRec", 0)
