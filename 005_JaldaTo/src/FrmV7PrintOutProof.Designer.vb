@@ -32,7 +32,7 @@ Partial Public Class FrmV7PrintOutProof
         'ctlToolBar
         '
         Me.ctlToolBar.Location = New System.Drawing.Point(2, 1)
-        Me.ctlToolBar.Size = New System.Drawing.Size(180, 55)
+        Me.ctlToolBar.Size = New System.Drawing.Size(150, 55)
         '
         'ctlImageList
         '

@@ -12,6 +12,10 @@ Public Class PrintListTests
     Private ReadOnly answer As New Answerer
     Private server As Process
 
+    Shared Sub New()
+        IT2CommonLib.clsToolBarFit.Use()   ' 起動時と同じく、ツールバーのボタンをツールバーに収める
+    End Sub
+
     Public Sub New()
         For Each t As String In {"ORDERSHIP_LIST WHERE OL", "ORDERSHIP_DETAILS WHERE OD", "PICKING_ORDERSHIP_LIST WHERE POL", "PICKING_ORDERSHIP_DETAILS WHERE POD", "PACKING_INFO WHERE PI", "PACKING_DETAIL_RELATION WHERE PR"}
             TestRoot.Sql(root, "DELETE FROM " & t & "_USER_CD = '" & USR & "'")
@@ -187,13 +191,18 @@ Public Class PrintListTests
         Next
     End Sub
 
-    ' 受注プルーフリストは伝票の税率を載せ、税率の無い伝票 (T2) には、14003 の画面の注記のとおり "0.0"
+    ' 受注プルーフリストは伝票の税率を載せ、税率の無い伝票 (T2) には、14003 の画面の注記のとおり "0.0"。その注記はツールバーの [プレビュー] に重ならない
     <Fact>
     Public Sub OrderProofPrintsTheTaxRateOfItsSlips()
         TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_TAX_RATE = 8 WHERE OL_INDEX = '" & V7 & "1'")
         Dim f As New FrmV7PrintOutProof(Info(V7, "14003"))
         f.Show()
-        Assert.Contains("""0.0""と印字されます", TestRoot.Ctl(Of Label)(f, "lblMsg").Text)
+        Dim msg = TestRoot.Ctl(Of Label)(f, "lblMsg"), bar = TestRoot.Ctl(Of ToolBar)(f, "ctlToolBar")
+        Assert.Contains("""0.0""と印字されます", msg.Text)
+        For i = 1 To 5 : Application.DoEvents() : Next
+        Dim r = bar.Buttons(1).Rectangle   ' [プレビュー] の、画面の座標での位置
+        r.Offset(bar.Location)
+        Assert.False(r.IntersectsWith(msg.Bounds), bar.Buttons(1).Text & " " & r.ToString & " / " & msg.Bounds.ToString)
         Assert.Equal({"8.0", "0.0"}, Col(Preview(f, 1), "OL_TAX_RATE"))
     End Sub
 
