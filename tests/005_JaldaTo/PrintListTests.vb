@@ -39,9 +39,9 @@ Public Class PrintListTests
             Dim ci = Path.Combine(root, "xml", chain, "CHAIN_INFO.xml")
             File.WriteAllText(ci, System.Text.RegularExpressions.Regex.Replace(File.ReadAllText(ci), "<CHAIN_MODE>.*</CHAIN_MODE>", "<CHAIN_MODE>" & chainMode & "</CHAIN_MODE>"))
         End If
-        If chainMode = "16001" Then   ' 16001 のチェーンの納品リストの定義：納品伝票 (rdoRpt3) を見せ、1・2 を隠す
+        If chainMode = "16001" Then   ' 16001 のチェーンの納品リストの定義：納品伝票 (rdoRpt3) を見せ、1・2・4 を隠す
             Dim d = Path.Combine(root, "xml", chain, "DISP_RptV7PrintOutDelvList.xml")
-            File.WriteAllText(d, System.Text.RegularExpressions.Regex.Replace(File.ReadAllText(d), "(NAME=""rdoRpt([123])"" TEXT=""[^""]*"" VISIBLE="")\w+", Function(m) m.Groups(1).Value & If(m.Groups(2).Value = "3", "TRUE", "FALSE")))
+            File.WriteAllText(d, System.Text.RegularExpressions.Regex.Replace(File.ReadAllText(d), "(NAME=""rdoRpt([1234])"" TEXT=""[^""]*"" VISIBLE="")\w+", Function(m) m.Groups(1).Value & If(m.Groups(2).Value = "3", "TRUE", "FALSE")))
         End If
         Return New IT2ShareInfo.clsShareInfo(root, chain, USR)
     End Function
@@ -142,17 +142,15 @@ Public Class PrintListTests
         Assert.Empty(answer.Said)
     End Sub
 
-    ' 25001 の仕入伝票 (TALNEZA_TA) と BELREVIK_TA (定義で帳票 4 に出す) は、発注日 12/10・納品日を yyyyMMdd の文字から切り出す
+    ' 25001 の仕入伝票 (TALNEZA_TA) と帳票 4 の BELREVIK_TA は、発注日 12/10・納品日を yyyyMMdd の文字から切り出し、取引先 S01 の名称・電話番号を取引先マスタから載せる
     <Theory>
-    <InlineData("25001", 1, "HATYU_DATE NOHIN_DATE", "261210 261214")>
-    <InlineData("0", 4, "COL_ORDER_DATE_Y COL_ORDER_DATE_M COL_ORDER_DATE_D COL_DELV_DATE COL_DELV_DATE_Y COL_DELV_DATE_M COL_DELV_DATE_D", "26 12 10 20261215 26 12 15")>
-    Public Sub PurchaseSlipsCutTheirDatesFromYyyyMMdd(ByVal mode As String, ByVal n As Integer, ByVal cols As String, ByVal dates As String)
-        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_ORDER_DATE = '2026-12-10', OL_DIRCT_DELV_DATE = '2026-12-14' WHERE OL_USER_CD = '" & USR & "'")
-        Dim d = Path.Combine(root, "xml", V7, "DISP_RptV7PrintOutDelvList.xml")
-        File.WriteAllText(d, File.ReadAllText(d).Replace("<OBJECT NAME=""rdoRpt4"" VISIBLE=""FALSE"" />", "<OBJECT NAME=""rdoRpt4"" TEXT=""納品伝票"" VISIBLE=""TRUE"" />" &
-            String.Concat({"rdoRpt4_ID BELREVIK_TA", "rdoRpt4_TYPE ORDER", "rdoRpt4_STATUS OL_PRINT_TRANSLIST_DATE", "ENGINE_NAME MASTER", "DATA_OUT_SQL_ID SELECT_SELLER", "DATA_OUT_TABLE SELLER_MASTER", "DB_CODE_COL SM_SELLER_CD", "DB_ITEM_COL_1 SM_SELLER_NAME", "DB_ITEM_COL_2 SM_TEL"}.Select(Function(e) String.Format("<EXTRA KEY=""{0}"" VALUE=""{1}"" />", e.Split(" "c))))))
+    <InlineData("25001", 1, "HATYU_DATE NOHIN_DATE TORI_NAME_UNDER", "261210 261214 022-111-2222")>
+    <InlineData("0", 4, "COL_ORDER_DATE_Y COL_ORDER_DATE_M COL_ORDER_DATE_D COL_DELV_DATE COL_DELV_DATE_Y COL_DELV_DATE_M COL_DELV_DATE_D COL_TORI_NAME_2 COL_TORI_NAME_3", "26 12 10 20261215 26 12 15 卸商事 022-111-2222")>
+    Public Sub PurchaseSlipsCutTheirDatesAndPrintTheSeller(ByVal mode As String, ByVal n As Integer, ByVal cols As String, ByVal values As String)
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_ORDER_DATE = '2026-12-10', OL_DIRCT_DELV_DATE = '2026-12-14', OL_CLAIM_CD = '800000' WHERE OL_USER_CD = '" & USR & "';" &
+            "DELETE FROM SELLER_MASTER WHERE SM_USER_CD = '" & USR & "'; INSERT INTO SELLER_MASTER (SM_CHAIN_CD, SM_USER_CD, SM_SELLER_CD, SM_SELLER_NAME, SM_TEL) VALUES ('" & V7 & "', '" & USR & "', 'S01', '卸商事', '022-111-2222')")
         Dim t = Preview(New FrmV7PrintOutDelvList(Info(V7, mode)), n)
-        Assert.Equal({"T1 " & dates, "T2 " & dates}, t.Rows.Cast(Of DataRow).Select(Function(r) r("OL_TRADE_NUMBER") & " " & String.Join(" ", cols.Split(" "c).Select(Function(c) r(c)))))
+        Assert.Equal({"T1 " & values, "T2 " & values}, t.Rows.Cast(Of DataRow).Select(Function(r) r("OL_TRADE_NUMBER") & " " & String.Join(" ", cols.Split(" "c).Select(Function(c) r(c)))))
     End Sub
 
     ' 最終納品日の無い伝票 K2 (電話受注で空のまま) も伝票になり、納品日を空で載せる
