@@ -42,7 +42,7 @@ Partial Class FrmV7OrderDataInput
         Me.lblMsg.Font = New System.Drawing.Font("MS UI Gothic", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblMsg.Location = New System.Drawing.Point(12, 9)
         Me.lblMsg.Name = "lblMsg"
-        Me.lblMsg.Size = New System.Drawing.Size(329, 44)
+        Me.lblMsg.Size = New System.Drawing.Size(345, 44)
         Me.lblMsg.TabIndex = 3
         Me.lblMsg.Visible = False
         '

@@ -37,9 +37,10 @@ Namespace IT2InOutCtl
             components = New System.ComponentModel.Container
             ImageList1 = New ImageList(components)
             ToolBarButton1 = New ToolBarButton With {.Text = "閉じる", .Name = "ToolBarButton1"}
-            ToolBar1 = New ToolBar With {.Name = "ToolBar1", .Dock = DockStyle.Top, .ImageList = ImageList1, .Appearance = ToolBarAppearance.Flat, .ShowToolTips = True}
+            '閉じるのツールバーは右上（派生画面のデザイナが 357, 0 に置く）、Panel1 はその下：左上の注意書き（lblMsg 12, 9）に重ならない
+            ToolBar1 = New ToolBar With {.Name = "ToolBar1", .Dock = DockStyle.None, .Location = New Point(357, 0), .Size = New Size(67, 55), .ButtonSize = New Size(60, 50), .ImageList = ImageList1, .Appearance = ToolBarAppearance.Flat, .ShowToolTips = True}
             ToolBar1.Buttons.Add(ToolBarButton1)
-            Panel1 = New Panel With {.Name = "Panel1", .Dock = DockStyle.Fill}
+            Panel1 = New Panel With {.Name = "Panel1", .Location = New Point(0, 56), .Size = New Size(424, 164)}
             grpForm = New GroupBox With {.Name = "grpForm", .Text = "入力形式", .Location = New Point(12, 8), .Size = New Size(380, 48)}
             RdoCsv = New RadioButton With {.Name = "RdoCsv", .Text = "CSV", .Location = New Point(16, 18), .AutoSize = True, .Checked = True}
             RdoFix = New RadioButton With {.Name = "RdoFix", .Text = "固定長", .Location = New Point(120, 18), .AutoSize = True}
@@ -52,7 +53,7 @@ Namespace IT2InOutCtl
             Panel1.Controls.AddRange(New Control() {grpForm, lblPath, txtInFile, LinkLabel1, Button1})
             Controls.Add(Panel1)
             Controls.Add(ToolBar1)
-            ClientSize = New Size(410, 220)
+            ClientSize = New Size(424, 220)
             StartPosition = FormStartPosition.CenterScreen
             KeyPreview = True
         End Sub
@@ -65,8 +66,6 @@ Namespace IT2InOutCtl
 
         ''' <summary>画面定義の読込み、題名、前回の入力形式・ファイルの復元</summary>
         Public Sub Display()
-            '埋める Panel1 を前面へ：派生画面のデザイナがツールバーを前に並べ替えても、ツールバーに重ならずその下を埋める
-            Panel1.BringToFront()
             scr.initScreen(Path.Combine(info.DIR_CHAIN_XML, DISPLAY_ID & ".xml"))
             Dim title As String = scr.getMyTitle()
             If title <> String.Empty Then Me.Text = title

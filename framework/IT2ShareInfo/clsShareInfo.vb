@@ -495,6 +495,13 @@ Namespace IT2ShareInfo
         End Property
         Public ReadOnly Property USER_NAME() As String
             Get
+                '設定（<USER>）に無ければ、初期設定が取引先マスタ（ランチャーの表 ITMTRI）に登録した取引先名
+                If Not m_set.ContainsKey("USER_NAME") Then
+                    Dim ds As DataSet = Nothing, where As New IT2CommonLib.IT2EXHashTable
+                    where.Add("TRI_SYA_CD", m_chain) : where.Add("TRI_TRI_CD", m_user)
+                    Dim found As Boolean = m_dbectl.getEngine("HISTORY").getDataDataSet(ds, "ITMTRI", "SELECT TRI_TRI_NM FROM ITMTRI", where) AndAlso ds.Tables(0).Rows.Count > 0
+                    m_set("USER_NAME") = If(found, CStr(ds.Tables(0).Rows(0)(0)), String.Empty)
+                End If
                 Return str("USER_NAME")
             End Get
         End Property

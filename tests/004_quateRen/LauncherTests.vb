@@ -136,12 +136,26 @@ Public Class LauncherTests
 
     <Fact>
     Public Sub BmsMenuOpensTheOrderShipMenuTheChainPicks()
+        '初期設定で名前を付けて登録した取引先：25001 の受注・出荷業務メニューの見出しは「コード：名前」
+        Dim z As ITZP.ClsITZ99Z = Launcher(root)
+        z.p_strChainCD = V7
+        Using d As New ITXP.ClsITX091(z)
+            d.Show()
+            Dim t() As TextBox = d.Controls.OfType(Of TextBox).ToArray
+            t(0).Text = "V001" : t(1).Text = "山田商事"
+            d.Controls.OfType(Of Button).First(Function(b) b.Text = "登録").PerformClick()
+        End Using
+        Dim ci As String = Path.Combine(root, "xml", V7, "CHAIN_INFO.xml")
+        File.WriteAllText(ci, File.ReadAllText(ci).Replace("<CHAIN_MODE>0<", "<CHAIN_MODE>25001<"))
         Dim Info As New clsShareInfo(root, V7, "V001")
         Dim scr As New IT2ScreenCtl.clsScreenCtl(Info.DBECTL, V7, "V001")
         scr.initScreen(Path.Combine(Info.DIR_CHAIN_XML, "DISP_FrmMenuV7.xml"))
         Using f As Form = IT2BmsMenu.BmsMenu.CreateScreen("ORDERSHIP", Info, scr)
             Assert.IsType(Of JaldaTo.FrmV7SubMenuSHI)(f)
+            f.Show()
+            Assert.Equal("V001：山田商事", f.Controls.Find("lblMsg", True)(0).Text)
         End Using
+        z.p_ITZ09D.ExecuteSQL("DELETE FROM ITMTRI WHERE TRI_SYA_CD = @p0 AND TRI_TRI_CD = 'V001'", V7)
         Using f As Form = IT2BmsMenu.BmsMenu.CreateScreen("MASTER", Info, scr)
             Assert.IsType(Of IT2BmsMenu.FrmMenuV7)(f)
             Assert.True(f.Controls.ContainsKey("FrmV7CoopSellerMaster"))

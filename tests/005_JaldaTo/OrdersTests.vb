@@ -149,8 +149,12 @@ Public Class OrdersTests
         Dim l() As String = File.ReadAllLines(out, Encoding.GetEncoding("shift_jis"))
         Assert.Equal({"0000000101,20261215,100,東センター,20261218,201,青山店,20261218,S01,1,4901000000001,品1,10,100,,150", "0000000101,20261215,100,東センター,20261218,201,青山店,20261218,S01,2,4901000000002,品2,5,100,,150"}, l)
         File.WriteAllLines(out, l.Select(Function(s) s.Replace("0000000101", "0000000301")), Encoding.GetEncoding("shift_jis"))
+        ' 25001 で入れる：赤い注意書きは2行とも入り、閉じるのツールバーにも入力の枠にも重ならない
+        UserSetting(root, USR, V7, "<CHAIN_MODE>25001</CHAIN_MODE>")
         Dim g As New FrmV7OrderDataInput(New clsShareInfo(root, V7, USR))
         g.Show()
+        Dim m As Label = Ctl(Of Label)(g, "lblMsg")
+        Assert.Equal("True/False/False", (m.Visible AndAlso m.GetPreferredSize(New Size(m.Width, 0)).Height <= m.Height) & "/" & m.Bounds.IntersectsWith(Ctl(Of ToolBar)(g, "ToolBar1").Bounds) & "/" & m.Bounds.IntersectsWith(Ctl(Of Panel)(g, "Panel1").Bounds))
         Ctl(Of TextBox)(g, "txtInFile").Text = out
         Ctl(Of Button)(g, "Button1").PerformClick()
         g.Close()

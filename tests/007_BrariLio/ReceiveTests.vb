@@ -130,7 +130,7 @@ Public Class ReceiveTests
 
     <Fact>
     Public Sub ReceiptChainResultNoticeIsDrawnInWholeLines()
-        '受領のチェーン（22001）の結果画面の注意書き（4行、ラベルに丸ごと入るのは3行）：丸ごと入る行だけが描かれ、下の縁に切れた行の字が無い
+        '受領のチェーン（22001）の結果画面の注意書き（4行、ラベルに丸ごと入るのは3行）：丸ごと入る行だけが描かれ、下の縁に切れた行の字が無い。表の見出しには重ならない
         Dim x As String = Path.Combine(root, "xml", V7, "CHAIN_INFO.xml")
         File.WriteAllText(x, File.ReadAllText(x).Replace("<CHAIN_MODE>0<", "<CHAIN_MODE>22001<"))
         StartServer()
@@ -142,14 +142,14 @@ Public Class ReceiveTests
                                        Using b As New Bitmap(l.Width, l.Height)
                                            l.DrawToBitmap(b, New Rectangle(Point.Empty, l.Size))
                                            Dim ink As Func(Of Integer, Integer) = Function(rows) Enumerable.Range(0, b.Width * rows).Count(Function(i) b.GetPixel(i Mod b.Width, b.Height - 1 - i \ b.Width).ToArgb = l.ForeColor.ToArgb)
-                                           dots = ink(2) & "/" & (ink(b.Height) > 1000)
+                                           dots = ink(2) & "/" & (ink(b.Height) > 1000) & "/" & l.Bounds.IntersectsWith(TestRoot.Ctl(Of DataGrid)(f, "DataGrid1").Bounds)
                                        End Using
                                        TestRoot.Press(f, "ToolBar1", 0)
                                    End Sub
         Dim recv As FrmV7Receive = V7Screen()
         TestRoot.Ctl(Of Button)(recv, "Button1").PerformClick()
         recv.Dispose()
-        Assert.Equal("0/True", dots)
+        Assert.Equal("0/True/False", dots)
     End Sub
 
     <Fact>
