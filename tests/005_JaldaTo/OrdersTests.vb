@@ -1033,6 +1033,8 @@ Public Class OrdersTests
         TestRoot.Press(f, "ToolBar1", 0)
         Ctl(Of ComboBox)(f, "cboListCol2").SelectedIndex = 0
         Ctl(Of ComboBox)(f, "cboListCol4").SelectedIndex = 0
+        Dim tax As ComboBox = Ctl(Of ComboBox)(f, "cboListCol13") '外税は 02（税額の計算が外税とする区分）
+        tax.SelectedItem = tax.Items.Cast(Of Object).First(Function(i) CStr(i).EndsWith("外税"))
         Edit(Ctl(Of TextBox)(f, "txtListCol6"), "20261215")
         Edit(Ctl(Of TextBox)(f, "txtListCol7"), "20261218")
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
@@ -1042,7 +1044,7 @@ Public Class OrdersTests
         TestRoot.Press(f, "ToolBar2", 0)
         f.Close()
         Assert.Contains("保存が完了しました", said)
-        Assert.Equal("201/青山店/01/20261218/6.000/600/1", Scalar(root, "SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', OL_ROUTE_CD, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE, '/', OL_MAKING_ORIGIN) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '1234564'"))
+        Assert.Equal("201/青山店/01/20261218/6.000/600/1/02", Scalar(root, "SELECT CONCAT(OL_DIRCT_DELV_CD, '/', OL_DIRCT_DELV_NAME, '/', OL_ROUTE_CD, '/', DATE_FORMAT(OL_DIRCT_DELV_DATE, '%Y%m%d'), '/', OD_ORDER_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE, '/', OL_MAKING_ORIGIN, '/', OL_TAXTYPE_CD) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '1234564'"))
     End Sub
 
     <Fact>
@@ -1095,6 +1097,9 @@ Public Class OrdersTests
         TestRoot.Press(f, "ToolBar1", 1)
         Assert.Equal("2026/12/18", Ctl(Of TextBox)(f, "txtListColU").Text)
         Assert.Equal("4901000000011/4901000000012/", Ctl(Of ComboBox)(f, "cboDetailA1").Text.Split(":"c)(0) & "/" & Ctl(Of ComboBox)(f, "cboDetailA2").Text.Split(":"c)(0) & "/" & Ctl(Of ComboBox)(f, "cboDetailA3").Text)
+        '商品コードは 13 桁とも欄（矢印の左）に収まる
+        Dim a1 As ComboBox = Ctl(Of ComboBox)(f, "cboDetailA1")
+        Assert.Equal("4901000000011:True", a1.Text & ":" & (TextRenderer.MeasureText(a1.Text, a1.Font).Width <= a1.ClientSize.Width - SystemInformation.VerticalScrollBarWidth))
         Assert.Equal("11/1600/2400", totals())
         Assert.Equal("00/00", shortage())
         ' 出荷数量は消してから打ち直す（空の間は 0 として明細に入る）。1行目は欠品区分 01
@@ -1109,7 +1114,7 @@ Public Class OrdersTests
             a3.Text = "4901000000012".Substring(0, i)
             If i = 1 Then Assert.Equal("4", a3.Text)
         Next
-        Assert.Equal("4901000000012:みかんジュース", a3.Text)
+        Assert.Equal("4901000000012", a3.Text)
         a3.Text = ""
         Assert.Equal("", a3.Text)
         TestRoot.Press(f, "toolbtnRec", 0)
