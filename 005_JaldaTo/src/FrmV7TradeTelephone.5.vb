@@ -477,6 +477,9 @@ Partial Public Class FrmV7TradeTelephone
                         dadr.Item(AS_PRICE) = Me.GetDecimalItem(dsdr.Item(19), 0)
                     End If
             End Select
+            ' The grid shows its own copy of the line (DataSet1), so the ship tax is also put in
+            ' its 税額 cell (column 17), as the amounts are in columns 18 and 19.
+            dsdr.Item(17) = dadr.Item(D_SHIP_ITEM_TAX)
 
             ' Totals are recalculated only after every column of the row has been written, so they
             ' pick up the new amounts.

@@ -1028,7 +1028,7 @@ Public Class OrdersTests
     End Sub
 
     ' 14003・18001 の出荷送信が電話受注の伝票に求める陳列場所コード・発注区分（14003）と税区分は電話受注入力で打てる：税区分の無い伝票は送信の税区分チェックで断られ、
-    ' 変更で税区分 01（内税）を選ぶと明細の税額がそれで計算し直され（500 円 税率 10 → 45）、確定した伝票が送られる
+    ' 変更で税区分を選ぶと明細の税額がそれで計算し直されて表の税額欄に出（500 円 税率 10：02 外税 → 50、01 内税 → 45）、確定した伝票が送られる
     <Theory>
     <InlineData(14003, "取引番号[1490001]の[税区分]が未設定です。")>
     <InlineData(18001, "出荷管理番号[1490001]の[税区分]が未設定です。")>
@@ -1072,7 +1072,10 @@ Public Class OrdersTests
             Assert.StartsWith(refused, said.Last)
             Ctl(Of ComboBox)(f, "cboKeyNo").Text = "1490001"
             TestRoot.Press(f, "ToolBar1", 2)
+            Ctl(Of ComboBox)(f, "cboListCol4").SelectedItem = "02:外税"
+            Dim shown As String = grid.Rows(0).Cells("Txt_Cell17").DisplayText
             Ctl(Of ComboBox)(f, "cboListCol4").SelectedItem = "01:内税"
+            Assert.Equal("50/45", shown & "/" & grid.Rows(0).Cells("Txt_Cell17").DisplayText)
             TestRoot.Press(f, "toolbtnRec", 0)
             f.Close()
             Assert.Equal("保存が完了しました", said.Last)
