@@ -31,8 +31,9 @@ Partial Public Class FrmV7TradeTelephone
                 idx = Me.GetIntegerItem(Replace(CellName, "Cbo_Cell", ""))
                 DBCol = scr.getDBColInfoFromColNo(GRID_NAME, idx, 1, viewID.ToString())
                 Dim varRes As Object = Me.GcMultiRow1.CurrentCell.EditedFormattedValue
-                ' Cbo_Cell1 is only accepted when the text matches an item in the template's list.
-                ' This is the only path that returns 9; every other path returns 0.
+                ' A Cbo_Cell1 code in the template's list fills the row from the item master and
+                ' returns 9; any other typed code is kept on the row as typed, as the slip
+                ' correction keeps it. Every other path returns 0.
                 If CellName = "Cbo_Cell1" Then
                     If varRes IsNot DBNull.Value AndAlso
                              varRes <> Nothing AndAlso
@@ -40,6 +41,9 @@ Partial Public Class FrmV7TradeTelephone
 
                         setItem2DetailRow(drdc, drds, CStr(varRes), RowIndex)
                         retCode = 9
+                    ElseIf Not (varRes = Nothing) Then
+                        drdc.Item(DBCol) = varRes
+                        drdc.AcceptChanges()
                     End If
 
                 Else

@@ -884,6 +884,30 @@ Public Class OrdersTests
         Assert.Equal("0/3", Scalar(root, "SELECT CONCAT(SUM(OD_TRADE_NUMBER = '0000000500'), '/', COUNT(*)) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST'"))
     End Sub
 
+    ' 商品コードのコンボは打てる（一覧に無いコードも）：商品マスタに無いコードの明細も、伝票訂正と同じく打ったコードのまま保存される
+    <Fact>
+    Public Sub V7PhoneOrderSavesALineWhoseTypedItemCodeIsNotInTheItemMaster()
+        Masters()
+        TestRoot.Sql(root, "DELETE FROM ITEM_MASTER WHERE IM_CHAIN_CD = '" & V7 & "'")
+        Dim f As New FrmV7TradeTelephone(New clsShareInfo(root, V7, USR))
+        f.Show()
+        TestRoot.Press(f, "ToolBar1", 0)
+        Dim store As ComboBox = Ctl(Of ComboBox)(f, "cboListColC")
+        store.Text = "201"
+        TestRoot.Fire(store, "OnLeave", EventArgs.Empty)
+        Edit(Ctl(Of TextBox)(f, "txtListColU"), "20261218")
+        Ctl(Of Button)(f, "btnInputChange").PerformClick()
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        Type_(grid, "Cbo_Cell1", "4901234567894")
+        Type_(grid, "Txt_Cell6", "5")
+        Type_(grid, "Txt_Cell12", "100")
+        Type_(grid, "Txt_Cell16", "5")
+        TestRoot.Press(f, "toolbtnRec", 0)
+        f.Close()
+        Assert.Equal("保存が完了しました", said.Last)
+        Assert.Equal("4901234567894/5.000/500", Scalar(root, "SELECT CONCAT_WS('/', OD_ORDER_ITEM_CD, OD_SHIP_QUANT, OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_LIST LEFT JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
+    End Sub
+
     ' 14003 の電話受注入力は税率を項目R（txtListColR）で表示・入力チェック・保存する：画面定義が隠していても税率の所で打て（伝票を閉じた後もそこにある）、その税率と制作元区分 1 で保存される
     <Fact>
     Public Sub V7PhoneOrderUnder14003SavesTheTaxRateTypedInItsBox()
