@@ -157,9 +157,10 @@ Public Class PrintListTests
         Assert.Equal({"T1 " & values, "T2 " & values}, t.Rows.Cast(Of DataRow).Select(Function(r) r("OL_TRADE_NUMBER") & " " & String.Join(" ", cols.Split(" "c).Select(Function(c) r(c)))))
     End Sub
 
-    ' 最終納品日の無い伝票 K2 (電話受注で空のまま) も伝票になり、納品日を空で載せる
+    ' 最終納品日の無い伝票 K2 (電話受注で空のまま) も伝票になり、納品日を空で載せる。どの伝票も利用会社マスタの住所・電話番号を載せる
     <Fact>
     Public Sub DeliverySlipOfChain16001()
+        TestRoot.Sql(root, "DELETE FROM SELLER_MASTER WHERE SM_USER_CD = '" & USR & "'; INSERT INTO SELLER_MASTER (SM_CHAIN_CD, SM_USER_CD, SM_CLAIM_CD, SM_CLAIM_ADDRESS, SM_CLAIM_TEL, SM_SELLER_CD) VALUES ('" & V7 & "', '" & USR & "', '800000', '仙台市青葉区1-1', '022-333-4444', 'S01')")
         TestRoot.Sql(root, String.Format("INSERT INTO PICKING_ORDERSHIP_LIST (POL_CHAIN_CD, POL_USER_CD, POL_INDEX, POL_TRADE_NUMBER, POL_ADD_TRADE_NUMBER, POL_SELLER_CD) VALUES ('{0}', '{1}', 'PP2', 'K2', '07', 'S01');" &
             "INSERT INTO PICKING_ORDERSHIP_DETAILS (POD_CHAIN_CD, POD_USER_CD, POD_INDEX, POD_INDEX_CHILD, POD_LINE_NO, POD_DELV_LINE_NO, POD_ORDER_ITEM_CD, POD_GTIN, POD_ITEM_NAME, POD_ITEM_KANA, POD_FINL_DELV_CD, POD_DELV_ORDER_QUANT, POD_DELV_SHIP_QUANT) VALUES " &
             "('{0}', '{1}', 'PP2', '1', '1', '1', '4901234567900', '4901234567900', 'ぶどう', 'ﾌﾞﾄﾞｳ', 'F3', 2, 2)", V7, USR))
@@ -167,6 +168,7 @@ Public Class PrintListTests
         Assert.Equal({"F1", "F2", "F3"}, Col(t, "POD_FINL_DELV_CD"))
         Assert.Equal({"ﾘﾝｺﾞ", "ﾘﾝｺﾞ", "ﾌﾞﾄﾞｳ"}, Col(t, "SHO_NM_A_1"))
         Assert.Equal(New Object() {#12/15/2026#, #12/15/2026#, DBNull.Value}, t.Rows.Cast(Of DataRow).Select(Function(r) r("POL_FINL_DELV_DATE")).ToArray)
+        Assert.Equal(Enumerable.Repeat("仙台市青葉区1-1 022-333-4444", 3), t.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("TORI_NAME_M") & " " & r("TORI_NAME_D"))))
     End Sub
 
     ' 16001 のチェーンの集計表プルーフリスト・集計表ピッキングリストは、直接納品先・訂正直接納品日・便・追加伝票番号の別に商品を集計し、それを載せる
