@@ -121,7 +121,7 @@ Partial Class frmChainLicenseInput
         Me.Label1.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label1.Location = New System.Drawing.Point(40, 112)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(368, 16)
+        Me.Label1.Size = New System.Drawing.Size(392, 16)
         Me.Label1.TabIndex = 6
         Me.Label1.Text = "パターンファイルライセンスキーを入力してください。"
         '

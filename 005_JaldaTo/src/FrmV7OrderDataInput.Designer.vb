@@ -42,9 +42,13 @@ Partial Class FrmV7OrderDataInput
         Me.lblMsg.Font = New System.Drawing.Font("MS UI Gothic", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblMsg.Location = New System.Drawing.Point(12, 9)
         Me.lblMsg.Name = "lblMsg"
-        Me.lblMsg.Size = New System.Drawing.Size(345, 44)
+        Me.lblMsg.Size = New System.Drawing.Size(345, 63)
         Me.lblMsg.TabIndex = 3
         Me.lblMsg.Visible = False
+        '
+        'Panel1
+        '
+        Me.Panel1.Location = New System.Drawing.Point(0, 72)
         '
         'FrmV7OrderDataInput
         '

@@ -185,9 +185,9 @@ Partial Class FrmV7Result
         Me.lblErr.BackColor = System.Drawing.Color.Transparent
         Me.lblErr.Font = New System.Drawing.Font("MS UI Gothic", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblErr.ForeColor = System.Drawing.Color.OrangeRed
-        Me.lblErr.Location = New System.Drawing.Point(14, 16)
+        Me.lblErr.Location = New System.Drawing.Point(6, 16)
         Me.lblErr.Name = "lblErr"
-        Me.lblErr.Size = New System.Drawing.Size(258, 32)
+        Me.lblErr.Size = New System.Drawing.Size(272, 32)
         Me.lblErr.TabIndex = 4
         Me.lblErr.Text = "エラーが発生しています"
         '
@@ -202,7 +202,7 @@ Partial Class FrmV7Result
         Me.lblMsg.BackColor = System.Drawing.Color.Transparent
         Me.lblMsg.Font = New System.Drawing.Font("MS UI Gothic", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblMsg.ForeColor = System.Drawing.Color.OrangeRed
-        Me.lblMsg.Location = New System.Drawing.Point(272, 4)
+        Me.lblMsg.Location = New System.Drawing.Point(278, 4)
         Me.lblMsg.Name = "lblMsg"
         Me.lblMsg.Size = New System.Drawing.Size(554, 52)
         Me.lblMsg.TabIndex = 5

@@ -206,6 +206,8 @@ Partial Class frmResult
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 12)
         Me.BackColor = System.Drawing.Color.DarkSeaGreen
         Me.BackgroundImage = CType(resources.GetObject("$this.BackgroundImage"), System.Drawing.Image)
+        '見出しを大きさより先に：ControlBox が無く見出しも無い窓の大きさに後から見出しが付くと、Mono は表の上を見出しの高さだけ削る
+        Me.Text = "データ受信結果"
         Me.ClientSize = New System.Drawing.Size(900, 284)
         Me.ControlBox = False
         Me.Controls.Add(Me.lblErr)
@@ -216,7 +218,6 @@ Partial Class frmResult
         Me.MaximizeBox = False
         Me.Name = "frmResult"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "データ受信結果"
         CType(Me.DataGrid1, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.DataTable1, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.DataSet1, System.ComponentModel.ISupportInitialize).EndInit()

@@ -80,9 +80,12 @@ Public Class LauncherTests
     Public Sub ChainLicenceDialogOnceAfterInitialSetting()
         quateRen.quateRen.ITZ99Z = Launcher(root)
         Dim shown As Integer = 0
-        Dim title As Integer = 0
+        Dim title As Integer = 0, cut As String = ""
         Dim trial As Action(Of Form) = Sub(f)
                                            shown += 1 : ans.Steps("frmChainLicenseInput") = trial
+                                           '案内の行（ラベルに1行）は字が丸ごと入る
+                                           Dim k As Label = TestRoot.Ctl(Of Label)(f, "Label1")
+                                           If TextRenderer.MeasureText(k.Text, k.Font).Width > k.Width Then cut = k.Text
                                            '見出し（太字、ラベルは行より低い）が描かれている
                                            Dim l As Label = TestRoot.Ctl(Of Label)(f, "Label2")
                                            l.Invalidate() : Application.DoEvents()
@@ -99,6 +102,7 @@ Public Class LauncherTests
             gm.Show()
             Assert.Equal(1, shown)
             Assert.True(title > 50, "見出しの字の点 " & title)
+            Assert.Equal("", cut)
             '初期設定を閉じると、作り直したチェーン一覧の選択でライセンス画面が一度出る
             ans.Steps("ClsITX091") = Sub(f) f.Controls.OfType(Of Button).First(Function(b) b.Text = "閉じる").PerformClick()
             TestRoot.Press(gm, "ctlToolBar", 3)

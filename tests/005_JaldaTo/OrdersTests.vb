@@ -149,12 +149,21 @@ Public Class OrdersTests
         Dim l() As String = File.ReadAllLines(out, Encoding.GetEncoding("shift_jis"))
         Assert.Equal({"0000000101,20261215,100,東センター,20261218,201,青山店,20261218,S01,1,4901000000001,品1,10,100,,150", "0000000101,20261215,100,東センター,20261218,201,青山店,20261218,S01,2,4901000000002,品2,5,100,,150"}, l)
         File.WriteAllLines(out, l.Select(Function(s) s.Replace("0000000101", "0000000301")), Encoding.GetEncoding("shift_jis"))
-        ' 25001 で入れる：赤い注意書きは2行とも入り、閉じるのツールバーにも入力の枠にも重ならない
-        UserSetting(root, USR, V7, "<CHAIN_MODE>25001</CHAIN_MODE>")
+        ' 26001 で開き 25001 で入れる：赤い注意書きは行がみな入り、閉じるのツールバーにも入力の枠にも重ならない
+        Dim clear As Func(Of Form, String) = Function(x)
+                                                 Dim m As Label = Ctl(Of Label)(x, "lblMsg")
+                                                 Return (m.Visible AndAlso m.GetPreferredSize(New Size(m.Width, 0)).Height <= m.Height) & "/" & m.Bounds.IntersectsWith(Ctl(Of ToolBar)(x, "ToolBar1").Bounds) & "/" & m.Bounds.IntersectsWith(Ctl(Of Panel)(x, "Panel1").Bounds)
+                                             End Function
+        UserSetting(root, USR, V7, "<CHAIN_MODE>26001</CHAIN_MODE>")
+        Using g6 As New FrmV7OrderDataInput(New clsShareInfo(root, V7, USR))
+            g6.Show()
+            Assert.Equal("True/False/False", clear(g6))
+        End Using
+        Dim ci As String = Path.Combine(root, "xml", V7, "CHAIN_INFO.xml")
+        File.WriteAllText(ci, File.ReadAllText(ci).Replace(">26001<", ">25001<"))
         Dim g As New FrmV7OrderDataInput(New clsShareInfo(root, V7, USR))
         g.Show()
-        Dim m As Label = Ctl(Of Label)(g, "lblMsg")
-        Assert.Equal("True/False/False", (m.Visible AndAlso m.GetPreferredSize(New Size(m.Width, 0)).Height <= m.Height) & "/" & m.Bounds.IntersectsWith(Ctl(Of ToolBar)(g, "ToolBar1").Bounds) & "/" & m.Bounds.IntersectsWith(Ctl(Of Panel)(g, "Panel1").Bounds))
+        Assert.Equal("True/False/False", clear(g))
         Ctl(Of TextBox)(g, "txtInFile").Text = out
         Ctl(Of Button)(g, "Button1").PerformClick()
         g.Close()

@@ -164,9 +164,16 @@ Public Class ReceiveTests
         StartServer()
         Put("ORD/ORD_BAD.csv", Order("2001", 1, "X"), Order("2001", 2, "Y"))
         ans.Expected.Add("対象データはスキップしました")
-        ans.Steps("FrmV7Result") = Sub(f) TestRoot.Press(f, "ToolBar1", 0)
+        '結果画面の「エラーが発生しています」は字が丸ごとラベルに入り、右の注意書きの枠に掛からない
+        Dim shown As String = ""
+        ans.Steps("FrmV7Result") = Sub(f)
+                                       Dim l As Label = TestRoot.Ctl(Of Label)(f, "lblErr")
+                                       shown = l.Visible & "/" & (TextRenderer.MeasureText(l.Text, l.Font).Width <= l.Width) & "/" & l.Bounds.IntersectsWith(TestRoot.Ctl(Of Label)(f, "lblMsg").Bounds)
+                                       TestRoot.Press(f, "ToolBar1", 0)
+                                   End Sub
         Dim recv As FrmV7Receive = V7Screen()
         TestRoot.Ctl(Of Button)(recv, "Button1").PerformClick()
+        Assert.Equal("True/True/False", shown)
         Assert.Equal(9, recv.commInfo.RESULT(0).LEVEL)
         Assert.Contains("数値以外", recv.commInfo.RESULT(0).ERR_MESSAGE)
         '誤りの行だけのファイルも一部が誤りのファイルと同じく退けて片付け、再開の印を残さない
@@ -211,14 +218,20 @@ Public Class ReceiveTests
     <Fact>
     Public Sub V6ReceiveLoadsOrders()
         StartServer()
-        Put("ORD_V6.csv", Order("4001", 1), Order("4001", 2))
-        'メインメニューの「データ受信」ボタンの画面で受信する
-        ans.Steps("frmResult") = Sub(f) TestRoot.Press(f, "ToolBar1", 0)
+        Put("ORD_V6.csv", Order("4001", 1), Order("4001", 2), Order("4002", 1, "X"))
+        'メインメニューの「データ受信」ボタンの画面で受信する。誤りの行があると結果画面は「エラーが発生しています」を表の見出しに重ねずに示す
+        ans.Expected.Add("対象データはスキップしました")
+        Dim shown As String = ""
+        ans.Steps("frmResult") = Sub(f)
+                                     Dim l As Label = TestRoot.Ctl(Of Label)(f, "lblErr")
+                                     shown = l.Visible & "/" & l.Bounds.IntersectsWith(TestRoot.Ctl(Of DataGrid)(f, "DataGrid1").Bounds)
+                                     TestRoot.Press(f, "ToolBar1", 0)
+                                 End Sub
         Using f As Form = New ITXP.ClsITX000(LauncherTests.Launcher(root)).CreateFromButton("quateRenGM", "Button2", New clsShareInfo(root, V6, USR))
             f.Show()
             TestRoot.Ctl(Of Button)(f, "Button1").PerformClick()
         End Using
-        Assert.False(ans.Steps.ContainsKey("frmResult"))
+        Assert.Equal("True/False", shown)
         Assert.Equal(2L, Count("SELECT COUNT(*) FROM ORDERSHIP_DETAILS WHERE OD_CHAIN_CD = '" & V6 & "' AND OD_USER_CD = 'RCVTEST'"))
         '受注・出荷業務の「電話受注入力」は電話で受けた伝票を直す画面で、受信した伝票の変更・削除は断り、伝票はそのまま
         Using f As Form = New ITXP.ClsITX000(LauncherTests.Launcher(root)).CreateFromButton("MENU_ORDERSHIP", "Button3", New clsShareInfo(root, V6, USR))
@@ -228,7 +241,7 @@ Public Class ReceiveTests
                 TestRoot.Press(f, "ToolBar1", mode)
             Next
         End Using
-        Assert.Equal({"入力・選択した取引番号は存在しないため、変更処理は行えません", "入力・選択した取引番号は存在しないため、削除処理は行えません"}, ans.Said.Skip(1).ToArray)
+        Assert.Equal({"入力・選択した取引番号は存在しないため、変更処理は行えません", "入力・選択した取引番号は存在しないため、削除処理は行えません"}, ans.Said.Skip(2).ToArray)
         Assert.Equal("1/2", TestRoot.Scalar(root, "SELECT CONCAT((SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'RCVTEST'), '/', COUNT(*)) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'RCVTEST'"))
         '受信した伝票は「受注一覧」の「詳細」で開く伝票訂正で直す：1行目の出荷数量を消して 5 を入れ、保存する
         ans.Steps("FrmTradeCorrect") = Sub(d)
@@ -244,7 +257,7 @@ Public Class ReceiveTests
             Assert.Equal("24", TestRoot.Ctl(Of TextBox)(f, "txtColH1").Text)
             TestRoot.Ctl(Of Button)(f, "btnColA1").PerformClick()
         End Using
-        Assert.Equal({"保存が完了しました"}, ans.Said.Skip(3).ToArray)
+        Assert.Equal({"保存が完了しました"}, ans.Said.Skip(4).ToArray)
         Assert.Equal("5.000/5.000/7.000/500/750", TestRoot.Scalar(root, "SELECT CONCAT(OD_SHIP_QUANT, '/', OD_SHIP_UNIT_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE, '/', OD_SHIP_AMOUNT_SELL_PRICE) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'RCVTEST' AND OD_LINE_NO = '1'"))
         Assert.Equal("17/1700/2550", TestRoot.Scalar(root, "SELECT CONCAT(OL_SHIP_QUANT_TOTAL, '/', OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, '/', OL_SHIP_AMOUNT_SELL_PRICE_TOTAL) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'RCVTEST'"))
     End Sub
