@@ -253,7 +253,7 @@ Partial Class FrmV7SellerMaster
         Me.ctlDataPanel.Controls.Add(Me.txtSellerNM)
         Me.ctlDataPanel.Location = New System.Drawing.Point(0, 168)
         Me.ctlDataPanel.Name = "ctlDataPanel"
-        Me.ctlDataPanel.Size = New System.Drawing.Size(432, 232)
+        Me.ctlDataPanel.Size = New System.Drawing.Size(432, 276)
         Me.ctlDataPanel.TabIndex = 3
         '
         'txtTel
@@ -268,7 +268,7 @@ Partial Class FrmV7SellerMaster
         Me.txtTel.FractionType = 1
         Me.txtTel.HankakuOnly = False
         Me.txtTel.HighlightText = True
-        Me.txtTel.Location = New System.Drawing.Point(160, 115)
+        Me.txtTel.Location = New System.Drawing.Point(160, 160)
         Me.txtTel.MaxLength = 20
         Me.txtTel.MaxValue = New Decimal(New Integer() {1410065407, 2, 0, 0})
         Me.txtTel.MinValue = New Decimal(New Integer() {1410065407, 2, 0, -2147483648})
@@ -294,7 +294,7 @@ Partial Class FrmV7SellerMaster
         Me.txtJusho.FractionType = 1
         Me.txtJusho.HankakuOnly = False
         Me.txtJusho.HighlightText = True
-        Me.txtJusho.Location = New System.Drawing.Point(160, 83)
+        Me.txtJusho.Location = New System.Drawing.Point(160, 134)
         Me.txtJusho.MaxLength = 500
         Me.txtJusho.MaxValue = New Decimal(New Integer() {1410065407, 2, 0, 0})
         Me.txtJusho.MinValue = New Decimal(New Integer() {1410065407, 2, 0, -2147483648})
@@ -311,7 +311,7 @@ Partial Class FrmV7SellerMaster
         'lblTel
         '
         Me.lblTel.BackColor = System.Drawing.Color.FromArgb(247, 249, 249)
-        Me.lblTel.Location = New System.Drawing.Point(16, 115)
+        Me.lblTel.Location = New System.Drawing.Point(16, 160)
         Me.lblTel.Name = "lblTel"
         Me.lblTel.Size = New System.Drawing.Size(144, 23)
         Me.lblTel.TabIndex = 13
@@ -322,7 +322,7 @@ Partial Class FrmV7SellerMaster
         'lblJusho
         '
         Me.lblJusho.BackColor = System.Drawing.Color.FromArgb(247, 249, 249)
-        Me.lblJusho.Location = New System.Drawing.Point(16, 83)
+        Me.lblJusho.Location = New System.Drawing.Point(16, 134)
         Me.lblJusho.Name = "lblJusho"
         Me.lblJusho.Size = New System.Drawing.Size(144, 23)
         Me.lblJusho.TabIndex = 12
@@ -377,7 +377,7 @@ Partial Class FrmV7SellerMaster
         Me.txtUpdate_DT.FractionType = 1
         Me.txtUpdate_DT.HankakuOnly = False
         Me.txtUpdate_DT.HighlightText = False
-        Me.txtUpdate_DT.Location = New System.Drawing.Point(264, 198)
+        Me.txtUpdate_DT.Location = New System.Drawing.Point(264, 244)
         Me.txtUpdate_DT.MaxLength = 20
         Me.txtUpdate_DT.MaxValue = New Decimal(New Integer() {1410065407, 2, 0, 0})
         Me.txtUpdate_DT.MinValue = New Decimal(New Integer() {1410065407, 2, 0, -2147483648})
@@ -404,7 +404,7 @@ Partial Class FrmV7SellerMaster
         Me.txtCreate_DT.FractionType = 1
         Me.txtCreate_DT.HankakuOnly = False
         Me.txtCreate_DT.HighlightText = False
-        Me.txtCreate_DT.Location = New System.Drawing.Point(72, 198)
+        Me.txtCreate_DT.Location = New System.Drawing.Point(72, 244)
         Me.txtCreate_DT.MaxLength = 20
         Me.txtCreate_DT.MaxValue = New Decimal(New Integer() {1410065407, 2, 0, 0})
         Me.txtCreate_DT.MinValue = New Decimal(New Integer() {1410065407, 2, 0, -2147483648})
@@ -422,7 +422,7 @@ Partial Class FrmV7SellerMaster
         'lblUpdate
         '
         Me.lblUpdate.BackColor = System.Drawing.Color.FromArgb(247, 249, 249)
-        Me.lblUpdate.Location = New System.Drawing.Point(208, 198)
+        Me.lblUpdate.Location = New System.Drawing.Point(208, 244)
         Me.lblUpdate.Name = "lblUpdate"
         Me.lblUpdate.Size = New System.Drawing.Size(64, 23)
         Me.lblUpdate.TabIndex = 11
@@ -432,7 +432,7 @@ Partial Class FrmV7SellerMaster
         'lblCreate
         '
         Me.lblCreate.BackColor = System.Drawing.Color.FromArgb(247, 249, 249)
-        Me.lblCreate.Location = New System.Drawing.Point(16, 198)
+        Me.lblCreate.Location = New System.Drawing.Point(16, 244)
         Me.lblCreate.Name = "lblCreate"
         Me.lblCreate.Size = New System.Drawing.Size(64, 23)
         Me.lblCreate.TabIndex = 10
@@ -560,7 +560,7 @@ Partial Class FrmV7SellerMaster
         Me.txtOP1.FractionType = 1
         Me.txtOP1.HankakuOnly = False
         Me.txtOP1.HighlightText = True
-        Me.txtOP1.Location = New System.Drawing.Point(160, 140)
+        Me.txtOP1.Location = New System.Drawing.Point(160, 186)
         Me.txtOP1.MaxLength = 500
         Me.txtOP1.MaxValue = New Decimal(New Integer() {1410065407, 2, 0, 0})
         Me.txtOP1.MinValue = New Decimal(New Integer() {1410065407, 2, 0, -2147483648})
@@ -577,7 +577,7 @@ Partial Class FrmV7SellerMaster
         'lblOP1
         '
         Me.lblOP1.BackColor = System.Drawing.Color.FromArgb(247, 249, 249)
-        Me.lblOP1.Location = New System.Drawing.Point(16, 140)
+        Me.lblOP1.Location = New System.Drawing.Point(16, 186)
         Me.lblOP1.Name = "lblOP1"
         Me.lblOP1.Size = New System.Drawing.Size(144, 23)
         Me.lblOP1.TabIndex = 15
@@ -597,7 +597,7 @@ Partial Class FrmV7SellerMaster
         Me.txtOP2.FractionType = 1
         Me.txtOP2.HankakuOnly = False
         Me.txtOP2.HighlightText = True
-        Me.txtOP2.Location = New System.Drawing.Point(160, 166)
+        Me.txtOP2.Location = New System.Drawing.Point(160, 212)
         Me.txtOP2.MaxLength = 500
         Me.txtOP2.MaxValue = New Decimal(New Integer() {1410065407, 2, 0, 0})
         Me.txtOP2.MinValue = New Decimal(New Integer() {1410065407, 2, 0, -2147483648})
@@ -614,7 +614,7 @@ Partial Class FrmV7SellerMaster
         'lblOP2
         '
         Me.lblOP2.BackColor = System.Drawing.Color.FromArgb(247, 249, 249)
-        Me.lblOP2.Location = New System.Drawing.Point(16, 166)
+        Me.lblOP2.Location = New System.Drawing.Point(16, 212)
         Me.lblOP2.Name = "lblOP2"
         Me.lblOP2.Size = New System.Drawing.Size(144, 23)
         Me.lblOP2.TabIndex = 17
@@ -627,7 +627,7 @@ Partial Class FrmV7SellerMaster
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 12)
         Me.BackColor = System.Drawing.SystemColors.ActiveBorder
         Me.BackgroundImage = CType(resources.GetObject("$this.BackgroundImage"), System.Drawing.Image)
-        Me.ClientSize = New System.Drawing.Size(426, 399)
+        Me.ClientSize = New System.Drawing.Size(426, 443)
         Me.Controls.Add(Me.ctlToolBar_Exit)
         Me.Controls.Add(Me.ctlToolBar)
         Me.Controls.Add(Me.ctlDataPanel)

@@ -224,6 +224,28 @@ Public Class MasterTests
         Assert.Equal("ｵﾛｼA2,卸A,100001|ｵﾛｼA2,卸B2,100002", Scalar("SELECT SM_CLAIM_KANA, SM_SELLER_NAME, SM_SELLER_CD FROM SELLER_MASTER WHERE SM_CHAIN_CD = '" & V7 & "' ORDER BY SM_SELLER_CD"))
     End Sub
 
+    ' 新規の保存が桁を求める欄 (17001 の宛先コード = 住所欄、18001 の共通取引先コード・ステーションアドレス、25001 の住所欄) は見えて入力でき、
+    ' 桁が違えば断られ、合えば電話番号とともに保存される。住所・電話番号・2つの欄とその見出しは他の部品に重ならない
+    <Theory>
+    <InlineData(17001, "100001", "txtJusho", "SM_CLAIM_ADDRESS", "1234567", "12345678", "宛先コードは8桁の数字を入力してください")>
+    <InlineData(18001, "100001", "txtOP1", "SM_OP1", "12345", "123456", "共通取引先コードは6桁の数字を入力してください")>
+    <InlineData(25001, "1000001", "txtJusho", "SM_CLAIM_ADDRESS", "12345", "123456", "住所は6桁の数字を入力してください")>
+    Public Sub SellerMasterNewTakesTheBoxItsChainModeRequires(ByVal mode As Integer, ByVal cd As String, ByVal box As String, ByVal col As String, ByVal wrong As String, ByVal right As String, ByVal said As String)
+        UserSetting(root, USR, V7, "<CHAIN_MODE>" & mode & "</CHAIN_MODE>")
+        Dim f As Form = Menu("FrmV7SellerMaster")
+        Type(f, "cmbSellerCd", cd, "cmbGLNCd", "4912345000001")
+        Press(f, "tbbNew")
+        Type(f, "txtSellerNM", "卸A", "txtSellerKANA", "ｵﾛｼA", "txtTel", "022-333-4444", "txtOP2", "01", box, wrong)
+        Press(f, "tbbCommit")
+        Assert.Equal(said, answer.Said.Last)
+        Type(f, box, right)
+        Press(f, "tbbCommit")
+        Assert.Equal(right & ",022-333-4444", Scalar("SELECT " & col & ", SM_CLAIM_TEL FROM SELLER_MASTER WHERE SM_CHAIN_CD = '" & V7 & "'"))
+        Dim all As Control() = C(f, "ctlDataPanel").Controls.Cast(Of Control).ToArray
+        Assert.Empty(From a In all Where {"lblJusho", "txtJusho", "lblTel", "txtTel", "lblOP1", "txtOP1", "lblOP2", "txtOP2"}.Contains(a.Name) From b In all
+                     Where b IsNot a AndAlso (a.Bounds.IntersectsWith(b.Bounds) OrElse Not C(f, "ctlDataPanel").ClientRectangle.Contains(a.Bounds)) Select a.Name & "/" & b.Name)
+    End Sub
+
     <Fact>
     Public Sub PayerAndBuyerMastersKeepTheirEntriesInTheGeneralXml()
         Dim f As Form = Menu("FrmV7PayerMaster")
