@@ -1437,6 +1437,9 @@ Public Class FrmV7TradeCorrect
                     dadr.AcceptChanges()
                 End If
             End If
+            ' The grid shows its own copy of the line (DataSet1), so the ship tax is also put in
+            ' its 税額 cell (column 17), as the amounts are in columns 18 and 19.
+            dsdr.Item(17) = dadr(ShippingTax)
 
             ' Header totals are recalculated from all detail lines after every accepted edit.
             Call Me.AutoCalcTotalProc()

@@ -482,8 +482,12 @@ Partial Public Class FrmV7TradeTelephone
                     End If
             End Select
             ' The grid shows its own copy of the line (DataSet1), so the ship tax is also put in
-            ' its 税額 cell (column 17), as the amounts are in columns 18 and 19.
+            ' its 税額 cell (column 17), and the weights and order units in columns 8 to 10, as the
+            ' amounts are in columns 18 and 19.
             dsdr.Item(17) = dadr.Item(D_SHIP_ITEM_TAX)
+            dsdr.Item(8) = dadr.Item(ORDER_WEIGHT)
+            dsdr.Item(9) = dadr.Item(SHIP_WEIGHT)
+            dsdr.Item(10) = dadr.Item(ORDER_UNIT_QUANT)
 
             ' Totals are recalculated only after every column of the row has been written, so they
             ' pick up the new amounts.

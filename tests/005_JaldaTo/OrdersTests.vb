@@ -96,7 +96,7 @@ Public Class OrdersTests
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
         Assert.Equal("100.000/150.000", grid.Rows(0).Cells("Txt_Cell12").Value & "/" & grid.Rows(0).Cells("Txt_Cell13").Value)
         Type_(grid, "Txt_Cell8", "8")
-        Assert.Equal("2/800", CDec(grid.Rows(0).Cells("Txt_Cell14").Value).ToString("0") & "/" & CDec(grid.Rows(0).Cells("Txt_Cell18").Value).ToString("0"))
+        Assert.Equal("2/800/80", CDec(grid.Rows(0).Cells("Txt_Cell14").Value).ToString("0") & "/" & CDec(grid.Rows(0).Cells("Txt_Cell18").Value).ToString("0") & "/" & grid.Rows(0).Cells("Txt_Cell17").DisplayText)
         Assert.Equal("13/1300", Ctl(Of TextBox)(f, "txtTotal1").Text & "/" & Ctl(Of TextBox)(f, "txtTotal2").Text)
         TestRoot.Press(f, "toolbtnRec", 0)
         f.Close()
@@ -1055,7 +1055,7 @@ Public Class OrdersTests
         Assert.Equal("1000002/0/0,1000003/0/0", Scalar(root, "SELECT GROUP_CONCAT(CONCAT_WS('/', OL_SHIP_NUMBER, OL_TRADE_NUMBER, OD_TRADE_NUMBER) ORDER BY OL_SHIP_NUMBER) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_MAKING_ORIGIN = '1' AND OL_SHIPTRANS_DATE IS NOT NULL"))
     End Sub
 
-    ' 14003・18001 の出荷送信が電話受注の伝票に求める陳列場所コード・発注区分（14003）と税区分は電話受注入力で打てる：税区分の無い伝票は送信の税区分チェックで断られ、
+    ' 14003・18001 の出荷送信が電話受注の伝票に求める陳列場所コード・発注区分（14003）と税区分は電話受注入力で打てる（打った行の発注重量・出荷重量・発注単位数はすぐ表に出る：重量 1.5、発注 6・出荷 5、入数 2）：税区分の無い伝票は送信の税区分チェックで断られ、
     ' 変更で税区分を選ぶと明細の税額がそれで計算し直されて表の税額欄に出（500 円 税率 10：02 外税 → 50、01 内税 → 45）、確定した伝票が送られる
     <Theory>
     <InlineData(14003, "取引番号[1490001]の[税区分]が未設定です。")>
@@ -1063,6 +1063,7 @@ Public Class OrdersTests
     Public Sub V7PhoneOrderUnder14003And18001IsSentWithTheItemsItsSendAsksFor(ByVal chainMode As Integer, ByVal refused As String)
         Masters()
         TestRoot.Sql(root, "UPDATE RECEIVER_MASTER SET RM_DELV_CD = '1201' WHERE RM_CHAIN_CD = '" & V7 & "'")
+        TestRoot.Sql(root, "UPDATE ITEM_MASTER SET IM_ITEM_WEIGHT = 1.5 WHERE IM_CHAIN_CD = '" & V7 & "'")
         BuyerMaster("3001", "BUYER_CD:3001", "BUYER_GLN:4500000000099", "BUYER_NAME:本部")
         UserSetting(root, USR, V7, "<CHAIN_MODE>" & chainMode & "</CHAIN_MODE>")
         Dim port As Integer = TestRoot.FreePort(), server As Process = TestRoot.StartEdiServer(Path.Combine(root, "edi"), port)
@@ -1085,6 +1086,7 @@ Public Class OrdersTests
             Type_(grid, "Cbo_Cell1", "4901000000011")
             Type_(grid, "Txt_Cell6", "6")
             Type_(grid, "Txt_Cell16", "5")
+            Assert.Equal("9.000/7.500/3", String.Join("/", {8, 9, 10}.Select(Function(c) grid.Rows(0).Cells("Txt_Cell" & c).DisplayText)))
             TestRoot.Press(f, "toolbtnRec", 0)
             Assert.Equal("保存が完了しました", said.Last)
             Dim send As Action = Sub()
