@@ -1162,7 +1162,7 @@ Public Class OrdersTests
         Next
         TestRoot.Sql(root, "INSERT INTO RECEIVER_MASTER (RM_CHAIN_CD, RM_USER_CD, RM_DELV_CD, RM_DELV_NAME, RM_DELV_KANA) VALUES ('" & V6 & "', 'ORDTEST', '201', '青山店', 'ｱｵﾔﾏ')")
         TestRoot.Sql(root, "INSERT INTO SELLER_MASTER (SM_CHAIN_CD, SM_USER_CD, SM_SELLER_CD, SM_SELLER_NAME, SM_SELLER_KANA) VALUES ('" & V6 & "', 'ORDTEST', 'S01', '商事', 'ｼｮｳｼﾞ')")
-        TestRoot.Sql(root, "INSERT INTO ITEM_MASTER (IM_CHAIN_CD, IM_USER_CD, IM_DATA_CD, IM_ITEM_CD, IM_ITEM_NAME, IM_ORIGNL_PRICE, IM_SELL_PRICE, IM_UNIT_QUANT) VALUES ('" & V6 & "', 'ORDTEST', '0', '4901000000011', 'りんごジュース', 100, 150, 2), ('" & V6 & "', 'ORDTEST', '0', '4901000000012', 'みかんジュース', 200, 300, 1)")
+        TestRoot.Sql(root, "INSERT INTO ITEM_MASTER (IM_CHAIN_CD, IM_USER_CD, IM_DATA_CD, IM_ITEM_CD, IM_GTIN, IM_ITEM_NAME, IM_ORIGNL_PRICE, IM_SELL_PRICE, IM_UNIT_QUANT) VALUES ('" & V6 & "', 'ORDTEST', '0', '4901000000011', '4912345000011', 'りんごジュース', 100, 150, 2), ('" & V6 & "', 'ORDTEST', '0', '4901000000012', '4912345000012', 'みかんジュース', 200, 300, 1)")
         TestRoot.Sql(root, "INSERT INTO AUTO_TRADENUMBER (AT_CHAIN_CD, AT_USER_CD, AT_NXT_TRADENUM, AT_MIN_NUM, AT_MAX_NUM, AT_FORMAT, AT_CHECK_DISIT) VALUES ('" & V6 & "', 'ORDTEST', 700, 1, 9999999999, '0000000000', '0')")
         Dim f As New FrmTradeTelephone(New clsShareInfo(root, V6, USR))
         f.Show()
@@ -1182,9 +1182,11 @@ Public Class OrdersTests
         Next
         Dim totals As Func(Of String) = Function() String.Join("/", {"txtTotal1", "txtTotal2", "txtTotal3"}.Select(Function(n) Ctl(Of TextBox)(f, n).Text))
         Assert.Equal("11/1600/2400", totals())
+        Assert.Equal("4912345000011/4912345000012", Ctl(Of TextBox)(f, "txtDetailB1").Text & "/" & Ctl(Of TextBox)(f, "txtDetailB2").Text) 'JAN は商品マスタの GTIN/JAN
         TestRoot.Press(f, "toolbtnRec", 0)
         Assert.Equal({"保存が完了しました"}, answer.Said.ToArray)
         Const SLIP As String = " FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000700'"
+        Assert.Equal("4912345000011,4912345000012", Scalar(root, "SELECT GROUP_CONCAT(OD_GTIN ORDER BY OD_LINE_NO)" & SLIP))
         Assert.Equal("S01/商事/201/青山店/20261218/6.000/600", Scalar(root, "SELECT CONCAT(OL_SELLER_CD, '/', OL_SELLER_NAME, '/', OL_FINL_DELV_CD, '/', OL_FINL_DELV_NAME, '/', DATE_FORMAT(OL_FINL_DELV_DATE, '%Y%m%d'), '/', OD_SHIP_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE)" & SLIP & " AND OD_LINE_NO = '01'"))
         ' 見出しには画面の出荷の計、発注の計はその列に、行には行番号
         Assert.Equal("11/1600/2400/16/2200/3300/01,02", Scalar(root, "SELECT CONCAT_WS('/', OL_SHIP_QUANT_TOTAL, OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, OL_SHIP_AMOUNT_SELL_PRICE_TOTAL, OL_ORDER_QUANT_TOTAL, OL_ORDER_AMOUNT_ORIGNL_PRICE_TOTAL, OL_ORDER_AMOUNT_SELL_PRICE_TOTAL, GROUP_CONCAT(OD_LINE_NO ORDER BY OD_LINE_NO))" & SLIP & " GROUP BY OL_INDEX"))
