@@ -1337,6 +1337,7 @@ Public Class FrmV7TradeCorrect
 
                 '重量の自動計算
                 dadr(JURYOQty) = calc.GetWeightFromQuant(mKSURYO, mJWEIGHT, JWEIGHT, Info.CHAIN_CAL_WEIGHT, Info.MAX_WEIGHT)
+                dsdr.Item(9) = dadr(JURYOQty)
 
 
                 '発注数量あるいは発注重量（出荷基準単位の違い）
@@ -1386,6 +1387,7 @@ Public Class FrmV7TradeCorrect
                 End If
 
                 dadr(NyuKQty) = NewQuant
+                dsdr.Item(8) = NewQuant
 
                 If NewQuant <> 0 AndAlso (GetDecimalItem(dadr(OrderUNIT), 0) <> 0) Then
                     If Info.CHAIN_MODE = 14003 Then
@@ -1400,6 +1402,7 @@ Public Class FrmV7TradeCorrect
                 '最大値チェック
                 NewNyuKUNIT = calc.VerificationMaxValue(NewNyuKUNIT, Info.MAX_UNIT_QUANT)
 
+                dsdr.Item(11) = NewNyuKUNIT
                 dadr(NyuKUNIT) = NewNyuKUNIT
                 dsdr.Item(14) = STO_QUANT
                 dadr(scr.getExtraValue("STO_QUANT")) = STO_QUANT
@@ -1438,7 +1441,8 @@ Public Class FrmV7TradeCorrect
                 End If
             End If
             ' The grid shows its own copy of the line (DataSet1), so the ship tax is also put in
-            ' its 税額 cell (column 17), as the amounts are in columns 18 and 19.
+            ' its 税額 cell (column 17), as the amounts are in columns 18 and 19 and the derived
+            ' 出荷数量, 出荷重量 and 出荷単位数 in columns 8, 9 and 11 above.
             dsdr.Item(17) = dadr(ShippingTax)
 
             ' Header totals are recalculated from all detail lines after every accepted edit.

@@ -90,12 +90,16 @@ Public Class OrdersTests
 
     <Fact>
     Public Sub TradeCorrectionPricesTheShipQuantityAtTheOrderPriceAndSaves()
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_DETAILS SET OD_ORDER_ITEM_WEIGHT = 1.5, OD_ORDER_WEIGHT = 15 WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = 'OT1' AND OD_INDEX_CHILD = '1'")
         Dim f As New FrmV7TradeCorrect(New clsShareInfo(root, V7, USR), "0000000101")
         f.Show()
         Assert.True(Ctl(Of Label)(f, "lblListCol1").Bottom <= Ctl(Of Label)(f, "lblListCol2").Top) '取引番号の名札が発注日の上
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
         Assert.Equal("100.000/150.000", grid.Rows(0).Cells("Txt_Cell12").Value & "/" & grid.Rows(0).Cells("Txt_Cell13").Value)
+        Type_(grid, "Txt_Cell9", "9") '重量 1.5 の商品：出荷重量 9 → 出荷数量・出荷単位数 6
+        Assert.Equal("6/6", CDec(grid.Rows(0).Cells("Txt_Cell8").Value).ToString("0") & "/" & CDec(grid.Rows(0).Cells("Txt_Cell11").Value).ToString("0"))
         Type_(grid, "Txt_Cell8", "8")
+        Assert.Equal("12.000", grid.Rows(0).Cells("Txt_Cell9").DisplayText)
         Assert.Equal("2/800/80", CDec(grid.Rows(0).Cells("Txt_Cell14").Value).ToString("0") & "/" & CDec(grid.Rows(0).Cells("Txt_Cell18").Value).ToString("0") & "/" & grid.Rows(0).Cells("Txt_Cell17").DisplayText)
         Assert.Equal("13/1300", Ctl(Of TextBox)(f, "txtTotal1").Text & "/" & Ctl(Of TextBox)(f, "txtTotal2").Text)
         TestRoot.Press(f, "toolbtnRec", 0)
