@@ -1185,6 +1185,8 @@ Public Class OrdersTests
         Dim totals As Func(Of String) = Function() String.Join("/", {"txtTotal1", "txtTotal2", "txtTotal3"}.Select(Function(n) Ctl(Of TextBox)(f, n).Text))
         Assert.Equal("11/1600/2400", totals())
         Assert.Equal("4912345000011/4912345000012", Ctl(Of TextBox)(f, "txtDetailB1").Text & "/" & Ctl(Of TextBox)(f, "txtDetailB2").Text) 'JAN は商品マスタの GTIN/JAN
+        Dim b1 As TextBox = Ctl(Of TextBox)(f, "txtDetailB1") 'JAN は 13 桁とも欄に収まる
+        Assert.Equal("4912345000011:True", b1.Text & ":" & (TextRenderer.MeasureText(b1.Text, b1.Font).Width <= b1.ClientSize.Width))
         TestRoot.Press(f, "toolbtnRec", 0)
         Assert.Equal({"保存が完了しました"}, answer.Said.ToArray)
         Const SLIP As String = " FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000700'"
