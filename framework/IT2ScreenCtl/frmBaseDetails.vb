@@ -191,6 +191,10 @@ Namespace IT2ScreenCtl
             For Each c As Control In listObjs
                 scr.setSingleObjectDataBind(c.Name, c, ListDr)
             Next
+            '合計欄は明細部に置かれ、一覧部の列 (出荷数量計など) にバインドされる
+            For Each t As Control In New Control() {txtTotal1, txtTotal2, txtTotal3}
+                scr.setSingleObjectDataBind(t.Name, t, ListDr)
+            Next
         End Sub
 
         ''' 伝票番号で明細部 (grpDetails) を LocalDs に読む

@@ -1201,6 +1201,13 @@ Public Class OrdersTests
         ' 出荷単位数は 出荷数量÷入数（3 と 5、計 8）、欠品単位数は 発注単位数（5 と 6）からその差
         Assert.Equal("3.000:2.000,5.000:1.000/8", Scalar(root, "SELECT CONCAT(GROUP_CONCAT(OD_SHIP_UNIT_QUANT, ':', OD_STOCKOUT_UNIT_QUANT ORDER BY OD_LINE_NO), '/', MAX(OL_SHIP_UNITQUANT_TOTAL))" & SLIP))
         Assert.Equal("701", Scalar(root, "SELECT AT_NXT_TRADENUM FROM AUTO_TRADENUMBER WHERE AT_CHAIN_CD = '" & V6 & "' AND AT_USER_CD = 'ORDTEST'"))
+        ' 開き直した画面で最初に変更: 計はその伝票の計
+        Dim f2 As New FrmTradeTelephone(New clsShareInfo(root, V6, USR))
+        f2.Show()
+        Ctl(Of ComboBox)(f2, "cboKeyNo").Text = "0000000700"
+        TestRoot.Press(f2, "ToolBar1", 1)
+        Assert.Equal("11/1600/2400", String.Join("/", {"txtTotal1", "txtTotal2", "txtTotal3"}.Select(Function(n) Ctl(Of TextBox)(f2, n).Text)))
+        f2.Close()
         ' 保存のあとの新規: 次の番号で空の伝票が開く
         TestRoot.Press(f, "ToolBar1", 0)
         Assert.Equal({"保存が完了しました"}, answer.Said.ToArray)
