@@ -210,8 +210,7 @@ Partial Public Class FrmV7TradeTelephone
 
             ''データグリッド関連
             Call setMRDataGridStyle()
-            ' 14003 は税率を txtListColR で表示・入力チェック・保存するので、画面定義が隠していても税率（項目2）の所に出し、同じ列の項目2 を隠す
-            If Info.CHAIN_MODE = 14003 Then txtListColR.Bounds = txtListCol2.Bounds : txtListColR.Visible = True : txtListCol2.Visible = False
+            Call ShowTaxRateBoxOf14003()
 
             ' Cleared after every load step, so values written by the display code are not counted
             ' as user edits.
@@ -235,6 +234,11 @@ Partial Public Class FrmV7TradeTelephone
             MsgBox("画面の作成に失敗しました(LIST表示失敗)" & vbCrLf & ex.Message & vbCrLf & ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
             Me.Close()
         End Try
+    End Sub
+
+    ''' 14003 は税率を txtListColR で表示・入力チェック・保存するので、画面定義が隠していても税率（項目2）の所に出し、同じ列の項目2 を隠す
+    Private Sub ShowTaxRateBoxOf14003()
+        If Info.CHAIN_MODE = 14003 Then txtListColR.Bounds = txtListCol2.Bounds : txtListColR.Visible = True : txtListCol2.Visible = False
     End Sub
 
     ''------------------------------------------------------------------------------
@@ -354,8 +358,8 @@ Partial Public Class FrmV7TradeTelephone
         Try
             'Gridは配列の処理は同じ
             scr.initInputMustBe(grpList.Controls)
-            ' 画面定義を当て直すと 14003 の税率 txtListColR が隠れるので、伝票の無い時も税率の所に出す（setDisplayShow と同じ）
-            If Info.CHAIN_MODE = 14003 Then txtListColR.Bounds = txtListCol2.Bounds : txtListColR.Visible = True : txtListCol2.Visible = False
+            ' 画面定義を当て直すと 14003 の税率 txtListColR が隠れるので、伝票の無い時も出す
+            Call ShowTaxRateBoxOf14003()
 
         Catch ex As Exception
             MsgBox("画面の作成に失敗しました(LIST表示失敗)" & vbCrLf & ex.Message & vbCrLf & ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
