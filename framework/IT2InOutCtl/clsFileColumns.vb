@@ -11,7 +11,7 @@ Namespace IT2InOutCtl
             CSV_NO = CInt(Val(dr("CSV_NO") & ""))
             ITEM_NAME = dr("ITEM_NAME") & ""
             DB_COLUMN = dr("DB_COLUMN") & ""
-            If dr.Table.Columns.Contains("ITEM_MAX_LENGTH") Then LENGTH = CInt(Val(dr("ITEM_MAX_LENGTH") & ""))
+            If dr.Table.Columns.Contains("LENGTH") Then LENGTH = CInt(Val(dr("LENGTH") & ""))
             If dr.Table.Columns.Contains("ITEM_ATTRIBUTE") Then ATTRIBUTE = CInt(Val(dr("ITEM_ATTRIBUTE") & ""))
         End Sub
     End Class
