@@ -820,13 +820,26 @@ Public Class InvoicePaymentTests
 
     <Fact>
     Public Sub V6InvoiceAndPaymentFileOutputWriteTheirRows()
-        TestRoot.Sql(root, "INSERT INTO INVOICE_LIST (IL_CHAIN_CD, IL_USER_CD, IL_INDEX, IL_PAYER_CD, IL_TRADE_NUMBER, IL_CLAIM_PRICE, IL_TOTAL_TAX, IL_END_DATE) VALUES ('" & V6 & "', '" & USR & "', 'L1', 'P01', 'T8', 2000, 200, '20261130')")
+        TestRoot.Sql(root, "INSERT INTO INVOICE_LIST (IL_CHAIN_CD, IL_USER_CD, IL_INDEX, IL_PAYER_CD, IL_SHIPLOC_CD, IL_TRADE_NUMBER, IL_TRANS_OWNERSHIP_DATE, IL_CLAIM_PRICE, IL_TOTAL_TAX, IL_END_DATE) VALUES ('" & V6 & "', '" & USR & "', 'L1', 'P01', 'S01', 'T8', '20261120', 2000, 200, '20261130')")
         TestRoot.Sql(root, "INSERT INTO PAYMENT_LIST (PL_CHAIN_CD, PL_USER_CD, PL_PAYER_CD, PL_TRADE_NUMBER, PL_PAYMENT_PRICE, PL_END_DATE) VALUES ('" & V6 & "', '" & USR & "', 'P01', 'T8', 1800, '20261130')")
         Dim inv As String = Output(New FrmInvoiceDataOutput(Info(V6)), "inv6.csv")
         Dim pay As String = Output(New FrmPaymentDataOutput(Info(V6)), "pay6.csv")
         Assert.True(ans.Said.Count = 2, String.Join("|", ans.Said))
         Assert.Contains("T8", IO.File.ReadAllText(inv, sjis))
         Assert.Contains("P01,,T8,,1800", IO.File.ReadAllText(pay, sjis))
+        ' 固定長で書いた請求データは、請求ファイル入力の固定長で新規 (INVN) として入り、金額を直したものは訂正 (INVC) として入る
+        Dim fix As New FrmInvoiceDataOutput(Info(V6))
+        fix.Show()
+        Ctl(Of RadioButton)(fix, "rdoFix").Checked = True
+        Dim lines() As String = IO.File.ReadAllLines(Output(fix, "inv6.txt"), sjis)
+        For Each correct As Boolean In {False, True}
+            Dim f As New FrmInvoiceFixDataInput(Info(V6))
+            f.Show()
+            Ctl(Of RadioButton)(f, If(correct, "rdoEDICorrect", "rdoNonEDINew")).Checked = True
+            Ctl(Of RadioButton)(f, "RdoFix").Checked = True
+            Assert.Equal(If(correct, "0 0 1 1 0 1", "1 1 0 0 0 1"), Counts(Import(f, lines.Select(Function(x) If(correct, x.Replace("0000002000", "0000001500"), x)).ToArray)))
+        Next
+        Assert.Equal("P01 S01 T8 20261120 1500 200", Scalar(root, "SELECT CONCAT_WS(' ', CL_PAYER_CD, CL_SHIPLOC_CD, CL_TRADE_NUMBER, DATE_FORMAT(CL_TRANS_OWNERSHIP_DATE, '%Y%m%d'), CAST(CL_CLAIM_PRICE AS SIGNED), CAST(CL_TOTAL_TAX AS SIGNED)) FROM CREDITSALE_LIST WHERE CL_USER_CD = '" & USR & "'"))
     End Sub
 
     <Fact>

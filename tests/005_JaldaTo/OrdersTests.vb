@@ -235,23 +235,43 @@ Public Class OrdersTests
     Public Sub V6OrderFileOutputAndInputCarryTheOrderLines()
         answer.Expected.Add("ファイル入力が完了しました")
         Order(V6, "OT7", "0000000801", 3, 2)
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_DETAILS SET OD_AMOUNT_ORIGNL_PRICE = OD_ORDER_QUANT * 100 WHERE OD_INDEX = 'OT7'")
         Dim f As New frmOrderDataOutput(New clsShareInfo(root, V6, USR))
         f.Show()
         Dim out As String = Path.Combine(root, "wk", "ord6.csv")
-        Ctl(Of TextBox)(f, "txtOutPath").Text = out
         Ctl(Of TextBox)(f, "txtWhere21").Text = "0000000801"
         Ctl(Of TextBox)(f, "txtWhere22").Text = "0000000801"
-        Ctl(Of Button)(f, "Button1").PerformClick()
+        For Each fix As Boolean In {False, True}   ' 同じ伝票を CSV と固定長（ord6.csv.txt）で書く
+            Ctl(Of RadioButton)(f, If(fix, "rdoFix", "rdoCsv")).Checked = True
+            Ctl(Of TextBox)(f, "txtOutPath").Text = out & If(fix, ".txt", "")
+            Ctl(Of Button)(f, "Button1").PerformClick()
+        Next
         f.Close()
-        Dim l() As String = File.ReadAllLines(out, Encoding.GetEncoding("shift_jis"))
-        Assert.Equal(2, l.Length)
-        File.WriteAllLines(out, l.Select(Function(x) x.Replace("0000000801", "0000000802")), Encoding.GetEncoding("shift_jis"))
-        Dim g As New frmOrderDataInput(New clsShareInfo(root, V6, USR))
-        g.Show()
-        Ctl(Of TextBox)(g, "txtInFile").Text = out
-        Ctl(Of Button)(g, "Button1").PerformClick()
-        g.Close()
+        Assert.Equal(2, File.ReadAllLines(out, Encoding.GetEncoding("shift_jis")).Length)
+        ' 受注ファイル入力で取引番号 no として取り込む（date は 2 行目の発注日）
+        Dim input As Action(Of String, Boolean, String) = Sub(no, fix, date_)
+                                                              Dim l() As String = File.ReadAllLines(out & If(fix, ".txt", ""), Encoding.GetEncoding("shift_jis"))
+                                                              l(1) = l(1).Replace("20261215", date_)
+                                                              File.WriteAllLines(out & ".in", l.Select(Function(x) x.Replace("0000000801", no)), Encoding.GetEncoding("shift_jis"))
+                                                              Dim g As New frmOrderDataInput(New clsShareInfo(root, V6, USR))
+                                                              g.Show()
+                                                              Ctl(Of RadioButton)(g, If(fix, "RdoFix", "RdoCsv")).Checked = True
+                                                              Ctl(Of TextBox)(g, "txtInFile").Text = out & ".in"
+                                                              Ctl(Of Button)(g, "Button1").PerformClick()
+                                                              g.Close()
+                                                          End Sub
+        Dim slip As Func(Of String, String) = Function(no) Scalar(root, "SELECT GROUP_CONCAT(CONCAT_WS('|', OL_ORDER_DATE, OL_DIRCT_DELV_CD, OL_DIRCT_DELV_NAME, OL_DIRCT_DELV_DATE, OL_FINL_DELV_CD, OL_FINL_DELV_NAME, OL_FINL_DELV_DATE, OL_SELLER_CD, OD_LINE_NO, OD_ORDER_ITEM_CD, OD_ITEM_NAME, OD_ORDER_QUANT, OD_ORIGNL_PRICE, OD_AMOUNT_ORIGNL_PRICE, OD_SELL_PRICE) ORDER BY OD_LINE_NO) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_CHAIN_CD = '" & V6 & "' AND OL_TRADE_NUMBER = '" & no & "'")
+        input("0000000802", False, "20261215")
         Assert.Equal("3.000,2.000", Scalar(root, "SELECT GROUP_CONCAT(OD_ORDER_QUANT ORDER BY OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_CHAIN_CD = '" & V6 & "' AND OD_TRADE_NUMBER = '0000000802'"))
+        ' 固定長のファイルも CSV と同じ値で入り、誤った値の行は CSV と同じ文言でその行だけ退ける
+        input("0000000803", True, "20261215")
+        Assert.Equal(slip("0000000802"), slip("0000000803"))
+        input("0000000804", False, "2026121X")
+        input("0000000805", True, "2026121X")
+        Assert.Equal(slip("0000000804"), slip("0000000805"))
+        Dim ends() As String = said.Where(Function(s) s.StartsWith("ファイル入力が完了しました")).ToArray
+        Assert.Equal({ends(0), ends(2)}, {ends(1), ends(3)})
+        Assert.Contains("2行目:発注日の入力日付が正しくありません", ends(3))
     End Sub
 
     <Fact>
@@ -269,8 +289,21 @@ Public Class OrdersTests
         Assert.Equal("6.000,4.000", Scalar(root, "SELECT GROUP_CONCAT(POD_DELV_ORDER_QUANT ORDER BY POD_DELV_LINE_NO) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'"))
         Ctl(Of TextBox)(f, "txtOutPath").Text = Path.Combine(root, "wk", "ds_out.csv")
         Ctl(Of Button)(f, "Button1").PerformClick()
-        f.Close()
         Assert.Equal(IO.File.ReadAllLines(file, Encoding.GetEncoding("shift_jis")), IO.File.ReadAllLines(Path.Combine(root, "wk", "ds_out.csv"), Encoding.GetEncoding("shift_jis")))
+        ' 固定長で書いた集計表を取引番号 0000000702 として固定長で取り込むと、CSV で取り込んだものと同じ行になる
+        Ctl(Of RadioButton)(f, "rdoFix").Checked = True
+        Ctl(Of TextBox)(f, "txtOutPath").Text = Path.Combine(root, "wk", "ds_out.txt")
+        Ctl(Of Button)(f, "Button1").PerformClick()
+        f.Close()
+        IO.File.WriteAllLines(file, IO.File.ReadAllLines(Path.Combine(root, "wk", "ds_out.txt"), Encoding.GetEncoding("shift_jis")).Select(Function(x) x.Replace("0000000701", "0000000702")), Encoding.GetEncoding("shift_jis"))
+        g = New frmDsDataInput(New clsShareInfo(root, V6, USR))
+        g.Show()
+        Ctl(Of RadioButton)(g, "RdoFix").Checked = True
+        Ctl(Of TextBox)(g, "txtInFile").Text = file
+        Ctl(Of Button)(g, "Button1").PerformClick()
+        g.Close()
+        Dim pick As Func(Of String, String) = Function(no) Scalar(root, "SELECT GROUP_CONCAT(CONCAT_WS('|', POL_ORDER_DATE, POL_DIRCT_DELV_CD, POL_DIRCT_DELV_NAME, POL_DIRCT_DELV_DATE, POL_SELLER_CD, POD_LINE_NO, POD_ORDER_ITEM_CD, POD_ITEM_NAME, POD_FINL_DELV_CD, POD_FINL_DELV_NAME, POD_DELV_LINE_NO, POD_DELV_ORDER_QUANT, POD_ORIGNL_PRICE, POD_SELL_PRICE) ORDER BY POD_DELV_LINE_NO) FROM PICKING_ORDERSHIP_LIST INNER JOIN PICKING_ORDERSHIP_DETAILS ON POD_INDEX = POL_INDEX WHERE POL_USER_CD = 'ORDTEST' AND POL_TRADE_NUMBER = '" & no & "'")
+        Assert.Equal(pick("0000000701"), pick("0000000702"))
     End Sub
 
     <Fact>

@@ -646,13 +646,27 @@ Public Class ShipTests
     <Fact>
     Public Sub V6ShipmentFileOutputWritesTheChainLines()
         Order(V6, "J1", "T000000005", 4)
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_DETAILS SET OD_SHIP_QUANT = 3 WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'J1'")
         Dim f As New frmShipmentDataOutput(New clsShareInfo(root, V6, USR))
         f.Show()
         Dim out As String = Path.Combine(root, "wk", "v6.csv")
         Ctl(Of TextBox)(f, "txtOutPath").Text = out
         Ctl(Of Button)(f, "Button1").PerformClick()
+        Ctl(Of RadioButton)(f, "rdoFix").Checked = True
+        Ctl(Of TextBox)(f, "txtOutPath").Text = out & ".txt"
+        Ctl(Of Button)(f, "Button1").PerformClick()
         f.Close()
         Assert.Equal({"取引番号", "T000000005"}, File.ReadAllLines(out, Encoding.GetEncoding("shift_jis")).Select(Function(s) s.Split(","c)(0)).ToArray)
+        ' 固定長で書いたファイルを出荷確定ファイル入力の固定長で読むと、消した出荷数量が書いた 3 に戻る
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_DETAILS SET OD_SHIP_QUANT = NULL WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'J1'")
+        answer.Expected.Add("ファイル入力が完了しました")   ' 件数の一覧に「エラー件数」がある
+        Dim g As New frmShipmentDataInput(New clsShareInfo(root, V6, USR))
+        g.Show()
+        Ctl(Of RadioButton)(g, "RdoFix").Checked = True
+        Ctl(Of TextBox)(g, "txtInFile").Text = out & ".txt"
+        Ctl(Of Button)(g, "Button1").PerformClick()
+        g.Close()
+        Assert.Equal("3.000", Scalar(root, "SELECT OD_SHIP_QUANT FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'J1'"))
     End Sub
 
     <Fact>
