@@ -41,6 +41,14 @@ Public Class ShipTests
         Return f
     End Function
 
+    ' 梱包ファイル：CSV の行か、固定長（PAC_IN_DEF.xml の RECORD_DETAIL、行は CRLF で終わる）なら識別子 1、出荷日 8、梱包番号 20、取引番号 10、取引明細番号 4・出荷数量 7（0 埋め）、欠品理由コード 2 に置いた行
+    Private Function PackingFile(ByVal fixedLength As Boolean, ByVal ParamArray lines() As String) As String
+        If Not fixedLength Then Return Csv(lines)
+        Dim f As String = Path.Combine(root, "wk", "in.txt")
+        File.WriteAllText(f, String.Concat(lines.Select(Function(l) l.Split(","c)).Select(Function(v) "1" & v(0) & v(1).PadRight(20) & v(2) & v(3).PadLeft(4, "0"c) & v(4).PadLeft(7, "0"c) & v(5).PadRight(2) & vbCrLf)), Encoding.GetEncoding("shift_jis"))
+        Return f
+    End Function
+
     ' EDI サーバー代替を空いたポートで起こし、通信設定をそこへ向ける
     Private Sub StartServer()
         Dim port As Integer = TestRoot.FreePort()
@@ -655,14 +663,17 @@ Public Class ShipTests
         Assert.Equal({"取引番号", "T000000005"}, File.ReadAllLines(out, Encoding.GetEncoding("shift_jis")).Select(Function(s) s.Split(","c)(0)).ToArray)
     End Sub
 
-    <Fact>
-    Public Sub PackingFileInputStoresThePackagesAndOffersTheSend()
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub PackingFileInputStoresThePackagesAndOffersTheSend(ByVal fixedLength As Boolean)
         TestRoot.Sql(root, "DELETE FROM ORDERSHIP_DETAILS WHERE OD_INDEX IN ('I1', 'I2') AND COALESCE(OD_USER_CD, '') <> 'SHPTEST'")
         ' 伝票訂正で出荷の単価を原単価 90・売単価 140 に直した伝票：梱包の出荷金額はその単価で計算する
         TestRoot.Sql(root, "UPDATE ORDERSHIP_DETAILS SET OD_SHIP_ORIGNL_PRICE = 90, OD_SHIP_SELL_PRICE = 140 WHERE OD_USER_CD = 'SHPTEST'")
         Dim f As New FrmV7PackingDataInput(New clsShareInfo(root, V7, USR))
         f.Show()
-        Ctl(Of TextBox)(f, "txtInFile").Text = Csv("20261217,PK01,T000000001,1,12,", "20261217,PK02,T000000001,2,6,", "20261217,PK02,T000000002,1,3,")
+        Ctl(Of RadioButton)(f, "RdoFix").Checked = fixedLength
+        Ctl(Of TextBox)(f, "txtInFile").Text = PackingFile(fixedLength, "20261217,PK01,T000000001,1,12,", "20261217,PK02,T000000001,2,6,", "20261217,PK02,T000000002,1,3,")
         answer.Button = 1
         Ctl(Of Button)(f, "Button1").PerformClick()
         f.Close()
@@ -671,12 +682,15 @@ Public Class ShipTests
         Assert.Equal("18/1620/2520", Scalar(root, "SELECT CONCAT_WS('/', OL_SHIP_QUANT_TOTAL, OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, OL_SHIP_AMOUNT_SELL_PRICE_TOTAL) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1' AND OL_FIX_DATE IS NOT NULL"))
     End Sub
 
-    <Fact>
-    Public Sub PackingFileLineWithoutItsOrderIsRefused()
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub PackingFileLineWithoutItsOrderIsRefused(ByVal fixedLength As Boolean)
         answer.Expected.Add("データ整合性エラー")
         Dim f As New FrmV7PackingDataInput(New clsShareInfo(root, V7, USR))
         f.Show()
-        Ctl(Of TextBox)(f, "txtInFile").Text = Csv("20261217,PK01,T000000009,1,5,")
+        Ctl(Of RadioButton)(f, "RdoFix").Checked = fixedLength
+        Ctl(Of TextBox)(f, "txtInFile").Text = PackingFile(fixedLength, "20261217,PK01,T000000009,1,5,")
         Ctl(Of Button)(f, "Button1").PerformClick()
         f.Close()
         Assert.Contains("既存データは存在しません", said(0))
