@@ -181,13 +181,12 @@ Public Class OrdersTests
         ' 入れた行は出荷を発注どおりに持つ（売価金額は 出荷数量×売単価）。伝票は制作元区分 2（ファイル入力データ）
         Assert.Equal("1500,750", Scalar(root, "SELECT GROUP_CONCAT(OD_SHIP_AMOUNT_SELL_PRICE ORDER BY OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_TRADE_NUMBER = '0000000301'"))
         Assert.Equal("2", Scalar(root, "SELECT OL_MAKING_ORIGIN FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000301'"))
-        ' 固定長：同じ行を受注ファイル出力（ORD_OUT_DEF.xml）の位置に置いたファイルは CSV と同じ値で入り、誤った値の行は CSV と同じ文言で退ける
-        Dim sjis As Encoding = Encoding.GetEncoding("shift_jis"), w() As Integer = {10, 8, 13, 40, 8, 13, 40, 8, 20, 4, 14, 40, 8, 12, 10, 10}
-        Dim lay As Func(Of String, String) = Function(s) String.Concat(s.Split(","c).Select(Function(v, k) If(k = 9 OrElse k >= 12, v.PadLeft(w(k), "0"c), v & New String(" "c, w(k) - sjis.GetByteCount(v)))))
-        File.WriteAllLines(out, l.Select(Function(s) lay(s.Replace("0000000101", "0000000302"))).Concat({lay(l(0).Replace("0000000101", "0000000303").Replace(",20261215,", ",2026121X,"))}), sjis)
+        ' 固定長：受注ファイル出力が固定長で書いた行は CSV と同じ値で入り、誤った値（発注日）の行は CSV と同じ文言で退ける
+        Dim fl() As String = File.ReadAllLines(out & ".txt", Encoding.GetEncoding("shift_jis"))
+        File.WriteAllLines(out & ".txt", fl.Select(Function(s) s.Replace("0000000101", "0000000302")).Concat({fl(0).Replace("0000000101", "0000000303").Replace("20261215", "2026121X")}), Encoding.GetEncoding("shift_jis"))
         g = New FrmV7OrderDataInput(New clsShareInfo(root, V7, USR))
         g.Show()
-        Ctl(Of TextBox)(g, "txtInFile").Text = out
+        Ctl(Of TextBox)(g, "txtInFile").Text = out & ".txt"
         Ctl(Of RadioButton)(g, "RdoFix").Checked = True
         Ctl(Of Button)(g, "Button1").PerformClick()
         g.Close()
