@@ -990,6 +990,12 @@ Public Class OrdersTests
         Edit(Ctl(Of TextBox)(f, "txtListColU"), "20261218")
         Edit(Ctl(Of TextBox)(f, "txtListCol2"), rate)
         Ctl(Of Button)(f, "btnInputChange").PerformClick()
+        ' 18001 の出荷データ作成・出荷送信は最終納品日で伝票を選ぶ：18001 では最終納品日が無いと明細入力に進まない
+        If chainMode = 18001 Then
+            Assert.Equal("最終納品日は必須入力です", said.LastOrDefault)
+            Edit(Ctl(Of TextBox)(f, "txtListColV"), "20261218")
+            Ctl(Of Button)(f, "btnInputChange").PerformClick()
+        End If
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
         Type_(grid, "Cbo_Cell1", "4901000000011")
         Type_(grid, "Txt_Cell6", "6")
