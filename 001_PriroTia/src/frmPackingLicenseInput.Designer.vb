@@ -94,7 +94,7 @@ Partial Class frmPackingLicenseInput
         Me.lblLicense.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblLicense.Location = New System.Drawing.Point(56, 136)
         Me.lblLicense.Name = "lblLicense"
-        Me.lblLicense.Size = New System.Drawing.Size(308, 24)
+        Me.lblLicense.Size = New System.Drawing.Size(376, 24)
         Me.lblLicense.TabIndex = 4
         Me.lblLicense.Text = "出荷梱包（紐付けあり）タイプ対応ライセンス"
         '
@@ -102,9 +102,9 @@ Partial Class frmPackingLicenseInput
         '
         Me.lbl2.BackColor = System.Drawing.Color.Transparent
         Me.lbl2.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.lbl2.Location = New System.Drawing.Point(40, 88)
+        Me.lbl2.Location = New System.Drawing.Point(40, 80)
         Me.lbl2.Name = "lbl2"
-        Me.lbl2.Size = New System.Drawing.Size(368, 32)
+        Me.lbl2.Size = New System.Drawing.Size(368, 52)
         Me.lbl2.TabIndex = 5
         Me.lbl2.Text = "出荷梱包（紐付けあり）タイプ対応ライセンスキーを入力して" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "ください"
         '
