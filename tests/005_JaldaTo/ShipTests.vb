@@ -731,10 +731,12 @@ Public Class ShipTests
                                                   TestRoot.Press(q, "ToolBar3", 0)
                                               End Sub
         Ctl(Of Button)(f, "btnPackQuant").PerformClick()
+        TestRoot.Press(f, "ToolBar3", 0)   ' 保存し、納入明細書を印刷する
         answer.Button = 1
-        TestRoot.Press(f, "ToolBar3", 0)
         f.Close()
         Assert.Equal("保存が完了しました" & vbCrLf & "納入明細書を印刷しますか？", said(0))
+        ' 納入明細書 (BELREVIKVERY_LIST) は 納品日 を時刻なしで印刷する（代替は 0 時の日付を yyyy/MM/dd で描く）
+        Assert.Equal({"T000000001 2026/12/18", "T000000001 2026/12/18", "T000000002 2026/12/18"}, ReportViewerStub.ReportDocument.LastPrint.Rows.Cast(Of DataRow).Select(Function(r) r("OL_TRADE_NUMBER") & " " & If(TypeOf r("OL_FINL_DELV_DATE") Is Date, Format(r("OL_FINL_DELV_DATE"), "yyyy/MM/dd"), r("OL_FINL_DELV_DATE"))))
         Assert.Equal("I1:3:00000001:SI1,I2:3:00000001:SI2", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OL_INDEX, ':', OL_EXTRA_NUM1, ':', OL_DELV_SHIP_NUMBER, ':', OL_EXTRA_TEXT5) ORDER BY OL_INDEX) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_FIX_DATE IS NOT NULL"))
     End Sub
 
