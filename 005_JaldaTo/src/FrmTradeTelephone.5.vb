@@ -443,6 +443,11 @@ Partial Public Class FrmTradeTelephone
                 End If
             Next
 
+            ' TotalCalculation attaches these again even when it ran with the handlers off, so
+            ' they come off first and each total box keeps one handler.
+            RemoveHandler Me.txtTotal1.TextChanged, AddressOf txtList_TextChanged
+            RemoveHandler Me.txtTotal2.TextChanged, AddressOf txtList_TextChanged
+            RemoveHandler Me.txtTotal3.TextChanged, AddressOf txtList_TextChanged
             AddHandler Me.txtTotal1.TextChanged, AddressOf txtList_TextChanged
             AddHandler Me.txtTotal2.TextChanged, AddressOf txtList_TextChanged
             AddHandler Me.txtTotal3.TextChanged, AddressOf txtList_TextChanged

@@ -123,6 +123,7 @@ Namespace IT2ScreenCtl
             cboKeyNo.Items.Add(KeyNo)
             cboKeyNo.SelectedIndex = 0
             setKeyNoComboHandle(True)
+            txtPageNow.Text = "1"
             setDisplayShow()
         End Sub
 
@@ -217,7 +218,7 @@ Namespace IT2ScreenCtl
             MakeStatus()
         End Sub
 
-        ''' 合計欄 (txtTotal1..3 にバインドされた列) に明細の合計を出す
+        ''' 合計欄 (txtTotal1..3 にバインドされた列) に明細 (DetailDrAry: 画面で直した値) の合計を出す
         Protected Sub MakeStatus()
             For Each t As IT2CommonLib.IT2EXCtextBox In New IT2CommonLib.IT2EXCtextBox() {txtTotal1, txtTotal2, txtTotal3}
                 Dim col As String = Nothing
@@ -228,7 +229,7 @@ Namespace IT2ScreenCtl
                 End Try
                 If LocalDs.Tables.Count = 0 OrElse Not LocalDs.Tables(0).Columns.Contains(col) Then Continue For
                 Dim sum As Decimal = 0
-                For Each r As DataRow In LocalDs.Tables(0).Rows
+                For Each r As DataRow In DetailDrAry
                     If r.RowState <> DataRowState.Deleted AndAlso IsNumeric(r(col)) Then sum += CDec(r(col))
                 Next
                 t.Text = sum.ToString
@@ -244,6 +245,7 @@ Namespace IT2ScreenCtl
                 If TypeOf c Is ComboBox Then CType(c, ComboBox).SelectedIndex = -1
                 c.Text = String.Empty
             Next
+            txtTotal1.Text = String.Empty : txtTotal2.Text = String.Empty : txtTotal3.Text = String.Empty
             ListDr = Nothing
             grpList.Enabled = False
             grpDetails.Enabled = False

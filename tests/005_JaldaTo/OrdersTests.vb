@@ -1193,6 +1193,7 @@ Public Class OrdersTests
         Assert.Equal("4912345000011:True", b1.Text & ":" & (TextRenderer.MeasureText(b1.Text, b1.Font).Width <= b1.ClientSize.Width))
         TestRoot.Press(f, "toolbtnRec", 0)
         Assert.Equal({"保存が完了しました"}, answer.Said.ToArray)
+        Assert.Equal("//", totals()) '保存で伝票とともに計も消える
         Const SLIP As String = " FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000700'"
         Assert.Equal("4912345000011,4912345000012", Scalar(root, "SELECT GROUP_CONCAT(OD_GTIN ORDER BY OD_LINE_NO)" & SLIP))
         Assert.Equal("S01/商事/201/青山店/20261218/6.000/600", Scalar(root, "SELECT CONCAT(OL_SELLER_CD, '/', OL_SELLER_NAME, '/', OL_FINL_DELV_CD, '/', OL_FINL_DELV_NAME, '/', DATE_FORMAT(OL_FINL_DELV_DATE, '%Y%m%d'), '/', OD_SHIP_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE)" & SLIP & " AND OD_LINE_NO = '01'"))
@@ -1248,7 +1249,7 @@ Public Class OrdersTests
         TestRoot.Press(f, "ToolBar1", 1)
         Assert.Equal("01/00", shortage())
         TestRoot.Press(f, "toolbtnCancel", 0)
-        Assert.Equal("/False/", Ctl(Of ComboBox)(f, "cboKeyNo").Text & "/" & Ctl(Of TextBox)(f, "txtDetailL1").Visible & "/" & Ctl(Of TextBox)(f, "txtListColU").Text)
+        Assert.Equal("/False////", Ctl(Of ComboBox)(f, "cboKeyNo").Text & "/" & Ctl(Of TextBox)(f, "txtDetailL1").Visible & "/" & Ctl(Of TextBox)(f, "txtListColU").Text & "/" & totals())
         ' 商品訂正: 1行目の商品を欠品にしても、2行目はそのまま
         Dim g As New FrmTradeGoodsCorrect(New clsShareInfo(root, V6, USR))
         g.Show()
@@ -1311,7 +1312,7 @@ Public Class OrdersTests
 
     <Fact>
     Public Sub V6OrderListOpensTheSlipsCorrectionWhichSetsTheShortageFromTheShipQuantity()
-        Order(V6, "OV1", "0000000611", 8)
+        Order(V6, "OV1", "0000000611", 8) : Order(V6, "OV4", "0000000612", 2, 1, 1, 1, 1, 1, 1, 1, 1, 1)
         Dim f As New FrmOrderShipList(New clsShareInfo(root, V6, USR))
         f.Show()
         Ctl(Of TextBox)(f, "txtDateFrom").Text = "20261218"
@@ -1321,6 +1322,8 @@ Public Class OrdersTests
         answer.Steps("FrmTradeCorrect") = Sub(d)
                                               Dim q As TextBox = Ctl(Of TextBox)(d, "txtDetailL1")
                                               opened.Add(q.Text & "/" & (q.Visible AndAlso q.Enabled AndAlso Not q.ReadOnly))
+                                              '1行の伝票：2行目の欄もスクロールバーも出ない
+                                              opened.Add(Ctl(Of TextBox)(d, "txtDetailL2").Visible & "/" & Ctl(Of VScrollBar)(d, "ScrollBar").Visible)
                                               q.Text = "5"
                                               opened.Add(Ctl(Of TextBox)(d, "txtDetailO1").Text)
                                               '商品コードは 13 桁とも欄に収まる
@@ -1337,10 +1340,27 @@ Public Class OrdersTests
         Assert.InRange(TextRenderer.MeasureText(no.Text, no.Font).Width, 1, detail.Left - no.Left)
         Assert.InRange(TextRenderer.MeasureText(detail.Text, detail.Font).Width, 1, detail.Width)
         detail.PerformClick()
+        Assert.Equal({"8.000/True", "False/False", "500", "4901000000001:True"}, opened.ToArray)
+        ' 10行の伝票：1行目を 2 から 1 にした計は、スクロールしても次ページ（10行目だけ）へ送っても変わらず、その計で保存される
+        opened.Clear()
+        answer.Steps("FrmTradeCorrect") = Sub(d)
+                                              Dim totals As Action = Sub() opened.Add(String.Join("/", {"txtTotal1", "txtTotal2", "txtTotal3"}.Select(Function(n) Val(Ctl(Of TextBox)(d, n).Text))))
+                                              Ctl(Of TextBox)(d, "txtDetailL1").Text = "1"
+                                              totals()
+                                              Ctl(Of VScrollBar)(d, "ScrollBar").Value = 2
+                                              totals()
+                                              TestRoot.Fire(Ctl(Of PictureBox)(d, "picNext"), "OnClick", EventArgs.Empty)
+                                              totals()
+                                              opened.Add(Ctl(Of TextBox)(d, "txtDetailL1").Visible & "/" & Ctl(Of TextBox)(d, "txtDetailL2").Visible)
+                                              TestRoot.Press(d, "toolbtnRec", 0)
+                                              d.Close()
+                                          End Sub
+        Ctl(Of Button)(f, "btnColA2").PerformClick()
         f.Close()
-        Assert.Equal({"8.000/True", "500", "4901000000001:True"}, opened.ToArray)
-        Assert.Equal({"保存が完了しました"}, said.ToArray)
+        Assert.Equal({"10/1000/1500", "10/1000/1500", "10/1000/1500", "True/False"}, opened.ToArray)
+        Assert.Equal({"保存が完了しました", "保存が完了しました"}, said.ToArray)
         Assert.Equal("5.000/3.000/500", Scalar(root, "SELECT CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = 'OV1'"))
+        Assert.Equal("10", Scalar(root, "SELECT OL_SHIP_QUANT_TOTAL FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OV4'"))
     End Sub
 
     <Fact>
