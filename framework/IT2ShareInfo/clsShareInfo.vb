@@ -485,14 +485,22 @@ Namespace IT2ShareInfo
         End Property
         Public ReadOnly Property USER_CLAIM_CD() As String
             Get
-                Return str("USER_CLAIM_CD")
+                Return claim("USER_CLAIM_CD", "SM_CLAIM_CD")
             End Get
         End Property
         Public ReadOnly Property USER_CLAIM_GLN() As String
             Get
-                Return str("USER_CLAIM_GLN")
+                Return claim("USER_CLAIM_GLN", "SM_CLAIM_GLN")
             End Get
         End Property
+        '設定（<USER>）に無ければ、利用会社マスタメンテが取引先マスタ（SELLER_MASTER）の自社の行（取引先コード SM_USER_CD）に登録した請求取引先コード・GLN（マスタは使う間に登録・変更されるので、その都度読む）
+        Private Function claim(ByVal name As String, ByVal column As String) As String
+            If m_set.ContainsKey(name) Then Return str(name)
+            Dim ds As DataSet = Nothing, where As New IT2CommonLib.IT2EXHashTable
+            where.Add("SM_CHAIN_CD", m_chain) : where.Add("SM_USER_CD", m_user)
+            Dim found As Boolean = m_dbectl.getEngine("MASTER").getDataDataSet(ds, "SELECT_SELLER", where) AndAlso ds.Tables(0).Rows.Count > 0
+            Return If(found, ds.Tables(0).Rows(0)(column).ToString, String.Empty)
+        End Function
         Public ReadOnly Property USER_NAME() As String
             Get
                 '設定（<USER>）に無ければ、初期設定が取引先マスタ（ランチャーの表 ITMTRI）に登録した取引先名

@@ -18,7 +18,7 @@ Public Class InvoicePaymentTests
     Private ReadOnly monthEnd As Date = New Date(Now.Year, Now.Month, 1).AddMonths(1).AddDays(-1)
 
     Public Sub New()
-        For Each t As String In {"INVOICE_SOURCE WHERE IS", "INVOICE_LIST WHERE IL", "PAYMENT_LIST WHERE PL", "INVOICE_OPTION WHERE IO", "CREDITSALE_LIST WHERE CL"}
+        For Each t As String In {"INVOICE_SOURCE WHERE IS", "INVOICE_LIST WHERE IL", "PAYMENT_LIST WHERE PL", "INVOICE_OPTION WHERE IO", "CREDITSALE_LIST WHERE CL", "SELLER_MASTER WHERE SM"}
             TestRoot.Sql(root, "DELETE FROM " & t & "_USER_CD LIKE '" & USR & "%'")
         Next
     End Sub
@@ -328,6 +328,8 @@ Public Class InvoicePaymentTests
         f.Close()
         Assert.Equal("- 3000 300", Scalar(root, "SELECT CONCAT(IS_CLAIM_SIGN, ' ', CAST(IS_CLAIM_PRICE AS SIGNED), ' ', CAST(IS_TOTAL_TAX AS SIGNED)) FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_TRADE_NUMBER = 'T0000003'"))
         ' EDI外の行追加 2 行 (計上日・取引番号・支払法人・得意先・金額を打つ)。取引番号を空けた行は必須入力で止まり、打てば支払法人ごとに載って登録される
+        ' 請求元は利用会社マスタメンテで登録した自社の請求取引先コード・GLN
+        TestRoot.Sql(root, "INSERT INTO SELLER_MASTER (SM_CHAIN_CD, SM_USER_CD, SM_CLAIM_CD, SM_CLAIM_GLN, SM_SELLER_CD) VALUES ('" & V7 & "', '" & USR & "', '" & USR & "', '4512345000017', '" & USR & "')")
         f = New frmV7InvoiceListGeneral(Info(V7))
         f.Show()
         TestRoot.Press(f, "ToolBar1", 0)
@@ -350,6 +352,15 @@ Public Class InvoicePaymentTests
         Assert.Equal("P01 S01 T0000005 " & Now.ToString("yyyyMM01") & " 600|P02 S01 T0000006 " & Now.ToString("yyyyMM01") & " 400", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(IS_PAYER_CD, ' ', IS_SHIPLOC_CD, ' ', IS_TRADE_NUMBER, ' ', DATE_FORMAT(IS_TRANS_OWNERSHIP_DATE, '%Y%m%d'), ' ', CAST(IS_CLAIM_PRICE AS SIGNED)) ORDER BY IS_TRADE_NUMBER SEPARATOR '|') FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_TRADE_NUMBER > 'T0000004' AND IS_CLAIM_ADD_DATE IS NOT NULL"))
         Assert.Equal("P01:本部支払 3 7600|P02: 1 400", payers())
         f.Close()
+        Assert.Equal("INVTEST 4512345000017|INVTEST 4512345000017", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(IS_CLAIM_CD, ' ', IS_CLAIM_GLN) ORDER BY IS_TRADE_NUMBER SEPARATOR '|') FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_TRADE_NUMBER > 'T0000004'"))
+        ' 請求確定/送信で請求データと送信ファイルの B レコード (請求元コード・GLN) に載る
+        StartServer()
+        Dim s As FrmV7InvoiceFixSend = FixSendConfirmed()
+        Ctl(Of CheckBox)(s, "chkConfirm").Checked = True
+        Ctl(Of Button)(s, "btnSend").PerformClick()
+        s.Close()
+        Assert.Equal("INVTEST 4512345000017", Scalar(root, "SELECT CONCAT(IL_CLAIM_CD, ' ', IL_CLAIM_GLN) FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "' AND IL_TRADE_NUMBER = 'T0000005'"))
+        Assert.Contains(File.ReadAllLines(Directory.GetFiles(Path.Combine(edi, "inbox", "INV")).Single, sjis), Function(l) l.StartsWith("""B"",""INVTEST"",""4512345000017"","))
     End Sub
 
     ' データ受信した 2 店の伝票を出荷確定・出荷送信すると、請求・支払業務の請求元データになり、当月請求作成の EDI の一覧に支払法人・得意先・計上日を持って載り、支払法人ごとにまとまる
@@ -641,6 +652,7 @@ Public Class InvoicePaymentTests
         For Each r As String In {"'', 'L1', 10000, 1000, '10', 10, '+'", "'', 'L2', 5400, 432, '', 8, '+'", "NULL, 'L3', 1000, 80, NULL, 8, '-'"}
             TestRoot.Sql(root, "INSERT INTO INVOICE_LIST (IL_CHAIN_CD, IL_USER_CD, IL_PAYER_CD, IL_END_DATE, IL_TRANS_DATE, IL_BUYER_CD, IL_INDEX, IL_CLAIM_PRICE, IL_TOTAL_TAX, IL_TAXTYPE_CD, IL_TAX_RATE, IL_CLAIM_SIGN) VALUES ('" & V7 & "', '" & USR & "', 'P01', '20261130', NOW(), " & r & ")")
         Next
+        TestRoot.Sql(root, "INSERT INTO SELLER_MASTER (SM_CHAIN_CD, SM_USER_CD, SM_CLAIM_CD, SM_CLAIM_GLN) VALUES ('" & V7 & "', '" & USR & "', '" & USR & "', '4512345000017')")
         SendFirstInvoiceOption()
         Assert.Contains("請求鑑データ送信が完了しました", ans.Said)
         ' C レコード：税率は小数桁なし。符号 - の請求 (L3) は差し引く。B レコードの請求金額は C の計
@@ -648,6 +660,9 @@ Public Class InvoicePaymentTests
         Dim c = l.Where(Function(x) x.StartsWith("""C""")).OrderBy(Function(x) x)
         Assert.Equal({"""C"","""",8,""02"",4400,""+"",352,""+""", """C"",""10"",10,""01"",10000,""+"",1000,""+"""}, c)
         Assert.EndsWith(",""20261130"",14400,""+""", l.Single(Function(x) x.StartsWith("""B""")))
+        ' 請求元コード・GLN は利用会社マスタメンテで登録した自社のもの (ファイルの B レコードと INVOICE_OPTION)
+        Assert.Contains(",""INVTEST"",""4512345000017"",", l.Single(Function(x) x.StartsWith("""B""")))
+        Assert.Equal("INVTEST 4512345000017", Scalar(root, "SELECT CONCAT(IO_CLAIM_CD, ' ', IO_CLAIM_GLN) FROM INVOICE_OPTION WHERE IO_USER_CD = '" & USR & "'"))
     End Sub
 
     <Fact>

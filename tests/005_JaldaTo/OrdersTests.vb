@@ -438,6 +438,9 @@ Public Class OrdersTests
     <Fact>
     Public Sub PhoneOrderChangeOfAFixedSlipReleasesTheFixOnSave()
         Masters()
+        ' 新規の請求先 GLN は利用会社マスタメンテで登録した自社の請求取引先 GLN
+        TestRoot.Sql(root, "DELETE FROM SELLER_MASTER WHERE SM_USER_CD = 'ORDTEST'")
+        TestRoot.Sql(root, "INSERT INTO SELLER_MASTER (SM_CHAIN_CD, SM_USER_CD, SM_CLAIM_CD, SM_CLAIM_GLN) VALUES ('" & V7 & "', 'ORDTEST', 'ORDTEST', '4512345000017')")
         Dim f As New FrmV7OrderDataCorrect(New clsShareInfo(root, V7, USR), 1)
         f.Show()
         Ctl(Of ComboBox)(f, "cboKeyItem2").Text = "201:青山店"
@@ -448,6 +451,8 @@ Public Class OrdersTests
         Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1"), "Cbo_Cell1", "4901000000011")
         Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1"), "Txt_Cell6", "6")
         TestRoot.Press(f, "ToolBar5", 0)
+        TestRoot.Sql(root, "DELETE FROM SELLER_MASTER WHERE SM_USER_CD = 'ORDTEST'")
+        Assert.Equal("ORDTEST 4512345000017", Scalar(root, "SELECT CONCAT(OL_CLAIM_CD, ' ', OL_CLAIM_GLN) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
         TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = '2026-12-16 09:00:00' WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'; UPDATE PICKING_ORDERSHIP_LIST SET POL_FIX_DATE = '2026-12-16 09:00:00' WHERE POL_USER_CD = 'ORDTEST' AND POL_TRADE_NUMBER = '0000000500'")
         Ctl(Of ComboBox)(f, "cboKeyItem1").Text = "0000000500"
         Ctl(Of ComboBox)(f, "cboKeyItem2").Text = "201:青山店"
