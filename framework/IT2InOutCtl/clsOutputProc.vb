@@ -85,7 +85,7 @@ Namespace IT2InOutCtl
             Return """" & v.Replace("""", """""") & """"
         End Function
 
-        ''' <summary>バイト長 len に切り詰め・埋める（数値は右寄せ0埋め、負の数は符号を先頭に "-000001000"、文字は左寄せ空白埋め）</summary>
+        ''' <summary>バイト長 len に切り詰め・埋める（数値は右寄せ0埋め、負の数は符号を先頭に "-000001000"、文字と空の数値は左寄せ空白埋め：空の数値は CSV の空欄と同じく空で読み戻される）</summary>
         Friend Shared Function PadB(ByVal v As String, ByVal len As Integer, ByVal numeric As Boolean, ByVal enc As Encoding) As String
             If len <= 0 Then Return v
             Dim b() As Byte = enc.GetBytes(v)
@@ -98,7 +98,7 @@ Namespace IT2InOutCtl
             End If
             Dim pad As Integer = len - enc.GetByteCount(v)
             If numeric AndAlso v.StartsWith("-") Then Return "-" & New String("0"c, pad) & v.Substring(1)
-            Return If(numeric, New String("0"c, pad) & v, v & New String(" "c, pad))
+            Return If(numeric AndAlso v <> String.Empty, New String("0"c, pad) & v, v & New String(" "c, pad))
         End Function
     End Class
 End Namespace

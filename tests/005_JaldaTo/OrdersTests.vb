@@ -149,7 +149,7 @@ Public Class OrdersTests
         Ctl(Of TextBox)(f, "txtWhere21").Text = "0000000101"
         Ctl(Of TextBox)(f, "txtWhere22").Text = "0000000101"
         Ctl(Of Button)(f, "Button1").PerformClick()
-        ' 固定長は各項目を定義の START / LENGTH（Shift_JIS のバイト）に置く：文字は空白、数値は 0 で埋める
+        ' 固定長は各項目を定義の START / LENGTH（Shift_JIS のバイト）に置く：文字と空の数値は空白、数値は 0 で埋める
         Ctl(Of RadioButton)(f, "rdoFix").Checked = True
         Ctl(Of TextBox)(f, "txtOutPath").Text = out & ".txt"
         Ctl(Of Button)(f, "Button1").PerformClick()
@@ -190,7 +190,7 @@ Public Class OrdersTests
         Ctl(Of RadioButton)(g, "RdoFix").Checked = True
         Ctl(Of Button)(g, "Button1").PerformClick()
         g.Close()
-        Dim stored As Func(Of String, String) = Function(no) Scalar(root, "SELECT GROUP_CONCAT(CONCAT_WS('/', OL_ORDER_DATE, OL_DIRCT_DELV_CD, OL_DIRCT_DELV_NAME, OL_FINL_DELV_DATE, OL_SELLER_CD, OD_LINE_NO, OD_ORDER_ITEM_CD, OD_ITEM_NAME, OD_ORDER_QUANT, OD_ORIGNL_PRICE, OD_SELL_PRICE, OD_SHIP_AMOUNT_SELL_PRICE, OL_MAKING_ORIGIN) ORDER BY OD_LINE_NO) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '" & no & "'")
+        Dim stored As Func(Of String, String) = Function(no) Scalar(root, "SELECT GROUP_CONCAT(CONCAT_WS('/', OL_ORDER_DATE, OL_DIRCT_DELV_CD, OL_DIRCT_DELV_NAME, OL_FINL_DELV_DATE, OL_SELLER_CD, OD_LINE_NO, OD_ORDER_ITEM_CD, OD_ITEM_NAME, OD_ORDER_QUANT, OD_ORIGNL_PRICE, OD_AMOUNT_ORIGNL_PRICE, OD_SELL_PRICE, OD_SHIP_AMOUNT_SELL_PRICE, OL_MAKING_ORIGIN) ORDER BY OD_LINE_NO) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '" & no & "'")
         Assert.Equal(stored("0000000301"), stored("0000000302"))
         Assert.Contains("3行目:発注日の入力日付が正しくありません", said.Last)
         Assert.Equal("", stored("0000000303"))
