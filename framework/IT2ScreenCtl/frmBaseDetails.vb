@@ -218,7 +218,7 @@ Namespace IT2ScreenCtl
             MakeStatus()
         End Sub
 
-        ''' 合計欄 (txtTotal1..3 にバインドされた列) に明細 (DetailDrAry: 画面で直した値) の合計を出す
+        ''' 合計欄 (txtTotal1..3 にバインドされた列) に明細 (DetailDrAry: 画面で直した値) の合計を出す (画面の TotalCalculation と同じく Double で: 10.000 でなく 10)
         Protected Sub MakeStatus()
             For Each t As IT2CommonLib.IT2EXCtextBox In New IT2CommonLib.IT2EXCtextBox() {txtTotal1, txtTotal2, txtTotal3}
                 Dim col As String = Nothing
@@ -232,7 +232,7 @@ Namespace IT2ScreenCtl
                 For Each r As DataRow In DetailDrAry
                     If r.RowState <> DataRowState.Deleted AndAlso IsNumeric(r(col)) Then sum += CDec(r(col))
                 Next
-                t.Text = sum.ToString
+                t.Text = CDbl(sum).ToString
             Next
         End Sub
 

@@ -1405,10 +1405,11 @@ Public Class OrdersTests
         Assert.InRange(TextRenderer.MeasureText(detail.Text, detail.Font).Width, 1, detail.Width)
         detail.PerformClick()
         Assert.Equal({"8.000/True", "False/False", "500", "4901000000001:True"}, opened.ToArray)
-        ' 10行の伝票：1行目を 2 から 1 にした計は、スクロールしても次ページ（10行目だけ）へ送っても変わらず、その計で保存される
+        ' 10行の伝票：1行目を 2 から 1 にした計は、スクロールしても次ページ（10行目だけ）へ送っても変わらず（開いたときも直した後も同じ書き方）、その計で保存される
         opened.Clear()
         answer.Steps("FrmTradeCorrect") = Sub(d)
-                                              Dim totals As Action = Sub() opened.Add(String.Join("/", {"txtTotal1", "txtTotal2", "txtTotal3"}.Select(Function(n) Val(Ctl(Of TextBox)(d, n).Text))))
+                                              Dim totals As Action = Sub() opened.Add(String.Join("/", {"txtTotal1", "txtTotal2", "txtTotal3"}.Select(Function(n) Ctl(Of TextBox)(d, n).Text)))
+                                              totals()
                                               Ctl(Of TextBox)(d, "txtDetailL1").Text = "1"
                                               totals()
                                               Ctl(Of VScrollBar)(d, "ScrollBar").Value = 2
@@ -1421,7 +1422,7 @@ Public Class OrdersTests
                                           End Sub
         Ctl(Of Button)(f, "btnColA2").PerformClick()
         f.Close()
-        Assert.Equal({"10/1000/1500", "10/1000/1500", "10/1000/1500", "True/False"}, opened.ToArray)
+        Assert.Equal({"11/1100/1650", "10/1000/1500", "10/1000/1500", "10/1000/1500", "True/False"}, opened.ToArray)
         Assert.Equal({"保存が完了しました", "保存が完了しました"}, said.ToArray)
         Assert.Equal("5.000/3.000/500", Scalar(root, "SELECT CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = 'OV1'"))
         Assert.Equal("10", Scalar(root, "SELECT OL_SHIP_QUANT_TOTAL FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OV4'"))
