@@ -79,6 +79,8 @@ Partial Public Class FrmV7OrderDataCorrect
 
             ' 25001・26001 の電話受注はキー項目が伝票番号・発注者・直接納品先（新規・自動採番のマスタチェックが読む項目2・3）の画面定義
             If scrMode = 1 AndAlso (Info.CHAIN_MODE = Info.CHAIN_CODE_25001 OrElse Info.CHAIN_MODE = Info.CHAIN_CODE_26001) Then DISPLAY_ID = "DISP_FrmV7OrderDataCorrectTelephone25001"
+            ' 18001 は伝票訂正・電話受注とも最終納品日（18001 の出荷データ作成・出荷送信が伝票を選ぶ日）が必須の画面定義
+            If Info.CHAIN_MODE = 18001 Then DISPLAY_ID &= "18001"
             '画面制御クラス生成
             scr = New IT2ScreenCtl.clsScreenCtl(Info.DBECTL, Info.CHAIN_CODE, Info.USER_CODE)
 
@@ -104,6 +106,7 @@ Partial Public Class FrmV7OrderDataCorrect
                     DISPLAY_ID = "DISP_FrmV7OrderDataCorrectTelephone"
                     scrMode = 1
                     If Info.CHAIN_MODE = Info.CHAIN_CODE_25001 OrElse Info.CHAIN_MODE = Info.CHAIN_CODE_26001 Then DISPLAY_ID = "DISP_FrmV7OrderDataCorrectTelephone25001"
+                    If Info.CHAIN_MODE = 18001 Then DISPLAY_ID = "DISP_FrmV7OrderDataCorrectTelephone18001"
 
                     '画面制御クラス生成
                     scr = New IT2ScreenCtl.clsScreenCtl(Info.DBECTL, Info.CHAIN_CODE, Info.USER_CODE)

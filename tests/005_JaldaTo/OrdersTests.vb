@@ -459,9 +459,10 @@ Public Class OrdersTests
         Assert.Equal("5/-/-:-", Scalar(root, "SELECT CONCAT(CONCAT_WS('/', OL_SHIP_QUANT_TOTAL, COALESCE(OL_FIX_DATE, '-'), COALESCE(OL_SHIPTRANS_DATE, '-')), ':', (SELECT COALESCE(MAX(POL_FIX_DATE), '-') FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'ORDTEST' AND POL_TRADE_NUMBER = '0000000500')) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
     End Sub
 
-    ' 25001・26001 の電話受注: 新規は発注者・直接納品先のキー項目をマスタで調べ、部門コード（25001）と項目30の税率を画面で打って保存する。変更も同じキーで開く
+    ' 25001・26001 の電話受注: 新規は発注者・直接納品先のキー項目をマスタで調べ、部門コード（25001）と項目30の税率を画面で打って保存する。変更も同じキーで開く。
+    ' 18001 の電話受注・伝票訂正は出荷データ作成・出荷送信が伝票を選ぶ最終納品日を画面の必須の文言で求める
     <Fact>
-    Public Sub PhoneOrderUnder25001And26001IsTypedWithTheBuyerAndStoreKeysItsChecksRead()
+    Public Sub PhoneOrderUnder25001And26001IsTypedWithTheBuyerAndStoreKeysItsChecksReadAndUnder18001AsksForTheFinalDeliveryDate()
         Masters()
         ' 発注者マスタ（発注者マスタメンテが書く形: 発注者コード・GLN ごとの名称・カナ）
         BuyerMaster("0001", "BUYER_CD:0001", "BUYER_NAME:本部", "BUYER_KANA:ﾎﾝﾌﾞ")
@@ -529,6 +530,35 @@ Public Class OrdersTests
         h.Close()
         Assert.Equal("保存が完了しました", said.Last)
         Assert.Equal("0001/ﾎﾝﾌﾞ/201", Scalar(root, "SELECT CONCAT_WS('/', OL_BUYER_CD, OL_BUYER_KANA, OL_DIRCT_DELV_CD) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '" & no2 & "'"))
+        ' 18001: 最終納品日の無い伝票はどの出荷画面にも出ないので、保存は最終納品日を求め、何も保存しない
+        File.WriteAllText(ci, File.ReadAllText(ci).Replace("<CHAIN_MODE>26001</CHAIN_MODE>", "<CHAIN_MODE>18001</CHAIN_MODE>"))
+        Dim t As New FrmV7OrderDataCorrect(New clsShareInfo(root, V7, USR), 1)
+        t.Show()
+        Ctl(Of ComboBox)(t, "cboKeyItem1").Text = "0000000702"
+        Ctl(Of ComboBox)(t, "cboKeyItem2").Text = "201:青山店"
+        TestRoot.Press(t, "ToolBar2", 0)
+        Edit(Ctl(Of TextBox)(t, "txtListCol1"), "20261215")
+        Edit(Ctl(Of TextBox)(t, "txtListCol2"), "20261218")
+        Edit(Ctl(Of TextBox)(t, "txtListCol6"), "青山店")
+        Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(t, "GcMultiRow1"), "Cbo_Cell1", "4901000000011")
+        Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(t, "GcMultiRow1"), "Txt_Cell6", "3")
+        TestRoot.Press(t, "ToolBar5", 0)
+        Assert.Equal("最終納品日は必須入力です", said.Last)
+        Assert.Equal("0", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000702'"))
+        Edit(Ctl(Of TextBox)(t, "txtListCol3"), "20261219")
+        TestRoot.Press(t, "ToolBar5", 0)
+        t.Close()
+        Assert.Equal("保存が完了しました", said.Last)
+        Assert.Equal("20261219", Scalar(root, "SELECT DATE_FORMAT(OL_FINL_DELV_DATE, '%Y%m%d') FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000702'"))
+        ' 18001 の伝票訂正も最終納品日を消して保存させない
+        Dim u As New FrmV7OrderDataCorrect(New clsShareInfo(root, V7, USR), 0)
+        u.Show()
+        Ctl(Of ComboBox)(u, "cboKeyItem1").SelectedItem = "0000000702"
+        Edit(Ctl(Of TextBox)(u, "txtListCol3"), "")
+        TestRoot.Press(u, "ToolBar5", 0)
+        Assert.Equal("最終納品日は必須入力です", said.Last)
+        u.Close()
+        Assert.Equal("20261219", Scalar(root, "SELECT DATE_FORMAT(OL_FINL_DELV_DATE, '%Y%m%d') FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000702'"))
     End Sub
 
     <Fact>
