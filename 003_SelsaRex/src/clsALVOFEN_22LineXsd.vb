@@ -589,7 +589,8 @@ Public Class clsALVOFEN_22LineXsd
     Private Function GetStringItem(ByVal obj As Object) As String
         Try
             ' DBNull gives an empty string. Nothing also ends as empty, because ToString throws
-            ' and the catch returns empty.
+            ' and the catch returns empty. A date of the data (DATETIME) is its yyyyMMdd text.
+            If TypeOf obj Is Date Then Return CDate(obj).ToString("yyyyMMdd")
             If IsDBNull(obj) Then
                 Return String.Empty
             Else

@@ -664,8 +664,9 @@ Public Class clsCOOP_TAmakeXsd
     ''' <remarks></remarks>
     Private Function GetStringItem(ByVal obj As Object) As String
         ' DBNull gives an empty string. Nothing throws in ToString, is caught, and also gives an
-        ' empty string.
+        ' empty string. A date of the data (DATETIME) is the yyyyMMdd text its dates are cut from.
         Try
+            If TypeOf obj Is Date Then Return CDate(obj).ToString("yyyyMMdd")
             If IsDBNull(obj) = True Then
                 Return String.Empty
             Else

@@ -146,12 +146,17 @@ Public Class PrintListTests
         Assert.Empty(answer.Said)
     End Sub
 
-    ' 25001 の仕入伝票 (TALNEZA_TA) と帳票 4 の BELREVIK_TA は、発注日 12/10・納品日を yyyyMMdd の文字から切り出し、取引先 S01 の名称・電話番号を取引先マスタから載せる
+    ' 25001 の仕入伝票 (TALNEZA_TA) と帳票 4 の BELREVIK_TA は、発注日 12/10・納品日を yyyyMMdd の文字から切り出し、取引先 S01 の名称・電話番号を取引先マスタから載せる。
+    ' COOP_TA (テストの定義の写しで帳票 5) も日付を同じく切り出す。その伝票は生協の用途 (5～11 桁が訂正前発注数量)・入数・規格カナ (供給単価・四捨五入区分) を要る
     <Theory>
     <InlineData("25001", 1, "HATYU_DATE NOHIN_DATE TORI_NAME_UNDER", "261210 261214 022-111-2222")>
     <InlineData("0", 4, "COL_ORDER_DATE_Y COL_ORDER_DATE_M COL_ORDER_DATE_D COL_DELV_DATE COL_DELV_DATE_Y COL_DELV_DATE_M COL_DELV_DATE_D COL_TORI_NAME_2 COL_TORI_NAME_3", "26 12 10 20261215 26 12 15 卸商事 022-111-2222")>
+    <InlineData("0", 5, "COL_ORDER_DATE_Y COL_ORDER_DATE_M COL_ORDER_DATE_D COL_DELV_DATE COL_DELV_DATE_Y COL_DELV_DATE_M COL_DELV_DATE_D", "26 12 10 20261215 26 12 15")>
     Public Sub PurchaseSlipsCutTheirDatesAndPrintTheSeller(ByVal mode As String, ByVal n As Integer, ByVal cols As String, ByVal values As String)
-        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_ORDER_DATE = '2026-12-10', OL_DIRCT_DELV_DATE = '2026-12-14', OL_CLAIM_CD = '800000' WHERE OL_USER_CD = '" & USR & "';" &
+        Dim d = Path.Combine(root, "xml", V7, "DISP_RptV7PrintOutDelvList.xml")
+        File.WriteAllText(d, File.ReadAllText(d).Replace("<OBJECT NAME=""rdoRpt5"" VISIBLE=""FALSE"" />", "<OBJECT NAME=""rdoRpt5"" TEXT=""COOP様 納品伝票"" VISIBLE=""TRUE"" /><EXTRA KEY=""rdoRpt5_ID"" VALUE=""COOP_TA"" /><EXTRA KEY=""rdoRpt5_TYPE"" VALUE=""ORDER"" /><EXTRA KEY=""rdoRpt5_STATUS"" VALUE=""OL_PRINT_TRANSLIST_DATE"" />"))
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_DETAILS SET OD_USE = 1000000010, OD_ORDER_UNIT = '1', OD_ITEM_SPEC_KANA = '00000100000' WHERE OD_USER_CD = '" & USR & "';" &
+            "UPDATE ORDERSHIP_LIST SET OL_ORDER_DATE = '2026-12-10', OL_DIRCT_DELV_DATE = '2026-12-14', OL_CLAIM_CD = '800000' WHERE OL_USER_CD = '" & USR & "';" &
             "DELETE FROM SELLER_MASTER WHERE SM_USER_CD = '" & USR & "'; INSERT INTO SELLER_MASTER (SM_CHAIN_CD, SM_USER_CD, SM_SELLER_CD, SM_SELLER_NAME, SM_TEL) VALUES ('" & V7 & "', '" & USR & "', 'S01', '卸商事', '022-111-2222')")
         Dim t = Preview(New FrmV7PrintOutDelvList(Info(V7, mode)), n)
         Assert.Equal({"T1 " & values, "T2 " & values}, t.Rows.Cast(Of DataRow).Select(Function(r) r("OL_TRADE_NUMBER") & " " & String.Join(" ", cols.Split(" "c).Select(Function(c) r(c)))))
