@@ -985,23 +985,30 @@ Namespace IT2ScreenCtl
             dt.AcceptChanges()
         End Sub
 
-        ''' コンボ列 (COMBO_FILE: 汎用XML、COMBO_CD/COMBO_NAME: 項目) の項目をテンプレートのセルに入れる
+        ''' コンボ列 (COMBO_FILE: 汎用XML) の項目 (コード) をテンプレートのセル Cbo_CellN に入れ、列 N ごとにマスタの行を where に渡す
+        ''' (行の列は NAME と COMBO_CD/GLN/NAME/KANA/LINK の列名、値は汎用XMLの、列名から接頭辞を除いた項目: IS_PAYER_NAME → PAYER_NAME)
         Public Sub MakeMultiRowCombo(ByVal gridName As String, ByVal tmpl As GrapeCity.Win.MultiRow.Template, ByVal dir As Object, ByVal where As IT2CommonLib.IT2EXHashTable, ByVal view As String)
             For Each c As XElement In gridCols(gridName, view)
                 If A(c, "COMBO_FILE") = "" Then Continue For
                 Dim cell As Object = Nothing
                 For Each cc As Object In tmpl.Row.Cells
-                    If CStr(cc.DataField) = "Column" & A(c, "NO") Then cell = cc : Exit For
+                    If CStr(cc.Name) = "Cbo_Cell" & A(c, "NO") Then cell = cc : Exit For
                 Next
                 If cell Is Nothing OrElse Not TypeOf cell Is GrapeCity.Win.MultiRow.ComboBoxCell Then Continue For
                 Dim gx As New IT2CommonLib.clsGeneralXml(Path.Combine(CStr(dir), A(c, "COMBO_FILE")))
                 gx.initReadXml()
-                Dim rows() As DataRow = Nothing
-                gx.getDataRowAry(rows, A(c, "COMBO_CD"))
+                Dim item As Func(Of String, String) = Function(col) col.Substring(col.IndexOf("_"c) + 1)
+                Dim rows() As DataRow = Nothing, dt As New DataTable
+                gx.getDataRowAry(rows, item(A(c, "NAME")))
+                For Each col As String In {"NAME", "COMBO_CD", "COMBO_GLN", "COMBO_NAME", "COMBO_KANA", "COMBO_LINK"}.Select(Function(k) A(c, k)).Distinct()
+                    If col <> "" Then dt.Columns.Add(col)
+                Next
                 cell.Items.Clear()
                 For Each r As DataRow In If(rows, New DataRow() {})
                     cell.Items.Add(CStr(r("VALUE")))
+                    dt.Rows.Add(dt.Columns.Cast(Of DataColumn).Select(Function(dc) CObj(gx.getValue(item(dc.ColumnName), r("KEY2").ToString, r("KEY3").ToString))).ToArray)
                 Next
+                If where IsNot Nothing Then where.Add(CInt(A(c, "NO")), dt.Select())
             Next
         End Sub
 #End Region

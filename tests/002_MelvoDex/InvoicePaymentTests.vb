@@ -99,7 +99,7 @@ Public Class InvoicePaymentTests
         File.WriteAllText(Path.Combine(root, "xml", V7, "GN_PayerManage.xml"), "<GENERAL_XML><DATA><KEY1>PAYER_CD</KEY1><VALUE>P01</VALUE></DATA><DATA><KEY1>CLAIM_DAY</KEY1><KEY2>P01</KEY2><VALUE>99</VALUE></DATA></GENERAL_XML>")
         Dim f As New FrmV7InvoiceFixSend(Info(V7))
         f.Show()
-        Ctl(Of ComboBox)(f, "cboWhere1").SelectedIndex = 1   ' 先頭は空
+        Ctl(Of ComboBox)(f, "cboWhere1").SelectedIndex = Ctl(Of ComboBox)(f, "cboWhere1").FindString("P01")   ' 名称順
         Ctl(Of ComboBox)(f, "cboWhere2").SelectedItem = monthEnd.ToString("yyyyMMdd")
         Ctl(Of Button)(f, "btnConfirm").PerformClick()
         Return f
@@ -330,6 +330,8 @@ Public Class InvoicePaymentTests
         ' EDI外の行追加 2 行 (計上日・取引番号・支払法人・得意先・金額を打つ)。取引番号を空けた行は必須入力で止まり、打てば支払法人ごとに載って登録される
         ' 請求元は利用会社マスタメンテで登録した自社の請求取引先コード・GLN
         TestRoot.Sql(root, "INSERT INTO SELLER_MASTER (SM_CHAIN_CD, SM_USER_CD, SM_CLAIM_CD, SM_CLAIM_GLN, SM_SELLER_CD) VALUES ('" & V7 & "', '" & USR & "', '" & USR & "', '4512345000017', '" & USR & "')")
+        ' 支払法人は支払法人マスタ (GN_PayerManage.xml、KEY2 コード・KEY3 GLN) から選び、名称・GLN が付く
+        File.WriteAllText(Path.Combine(root, "xml", V7, "GN_PayerManage.xml"), "<GENERAL_XML>" & String.Concat({"P01:4500000000101:本部支払", "P02:4500000000102:南支払"}.Select(Function(p) String.Concat({"PAYER_CD:" & p.Split(":"c)(0), "PAYER_GLN:" & p.Split(":"c)(1), "PAYER_NAME:" & p.Split(":"c)(2)}.Select(Function(k) "<DATA><KEY1>" & k.Split(":"c)(0) & "</KEY1><KEY2>" & p.Split(":"c)(0) & "</KEY2><KEY3>" & p.Split(":"c)(1) & "</KEY3><VALUE>" & k.Split(":"c)(1) & "</VALUE></DATA>")))) & "</GENERAL_XML>")
         f = New frmV7InvoiceListGeneral(Info(V7))
         f.Show()
         TestRoot.Press(f, "ToolBar1", 0)
@@ -338,7 +340,7 @@ Public Class InvoicePaymentTests
         For Each v As String() In {({"T0000005", "P01", "600"}), ({"", "P02", "400"})}
             Ctl(Of Button)(f, "btnRowAdd").PerformClick()
             For Each c As String() In {({"2", Now.ToString("yyyyMM01")}), ({"3", v(0)}), ({"4", v(1)}), ({"6", "S01"}), ({"12", v(2)})}
-                OrdersTests.Type_(grid, "Txt_Cell" & c(0), c(1), grid.RowCount - 1)
+                OrdersTests.Type_(grid, If(c(0) = "4", "Cbo_Cell", "Txt_Cell") & c(0), c(1), grid.RowCount - 1)
             Next
         Next
         Ctl(Of Button)(f, "btnTotalChek").PerformClick()
@@ -347,12 +349,12 @@ Public Class InvoicePaymentTests
         Ctl(Of Button)(f, "btnTotalChek").PerformClick()
         Ctl(Of Button)(f, "btnInvoiceAdd").PerformClick()
         Dim payers = Function() String.Join("|", Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRHojinList").Rows.Cast(Of GrapeCity.Win.MultiRow.Row).Select(Function(r) r.Cells.Cast(Of GrapeCity.Win.MultiRow.Cell).Where(Function(c) c.DataField <> "Column4").OrderBy(Function(c) c.DataField).Select(Function(c) c.DisplayText)).Select(Function(r) String.Join(" ", r)))
-        Assert.Equal("P01:本部支払 3 7600|P02: 1 400", payers())
+        Assert.Equal("P01:本部支払 3 7600|P02:南支払 1 400", payers())
         TestRoot.Press(f, "ToolBar1", 1)
         Assert.Equal("P01 S01 T0000005 " & Now.ToString("yyyyMM01") & " 600|P02 S01 T0000006 " & Now.ToString("yyyyMM01") & " 400", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(IS_PAYER_CD, ' ', IS_SHIPLOC_CD, ' ', IS_TRADE_NUMBER, ' ', DATE_FORMAT(IS_TRANS_OWNERSHIP_DATE, '%Y%m%d'), ' ', CAST(IS_CLAIM_PRICE AS SIGNED)) ORDER BY IS_TRADE_NUMBER SEPARATOR '|') FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_TRADE_NUMBER > 'T0000004' AND IS_CLAIM_ADD_DATE IS NOT NULL"))
-        Assert.Equal("P01:本部支払 3 7600|P02: 1 400", payers())
+        Assert.Equal("P01:本部支払 3 7600|P02:南支払 1 400", payers())
         f.Close()
-        Assert.Equal("INVTEST 4512345000017|INVTEST 4512345000017", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(IS_CLAIM_CD, ' ', IS_CLAIM_GLN) ORDER BY IS_TRADE_NUMBER SEPARATOR '|') FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_TRADE_NUMBER > 'T0000004'"))
+        Assert.Equal("INVTEST 4512345000017 本部支払 4500000000101|INVTEST 4512345000017 南支払 4500000000102", Scalar(root, "SELECT GROUP_CONCAT(CONCAT_WS(' ', IS_CLAIM_CD, IS_CLAIM_GLN, IS_PAYER_NAME, IS_PAYER_GLN) ORDER BY IS_TRADE_NUMBER SEPARATOR '|') FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_TRADE_NUMBER > 'T0000004'"))
         ' 請求確定/送信で請求データと送信ファイルの B レコード (請求元コード・GLN) に載る
         StartServer()
         Dim s As FrmV7InvoiceFixSend = FixSendConfirmed()
