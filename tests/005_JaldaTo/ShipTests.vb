@@ -785,6 +785,36 @@ Public Class ShipTests
         ' 受信した 7101 の 1 行目を 10 から 6 に：出荷金額・出荷単位数と伝票の出荷合計は出荷確定ファイル入力と同じく計算する
         Assert.Equal("1:6.000:600:900,2:4.000:400:800 / 10:1000:1700", Shipped("7101"))
         Assert.Equal("6.000,4.000/10", Scalar(root, "SELECT CONCAT(GROUP_CONCAT(OD_SHIP_UNIT_QUANT ORDER BY OD_LINE_NO), '/', MAX(OL_SHIP_UNITQUANT_TOTAL)) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX AND OD_USER_CD = OL_USER_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_TRADE_NUMBER = '7101'"))
+        ' 固定長：出荷確定ファイル出力（固定長）が書いた 7101・7102 の行を読む。7101 の 1 行目は 出荷数量 5・欠品数量 5（110・117 バイト目）に直し、
+        ' 利用者の固定長定義はラベル自由使用欄も使うので、行の後ろ（126 バイト目から 48）に足す。知らない取引番号の行があれば CSV と同じ文言で退ける
+        Dim so As New FrmV7ShipmentDataOutput(New clsShareInfo(root, V7, USR))
+        so.Show()
+        Dim out As String = Path.Combine(root, "wk", "out.txt")
+        Ctl(Of RadioButton)(so, "rdoFix").Checked = True
+        Ctl(Of TextBox)(so, "txtOutPath").Text = out
+        Ctl(Of Button)(so, "Button1").PerformClick()
+        so.Close()
+        said.Clear()
+        File.WriteAllText(Path.Combine(x, "SHI_IN_FIX_USR.xml"), File.ReadAllText(Path.Combine(x, "SHI_IN_DEF.xml")).Replace("48</ITEM_MAX_LENGTH><USER_USED>0<", "48</ITEM_MAX_LENGTH><USER_USED>1<").Replace("<CSV_LENGTH>5<", "<CSV_LENGTH>6<").Replace("<FIX_RECORD_LENGTH>123<", "<FIX_RECORD_LENGTH>173<"))
+        Dim sj As Encoding = Encoding.GetEncoding("shift_jis")
+        Dim lines As List(Of String) = File.ReadAllLines(out, sj).Where(Function(l) l.StartsWith("710")).Select(Function(l) l & "  " & "20261218ﾃｽﾄ".PadRight(48)).ToList
+        Dim b() As Byte = sj.GetBytes(lines(0))
+        sj.GetBytes("00000050000005").CopyTo(b, 109)
+        lines(0) = sj.GetString(b)
+        Dim g As New FrmV7ShipmentDataInputV2(New clsShareInfo(root, V7, USR))
+        g.Show()
+        Ctl(Of RadioButton)(g, "RdoFix").Checked = True
+        For Each l As List(Of String) In {lines.Concat({lines(2).Replace("7102", "7109")}).ToList, lines}
+            File.WriteAllText(out, String.Concat(l.Select(Function(s) s & vbLf)), sj)
+            Ctl(Of TextBox)(g, "txtInFile").Text = out
+            Ctl(Of Button)(g, "Button1").PerformClick()
+        Next
+        g.Close()
+        Assert.Equal("4行目:取引番号の値[7109]は使用できません", said(0).Trim)
+        Assert.Contains("更新件数(明細) ： 3 件", said(1))
+        Assert.Equal("1:5.000:500:750,2:4.000:400:800 / 9:900:1550", Shipped("7101"))
+        Assert.Equal("1:3.000:300:390 / 3:300:390", Shipped("7102"))
+        Assert.Equal("20261218:5.000,20261218:", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OL_EXTRA_TEXT1, ':', COALESCE(OD_STOCKOUT_QUANT, '')) ORDER BY OD_LINE_NO) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX AND OD_USER_CD = OL_USER_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_TRADE_NUMBER = '7101'"))
     End Sub
 
     <Fact>
