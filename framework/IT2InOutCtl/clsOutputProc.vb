@@ -47,6 +47,7 @@ Namespace IT2InOutCtl
                 Dim enc As Encoding = Encoding.GetEncoding(OutXml.getEncode)
                 Dim fixedWidth As Boolean = (inputType = 2 OrElse OutXml.Basic("FILE_TYPE").ToUpper = "FIX")
                 Using sw As New StreamWriter(outFile, False, enc)
+                    sw.NewLine = vbCrLf   ' 行末は Windows の CRLF（Mono の既定は LF）：取込側の固定長定義 FIX_CRLF もこれに合わせる
                     If header AndAlso Not fixedWidth Then sw.WriteLine(String.Join(",", cols.Select(Function(c) Quote(c.ITEM_NAME)).ToArray))
                     For Each r As DataRow In dt.Rows
                         Dim vals As New List(Of String)

@@ -157,6 +157,7 @@ Public Class OrdersTests
         Dim fx() As Byte = Encoding.GetEncoding("shift_jis").GetBytes(File.ReadAllLines(out & ".txt", Encoding.GetEncoding("shift_jis"))(0))
         Dim at As Func(Of Integer, Integer, String) = Function(s, n) If(fx.Length >= s - 1 + n, Encoding.GetEncoding("shift_jis").GetString(fx, s - 1, n), "?")
         Assert.Equal("258|0000000101|100          |東センター                              |0001|4901000000001 |00000010|000000000100|0000000150", String.Join("|", {fx.Length.ToString, at(1, 10), at(19, 13), at(32, 40), at(161, 4), at(165, 14), at(219, 8), at(227, 12), at(249, 10)}))
+        Assert.EndsWith("0000000150" & vbCrLf, File.ReadAllText(out & ".txt", Encoding.GetEncoding("shift_jis")))   ' 行末は CRLF
         Dim l() As String = File.ReadAllLines(out, Encoding.GetEncoding("shift_jis"))
         Assert.Equal({"0000000101,20261215,100,東センター,20261218,201,青山店,20261218,S01,1,4901000000001,品1,10,100,,150", "0000000101,20261215,100,東センター,20261218,201,青山店,20261218,S01,2,4901000000002,品2,5,100,,150"}, l)
         File.WriteAllLines(out, l.Select(Function(s) s.Replace("0000000101", "0000000301")), Encoding.GetEncoding("shift_jis"))

@@ -805,7 +805,7 @@ Public Class ShipTests
         g.Show()
         Ctl(Of RadioButton)(g, "RdoFix").Checked = True
         For Each l As List(Of String) In {lines.Concat({lines(2).Replace("7102", "7109")}).ToList, lines}
-            File.WriteAllText(out, String.Concat(l.Select(Function(s) s & vbLf)), sj)
+            File.WriteAllText(out, String.Concat(l.Select(Function(s) s & vbCrLf)), sj)
             Ctl(Of TextBox)(g, "txtInFile").Text = out
             Ctl(Of Button)(g, "Button1").PerformClick()
         Next
