@@ -518,7 +518,7 @@ Public Class OrdersTests
     End Sub
 
     ' 25001・26001 の電話受注: 新規は発注者・直接納品先のキー項目をマスタで調べ、部門コード（25001）と項目30の税率を画面で打って保存する。変更も同じキーで開く。
-    ' 18001 の電話受注・伝票訂正は出荷データ作成・出荷送信が伝票を選ぶ最終納品日を画面の必須の文言で求める
+    ' 18001 の電話受注・伝票訂正は出荷データ作成・出荷送信が伝票を選ぶ最終納品日と、出荷データ作成が選ぶ発注者名を画面の必須の文言で求める
     <Fact>
     Public Sub PhoneOrderUnder25001And26001IsTypedWithTheBuyerAndStoreKeysItsChecksReadAndUnder18001AsksForTheFinalDeliveryDate()
         Masters()
@@ -600,6 +600,10 @@ Public Class OrdersTests
         Edit(Ctl(Of TextBox)(t, "txtListCol6"), "青山店")
         Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(t, "GcMultiRow1"), "Cbo_Cell1", "4901000000011")
         Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(t, "GcMultiRow1"), "Txt_Cell6", "3")
+        ' 発注者名の無い伝票は出荷データ作成の新規が「[発注者]が未選択です」で断るので、保存が発注者名も求める
+        TestRoot.Press(t, "ToolBar5", 0)
+        Assert.Equal("発注者名は必須入力です", said.Last)
+        Edit(Ctl(Of TextBox)(t, "txtListCol5"), "本部")
         TestRoot.Press(t, "ToolBar5", 0)
         Assert.Equal("最終納品日は必須入力です", said.Last)
         Assert.Equal("0", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000702'"))
@@ -615,8 +619,12 @@ Public Class OrdersTests
         Edit(Ctl(Of TextBox)(u, "txtListCol3"), "")
         TestRoot.Press(u, "ToolBar5", 0)
         Assert.Equal("最終納品日は必須入力です", said.Last)
+        Edit(Ctl(Of TextBox)(u, "txtListCol3"), "20261219")
+        Edit(Ctl(Of TextBox)(u, "txtListCol5"), "")
+        TestRoot.Press(u, "ToolBar5", 0)
+        Assert.Equal("発注者名は必須入力です", said.Last)
         u.Close()
-        Assert.Equal("20261219", Scalar(root, "SELECT DATE_FORMAT(OL_FINL_DELV_DATE, '%Y%m%d') FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000702'"))
+        Assert.Equal("20261219/本部", Scalar(root, "SELECT CONCAT_WS('/', DATE_FORMAT(OL_FINL_DELV_DATE, '%Y%m%d'), OL_BUYER_NAME) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000702'"))
     End Sub
 
     <Fact>
