@@ -160,7 +160,7 @@ Public Class clsTORLEREN_TA2makeXsd
                        decTax = Nothing
                        sFinalDeliveryDate = String.Empty
                        sDepo = String.Empty
-                       sFinalDeliveryDate = dr1("OL_FINL_DELV_DATE").ToString
+                       sFinalDeliveryDate = dc.DB2String(dr1("OL_FINL_DELV_DATE"), "yyyyMMdd")
 
                        If Not IsDBNull(dr1("OL_TAX_RATE")) Then
                            ' If parsing fails, TryParse leaves decTax at 0, so no mark is

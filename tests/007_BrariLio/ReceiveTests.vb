@@ -325,4 +325,26 @@ Public Class ReceiveTests
         Assert.True(File.Exists(Path.Combine(edi, "outbox", "ORD_S6.csv")))
     End Sub
 
+    ' BMS の「データ受信」で TORLEREN様 納品伝票 (chkRPT2) にチェックして受けると、今回の伝票を 1 枚ずつ (9 明細まで) 印刷する。
+    ' 2019/10/01 以降の納品日で税率 8 の伝票は軽減税率の印 (DEPO_CODE) を付け、納品日は時刻の無い日付
+    <Fact>
+    Public Sub V7ReceivePrintsTheTorlerenSlipsWithTheReducedRateMark()
+        StartServer()
+        Put("ORD/ORD_TA2.csv", Enumerable.Range(1, 9).Select(Function(n) Order("8001", n, CStr(n))).Concat({Order("8002", 1, "3").Replace(",20261218,", ",20191218,")}).ToArray)
+        '結果画面が出たとき (印刷の前) に 8002 を税率 8 にする
+        ans.Steps("FrmV7Result") = Sub(f)
+                                       TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_TAX_RATE = 8 WHERE OL_USER_CD = 'RCVTEST' AND OL_TRADE_NUMBER = '8002'")
+                                       TestRoot.Press(f, "ToolBar1", 0)
+                                   End Sub
+        If Not New Drawing.Printing.PrinterSettings().IsValid Then ans.Expected.Add("帳票出力に失敗しました")
+        Using recv As FrmV7Receive = V7Screen()
+            TestRoot.Ctl(Of CheckBox)(recv, "chkRPT2").Checked = True
+            TestRoot.Ctl(Of Button)(recv, "Button1").PerformClick()
+        End Using
+        Dim ta2 As DataTable = ReportViewerStub.ReportDocument.LastPrint
+        Assert.Equal({"8001 1.000 9.000", "8002 3.000"}, ta2.Rows.Cast(Of DataRow).Select(Function(r) (r("OL_TRADE_NUMBER") & " " & r("SU_1") & " " & r("SU_9")).Trim))
+        Assert.Equal(New Object() {DBNull.Value, "ｹｲｹﾞﾝｾﾞｲﾘﾂ"}, ta2.Rows.Cast(Of DataRow).Select(Function(r) r("DEPO_CODE")).ToArray)
+        Assert.Equal(New Object() {#12/18/2026#, #12/18/2019#}, ta2.Rows.Cast(Of DataRow).Select(Function(r) r("OL_FINL_DELV_DATE")).ToArray)
+    End Sub
+
 End Class
