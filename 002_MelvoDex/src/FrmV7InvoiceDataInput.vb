@@ -110,7 +110,9 @@ Public Class FrmV7InvoiceDataInput
 
     ''' <summary>
     ''' 新規 (INVN)・訂正 (INVC) とも、取り込んだ負の金額は請求予定データ作成の登録と同じく符号 "-" と正の金額・税額にしてから終わりを示す
-    ''' (取り込んだチェーン・利用者の行だけ。ほかに負の金額を持つ行は無い)
+    ''' (取り込んだチェーン・利用者の行だけ。ほかに負の金額を持つ行は無い)。
+    ''' 新規 (INVN) の行は請求予定データ作成の行追加 (frmV7InvoiceListGeneral.5) と同じく、支払法人の GLN・カナを支払法人マスタ
+    ''' (GN_PayerManage.xml の、そのコードの初めの行) から、請求元 (コード・GLN・名称・カナ) を利用会社 (Info) から持つ (まだ請求元の無い EDI外の行)
     ''' </summary>
     Protected Overrides Sub ShowEndMessage()
         Dim engine As IT2DBEngine.clsBaseEngine = info.DBECTL.getEngine(scr.getExtraValue("ENGINE"))
@@ -121,6 +123,28 @@ Public Class FrmV7InvoiceDataInput
         If engine.executeSQL("UPDATE " & scr.getExtraValue("TABLE") & " SET " & scr.getExtraValue("CLAIM_SIGN") & " = '-', " & price & " = -" & price & ", " & tax & " = ABS(" & tax & ")", hashCD, price & " < 0") <> 0 Then
             MsgBox("更新処理に失敗しました" & vbCrLf & engine.ERR_MSG, MsgBoxStyle.Critical, Me.Text)
             Exit Sub
+        End If
+        If DataID = "INVN" Then
+            Dim table As String = scr.getExtraValue("TABLE"), noClaim As String = scr.getExtraValue("CLAIM_CD") & " IS NULL"
+            Dim gx As New IT2CommonLib.clsGeneralXml(IO.Path.Combine(info.DIR_CHAIN_XML, "GN_PayerManage.xml"))
+            Dim payers() As DataRow = Nothing, failed As Integer = 0, claimSet As New IT2CommonLib.IT2EXHashTable
+            gx.initReadXml()
+            gx.getDataRowAry(payers, "PAYER_CD")
+            hashCD.Add(scr.getExtraValue("SRC_DATA"), "9")
+            For Each r As DataRow In If(payers, New DataRow() {})
+                Dim payerCD As New IT2CommonLib.IT2EXHashTable, payerSet As New IT2CommonLib.IT2EXHashTable
+                scr.setDBWhereHashChainCode(table, payerCD) : scr.setDBWhereHashUserCode(table, payerCD)
+                payerCD.Add(scr.getExtraValue("SRC_DATA"), "9") : payerCD.Add(scr.getExtraValue("PAYER_CD"), r("VALUE").ToString)
+                payerSet.Add(scr.getExtraValue("PAYER_GLN"), gx.getValue("PAYER_GLN", r("KEY2").ToString, r("KEY3").ToString))
+                payerSet.Add(scr.getExtraValue("PAYER_KANA"), gx.getValue("PAYER_KANA", r("KEY2").ToString, r("KEY3").ToString))
+                failed += engine.executeUpdate(table, payerSet, payerCD, noClaim & " AND " & scr.getExtraValue("PAYER_GLN") & " IS NULL")
+            Next
+            claimSet.Add(scr.getExtraValue("CLAIM_CD"), info.USER_CLAIM_CD) : claimSet.Add(scr.getExtraValue("CLAIM_GLN"), info.USER_CLAIM_GLN)
+            claimSet.Add(scr.getExtraValue("CLAIM_NAME"), info.USER_NAME) : claimSet.Add(scr.getExtraValue("CLAIM_KANA"), info.USER_NAME_KANA)
+            If failed + engine.executeUpdate(table, claimSet, hashCD, noClaim) <> 0 Then
+                MsgBox("更新処理に失敗しました" & vbCrLf & engine.ERR_MSG, MsgBoxStyle.Critical, Me.Text)
+                Exit Sub
+            End If
         End If
         MyBase.ShowEndMessage()
     End Sub

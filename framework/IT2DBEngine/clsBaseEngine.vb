@@ -95,6 +95,12 @@ Namespace IT2DBEngine
             Return execute(sql & ed.whereClause(whereHash, Nothing, strWhere), ed.Params)
         End Function
 
+        ' 表 table の条件（whereHash・strWhere）に合う行を setHash の値に更新（値はパラメータ）
+        Public Function executeUpdate(ByVal table As String, ByVal setHash As IT2EXHashTable, ByVal whereHash As IT2EXHashTable, Optional ByVal strWhere As String = "") As Integer
+            Dim ed As New clsSQLEdit With {.Params = New List(Of MySqlParameter)}
+            Return execute("UPDATE " & table & ed.makeSQLUpdateSet(setHash) & ed.whereClause(whereHash, Nothing, strWhere), ed.Params)
+        End Function
+
         Friend Function execute(ByVal sql As String, ByVal params As List(Of MySqlParameter)) As Integer
             If Not engineStatus() AndAlso Not engineStart() Then Return 1
             Try

@@ -493,7 +493,7 @@ Namespace IT2ShareInfo
                 Return claim("USER_CLAIM_GLN", "SM_CLAIM_GLN")
             End Get
         End Property
-        '設定（<USER>）に無ければ、利用会社マスタメンテが取引先マスタ（SELLER_MASTER）の自社の行（取引先コード SM_USER_CD）に登録した請求取引先コード・GLN（マスタは使う間に登録・変更されるので、その都度読む）
+        '設定（<USER>）に無ければ、利用会社マスタメンテが取引先マスタ（SELLER_MASTER）の自社の行（取引先コード SM_USER_CD）に登録した請求取引先コード・GLN・カナ（マスタは使う間に登録・変更されるので、その都度読む）
         Private Function claim(ByVal name As String, ByVal column As String) As String
             If m_set.ContainsKey(name) Then Return str(name)
             Dim ds As DataSet = Nothing, where As New IT2CommonLib.IT2EXHashTable
@@ -515,7 +515,7 @@ Namespace IT2ShareInfo
         End Property
         Public ReadOnly Property USER_NAME_KANA() As String
             Get
-                Return str("USER_NAME_KANA")
+                Return claim("USER_NAME_KANA", "SM_CLAIM_KANA")
             End Get
         End Property
         Public ReadOnly Property USER_SBDH_ID() As String

@@ -307,6 +307,10 @@ Public Class InvoicePaymentTests
 
     <Fact>
     Public Sub V7InvoiceScheduleMarksCheckedLinesForInvoicing()
+        ' 請求元は利用会社マスタメンテで登録した自社の請求取引先コード・GLN・カナ
+        TestRoot.Sql(root, "INSERT INTO SELLER_MASTER (SM_CHAIN_CD, SM_USER_CD, SM_CLAIM_CD, SM_CLAIM_GLN, SM_CLAIM_KANA, SM_SELLER_CD) VALUES ('" & V7 & "', '" & USR & "', '" & USR & "', '4512345000017', 'ｲﾝﾃｽﾄ', '" & USR & "')")
+        ' 支払法人は支払法人マスタ (GN_PayerManage.xml、KEY2 コード・KEY3 GLN) から選び、名称・GLN・カナが付く
+        File.WriteAllText(Path.Combine(root, "xml", V7, "GN_PayerManage.xml"), "<GENERAL_XML>" & String.Concat({"P01:4500000000101:本部支払:ﾎﾝﾌﾞ", "P02:4500000000102:南支払:ﾐﾅﾐ"}.Select(Function(p) String.Concat({"PAYER_CD:" & p.Split(":"c)(0), "PAYER_GLN:" & p.Split(":"c)(1), "PAYER_NAME:" & p.Split(":"c)(2), "PAYER_KANA:" & p.Split(":"c)(3)}.Select(Function(k) "<DATA><KEY1>" & k.Split(":"c)(0) & "</KEY1><KEY2>" & p.Split(":"c)(0) & "</KEY2><KEY3>" & p.Split(":"c)(1) & "</KEY3><VALUE>" & k.Split(":"c)(1) & "</VALUE></DATA>")))) & "</GENERAL_XML>")
         Scheduled({Src("T0000001", 10000, 1000, 10), Src("T0000003", -3000, -300, 10)})
         Assert.Equal("2 + 10000|- 3000", Scalar(root, "SELECT CONCAT(COUNT(*), ' ', GROUP_CONCAT(CONCAT(IS_CLAIM_SIGN, ' ', CAST(IS_CLAIM_PRICE AS SIGNED)) ORDER BY IS_TRADE_NUMBER SEPARATOR '|')) FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_CLAIM_ADD_DATE IS NOT NULL"))
         ' 開き直すと予定の金額は符号を付けて出る。全解除・全選択で差し引き・足し戻し、登録しても - のまま
@@ -328,10 +332,6 @@ Public Class InvoicePaymentTests
         f.Close()
         Assert.Equal("- 3000 300", Scalar(root, "SELECT CONCAT(IS_CLAIM_SIGN, ' ', CAST(IS_CLAIM_PRICE AS SIGNED), ' ', CAST(IS_TOTAL_TAX AS SIGNED)) FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_TRADE_NUMBER = 'T0000003'"))
         ' EDI外の行追加 2 行 (計上日・取引番号・支払法人・得意先・金額を打つ)。取引番号を空けた行は必須入力で止まり、打てば支払法人ごとに載って登録される
-        ' 請求元は利用会社マスタメンテで登録した自社の請求取引先コード・GLN
-        TestRoot.Sql(root, "INSERT INTO SELLER_MASTER (SM_CHAIN_CD, SM_USER_CD, SM_CLAIM_CD, SM_CLAIM_GLN, SM_SELLER_CD) VALUES ('" & V7 & "', '" & USR & "', '" & USR & "', '4512345000017', '" & USR & "')")
-        ' 支払法人は支払法人マスタ (GN_PayerManage.xml、KEY2 コード・KEY3 GLN) から選び、名称・GLN が付く
-        File.WriteAllText(Path.Combine(root, "xml", V7, "GN_PayerManage.xml"), "<GENERAL_XML>" & String.Concat({"P01:4500000000101:本部支払", "P02:4500000000102:南支払"}.Select(Function(p) String.Concat({"PAYER_CD:" & p.Split(":"c)(0), "PAYER_GLN:" & p.Split(":"c)(1), "PAYER_NAME:" & p.Split(":"c)(2)}.Select(Function(k) "<DATA><KEY1>" & k.Split(":"c)(0) & "</KEY1><KEY2>" & p.Split(":"c)(0) & "</KEY2><KEY3>" & p.Split(":"c)(1) & "</KEY3><VALUE>" & k.Split(":"c)(1) & "</VALUE></DATA>")))) & "</GENERAL_XML>")
         f = New frmV7InvoiceListGeneral(Info(V7))
         f.Show()
         TestRoot.Press(f, "ToolBar1", 0)
@@ -362,7 +362,14 @@ Public Class InvoicePaymentTests
         Ctl(Of Button)(s, "btnSend").PerformClick()
         s.Close()
         Assert.Equal("INVTEST 4512345000017", Scalar(root, "SELECT CONCAT(IL_CLAIM_CD, ' ', IL_CLAIM_GLN) FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "' AND IL_TRADE_NUMBER = 'T0000005'"))
-        Assert.Contains(File.ReadAllLines(Directory.GetFiles(Path.Combine(edi, "inbox", "INV")).Single, sjis), Function(l) l.StartsWith("""B"",""INVTEST"",""4512345000017"","))
+        ' 請求ファイル入力の請求 (T0000001) も行追加の請求 (T0000005) と同じ請求元 (コード・GLN・名称・カナ) と支払法人の GLN・カナを持ち、送信ファイルは P01 の A・B レコードを一つずつ書く
+        For Each t As String In {"INVOICE_SOURCE IS", "INVOICE_LIST IL"}
+            Dim x As String = t.Split(" "c)(1)
+            Assert.Equal("INVTEST|4512345000017||ｲﾝﾃｽﾄ|4500000000101|ﾎﾝﾌﾞ", Scalar(root, "SELECT GROUP_CONCAT(DISTINCT CONCAT_WS('|', " & String.Join(", ", {"CLAIM_CD", "CLAIM_GLN", "CLAIM_NAME", "CLAIM_KANA", "PAYER_GLN", "PAYER_KANA"}.Select(Function(c) "IFNULL(" & x & "_" & c & ", '-')")) & ") SEPARATOR ' / ') FROM " & t.Split(" "c)(0) & " WHERE " & x & "_USER_CD = '" & USR & "' AND " & x & "_TRADE_NUMBER IN ('T0000001', 'T0000005')"))
+        Next
+        Dim inv() As String = File.ReadAllLines(Directory.GetFiles(Path.Combine(edi, "inbox", "INV")).Single, sjis)
+        Assert.StartsWith("""A"",""P01"",""4500000000101"",""本部支払"",""ﾎﾝﾌﾞ"",", inv.Single(Function(l) l.StartsWith("""A""")))
+        Assert.Matches("^""B"",""INVTEST"",""4512345000017"",""[^""]*"",""ｲﾝﾃｽﾄ"",", inv.Single(Function(l) l.StartsWith("""B""")))
     End Sub
 
     ' データ受信した 2 店の伝票を出荷確定・出荷送信すると、請求・支払業務の請求元データになり、当月請求作成の EDI の一覧に支払法人・得意先・計上日を持って載り、支払法人ごとにまとまる
@@ -654,7 +661,7 @@ Public Class InvoicePaymentTests
         For Each r As String In {"'', 'L1', 10000, 1000, '10', 10, '+'", "'', 'L2', 5400, 432, '', 8, '+'", "NULL, 'L3', 1000, 80, NULL, 8, '-'"}
             TestRoot.Sql(root, "INSERT INTO INVOICE_LIST (IL_CHAIN_CD, IL_USER_CD, IL_PAYER_CD, IL_END_DATE, IL_TRANS_DATE, IL_BUYER_CD, IL_INDEX, IL_CLAIM_PRICE, IL_TOTAL_TAX, IL_TAXTYPE_CD, IL_TAX_RATE, IL_CLAIM_SIGN) VALUES ('" & V7 & "', '" & USR & "', 'P01', '20261130', NOW(), " & r & ")")
         Next
-        TestRoot.Sql(root, "INSERT INTO SELLER_MASTER (SM_CHAIN_CD, SM_USER_CD, SM_CLAIM_CD, SM_CLAIM_GLN) VALUES ('" & V7 & "', '" & USR & "', '" & USR & "', '4512345000017')")
+        TestRoot.Sql(root, "INSERT INTO SELLER_MASTER (SM_CHAIN_CD, SM_USER_CD, SM_CLAIM_CD, SM_CLAIM_GLN, SM_CLAIM_KANA) VALUES ('" & V7 & "', '" & USR & "', '" & USR & "', '4512345000017', 'ｲﾝﾃｽﾄ')")
         SendFirstInvoiceOption()
         Assert.Contains("請求鑑データ送信が完了しました", ans.Said)
         ' C レコード：税率は小数桁なし。符号 - の請求 (L3) は差し引く。B レコードの請求金額は C の計
@@ -662,9 +669,9 @@ Public Class InvoicePaymentTests
         Dim c = l.Where(Function(x) x.StartsWith("""C""")).OrderBy(Function(x) x)
         Assert.Equal({"""C"","""",8,""02"",4400,""+"",352,""+""", """C"",""10"",10,""01"",10000,""+"",1000,""+"""}, c)
         Assert.EndsWith(",""20261130"",14400,""+""", l.Single(Function(x) x.StartsWith("""B""")))
-        ' 請求元コード・GLN は利用会社マスタメンテで登録した自社のもの (ファイルの B レコードと INVOICE_OPTION)
-        Assert.Contains(",""INVTEST"",""4512345000017"",", l.Single(Function(x) x.StartsWith("""B""")))
-        Assert.Equal("INVTEST 4512345000017", Scalar(root, "SELECT CONCAT(IO_CLAIM_CD, ' ', IO_CLAIM_GLN) FROM INVOICE_OPTION WHERE IO_USER_CD = '" & USR & "'"))
+        ' 請求元コード・GLN・カナは利用会社マスタメンテで登録した自社のもの (ファイルの B レコードと INVOICE_OPTION)
+        Assert.Matches(",""INVTEST"",""4512345000017"",""[^""]*"",""ｲﾝﾃｽﾄ"",", l.Single(Function(x) x.StartsWith("""B""")))
+        Assert.Equal("INVTEST 4512345000017 ｲﾝﾃｽﾄ", Scalar(root, "SELECT CONCAT_WS(' ', IO_CLAIM_CD, IO_CLAIM_GLN, IO_CLAIM_KANA) FROM INVOICE_OPTION WHERE IO_USER_CD = '" & USR & "'"))
     End Sub
 
     <Fact>
