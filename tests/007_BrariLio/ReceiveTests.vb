@@ -325,4 +325,28 @@ Public Class ReceiveTests
         Assert.True(File.Exists(Path.Combine(edi, "outbox", "ORD_S6.csv")))
     End Sub
 
+    ' 受領データ（データID ACP）を受信画面で受ける。受信後に印刷する帳票の「受領明細書」（chkRPT5）にチェックしておくと、受領明細書（直接印刷）は
+    ' 今回受けた受領の行を計上日・最終納品先ごとのページに行番号を振って載せ、計上日は時刻の無い日付
+    <Fact>
+    Public Sub ReceiptDataPrintsTheReceiptList()
+        TestRoot.Sql(root, "DELETE FROM ACCEPT_LIST WHERE AL_USER_CD = 'RCVTEST'; DELETE FROM ACCEPT_DETAILS WHERE AD_USER_CD = 'RCVTEST'")
+        StartServer()
+        Put("ACP/ACP_A.csv", "8001,20261215,0001,センター,0101,本店,20261218,1,4901234567894,りんご,10,100,1000",
+            "8002,20261215,0001,センター,0102,駅前店,20261218,1,4901234567894,りんご,3,100,300",
+            "8001,20261215,0001,センター,0101,本店,20261218,2,4901234567895,みかん,5,80,400")
+        ans.Steps("FrmV7Result") = Sub(f) TestRoot.Press(f, "ToolBar1", 0)
+        If Not New Drawing.Printing.PrinterSettings().IsValid Then ans.Expected.Add("帳票出力に失敗しました")
+        Dim recv As FrmV7Receive = V7Screen()
+        Dim chk As CheckBox = TestRoot.Ctl(Of CheckBox)(recv, "chkRPT5")
+        Dim shown As String = chk.Text & "/" & chk.Visible
+        chk.Checked = True
+        TestRoot.Ctl(Of Button)(recv, "Button1").PerformClick()
+        recv.Dispose()
+        Dim t As DataTable = ReportViewerStub.ReportDocument.LastPrint
+        Assert.Equal({"8001/0101/1/りんご/10.000/1000/1/1", "8001/0101/2/みかん/5.000/400/1/2", "8002/0102/1/りんご/3.000/300/2/1"},
+                     t.Rows.Cast(Of DataRow).Select(Function(r) String.Join("/", {"AL_TRADE_NUMBER", "AL_FINL_DELV_CD", "AD_ADD_LINE_NO", "AD_ITEM_NAME", "AD_ACCEPT_QUANT", "AD_AMOUNT_ORIGNL_PRICE", "PAGE_NO", "LINE_NO"}.Select(Function(c) r(c).ToString))).ToArray)
+        Assert.Equal(New Object() {#12/18/2026#, #12/18/2026#, #12/18/2026#}, t.Rows.Cast(Of DataRow).Select(Function(r) r("AL_TRANS_OWNERSHIP_DATE")).ToArray)
+        Assert.Equal("受領明細書/True", shown)
+    End Sub
+
 End Class
