@@ -167,6 +167,7 @@ Namespace IT2ScreenCtl
             txtPageNow.Text = "1"
             setPaging()
             setScrollBar()
+            ScrollBar.Value = 1
             setDetailShow(0)
             blnDataChange = False
             setRecButtonEnabled(False)
@@ -352,6 +353,7 @@ Namespace IT2ScreenCtl
             txtPageNow.Text = p.ToString
             setPaging()
             setScrollBar()
+            ScrollBar.Value = 1
             setDetailShow((p - 1) * PAGE_ROWS)
         End Sub
 
@@ -376,7 +378,7 @@ Namespace IT2ScreenCtl
             Next
         End Sub
 
-        ''' ページ内の行が6行を超えるときスクロールバーを出す
+        ''' ページ内の行が6行を超えるときスクロールバーを出す (位置はそのまま: ページを開くところが 1 に戻す)
         Public Overridable Sub setScrollBar()
             setScrollBarVisibleEvent(False)
             Dim n As Integer = If(LocalDs.Tables.Count = 0, 0, LocalDs.Tables(0).Rows.Count) - (CInt(Val(txtPageNow.Text)) - 1) * PAGE_ROWS
@@ -384,7 +386,7 @@ Namespace IT2ScreenCtl
             ScrollBar.Visible = n > SHOW_ROWS
             If ScrollBar.Visible Then
                 ScrollBar.Minimum = 1 : ScrollBar.Maximum = n - SHOW_ROWS + 1 + (3 - 1)
-                ScrollBar.LargeChange = 3 : ScrollBar.SmallChange = 1 : ScrollBar.Value = 1
+                ScrollBar.LargeChange = 3 : ScrollBar.SmallChange = 1
             End If
             setScrollBarVisibleEvent(True)
         End Sub

@@ -1451,17 +1451,27 @@ Public Class OrdersTests
                                               totals()
                                               Ctl(Of TextBox)(d, "txtDetailL1").Text = "1"
                                               totals()
-                                              Ctl(Of VScrollBar)(d, "ScrollBar").Value = 2
+                                              Dim bar As VScrollBar = Ctl(Of VScrollBar)(d, "ScrollBar")
+                                              Dim shown As Action = Sub() opened.Add(bar.Value & ":" & Ctl(Of TextBox)(d, "txtDetailC1").Text)
+                                              bar.Value = 2
                                               totals()
+                                              ' スクロールバーは送った位置に留まり（▼ ▲ もつまみも）、▲ で1行目へ戻る；◀ ▶ はページの1行目から開く
+                                              shown()
+                                              bar.Value = 4 : shown()
+                                              bar.Value = 3 : bar.Value = 1 : shown()
+                                              bar.Value = 4
                                               TestRoot.Fire(Ctl(Of PictureBox)(d, "picNext"), "OnClick", EventArgs.Empty)
                                               totals()
                                               opened.Add(Ctl(Of TextBox)(d, "txtDetailL1").Visible & "/" & Ctl(Of TextBox)(d, "txtDetailL2").Visible)
+                                              shown()
+                                              TestRoot.Fire(Ctl(Of PictureBox)(d, "picBefore"), "OnClick", EventArgs.Empty)
+                                              shown()
                                               TestRoot.Press(d, "toolbtnRec", 0)
                                               d.Close()
                                           End Sub
         Ctl(Of Button)(f, "btnColA2").PerformClick()
         f.Close()
-        Assert.Equal({"11/1100/1650", "10/1000/1500", "10/1000/1500", "10/1000/1500", "True/False"}, opened.ToArray)
+        Assert.Equal({"11/1100/1650", "10/1000/1500", "10/1000/1500", "2:品2", "4:品4", "1:品1", "10/1000/1500", "True/False", "1:品10", "1:品1"}, opened.ToArray)
         Assert.Equal({"保存が完了しました", "保存が完了しました"}, said.ToArray)
         Assert.Equal("5.000/3.000/500", Scalar(root, "SELECT CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = 'OV1'"))
         Assert.Equal("10", Scalar(root, "SELECT OL_SHIP_QUANT_TOTAL FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OV4'"))
