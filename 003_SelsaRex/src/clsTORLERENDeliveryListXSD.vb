@@ -126,7 +126,7 @@ Public Class clsTORLERENDeliveryListXSD
                 Select Case strRptID
                     Case REPORTID_1
                         strCurrentKey = fnc.DB2String(srcRow.Item("OL_DELV_SHIP_NUMBER")) & ":" & _
-                                        fnc.DB2String(srcRow.Item("OL_DIRCT_DELV_DATE")) & ":" & _
+                                        fnc.DB2String(srcRow.Item("OL_DIRCT_DELV_DATE"), "yyyy/MM/dd") & ":" & _
                                         strDIRCT_DELV_CD & ":" & _
                                         fnc.DB2String(srcRow.Item("OL_DELV_SERVICE_CD")) & ":" & _
                                         fnc.DB2String(srcRow.Item("OL_SELLER_CD"))
@@ -134,7 +134,7 @@ Public Class clsTORLERENDeliveryListXSD
                     Case REPORTID_3
                         strCurrentKey = fnc.DB2String(srcRow.Item("OL_DELV_CD")) & ":" & _
                                         strDIRCT_DELV_CD & ":" & _
-                                        fnc.DB2String(srcRow.Item("OL_FINL_DELV_DATE")) & ":" & _
+                                        fnc.DB2String(srcRow.Item("OL_FINL_DELV_DATE"), "yyyy/MM/dd") & ":" & _
                                         fnc.DB2String(srcRow.Item("OL_DELV_SERVICE_CD")) & ":" & _
                                         fnc.DB2String(srcRow.Item("OL_DELV_SHIP_NUMBER")) & ":" & _
                                         fnc.DB2String(srcRow.Item("OL_SELLER_CD"))
@@ -142,11 +142,11 @@ Public Class clsTORLERENDeliveryListXSD
 
                     Case REPORTID_2
                         strCurrentKey = fnc.DB2String(srcRow.Item("OL_DELV_SHIP_NUMBER")) & ":" & _
-                                        fnc.DB2String(srcRow.Item("OL_DIRCT_DELV_DATE")) & ":" & _
+                                        fnc.DB2String(srcRow.Item("OL_DIRCT_DELV_DATE"), "yyyy/MM/dd") & ":" & _
                                         strDIRCT_DELV_CD & ":" & _
                                         fnc.DB2String(srcRow.Item("OL_DELV_SERVICE_CD")) & ":" & _
                                         fnc.DB2String(srcRow.Item("OL_SELLER_CD")) & ":" & _
-                                        fnc.DB2String(srcRow.Item("PI_SHIP_DATE"))
+                                        fnc.DB2String(srcRow.Item("PI_SHIP_DATE"), "yyyy/MM/dd")
                 End Select
 
                 ' The check runs before this row's destination is counted, so a page holds at
@@ -188,7 +188,8 @@ Public Class clsTORLERENDeliveryListXSD
                                 ' XSD上の項目名がOL_DIRCT_DELV_CDのものは編集後の直接納品先コードに置き換え
                                 fnc.setObj2DrNoNull(row, Pxml.getXSDColumnName(rowsDetail(intLoop)), strDIRCT_DELV_CD)
                             Else
-                                fnc.setObj2DrNoNull(row, Pxml.getXSDColumnName(rowsDetail(intLoop)), srcRow(Pxml.getDBColumnName(rowsDetail(intLoop))))
+                                ' 日付は時刻を付けず、キーと同じ yyyy/MM/dd で入れる（TOTAL_PAGE の絞り込みがキーの値と比べる）
+                                fnc.setObj2DrNoNull(row, Pxml.getXSDColumnName(rowsDetail(intLoop)), fnc.DB2String(srcRow(Pxml.getDBColumnName(rowsDetail(intLoop))), "yyyy/MM/dd"))
                             End If
 
                         End If
@@ -230,7 +231,7 @@ Public Class clsTORLERENDeliveryListXSD
 
 
                     If strRptID = REPORTID_2 Then
-                        fnc.setObj2DrNoNull(row, "PI_SHIP_DATE", srcRow("PI_SHIP_DATE"))
+                        fnc.setObj2DrNoNull(row, "PI_SHIP_DATE", fnc.DB2String(srcRow("PI_SHIP_DATE"), "yyyy/MM/dd"))
                         fnc.setObj2DrNoNull(row, "PI_PERSON", srcRow("PI_PERSON"))
                         fnc.setObj2DrNoNull(row, "PI_PERSON_KANA", srcRow("PI_PERSON_KANA"))
                         fnc.setObj2DrNoNull(row, "PI_TEL", srcRow("PI_TEL"))

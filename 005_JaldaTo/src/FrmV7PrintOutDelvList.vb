@@ -18,6 +18,8 @@ Public Class FrmV7PrintOutDelvList
         ' for chain 25001.
         GnSetFile = "GN_DELV_LIST_CHECK.xml"
         InitializeComponent()
+        ' 20001 はｾﾝﾀｰ納品書番号設定が付ける 10 桁のセンター納品書番号ごとの TORLEREN様 納品一覧を出す画面定義
+        If paraInfo.CHAIN_MODE = 20001 Then DISPLAY_ID &= "20001"
         ' The copies controls are hidden by the designer. Only chain 23001 shows them, and its
         ' value feeds the Norritro layout.
         If paraInfo.CHAIN_MODE = 23001 Then

@@ -154,7 +154,7 @@ Public Class PrintListTests
     <InlineData("0", 5, "COL_ORDER_DATE_Y COL_ORDER_DATE_M COL_ORDER_DATE_D COL_DELV_DATE COL_DELV_DATE_Y COL_DELV_DATE_M COL_DELV_DATE_D", "26 12 10 20261215 26 12 15")>
     Public Sub PurchaseSlipsCutTheirDatesAndPrintTheSeller(ByVal mode As String, ByVal n As Integer, ByVal cols As String, ByVal values As String)
         Dim d = Path.Combine(root, "xml", V7, "DISP_RptV7PrintOutDelvList.xml")
-        File.WriteAllText(d, File.ReadAllText(d).Replace("<OBJECT NAME=""rdoRpt5"" VISIBLE=""FALSE"" />", "<OBJECT NAME=""rdoRpt5"" TEXT=""COOP様 納品伝票"" VISIBLE=""TRUE"" /><EXTRA KEY=""rdoRpt5_ID"" VALUE=""COOP_TA"" /><EXTRA KEY=""rdoRpt5_TYPE"" VALUE=""ORDER"" /><EXTRA KEY=""rdoRpt5_STATUS"" VALUE=""OL_PRINT_TRANSLIST_DATE"" />"))
+        File.WriteAllText(d, File.ReadAllText(d).Replace("""NEW_TORLEREN_DELIVERY_LIST""", """COOP_TA"""))
         TestRoot.Sql(root, "UPDATE ORDERSHIP_DETAILS SET OD_USE = 1000000010, OD_ORDER_UNIT = '1', OD_ITEM_SPEC_KANA = '00000100000' WHERE OD_USER_CD = '" & USR & "';" &
             "UPDATE ORDERSHIP_LIST SET OL_ORDER_DATE = '2026-12-10', OL_DIRCT_DELV_DATE = '2026-12-14', OL_CLAIM_CD = '800000' WHERE OL_USER_CD = '" & USR & "';" &
             "DELETE FROM SELLER_MASTER WHERE SM_USER_CD = '" & USR & "'; INSERT INTO SELLER_MASTER (SM_CHAIN_CD, SM_USER_CD, SM_SELLER_CD, SM_SELLER_NAME, SM_TEL) VALUES ('" & V7 & "', '" & USR & "', 'S01', '卸商事', '022-111-2222')")
@@ -281,6 +281,21 @@ Public Class PrintListTests
             Assert.True(f.makeSQLWhere(h))
             Assert.Equal(" WHERE POL_FINL_DELV_DATE >= '2026/12/15' AND POL_FINL_DELV_DATE  <= '2026/12/15' AND POL_PRINT_DELV_DATE IS NULL AND POL_ADD_TRADE_NUMBER = '07'", sql.makeSQLWhere(h))
         End Using
+    End Sub
+
+    ' TORLEREN様の納品一覧 (20001 の定義の 2・冷 3・箱別 4) は伝票をｾﾝﾀｰ納品書番号 (OL_DELV_SHIP_NUMBER) ごとの頁にし、頁の最終納品先・合計頁を載せ、日付は時刻なしの文字。
+    ' 納品明細書(新) (帳票 5) は明細ごとにその番号 (チェックNO) を載せる
+    <Theory>
+    <InlineData("20001", 2, "OL_DELV_SHIP_NUMBER OL_DIRCT_DELV_DATE OL_DIRCT_DELV_CD FINL_DELV_CODE_1 FINL_DELV_NAME_1 PAGE TOTAL_PAGE", "T1 0001000101 2026/12/14 D1 F1 一号店 1 1|T2 0001000102 2026/12/14 D1 F2 二号店 1 1")>
+    <InlineData("20001", 3, "OL_DELV_SHIP_NUMBER OL_FINL_DELV_DATE OL_DELV_CD FINL_DELV_CODE_1 CATEG_NAME1_1 TOTAL_PAGE", "T1 0001000101 2026/12/15 01 F1 青果 1|T2 0001000102 2026/12/15 01 F2 青果 1")>
+    <InlineData("20001", 4, "OL_DELV_SHIP_NUMBER PI_SHIP_DATE PI_PERSON OL_DIRCT_DELV_DATE FINL_DELV_CODE_1 TOTAL_PAGE", "T1 0001000101 2026/12/14  2026/12/14 F1 1|T2 0001000102 2026/12/14 山田 2026/12/14 F2 1")>
+    <InlineData("0", 5, "OL_DELV_SHIP_NUMBER OD_SHIP_QUANT", "T1 0001000101 10.000|T2 0001000102 3.000")>
+    Public Sub TorlerenDeliveryLists(ByVal mode As String, ByVal n As Integer, ByVal cols As String, ByVal values As String)
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_SELLER_CD = '100001', OL_DELV_SHIP_NUMBER = CONCAT('000100010', RIGHT(OL_INDEX, 1)), OL_DIRCT_DELV_DATE = '2026-12-14', OL_DELV_SERVICE_CD = '1', OL_DELV_CD = '01', OL_CATEG_NAME1 = '青果' WHERE OL_USER_CD = '" & USR & "';" &
+            String.Format("INSERT INTO PACKING_INFO (PI_CHAIN_CD, PI_USER_CD, PI_PACKING_MGR_NO, PI_PACKAGE_NUMBER, PI_SHIP_DATE, PI_PERSON) VALUES ('{0}', '{1}', '102', 'PK2', '2026-12-14', '山田');" &
+            "INSERT INTO PACKING_DETAIL_RELATION (PR_CHAIN_CD, PR_USER_CD, PR_OL_INDEX, PR_OD_INDEX_CHILD, PR_PI_PACKING_MGR_NO, PR_QUANT) VALUES ('{0}', '{1}', '{0}2', '1', '102', 3)", V7, USR))
+        Dim t = Preview(New FrmV7PrintOutDelvList(Info(V7, mode)), n)
+        Assert.Equal(values, String.Join("|", t.Rows.Cast(Of DataRow).Select(Function(r) r("OL_TRADE_NUMBER") & " " & String.Join(" ", cols.Split(" "c).Select(Function(c) r(c))))))
     End Sub
 
 End Class
