@@ -245,7 +245,9 @@ Public Class clsALVOFEN_22LineXsd
             ' only.
             dtItemList.Rows.Clear()
 
-            aryDR = tempDs.Tables(0).Select("POL_TRADE_NUMBER = '" + PONo + "' AND POD_LABEL_FREE_NAME = '" + TANo + "'", "POD_LINE_NO")
+            ' A slip without an acceptance number reads it as "" (GetStringItem), so its NULL
+            ' rows are matched through ISNULL here and in GetHeaderAmount.
+            aryDR = tempDs.Tables(0).Select("POL_TRADE_NUMBER = '" + PONo + "' AND ISNULL(POD_LABEL_FREE_NAME, '') = '" + TANo + "'", "POD_LINE_NO")
             For Each dr As DataRow In aryDR
                 strLineNo = GetStringItem(dr("POD_LINE_NO"))
                 decOrignlPrice = GetDecimalItem(dr("POD_ORIGNL_PRICE"))
@@ -407,7 +409,7 @@ Public Class clsALVOFEN_22LineXsd
             Dim decOrderQuant As Decimal = 0 '発注数
             Dim decShipQuant As Decimal = 0 '納品数
 
-            aryDR = tempDs.Tables(0).Select("POL_TRADE_NUMBER = '" + PONo + "' AND POD_LABEL_FREE_NAME = '" + TANo + "'", "POD_LINE_NO")
+            aryDR = tempDs.Tables(0).Select("POL_TRADE_NUMBER = '" + PONo + "' AND ISNULL(POD_LABEL_FREE_NAME, '') = '" + TANo + "'", "POD_LINE_NO")
 
             For Each dr As DataRow In aryDR
                 decOrignlPrice = GetDecimalItem(dr("POD_ORIGNL_PRICE"))

@@ -14,6 +14,8 @@ Public Class FrmV7PrintOutDelvList
 
     Public Sub New(ByRef paraInfo As IT2ShareInfo.clsShareInfo)
         MyBase.New(paraInfo, "DISP_RptV7PrintOutDelvList")
+        ' 18001 はその方式の項目を載せるターンアラウンド伝票 (ORDER_TURNAROUND1) を選べる画面定義
+        If paraInfo.CHAIN_MODE = 18001 Then DISPLAY_ID = "DISP_RptV7PrintOutDelvList18001"
         ' This must be set before OnLoad, because InitDisplay opens this file under DIR_CHAIN_XML
         ' for chain 25001.
         GnSetFile = "GN_DELV_LIST_CHECK.xml"

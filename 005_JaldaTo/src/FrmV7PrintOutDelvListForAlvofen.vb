@@ -8,6 +8,8 @@ Public Class FrmV7PrintOutDelvListForAlvofen
   Inherits FrmV7BasePrintOut
   Public Sub New(ByRef paraInfo As clsShareInfo)
     MyBase.New(paraInfo, "DISP_RptV7PrintOutDelvList")
+    ' 16001 は集計表の 22行伝票 (ALVOFEN_22_LINE) と納品伝票 (ALVOFEN_TA2) を選ぶ画面定義
+    If paraInfo.CHAIN_MODE = 16001 Then DISPLAY_ID = "DISP_RptV7PrintOutDelvList16001"
 
     'この呼び出しは、Windows フォーム デザイナーで必要です。
     InitializeComponent()

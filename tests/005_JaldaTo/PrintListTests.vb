@@ -43,10 +43,6 @@ Public Class PrintListTests
             Dim ci = Path.Combine(root, "xml", chain, "CHAIN_INFO.xml")
             File.WriteAllText(ci, System.Text.RegularExpressions.Regex.Replace(File.ReadAllText(ci), "<CHAIN_MODE>.*</CHAIN_MODE>", "<CHAIN_MODE>" & chainMode & "</CHAIN_MODE>"))
         End If
-        If chainMode = "16001" Then   ' 16001 のチェーンの納品リストの定義：納品伝票 (rdoRpt3) を見せ、1・2・4 を隠す
-            Dim d = Path.Combine(root, "xml", chain, "DISP_RptV7PrintOutDelvList.xml")
-            File.WriteAllText(d, System.Text.RegularExpressions.Regex.Replace(File.ReadAllText(d), "(NAME=""rdoRpt([1234])"" TEXT=""[^""]*"" VISIBLE="")\w+", Function(m) m.Groups(1).Value & If(m.Groups(2).Value = "3", "TRUE", "FALSE")))
-        End If
         Return New IT2ShareInfo.clsShareInfo(root, chain, USR)
     End Function
 
@@ -281,6 +277,28 @@ Public Class PrintListTests
             Assert.True(f.makeSQLWhere(h))
             Assert.Equal(" WHERE POL_FINL_DELV_DATE >= '2026/12/15' AND POL_FINL_DELV_DATE  <= '2026/12/15' AND POL_PRINT_DELV_DATE IS NULL AND POL_ADD_TRADE_NUMBER = '07'", sql.makeSQLWhere(h))
         End Using
+    End Sub
+
+    ' 16001 の 22 行伝票 (ALVOFEN_22_LINE)：伝票ごとに合計の行 (****) と納品先ごとの行。どの行も商品の欄と伝票の原価金額計 (TOTAL_ORIGNL_PRICE) を、日付を yyyyMMdd で載せ、
+    ' 合計の行は納品先を足した数量。検収伝票番号 (POD_LABEL_FREE_NAME) の無い伝票 K2 (電話受注の店別) も商品を載せる
+    <Fact>
+    Public Sub TwentyTwoLineSlipOfChain16001()
+        TestRoot.Sql(root, String.Format("UPDATE PICKING_ORDERSHIP_DETAILS SET POD_ORIGNL_PRICE = 100, POD_LABEL_FREE_NAME = '5001' WHERE POD_USER_CD = '{1}';" &
+            "INSERT INTO PICKING_ORDERSHIP_LIST (POL_CHAIN_CD, POL_USER_CD, POL_INDEX, POL_TRADE_NUMBER, POL_ADD_TRADE_NUMBER, POL_SELLER_CD, POL_FINL_DELV_DATE) VALUES ('{0}', '{1}', 'PP2', 'K2', '07', 'S01', '2026-12-16');" &
+            "INSERT INTO PICKING_ORDERSHIP_DETAILS (POD_CHAIN_CD, POD_USER_CD, POD_INDEX, POD_INDEX_CHILD, POD_LINE_NO, POD_ORDER_ITEM_CD, POD_ITEM_KANA, POD_FINL_DELV_CD, POD_ORIGNL_PRICE, POD_DELV_ORDER_QUANT, POD_DELV_SHIP_QUANT) VALUES " &
+            "('{0}', '{1}', 'PP2', '1', '1', '4901234567900', 'ﾌﾞﾄﾞｳ', 'F3', 50, 2, 2)", V7, USR))
+        Dim t = Preview(New FrmV7PrintOutDelvListForAlvofen(Info(V7, "16001")), 2)
+        Assert.Equal({"K1 5001 20261215 **** ﾘﾝｺﾞ 10.000 1000", "K1 5001 20261215 F1 ﾘﾝｺﾞ 6.000 1000", "K1 5001 20261215 F2 ﾘﾝｺﾞ 4.000 1000", "K2  20261216 **** ﾌﾞﾄﾞｳ 2.000 100", "K2  20261216 F3 ﾌﾞﾄﾞｳ 2.000 100"},
+                     t.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", {"PO_NO", "ACCEPT_NO", "FINL_DELV_DATE", "FINL_DELV_CD", "ITEM_NAME_1", "QUANT_1", "TOTAL_ORIGNL_PRICE"}.Select(Function(c) r(c) & ""))))
+    End Sub
+
+    ' 18001 のターンアラウンド伝票 (ORDER_TURNAROUND1)：伝票ごとに 1 行、商品の欄にその方式の色 (サイズ・小分類)・小分類・出荷原価金額を、伝票に軽減税率と OL_FREE の 3 つを載せる
+    <Fact>
+    Public Sub TurnaroundSlipOfChain18001()
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_DETAILS SET OD_SIZE_KANA = 'M', OD_MINOR_CATEG = '12' WHERE OD_USER_CD = '" & USR & "'; UPDATE ORDERSHIP_LIST SET OL_TAX_RATE = 8, OL_FREE = 'A,B,C' WHERE OL_USER_CD = '" & USR & "'")
+        Dim t = Preview(New FrmV7PrintOutDelvList(Info(V7, "18001")), 3)
+        Assert.Equal({"T1 りんご M 12 12 900 軽減税率 A B C", "T2 りんご M 12 12 300 軽減税率 A B C"},
+                     t.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", {"OL_TRADE_NUMBER", "SHO_NM_A_1", "COLOR_1", "OD_MINOR_CATEG_1", "SHIP_GEN_KEI_1", "D_M", "OL_FREE1", "OL_FREE2", "OL_FREE3"}.Select(Function(c) r(c) & ""))))
     End Sub
 
 End Class
