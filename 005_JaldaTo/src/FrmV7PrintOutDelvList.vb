@@ -14,12 +14,14 @@ Public Class FrmV7PrintOutDelvList
 
     Public Sub New(ByRef paraInfo As IT2ShareInfo.clsShareInfo)
         MyBase.New(paraInfo, "DISP_RptV7PrintOutDelvList")
+        ' 18001 はその方式の項目を載せるターンアラウンド伝票 (ORDER_TURNAROUND1) を選べる画面定義
+        If paraInfo.CHAIN_MODE = 18001 Then DISPLAY_ID = "DISP_RptV7PrintOutDelvList18001"
+        ' 20001 はｾﾝﾀｰ納品書番号設定が付ける 10 桁のセンター納品書番号ごとの TORLEREN様 納品一覧を出す画面定義
+        If paraInfo.CHAIN_MODE = 20001 Then DISPLAY_ID = "DISP_RptV7PrintOutDelvList20001"
         ' This must be set before OnLoad, because InitDisplay opens this file under DIR_CHAIN_XML
         ' for chain 25001.
         GnSetFile = "GN_DELV_LIST_CHECK.xml"
         InitializeComponent()
-        ' 20001 はｾﾝﾀｰ納品書番号設定が付ける 10 桁のセンター納品書番号ごとの TORLEREN様 納品一覧を出す画面定義
-        If paraInfo.CHAIN_MODE = 20001 Then DISPLAY_ID &= "20001"
         ' The copies controls are hidden by the designer. Only chain 23001 shows them, and its
         ' value feeds the Norritro layout.
         If paraInfo.CHAIN_MODE = 23001 Then
