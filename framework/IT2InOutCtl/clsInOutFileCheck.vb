@@ -59,10 +59,11 @@ Namespace IT2InOutCtl
             Dim items() As DataRow = Nothing
             ixml.getColumnDataRowArray(items, 99)
             Dim len As Integer = ixml.getCsvInfoLength
+            Dim least As Integer = If(IsNumeric(ixml.Basic("CSV_MIN_LENGTH")), CInt(ixml.Basic("CSV_MIN_LENGTH")), len)
             For i As Integer = 0 To lines.Count - 1
                 Dim csv() As String = lines(i)
                 Dim good As Boolean
-                If csv.Length <> len Then
+                If csv.Length > len OrElse csv.Length < least Then
                     ErrAryLst.Add((i + 1).ToString & "行目:項目数が正しくありません。データ項目数=" & len & "個　入力ファイルデータ項目数=" & csv.Length & "個")
                     good = False
                 Else

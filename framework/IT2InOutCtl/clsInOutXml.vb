@@ -6,7 +6,7 @@ Namespace IT2InOutCtl
     '      DATA_ID(ORD,SHI,PAC,INV,INVO,PAY,CAM,DS…) PROC_TYPE(1=取込 2=出力) NO(1…)
     '      DEF_FILE(既定定義) USR_FILE(利用者CSV定義:初回に DEF_FILE を複写) USR_FIX_FILE(利用者固定長定義)
     ' 2) データ定義ファイル（clsInputXml が読む。出力は clsOutputXml）
-    '      BASIC_INFO 1行: FILE_TYPE(CSV|FIX) ENCODE(Shift_JIS) CSV_LENGTH(項目数) HEADER(出力で見出し行 0/1)
+    '      BASIC_INFO 1行: FILE_TYPE(CSV|FIX) ENCODE(Shift_JIS) CSV_LENGTH(項目数) CSV_MIN_LENGTH(省略可の末尾項目を除いた項目数。無ければ CSV_LENGTH) HEADER(出力で見出し行 0/1)
     '        PARENT_DB_ENGINE PARENT_TABLE PARENT_KEY(親の索引列 例 OL_INDEX) PARENT_SEQ_COL(採番する索引列。省略時 PARENT_KEY)
     '        CHILD_DB_ENGINE CHILD_TABLE CHILD_KEY(子の主キー列,区切り) CHILD_SEQ_COL(親索引を持つ列 例 OD_INDEX)
     '        CHILD_SEQ_CHILD_COL(伝票内連番 例 OD_INDEX_CHILD) PARENT_UPDATE_SQL_ID CHILD_UPDATE_SQL_ID(既存行の更新。無ければ登録済みは誤り)

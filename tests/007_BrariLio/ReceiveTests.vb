@@ -325,4 +325,25 @@ Public Class ReceiveTests
         Assert.True(File.Exists(Path.Combine(edi, "outbox", "ORD_S6.csv")))
     End Sub
 
+    ' BMS のデータ受信で 納品明細書 (chkRPT3) / 物品受領書 (chkRPT4) にチェックして受けると、今回の伝票を、発注ファイル17項目めの用途
+    ' （単位4桁・訂正前数量7桁・ピース換算数4桁・会員指定入数4桁）から出した数量で、納品日を時刻の無い日付で載せる
+    <Fact>
+    Public Sub V7ReceivePrintsTheCoopListsFromTheUse()
+        StartServer()
+        If Not New Drawing.Printing.PrinterSettings().IsValid Then ans.Expected.Add("帳票出力に失敗しました")
+        For Each c As String In {"chkRPT3", "chkRPT4"}
+            ans.Steps("FrmV7Result") = Sub(f) TestRoot.Press(f, "ToolBar1", 0)
+            Dim no As String = If(c = "chkRPT3", "81", "82")
+            Threading.Thread.Sleep(1000) '帳票は受信開始の秒（登録日時）で今回の受信分を絞る
+            Put("ORD/ORD_" & c & ".csv", Order(no & "01", 1) & ",000100024.000120006", Order(no & "02", 1, "6") & ",000200012.00006")
+            Dim recv As FrmV7Receive = V7Screen()
+            TestRoot.Ctl(Of CheckBox)(recv, c).Checked = True
+            TestRoot.Ctl(Of Button)(recv, "Button1").PerformClick()
+            recv.Dispose()
+            Dim t As DataTable = ReportViewerStub.ReportDocument.LastPrint
+            Assert.Equal({no & "01:1/2/1/12/6", no & "02:2/2/1/6/"}, t.Rows.Cast(Of DataRow).Select(Function(r) r("OL_TRADE_NUMBER") & ":" & r("TEISEIMAE_UNIT_QUANT") & "/" & r("TEISEIMAE_QUANT") & "/" & r("SHIP_QUANT") & "/" & r("PIECE_CONVERT_QUANT") & "/" & r("KAIIN_SHITEI_IRISU")))
+            Assert.Equal(New Object() {#12/18/2026#, #12/18/2026#}, t.Rows.Cast(Of DataRow).Select(Function(r) r("OL_FINL_DELV_DATE")).ToArray)
+        Next
+    End Sub
+
 End Class
