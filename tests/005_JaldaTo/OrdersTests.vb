@@ -142,6 +142,7 @@ Public Class OrdersTests
     <Fact>
     Public Sub OrderFileOutputAndInputCarryTheOrderLines()
         answer.Expected.Add("ファイル入力が完了しました")
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_DETAILS SET OD_USE = '000100024.000120006' WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = 'OT1' AND OD_INDEX_CHILD = '1'")   ' 生協の用途（17項目め）
         Dim f As New FrmV7OrderDataOutput(New clsShareInfo(root, V7, USR))
         f.Show()
         Dim out As String = Path.Combine(root, "wk", "ord.csv")
@@ -156,10 +157,10 @@ Public Class OrdersTests
         f.Close()
         Dim fx() As Byte = Encoding.GetEncoding("shift_jis").GetBytes(File.ReadAllLines(out & ".txt", Encoding.GetEncoding("shift_jis"))(0))
         Dim at As Func(Of Integer, Integer, String) = Function(s, n) If(fx.Length >= s - 1 + n, Encoding.GetEncoding("shift_jis").GetString(fx, s - 1, n), "?")
-        Assert.Equal("258|0000000101|100          |東センター                              |0001|4901000000001 |00000010|000000000100|0000000150", String.Join("|", {fx.Length.ToString, at(1, 10), at(19, 13), at(32, 40), at(161, 4), at(165, 14), at(219, 8), at(227, 12), at(249, 10)}))
-        Assert.EndsWith("0000000150" & vbCrLf, File.ReadAllText(out & ".txt", Encoding.GetEncoding("shift_jis")))   ' 行末は CRLF
+        Assert.Equal("277|0000000101|100          |東センター                              |0001|4901000000001 |00000010|000000000100|0000000150|000100024.000120006", String.Join("|", {fx.Length.ToString, at(1, 10), at(19, 13), at(32, 40), at(161, 4), at(165, 14), at(219, 8), at(227, 12), at(249, 10), at(259, 19)}))
+        Assert.EndsWith("0000000150" & Space(19) & vbCrLf, File.ReadAllText(out & ".txt", Encoding.GetEncoding("shift_jis")))   ' 行末は CRLF
         Dim l() As String = File.ReadAllLines(out, Encoding.GetEncoding("shift_jis"))
-        Assert.Equal({"0000000101,20261215,100,東センター,20261218,201,青山店,20261218,S01,1,4901000000001,品1,10,100,,150", "0000000101,20261215,100,東センター,20261218,201,青山店,20261218,S01,2,4901000000002,品2,5,100,,150"}, l)
+        Assert.Equal({"0000000101,20261215,100,東センター,20261218,201,青山店,20261218,S01,1,4901000000001,品1,10,100,,150,000100024.000120006", "0000000101,20261215,100,東センター,20261218,201,青山店,20261218,S01,2,4901000000002,品2,5,100,,150,"}, l)
         File.WriteAllLines(out, l.Select(Function(s) s.Replace("0000000101", "0000000301")), Encoding.GetEncoding("shift_jis"))
         ' 26001 で開き 25001 で入れる：赤い注意書きは行がみな入り、閉じるのツールバーにも入力の枠にも重ならない
         Dim clear As Func(Of Form, String) = Function(x)
@@ -180,7 +181,7 @@ Public Class OrdersTests
         Ctl(Of Button)(g, "Button1").PerformClick()
         g.Close()
         ' 入れた行は出荷を発注どおりに持つ（売価金額は 出荷数量×売単価）。伝票は制作元区分 2（ファイル入力データ）
-        Assert.Equal("1500,750", Scalar(root, "SELECT GROUP_CONCAT(OD_SHIP_AMOUNT_SELL_PRICE ORDER BY OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_TRADE_NUMBER = '0000000301'"))
+        Assert.Equal("1500/000100024.000120006,750/", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OD_SHIP_AMOUNT_SELL_PRICE, '/', COALESCE(OD_USE, '')) ORDER BY OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_TRADE_NUMBER = '0000000301'"))
         Assert.Equal("2", Scalar(root, "SELECT OL_MAKING_ORIGIN FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000301'"))
         ' 固定長：受注ファイル出力が固定長で書いた行は CSV と同じ値で入り、誤った値（発注日）の行は CSV と同じ文言で退ける
         Dim fl() As String = File.ReadAllLines(out & ".txt", Encoding.GetEncoding("shift_jis"))
@@ -191,7 +192,7 @@ Public Class OrdersTests
         Ctl(Of RadioButton)(g, "RdoFix").Checked = True
         Ctl(Of Button)(g, "Button1").PerformClick()
         g.Close()
-        Dim stored As Func(Of String, String) = Function(no) Scalar(root, "SELECT GROUP_CONCAT(CONCAT_WS('/', OL_ORDER_DATE, OL_DIRCT_DELV_CD, OL_DIRCT_DELV_NAME, OL_FINL_DELV_DATE, OL_SELLER_CD, OD_LINE_NO, OD_ORDER_ITEM_CD, OD_ITEM_NAME, OD_ORDER_QUANT, OD_ORIGNL_PRICE, OD_AMOUNT_ORIGNL_PRICE, OD_SELL_PRICE, OD_SHIP_AMOUNT_SELL_PRICE, OL_MAKING_ORIGIN) ORDER BY OD_LINE_NO) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '" & no & "'")
+        Dim stored As Func(Of String, String) = Function(no) Scalar(root, "SELECT GROUP_CONCAT(CONCAT_WS('/', OL_ORDER_DATE, OL_DIRCT_DELV_CD, OL_DIRCT_DELV_NAME, OL_FINL_DELV_DATE, OL_SELLER_CD, OD_LINE_NO, OD_ORDER_ITEM_CD, OD_ITEM_NAME, OD_ORDER_QUANT, OD_ORIGNL_PRICE, OD_AMOUNT_ORIGNL_PRICE, OD_SELL_PRICE, OD_SHIP_AMOUNT_SELL_PRICE, OL_MAKING_ORIGIN, OD_USE) ORDER BY OD_LINE_NO) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '" & no & "'")
         Assert.Equal(stored("0000000301"), stored("0000000302"))
         Assert.Contains("3行目:発注日の入力日付が正しくありません", said.Last)
         Assert.Equal("", stored("0000000303"))
