@@ -127,15 +127,14 @@ Public Class clsTrunAround1Xsd
                         Case 18001
                             'タイトル等の内容を個別に設定する
                             '帳票により異なるため
-                            strDeriDate = Dr.Item("OL_FINL_DELV_DATE").ToString()
+                            strDeriDate = ClsDataSetFunc.DB2String(Dr.Item("OL_FINL_DELV_DATE"), "yyyyMMdd")
                             If IsDBNull(Dr.Item("OL_TAX_RATE")) Then
                             Else
                                 ' A value that fails to parse leaves strTaxRate at 0, so no
                                 ' reduced-rate label is printed.
                                 Decimal.TryParse(Dr.Item("OL_TAX_RATE").ToString(), strTaxRate)
-                                ' This is a plain string comparison, which orders dates correctly
-                                ' only as 8-digit yyyyMMdd. Example: "20190930" < "20191001", so
-                                ' that slip gets no label.
+                                ' The date is compared as its yyyyMMdd text. Example: "20190930" <
+                                ' "20191001", so that slip gets no label.
                                 If strDeriDate < "20191001" Then
                                 Else
                                     ' Only a rate equal to exactly 8 gets the label. "8.0" also
@@ -152,7 +151,7 @@ Public Class clsTrunAround1Xsd
                         Case 14003
                             'タイトル等の内容を個別に設定する
                             '帳票により異なるため
-                            strDeriDate = Dr.Item("OL_FINL_DELV_DATE").ToString()
+                            strDeriDate = ClsDataSetFunc.DB2String(Dr.Item("OL_FINL_DELV_DATE"), "yyyyMMdd")
                             If IsDBNull(Dr.Item("OL_TAX_RATE")) Then
                             Else
                                 Decimal.TryParse(Dr.Item("OL_TAX_RATE").ToString(), strTaxRate)

@@ -14,8 +14,8 @@ Public Class FrmV7PrintOutDelvList
 
     Public Sub New(ByRef paraInfo As IT2ShareInfo.clsShareInfo)
         MyBase.New(paraInfo, "DISP_RptV7PrintOutDelvList")
-        ' 18001 はその方式の項目を載せるターンアラウンド伝票 (ORDER_TURNAROUND1) を選べる画面定義
-        If paraInfo.CHAIN_MODE = 18001 Then DISPLAY_ID = "DISP_RptV7PrintOutDelvList18001"
+        ' 18001・14003 はその方式の項目を載せるターンアラウンド伝票 (ORDER_TURNAROUND1) を選べる画面定義
+        If paraInfo.CHAIN_MODE = 18001 OrElse paraInfo.CHAIN_MODE = 14003 Then DISPLAY_ID = "DISP_RptV7PrintOutDelvList18001"
         ' 20001 はｾﾝﾀｰ納品書番号設定が付ける 10 桁のセンター納品書番号ごとの TORLEREN様 納品一覧を出す画面定義
         If paraInfo.CHAIN_MODE = 20001 Then DISPLAY_ID = "DISP_RptV7PrintOutDelvList20001"
         ' This must be set before OnLoad, because InitDisplay opens this file under DIR_CHAIN_XML

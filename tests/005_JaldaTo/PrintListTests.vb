@@ -307,13 +307,16 @@ Public Class PrintListTests
                      t.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", {"PO_NO", "ACCEPT_NO", "FINL_DELV_DATE", "FINL_DELV_CD", "ITEM_NAME_1", "QUANT_1", "TOTAL_ORIGNL_PRICE"}.Select(Function(c) r(c) & ""))))
     End Sub
 
-    ' 18001 のターンアラウンド伝票 (ORDER_TURNAROUND1)：伝票ごとに 1 行、商品の欄にその方式の色 (サイズ・小分類)・小分類・出荷原価金額を、伝票に軽減税率と OL_FREE の 3 つを載せる
+    ' 18001 のターンアラウンド伝票 (ORDER_TURNAROUND1)：伝票ごとに 1 行、商品の欄にその方式の色 (サイズ・小分類)・小分類・出荷原価金額を、伝票に軽減税率 (2019/10/01 以降の納品日で税率 8) と OL_FREE の 3 つを載せる
     <Fact>
     Public Sub TurnaroundSlipOfChain18001()
-        TestRoot.Sql(root, "UPDATE ORDERSHIP_DETAILS SET OD_SIZE_KANA = 'M', OD_MINOR_CATEG = '12' WHERE OD_USER_CD = '" & USR & "'; UPDATE ORDERSHIP_LIST SET OL_TAX_RATE = 8, OL_FREE = 'A,B,C' WHERE OL_USER_CD = '" & USR & "'")
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_DETAILS SET OD_SIZE_KANA = 'M', OD_MINOR_CATEG = '12' WHERE OD_USER_CD = '" & USR & "'; UPDATE ORDERSHIP_LIST SET OL_TAX_RATE = 8, OL_FREE = 'A,B,C' WHERE OL_USER_CD = '" & USR & "'; UPDATE ORDERSHIP_LIST SET OL_FINL_DELV_DATE = '2019-12-18' WHERE OL_TRADE_NUMBER = 'T2' AND OL_USER_CD = '" & USR & "'")
         Dim t = Preview(New FrmV7PrintOutDelvList(Info(V7, "18001")), 3)
-        Assert.Equal({"T1 りんご M 12 12 900 軽減税率 A B C", "T2 りんご M 12 12 300 軽減税率 A B C"},
+        Assert.Equal({"T2 りんご M 12 12 300 軽減税率 A B C", "T1 りんご M 12 12 900 軽減税率 A B C"},
                      t.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", {"OL_TRADE_NUMBER", "SHO_NM_A_1", "COLOR_1", "OD_MINOR_CATEG_1", "SHIP_GEN_KEI_1", "D_M", "OL_FREE1", "OL_FREE2", "OL_FREE3"}.Select(Function(c) r(c) & ""))))
+        ' 14003 は同じ印を半角で G_3 に
+        t = Preview(New FrmV7PrintOutDelvList(Info(V7, "14003")), 3)
+        Assert.Equal({"T2 ｹｲｹﾞﾝｾﾞｲﾘﾂ", "T1 ｹｲｹﾞﾝｾﾞｲﾘﾂ"}, t.Rows.Cast(Of DataRow).Select(Function(r) r("OL_TRADE_NUMBER") & " " & r("G_3")))
     End Sub
 
 End Class

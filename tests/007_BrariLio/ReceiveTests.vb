@@ -326,9 +326,10 @@ Public Class ReceiveTests
     End Sub
 
     ' BMS の「データ受信」で TORLEREN様 納品伝票 (chkRPT2) にチェックして受けると、今回の伝票を 1 枚ずつ (9 明細まで) 印刷する。
-    ' 2019/10/01 以降の納品日で税率 8 の伝票は軽減税率の印 (DEPO_CODE) を付け、納品日は時刻の無い日付
+    ' 2019/10/01 以降の納品日で税率 8 の伝票は軽減税率の印 (DEPO_CODE) を付け、納品日は時刻の無い日付。送り元の住所・電話番号は利用会社マスタメンテの利用者の行から
     <Fact>
     Public Sub V7ReceivePrintsTheTorlerenSlipsWithTheReducedRateMark()
+        TestRoot.Sql(root, "DELETE FROM SELLER_MASTER WHERE SM_USER_CD = 'RCVTEST'; INSERT INTO SELLER_MASTER (SM_CHAIN_CD, SM_USER_CD, SM_CLAIM_ADDRESS, SM_CLAIM_TEL) VALUES ('" & V7 & "', 'RCVTEST', '東京都港区1-2-3', '03-1234-5678')")
         StartServer()
         Put("ORD/ORD_TA2.csv", Enumerable.Range(1, 9).Select(Function(n) Order("8001", n, CStr(n))).Concat({Order("8002", 1, "3").Replace(",20261218,", ",20191218,")}).ToArray)
         '結果画面が出たとき (印刷の前) に 8002 を税率 8 にする
@@ -345,6 +346,7 @@ Public Class ReceiveTests
         Assert.Equal({"8001 1.000 9.000", "8002 3.000"}, ta2.Rows.Cast(Of DataRow).Select(Function(r) (r("OL_TRADE_NUMBER") & " " & r("SU_1") & " " & r("SU_9")).Trim))
         Assert.Equal(New Object() {DBNull.Value, "ｹｲｹﾞﾝｾﾞｲﾘﾂ"}, ta2.Rows.Cast(Of DataRow).Select(Function(r) r("DEPO_CODE")).ToArray)
         Assert.Equal(New Object() {#12/18/2026#, #12/18/2019#}, ta2.Rows.Cast(Of DataRow).Select(Function(r) r("OL_FINL_DELV_DATE")).ToArray)
+        Assert.Equal({"東京都港区1-2-3 03-1234-5678", "東京都港区1-2-3 03-1234-5678"}, ta2.Rows.Cast(Of DataRow).Select(Function(r) r("TORI_ADDRESS_1") & " " & r("TORI_ADDRESS_2")))
     End Sub
 
     ' 受領データ（データID ACP）を受信画面で受ける。受信後に印刷する帳票の「受領明細書」（chkRPT5）にチェックしておくと、受領明細書（直接印刷）は
