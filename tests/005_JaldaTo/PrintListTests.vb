@@ -294,6 +294,34 @@ Public Class PrintListTests
         Assert.Equal(values, String.Join("|", t.Rows.Cast(Of DataRow).Select(Function(r) r("OL_TRADE_NUMBER") & " " & String.Join(" ", cols.Split(" "c).Select(Function(c) r(c))))))
     End Sub
 
+    ' 箱別納品一覧は紐付けなしの出荷送信 (FrmV7NonPackShipTrans) の梱包も読む（その送信は伝票の OL_EXTRA_TEXT1 と梱包の PR_OL_INDEX に同じ値を入れる）：
+    ' T1 は紐付けありの梱包 PK1、T2 は出荷日・担当者を入れ梱包 2 つで送った
+    <Fact>
+    Public Sub TorlerenBoxListOfANonLinkedSend()
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_SELLER_CD = '100001', OL_DELV_SHIP_NUMBER = CONCAT('000100010', RIGHT(OL_INDEX, 1)), OL_DIRCT_DELV_DATE = '2026-12-14', OL_FIX_DATE = IF(OL_TRADE_NUMBER = 'T2', NOW(), NULL) WHERE OL_USER_CD = '" & USR & "'")
+        Dim port As Integer = TestRoot.FreePort()
+        server = TestRoot.StartEdiServer(Path.Combine(root, "edi"), port)
+        TestRoot.PointAt(root, port, V7)
+        Dim f As New FrmV7NonPackShipTrans(Info(V7, "20001"))
+        f.Show()
+        Dim list = TestRoot.Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRSendDataList"), pack = TestRoot.Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMRInputPackNoData")
+        Dim pick = list.Rows(0).Cells.Cast(Of GrapeCity.Win.MultiRow.Cell).First(Function(c) TypeOf c Is GrapeCity.Win.MultiRow.ButtonCell)
+        TestRoot.Fire(list, "OnCellContentClick", New GrapeCity.Win.MultiRow.CellEventArgs(0, pick.CellIndex, pick.Name, GrapeCity.Win.MultiRow.CellScope.Row))
+        TestRoot.Ctl(Of TextBox)(f, "txtListCol1").Text = "20261216"
+        TestRoot.Ctl(Of TextBox)(f, "txtListCol3").Text = "佐藤"
+        For Each no In {"PK21", "PK22"}
+            TestRoot.Ctl(Of Button)(f, "btnAddRow").PerformClick()
+            pack.SetValue(pack.RowCount - 1, "Txt_Cell2", no)
+        Next
+        TestRoot.Ctl(Of CheckBox)(f, "chkAgree").Checked = True
+        TestRoot.Ctl(Of Button)(f, "btnTrans").PerformClick()
+        f.Close()
+        Assert.Contains("出荷梱包紐付無データ送信が完了しました", answer.Said)
+        Dim t = Preview(New FrmV7PrintOutDelvList(Info(V7)), 4)
+        Assert.Equal({"T1", "T2"}, Col(t, "OL_TRADE_NUMBER"))
+        Assert.Equal({"T1 2026/12/14  1", "T2 2026/12/16 佐藤 1"}, t.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", {"OL_TRADE_NUMBER", "PI_SHIP_DATE", "PI_PERSON", "TOTAL_PAGE"}.Select(Function(c) r(c) & ""))))
+    End Sub
+
     ' 16001 の 22 行伝票 (ALVOFEN_22_LINE)：伝票ごとに合計の行 (****) と納品先ごとの行。どの行も商品の欄と伝票の原価金額計 (TOTAL_ORIGNL_PRICE) を、日付を yyyyMMdd で載せ、
     ' 合計の行は納品先を足した数量。検収伝票番号 (POD_LABEL_FREE_NAME) の無い伝票 K2 (電話受注の店別) も商品を載せる
     <Fact>
