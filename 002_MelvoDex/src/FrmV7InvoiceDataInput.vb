@@ -111,7 +111,7 @@ Public Class FrmV7InvoiceDataInput
     ''' <summary>
     ''' 新規 (INVN)・訂正 (INVC) とも、取り込んだ負の金額は請求予定データ作成の登録と同じく符号 "-" と正の金額・税額にしてから終わりを示す
     ''' (取り込んだチェーン・利用者の行だけ。ほかに負の金額を持つ行は無い)。
-    ''' 新規 (INVN) の行は請求予定データ作成の行追加 (frmV7InvoiceListGeneral.5) と同じく、支払法人の GLN・カナを支払法人マスタ
+    ''' 新規 (INVN) の行は請求予定データ作成の行追加 (frmV7InvoiceListGeneral.5) と同じく、支払法人の GLN・カナと (ファイルが空けた) 名称を支払法人マスタ
     ''' (GN_PayerManage.xml の、そのコードの初めの行) から、請求元 (コード・GLN・名称・カナ) を利用会社 (Info) から持つ (まだ請求元の無い EDI外の行)
     ''' </summary>
     Protected Overrides Sub ShowEndMessage()
@@ -132,12 +132,14 @@ Public Class FrmV7InvoiceDataInput
             gx.getDataRowAry(payers, "PAYER_CD")
             hashCD.Add(scr.getExtraValue("SRC_DATA"), "9")
             For Each r As DataRow In If(payers, New DataRow() {})
-                Dim payerCD As New IT2CommonLib.IT2EXHashTable, payerSet As New IT2CommonLib.IT2EXHashTable
+                Dim payerCD As New IT2CommonLib.IT2EXHashTable, payerSet As New IT2CommonLib.IT2EXHashTable, nameSet As New IT2CommonLib.IT2EXHashTable
                 scr.setDBWhereHashChainCode(table, payerCD) : scr.setDBWhereHashUserCode(table, payerCD)
                 payerCD.Add(scr.getExtraValue("SRC_DATA"), "9") : payerCD.Add(scr.getExtraValue("PAYER_CD"), r("VALUE").ToString)
                 payerSet.Add(scr.getExtraValue("PAYER_GLN"), gx.getValue("PAYER_GLN", r("KEY2").ToString, r("KEY3").ToString))
                 payerSet.Add(scr.getExtraValue("PAYER_KANA"), gx.getValue("PAYER_KANA", r("KEY2").ToString, r("KEY3").ToString))
+                nameSet.Add(scr.getExtraValue("PAYER_NAME"), gx.getValue("PAYER_NAME", r("KEY2").ToString, r("KEY3").ToString))
                 failed += engine.executeUpdate(table, payerSet, payerCD, noClaim & " AND " & scr.getExtraValue("PAYER_GLN") & " IS NULL")
+                failed += engine.executeUpdate(table, nameSet, payerCD, noClaim & " AND " & scr.getExtraValue("PAYER_NAME") & " IS NULL")
             Next
             claimSet.Add(scr.getExtraValue("CLAIM_CD"), info.USER_CLAIM_CD) : claimSet.Add(scr.getExtraValue("CLAIM_GLN"), info.USER_CLAIM_GLN)
             claimSet.Add(scr.getExtraValue("CLAIM_NAME"), info.USER_NAME) : claimSet.Add(scr.getExtraValue("CLAIM_KANA"), info.USER_NAME_KANA)

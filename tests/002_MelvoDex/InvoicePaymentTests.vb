@@ -311,7 +311,8 @@ Public Class InvoicePaymentTests
         TestRoot.Sql(root, "INSERT INTO SELLER_MASTER (SM_CHAIN_CD, SM_USER_CD, SM_CLAIM_CD, SM_CLAIM_GLN, SM_CLAIM_KANA, SM_SELLER_CD) VALUES ('" & V7 & "', '" & USR & "', '" & USR & "', '4512345000017', 'ｲﾝﾃｽﾄ', '" & USR & "')")
         ' 支払法人は支払法人マスタ (GN_PayerManage.xml、KEY2 コード・KEY3 GLN) から選び、名称・GLN・カナが付く
         File.WriteAllText(Path.Combine(root, "xml", V7, "GN_PayerManage.xml"), "<GENERAL_XML>" & String.Concat({"P01:4500000000101:本部支払:ﾎﾝﾌﾞ", "P02:4500000000102:南支払:ﾐﾅﾐ"}.Select(Function(p) String.Concat({"PAYER_CD:" & p.Split(":"c)(0), "PAYER_GLN:" & p.Split(":"c)(1), "PAYER_NAME:" & p.Split(":"c)(2), "PAYER_KANA:" & p.Split(":"c)(3)}.Select(Function(k) "<DATA><KEY1>" & k.Split(":"c)(0) & "</KEY1><KEY2>" & p.Split(":"c)(0) & "</KEY2><KEY3>" & p.Split(":"c)(1) & "</KEY3><VALUE>" & k.Split(":"c)(1) & "</VALUE></DATA>")))) & "</GENERAL_XML>")
-        Scheduled({Src("T0000001", 10000, 1000, 10), Src("T0000003", -3000, -300, 10)})
+        ' T0000001 の行は任意の支払法人名を空けている (名称は支払法人マスタから付く)
+        Scheduled({Src("T0000001", 10000, 1000, 10).Replace("本部支払", ""), Src("T0000003", -3000, -300, 10)})
         Assert.Equal("2 + 10000|- 3000", Scalar(root, "SELECT CONCAT(COUNT(*), ' ', GROUP_CONCAT(CONCAT(IS_CLAIM_SIGN, ' ', CAST(IS_CLAIM_PRICE AS SIGNED)) ORDER BY IS_TRADE_NUMBER SEPARATOR '|')) FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_CLAIM_ADD_DATE IS NOT NULL"))
         ' 開き直すと予定の金額は符号を付けて出る。全解除・全選択で差し引き・足し戻し、登録しても - のまま
         Dim f As New frmV7InvoiceListGeneral(Info(V7))
@@ -358,14 +359,17 @@ Public Class InvoicePaymentTests
         ' 請求確定/送信で請求データと送信ファイルの B レコード (請求元コード・GLN) に載る
         StartServer()
         Dim s As FrmV7InvoiceFixSend = FixSendConfirmed()
+        ' 支払法人 P01 は名称付きで一度だけ選べる
+        Dim cbo As ComboBox = Ctl(Of ComboBox)(s, "cboWhere1")
+        Assert.Equal("P01:本部支払", String.Join("|", cbo.Items.Cast(Of Object).Select(Function(o) cbo.GetItemText(o)).Where(Function(t) t.StartsWith("P01"))))
         Ctl(Of CheckBox)(s, "chkConfirm").Checked = True
         Ctl(Of Button)(s, "btnSend").PerformClick()
         s.Close()
         Assert.Equal("INVTEST 4512345000017", Scalar(root, "SELECT CONCAT(IL_CLAIM_CD, ' ', IL_CLAIM_GLN) FROM INVOICE_LIST WHERE IL_USER_CD = '" & USR & "' AND IL_TRADE_NUMBER = 'T0000005'"))
-        ' 請求ファイル入力の請求 (T0000001) も行追加の請求 (T0000005) と同じ請求元 (コード・GLN・名称・カナ) と支払法人の GLN・カナを持ち、送信ファイルは P01 の A・B レコードを一つずつ書く
+        ' 請求ファイル入力の請求 (T0000001) も行追加の請求 (T0000005) と同じ請求元 (コード・GLN・名称・カナ) と支払法人の GLN・名称・カナを持ち、送信ファイルは P01 の A・B レコードを一つずつ書く
         For Each t As String In {"INVOICE_SOURCE IS", "INVOICE_LIST IL"}
             Dim x As String = t.Split(" "c)(1)
-            Assert.Equal("INVTEST|4512345000017||ｲﾝﾃｽﾄ|4500000000101|ﾎﾝﾌﾞ", Scalar(root, "SELECT GROUP_CONCAT(DISTINCT CONCAT_WS('|', " & String.Join(", ", {"CLAIM_CD", "CLAIM_GLN", "CLAIM_NAME", "CLAIM_KANA", "PAYER_GLN", "PAYER_KANA"}.Select(Function(c) "IFNULL(" & x & "_" & c & ", '-')")) & ") SEPARATOR ' / ') FROM " & t.Split(" "c)(0) & " WHERE " & x & "_USER_CD = '" & USR & "' AND " & x & "_TRADE_NUMBER IN ('T0000001', 'T0000005')"))
+            Assert.Equal("INVTEST|4512345000017||ｲﾝﾃｽﾄ|4500000000101|本部支払|ﾎﾝﾌﾞ", Scalar(root, "SELECT GROUP_CONCAT(DISTINCT CONCAT_WS('|', " & String.Join(", ", {"CLAIM_CD", "CLAIM_GLN", "CLAIM_NAME", "CLAIM_KANA", "PAYER_GLN", "PAYER_NAME", "PAYER_KANA"}.Select(Function(c) "IFNULL(" & x & "_" & c & ", '-')")) & ") SEPARATOR ' / ') FROM " & t.Split(" "c)(0) & " WHERE " & x & "_USER_CD = '" & USR & "' AND " & x & "_TRADE_NUMBER IN ('T0000001', 'T0000005')"))
         Next
         Dim inv() As String = File.ReadAllLines(Directory.GetFiles(Path.Combine(edi, "inbox", "INV")).Single, sjis)
         Assert.StartsWith("""A"",""P01"",""4500000000101"",""本部支払"",""ﾎﾝﾌﾞ"",", inv.Single(Function(l) l.StartsWith("""A""")))
