@@ -941,12 +941,14 @@ Public Class InvoicePaymentTests
     End Sub
 
     ' 支払リスト出力の「OBVINO様 支払明細書」(rdoRpt4)：受信した支払の照合結果 04 の行ごとに、利用会社マスタの住所・電話番号、納品先マスタの店舗名、符号を付けた仕入金額と、
-    ' 同じ支払法人・請求取引先・期間の照合結果 00 の行の振込金額 (支払内容 3003)・相殺合計 (3002) を載せ、計上日は時刻の無い日付
+    ' 同じ支払法人・請求取引先・期間の照合結果 00 の行の振込金額 (支払内容 3003)・相殺合計 (3002) を載せ、計上日は時刻の無い日付。
+    ' 伝票日・納品日 (計上日)・部門コード (計上部署)・店舗コード・伝票番号 (取引番号) を載せ、その順に並べる
     <Fact>
     Public Sub V7ObvinoPaymentListPrintsEachCollatedPaymentWithItsSenderAndStore()
         TestRoot.Sql(root, "INSERT INTO SELLER_MASTER (SM_CHAIN_CD, SM_USER_CD, SM_CLAIM_CD, SM_CLAIM_ADDRESS, SM_CLAIM_TEL, SM_SELLER_CD) VALUES ('" & V7 & "', '" & USR & "', '800000', '仙台市青葉区1-1', '022-333-4444', '100001')")
         TestRoot.Sql(root, "DELETE FROM RECEIVER_MASTER WHERE RM_USER_CD = '" & USR & "'; INSERT INTO RECEIVER_MASTER (RM_CHAIN_CD, RM_USER_CD, RM_DELV_CD, RM_DELV_NAME) VALUES ('" & V7 & "', '" & USR & "', 'OB1', '青葉店'), ('" & V7 & "', '" & USR & "', 'OB2', '泉店')")
-        Assert.Equal("4|4|0|正常", ReceivePayments(V7, "P01,B01,C01,,OB1,ｱｵﾊﾞ,T1,20261110,3001,+,1000,100,20261101,20261130,04", "P01,B01,C01,,OB2,ｲｽﾞﾐ,T2,20261112,3001,-,300,30,20261101,20261130,04",
+        Assert.Equal("5|5|0|正常", ReceivePayments(V7, "P01,B01,C01,20,OB1,ｱｵﾊﾞ,T1,20261112,3001,+,1000,100,20261101,20261130,04", "P01,B01,C01,10,OB2,ｲｽﾞﾐ,T2,20261110,3001,-,300,30,20261101,20261130,04",
+                                                 "P01,B01,C01,10,OB2,ｲｽﾞﾐ,T3,20261112,3001,+,500,50,20261101,20261130,04",
                                                  "P01,B01,C01,,,,,20261130,3003,+,700,0,20261101,20261130,00", "P01,B01,C01,,,,,20261130,3002,-,200,0,20261101,20261130,00"))
         Dim f As New FrmV7PrintOutPayment(Info(V7))
         f.Show()
@@ -956,8 +958,11 @@ Public Class InvoicePaymentTests
         CatchPreview()
         TestRoot.Press(f, "ctlToolBar", 1)
         f.Close()
-        Assert.Equal({"T1|2026/11/10|20261101|20261130|700|-200|仙台市青葉区1-1|022-333-4444|青葉店|1000", "T2|2026/11/12|20261101|20261130|700|-200|仙台市青葉区1-1|022-333-4444|泉店|-300"},
-                     printed.Select("", "PL_TRADE_NUMBER").Select(Function(r) String.Join("|", r("PL_TRADE_NUMBER"), CDate(r("PL_TRANS_OWNERSHIP_DATE")).ToString("yyyy/MM/dd"), r("PK001_TWL_PAY_BEGI_DATE"), r("PK001_TWL_PAY_END_DATE"), r("PK001_TWL_TRANSFER_AMT"), r("PK001_TWL_SOUSAI_SUM"), r("PK001_TWD1_ADDRESS"), r("PK001_TWD1_TEL"), r("PK001_TWD1_TENPO_NAME"), r("PK001_TWD1_SIIRE_AMT"))).ToArray)
+        Assert.Equal({"T2|2026/11/10|20261101|20261130|700|-200|仙台市青葉区1-1|022-333-4444|泉店|-300|2026/11/10|2026/11/10|10|OB2|T2",
+                      "T3|2026/11/12|20261101|20261130|700|-200|仙台市青葉区1-1|022-333-4444|泉店|500|2026/11/12|2026/11/12|10|OB2|T3",
+                      "T1|2026/11/12|20261101|20261130|700|-200|仙台市青葉区1-1|022-333-4444|青葉店|1000|2026/11/12|2026/11/12|20|OB1|T1"},
+                     printed.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r("PL_TRADE_NUMBER"), CDate(r("PL_TRANS_OWNERSHIP_DATE")).ToString("yyyy/MM/dd"), r("PK001_TWL_PAY_BEGI_DATE"), r("PK001_TWL_PAY_END_DATE"), r("PK001_TWL_TRANSFER_AMT"), r("PK001_TWL_SOUSAI_SUM"), r("PK001_TWD1_ADDRESS"), r("PK001_TWD1_TEL"), r("PK001_TWD1_TENPO_NAME"), r("PK001_TWD1_SIIRE_AMT"),
+                                                                           String.Format("{0:yyyy/MM/dd}|{1:yyyy/MM/dd}", r("PK001_TWD1_DEN_DATE"), r("PK001_TWD1_DELI_DATE")), r("PK001_TWD1_BUMON_CD"), r("PK001_TWD1_TENPO_CD"), r("PK001_TWD1_DEN_NO"))).ToArray)
         Assert.Equal(TimeSpan.Zero, CDate(printed.Rows(0)("PL_TRANS_OWNERSHIP_DATE")).TimeOfDay)
     End Sub
 
