@@ -270,9 +270,9 @@ Public Class FrmV7StoreInfoInput
             If dsStoreInfo.Tables(0).Columns.Contains(strSortKeyINT) Then
                 dsStoreInfo.Tables(0).Columns.Remove(strSortKeyINT)
             End If
-            ' The sort key is held as text. This computed Int32 column makes the order numeric, so
-            ' "10" follows "9" rather than "1". It is removed first because adding a column under
-            ' an existing name throws.
+            ' This computed Int32 column keeps the order numeric ("10" follows "9") whatever type the
+            ' sort key column has. It is removed first because adding a column under an existing
+            ' name throws.
             dsStoreInfo.Tables(0).Columns.Add(strSortKeyINT, Type.GetType("System.Int32"), "Convert(" & strSortKey & ",'System.Int32')")
 
             '対象伝票の抽出

@@ -325,13 +325,13 @@ Public Class ReceiveTests
         Assert.True(File.Exists(Path.Combine(edi, "outbox", "ORD_S6.csv")))
     End Sub
 
-    ' BMS の「データ受信」で TORLEREN様 納品伝票 (chkRPT2) にチェックして受けると、今回の伝票を 1 枚ずつ (9 明細まで) 印刷する。
+    ' BMS の「データ受信」で TORLEREN様 納品伝票 (chkRPT2) にチェックして受けると、今回の伝票を 1 枚ずつ (9 明細まで、行番号の順。10 行目は 2 枚目) 印刷する。
     ' 2019/10/01 以降の納品日で税率 8 の伝票は軽減税率の印 (DEPO_CODE) を付け、納品日は時刻の無い日付。送り元の住所・電話番号は利用会社マスタメンテの利用者の行から
     <Fact>
     Public Sub V7ReceivePrintsTheTorlerenSlipsWithTheReducedRateMark()
         TestRoot.Sql(root, "DELETE FROM SELLER_MASTER WHERE SM_USER_CD = 'RCVTEST'; INSERT INTO SELLER_MASTER (SM_CHAIN_CD, SM_USER_CD, SM_CLAIM_ADDRESS, SM_CLAIM_TEL) VALUES ('" & V7 & "', 'RCVTEST', '東京都港区1-2-3', '03-1234-5678')")
         StartServer()
-        Put("ORD/ORD_TA2.csv", Enumerable.Range(1, 9).Select(Function(n) Order("8001", n, CStr(n))).Concat({Order("8002", 1, "3").Replace(",20261218,", ",20191218,")}).ToArray)
+        Put("ORD/ORD_TA2.csv", Enumerable.Range(1, 10).Select(Function(n) Order("8001", n, CStr(n))).Concat({Order("8002", 1, "3").Replace(",20261218,", ",20191218,")}).ToArray)
         '結果画面が出たとき (印刷の前) に 8002 を税率 8 にする
         ans.Steps("FrmV7Result") = Sub(f)
                                        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_TAX_RATE = 8 WHERE OL_USER_CD = 'RCVTEST' AND OL_TRADE_NUMBER = '8002'")
@@ -343,21 +343,21 @@ Public Class ReceiveTests
             TestRoot.Ctl(Of Button)(recv, "Button1").PerformClick()
         End Using
         Dim ta2 As DataTable = ReportViewerStub.ReportDocument.LastPrint
-        Assert.Equal({"8001 1.000 9.000", "8002 3.000"}, ta2.Rows.Cast(Of DataRow).Select(Function(r) (r("OL_TRADE_NUMBER") & " " & r("SU_1") & " " & r("SU_9")).Trim))
-        Assert.Equal(New Object() {DBNull.Value, "ｹｲｹﾞﾝｾﾞｲﾘﾂ"}, ta2.Rows.Cast(Of DataRow).Select(Function(r) r("DEPO_CODE")).ToArray)
-        Assert.Equal(New Object() {#12/18/2026#, #12/18/2019#}, ta2.Rows.Cast(Of DataRow).Select(Function(r) r("OL_FINL_DELV_DATE")).ToArray)
-        Assert.Equal({"東京都港区1-2-3 03-1234-5678", "東京都港区1-2-3 03-1234-5678"}, ta2.Rows.Cast(Of DataRow).Select(Function(r) r("TORI_ADDRESS_1") & " " & r("TORI_ADDRESS_2")))
+        Assert.Equal({"8001 1.000 9.000", "8001 10.000", "8002 3.000"}, ta2.Rows.Cast(Of DataRow).Select(Function(r) (r("OL_TRADE_NUMBER") & " " & r("SU_1") & " " & r("SU_9")).Trim))
+        Assert.Equal(New Object() {DBNull.Value, DBNull.Value, "ｹｲｹﾞﾝｾﾞｲﾘﾂ"}, ta2.Rows.Cast(Of DataRow).Select(Function(r) r("DEPO_CODE")).ToArray)
+        Assert.Equal(New Object() {#12/18/2026#, #12/18/2026#, #12/18/2019#}, ta2.Rows.Cast(Of DataRow).Select(Function(r) r("OL_FINL_DELV_DATE")).ToArray)
+        Assert.Equal({"東京都港区1-2-3 03-1234-5678", "東京都港区1-2-3 03-1234-5678", "東京都港区1-2-3 03-1234-5678"}, ta2.Rows.Cast(Of DataRow).Select(Function(r) r("TORI_ADDRESS_1") & " " & r("TORI_ADDRESS_2")))
     End Sub
 
     ' 受領データ（データID ACP）を受信画面で受ける。受信後に印刷する帳票の「受領明細書」（chkRPT5）にチェックしておくと、受領明細書（直接印刷）は
-    ' 今回受けた受領の行を計上日・最終納品先ごとのページに行番号を振って載せ、計上日は時刻の無い日付
+    ' 今回受けた受領の行を計上日・最終納品先ごとのページに取引明細番号の順 (10 は 2 の後) に行番号を振って載せ、計上日は時刻の無い日付
     <Fact>
     Public Sub ReceiptDataPrintsTheReceiptList()
         TestRoot.Sql(root, "DELETE FROM ACCEPT_LIST WHERE AL_USER_CD = 'RCVTEST'; DELETE FROM ACCEPT_DETAILS WHERE AD_USER_CD = 'RCVTEST'")
         StartServer()
         Put("ACP/ACP_A.csv", "8001,20261215,0001,センター,0101,本店,20261218,1,4901234567894,りんご,10,100,1000",
             "8002,20261215,0001,センター,0102,駅前店,20261218,1,4901234567894,りんご,3,100,300",
-            "8001,20261215,0001,センター,0101,本店,20261218,2,4901234567895,みかん,5,80,400")
+            "8001,20261215,0001,センター,0101,本店,20261218,2,4901234567895,みかん,5,80,400", "8001,20261215,0001,センター,0101,本店,20261218,10,4901234567896,ぶどう,2,300,600")
         ans.Steps("FrmV7Result") = Sub(f) TestRoot.Press(f, "ToolBar1", 0)
         If Not New Drawing.Printing.PrinterSettings().IsValid Then ans.Expected.Add("帳票出力に失敗しました")
         Dim recv As FrmV7Receive = V7Screen()
@@ -367,9 +367,9 @@ Public Class ReceiveTests
         TestRoot.Ctl(Of Button)(recv, "Button1").PerformClick()
         recv.Dispose()
         Dim t As DataTable = ReportViewerStub.ReportDocument.LastPrint
-        Assert.Equal({"8001/0101/1/りんご/10.000/1000/1/1", "8001/0101/2/みかん/5.000/400/1/2", "8002/0102/1/りんご/3.000/300/2/1"},
+        Assert.Equal({"8001/0101/1/りんご/10.000/1000/1/1", "8001/0101/2/みかん/5.000/400/1/2", "8001/0101/10/ぶどう/2.000/600/1/3", "8002/0102/1/りんご/3.000/300/2/1"},
                      t.Rows.Cast(Of DataRow).Select(Function(r) String.Join("/", {"AL_TRADE_NUMBER", "AL_FINL_DELV_CD", "AD_ADD_LINE_NO", "AD_ITEM_NAME", "AD_ACCEPT_QUANT", "AD_AMOUNT_ORIGNL_PRICE", "PAGE_NO", "LINE_NO"}.Select(Function(c) r(c).ToString))).ToArray)
-        Assert.Equal(New Object() {#12/18/2026#, #12/18/2026#, #12/18/2026#}, t.Rows.Cast(Of DataRow).Select(Function(r) r("AL_TRANS_OWNERSHIP_DATE")).ToArray)
+        Assert.Equal(New Object() {#12/18/2026#, #12/18/2026#, #12/18/2026#, #12/18/2026#}, t.Rows.Cast(Of DataRow).Select(Function(r) r("AL_TRANS_OWNERSHIP_DATE")).ToArray)
         Assert.Equal("受領明細書/True", shown)
     End Sub
 
