@@ -112,7 +112,7 @@ Public Class FrmV7InvoiceDataInput
     ''' 新規 (INVN)・訂正 (INVC) とも、取り込んだ負の金額は請求予定データ作成の登録と同じく符号 "-" と正の金額・税額にしてから終わりを示す
     ''' (取り込んだチェーン・利用者の行だけ。ほかに負の金額を持つ行は無い)。
     ''' 新規 (INVN) の行は請求予定データ作成の行追加 (frmV7InvoiceListGeneral.5) と同じく、支払法人の GLN・カナと (ファイルが空けた) 名称を支払法人マスタ
-    ''' (GN_PayerManage.xml の、そのコードの初めの行) から、請求元 (コード・GLN・名称・カナ) を利用会社 (Info) から持つ (まだ請求元の無い EDI外の行)
+    ''' (GN_PayerManage.xml の、そのコードの初めの行) から (それらの無い EDI外の行。取り込み直した行も)、請求元 (コード・GLN・名称・カナ) を利用会社 (Info) から持つ (まだ請求元の無い EDI外の行)
     ''' </summary>
     Protected Overrides Sub ShowEndMessage()
         Dim engine As IT2DBEngine.clsBaseEngine = info.DBECTL.getEngine(scr.getExtraValue("ENGINE"))
@@ -138,8 +138,8 @@ Public Class FrmV7InvoiceDataInput
                 payerSet.Add(scr.getExtraValue("PAYER_GLN"), gx.getValue("PAYER_GLN", r("KEY2").ToString, r("KEY3").ToString))
                 payerSet.Add(scr.getExtraValue("PAYER_KANA"), gx.getValue("PAYER_KANA", r("KEY2").ToString, r("KEY3").ToString))
                 nameSet.Add(scr.getExtraValue("PAYER_NAME"), gx.getValue("PAYER_NAME", r("KEY2").ToString, r("KEY3").ToString))
-                failed += engine.executeUpdate(table, payerSet, payerCD, noClaim & " AND " & scr.getExtraValue("PAYER_GLN") & " IS NULL")
-                failed += engine.executeUpdate(table, nameSet, payerCD, noClaim & " AND " & scr.getExtraValue("PAYER_NAME") & " IS NULL")
+                failed += engine.executeUpdate(table, payerSet, payerCD, scr.getExtraValue("PAYER_GLN") & " IS NULL")
+                failed += engine.executeUpdate(table, nameSet, payerCD, scr.getExtraValue("PAYER_NAME") & " IS NULL")
             Next
             claimSet.Add(scr.getExtraValue("CLAIM_CD"), info.USER_CLAIM_CD) : claimSet.Add(scr.getExtraValue("CLAIM_GLN"), info.USER_CLAIM_GLN)
             claimSet.Add(scr.getExtraValue("CLAIM_NAME"), info.USER_NAME) : claimSet.Add(scr.getExtraValue("CLAIM_KANA"), info.USER_NAME_KANA)

@@ -313,6 +313,8 @@ Public Class InvoicePaymentTests
         File.WriteAllText(Path.Combine(root, "xml", V7, "GN_PayerManage.xml"), "<GENERAL_XML>" & String.Concat({"P01:4500000000101:本部支払:ﾎﾝﾌﾞ", "P02:4500000000102:南支払:ﾐﾅﾐ"}.Select(Function(p) String.Concat({"PAYER_CD:" & p.Split(":"c)(0), "PAYER_GLN:" & p.Split(":"c)(1), "PAYER_NAME:" & p.Split(":"c)(2), "PAYER_KANA:" & p.Split(":"c)(3)}.Select(Function(k) "<DATA><KEY1>" & k.Split(":"c)(0) & "</KEY1><KEY2>" & p.Split(":"c)(0) & "</KEY2><KEY3>" & p.Split(":"c)(1) & "</KEY3><VALUE>" & k.Split(":"c)(1) & "</VALUE></DATA>")))) & "</GENERAL_XML>")
         ' T0000001 の行は任意の支払法人名を空けている (名称は支払法人マスタから付く)
         Scheduled({Src("T0000001", 10000, 1000, 10).Replace("本部支払", ""), Src("T0000003", -3000, -300, 10)})
+        ' 同じ取引番号を取り込み直すと行はその場で更新され、空けた名称もまた支払法人マスタから付く
+        Import(New FrmV7InvoiceDataInput(Info(V7)), {Src("T0000001", 10000, 1000, 10).Replace("本部支払", "")})
         Assert.Equal("2 + 10000|- 3000", Scalar(root, "SELECT CONCAT(COUNT(*), ' ', GROUP_CONCAT(CONCAT(IS_CLAIM_SIGN, ' ', CAST(IS_CLAIM_PRICE AS SIGNED)) ORDER BY IS_TRADE_NUMBER SEPARATOR '|')) FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "' AND IS_CLAIM_ADD_DATE IS NOT NULL"))
         ' 開き直すと予定の金額は符号を付けて出る。全解除・全選択で差し引き・足し戻し、登録しても - のまま
         Dim f As New frmV7InvoiceListGeneral(Info(V7))
