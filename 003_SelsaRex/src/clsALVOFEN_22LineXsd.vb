@@ -210,7 +210,7 @@ Public Class clsALVOFEN_22LineXsd
             With dtItemList.Columns
                 .Add(New DataColumn("WM_ITEM_NO", GetType(String)))
                 .Add(New DataColumn("ORDER_UNIT", GetType(String)))
-                .Add(New DataColumn("PO_LINE_NO", GetType(String)))
+                .Add(New DataColumn("PO_LINE_NO", GetType(Integer)))
                 .Add(New DataColumn("ITEM_NAME", GetType(String)))
                 .Add(New DataColumn("ITEM_SPEC", GetType(String)))
                 .Add(New DataColumn("ORIGNL_PRICE", GetType(Decimal)))
@@ -257,7 +257,7 @@ Public Class clsALVOFEN_22LineXsd
                 ' A unit written with a decimal point, such as 12.00, fails Integer parsing and
                 ' becomes 0.
                 strOrderUnit = GetStringItem(GetIntegerItem(decOrderUnit))
-                ' Rows with the same POD_LINE_NO, compared as text, form one item. Cost amounts
+                ' Rows with the same POD_LINE_NO form one item. Cost amounts
                 ' and quantities from every delivery point are summed into it.
                 Dim aryFindDR() As DataRow = dtItemList.Select("PO_LINE_NO = '" & strLineNo & "'")
                 If aryFindDR.Length = 0 Then
@@ -364,7 +364,7 @@ Public Class clsALVOFEN_22LineXsd
 
                 Dim intCount As Integer = 1
 
-                ' Slot n is the n-th item in text order of PO_LINE_NO, so 10 comes before 9.
+                ' Slot n is the n-th item in order of PO_LINE_NO (a number, so 10 follows 9).
                 ' CreateLinesData, updateLinesData and updateQuantAmountInfo walk the same sorted
                 ' list, which keeps QUANT_n on the same item as WM_ITEM_NO_n. Slots past the item
                 ' count keep what the fresh HeaderDr holds and never carry values from an earlier

@@ -329,10 +329,15 @@ Public Class PrintListTests
         TestRoot.Sql(root, String.Format("UPDATE PICKING_ORDERSHIP_DETAILS SET POD_ORIGNL_PRICE = 100, POD_LABEL_FREE_NAME = '5001' WHERE POD_USER_CD = '{1}';" &
             "INSERT INTO PICKING_ORDERSHIP_LIST (POL_CHAIN_CD, POL_USER_CD, POL_INDEX, POL_TRADE_NUMBER, POL_ADD_TRADE_NUMBER, POL_SELLER_CD, POL_FINL_DELV_DATE) VALUES ('{0}', '{1}', 'PP2', 'K2', '07', 'S01', '2026-12-16');" &
             "INSERT INTO PICKING_ORDERSHIP_DETAILS (POD_CHAIN_CD, POD_USER_CD, POD_INDEX, POD_INDEX_CHILD, POD_LINE_NO, POD_ORDER_ITEM_CD, POD_ITEM_KANA, POD_FINL_DELV_CD, POD_ORIGNL_PRICE, POD_DELV_ORDER_QUANT, POD_DELV_SHIP_QUANT) VALUES " &
-            "('{0}', '{1}', 'PP2', '1', '1', '4901234567900', 'ﾌﾞﾄﾞｳ', 'F3', 50, 2, 2)", V7, USR))
+            "('{0}', '{1}', 'PP2', '1', '1', '4901234567900', 'ﾌﾞﾄﾞｳ', 'F3', 50, 2, 2);" &
+            "INSERT INTO PICKING_ORDERSHIP_LIST (POL_CHAIN_CD, POL_USER_CD, POL_INDEX, POL_TRADE_NUMBER, POL_SELLER_CD, POL_FINL_DELV_DATE) VALUES ('{0}', '{1}', 'PP3', 'K3', 'S01', '2026-12-17');" &
+            "INSERT INTO PICKING_ORDERSHIP_DETAILS (POD_CHAIN_CD, POD_USER_CD, POD_INDEX, POD_INDEX_CHILD, POD_LINE_NO, POD_ITEM_KANA, POD_FINL_DELV_CD) VALUES " &
+            String.Join(", ", Enumerable.Range(6, 5).Select(Function(n) "('{0}', '{1}', 'PP3', '" & n & "', " & n & ", 'L" & n & "', 'F4')")), V7, USR))
         Dim t = Preview(New FrmV7PrintOutDelvListForAlvofen(Info(V7, "16001")), 2)
         Assert.Equal({"K1 5001 20261215 **** ﾘﾝｺﾞ 10.000 1000", "K1 5001 20261215 F1 ﾘﾝｺﾞ 6.000 1000", "K1 5001 20261215 F2 ﾘﾝｺﾞ 4.000 1000", "K2  20261216 **** ﾌﾞﾄﾞｳ 2.000 100", "K2  20261216 F3 ﾌﾞﾄﾞｳ 2.000 100"},
-                     t.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", {"PO_NO", "ACCEPT_NO", "FINL_DELV_DATE", "FINL_DELV_CD", "ITEM_NAME_1", "QUANT_1", "TOTAL_ORIGNL_PRICE"}.Select(Function(c) r(c) & ""))))
+                     t.Rows.Cast(Of DataRow).Where(Function(r) r("PO_NO") & "" <> "K3").Select(Function(r) String.Join(" ", {"PO_NO", "ACCEPT_NO", "FINL_DELV_DATE", "FINL_DELV_CD", "ITEM_NAME_1", "QUANT_1", "TOTAL_ORIGNL_PRICE"}.Select(Function(c) r(c) & ""))))
+        ' 行 6–10 の伝票は商品の欄を行番号の順 (10 は 9 の後) に埋める
+        Assert.Equal("L6 L7 L8 L9 L10", String.Join(" ", Enumerable.Range(1, 5).Select(Function(n) t.Select("PO_NO = 'K3'")(0)("ITEM_NAME_" & n) & "")))
     End Sub
 
     ' 18001 のターンアラウンド伝票 (ORDER_TURNAROUND1)：伝票ごとに 1 行、商品の欄にその方式の色 (サイズ・小分類)・単位 (発注単位コードの名称)・小分類・出荷原価金額を、伝票に軽減税率 (2019/10/01 以降の納品日で税率 8) と OL_FREE の 3 つを載せる
