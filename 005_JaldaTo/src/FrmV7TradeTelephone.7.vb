@@ -316,7 +316,7 @@ Partial Public Class FrmV7TradeTelephone
         End Try
     End Sub
 
-    Private Sub GcMultiRow1_CellContentClick(ByVal sender As Object, ByVal e As GrapeCity.Win.MultiRow.CellEventArgs)
+    Private Sub GcMultiRow1_CellContentClick(ByVal sender As Object, ByVal e As GrapeCity.Win.MultiRow.CellEventArgs) Handles GcMultiRow1.CellContentClick
         '/***************************************
         '*  処理概要/Processing overview :セルボタンのイベントで行の削除を行う
         '****************************************/

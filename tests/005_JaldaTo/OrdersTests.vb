@@ -1023,6 +1023,35 @@ Public Class OrdersTests
         Assert.Equal("4901234567894/5.000/500", Scalar(root, "SELECT CONCAT_WS('/', OD_ORDER_ITEM_CD, OD_SHIP_QUANT, OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_LIST LEFT JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
     End Sub
 
+    ' 電話受注入力の明細の削除ボタン（Btn_Cell20）はその行を消し（残る行は 1 から振り直す）、最後の 1 行は消させない。保存した伝票は消した行を持たない
+    <Fact>
+    Public Sub V7PhoneOrderLineDeleteButtonRemovesTheLineAndTheSlipIsSavedWithoutIt()
+        Masters()
+        Dim f As New FrmV7TradeTelephone(New clsShareInfo(root, V7, USR))
+        f.Show()
+        TestRoot.Press(f, "ToolBar1", 0)
+        Dim store As ComboBox = Ctl(Of ComboBox)(f, "cboListColC")
+        store.Text = "201"
+        TestRoot.Fire(store, "OnLeave", EventArgs.Empty)
+        Edit(Ctl(Of TextBox)(f, "txtListColU"), "20261218")
+        Ctl(Of Button)(f, "btnInputChange").PerformClick()
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        For row As Integer = 0 To 1
+            If row = 1 Then Ctl(Of Button)(f, "btnRowAdd").PerformClick()
+            Type_(grid, "Cbo_Cell1", "4901000000011", row)
+            Type_(grid, "Txt_Cell6", "6", row)
+            Type_(grid, "Txt_Cell16", CStr(5 - row * 2), row)
+        Next
+        ClickCell(grid, 0, "Btn_Cell20")
+        Assert.Equal("1:3", grid.RowCount & ":" & CDec(grid.Rows(0).Cells("Txt_Cell16").Value).ToString("0"))
+        ClickCell(grid, 0, "Btn_Cell20")
+        Assert.Equal("全ての行を削除することはできません", said.Last)
+        TestRoot.Press(f, "toolbtnRec", 0)
+        f.Close()
+        Assert.Equal("保存が完了しました", said.Last)
+        Assert.Equal("1/1/3.000", Scalar(root, "SELECT CONCAT_WS('/', COUNT(*), MAX(OD_LINE_NO + 0), MAX(OD_SHIP_QUANT)) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '0000000500'"))
+    End Sub
+
     ' 14003 の電話受注入力は税率を項目R（txtListColR）で表示・入力チェック・保存する：画面定義が隠していても税率の所で打て（伝票を閉じた後もそこにある）、その税率と制作元区分 1 で保存される
     <Fact>
     Public Sub V7PhoneOrderUnder14003SavesTheTaxRateTypedInItsBox()
