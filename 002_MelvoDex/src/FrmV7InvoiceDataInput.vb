@@ -112,7 +112,7 @@ Public Class FrmV7InvoiceDataInput
     ''' 新規 (INVN)・訂正 (INVC) とも、取り込んだ負の金額は請求予定データ作成の登録と同じく符号 "-" と正の金額・税額にしてから終わりを示す
     ''' (取り込んだチェーン・利用者の行だけ。ほかに負の金額を持つ行は無い)。
     ''' 新規 (INVN) の行は請求予定データ作成の行追加 (frmV7InvoiceListGeneral.5) と同じく、支払法人の GLN・カナと (ファイルが空けた) 名称を支払法人マスタ
-    ''' (GN_PayerManage.xml の、そのコードの初めの行) から (それらの無い EDI外の行。取り込み直した行も)、請求元 (コード・GLN・名称・カナ) を利用会社 (Info) から持つ (まだ請求元の無い EDI外の行)
+    ''' (GN_PayerManage.xml の、そのコードの初めの行) から (それらの無い EDI外の行。この入力の行は GLN・カナを空けてから付けるので、別の支払法人コードで取り込み直した行もその支払法人の値)、請求元 (コード・GLN・名称・カナ) を利用会社 (Info) から持つ (まだ請求元の無い EDI外の行)
     ''' </summary>
     Protected Overrides Sub ShowEndMessage()
         Dim engine As IT2DBEngine.clsBaseEngine = info.DBECTL.getEngine(scr.getExtraValue("ENGINE"))
@@ -131,6 +131,14 @@ Public Class FrmV7InvoiceDataInput
             gx.initReadXml()
             gx.getDataRowAry(payers, "PAYER_CD")
             hashCD.Add(scr.getExtraValue("SRC_DATA"), "9")
+            ' この入力の行 (取り込みが更新日時に書いた、最新の日時を持つ行) の GLN・カナを空けてから、行ごとにその支払法人の値を付ける
+            Dim lastUp As New DataSet, thisInput As New IT2CommonLib.IT2EXHashTable, blank As New IT2CommonLib.IT2EXHashTable
+            If engine.getDataDataSet(lastUp, table, "SELECT MAX(" & scr.getExtraValue("UP_DATE") & ") FROM " & table, hashCD) AndAlso Not IsDBNull(lastUp.Tables(0).Rows(0)(0)) Then
+                scr.setDBWhereHashChainCode(table, thisInput) : scr.setDBWhereHashUserCode(table, thisInput)
+                thisInput.Add(scr.getExtraValue("SRC_DATA"), "9") : thisInput.Add(scr.getExtraValue("UP_DATE"), lastUp.Tables(0).Rows(0)(0))
+                blank.Add(scr.getExtraValue("PAYER_GLN"), DBNull.Value) : blank.Add(scr.getExtraValue("PAYER_KANA"), DBNull.Value)
+                failed += engine.executeUpdate(table, blank, thisInput)
+            End If
             For Each r As DataRow In If(payers, New DataRow() {})
                 Dim payerCD As New IT2CommonLib.IT2EXHashTable, payerSet As New IT2CommonLib.IT2EXHashTable, nameSet As New IT2CommonLib.IT2EXHashTable
                 scr.setDBWhereHashChainCode(table, payerCD) : scr.setDBWhereHashUserCode(table, payerCD)

@@ -305,12 +305,17 @@ Public Class InvoicePaymentTests
         Assert.Equal(New Date(2026, 11, 11), c.getCutOffStartDate(days, New Date(2026, 11, 30)))
     End Sub
 
+    ' 支払法人マスタ (GN_PayerManage.xml、KEY2 コード・KEY3 GLN) に P01 本部支払・P02 南支払
+    Private Sub TwoPayers()
+        File.WriteAllText(Path.Combine(root, "xml", V7, "GN_PayerManage.xml"), "<GENERAL_XML>" & String.Concat({"P01:4500000000101:本部支払:ﾎﾝﾌﾞ", "P02:4500000000102:南支払:ﾐﾅﾐ"}.Select(Function(p) String.Concat({"PAYER_CD:" & p.Split(":"c)(0), "PAYER_GLN:" & p.Split(":"c)(1), "PAYER_NAME:" & p.Split(":"c)(2), "PAYER_KANA:" & p.Split(":"c)(3)}.Select(Function(k) "<DATA><KEY1>" & k.Split(":"c)(0) & "</KEY1><KEY2>" & p.Split(":"c)(0) & "</KEY2><KEY3>" & p.Split(":"c)(1) & "</KEY3><VALUE>" & k.Split(":"c)(1) & "</VALUE></DATA>")))) & "</GENERAL_XML>")
+    End Sub
+
     <Fact>
     Public Sub V7InvoiceScheduleMarksCheckedLinesForInvoicing()
         ' 請求元は利用会社マスタメンテで登録した自社の請求取引先コード・GLN・カナ
         TestRoot.Sql(root, "INSERT INTO SELLER_MASTER (SM_CHAIN_CD, SM_USER_CD, SM_CLAIM_CD, SM_CLAIM_GLN, SM_CLAIM_KANA, SM_SELLER_CD) VALUES ('" & V7 & "', '" & USR & "', '" & USR & "', '4512345000017', 'ｲﾝﾃｽﾄ', '" & USR & "')")
         ' 支払法人は支払法人マスタ (GN_PayerManage.xml、KEY2 コード・KEY3 GLN) から選び、名称・GLN・カナが付く
-        File.WriteAllText(Path.Combine(root, "xml", V7, "GN_PayerManage.xml"), "<GENERAL_XML>" & String.Concat({"P01:4500000000101:本部支払:ﾎﾝﾌﾞ", "P02:4500000000102:南支払:ﾐﾅﾐ"}.Select(Function(p) String.Concat({"PAYER_CD:" & p.Split(":"c)(0), "PAYER_GLN:" & p.Split(":"c)(1), "PAYER_NAME:" & p.Split(":"c)(2), "PAYER_KANA:" & p.Split(":"c)(3)}.Select(Function(k) "<DATA><KEY1>" & k.Split(":"c)(0) & "</KEY1><KEY2>" & p.Split(":"c)(0) & "</KEY2><KEY3>" & p.Split(":"c)(1) & "</KEY3><VALUE>" & k.Split(":"c)(1) & "</VALUE></DATA>")))) & "</GENERAL_XML>")
+        TwoPayers()
         ' T0000001 の行は任意の支払法人名を空けている (名称は支払法人マスタから付く)
         Scheduled({Src("T0000001", 10000, 1000, 10).Replace("本部支払", ""), Src("T0000003", -3000, -300, 10)})
         ' 同じ取引番号を取り込み直すと行はその場で更新され、空けた名称もまた支払法人マスタから付く
@@ -376,6 +381,15 @@ Public Class InvoicePaymentTests
         Dim inv() As String = File.ReadAllLines(Directory.GetFiles(Path.Combine(edi, "inbox", "INV")).Single, sjis)
         Assert.StartsWith("""A"",""P01"",""4500000000101"",""本部支払"",""ﾎﾝﾌﾞ"",", inv.Single(Function(l) l.StartsWith("""A""")))
         Assert.Matches("^""B"",""INVTEST"",""4512345000017"",""[^""]*"",""ｲﾝﾃｽﾄ"",", inv.Single(Function(l) l.StartsWith("""B""")))
+    End Sub
+
+    ' 請求ファイル入力で同じ取引番号を別の支払法人コードで取り込み直すと、その行の支払法人の GLN・カナ・(ファイルに無い) 名称はその支払法人のもの
+    <Fact>
+    Public Sub V7InvoiceLineTakenInAgainUnderAnotherPayerCarriesThatPayersGlnAndKana()
+        TwoPayers()
+        Import(New FrmV7InvoiceDataInput(Info(V7)), Src("T0000001", 10000, 1000, 10), Src("T0000002", 5000, 500, 10))
+        Import(New FrmV7InvoiceDataInput(Info(V7)), Src("T0000001", 10000, 1000, 10).Replace("P01,本部支払", "P02,"))
+        Assert.Equal("T0000001 P02 南支払 4500000000102 ﾐﾅﾐ|T0000002 P01 本部支払 4500000000101 ﾎﾝﾌﾞ", Scalar(root, "SELECT GROUP_CONCAT(CONCAT_WS(' ', IS_TRADE_NUMBER, IS_PAYER_CD, IS_PAYER_NAME, IS_PAYER_GLN, IS_PAYER_KANA) ORDER BY IS_TRADE_NUMBER SEPARATOR '|') FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "'"))
     End Sub
 
     ' データ受信した 2 店の伝票を出荷確定・出荷送信すると、請求・支払業務の請求元データになり、当月請求作成の EDI の一覧に支払法人・得意先・計上日を持って載り、支払法人ごとにまとまる
