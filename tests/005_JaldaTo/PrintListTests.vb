@@ -249,6 +249,17 @@ Public Class PrintListTests
         Assert.Equal({"りんご", "りんご", "ぶどう", "なし 2.000"}, t.Rows.Cast(Of DataRow).Select(Function(r) r("OD_ITEM_NAME") & If(r("OD_ITEM_NAME").Equals("なし"), " " & r("ITEM_TOTAL_UNIT_QUANT"), "")))
     End Sub
 
+    ' V6 の納品リストのターンアラウンド伝票 (帳票 2) と納品伝票(タイプ1) (帳票 3)：伝票ごとに 1 行、明細は行番号の順に商品の欄 1, 2 へ。納品日は時刻の無い日付
+    <Fact>
+    Public Sub V6TurnaroundAndTypeOneSlips()
+        TestRoot.Sql(root, String.Format("INSERT INTO ORDERSHIP_DETAILS (OD_CHAIN_CD, OD_USER_CD, OD_INDEX, OD_INDEX_CHILD, OD_LINE_NO, OD_ORDER_ITEM_CD, OD_ITEM_NAME, OD_ORDER_QUANT, OD_SHIP_QUANT, OD_AMOUNT_ORIGNL_PRICE) VALUES ('{0}', '{1}', '{0}1', '2', '2', '4901234567900', 'ぶどう', 5, 4, 500)", V6, USR))
+        For Each n As Integer In {2, 3}
+            Dim t = Preview(New frmPrintOutDelvList(Info(V6)), n)
+            Assert.Equal({"T1 2026/12/15 りんご 10.000 10.000 1000 ぶどう 5.000 4.000 500", "T2 2026/12/15 りんご 3.000 3.000 300"},
+                         t.Rows.Cast(Of DataRow).Select(Function(r) r("OL_TRADE_NUMBER") & " " & Format(r("OL_FINL_DELV_DATE"), "yyyy/MM/dd") & " " & String.Join(" ", {"SHO_NM_A_1", "SU_1", "TEI_SU_1", "GEN_GAK_1", "SHO_NM_A_2", "SU_2", "TEI_SU_2", "GEN_GAK_2"}.Select(Function(c) r(c) & "")).Trim))
+        Next
+    End Sub
+
     ' 印刷条件は帳票の種別 (KEY) ごとの列で WHERE 句になり、未発行/再発行は状態列の NULL / NOT NULL になる
     <Fact>
     Public Sub ConditionsBecomeTheWhereClauseOfTheReport()

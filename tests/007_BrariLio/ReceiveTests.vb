@@ -262,6 +262,27 @@ Public Class ReceiveTests
         Assert.Equal("17/1700/2550", TestRoot.Scalar(root, "SELECT CONCAT(OL_SHIP_QUANT_TOTAL, '/', OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, '/', OL_SHIP_AMOUNT_SELL_PRICE_TOTAL) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'RCVTEST'"))
     End Sub
 
+    ' V6 のデータ受信でターンアラウンド伝票 (chkRPT2) にチェックして受けると、今回の伝票を 1 枚ずつ (明細は行番号の順に商品の欄へ)、納品日を時刻の無い日付で印刷する
+    <Fact>
+    Public Sub V6ReceivePrintsTheTurnaroundSlips()
+        StartServer()
+        Put("ORD_V6.csv", Order("4101", 1), Order("4101", 2, "5"), Order("4102", 1, "3"))
+        ans.Steps("frmResult") = Sub(f) TestRoot.Press(f, "ToolBar1", 0)
+        If Not New Drawing.Printing.PrinterSettings().IsValid Then ans.Expected.Add("帳票出力に失敗しました")
+        Dim shown As String = ""
+        Using f As Form = New ITXP.ClsITX000(LauncherTests.Launcher(root)).CreateFromButton("quateRenGM", "Button2", New clsShareInfo(root, V6, USR))
+            f.Show()
+            Dim chk As CheckBox = TestRoot.Ctl(Of CheckBox)(f, "chkRPT2")
+            shown = chk.Text & "/" & chk.Visible
+            chk.Checked = True
+            TestRoot.Ctl(Of Button)(f, "Button1").PerformClick()
+        End Using
+        Assert.Equal("ターンアラウンド伝票/True", shown)
+        Dim t As DataTable = ReportViewerStub.ReportDocument.LastPrint
+        Assert.Equal({"4101 りんご 12.000 1200 りんご 5.000 1200", "4102 りんご 3.000 1200"}, t.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", {"OL_TRADE_NUMBER", "SHO_NM_A_1", "SU_1", "GEN_GAK_1", "SHO_NM_A_2", "SU_2", "GEN_GAK_2"}.Select(Function(c) r(c) & "")).Trim))
+        Assert.Equal(New Object() {#12/18/2026#, #12/18/2026#}, t.Rows.Cast(Of DataRow).Select(Function(r) r("OL_FINL_DELV_DATE")).ToArray)
+    End Sub
+
     ' 通信メニュー (quateRenTM) の「データ受信」で受注プルーフリストにチェックして受けると、プルーフリスト (直接印刷) は納品日を時刻の無い日付で載せる
     <Fact>
     Public Sub CommunicationMenuReceivePrintsTheOrderProof()
