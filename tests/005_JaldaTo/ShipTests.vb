@@ -135,6 +135,9 @@ Public Class ShipTests
     <Fact>
     Public Sub ShipmentFileOutputWritesTheShipLines()
         TestRoot.Sql(root, "UPDATE ORDERSHIP_DETAILS SET OD_SHIP_QUANT = OD_ORDER_QUANT WHERE OD_USER_CD = 'SHPTEST'")
+        ' 書くのは出荷確定済・未送信の伝票だけ（I1）：未確定の I2 と送信済の I3 は書かない
+        Order(V7, "I3", "T000000003", 5)
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW(), OL_SHIPTRANS_DATE = IF(OL_INDEX = 'I3', NOW(), NULL) WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX IN ('I1', 'I3')")
         Dim f As New FrmV7ShipmentDataOutput(New clsShareInfo(root, V7, USR))
         f.Show()
         Dim out As String = Path.Combine(root, "wk", "out.csv")
@@ -142,7 +145,7 @@ Public Class ShipTests
         Ctl(Of Button)(f, "Button1").PerformClick()
         f.Close()
         Dim l() As String = File.ReadAllLines(out, Encoding.GetEncoding("shift_jis"))
-        Assert.Equal(4, l.Length)
+        Assert.Equal(3, l.Length)
         Assert.Equal("T000000001,1,0001,0101,20261218,4901234567891,品1,12,12,", l(1))
     End Sub
 
@@ -653,8 +656,10 @@ Public Class ShipTests
 
     <Fact>
     Public Sub V6ShipmentFileOutputWritesTheChainLines()
-        Order(V6, "J1", "T000000005", 4)
+        Order(V6, "J1", "T000000005", 4) : Order(V6, "J2", "T000000006", 2) : Order(V6, "J3", "T000000007", 5)
         TestRoot.Sql(root, "UPDATE ORDERSHIP_DETAILS SET OD_SHIP_QUANT = 3 WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'J1'")
+        ' 確定済・未送信の J1 だけを書く（J2 は未確定、J3 は送信済）
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW(), OL_SHIPTRANS_DATE = IF(OL_INDEX = 'J3', NOW(), NULL) WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX IN ('J1', 'J3')")
         Dim f As New frmShipmentDataOutput(New clsShareInfo(root, V6, USR))
         f.Show()
         Dim out As String = Path.Combine(root, "wk", "v6.csv")
@@ -665,6 +670,7 @@ Public Class ShipTests
         Ctl(Of Button)(f, "Button1").PerformClick()
         f.Close()
         Assert.Equal({"取引番号", "T000000005"}, File.ReadAllLines(out, Encoding.GetEncoding("shift_jis")).Select(Function(s) s.Split(","c)(0)).ToArray)
+        Assert.Equal({"T000000005"}, File.ReadAllLines(out & ".txt", Encoding.GetEncoding("shift_jis")).Select(Function(s) s.Substring(0, 10)).ToArray)
         ' 固定長で書いたファイルを出荷確定ファイル入力の固定長で読むと、消した出荷数量が書いた 3 に戻る
         TestRoot.Sql(root, "UPDATE ORDERSHIP_DETAILS SET OD_SHIP_QUANT = NULL WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'J1'")
         answer.Expected.Add("ファイル入力が完了しました")   ' 件数の一覧に「エラー件数」がある
@@ -787,6 +793,8 @@ Public Class ShipTests
         Assert.Equal("6.000,4.000/10", Scalar(root, "SELECT CONCAT(GROUP_CONCAT(OD_SHIP_UNIT_QUANT ORDER BY OD_LINE_NO), '/', MAX(OL_SHIP_UNITQUANT_TOTAL)) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX AND OD_USER_CD = OL_USER_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_TRADE_NUMBER = '7101'"))
         ' 固定長：出荷確定ファイル出力（固定長）が書いた 7101・7102 の行を読む。7101 の 1 行目は 出荷数量 5・欠品数量 5（110・117 バイト目）に直し、
         ' 利用者の固定長定義はラベル自由使用欄も使うので、行の後ろ（126 バイト目から 48）に足す。知らない取引番号の行があれば CSV と同じ文言で退ける
+        ' 出力は確定済・未送信の伝票を書き、V2 の入力は未確定の伝票だけを直すので、出力の間だけ確定済にする
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW() WHERE OL_USER_CD = 'SHPTEST' AND OL_TRADE_NUMBER LIKE '710_'")
         Dim so As New FrmV7ShipmentDataOutput(New clsShareInfo(root, V7, USR))
         so.Show()
         Dim out As String = Path.Combine(root, "wk", "out.txt")
@@ -794,6 +802,7 @@ Public Class ShipTests
         Ctl(Of TextBox)(so, "txtOutPath").Text = out
         Ctl(Of Button)(so, "Button1").PerformClick()
         so.Close()
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NULL WHERE OL_USER_CD = 'SHPTEST'")
         said.Clear()
         File.WriteAllText(Path.Combine(x, "SHI_IN_FIX_USR.xml"), File.ReadAllText(Path.Combine(x, "SHI_IN_DEF.xml")).Replace("48</ITEM_MAX_LENGTH><USER_USED>0<", "48</ITEM_MAX_LENGTH><USER_USED>1<").Replace("<CSV_LENGTH>5<", "<CSV_LENGTH>6<").Replace("<FIX_RECORD_LENGTH>123<", "<FIX_RECORD_LENGTH>173<"))
         Dim sj As Encoding = Encoding.GetEncoding("shift_jis")
