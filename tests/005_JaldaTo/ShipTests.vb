@@ -479,6 +479,9 @@ Public Class ShipTests
         i.Close()
         ' 明細の出荷金額は 出荷数量 × 出荷単価、出荷単位数は ÷ 出荷入数の切り上げ（2 店の行とも）、集計表の出荷合計は明細の合計（明細ごとに 1 度）
         Assert.Equal("2x 7.000:700:1050:2.000 / 7:2:700:1050", Scalar(root, "SELECT CONCAT_WS(' / ', CONCAT(COUNT(*), 'x ', GROUP_CONCAT(DISTINCT CONCAT_WS(':', POD_SHIP_QUANT, POD_SHIP_AMOUNT_ORIGNL_PRICE, POD_SHIP_AMOUNT_SELL_PRICE, POD_SHIP_UNIT_QUANT))), CONCAT_WS(':', POL_SHIP_QUANT_TOTAL, POL_SHIP_UNITQUANT_TOTAL, POL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, POL_SHIP_AMOUNT_SELL_PRICE_TOTAL)) FROM PICKING_ORDERSHIP_LIST INNER JOIN PICKING_ORDERSHIP_DETAILS ON POD_INDEX = POL_INDEX WHERE POD_USER_CD = 'SHPTEST' AND POD_LINE_NO = '2'"))
+        ' 出力は出荷確定済・未送信の集計表だけ（未確定の P2 は出ない）
+        Pick("P2", "T000000002", 4)
+        TestRoot.Sql(root, "UPDATE PICKING_ORDERSHIP_LIST SET POL_FIX_DATE = NOW() WHERE POL_USER_CD = 'SHPTEST' AND POL_INDEX = 'P1'")
         Dim o As New FrmV7PickShipmentDataOutput(New clsShareInfo(root, V7, USR))
         o.Show()
         Dim out As String = Path.Combine(root, "wk", "pick.csv")
@@ -486,6 +489,7 @@ Public Class ShipTests
         Ctl(Of Button)(o, "Button1").PerformClick()
         o.Close()
         Assert.StartsWith("T000000001,2,0001,", File.ReadAllLines(out)(2))
+        Assert.DoesNotContain(File.ReadAllLines(out), Function(l) l.StartsWith("T000000002"))
     End Sub
 
     <Fact>
