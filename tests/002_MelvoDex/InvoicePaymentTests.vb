@@ -972,4 +972,21 @@ Public Class InvoicePaymentTests
         Assert.Equal(TimeSpan.Zero, CDate(printed.Rows(0)("PL_TRANS_OWNERSHIP_DATE")).TimeOfDay)
     End Sub
 
+    ' 支払リスト出力の「TALNEZA様 支払明細書」(rdoRpt5)：照合結果 04 の支払ごとに 1 行、同じ支払法人・期間の振込金額・相殺合計と、伝票日・納品日 (計上日、時刻なし)・部門コード・店舗コード・伝票番号を載せ、その順に並べる
+    <Fact>
+    Public Sub V7TalnezaPaymentListPrintsEachCollatedPaymentInSlipOrder()
+        Assert.Equal("4|4|0|正常", ReceivePayments(V7, "P01,B01,C01,20,TZ1,ｱｵﾊﾞ,T1,20261112,3001,+,1000,100,20261101,20261130,04", "P01,B01,C01,10,TZ2,ｲｽﾞﾐ,T2,20261110,3001,-,300,30,20261101,20261130,04",
+                                                 "P01,B01,C01,,,,,20261130,3003,+,700,0,20261101,20261130,00", "P01,B01,C01,,,,,20261130,3002,-,200,0,20261101,20261130,00"))
+        Dim f As New FrmV7PrintOutPayment(Info(V7))
+        f.Show()
+        Dim rdo As RadioButton = Ctl(Of RadioButton)(f, "rdoRpt5")
+        Assert.True(rdo.Visible, "TALNEZA様 支払明細書が選べない")
+        rdo.Checked = True
+        CatchPreview()
+        TestRoot.Press(f, "ctlToolBar", 1)
+        f.Close()
+        Assert.Equal({"T2|700|-200|-300|2026/11/10|2026/11/10|10|TZ2|T2", "T1|700|-200|1000|2026/11/12|2026/11/12|20|TZ1|T1"},
+                     printed.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", {"PL_TRADE_NUMBER", "PK001_TWL_TRANSFER_AMT", "PK001_TWL_SOUSAI_SUM", "PK001_TWD1_SIIRE_AMT", "PK001_TWD1_DEN_DATE", "PK001_TWD1_DELI_DATE", "PK001_TWD1_BUMON_CD", "PK001_TWD1_TENPO_CD", "PK001_TWD1_DEN_NO"}.Select(Function(c) r(c) & ""))).ToArray)
+    End Sub
+
 End Class

@@ -117,6 +117,18 @@ Public Class PrintListTests
         Assert.Equal(4, Preview(New FrmV7PrintOutOrderPickNeo(Info(V7)), 1).Rows.Count)
     End Sub
 
+    ' OBVINO様 ピッキングリスト (rdoRpt3)：取引先・訂正直接納品日・商品ごとに 1 行、店舗 (最終納品先) を横に並べてその出荷数を、商品の合計数量・原価金額・売価金額を載せる
+    <Fact>
+    Public Sub ObvinoPickingListPutsTheStoresOfEachItemSideBySide()
+        TestRoot.Sql(root, String.Format("UPDATE ORDERSHIP_LIST SET OL_CORRECT_DIRCT_DELV_DATE = '2026-12-14', OL_FINL_DELV_KANA = CONCAT('ﾃﾝ', OL_FINL_DELV_CD) WHERE OL_USER_CD = '{1}';" &
+            "UPDATE ORDERSHIP_DETAILS SET OD_SHIP_AMOUNT_SELL_PRICE = OD_SHIP_QUANT * 150 WHERE OD_USER_CD = '{1}';" &
+            "INSERT INTO ORDERSHIP_DETAILS (OD_CHAIN_CD, OD_USER_CD, OD_INDEX, OD_INDEX_CHILD, OD_LINE_NO, OD_ORDER_ITEM_CD, OD_ITEM_NAME, OD_ORDER_QUANT, OD_SHIP_QUANT, OD_SHIP_AMOUNT_ORIGNL_PRICE, OD_SHIP_AMOUNT_SELL_PRICE) VALUES " &
+            "('{0}', '{1}', '{0}2', '2', '2', '4901234567900', 'ぶどう', 5, 4, 400, 600)", V7, USR))
+        Dim t = Preview(New FrmV7PrintOutOrderPick(Info(V7)), 3)
+        Assert.Equal({"S01 2026/12/14 4901234567894 F1 ﾃﾝF1 10.000 F2 ﾃﾝF2 3.000 13.000 1200 1950", "S01 2026/12/14 4901234567900 F2 ﾃﾝF2 4.000    4.000 400 600"},
+                     t.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", {"RA044_TRI_CD", "RA044_NOU_DT", "RA044_SHO_CD", "RA044_MSE_CD1", "RA044_MSE_NM1", "RA044_SU1", "RA044_MSE_CD2", "RA044_MSE_NM2", "RA044_SU2", "RA044_SUM_SU", "RA044_GEN_GAK", "RA044_BAI_GAK"}.Select(Function(c) r(c) & ""))))
+    End Sub
+
     <Fact>
     Public Sub DeliveryListAndItsEan13BarcodeList()
         Assert.Equal({"一号店", "二号店"}, Col(Preview(New FrmV7PrintOutDelvList(Info(V7)), 1), "OL_FINL_DELV_NAME"))
