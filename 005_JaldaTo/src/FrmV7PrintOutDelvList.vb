@@ -18,6 +18,9 @@ Public Class FrmV7PrintOutDelvList
         If paraInfo.CHAIN_MODE = 18001 OrElse paraInfo.CHAIN_MODE = 14003 Then DISPLAY_ID = "DISP_RptV7PrintOutDelvList18001"
         ' 20001 はｾﾝﾀｰ納品書番号設定が付ける 10 桁のセンター納品書番号ごとの TORLEREN様 納品一覧を出す画面定義
         If paraInfo.CHAIN_MODE = 20001 Then DISPLAY_ID = "DISP_RptV7PrintOutDelvList20001"
+        ' 16001 は集計表の ALVOFEN様 発注伝票 (ORDER_ALVOFEN_TA2)、23001 は部数を付ける NORRITRO様 納品明細書 (NORRITRO_DELIVERY_LIST) を選べる画面定義
+        If paraInfo.CHAIN_MODE = 16001 Then DISPLAY_ID = "DISP_RptV7PrintOutDelvList16001Order"
+        If paraInfo.CHAIN_MODE = 23001 Then DISPLAY_ID = "DISP_RptV7PrintOutDelvList23001"
         ' This must be set before OnLoad, because InitDisplay opens this file under DIR_CHAIN_XML
         ' for chain 25001.
         GnSetFile = "GN_DELV_LIST_CHECK.xml"

@@ -352,4 +352,25 @@ Public Class PrintListTests
         Assert.Equal({"T2 ｹｲｹﾞﾝｾﾞｲﾘﾂ", "T1 ｹｲｹﾞﾝｾﾞｲﾘﾂ"}, t.Rows.Cast(Of DataRow).Select(Function(r) r("OL_TRADE_NUMBER") & " " & r("G_3")))
     End Sub
 
+    ' 納品リスト出力の帳票 3：共用の定義で TORLEREN様 納品明細書 (TORLEREN_DELV_DETAILS_LIST)、16001 で集計表の ALVOFEN様 発注伝票 (ORDER_ALVOFEN_TA2)、23001 で部数を付ける NORRITRO様 納品明細書
+    <Theory>
+    <InlineData("0", "OL_TRADE_NUMBER OL_FINL_DELV_CD OD_ITEM_NAME OD_SHIP_QUANT TOTAL_SHIP_SUM", "T1 F1 りんご 10.000 10.000|T2 F2 りんご 3.000 3.000")>
+    <InlineData("16001", "POL_TRADE_NUMBER POD_FINL_DELV_CD SHO_NM_A_1 SU_1", "K1 F1 ﾘﾝｺﾞ 6.000|K1 F2 ﾘﾝｺﾞ 4.000")>
+    <InlineData("23001", "OL_TRADE_NUMBER OL_FINL_DELV_NAME OD_ITEM_NAME OD_SHIP_QUANT NO_OF_COPY", "T1 一号店 りんご 10.000 1|T2 二号店 りんご 3.000 1|T1 一号店 りんご 10.000 2|T2 二号店 りんご 3.000 2")>
+    Public Sub DeliveryListOffersTheChainsSlips(ByVal mode As String, ByVal cols As String, ByVal values As String)
+        Dim f As New FrmV7PrintOutDelvList(Info(V7, mode))
+        If mode = "23001" Then TestRoot.Ctl(Of NumericUpDown)(f, "npdPrintCopies").Value = 2   ' その方式だけが見せる部数
+        Dim t = Preview(f, 3)
+        Assert.Equal(values, String.Join("|", t.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", cols.Split(" "c).Select(Function(c) r(c))))))
+    End Sub
+
+    ' 16001 の納品リスト出力 (ForAlvofen)：帳票 1 は集計表の納品伝票(FA) (伝票区分 07)、帳票 4 は受注の納品伝票(タイプ1)
+    <Theory>
+    <InlineData(1, "POL_TRADE_NUMBER POD_FINL_DELV_CD SHO_NM_A_1 SU_1", "K1 F1 ﾘﾝｺﾞ 6.000|K1 F2 ﾘﾝｺﾞ 4.000")>
+    <InlineData(4, "OL_TRADE_NUMBER SHO_NM_A_1 SU_1 GEN_GAK_1", "T1 りんご 10.000 1000|T2 りんご 3.000 300")>
+    Public Sub DeliveryListOfChain16001OffersTheFaAndType1Slips(ByVal n As Integer, ByVal cols As String, ByVal values As String)
+        Dim t = Preview(New FrmV7PrintOutDelvListForAlvofen(Info(V7, "16001")), n)
+        Assert.Equal(values, String.Join("|", t.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", cols.Split(" "c).Select(Function(c) r(c))))))
+    End Sub
+
 End Class

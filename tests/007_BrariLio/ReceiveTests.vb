@@ -394,4 +394,29 @@ Public Class ReceiveTests
         Next
     End Sub
 
+    ' BMS のデータ受信の受信後に印刷する帳票 6～11 (FENTATOR様 納品伝票、MEGASPORTS様 納品伝票の控・枠 (2 部)・枠2 (3 部)、COOP様 納品伝票、G-FOOT様 納品明細書 (3 部))：
+    ' 見えて題が付き、チェックして受けると今回の 2 伝票を、その帳票の組み立てが出す値で印刷する。COOP様 納品伝票の供給単価は発注ファイル 18 項目めの規格カナから
+    <Theory>
+    <InlineData("chkRPT6", "FENTATOR様 納品伝票", "OL_TRADE_NUMBER SU_1 SU_2 GEN_GAK_2", "9101 12.000 5.000 500|9102 6.000")>
+    <InlineData("chkRPT7", "MEGASPORTS様 納品伝票(控)", "OL_TRADE_NUMBER SU_1 SU_2", "9101 12.000 5.000|9102 6.000")>
+    <InlineData("chkRPT8", "MEGASPORTS様 納品伝票(枠)", "OL_TRADE_NUMBER PAGE_NO", "9101 1|9101 2|9102 1|9102 2")>
+    <InlineData("chkRPT9", "MEGASPORTS様 納品伝票(枠2)", "OL_TRADE_NUMBER PAGE_NO", "9101 1|9101 2|9101 3|9102 1|9102 2|9102 3")>
+    <InlineData("chkRPT10", "COOP様 納品伝票", "OL_TRADE_NUMBER COL_DELV_DATE COL_GEN_TAN_INT_1 COL_GEN_TAN_INT_2 COL_GEN_GAK_TOTAL", "9101 20261218 100 120 220|9102 20261218 100  100")>
+    <InlineData("chkRPT11", "G-FOOT様 納品明細書", "OL_TRADE_NUMBER OD_LINE_NO OD_SHIP_QUANT NO_OF_COPY", "9101 1 12.000 1|9101 2 5.000 1|9102 1 6.000 1|9101 1 12.000 2|9101 2 5.000 2|9102 1 6.000 2|9101 1 12.000 3|9101 2 5.000 3|9102 1 6.000 3")>
+    Public Sub V7ReceivePrintsTheChainsSlips(ByVal box As String, ByVal caption As String, ByVal cols As String, ByVal values As String)
+        StartServer()
+        If Not New Drawing.Printing.PrinterSettings().IsValid Then ans.Expected.Add("帳票出力に失敗しました")
+        ans.Steps("FrmV7Result") = Sub(f) TestRoot.Press(f, "ToolBar1", 0)
+        Put("ORD/ORD_" & box & ".csv", Order("9101", 1) & ",000100012.000120006,00000001000", Order("9101", 2, "5").Replace(",1200,", ",500,") & ",000100005.000050001,00000001201", Order("9102", 1, "6").Replace(",1200,", ",600,") & ",000200006.00006,00000001000")
+        Using recv As FrmV7Receive = V7Screen()
+            Dim chk As CheckBox = TestRoot.Ctl(Of CheckBox)(recv, box)
+            Assert.Equal(caption & "/True", chk.Text & "/" & chk.Visible)
+            chk.Checked = True
+            TestRoot.Ctl(Of Button)(recv, "Button1").PerformClick()
+        End Using
+        Dim t As DataTable = ReportViewerStub.ReportDocument.LastPrint
+        Assert.Equal(values, String.Join("|", t.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", cols.Split(" "c).Select(Function(c) r(c).ToString)).Trim)))
+        Assert.All(t.Rows.Cast(Of DataRow), Sub(r) Assert.Equal(#12/18/2026#, r("OL_FINL_DELV_DATE")))   ' 時刻の無い日付
+    End Sub
+
 End Class
