@@ -278,7 +278,7 @@ Namespace IT2InOutCtl
                             Dim pk As String = parentIndex & ""
                             If Not lineNo.ContainsKey(pk) Then lineNo(pk) = MaxLine(eng, cTable, cParentCol, parentIndex, cLineCol)
                             lineNo(pk) += 1
-                            c(cLineCol) = lineNo(pk).ToString
+                            c(cLineCol) = lineNo(pk).ToString("D5")   ' 手入力の伝票と同じ 5 桁（文字で並べても行の順）
                         End If
                         Insert(eng, cTable, c, cAdd, cUp, stamp)
                         insertChildCount += 1

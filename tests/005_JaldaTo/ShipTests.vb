@@ -401,6 +401,26 @@ Public Class ShipTests
         If chainMode = 17001 Then Assert.Equal("02,02", Scalar(root, "SELECT GROUP_CONCAT(OL_ROUTE_CD ORDER BY OL_TRADE_NUMBER) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_TRADE_NUMBER LIKE 'R500_'"))
     End Sub
 
+    <Fact>
+    Public Sub PackingSendListsAPackageOfTenLinesInLineOrder()
+        ' データ受信で受けた 10 行の伝票（取引明細番号 1〜10）を 1 梱包に詰めて送る：PAC の D（3 項目め 取引明細番号、7 項目め 商品コード）は行の順（1, 10, 2 … でなく）
+        server = TestRoot.ReceiveOrders(root, answer, V7, USR, Enumerable.Range(1, 10).Select(Function(i) "27000001,20261215,0001,センター,20261217,0101,本店,20261218,S01," & i & ",1000" & i.ToString("00") & ",品" & i & ",1,100,100,150").ToArray)
+        UserSetting(root, USR, V7, "<USER_SHIPTYPE>2</USER_SHIPTYPE>")
+        Dim p As New FrmV7PackingDataInput(New clsShareInfo(root, V7, USR))
+        p.Show()
+        Ctl(Of TextBox)(p, "txtInFile").Text = Csv(Enumerable.Range(1, 10).Select(Function(i) "20261217,PK01,27000001," & i & ",1,").ToArray)
+        answer.Button = 1
+        Ctl(Of Button)(p, "Button1").PerformClick()
+        p.Close()
+        answer.Button = 0
+        Dim f As New FrmV7ShipTrans(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Ctl(Of Button)(f, "btnTrans").PerformClick()
+        f.Close()
+        Assert.Contains("送信が完了しました", said)
+        Assert.Equal(Enumerable.Range(1, 10).Select(Function(i) "1000" & i.ToString("00")), Sent("PAC", "PackingTrans.dat").Where(Function(l) l.StartsWith("""D""")).Select(Function(l) l.Split(","c)(6).Trim(""""c)))
+    End Sub
+
     ' 送信ファイルにある DB の日付（発注日 12/15・出荷日や直送日 12/17・納品日 12/18）：発注ファイルと同じ yyyyMMdd のはず
     Private Function StoredDates(ByVal lines() As String) As String
         Return String.Join(",", lines.SelectMany(Function(l) l.Replace("""", "").Split(","c)).Where(Function(v) v Like "2026/12/1[578]*" Or v Like "2026121[578]").Distinct.OrderBy(Function(v) v))
