@@ -705,7 +705,7 @@ Partial Public Class FrmV7PackingDataInput
                 Dim strColName As String = Me.GetStringItem(drLoop(c_DB_COL_NAME))
 
                 ''値を取得
-                Dim stLoopKeyteValue As String = Me.GetStringItem(dr(strItemName))
+                Dim stLoopKeyteValue As String = CStr(ixml.ZeroFill(strItemName, Me.GetStringItem(dr(strItemName))))
 
                 ''商品コード条件文
                 strFixKeyWhere += strColName + "='" + stLoopKeyteValue + "' AND "

@@ -439,7 +439,7 @@ Public Class FrmV7PickPackingDataInput
                 Dim itemName As String = GetStringItem(dr2(c_ITEM_NAME))
                 Dim dbColName As String = GetStringItem(dr2(c_DB_COL_NAME))
 
-                Dim itemData As String = GetStringItem(dr(itemName))
+                Dim itemData As String = CStr(ixml.ZeroFill(itemName, GetStringItem(dr(itemName))))
                 strWhere &= dbColName & "='" & Replace(itemData, "'", "''") & "' AND "
                 drTradeNoItem(dbColName) = itemData
             Next

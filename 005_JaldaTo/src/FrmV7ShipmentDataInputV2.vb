@@ -1104,7 +1104,7 @@ Public Class FrmV7ShipmentDataInputV2
                                 ' reads arInStr(2).
                                 setDataItem(drParent, strColName, arInStr(intCsvNo - 1))
                             Case 1
-                                setDataItem(drChild, strColName, arInStr(intCsvNo - 1))
+                                setDataItem(drChild, strColName, ixml.ZeroFill(ItemDr, arInStr(intCsvNo - 1)))
                             Case 2
                                 setDataItem(drPack, strColName, arInStr(intCsvNo - 1))
                                 ' Any non-empty packing field marks this line as carrying packing

@@ -232,6 +232,7 @@ Namespace IT2InOutCtl
                         Dim n As Integer = ixml.getCSVno(r)
                         Dim s As String = If(n >= 1 AndAlso n <= csv.Length, csv(n - 1).Trim, String.Empty)
                         v = If(s = String.Empty, CObj(DBNull.Value), ToDBValue(s, ixml.getItemAttribute(r)))
+                        v = ixml.ZeroFill(r, v)
                     End If
                     If ixml.getInputDBRelation(r) = 1 Then c(col) = v Else p(col) = v
                 Next

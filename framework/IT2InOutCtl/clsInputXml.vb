@@ -153,6 +153,15 @@ Namespace IT2InOutCtl
             Return False
         End Function
 
+        ''' <summary>ZERO_FILL（取込）: 数値の項目値をその桁数まで 0 埋めした文字にする（取引明細番号は手入力の伝票と同じ 2 桁 "01"）。key は項目行か getColumnDataRow のキー</summary>
+        Public Function ZeroFill(ByVal key As Object, ByVal value As Object) As Object
+            Dim r As DataRow = TryCast(key, DataRow)
+            If r Is Nothing AndAlso Not getColumnDataRow(r, key) Then Return value
+            Dim s As String = If(value Is Nothing OrElse IsDBNull(value), String.Empty, CStr(value).Trim)
+            If Col2Int(r, "ZERO_FILL") = 0 OrElse Not IsNumeric(s) Then Return value
+            Return CDec(s).ToString("0").PadLeft(Col2Int(r, "ZERO_FILL"), "0"c)
+        End Function
+
         ''' <summary>relation 0親 1子 2孫、99 は全項目</summary>
         Public Function getColumnDataRowArray(ByRef dr() As DataRow, ByVal relation As Integer) As Boolean
             Dim l As New List(Of DataRow)

@@ -295,7 +295,7 @@ Public Class OrdersTests
         Dim f As New frmDsDataOutput(New clsShareInfo(root, V6, USR))
         f.Show()
         Dim file As String = Path.Combine(root, "wk", "ds.csv")
-        IO.File.WriteAllLines(file, {"0000000701,20261215,100,東センター,20261218,S01,1,4901000000001,品1,201,青山店,1,6,100,150", "0000000701,20261215,100,東センター,20261218,S01,1,4901000000001,品1,202,赤坂店,2,4,100,150"}, Encoding.GetEncoding("shift_jis"))
+        IO.File.WriteAllLines(file, {"0000000701,20261215,100,東センター,20261218,S01,01,4901000000001,品1,201,青山店,01,6,100,150", "0000000701,20261215,100,東センター,20261218,S01,01,4901000000001,品1,202,赤坂店,02,4,100,150"}, Encoding.GetEncoding("shift_jis"))
         Dim g As New frmDsDataInput(New clsShareInfo(root, V6, USR))
         g.Show()
         Ctl(Of TextBox)(g, "txtInFile").Text = file
@@ -876,7 +876,7 @@ Public Class OrdersTests
         TestRoot.Press(f, "ToolBar5", 0)
         f.Close()
         ' 店別の無い明細は伝票の最終納品先の店の行として集計表に載る（店の数量は明細の数量）
-        Assert.Equal("0000000500:1:201:8.000/8.000,0000000501:1:201:4.000/4.000,0000000501:2:202:2.000/2.000", Scalar(root, "SELECT GROUP_CONCAT(CONCAT_WS(':', POD_TRADE_NUMBER, POD_LINE_NO, POD_FINL_DELV_CD, CONCAT(POD_DELV_ORDER_QUANT, '/', POD_DELV_SHIP_QUANT)) ORDER BY POD_TRADE_NUMBER, POD_LINE_NO) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'"))
+        Assert.Equal("0000000500:01:201:8.000/8.000,0000000501:01:201:4.000/4.000,0000000501:02:202:2.000/2.000", Scalar(root, "SELECT GROUP_CONCAT(CONCAT_WS(':', POD_TRADE_NUMBER, POD_LINE_NO, POD_FINL_DELV_CD, CONCAT(POD_DELV_ORDER_QUANT, '/', POD_DELV_SHIP_QUANT)) ORDER BY POD_TRADE_NUMBER, POD_LINE_NO) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST'"))
         ' 集計表の取引番号別数量訂正で 0000000500 の店 201（納品先マスタの 1 列目）の出荷を 8 → 5
         Dim trade As New FrmV7PickTradeCorrect(info, "0000000500")
         trade.Show()
@@ -906,7 +906,7 @@ Public Class OrdersTests
         answer.Button = 1
         fix.Close()
         Assert.Contains("確定しました", said)
-        Assert.Equal("0000000500:1:5.000:500,0000000501:1:4.000:400,0000000501:2:2.000:200", Scalar(root, "SELECT GROUP_CONCAT(CONCAT_WS(':', OL_TRADE_NUMBER, OD_LINE_NO, OD_SHIP_QUANT, CAST(OD_SHIP_AMOUNT_ORIGNL_PRICE AS SIGNED)) ORDER BY OL_TRADE_NUMBER, OD_LINE_NO) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_FIX_DATE IS NOT NULL"))
+        Assert.Equal("0000000500:01:5.000:500,0000000501:01:4.000:400,0000000501:02:2.000:200", Scalar(root, "SELECT GROUP_CONCAT(CONCAT_WS(':', OL_TRADE_NUMBER, OD_LINE_NO, OD_SHIP_QUANT, CAST(OD_SHIP_AMOUNT_ORIGNL_PRICE AS SIGNED)) ORDER BY OL_TRADE_NUMBER, OD_LINE_NO) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_FIX_DATE IS NOT NULL"))
     End Sub
 
     <Fact>
@@ -1331,7 +1331,7 @@ Public Class OrdersTests
         Assert.Equal("4912345000011,4912345000012", Scalar(root, "SELECT GROUP_CONCAT(OD_GTIN ORDER BY OD_LINE_NO)" & SLIP))
         Assert.Equal("S01/商事/201/青山店/20261218/6.000/600", Scalar(root, "SELECT CONCAT(OL_SELLER_CD, '/', OL_SELLER_NAME, '/', OL_FINL_DELV_CD, '/', OL_FINL_DELV_NAME, '/', DATE_FORMAT(OL_FINL_DELV_DATE, '%Y%m%d'), '/', OD_SHIP_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE)" & SLIP & " AND OD_LINE_NO = '01'"))
         ' 見出しには画面の出荷の計、発注の計はその列に、行には行番号
-        Assert.Equal("11/1600/2400/16/2200/3300/1,2", Scalar(root, "SELECT CONCAT_WS('/', OL_SHIP_QUANT_TOTAL, OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, OL_SHIP_AMOUNT_SELL_PRICE_TOTAL, OL_ORDER_QUANT_TOTAL, OL_ORDER_AMOUNT_ORIGNL_PRICE_TOTAL, OL_ORDER_AMOUNT_SELL_PRICE_TOTAL, GROUP_CONCAT(OD_LINE_NO ORDER BY OD_LINE_NO))" & SLIP & " GROUP BY OL_INDEX"))
+        Assert.Equal("11/1600/2400/16/2200/3300/01,02", Scalar(root, "SELECT CONCAT_WS('/', OL_SHIP_QUANT_TOTAL, OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, OL_SHIP_AMOUNT_SELL_PRICE_TOTAL, OL_ORDER_QUANT_TOTAL, OL_ORDER_AMOUNT_ORIGNL_PRICE_TOTAL, OL_ORDER_AMOUNT_SELL_PRICE_TOTAL, GROUP_CONCAT(OD_LINE_NO ORDER BY OD_LINE_NO))" & SLIP & " GROUP BY OL_INDEX"))
         ' 出荷単位数は 出荷数量÷入数（3 と 5、計 8）、欠品単位数は 発注単位数（5 と 6）からその差
         Assert.Equal("3.000:2.000,5.000:1.000/8", Scalar(root, "SELECT CONCAT(GROUP_CONCAT(OD_SHIP_UNIT_QUANT, ':', OD_STOCKOUT_UNIT_QUANT ORDER BY OD_LINE_NO), '/', MAX(OL_SHIP_UNITQUANT_TOTAL))" & SLIP))
         Assert.Equal("701", Scalar(root, "SELECT AT_NXT_TRADENUM FROM AUTO_TRADENUMBER WHERE AT_CHAIN_CD = '" & V6 & "' AND AT_USER_CD = 'ORDTEST'"))
@@ -1376,7 +1376,7 @@ Public Class OrdersTests
         a3.Text = ""
         Assert.Equal("", a3.Text)
         TestRoot.Press(f, "toolbtnRec", 0)
-        Assert.Equal("2/9/1400/1:4.000:01,2:5.000:00", Scalar(root, "SELECT CONCAT_WS('/', COUNT(*), MAX(OL_SHIP_QUANT_TOTAL), MAX(OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL), GROUP_CONCAT(OD_LINE_NO, ':', OD_SHIP_QUANT, ':', OD_STOCKOUT_CD ORDER BY OD_LINE_NO))" & SLIP))
+        Assert.Equal("2/9/1400/01:4.000:01,02:5.000:00", Scalar(root, "SELECT CONCAT_WS('/', COUNT(*), MAX(OL_SHIP_QUANT_TOTAL), MAX(OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL), GROUP_CONCAT(OD_LINE_NO, ':', OD_SHIP_QUANT, ':', OD_STOCKOUT_CD ORDER BY OD_LINE_NO))" & SLIP))
         ' 取消: 入れた値が画面から消える（もう一度の変更でも欠品区分はそのまま）
         Ctl(Of ComboBox)(f, "cboKeyNo").Text = "0000000700"
         TestRoot.Press(f, "ToolBar1", 1)
@@ -1391,14 +1391,14 @@ Public Class OrdersTests
         Ctl(Of ComboBox)(g, "cboZ1").SelectedIndex = 1
         TestRoot.Press(g, "toolbtnRec", 0)
         g.Close()
-        Assert.Equal("5/1000/1:0.000,2:5.000", Scalar(root, "SELECT CONCAT_WS('/', MAX(OL_SHIP_QUANT_TOTAL), MAX(OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL), GROUP_CONCAT(OD_LINE_NO, ':', OD_SHIP_QUANT ORDER BY OD_LINE_NO))" & SLIP))
+        Assert.Equal("5/1000/01:0.000,02:5.000", Scalar(root, "SELECT CONCAT_WS('/', MAX(OL_SHIP_QUANT_TOTAL), MAX(OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL), GROUP_CONCAT(OD_LINE_NO, ':', OD_SHIP_QUANT ORDER BY OD_LINE_NO))" & SLIP))
         ' 伝票訂正: 2行目の出荷数量を直すと、その行だけが変わる
         Dim c As New FrmTradeCorrect(New clsShareInfo(root, V6, USR), "0000000700")
         c.Show()
         Ctl(Of TextBox)(c, "txtDetailL2").Text = "3"
         TestRoot.Press(c, "toolbtnRec", 0)
         c.Close()
-        Assert.Equal("3/1:0.000,2:3.000", Scalar(root, "SELECT CONCAT_WS('/', MAX(OL_SHIP_QUANT_TOTAL), GROUP_CONCAT(OD_LINE_NO, ':', OD_SHIP_QUANT ORDER BY OD_LINE_NO))" & SLIP))
+        Assert.Equal("3/01:0.000,02:3.000", Scalar(root, "SELECT CONCAT_WS('/', MAX(OL_SHIP_QUANT_TOTAL), GROUP_CONCAT(OD_LINE_NO, ':', OD_SHIP_QUANT ORDER BY OD_LINE_NO))" & SLIP))
         ' 削除: その伝票だけが消える
         Ctl(Of ComboBox)(f, "cboKeyNo").Text = "0000000700"
         TestRoot.Press(f, "ToolBar1", 2)

@@ -31,7 +31,7 @@ Public Class ShipTests
     Private Sub Order(ByVal chain As String, ByVal idx As String, ByVal no As String, ByVal ParamArray quants() As Integer)
         TestRoot.Sql(root, String.Format("INSERT INTO ORDERSHIP_LIST (OL_CHAIN_CD, OL_USER_CD, OL_INDEX, OL_TRADE_NUMBER, OL_ORDER_DATE, OL_DIRCT_DELV_CD, OL_DIRCT_DELV_NAME, OL_DIRCT_DELV_DATE, OL_FINL_DELV_CD, OL_FINL_DELV_NAME, OL_FINL_DELV_DATE, OL_SELLER_CD, OL_SELLER_BRANCH, OL_DELV_SERVICE_CD, OL_DISP_SPACE_CD) VALUES ('{0}', '{1}', '{2}', '{3}', '2026-12-15', '0001', '本店', '2026-12-18', '0101', '一号店', '2026-12-18', 'S01', '01', '1', 'A')", chain, USR, idx, no))
         For i As Integer = 0 To quants.Length - 1
-            TestRoot.Sql(root, String.Format("INSERT INTO ORDERSHIP_DETAILS (OD_CHAIN_CD, OD_USER_CD, OD_INDEX, OD_INDEX_CHILD, OD_TRADE_NUMBER, OD_LINE_NO, OD_ORDER_ITEM_CD, OD_ITEM_NAME, OD_ORDER_QUANT, OD_ORIGNL_PRICE) VALUES ('{0}', '{1}', '{2}', '{3}', '{4}', '{3}', '490123456789{3}', '品{3}', {5}, 100)", chain, USR, idx, i + 1, no, quants(i)))
+            TestRoot.Sql(root, String.Format("INSERT INTO ORDERSHIP_DETAILS (OD_CHAIN_CD, OD_USER_CD, OD_INDEX, OD_INDEX_CHILD, OD_TRADE_NUMBER, OD_LINE_NO, OD_ORDER_ITEM_CD, OD_ITEM_NAME, OD_ORDER_QUANT, OD_ORIGNL_PRICE) VALUES ('{0}', '{1}', '{2}', '{3}', '{4}', '{3:00}', '490123456789{3}', '品{3}', {5}, 100)", chain, USR, idx, i + 1, no, quants(i)))
         Next
     End Sub
 
@@ -78,7 +78,7 @@ Public Class ShipTests
     Public Sub ShipmentFileInputUpdatesTheMatchingOrderLines(ByVal chainMode As Integer)
         Receive()
         ' 受信した伝票：出荷金額は 出荷数量 × 出荷単価、伝票の出荷合計は明細の合計
-        Assert.Equal("1:3.000:300:390 / 3:300:390", Shipped("7102"))
+        Assert.Equal("01:3.000:300:390 / 3:300:390", Shipped("7102"))
         answer.Expected.Add("ファイル入力が完了しました")   ' 件数の一覧に「エラー件数」がある
         UserSetting(root, USR, V7, "<CHAIN_MODE>" & chainMode & "</CHAIN_MODE>")
         TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW() WHERE OL_USER_CD = 'SHPTEST' AND OL_TRADE_NUMBER LIKE '710_'")
@@ -87,12 +87,12 @@ Public Class ShipTests
         Ctl(Of TextBox)(f, "txtInFile").Text = Csv("T000000001,1,10,2,01", "T000000001,2,6,,", "7101,1,8,2,01", "7102,1,2,1,01")
         Ctl(Of Button)(f, "Button1").PerformClick()
         f.Close()
-        Assert.Equal("10.000/2.000/01", Scalar(root, "SELECT CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_STOCKOUT_CD) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I1' AND OD_LINE_NO = '1'"))
-        Assert.Equal("6.000", Scalar(root, "SELECT OD_SHIP_QUANT FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I1' AND OD_LINE_NO = '2'"))
+        Assert.Equal("10.000/2.000/01", Scalar(root, "SELECT CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_STOCKOUT_CD) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I1' AND OD_LINE_NO = '01'"))
+        Assert.Equal("6.000", Scalar(root, "SELECT OD_SHIP_QUANT FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I1' AND OD_LINE_NO = '02'"))
         Assert.Contains("更新件数(明細) ： 4 件", said(0))
         ' 出荷金額・出荷単位数は 出荷数量 × 出荷単価・÷ 出荷入数、伝票の合計は明細の合計。出荷送信もその金額と合計を送る
-        Assert.Equal("1:8.000:800:1200,2:4.000:400:800 / 12:1200:2000", Shipped("7101"))
-        Assert.Equal("1:2.000:200:260 / 2:200:260", Shipped("7102"))
+        Assert.Equal("01:8.000:800:1200,02:4.000:400:800 / 12:1200:2000", Shipped("7101"))
+        Assert.Equal("01:2.000:200:260 / 2:200:260", Shipped("7102"))
         Assert.Equal("8.000,4.000,2.000", Scalar(root, "SELECT GROUP_CONCAT(OD_SHIP_UNIT_QUANT ORDER BY OD_TRADE_NUMBER, OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_TRADE_NUMBER LIKE '710_'"))
         ' 17001 は確定済・未送信の伝票に納品経路を付ける（直接納品先と最終納品先が違えば 02）。未確定の伝票には付けない
         Assert.Equal(If(chainMode = 17001, "02,02", ""), Scalar(root, "SELECT COALESCE(GROUP_CONCAT(OL_ROUTE_CD ORDER BY OL_TRADE_NUMBER), '') FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST'"))
@@ -104,7 +104,7 @@ Public Class ShipTests
         Assert.Contains("送信が完了しました", said)
         ' C レコード：明細番号、原単価（48 項目め）、原価明細金額、売単価、売上明細金額（51 項目め）
         Dim c = Sent("SHI", "ShipTrans.dat").Where(Function(l) l.StartsWith("""C""")).Select(Function(l) l.Replace("""", "").Split(","c))
-        Assert.Equal({"1:100.000:800:150.000:1200", "2:100.000:400:200.000:800", "1:100.000:200:130.000:260"}, c.Select(Function(v) String.Join(":", v(1), v(47), v(48), v(49), v(50))))
+        Assert.Equal({"01:100.000:800:150.000:1200", "02:100.000:400:200.000:800", "01:100.000:200:130.000:260"}, c.Select(Function(v) String.Join(":", v(1), v(47), v(48), v(49), v(50))))
         If chainMode = 17001 Then
             ' 17001 の書式は B の 31 項目めにその納品経路を送る（B の合計・日付の位置は既定の書式と違う）
             Assert.Equal({"02", "02"}, Sent("SHI", "ShipTrans.dat").Where(Function(l) l.StartsWith("""B""")).Select(Function(l) l.Replace("""", "").Split(","c)(30)))
@@ -146,7 +146,7 @@ Public Class ShipTests
         f.Close()
         Dim l() As String = File.ReadAllLines(out, Encoding.GetEncoding("shift_jis"))
         Assert.Equal(3, l.Length)
-        Assert.Equal("T000000001,1,0001,0101,20261218,4901234567891,品1,12,12,", l(1))
+        Assert.Equal("T000000001,01,0001,0101,20261218,4901234567891,品1,12,12,", l(1))
     End Sub
 
     <Fact>
@@ -225,9 +225,24 @@ Public Class ShipTests
         f.Close()
         Assert.Contains("送信が完了しました", said)
         Dim l()() As String = Sent("SHI", "ShipTrans.dat").Select(Function(s) s.Replace("""", "").Split(","c)).ToArray
-        Assert.Equal("H,A,B:T000000001,C:1,C:2,D,D,B:T000000002,C:1", String.Join(",", l.Select(Function(v) If(v(0) = "B" Or v(0) = "C", v(0) & ":" & v(1), v(0)))))
+        Assert.Equal("H,A,B:T000000001,C:01,C:02,D,D,B:T000000002,C:01", String.Join(",", l.Select(Function(v) If(v(0) = "B" Or v(0) = "C", v(0) & ":" & v(1), v(0)))))
         Assert.Equal({"0:ｹｰｽ:2.000:20270110:20261210:L1", "0:ﾊﾞﾗ:1.000:20270111:20261211:L2"}, l.Where(Function(v) v(0) = "D").Select(Function(v) String.Join(":", v.Skip(1))))
         Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
+    End Sub
+
+    <Fact>
+    Public Sub GFootShipmentSendWritesTwoDigitLineNumbers()
+        ' 27001 は行No（取引明細番号）に 2 桁を求める：データ受信で受けた伝票の行 1〜10 は 01〜10 で送られる
+        server = TestRoot.ReceiveOrders(root, answer, V7, USR, Enumerable.Range(1, 10).Select(Function(i) "27000001,20261215,0001,センター,20261217,0101,本店,20261218,S01," & i & ",1000" & i.ToString("00") & ",品" & i & ",1,100,100,150").ToArray)
+        UserSetting(root, USR, V7, "<CHAIN_MODE>27001</CHAIN_MODE>")
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW(), OL_BUYER_CD = '0001' WHERE OL_USER_CD = 'SHPTEST' AND OL_TRADE_NUMBER = '27000001'; UPDATE ORDERSHIP_DETAILS SET OD_MINOR_CATEG = '001', OD_GTIN = '0', OD_COLOR_CD = '01' WHERE OD_USER_CD = 'SHPTEST' AND OD_TRADE_NUMBER = '27000001'")
+        Dim f As New FrmV7ShipTrans(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Ctl(Of CheckBox)(f, "chkRpt1").Checked = False
+        Ctl(Of Button)(f, "btnTrans").PerformClick()
+        f.Close()
+        Assert.Contains("送信が完了しました", said)
+        Assert.Equal(Enumerable.Range(1, 10).Select(Function(i) i.ToString("00")), Sent("SHI", "ShipTrans.dat").Where(Function(l) l.StartsWith("""C""")).Select(Function(l) l.Split(","c)(1).Trim(""""c)))
     End Sub
 
     <Theory>
@@ -275,13 +290,13 @@ Public Class ShipTests
     Private Sub Pick(ByVal idx As String, ByVal no As String, ByVal ParamArray ships() As Integer)
         TestRoot.Sql(root, String.Format("INSERT INTO PICKING_ORDERSHIP_LIST (POL_CHAIN_CD, POL_USER_CD, POL_INDEX, POL_TRADE_NUMBER, POL_DIRCT_DELV_CD, POL_DIRCT_DELV_DATE, POL_FINL_DELV_DATE, POL_SHIP_QUANT_TOTAL) VALUES ('{0}', '{1}', '{2}', '{3}', '0001', '2026-12-18', '2026-12-18', {4})", V7, USR, idx, no, ships.Sum()))
         For i As Integer = 0 To ships.Length - 1
-            TestRoot.Sql(root, String.Format("INSERT INTO PICKING_ORDERSHIP_DETAILS (POD_CHAIN_CD, POD_USER_CD, POD_INDEX, POD_INDEX_CHILD, POD_LINE_NO, POD_ORDER_ITEM_CD, POD_ORDER_QUANT, POD_SHIP_QUANT, POD_STOCKOUT_CD, POD_FINL_DELV_CD) VALUES ('{0}', '{1}', '{2}', '{3}', '{3}', '490123456789{3}', 12, {4}, '01', '0101')", V7, USR, idx, i + 1, ships(i)))
+            TestRoot.Sql(root, String.Format("INSERT INTO PICKING_ORDERSHIP_DETAILS (POD_CHAIN_CD, POD_USER_CD, POD_INDEX, POD_INDEX_CHILD, POD_LINE_NO, POD_ORDER_ITEM_CD, POD_ORDER_QUANT, POD_SHIP_QUANT, POD_STOCKOUT_CD, POD_FINL_DELV_CD) VALUES ('{0}', '{1}', '{2}', '{3}', '{3:00}', '490123456789{3}', 12, {4}, '01', '0101')", V7, USR, idx, i + 1, ships(i)))
         Next
     End Sub
 
     ' 集計表 P1 の明細 line を 2 店目 0102 にも（店別の行はどれも明細の数量・単価を持つ）
     Private Sub SecondStore(ByVal line As Integer)
-        TestRoot.Sql(root, "INSERT INTO PICKING_ORDERSHIP_DETAILS (POD_CHAIN_CD, POD_USER_CD, POD_INDEX, POD_INDEX_CHILD, POD_LINE_NO, POD_ORDER_ITEM_CD, POD_ORDER_QUANT, POD_SHIP_QUANT, POD_FINL_DELV_CD) SELECT POD_CHAIN_CD, POD_USER_CD, POD_INDEX, '9', POD_LINE_NO, POD_ORDER_ITEM_CD, POD_ORDER_QUANT, POD_SHIP_QUANT, '0102' FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'SHPTEST' AND POD_INDEX = 'P1' AND POD_LINE_NO = '" & line & "'")
+        TestRoot.Sql(root, "INSERT INTO PICKING_ORDERSHIP_DETAILS (POD_CHAIN_CD, POD_USER_CD, POD_INDEX, POD_INDEX_CHILD, POD_LINE_NO, POD_ORDER_ITEM_CD, POD_ORDER_QUANT, POD_SHIP_QUANT, POD_FINL_DELV_CD) SELECT POD_CHAIN_CD, POD_USER_CD, POD_INDEX, '9', POD_LINE_NO, POD_ORDER_ITEM_CD, POD_ORDER_QUANT, POD_SHIP_QUANT, '0102' FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'SHPTEST' AND POD_INDEX = 'P1' AND POD_LINE_NO = '" & line.ToString("00") & "'")
     End Sub
 
     <Fact>
@@ -303,7 +318,7 @@ Public Class ShipTests
         Assert.Equal("9.000,5.000", Scalar(root, "SELECT GROUP_CONCAT(OD_SHIP_QUANT ORDER BY OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I1'"))
         Assert.Equal("14", Scalar(root, "SELECT OL_SHIP_QUANT_TOTAL FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1' AND OL_FIX_DATE IS NOT NULL"))
         ' 受信した伝票：集計表の出荷数量を写した明細の金額は 出荷数量 × 単価（集計表は金額を持たない）、伝票の合計は明細の合計
-        Assert.Equal("1:9.000:900:1350,2:3.000:300:600 / 12:1200:1950", Shipped("7101"))
+        Assert.Equal("01:9.000:900:1350,02:3.000:300:600 / 12:1200:1950", Shipped("7101"))
     End Sub
 
     <Fact>
@@ -463,7 +478,7 @@ Public Class ShipTests
         f.Close()
         Dim dir As String = Path.Combine(root, "Pellelio", V7)
         Dim l() As String = File.ReadAllLines(Path.Combine(dir, "ODD.0001"), Encoding.GetEncoding("shift_jis"))
-        Assert.Equal({"T000000001,1", "T000000001,2", "T000000002,1"}, l.Select(Function(s) String.Join(",", s.Split(","c).Take(2))).ToArray)
+        Assert.Equal({"T000000001,01", "T000000001,02", "T000000002,01"}, l.Select(Function(s) String.Join(",", s.Split(","c).Take(2))).ToArray)
         Assert.True(File.Exists(Path.Combine(dir, "TRG.0001")))
     End Sub
 
@@ -484,7 +499,7 @@ Public Class ShipTests
         Pick("P1", "T000000001", 0, 0)
         RunFromPickInspectionMenu("Button15", "FrmV7PickPellelioFileOutput")
         Dim l() As String = File.ReadAllLines(Directory.GetFiles(root, "ODD.*", SearchOption.AllDirectories).Single, Encoding.GetEncoding("shift_jis"))
-        Assert.Equal({"T000000001,1,0001,0101", "T000000001,2,0001,0101"}, l.Select(Function(s) String.Join(",", s.Split(","c).Take(4)).Replace("""", "")).ToArray)
+        Assert.Equal({"T000000001,01,0001,0101", "T000000001,02,0001,0101"}, l.Select(Function(s) String.Join(",", s.Split(","c).Take(4)).Replace("""", "")).ToArray)
     End Sub
 
     <Fact>
@@ -498,7 +513,7 @@ Public Class ShipTests
         Ctl(Of Button)(i, "Button1").PerformClick()
         i.Close()
         ' 明細の出荷金額は 出荷数量 × 出荷単価、出荷単位数は ÷ 出荷入数の切り上げ（2 店の行とも）、集計表の出荷合計は明細の合計（明細ごとに 1 度）
-        Assert.Equal("2x 7.000:700:1050:2.000 / 7:2:700:1050", Scalar(root, "SELECT CONCAT_WS(' / ', CONCAT(COUNT(*), 'x ', GROUP_CONCAT(DISTINCT CONCAT_WS(':', POD_SHIP_QUANT, POD_SHIP_AMOUNT_ORIGNL_PRICE, POD_SHIP_AMOUNT_SELL_PRICE, POD_SHIP_UNIT_QUANT))), CONCAT_WS(':', POL_SHIP_QUANT_TOTAL, POL_SHIP_UNITQUANT_TOTAL, POL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, POL_SHIP_AMOUNT_SELL_PRICE_TOTAL)) FROM PICKING_ORDERSHIP_LIST INNER JOIN PICKING_ORDERSHIP_DETAILS ON POD_INDEX = POL_INDEX WHERE POD_USER_CD = 'SHPTEST' AND POD_LINE_NO = '2'"))
+        Assert.Equal("2x 7.000:700:1050:2.000 / 7:2:700:1050", Scalar(root, "SELECT CONCAT_WS(' / ', CONCAT(COUNT(*), 'x ', GROUP_CONCAT(DISTINCT CONCAT_WS(':', POD_SHIP_QUANT, POD_SHIP_AMOUNT_ORIGNL_PRICE, POD_SHIP_AMOUNT_SELL_PRICE, POD_SHIP_UNIT_QUANT))), CONCAT_WS(':', POL_SHIP_QUANT_TOTAL, POL_SHIP_UNITQUANT_TOTAL, POL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, POL_SHIP_AMOUNT_SELL_PRICE_TOTAL)) FROM PICKING_ORDERSHIP_LIST INNER JOIN PICKING_ORDERSHIP_DETAILS ON POD_INDEX = POL_INDEX WHERE POD_USER_CD = 'SHPTEST' AND POD_LINE_NO = '02'"))
         ' 出力は出荷確定済・未送信の集計表だけ（未確定の P2 は出ない）
         Pick("P2", "T000000002", 4)
         TestRoot.Sql(root, "UPDATE PICKING_ORDERSHIP_LIST SET POL_FIX_DATE = NOW() WHERE POL_USER_CD = 'SHPTEST' AND POL_INDEX = 'P1'")
@@ -508,7 +523,7 @@ Public Class ShipTests
         Ctl(Of TextBox)(o, "txtOutPath").Text = out
         Ctl(Of Button)(o, "Button1").PerformClick()
         o.Close()
-        Assert.StartsWith("T000000001,2,0001,", File.ReadAllLines(out)(2))
+        Assert.StartsWith("T000000001,02,0001,", File.ReadAllLines(out)(2))
         Assert.DoesNotContain(File.ReadAllLines(out), Function(l) l.StartsWith("T000000002"))
     End Sub
 
@@ -810,10 +825,10 @@ Public Class ShipTests
         Ctl(Of Button)(f, "Button1").PerformClick()
         f.Close()
         Assert.Contains("更新件数(荷姿) ： 1 件", said(0))
-        Assert.Equal("1:20261217:10.000:01,2:20261217:6.000:", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OD_LINE_NO, ':', OL_EXTRA_TEXT1, ':', OD_SHIP_QUANT, ':', COALESCE(OD_STOCKOUT_CD, '')) ORDER BY OD_LINE_NO) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX AND OD_USER_CD = OL_USER_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1'"))
+        Assert.Equal("01:20261217:10.000:01,02:20261217:6.000:", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OD_LINE_NO, ':', OL_EXTRA_TEXT1, ':', OD_SHIP_QUANT, ':', COALESCE(OD_STOCKOUT_CD, '')) ORDER BY OD_LINE_NO) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX AND OD_USER_CD = OL_USER_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1'"))
         Assert.Equal("2:ｹｰｽ:2.000", Scalar(root, "SELECT CONCAT(SP_INDEX_CHILD, ':', SP_SHIP_UNIT_PACKAGE, ':', SP_SHIP_PACK_QUANT) FROM SHIP_PACKAGE_STYLE WHERE SP_INDEX = 'I1' AND SP_USER_CD = 'SHPTEST'"))
         ' 受信した 7101 の 1 行目を 10 から 6 に：出荷金額・出荷単位数と伝票の出荷合計は出荷確定ファイル入力と同じく計算する
-        Assert.Equal("1:6.000:600:900,2:4.000:400:800 / 10:1000:1700", Shipped("7101"))
+        Assert.Equal("01:6.000:600:900,02:4.000:400:800 / 10:1000:1700", Shipped("7101"))
         Assert.Equal("6.000,4.000/10", Scalar(root, "SELECT CONCAT(GROUP_CONCAT(OD_SHIP_UNIT_QUANT ORDER BY OD_LINE_NO), '/', MAX(OL_SHIP_UNITQUANT_TOTAL)) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX AND OD_USER_CD = OL_USER_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_TRADE_NUMBER = '7101'"))
         ' 固定長：出荷確定ファイル出力（固定長）が書いた 7101・7102 の行を読む。7101 の 1 行目は 出荷数量 5・欠品数量 5（110・117 バイト目）に直し、
         ' 利用者の固定長定義はラベル自由使用欄も使うので、行の後ろ（126 バイト目から 48）に足す。知らない取引番号の行があれば CSV と同じ文言で退ける
@@ -845,8 +860,8 @@ Public Class ShipTests
         g.Close()
         Assert.Equal("4行目:取引番号の値[7109]は使用できません", said(0).Trim)
         Assert.Contains("更新件数(明細) ： 3 件", said(1))
-        Assert.Equal("1:5.000:500:750,2:4.000:400:800 / 9:900:1550", Shipped("7101"))
-        Assert.Equal("1:3.000:300:390 / 3:300:390", Shipped("7102"))
+        Assert.Equal("01:5.000:500:750,02:4.000:400:800 / 9:900:1550", Shipped("7101"))
+        Assert.Equal("01:3.000:300:390 / 3:300:390", Shipped("7102"))
         Assert.Equal("20261218:5.000,20261218:", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OL_EXTRA_TEXT1, ':', COALESCE(OD_STOCKOUT_QUANT, '')) ORDER BY OD_LINE_NO) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX AND OD_USER_CD = OL_USER_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_TRADE_NUMBER = '7101'"))
     End Sub
 
@@ -998,7 +1013,7 @@ Public Class ShipTests
         Assert.Contains("送信が完了しました", said)
         ' 発注者コード・GLN の無い集計表（電話受注の集計表は GLN を持たない）も、梱包ごとに C とその明細の D を持つ。A の出荷日は梱包ファイルの出荷日
         Dim l()() As String = Sent("PAC", "PackingTrans.dat").Select(Function(s) s.Replace("""", "").Split(","c)).ToArray
-        Assert.Equal("H,A,B,C:PK01,D:T000000001:1,C:PK02,D:T000000001:2", String.Join(",", l.Select(Function(v) If(v(0) = "C", "C:" & v(2), If(v(0) = "D", "D:" & v(1) & ":" & v(2), v(0))))))
+        Assert.Equal("H,A,B,C:PK01,D:T000000001:01,C:PK02,D:T000000001:02", String.Join(",", l.Select(Function(v) If(v(0) = "C", "C:" & v(2), If(v(0) = "D", "D:" & v(1) & ":" & v(2), v(0))))))
         Assert.Equal("20261217", l(1)(20))
         Assert.Equal("1", Scalar(root, "SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'SHPTEST' AND POL_SHIPTRANS_DATE IS NOT NULL"))
     End Sub

@@ -258,7 +258,7 @@ Public Class ReceiveTests
             TestRoot.Ctl(Of Button)(f, "btnColA1").PerformClick()
         End Using
         Assert.Equal({"保存が完了しました"}, ans.Said.Skip(4).ToArray)
-        Assert.Equal("5.000/5.000/7.000/500/750", TestRoot.Scalar(root, "SELECT CONCAT(OD_SHIP_QUANT, '/', OD_SHIP_UNIT_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE, '/', OD_SHIP_AMOUNT_SELL_PRICE) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'RCVTEST' AND OD_LINE_NO = '1'"))
+        Assert.Equal("5.000/5.000/7.000/500/750", TestRoot.Scalar(root, "SELECT CONCAT(OD_SHIP_QUANT, '/', OD_SHIP_UNIT_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE, '/', OD_SHIP_AMOUNT_SELL_PRICE) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'RCVTEST' AND OD_LINE_NO = '01'"))
         Assert.Equal("17/1700/2550", TestRoot.Scalar(root, "SELECT CONCAT(OL_SHIP_QUANT_TOTAL, '/', OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, '/', OL_SHIP_AMOUNT_SELL_PRICE_TOTAL) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'RCVTEST'"))
     End Sub
 
@@ -423,7 +423,7 @@ Public Class ReceiveTests
     <InlineData("chkRPT8", "MEGASPORTS様 納品伝票(枠)", "OL_TRADE_NUMBER PAGE_NO", "9101 1|9101 2|9102 1|9102 2")>
     <InlineData("chkRPT9", "MEGASPORTS様 納品伝票(枠2)", "OL_TRADE_NUMBER PAGE_NO", "9101 1|9101 2|9101 3|9102 1|9102 2|9102 3")>
     <InlineData("chkRPT10", "COOP様 納品伝票", "OL_TRADE_NUMBER COL_DELV_DATE COL_GEN_TAN_INT_1 COL_GEN_TAN_INT_2 COL_GEN_GAK_TOTAL", "9101 20261218 100 120 220|9102 20261218 100  100")>
-    <InlineData("chkRPT11", "G-FOOT様 納品明細書", "OL_TRADE_NUMBER OD_LINE_NO OD_SHIP_QUANT NO_OF_COPY", "9101 1 12.000 1|9101 2 5.000 1|9102 1 6.000 1|9101 1 12.000 2|9101 2 5.000 2|9102 1 6.000 2|9101 1 12.000 3|9101 2 5.000 3|9102 1 6.000 3")>
+    <InlineData("chkRPT11", "G-FOOT様 納品明細書", "OL_TRADE_NUMBER OD_LINE_NO OD_SHIP_QUANT NO_OF_COPY", "9101 01 12.000 1|9101 02 5.000 1|9102 01 6.000 1|9101 01 12.000 2|9101 02 5.000 2|9102 01 6.000 2|9101 01 12.000 3|9101 02 5.000 3|9102 01 6.000 3")>
     Public Sub V7ReceivePrintsTheChainsSlips(ByVal box As String, ByVal caption As String, ByVal cols As String, ByVal values As String)
         StartServer()
         If Not New Drawing.Printing.PrinterSettings().IsValid Then ans.Expected.Add("帳票出力に失敗しました")
