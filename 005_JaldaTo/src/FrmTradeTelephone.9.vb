@@ -483,7 +483,7 @@ Partial Public Class FrmTradeTelephone
     Private Function checkTxtNo(ByVal strCheck As Object) As Boolean
         Try
             If IsDBNull(strCheck) Then Return True
-            If CStr(strCheck) = String.Empty Then Return True
+            If strCheck = String.Empty Then Return True
             If Not IsNumeric(strCheck) Then Return False Else Return True
         Catch ex As Exception
             Throw ex
