@@ -970,14 +970,7 @@ Public Class InvoicePaymentTests
         Assert.Equal("5|5|0|正常", ReceivePayments(V7, "P01,B01,C01,20,OB1,ｱｵﾊﾞ,T1,20261112,3001,+,1000,100,20261101,20261130,04", "P01,B01,C01,10,OB2,ｲｽﾞﾐ,T2,20261110,3001,-,300,30,20261101,20261130,04",
                                                  "P01,B01,C01,10,OB2,ｲｽﾞﾐ,T3,20261112,3001,+,500,50,20261101,20261130,04",
                                                  "P01,B01,C01,,,,,20261130,3003,+,700,0,20261101,20261130,00", "P01,B01,C01,,,,,20261130,3002,-,200,0,20261101,20261130,00"))
-        Dim f As New FrmV7PrintOutPayment(Info(V7))
-        f.Show()
-        Dim rdo As RadioButton = Ctl(Of RadioButton)(f, "rdoRpt4")
-        Assert.True(rdo.Visible, "OBVINO様 支払明細書が選べない")
-        rdo.Checked = True
-        CatchPreview()
-        TestRoot.Press(f, "ctlToolBar", 1)
-        f.Close()
+        PreviewPaymentList("rdoRpt4", "OBVINO様 支払明細書が選べない")
         Assert.Equal({"T2|2026/11/10|20261101|20261130|700|-200|仙台市青葉区1-1|022-333-4444|泉店|-300|2026/11/10|2026/11/10|10|OB2|T2",
                       "T3|2026/11/12|20261101|20261130|700|-200|仙台市青葉区1-1|022-333-4444|泉店|500|2026/11/12|2026/11/12|10|OB2|T3",
                       "T1|2026/11/12|20261101|20261130|700|-200|仙台市青葉区1-1|022-333-4444|青葉店|1000|2026/11/12|2026/11/12|20|OB1|T1"},
@@ -991,16 +984,21 @@ Public Class InvoicePaymentTests
     Public Sub V7TalnezaPaymentListPrintsEachCollatedPaymentInSlipOrder()
         Assert.Equal("4|4|0|正常", ReceivePayments(V7, "P01,B01,C01,20,TZ1,ｱｵﾊﾞ,T1,20261112,3001,+,1000,100,20261101,20261130,04", "P01,B01,C01,10,TZ2,ｲｽﾞﾐ,T2,20261110,3001,-,300,30,20261101,20261130,04",
                                                  "P01,B01,C01,,,,,20261130,3003,+,700,0,20261101,20261130,00", "P01,B01,C01,,,,,20261130,3002,-,200,0,20261101,20261130,00"))
+        PreviewPaymentList("rdoRpt5", "TALNEZA様 支払明細書が選べない")
+        Assert.Equal({"T2|700|-200|-300|2026/11/10|2026/11/10|10|TZ2|T2", "T1|700|-200|1000|2026/11/12|2026/11/12|20|TZ1|T1"},
+                     printed.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", {"PL_TRADE_NUMBER", "PK001_TWL_TRANSFER_AMT", "PK001_TWL_SOUSAI_SUM", "PK001_TWD1_SIIRE_AMT", "PK001_TWD1_DEN_DATE", "PK001_TWD1_DELI_DATE", "PK001_TWD1_BUMON_CD", "PK001_TWD1_TENPO_CD", "PK001_TWD1_DEN_NO"}.Select(Function(c) r(c) & ""))).ToArray)
+    End Sub
+
+    ' 支払リスト出力で帳票 radio を選んでプレビューする（印刷される表は printed）。その帳票が選べなければ why で失敗
+    Private Sub PreviewPaymentList(ByVal radio As String, ByVal why As String)
         Dim f As New FrmV7PrintOutPayment(Info(V7))
         f.Show()
-        Dim rdo As RadioButton = Ctl(Of RadioButton)(f, "rdoRpt5")
-        Assert.True(rdo.Visible, "TALNEZA様 支払明細書が選べない")
+        Dim rdo As RadioButton = Ctl(Of RadioButton)(f, radio)
+        Assert.True(rdo.Visible, why)
         rdo.Checked = True
         CatchPreview()
         TestRoot.Press(f, "ctlToolBar", 1)
         f.Close()
-        Assert.Equal({"T2|700|-200|-300|2026/11/10|2026/11/10|10|TZ2|T2", "T1|700|-200|1000|2026/11/12|2026/11/12|20|TZ1|T1"},
-                     printed.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", {"PL_TRADE_NUMBER", "PK001_TWL_TRANSFER_AMT", "PK001_TWL_SOUSAI_SUM", "PK001_TWD1_SIIRE_AMT", "PK001_TWD1_DEN_DATE", "PK001_TWD1_DELI_DATE", "PK001_TWD1_BUMON_CD", "PK001_TWD1_TENPO_CD", "PK001_TWD1_DEN_NO"}.Select(Function(c) r(c) & ""))).ToArray)
     End Sub
 
 End Class

@@ -999,11 +999,8 @@ Public Class OrdersTests
         Assert.Equal("0/3", Scalar(root, "SELECT CONCAT(SUM(OD_TRADE_NUMBER = '0000000500'), '/', COUNT(*)) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST'"))
     End Sub
 
-    ' 商品コードのコンボは打てる（一覧に無いコードも）：商品マスタに無いコードの明細も、伝票訂正と同じく打ったコードのまま保存される
-    <Fact>
-    Public Sub V7PhoneOrderSavesALineWhoseTypedItemCodeIsNotInTheItemMaster()
-        Masters()
-        TestRoot.Sql(root, "DELETE FROM ITEM_MASTER WHERE IM_CHAIN_CD = '" & V7 & "'")
+    ' 電話受注入力 (V7) を開き、自動採番の新しい伝票に直接納品先 201 と直接納品日 20261218 を打つ
+    Private Function NewV7PhoneSlip() As FrmV7TradeTelephone
         Dim f As New FrmV7TradeTelephone(New clsShareInfo(root, V7, USR))
         f.Show()
         TestRoot.Press(f, "ToolBar1", 0)
@@ -1011,6 +1008,15 @@ Public Class OrdersTests
         store.Text = "201"
         TestRoot.Fire(store, "OnLeave", EventArgs.Empty)
         Edit(Ctl(Of TextBox)(f, "txtListColU"), "20261218")
+        Return f
+    End Function
+
+    ' 商品コードのコンボは打てる（一覧に無いコードも）：商品マスタに無いコードの明細も、伝票訂正と同じく打ったコードのまま保存される
+    <Fact>
+    Public Sub V7PhoneOrderSavesALineWhoseTypedItemCodeIsNotInTheItemMaster()
+        Masters()
+        TestRoot.Sql(root, "DELETE FROM ITEM_MASTER WHERE IM_CHAIN_CD = '" & V7 & "'")
+        Dim f As FrmV7TradeTelephone = NewV7PhoneSlip()
         Ctl(Of Button)(f, "btnInputChange").PerformClick()
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
         Type_(grid, "Cbo_Cell1", "4901234567894")
@@ -1027,13 +1033,7 @@ Public Class OrdersTests
     <Fact>
     Public Sub V7PhoneOrderLineDeleteButtonRemovesTheLineAndTheSlipIsSavedWithoutIt()
         Masters()
-        Dim f As New FrmV7TradeTelephone(New clsShareInfo(root, V7, USR))
-        f.Show()
-        TestRoot.Press(f, "ToolBar1", 0)
-        Dim store As ComboBox = Ctl(Of ComboBox)(f, "cboListColC")
-        store.Text = "201"
-        TestRoot.Fire(store, "OnLeave", EventArgs.Empty)
-        Edit(Ctl(Of TextBox)(f, "txtListColU"), "20261218")
+        Dim f As FrmV7TradeTelephone = NewV7PhoneSlip()
         Ctl(Of Button)(f, "btnInputChange").PerformClick()
         Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
         For row As Integer = 0 To 1
@@ -1057,13 +1057,7 @@ Public Class OrdersTests
     Public Sub V7PhoneOrderUnder14003SavesTheTaxRateTypedInItsBox()
         Masters()
         UserSetting(root, USR, V7, "<CHAIN_MODE>14003</CHAIN_MODE>")
-        Dim f As New FrmV7TradeTelephone(New clsShareInfo(root, V7, USR))
-        f.Show()
-        TestRoot.Press(f, "ToolBar1", 0)
-        Dim store As ComboBox = Ctl(Of ComboBox)(f, "cboListColC")
-        store.Text = "201"
-        TestRoot.Fire(store, "OnLeave", EventArgs.Empty)
-        Edit(Ctl(Of TextBox)(f, "txtListColU"), "20261218")
+        Dim f As FrmV7TradeTelephone = NewV7PhoneSlip()
         Dim tax As TextBox = Ctl(Of TextBox)(f, "txtListColR")
         Edit(tax, "100")
         Ctl(Of Button)(f, "btnInputChange").PerformClick()

@@ -218,12 +218,7 @@ Public Class ShipTests
         TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW(), OL_DIRCT_DELV_CD = '00000001', OL_FINL_DELV_CD = '00000101', OL_FINL_DELV_GLN = '0', OL_SHIP_NOTIFI_REQ_CD = '01' WHERE OL_USER_CD = 'SHPTEST'")
         TestRoot.Sql(root, "UPDATE ORDERSHIP_DETAILS SET OD_GTIN = '0' WHERE OD_USER_CD = 'SHPTEST'")
         TestRoot.Sql(root, "INSERT INTO SHIP_PACKAGE_STYLE (SP_CHAIN_CD, SP_USER_CD, SP_INDEX, SP_INDEX_CHILD, SP_LINE_NO, SP_SHIP_UNIT_PACKAGE, SP_SHIP_PACK_QUANT, SP_DELICIOUS_LIMIT, SP_PRODUCTION_DATE, SP_LOT_NUMBER) VALUES ('" & V7 & "', 'SHPTEST', 'I1', '2', '1', 'ｹｰｽ', 2, '20270110', '2026-12-10', 'L1'), ('" & V7 & "', 'SHPTEST', 'I1', '2', '2', 'ﾊﾞﾗ', 1, '20270111', '2026-12-11', 'L2')")
-        Dim f As New FrmV7ShipTrans(New clsShareInfo(root, V7, USR))
-        f.Show()
-        Ctl(Of CheckBox)(f, "chkRpt1").Checked = False
-        Ctl(Of Button)(f, "btnTrans").PerformClick()
-        f.Close()
-        Assert.Contains("送信が完了しました", said)
+        SendWithoutProofList()
         Dim l()() As String = Sent("SHI", "ShipTrans.dat").Select(Function(s) s.Replace("""", "").Split(","c)).ToArray
         Assert.Equal("H,A,B:T000000001,C:01,C:02,D,D,B:T000000002,C:01", String.Join(",", l.Select(Function(v) If(v(0) = "B" Or v(0) = "C", v(0) & ":" & v(1), v(0)))))
         Assert.Equal({"0:ｹｰｽ:2.000:20270110:20261210:L1", "0:ﾊﾞﾗ:1.000:20270111:20261211:L2"}, l.Where(Function(v) v(0) = "D").Select(Function(v) String.Join(":", v.Skip(1))))
@@ -236,13 +231,18 @@ Public Class ShipTests
         server = TestRoot.ReceiveOrders(root, answer, V7, USR, Enumerable.Range(1, 10).Select(Function(i) "27000001,20261215,0001,センター,20261217,0101,本店,20261218,S01," & i & ",1000" & i.ToString("00") & ",品" & i & ",1,100,100,150").ToArray)
         UserSetting(root, USR, V7, "<CHAIN_MODE>27001</CHAIN_MODE>")
         TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW(), OL_BUYER_CD = '0001' WHERE OL_USER_CD = 'SHPTEST' AND OL_TRADE_NUMBER = '27000001'; UPDATE ORDERSHIP_DETAILS SET OD_MINOR_CATEG = '001', OD_GTIN = '0', OD_COLOR_CD = '01' WHERE OD_USER_CD = 'SHPTEST' AND OD_TRADE_NUMBER = '27000001'")
+        SendWithoutProofList()
+        Assert.Equal(Enumerable.Range(1, 10).Select(Function(i) i.ToString("00")), Sent("SHI", "ShipTrans.dat").Where(Function(l) l.StartsWith("""C""")).Select(Function(l) l.Split(","c)(1).Trim(""""c)))
+    End Sub
+
+    ' 出荷送信で、受注プルーフリストを印刷せずに送る
+    Private Sub SendWithoutProofList()
         Dim f As New FrmV7ShipTrans(New clsShareInfo(root, V7, USR))
         f.Show()
         Ctl(Of CheckBox)(f, "chkRpt1").Checked = False
         Ctl(Of Button)(f, "btnTrans").PerformClick()
         f.Close()
         Assert.Contains("送信が完了しました", said)
-        Assert.Equal(Enumerable.Range(1, 10).Select(Function(i) i.ToString("00")), Sent("SHI", "ShipTrans.dat").Where(Function(l) l.StartsWith("""C""")).Select(Function(l) l.Split(","c)(1).Trim(""""c)))
     End Sub
 
     <Theory>
@@ -396,18 +396,7 @@ Public Class ShipTests
         c.Close()
         Assert.Contains("保存が完了しました", said)
         UserSetting(root, USR, V7, "<USER_SHIPTYPE>2</USER_SHIPTYPE><CHAIN_MODE>" & chainMode & "</CHAIN_MODE>")
-        Dim p As New FrmV7PackingDataInput(New clsShareInfo(root, V7, USR))
-        p.Show()
-        Ctl(Of TextBox)(p, "txtInFile").Text = Csv("20261217,PK01,R5001,1,12,", "20261217,PK02,R5001,2,6,", "20261217,PK02,R5002,1,3,")
-        answer.Button = 1
-        Ctl(Of Button)(p, "Button1").PerformClick()
-        p.Close()
-        answer.Button = 0
-        Dim f As New FrmV7ShipTrans(New clsShareInfo(root, V7, USR))
-        f.Show()
-        Ctl(Of Button)(f, "btnTrans").PerformClick()
-        f.Close()
-        Assert.Contains("送信が完了しました", said)
+        PackAndSend("20261217,PK01,R5001,1,12,", "20261217,PK02,R5001,2,6,", "20261217,PK02,R5002,1,3,")
         Dim kinds() As String = Sent("PAC", "PackingTrans.dat").Select(Function(s) s.Split(","c)(0).Trim(""""c)).ToArray
         Assert.Equal("H,A,B", String.Join(",", kinds.Take(3)))
         Assert.Equal("C3,D3", "C" & kinds.Count(Function(k) k = "C") & ",D" & kinds.Count(Function(k) k = "D"))
@@ -424,9 +413,15 @@ Public Class ShipTests
         ' データ受信で受けた 10 行の伝票（取引明細番号 1〜10）を 1 梱包に詰めて送る：PAC の D（3 項目め 取引明細番号、7 項目め 商品コード）は行の順（1, 10, 2 … でなく）
         server = TestRoot.ReceiveOrders(root, answer, V7, USR, Enumerable.Range(1, 10).Select(Function(i) "27000001,20261215,0001,センター,20261217,0101,本店,20261218,S01," & i & ",1000" & i.ToString("00") & ",品" & i & ",1,100,100,150").ToArray)
         UserSetting(root, USR, V7, "<USER_SHIPTYPE>2</USER_SHIPTYPE>")
+        PackAndSend(Enumerable.Range(1, 10).Select(Function(i) "20261217,PK01,27000001," & i & ",1,").ToArray)
+        Assert.Equal(Enumerable.Range(1, 10).Select(Function(i) "1000" & i.ToString("00")), Sent("PAC", "PackingTrans.dat").Where(Function(l) l.StartsWith("""D""")).Select(Function(l) l.Split(","c)(6).Trim(""""c)))
+    End Sub
+
+    ' 梱包ファイル入力（確認には「はい」）で梱包を付け、出荷送信で送る
+    Private Sub PackAndSend(ByVal ParamArray lines() As String)
         Dim p As New FrmV7PackingDataInput(New clsShareInfo(root, V7, USR))
         p.Show()
-        Ctl(Of TextBox)(p, "txtInFile").Text = Csv(Enumerable.Range(1, 10).Select(Function(i) "20261217,PK01,27000001," & i & ",1,").ToArray)
+        Ctl(Of TextBox)(p, "txtInFile").Text = Csv(lines)
         answer.Button = 1
         Ctl(Of Button)(p, "Button1").PerformClick()
         p.Close()
@@ -436,7 +431,6 @@ Public Class ShipTests
         Ctl(Of Button)(f, "btnTrans").PerformClick()
         f.Close()
         Assert.Contains("送信が完了しました", said)
-        Assert.Equal(Enumerable.Range(1, 10).Select(Function(i) "1000" & i.ToString("00")), Sent("PAC", "PackingTrans.dat").Where(Function(l) l.StartsWith("""D""")).Select(Function(l) l.Split(","c)(6).Trim(""""c)))
     End Sub
 
     ' 送信ファイルにある DB の日付（発注日 12/15・出荷日や直送日 12/17・納品日 12/18）：発注ファイルと同じ yyyyMMdd のはず
