@@ -440,4 +440,23 @@ Public Class ReceiveTests
         Assert.All(t.Rows.Cast(Of DataRow), Sub(r) Assert.Equal(#12/18/2026#, r("OL_FINL_DELV_DATE")))   ' 時刻の無い日付
     End Sub
 
+    ' FENTATOR様 納品伝票と MEGASPORTS様 納品伝票 (控・枠・枠2) は 1 枚に 9 明細：11 行の伝票は 1～9 行目を 1 枚目、10・11 行目を 2 枚目に、今回の他の伝票と並べて印刷する
+    <Theory>
+    <InlineData("chkRPT6", "OL_TRADE_NUMBER SU_1 SU_2 SU_9", "9101 1.000 2.000 9.000|9101 10.000 11.000|9102 3.000")>
+    <InlineData("chkRPT7", "OL_TRADE_NUMBER SU_1 SU_2 SU_9", "9101 1.000 2.000 9.000|9101 10.000 11.000|9102 3.000")>
+    <InlineData("chkRPT8", "OL_TRADE_NUMBER PAGE_NO SU_1 SU_2 SU_9", "9101 1 1.000 2.000 9.000|9101 2 1.000 2.000 9.000|9101 1 10.000 11.000|9101 2 10.000 11.000|9102 1 3.000|9102 2 3.000")>
+    <InlineData("chkRPT9", "OL_TRADE_NUMBER PAGE_NO SU_1 SU_9", "9101 1 1.000 9.000|9101 2 1.000 9.000|9101 3 1.000 9.000|9101 1 10.000|9101 2 10.000|9101 3 10.000|9102 1 3.000|9102 2 3.000|9102 3 3.000")>
+    Public Sub V7ReceivePrintsNineLinesASlipOnTheChainsSlips(ByVal box As String, ByVal cols As String, ByVal values As String)
+        StartServer()
+        If Not New Drawing.Printing.PrinterSettings().IsValid Then ans.Expected.Add("帳票出力に失敗しました")
+        ans.Steps("FrmV7Result") = Sub(f) TestRoot.Press(f, "ToolBar1", 0)
+        Put("ORD/ORD_" & box & ".csv", Enumerable.Range(1, 11).Select(Function(n) Order("9101", n, CStr(n))).Concat({Order("9102", 1, "3")}).ToArray)
+        Using recv As FrmV7Receive = V7Screen()
+            TestRoot.Ctl(Of CheckBox)(recv, box).Checked = True
+            TestRoot.Ctl(Of Button)(recv, "Button1").PerformClick()
+        End Using
+        Dim t As DataTable = ReportViewerStub.ReportDocument.LastPrint
+        Assert.Equal(values, String.Join("|", t.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", cols.Split(" "c).Select(Function(c) r(c).ToString)).Trim)))
+    End Sub
+
 End Class
