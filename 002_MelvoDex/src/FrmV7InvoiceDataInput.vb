@@ -124,14 +124,14 @@ Public Class FrmV7InvoiceDataInput
             MsgBox("更新処理に失敗しました" & vbCrLf & engine.ERR_MSG, MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
-        If DataID = "INVN" Then
+        If DataID = "INVN" AndAlso InputMain.insertParentCount + InputMain.updateParentCount > 0 Then
             Dim table As String = scr.getExtraValue("TABLE"), noClaim As String = scr.getExtraValue("CLAIM_CD") & " IS NULL"
             Dim gx As New IT2CommonLib.clsGeneralXml(IO.Path.Combine(info.DIR_CHAIN_XML, "GN_PayerManage.xml"))
             Dim payers() As DataRow = Nothing, failed As Integer = 0, claimSet As New IT2CommonLib.IT2EXHashTable
             gx.initReadXml()
             gx.getDataRowAry(payers, "PAYER_CD")
             hashCD.Add(scr.getExtraValue("SRC_DATA"), "9")
-            ' この入力の行 (取り込みが更新日時に書いた、最新の日時を持つ行) の GLN・カナを空けてから、行ごとにその支払法人の値を付ける
+            ' 行を格納した入力だけ、その行 (取り込みが更新日時に書いた、最新の日時を持つ行) の GLN・カナを空けてから、行ごとにその支払法人の値を付ける
             Dim lastUp As New DataSet, thisInput As New IT2CommonLib.IT2EXHashTable, blank As New IT2CommonLib.IT2EXHashTable
             If engine.getDataDataSet(lastUp, table, "SELECT MAX(" & scr.getExtraValue("UP_DATE") & ") FROM " & table, hashCD) AndAlso Not IsDBNull(lastUp.Tables(0).Rows(0)(0)) Then
                 scr.setDBWhereHashChainCode(table, thisInput) : scr.setDBWhereHashUserCode(table, thisInput)

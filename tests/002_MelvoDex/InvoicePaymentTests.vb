@@ -392,6 +392,17 @@ Public Class InvoicePaymentTests
         Assert.Equal("T0000001 P02 南支払 4500000000102 ﾐﾅﾐ|T0000002 P01 本部支払 4500000000101 ﾎﾝﾌﾞ", Scalar(root, "SELECT GROUP_CONCAT(CONCAT_WS(' ', IS_TRADE_NUMBER, IS_PAYER_CD, IS_PAYER_NAME, IS_PAYER_GLN, IS_PAYER_KANA) ORDER BY IS_TRADE_NUMBER SEPARATOR '|') FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "'"))
     End Sub
 
+    ' 請求ファイル入力で誤りの行しか無いファイルは行を格納せず、前の入力の行の支払法人 GLN・カナ (その後マスタで変えた) も変えない
+    <Fact>
+    Public Sub V7InvoiceInputThatStoresNoLineLeavesEarlierLines()
+        TwoPayers()
+        Import(New FrmV7InvoiceDataInput(Info(V7)), Src("T0000001", 10000, 1000, 10))
+        Dim master As String = Path.Combine(root, "xml", V7, "GN_PayerManage.xml")
+        File.WriteAllText(master, File.ReadAllText(master).Replace("ﾎﾝﾌﾞ", "ﾎﾝｼｬ").Replace("4500000000101", "4500000000109"))
+        Import(New FrmV7InvoiceDataInput(Info(V7)), Src("T0000002", 5000, 500, 10).Replace("P01,", ","))
+        Assert.Equal("T0000001 P01 4500000000101 ﾎﾝﾌﾞ", Scalar(root, "SELECT GROUP_CONCAT(CONCAT_WS(' ', IS_TRADE_NUMBER, IS_PAYER_CD, IS_PAYER_GLN, IS_PAYER_KANA) SEPARATOR '|') FROM INVOICE_SOURCE WHERE IS_USER_CD = '" & USR & "'"))
+    End Sub
+
     ' データ受信した 2 店の伝票を出荷確定・出荷送信すると、請求・支払業務の請求元データになり、当月請求作成の EDI の一覧に支払法人・得意先・計上日を持って載り、支払法人ごとにまとまる
     <Fact>
     Public Sub V7ReceivedShippedSlipsBecomeClaimsUnderTheirPayer()
