@@ -10,6 +10,7 @@ Namespace IT2InOutCtl
     '        PARENT_DB_ENGINE PARENT_TABLE PARENT_KEY(親の索引列 例 OL_INDEX) PARENT_SEQ_COL(採番する索引列。省略時 PARENT_KEY)
     '        CHILD_DB_ENGINE CHILD_TABLE CHILD_KEY(子の主キー列,区切り) CHILD_SEQ_COL(親索引を持つ列 例 OD_INDEX)
     '        CHILD_SEQ_CHILD_COL(伝票内連番 例 OD_INDEX_CHILD) PARENT_UPDATE_SQL_ID CHILD_UPDATE_SQL_ID(既存行の更新。無ければ登録済みは誤り)
+    '        CHILD_UPDATE_ONLY(1: 既存の子の更新だけ。照合列の合う子の無い行は誤り)
     '        AUTO_NUMBER_USE(0/1)
     '        OUT_DB_ENGINE OUT_SQL_ID OUT_TABLE（出力の抽出: SQL ID と条件の表）
     '        FIX_RECORD_LENGTH FIX_IDENT_START FIX_IDENT_BYTE FIX_CRLF(0/1)

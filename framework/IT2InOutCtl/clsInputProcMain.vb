@@ -91,7 +91,7 @@ Namespace IT2InOutCtl
                     started = True
                 End If
                 eng.engineTransStart()
-                Store(ixml, eng, good)
+                Store(ixml, eng, good, lines)
                 eng.engineTransCommit()
                 level = If(errParentCount > 0, 1, 0)
                 WriteHistory(dataID, file, If(ErrMsg = String.Empty, "正常終了", "一部エラー"), level)
@@ -198,8 +198,9 @@ Namespace IT2InOutCtl
         ''' 子は親の索引を CHILD_SEQ_COL に、伝票内の連番を CHILD_SEQ_CHILD_COL に持つ。照合列の合う既存の子はすべて更新する（集計表の明細は店舗ごとの行に同じ値を持つ）。
         ''' 子表の無い定義（1行1伝票、例 支払）では伝票の行がその明細でもあり、明細の件数にも数える（受信結果の誤り件数 = 行数 − 格納明細件数）。
         ''' その定義ではこのファイルで先に登録した伝票と照合列の同じ行も、既存の伝票と同じく後の行の値で更新して数える。
+        ''' CHILD_UPDATE_ONLY=1 の定義（出荷確定ファイル入力）は既存の明細を更新するだけ：照合列の合う伝票・明細の無い行は誤りの行（allLines での行番号）とし、何も格納しない。
         ''' </summary>
-        Private Sub Store(ByVal ixml As clsInputXml, ByVal eng As IT2DBEngine.clsBaseEngine, ByVal lines As List(Of String()))
+        Private Sub Store(ByVal ixml As clsInputXml, ByVal eng As IT2DBEngine.clsBaseEngine, ByVal lines As List(Of String()), ByVal allLines As List(Of String()))
             Dim items() As DataRow = Nothing
             ixml.getColumnDataRowArray(items, 99)
             Dim relations As New Hashtable
@@ -239,6 +240,12 @@ Namespace IT2InOutCtl
                 For Each k As DictionaryEntry In relations
                     If p.ContainsKey(CStr(k.Key)) AndAlso CStr(k.Value) <> String.Empty Then c(CStr(k.Value)) = p(CStr(k.Key))
                 Next
+                If ixml.Basic("CHILD_UPDATE_ONLY") = "1" AndAlso Not DetailExists(eng, pTable, pSearch, pIndexCol, p, cTable, cSearch, cParentCol, c) Then
+                    errParentCount += 1 : errChildCount += 1
+                    ErrMsg = If(ErrMsg = String.Empty, "", ErrMsg & vbCrLf) & (allLines.IndexOf(csv) + 1) & "行目:既存データに明細が存在しません（" &
+                        String.Join(" ", pSearch.Cast(Of String).Concat(cSearch.Cast(Of String)).Select(Function(k) ixml.getItemNameFromDBColumn(k) & "[" & If(p.ContainsKey(k), p(k), If(c.ContainsKey(k), c(k), "")) & "]").ToArray) & "）"
+                    Continue For
+                End If
                 Dim parentIndex As Object = Nothing
                 If pTable <> String.Empty Then
                     Dim gk As String = If(pSearch.Count = 0, "#" & seq, String.Join(vbTab, pSearch.Cast(Of String).Select(Function(k) If(p.ContainsKey(k), p(k) & "", "")).ToArray))
@@ -374,6 +381,20 @@ Namespace IT2InOutCtl
             If Not eng.getDataDataSet(ds, table, "SELECT * FROM " & table & New IT2DBEngine.clsSQLEdit().makeSQLWhere(where, "")) Then Throw New IT2InOutException(eng.ERR_MSG)
             If ds.Tables.Count = 0 OrElse ds.Tables(0).Rows.Count = 0 Then Return Nothing
             Return ds.Tables(0).Rows(0)
+        End Function
+
+        ''' <summary>照合列の合う伝票があり、その伝票に照合列の合う明細があるか（vals には触れない）</summary>
+        Private Function DetailExists(ByVal eng As IT2DBEngine.clsBaseEngine, ByVal pTable As String, ByVal pSearch As ArrayList, ByVal pIndexCol As String, ByVal p As Dictionary(Of String, Object),
+                                      ByVal cTable As String, ByVal cSearch As ArrayList, ByVal cParentCol As String, ByVal c As Dictionary(Of String, Object)) As Boolean
+            Dim head As DataRow = Find(eng, pTable, pSearch, New Dictionary(Of String, Object)(p))
+            If head Is Nothing Then Return False
+            Dim key As New Dictionary(Of String, Object)(c)
+            Dim keys As New ArrayList(cSearch)
+            If cParentCol <> String.Empty Then
+                key(cParentCol) = head(pIndexCol)
+                If Not keys.Contains(cParentCol) Then keys.Add(cParentCol)
+            End If
+            Return Find(eng, cTable, keys, key) IsNot Nothing
         End Function
 
         Private Function MaxLine(ByVal eng As IT2DBEngine.clsBaseEngine, ByVal table As String, ByVal parentCol As String, ByVal parentIndex As Object, ByVal lineCol As String) As Integer

@@ -153,12 +153,12 @@ Namespace IT2InOutCtl
             Return False
         End Function
 
-        ''' <summary>ZERO_FILL（取込）: 数値の項目値をその桁数まで 0 埋めした文字にする（取引明細番号は手入力の伝票と同じ 2 桁 "01"）。key は項目行か getColumnDataRow のキー</summary>
+        ''' <summary>ZERO_FILL（取込）: 整数の項目値をその桁数まで 0 埋めした文字にする（取引明細番号は手入力の伝票と同じ 2 桁 "01"）。整数でない値（2.5）はそのまま。key は項目行か getColumnDataRow のキー</summary>
         Public Function ZeroFill(ByVal key As Object, ByVal value As Object) As Object
             Dim r As DataRow = TryCast(key, DataRow)
             If r Is Nothing AndAlso Not getColumnDataRow(r, key) Then Return value
             Dim s As String = If(value Is Nothing OrElse IsDBNull(value), String.Empty, CStr(value).Trim)
-            If Col2Int(r, "ZERO_FILL") = 0 OrElse Not IsNumeric(s) Then Return value
+            If Col2Int(r, "ZERO_FILL") = 0 OrElse Not IsNumeric(s) OrElse CDec(s) <> Decimal.Truncate(CDec(s)) Then Return value
             Return CDec(s).ToString("0").PadLeft(Col2Int(r, "ZERO_FILL"), "0"c)
         End Function
 

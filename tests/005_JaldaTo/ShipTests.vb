@@ -117,19 +117,24 @@ Public Class ShipTests
         Assert.Equal({"20261215:20261217:20261218::20261217", "20261215:20261217:20261218::20261217"}, Sent("SHI", "ShipTrans.dat").Where(Function(l) l.StartsWith("""B""")).Select(Function(l) String.Join(":", l.Replace("""", "").Split(","c).Skip(46).Take(5))))
     End Sub
 
-    <Fact>
-    Public Sub ShipmentFileLineWithoutItsOrderIsReportedAndNotStored()
+    ' 出荷確定ファイル入力（V6・V7）：受注に無い取引番号の行と、伝票に無い取引明細番号の行は誤りの行として示し、何も格納しない（ほかの行は格納する）
+    <Theory>
+    <InlineData(V6)>
+    <InlineData(V7)>
+    Public Sub ShipmentFileLineWithoutItsOrderIsReportedAndNotStored(ByVal chain As String)
         answer.Expected.Add("ファイル入力が完了しました")   ' 件数の一覧に「エラー件数」がある
         Order(V6, "J1", "T000000002", 4)
-        Dim f As New frmShipmentDataInput(New clsShareInfo(root, V6, USR))
+        Dim f As Form = If(chain = V6, CType(New frmShipmentDataInput(New clsShareInfo(root, V6, USR)), Form), New FrmV7ShipmentDataInput(New clsShareInfo(root, V7, USR)))
         f.Show()
-        Ctl(Of TextBox)(f, "txtInFile").Text = Csv("T000000002,1,3,,", "T000000009,1,5,,")
+        Ctl(Of TextBox)(f, "txtInFile").Text = Csv("T000000002,1,3,,", "T000000009,1,5,,", "T000000002,2,5,,")
         Ctl(Of Button)(f, "Button1").PerformClick()
         f.Close()
         Assert.Contains("2行目:取引番号の値[T000000009]は使用できません", said(0))
-        Assert.Equal("3.000", Scalar(root, "SELECT OD_SHIP_QUANT FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'J1'"))
-        Assert.Equal("", Scalar(root, "SELECT COALESCE(OD_SHIP_QUANT, '') FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I2'"))
-        Assert.Equal("1", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_CHAIN_CD = '4540000000001'"))
+        Assert.Contains("3行目:既存データに明細が存在しません", said(0))
+        Assert.Contains("エラー件数 　　 ： 2 件", said(0))
+        Assert.Equal("01:3.000 / 3", Scalar(root, "SELECT CONCAT(GROUP_CONCAT(CONCAT(OD_LINE_NO, ':', OD_SHIP_QUANT)), ' / ', MAX(OL_SHIP_QUANT_TOTAL)) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX AND OD_USER_CD = OL_USER_CD WHERE OL_USER_CD = 'SHPTEST' AND OL_CHAIN_CD = '" & chain & "' AND OL_TRADE_NUMBER = 'T000000002'"))
+        Assert.Equal("", Scalar(root, "SELECT COALESCE(OD_SHIP_QUANT, '') FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_TRADE_NUMBER = 'T000000002' AND OD_CHAIN_CD <> '" & chain & "'"))
+        Assert.Equal(If(chain = V6, "1", "2"), Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_CHAIN_CD = '" & chain & "'"))
     End Sub
 
     <Fact>

@@ -31,7 +31,7 @@ Public Class ReceiveTests
         File.WriteAllLines(f, lines, Encoding.GetEncoding("shift_jis"))
     End Sub
 
-    Private Function Order(ByVal no As String, ByVal line As Integer, Optional ByVal quant As String = "12") As String
+    Private Function Order(ByVal no As String, ByVal line As String, Optional ByVal quant As String = "12") As String
         Return no & ",20261215,0001,センター,20261217,0101,本店,20261218,S01," & line & ",4901234567894,りんご," & quant & ",100,1200,150"
     End Function
 
@@ -196,6 +196,15 @@ Public Class ReceiveTests
         Assert.Equal(RECEIVE_RTN.ERROR_DATA_INTEGRITY, CType(recv.ReceiveProc(False), RECEIVE_RTN))
         Assert.Equal(1, recv.commInfo.RESULT(0).INPUT_C_COUNT)
         Assert.Equal(1L, Count("SELECT COUNT(*) FROM ORDERSHIP_DETAILS WHERE OD_TRADE_NUMBER = '3001' AND OD_USER_CD = 'RCVTEST'"))
+    End Sub
+
+    <Fact>
+    Public Sub LineNumberThatIsNotWholeIsStoredAsGiven()
+        '取引明細番号は整数だけを 2 桁に 0 埋めする：2.5 はそのまま格納し、行 3 と重ならない
+        StartServer()
+        Put("ORD/ORD_H.csv", Order("3101", "1"), Order("3101", "2.5"), Order("3101", "3"))
+        Assert.Equal(RECEIVE_RTN.OK, CType(New clsProcRecv(New clsShareInfo(root, V7, USR)).ReceiveProc(False), RECEIVE_RTN))
+        Assert.Equal("01,03,2.5", TestRoot.Scalar(root, "SELECT GROUP_CONCAT(OD_LINE_NO ORDER BY OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_TRADE_NUMBER = '3101' AND OD_USER_CD = 'RCVTEST'"))
     End Sub
 
     <Fact>
