@@ -769,7 +769,8 @@ Public Class ShipTests
     <Fact>
     Public Sub PickInspectionFileInputPacksThePickListAndMergesIt()
         TestRoot.Sql(root, "DELETE FROM PICKING_ORDERSHIP_DETAILS WHERE POD_INDEX = 'P1' AND COALESCE(POD_USER_CD, '') <> 'SHPTEST'")
-        Pick("P1", "T000000001", 0, 0)
+        ' 明細 1 は 2 店（0101・0102）に分け、どちらの行も明細の数量 12 を持つ
+        Pick("P1", "T000000001", 12, 0) : SecondStore(1)
         Dim dir As String = Path.Combine(root, "Pellelio", V7)
         Directory.CreateDirectory(dir)
         File.Copy(Csv("20261217,PK01,T000000001,1,12,", "20261217,PK02,T000000001,2,12,"), Path.Combine(dir, "PSD.0001"))
@@ -777,6 +778,8 @@ Public Class ShipTests
         RunFromPickInspectionMenu("Button16", "FrmV7PickPellelioDataInput")
         Assert.Contains("送信画面を表示しますか？", said(0))
         Assert.Equal("P1:PK01,P1:PK02", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(PR_OL_INDEX, ':', PI_PACKAGE_NUMBER) ORDER BY PR_OD_INDEX_CHILD) FROM PACKING_DETAIL_RELATION INNER JOIN PACKING_INFO ON PI_PACKING_MGR_NO = PR_PI_PACKING_MGR_NO WHERE PR_USER_CD = 'SHPTEST'"))
+        ' 店別の行はどれもファイルの数量（明細ごとに 1 度）、受注の明細はそれを写す
+        Assert.Equal("0101:12.000,0102:12.000,0101:12.000", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(POD_FINL_DELV_CD, ':', POD_SHIP_QUANT) ORDER BY POD_LINE_NO, POD_FINL_DELV_CD) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'SHPTEST'"))
         Assert.Equal("12.000,12.000", Scalar(root, "SELECT GROUP_CONCAT(OD_SHIP_QUANT ORDER BY OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'I1'"))
     End Sub
 
