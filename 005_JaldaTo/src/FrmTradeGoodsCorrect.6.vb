@@ -49,7 +49,7 @@ Partial Public Class FrmTradeGoodsCorrect
             Err = False
 
             intTradeNoSearch = 0
-            intTradeNoCount = 1
+            intTradeNoCount = 0
             htWKNewTradeNo = New System.Collections.Hashtable
 
             If IsNothing(Info.DBECTL) Then
@@ -226,7 +226,7 @@ Partial Public Class FrmTradeGoodsCorrect
                                         AmountPriceMath("SELL", ListDrAry(cnt3)("OD_EXTRA_NUM1") - ListDrAry(cnt3)(Me.scr.getGroupBindDBColumnName("txtY")), ListDrAry(cnt3)(Me.scr.getGroupBindDBColumnName("txtS"))), True)
 
                         ListDrAry(cnt3)(Me.scr.getExtraValue("D_SHIP_ITEM_TAX")) = getTaxCal(ListDrAry(cnt3)(Me.scr.getGroupBindDBColumnName("txt1")), 0, cnt3)
-                        dpColval.Add(Me.scr.getExtraValue("D_SHIP_ITEM_TAX"), getTaxCal(ListDrAry(cnt3)(Me.scr.getGroupBindDBColumnName("txt1")), 0, cnt3), True)
+                        dpColval.Add(Me.scr.getExtraValue("D_SHIP_ITEM_TAX"), getTaxCal(AmountPriceMath("ORIGNL", ListDrAry(cnt3)("OD_EXTRA_NUM1") - ListDrAry(cnt3)(Me.scr.getGroupBindDBColumnName("txtY")), ListDrAry(cnt3)(Me.scr.getGroupBindDBColumnName("txtR"))), 0, cnt3), True)
 
                         'SQLの構築
                         eg.makeDataRowInsert(DataRow, "ORDERSHIP_DETAILS_INSERT")
@@ -300,7 +300,7 @@ Partial Public Class FrmTradeGoodsCorrect
                                         AmountPriceMath("SELL", ListDrAry(cnt3)("OD_EXTRA_NUM1") - ListDrAry(cnt3)(Me.scr.getGroupBindDBColumnName("txtY")), ListDrAry(cnt3)(Me.scr.getGroupBindDBColumnName("txtS"))), True)
 
                         '消費税は新規の明細税額を単に足して差異が生じる場合がある。そのため伝票ヘッダー側の税額は「税抜き額」から再計算する必要がある。
-                        dpColval.Add("OL_SHIP_TAX_TOTAL", getTaxCal(ListDrAry(cnt3)(Me.scr.getGroupBindDBColumnName("txt1")), 0, cnt3), True)
+                        dpColval.Add("OL_SHIP_TAX_TOTAL", getTaxCal(AmountPriceMath("ORIGNL", ListDrAry(cnt3)("OD_EXTRA_NUM1") - ListDrAry(cnt3)(Me.scr.getGroupBindDBColumnName("txtY")), ListDrAry(cnt3)(Me.scr.getGroupBindDBColumnName("txtR"))), 0, cnt3), True)
 
                         'SQLの構築
                         eg.makeDataRowInsert(DataRow, "ORDERSHIP_LIST_INSERT")
@@ -463,6 +463,11 @@ Partial Public Class FrmTradeGoodsCorrect
 
             Else
                 eg.engineTransCommit()
+                '採番更新
+                If htWKNewTradeNo.Count > 0 AndAlso updateAutoTradeNo() = False Then
+                    MsgBox("採番更新エラー", MsgBoxStyle.Critical, Me.scr.getMyTitle())
+                    Exit Sub
+                End If
                 ' Cleared only after a successful commit.
                 Me.blnDataChange = False
                 MsgBox("保存が完了しました", vbInformation, Me.Text)

@@ -455,6 +455,8 @@ Partial Public Class FrmTradeTelephone
         LocalDs.Tables(0).Rows(i)(scr.getExtraValue("D_FINL_DELV_DATE")) = txtListColV.Text
 
         LocalDs.Tables(0).Rows(i)(scr.getExtraValue("D_ADD_DATE")) = strAddDate
+        '元の出荷数を移送数に保持（CHAIN_MODE 15001 の伝票訂正が数量の減りをこれと比べる）
+        LocalDs.Tables(0).Rows(i)(scr.getExtraValue("EXTRA_NUM1")) = LocalDs.Tables(0).Rows(i)(scr.getGroupBindDBColumnName("txtDetailL"))
 
         If String.Equals(cboListColC.Text.Trim(), String.Empty) Then
             LocalDs.Tables(0).Rows(i)(scr.getExtraValue("D_SELLER_BRANCH")) = DBNull.Value

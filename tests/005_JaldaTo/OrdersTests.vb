@@ -1328,6 +1328,8 @@ Public Class OrdersTests
         Assert.Equal("11/1600/2400/16/2200/3300/01,02", Scalar(root, "SELECT CONCAT_WS('/', OL_SHIP_QUANT_TOTAL, OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, OL_SHIP_AMOUNT_SELL_PRICE_TOTAL, OL_ORDER_QUANT_TOTAL, OL_ORDER_AMOUNT_ORIGNL_PRICE_TOTAL, OL_ORDER_AMOUNT_SELL_PRICE_TOTAL, GROUP_CONCAT(OD_LINE_NO ORDER BY OD_LINE_NO))" & SLIP & " GROUP BY OL_INDEX"))
         ' 出荷単位数は 出荷数量÷入数（3 と 5、計 8）、欠品単位数は 発注単位数（5 と 6）からその差
         Assert.Equal("3.000:2.000,5.000:1.000/8", Scalar(root, "SELECT CONCAT(GROUP_CONCAT(OD_SHIP_UNIT_QUANT, ':', OD_STOCKOUT_UNIT_QUANT ORDER BY OD_LINE_NO), '/', MAX(OL_SHIP_UNITQUANT_TOTAL))" & SLIP))
+        ' 移送数 (OD_EXTRA_NUM1) は保存した出荷数量 (CHAIN_MODE 15001 の伝票訂正が減りを比べる)
+        Assert.Equal("6,5", Scalar(root, "SELECT GROUP_CONCAT(OD_EXTRA_NUM1 ORDER BY OD_LINE_NO)" & SLIP))
         Assert.Equal("701", Scalar(root, "SELECT AT_NXT_TRADENUM FROM AUTO_TRADENUMBER WHERE AT_CHAIN_CD = '" & V6 & "' AND AT_USER_CD = 'ORDTEST'"))
         ' 開き直した画面で最初に変更: 計はその伝票の計
         Dim f2 As New FrmTradeTelephone(New clsShareInfo(root, V6, USR))
@@ -1499,6 +1501,52 @@ Public Class OrdersTests
         Assert.Equal({"保存が完了しました", "保存が完了しました"}, said.ToArray)
         Assert.Equal("5.000/3.000/500", Scalar(root, "SELECT CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = 'OV1'"))
         Assert.Equal("10", Scalar(root, "SELECT OL_SHIP_QUANT_TOTAL FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OV4'"))
+    End Sub
+
+    ' CHAIN_MODE 15001 の伝票（移送数 OD_EXTRA_NUM1 は作られたときの出荷数量）と次回採番番号 900 の自動採番マスタ
+    Private Sub Split15001(ByVal idx As String, ByVal no As String, ByVal ParamArray quants() As Integer)
+        UserSetting(root, USR, V6, "<CHAIN_MODE>15001</CHAIN_MODE>")
+        Order(V6, idx, no, quants)
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_DETAILS SET OD_EXTRA_NUM1 = OD_SHIP_QUANT WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = '" & idx & "'")
+        TestRoot.Sql(root, "INSERT INTO AUTO_TRADENUMBER (AT_CHAIN_CD, AT_USER_CD, AT_NXT_TRADENUM, AT_MIN_NUM, AT_MAX_NUM, AT_FORMAT, AT_CHECK_DISIT) VALUES ('" & V6 & "', 'ORDTEST', 900, 1, 999999999, '000000000', '0')")
+    End Sub
+
+    ' 分かれた伝票 000000900 の 出荷数量計/原価金額計/税額計/行番号:出荷数量:移送数:税額、元の伝票の行の 出荷数量:移送数、自動採番マスタの次回採番番号
+    Private Function Split15001Result(ByVal idx As String) As String
+        Return Scalar(root, "SELECT CONCAT_WS('/', MAX(OL_SHIP_QUANT_TOTAL), MAX(OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL), MAX(OL_SHIP_TAX_TOTAL), GROUP_CONCAT(OD_LINE_NO, ':', OD_SHIP_QUANT, ':', OD_EXTRA_NUM1, ':', OD_SHIP_ITEM_TAX)) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '000000900'") & " " & _
+            Scalar(root, "SELECT GROUP_CONCAT(OD_SHIP_QUANT, ':', OD_EXTRA_NUM1 ORDER BY OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = '" & idx & "'") & " " & _
+            Scalar(root, "SELECT AT_NXT_TRADENUM FROM AUTO_TRADENUMBER WHERE AT_CHAIN_CD = '" & V6 & "' AND AT_USER_CD = 'ORDTEST'")
+    End Function
+
+    ' CHAIN_MODE 15001 の伝票訂正：出荷数量を 10 から 7 に減らして「はい」なら、残りの 3 が次回採番番号の伝票分かれ伝票になり、元の伝票は 7、番号は進む。開き直して数量を戻しても分けない
+    <Fact>
+    Public Sub V6TradeCorrectionUnder15001MakesTheRemainderANewSlipUnderTheNextAutoNumber()
+        Split15001("OS1", "0000000801", 10, 4)
+        For Each typed As String() In {New String() {"7"}, New String() {"8", "7"}}
+            Dim f As New FrmTradeCorrect(New clsShareInfo(root, V6, USR), "0000000801")
+            f.Show()
+            For Each t As String In typed
+                Ctl(Of TextBox)(f, "txtDetailL1").Text = t
+            Next
+            TestRoot.Press(f, "toolbtnRec", 0)
+            f.Close()
+        Next
+        Assert.Equal({"数量が変更されています。", "新しい伝票番号を「000000900」で作成します。", "保存が完了しました", "保存が完了しました"}, said.Select(Function(m) m.Split({vbCrLf}, StringSplitOptions.None)(0)).ToArray)
+        Assert.Equal("3/300/30/01:3.000:3:30 7.000:7,4.000:4 901", Split15001Result("OS1"))
+    End Sub
+
+    ' CHAIN_MODE 15001 の商品別数量訂正：行の出荷数量を 10 から 7 に減らして「はい」なら、残りの 3 が次回採番番号の伝票分かれ伝票になり、元の行は 7、番号は進む
+    <Fact>
+    Public Sub V6GoodsCorrectionUnder15001MakesTheLoweredLinesRemainderANewSlipUnderTheNextAutoNumber()
+        Split15001("OS2", "0000000811", 10)
+        Dim f As New FrmTradeGoodsCorrect(New clsShareInfo(root, V6, USR))
+        f.Show()
+        Ctl(Of ComboBox)(f, "cboKeyNo").SelectedItem = "4901000000001"
+        Ctl(Of TextBox)(f, "txtY1").Text = "7"
+        TestRoot.Press(f, "toolbtnRec", 0)
+        f.Close()
+        Assert.Equal({"数量が変更されています。", "新しい伝票番号を「000000900」で作成します。", "保存が完了しました"}, said.Select(Function(m) m.Split({vbCrLf}, StringSplitOptions.None)(0)).ToArray)
+        Assert.Equal("3/300/30/01:3.000:3:30 7.000:7 901", Split15001Result("OS2"))
     End Sub
 
     <Fact>

@@ -232,7 +232,8 @@ Public Class ReceiveTests
             TestRoot.Ctl(Of Button)(f, "Button1").PerformClick()
         End Using
         Assert.Equal("True/False", shown)
-        Assert.Equal(2L, Count("SELECT COUNT(*) FROM ORDERSHIP_DETAILS WHERE OD_CHAIN_CD = '" & V6 & "' AND OD_USER_CD = 'RCVTEST'"))
+        '受信した行の移送数 (OD_EXTRA_NUM1) は出荷数量 (CHAIN_MODE 15001 の伝票訂正が減りを比べる)
+        Assert.Equal(2L, Count("SELECT COUNT(*) FROM ORDERSHIP_DETAILS WHERE OD_CHAIN_CD = '" & V6 & "' AND OD_USER_CD = 'RCVTEST' AND OD_EXTRA_NUM1 = OD_SHIP_QUANT"))
         '受注・出荷業務の「電話受注入力」は電話で受けた伝票を直す画面で、受信した伝票の変更・削除は断り、伝票はそのまま
         Using f As Form = New ITXP.ClsITX000(LauncherTests.Launcher(root)).CreateFromButton("MENU_ORDERSHIP", "Button3", New clsShareInfo(root, V6, USR))
             f.Show()
