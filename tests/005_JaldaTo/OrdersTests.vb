@@ -1511,9 +1511,9 @@ Public Class OrdersTests
         TestRoot.Sql(root, "INSERT INTO AUTO_TRADENUMBER (AT_CHAIN_CD, AT_USER_CD, AT_NXT_TRADENUM, AT_MIN_NUM, AT_MAX_NUM, AT_FORMAT, AT_CHECK_DISIT) VALUES ('" & V6 & "', 'ORDTEST', 900, 1, 999999999, '000000000', '0')")
     End Sub
 
-    ' 分かれた伝票 000000900 の 出荷数量計/原価金額計/税額計/行番号:出荷数量:移送数:税額、元の伝票の行の 出荷数量:移送数、自動採番マスタの次回採番番号
+    ' 分かれた伝票 000000900 の 出荷数量計/原価金額計/税額計/取引先/行番号:出荷数量:移送数:税額、元の伝票の行の 出荷数量:移送数、自動採番マスタの次回採番番号
     Private Function Split15001Result(ByVal idx As String) As String
-        Return Scalar(root, "SELECT CONCAT_WS('/', MAX(OL_SHIP_QUANT_TOTAL), MAX(OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL), MAX(OL_SHIP_TAX_TOTAL), GROUP_CONCAT(OD_LINE_NO, ':', OD_SHIP_QUANT, ':', OD_EXTRA_NUM1, ':', OD_SHIP_ITEM_TAX)) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '000000900'") & " " & _
+        Return Scalar(root, "SELECT CONCAT_WS('/', MAX(OL_SHIP_QUANT_TOTAL), MAX(OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL), MAX(OL_SHIP_TAX_TOTAL), MAX(OL_SELLER_CD), GROUP_CONCAT(OD_LINE_NO, ':', OD_SHIP_QUANT, ':', OD_EXTRA_NUM1, ':', OD_SHIP_ITEM_TAX)) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'ORDTEST' AND OL_TRADE_NUMBER = '000000900'") & " " & _
             Scalar(root, "SELECT GROUP_CONCAT(OD_SHIP_QUANT, ':', OD_EXTRA_NUM1 ORDER BY OD_LINE_NO) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = '" & idx & "'") & " " & _
             Scalar(root, "SELECT AT_NXT_TRADENUM FROM AUTO_TRADENUMBER WHERE AT_CHAIN_CD = '" & V6 & "' AND AT_USER_CD = 'ORDTEST'")
     End Function
@@ -1522,6 +1522,7 @@ Public Class OrdersTests
     <Fact>
     Public Sub V6TradeCorrectionUnder15001MakesTheRemainderANewSlipUnderTheNextAutoNumber()
         Split15001("OS1", "0000000801", 10, 4)
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_ORDER_DATE = NULL WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OS1'") '電話受注は発注日なしで保存される（入力必須は直接納品日と最終納品日）
         For Each typed As String() In {New String() {"7"}, New String() {"8", "7"}}
             Dim f As New FrmTradeCorrect(New clsShareInfo(root, V6, USR), "0000000801")
             f.Show()
@@ -1532,7 +1533,7 @@ Public Class OrdersTests
             f.Close()
         Next
         Assert.Equal({"数量が変更されています。", "新しい伝票番号を「000000900」で作成します。", "保存が完了しました", "保存が完了しました"}, said.Select(Function(m) m.Split({vbCrLf}, StringSplitOptions.None)(0)).ToArray)
-        Assert.Equal("3/300/30/01:3.000:3:30 7.000:7,4.000:4 901", Split15001Result("OS1"))
+        Assert.Equal("3/300/30/S01/01:3.000:3:30 7.000:7,4.000:4 901", Split15001Result("OS1"))
     End Sub
 
     ' CHAIN_MODE 15001 の商品別数量訂正：行の出荷数量を 10 から 7 に減らして「はい」なら、残りの 3 が次回採番番号の伝票分かれ伝票になり、元の行は 7、番号は進む
@@ -1546,7 +1547,7 @@ Public Class OrdersTests
         TestRoot.Press(f, "toolbtnRec", 0)
         f.Close()
         Assert.Equal({"数量が変更されています。", "新しい伝票番号を「000000900」で作成します。", "保存が完了しました"}, said.Select(Function(m) m.Split({vbCrLf}, StringSplitOptions.None)(0)).ToArray)
-        Assert.Equal("3/300/30/01:3.000:3:30 7.000:7 901", Split15001Result("OS2"))
+        Assert.Equal("3/300/30/S01/01:3.000:3:30 7.000:7 901", Split15001Result("OS2"))
     End Sub
 
     <Fact>
