@@ -986,16 +986,19 @@ Public Class ShipTests
         Assert.Equal("R6002", Scalar(root, "SELECT GROUP_CONCAT(OL_TRADE_NUMBER) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
     End Sub
 
-    <Fact>
-    Public Sub PickPackingSendUnder16001SendsThePackagesOfThePickList()
-        ' 16001・出荷方式 2・CHAIN_SEND_TYPE_PACKING 2：検品システム連携入力で集計表に梱包を入れ、続けて開く集計表出荷梱包送信で送る
+    <Theory>
+    <InlineData("20261217,PK01,T000000001,1,12,|20261217,PK02,T000000001,2,12,", "C:PK01,D:T000000001:01,C:PK02,D:T000000001:02")>
+    <InlineData("20261217,PK02,T000000001,2,12,", "C:PK02,D:T000000001:02")>
+    Public Sub PickPackingSendUnder16001SendsThePackagesOfThePickList(ByVal packing As String, ByVal packages As String)
+        ' 16001・出荷方式 2・CHAIN_SEND_TYPE_PACKING 2：検品システム連携入力で集計表に梱包を入れ、続けて開く集計表出荷梱包送信で送る。
+        ' 梱包の無い明細（検品ファイルに無い明細 1）は、伝票の梱包送信と同じく送らない
         StartServer()
         TestRoot.Sql(root, "DELETE FROM PICKING_ORDERSHIP_DETAILS WHERE POD_INDEX = 'P1' AND COALESCE(POD_USER_CD, '') <> 'SHPTEST'")
         Pick("P1", "T000000001", 0, 0)
         UserSetting(root, USR, V7, "<USER_SHIPTYPE>2</USER_SHIPTYPE><CHAIN_SEND_TYPE_PACKING>2</CHAIN_SEND_TYPE_PACKING><CHAIN_MODE>16001</CHAIN_MODE>")
         Dim dir As String = Path.Combine(root, "Pellelio", V7)
         Directory.CreateDirectory(dir)
-        File.Copy(Csv("20261217,PK01,T000000001,1,12,", "20261217,PK02,T000000001,2,12,"), Path.Combine(dir, "PSD.0001"))
+        File.Copy(Csv(packing.Split("|"c)), Path.Combine(dir, "PSD.0001"))
         Dim title As String = Nothing
         answer.Steps("FrmV7ShipTrans") = Sub(t)
                                              title = t.Text
@@ -1007,7 +1010,7 @@ Public Class ShipTests
         Assert.Contains("送信が完了しました", said)
         ' 発注者コード・GLN の無い集計表（電話受注の集計表は GLN を持たない）も、梱包ごとに C とその明細の D を持つ。A の出荷日は梱包ファイルの出荷日
         Dim l()() As String = Sent("PAC", "PackingTrans.dat").Select(Function(s) s.Replace("""", "").Split(","c)).ToArray
-        Assert.Equal("H,A,B,C:PK01,D:T000000001:01,C:PK02,D:T000000001:02", String.Join(",", l.Select(Function(v) If(v(0) = "C", "C:" & v(2), If(v(0) = "D", "D:" & v(1) & ":" & v(2), v(0))))))
+        Assert.Equal("H,A,B," & packages, String.Join(",", l.Select(Function(v) If(v(0) = "C", "C:" & v(2), If(v(0) = "D", "D:" & v(1) & ":" & v(2), v(0))))))
         Assert.Equal("20261217", l(1)(20))
         Assert.Equal("1", Scalar(root, "SELECT COUNT(*) FROM PICKING_ORDERSHIP_LIST WHERE POL_USER_CD = 'SHPTEST' AND POL_SHIPTRANS_DATE IS NOT NULL"))
     End Sub
