@@ -164,6 +164,8 @@ Partial Public Class FrmTradeGoodsCorrect
                                 Exit Sub
 
                         End Select
+                        ' 答えた行は画面で直した行と同じく保存し、移送数をその出荷数量にする（出荷確定ファイル入力で減った行も次の保存では分けない）
+                        ListDrAry(i).Item(scr.getExtraValue("UP_DATE")) = Format(strNow, "yyyy/MM/dd HH:mm:ss")
 
                     End If
                 Next

@@ -1550,6 +1550,33 @@ Public Class OrdersTests
         Assert.Equal("3/300/30/S01/01:3.000:3:30 7.000:7 901", Split15001Result("OS2"))
     End Sub
 
+    ' CHAIN_MODE 15001：出荷確定ファイル入力で 10 から 9 に減った電話受注の行は、その商品の商品別数量訂正の保存で1度だけ残り 1 の伝票分かれ伝票になり、次の保存では分けない
+    <Fact>
+    Public Sub V6GoodsCorrectionUnder15001SplitsALineLoweredByTheShipmentFileOnce()
+        Split15001("OS3", "0000000821", 10)
+        Order(V6, "OS4", "0000000822", 5)
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_DETAILS SET OD_LINE_NO = '01', OD_INDEX_CHILD = NULL, OD_EXTRA_NUM1 = OD_SHIP_QUANT WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX IN ('OS3', 'OS4')") '電話受注の行
+        answer.Expected.Add("ファイル入力が完了しました")
+        Dim csv As String = Path.Combine(root, "wk", "in.csv")
+        File.WriteAllText(csv, "0000000821,1,9,," & vbCrLf, Encoding.GetEncoding("shift_jis"))
+        Dim i As New frmShipmentDataInput(New clsShareInfo(root, V6, USR))
+        i.Show()
+        Ctl(Of TextBox)(i, "txtInFile").Text = csv
+        Ctl(Of Button)(i, "Button1").PerformClick()
+        i.Close()
+        said.Clear()
+        For Each q As String In {"6", "7"}
+            Dim f As New FrmTradeGoodsCorrect(New clsShareInfo(root, V6, USR))
+            f.Show()
+            Ctl(Of ComboBox)(f, "cboKeyNo").SelectedItem = "4901000000001"
+            Ctl(Of TextBox)(f, "txtY2").Text = q
+            TestRoot.Press(f, "toolbtnRec", 0)
+            f.Close()
+        Next
+        Assert.Equal({"数量が変更されています。", "新しい伝票番号を「000000900」で作成します。", "保存が完了しました", "保存が完了しました"}, said.Select(Function(m) m.Split({vbCrLf}, StringSplitOptions.None)(0)).ToArray)
+        Assert.Equal("1/100/10/S01/01:1.000:1:10 9.000:9 901", Split15001Result("OS3"))
+    End Sub
+
     <Fact>
     Public Sub V6GoodsCorrectionZeroesTheItemWithAShortageClassAndSaves()
         Order(V6, "OV2", "0000000621", 8, 3) : Order(V6, "OV3", "0000000622", 6)

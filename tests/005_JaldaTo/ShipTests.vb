@@ -137,6 +137,21 @@ Public Class ShipTests
         Assert.Equal(If(chain = V6, "1", "2"), Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_CHAIN_CD = '" & chain & "'"))
     End Sub
 
+    ' 出荷確定ファイル入力（V6）：電話受注入力の伝票（明細に OD_INDEX_CHILD が無い）の1行を直しても、ほかの行は自分の出荷金額・単位数のまま、伝票の合計は明細の合計
+    <Fact>
+    Public Sub V6ShipmentFileInputOfATypedSlipsLineLeavesItsOtherLines()
+        answer.Expected.Add("ファイル入力が完了しました")
+        Order(V6, "J5", "0000000500", 6, 3, 5)
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_DETAILS SET OD_INDEX_CHILD = NULL, OD_SHIP_QUANT = OD_ORDER_QUANT, OD_SHIP_ORIGNL_PRICE = 100 * OD_LINE_NO, OD_SHIP_SELL_PRICE = 150, OD_ORDER_UNIT = 1 WHERE OD_USER_CD = 'SHPTEST' AND OD_INDEX = 'J5'")
+        Dim f As New frmShipmentDataInput(New clsShareInfo(root, V6, USR))
+        f.Show()
+        Ctl(Of TextBox)(f, "txtInFile").Text = Csv("0000000500,2,4,,")
+        Ctl(Of Button)(f, "Button1").PerformClick()
+        f.Close()
+        Assert.Equal("01:6.000:600:900,02:4.000:800:600,03:5.000:1500:750 / 15:2900:2250", Shipped("0000000500"))
+        Assert.Equal("6.000,4.000,5.000/15", Scalar(root, "SELECT CONCAT(GROUP_CONCAT(OD_SHIP_UNIT_QUANT ORDER BY OD_LINE_NO), '/', MAX(OL_SHIP_UNITQUANT_TOTAL)) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_INDEX = OL_INDEX WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'J5'"))
+    End Sub
+
     <Fact>
     Public Sub ShipmentFileOutputWritesTheShipLines()
         TestRoot.Sql(root, "UPDATE ORDERSHIP_DETAILS SET OD_SHIP_QUANT = OD_ORDER_QUANT WHERE OD_USER_CD = 'SHPTEST'")
