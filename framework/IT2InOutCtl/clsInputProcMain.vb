@@ -316,6 +316,8 @@ Namespace IT2InOutCtl
             Dim calc As New IT2CommonLib.ClsFuncCalculation, cSearch As New ArrayList
             ixml.getChildSearchDBColumn(cSearch)
             Dim n As Func(Of DataRow, String, Decimal) = Function(r, k) If(ixml.Basic(k) = String.Empty OrElse IsDBNull(r(ixml.Basic(k))), 0D, CDec(r(ixml.Basic(k))))
+            ' 明細は照合列（取引明細番号）でも絞る：電話受注入力と伝票分かれ伝票の明細は OD_INDEX_CHILD を持たない
+            Dim lineKeys() As String = {cParentCol, cLineCol}.Union(cSearch.Cast(Of String)).ToArray
             For Each idx As Object In indexes
                 Dim head As DataRow = Find(eng, pTable, New ArrayList From {pIndexCol}, New Dictionary(Of String, Object) From {{pIndexCol, idx}})
                 Dim taxType As String = head(ixml.Basic("HEADER_TAXTYPE")) & "", taxRate As Decimal = n(head, "HEADER_TAX_RATE")
@@ -330,9 +332,7 @@ Namespace IT2InOutCtl
                     Dim sell As Decimal = calc.GetMoneyOfSalePrice(q, n(r, "DETAIL_SELL_PRICE"), Info.CHAIN_CAL_SELL_PRICE, Info.MAX_AMOUNT_SELL_PRICE)
                     Dim tax As Decimal = calc.GetShipmentAmountOfTax(cost, taxType, taxRate, CDec(Info.CHAIN_TAX_RATE), Info.CHAIN_DECIMAL_TAX_CALC, Info.MAX_ITEM_TAX)
                     If ixml.Basic("DETAIL_SHIP_ORDER_UNIT") <> String.Empty Then unit = If(n(r, "DETAIL_SHIP_ORDER_UNIT") = 0D, 0D, calc.VerificationMaxValue(Math.Ceiling(q / n(r, "DETAIL_SHIP_ORDER_UNIT")), Info.MAX_UNIT_QUANT))
-                    Dim lineSet As New Dictionary(Of String, Object) From {{cParentCol, idx}, {cLineCol, r(cLineCol)}, {ixml.Basic("DETAIL_SA_ORG_PRICE"), cost}, {ixml.Basic("DETAIL_SA_SELL_PRICE"), sell}, {ixml.Basic("DETAIL_SHIP_TAX"), tax}, {ixml.Basic("DETAIL_SHIP_UNIT_QUANT"), unit}}
-                    ' 明細は照合列（取引明細番号）でも絞る：電話受注入力と伝票分かれ伝票の明細は OD_INDEX_CHILD を持たない
-                    Dim lineKeys() As String = {cParentCol, cLineCol}.Union(cSearch.Cast(Of String)).ToArray
+                    Dim lineSet As New Dictionary(Of String, Object) From {{ixml.Basic("DETAIL_SA_ORG_PRICE"), cost}, {ixml.Basic("DETAIL_SA_SELL_PRICE"), sell}, {ixml.Basic("DETAIL_SHIP_TAX"), tax}, {ixml.Basic("DETAIL_SHIP_UNIT_QUANT"), unit}}
                     For Each k As String In lineKeys : lineSet(k) = r(k) : Next
                     Update(ixml, eng, cTable, lineKeys, lineSet, New ArrayList, New ArrayList, Nothing, "CHILD_UPDATE_SQL_ID")
                     If cSearch.Count > 0 AndAlso Not lines.Add(String.Join(vbTab, cSearch.Cast(Of String).Select(Function(k) r(k) & "").ToArray)) Then Continue For
