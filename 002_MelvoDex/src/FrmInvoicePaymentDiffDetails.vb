@@ -50,6 +50,8 @@ Public Class FrmInvoicePaymentDiffDetails
         '検索項目を使用可にする
         SetSearchControlsEnabled(True)
 
+        MyBase.OnLoad(e)
+
     End Sub
 
 #End Region
