@@ -106,7 +106,7 @@ Public Class FrmV7CamtDataOutput
 
             ' This undoes the display format built in comboDataSet, so both must change together.
             ' For example, "2014/10/08 11:11:18.123" becomes "20141008111118123.csv". The listing
-            ' ignores the extension, but the copy always expects a .csv source.
+            ' lists only .csv files, and the copy always expects a .csv source.
             FileName = CType(cboRecDate.SelectedItem, String)
             FileName = Replace(FileName, "/", "")
             FileName = Replace(FileName, ":", "")
@@ -118,7 +118,7 @@ Public Class FrmV7CamtDataOutput
             DstFilePath = System.IO.Path.Combine(txtOutputPath.Text.Trim(), FileName)
 
             If System.IO.File.Exists(DstFilePath) Then
-                If MsgBox("既に対象ファイルが存在しています。" & vbCrLf & "上書きしますか？", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, Me.Text) = MsgBoxResult.No Then
+                If MsgBox("既に対象ファイルが存在しています。" & vbCrLf & "上書きしますか？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.No Then
                     Exit Sub
                 End If
             End If
@@ -150,12 +150,13 @@ Public Class FrmV7CamtDataOutput
 #Region "出力先フォルダ参照"
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         Try
-            Dim dialog As New FolderBrowserDialog()
-            dialog.Description = "出力フォルダを指定してください。"
+            Using dialog As New FolderBrowserDialog()
+                dialog.Description = "出力フォルダを指定してください。"
 
-            If dialog.ShowDialog() = DialogResult.OK Then
-                txtOutputPath.Text = dialog.SelectedPath
-            End If
+                If dialog.ShowDialog() = DialogResult.OK Then
+                    txtOutputPath.Text = dialog.SelectedPath
+                End If
+            End Using
         Catch ex As Exception
             MsgBox("出力フォルダ選択ダイアログエラー" & vbCrLf & ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
@@ -189,7 +190,7 @@ Public Class FrmV7CamtDataOutput
                 ' Only names of exactly 17 characters are listed, read as yyyyMMddHHmmssfff and
                 ' rebuilt as "yyyy/MM/dd HH:mm:ss.fff". For example, 20141008111118123 becomes
                 ' "2014/10/08 11:11:18.123". Names that do not parse as a date are skipped.
-                If StrDate.Length = 17 Then
+                If StrDate.Length = 17 AndAlso String.Compare(System.IO.Path.GetExtension(Chkfile), ".csv", True) = 0 Then
                     StrRecDate = Mid(StrDate, 1, 4) & "/" & Mid(StrDate, 5, 2) & "/" & Mid(StrDate, 7, 2) & " " & _
                                  Mid(StrDate, 9, 2) & ":" & Mid(StrDate, 11, 2) & ":" & Mid(StrDate, 13, 2) & "." & _
                                  Mid(StrDate, 15, 3)
