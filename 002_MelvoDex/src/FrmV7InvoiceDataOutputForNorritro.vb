@@ -303,9 +303,9 @@ Public Class FrmV7InvoiceDataOutputForNorritro
 #Region " ファイル出力・更新処理 "
     Private Function OutPutFile() As Boolean
 
+        Dim outStreamRead As StreamWriter = Nothing
         Try
             Dim objData As New ClsFuncDataSet
-            Dim outStreamRead As StreamWriter
             Dim dr() As DataRow
             Dim datas As String = String.Empty
             ' Drops the first two characters of the pay date, e.g. 8 characters in gives 6. Text
@@ -365,6 +365,12 @@ Public Class FrmV7InvoiceDataOutputForNorritro
 
             Return True
         Catch ex As Exception
+            If outStreamRead IsNot Nothing Then
+                Try
+                    outStreamRead.Close()
+                Catch
+                End Try
+            End If
             Throw New Exception("ファイル出力処理にてエラー" + ControlChars.CrLf + ex.Message)
         End Try
 
@@ -469,6 +475,7 @@ Public Class FrmV7InvoiceDataOutputForNorritro
 
     Private Function setTransUpdate() As Boolean
 
+        Dim tranEng As clsBaseEngine = Nothing
         Try
             Dim sqlSource As New IT2DBEngine.clsSQLEdit
             Dim baseEng As clsBaseEngine
@@ -512,6 +519,7 @@ Public Class FrmV7InvoiceDataOutputForNorritro
             ' The transaction starts after the rows are read, so all rows commit or roll back
             ' together.
             baseEng.engineTransStart()
+            tranEng = baseEng
 
             For Each lrow As DataRow In drCustomer
 
@@ -539,6 +547,7 @@ Public Class FrmV7InvoiceDataOutputForNorritro
                 ' transaction.
                 If baseEng.executeSQL(sql) > 0 Then
 
+                    tranEng = Nothing
                     baseEng.engineTransRollBack()
                     Throw New Exception("請求元データ更新処理にてエラー" & ControlChars.CrLf & "SQLの実行にてエラー" & ControlChars.CrLf & "SQL:" & sql)
 
@@ -550,11 +559,18 @@ Public Class FrmV7InvoiceDataOutputForNorritro
 
             Next
 
+            tranEng = Nothing
             baseEng.engineTransCommit()
 
             Return True
 
         Catch ex As Exception
+            If tranEng IsNot Nothing Then
+                Try
+                    tranEng.engineTransRollBack()
+                Catch
+                End Try
+            End If
             Throw New Exception("請求元データ更新処理にてエラー" & ControlChars.CrLf & ex.Message)
         End Try
 
