@@ -526,12 +526,14 @@ Partial Public Class FrmV7InvoiceFixSend
                         If DateTime.TryParse(strTmpDate, date1) Then
                             dateTmp1 = Format(GetDateItem(strTmpDate), "yyyy/MM/dd HH:mm:ss")
                             Dim dateTmp2 As DateTime = dateTmp1
-                            ' The start date is the closing date one month back, plus one day. A
+                            ' The start date is the closing date one month back, plus one day; a
+                            ' month-end closing date starts from the end of the month before. A
                             ' date ending 0415 gives one ending 0316. For a date ending 0331, one
                             ' month back is the end of February, so the start becomes 0301. A date
                             ' ending 0330 also gives 0301, because AddMonths stops at the last day
                             ' of February.
                             dateTmp2 = dateTmp2.AddMonths(-1)
+                            If dateTmp1.Day = DateTime.DaysInMonth(dateTmp1.Year, dateTmp1.Month) Then dateTmp2 = GetLastDay(dateTmp2)
                             '前月末翌日をセット
                             dateTmp2 = dateTmp2.AddDays(1)
                             strTmp = dateTmp2.Year.ToString
