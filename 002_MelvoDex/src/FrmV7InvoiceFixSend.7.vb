@@ -264,7 +264,7 @@ Partial Public Class FrmV7InvoiceFixSend
                     End If
                 Case 3
                     If strValue.Equals("0") Then
-                        Return ""","
+                        Return """"","
                     Else
                         Return """" & strValue & ""","
                     End If
