@@ -435,7 +435,7 @@ Partial Class FrmV7InvoiceFixSend
         '
         'GcMRSeikyuList
         '
-        Me.GcMRSeikyuList.AccessibleRole = System.Windows.Forms.AccessibleRole.Equation
+        Me.GcMRSeikyuList.AccessibleRole = System.Windows.Forms.AccessibleRole.Table
         Me.GcMRSeikyuList.AllowUserToAddRows = False
         Me.GcMRSeikyuList.AllowUserToDeleteRows = False
         Me.GcMRSeikyuList.AllowUserToResize = False
