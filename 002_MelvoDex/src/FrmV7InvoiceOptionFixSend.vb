@@ -263,8 +263,7 @@ Public Class FrmV7InvoiceOptionFixSend
             scr.setComboSQLWhereGroup(grpWhere.Name, cboWhere2)
             scr.setComboSQLWhereGroup(grpWhere.Name, cboWhere3)
         Catch oExcept As Exception
-            MsgBox("画面の作成に失敗しました" & vbCrLf & oExcept.Message & vbCrLf & oExcept.StackTrace, MsgBoxStyle.Critical, Me.Text)
-            Me.Dispose()
+            Throw oExcept
         End Try
     End Sub
 
@@ -412,6 +411,7 @@ Public Class FrmV7InvoiceOptionFixSend
     End Sub
 
     Private Function SendProc(ByVal sendStatus As String, ByVal strPayer As String, ByVal strBuyer As String, ByVal strEndDate As String, ByVal totalClaimPrice As Decimal, ByVal strLastSendDate As String) As Boolean
+        Dim blnInTrans As Boolean = False
         Try
             Dim HISTORY_PG_ID As String = "INVO"
             Dim HISTORY_REGIST As IT2History.clsRegistHistory
@@ -456,6 +456,7 @@ Public Class FrmV7InvoiceOptionFixSend
             ' rolls back the delete too. A status other than "0" or "1" writes nothing but still
             ' commits and reports success.
             engine.engineTransStart()
+            blnInTrans = True
 
             '更新処理
             If sendStatus = "0" Then
@@ -473,6 +474,7 @@ Public Class FrmV7InvoiceOptionFixSend
             End If
 
             engine.engineTransCommit()
+            blnInTrans = False
 
             Me.Activate()
             System.Windows.Forms.Application.DoEvents()
@@ -483,6 +485,10 @@ Public Class FrmV7InvoiceOptionFixSend
             Return True
 
         Catch oExcept As Exception
+            If blnInTrans Then
+                blnInTrans = False
+                engine.engineTransRollBack()
+            End If
             Throw oExcept
         Finally
             log.DEBUG("***** 送信処理(送信処理)を終了します *******")
