@@ -365,6 +365,7 @@ Public Class FrmV7PainDataSend
     ''' History failures are swallowed so that closing is never stopped by logging.
     ''' </summary>
     Protected Overrides Sub OnClosing(ByVal e As System.ComponentModel.CancelEventArgs)
+        MyBase.OnClosing(e)
         Try
             info.setProcHistory(Me.Text, Me.Text & "画面終了")
 
