@@ -518,7 +518,7 @@ Partial Public Class FrmV7PaymentList
     Private Sub WhereAddComboChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             ' Narrowing is skipped when the in-memory copy holds no rows.
-            If ds.Tables(0).Rows.Count = 0 Then
+            If ds.Tables.Count = 0 OrElse ds.Tables(0).Rows.Count = 0 Then
                 Exit Sub
             End If
 
@@ -531,6 +531,8 @@ Partial Public Class FrmV7PaymentList
 
             ' The payment list is filtered again from the in-memory copy. The payer and
             ' department lists are not refreshed.
+            DataSet4.Tables(0).Clear()
+            scr.setMultiRow(Me.GcMRPayDataList, MyPayDataTemplate, DataSet4.Tables(0), c_MRDataGridName4, "")
             getListData(ListDataDataRowAry4, DataSet4, c_MRDataGridName4)
 
             If ListDataDataRowAry4.Length = 0 Then
@@ -540,7 +542,7 @@ Partial Public Class FrmV7PaymentList
             setMRDataGridStyle()                                                            'マルチロウスタイル設定
 
         Catch ex As Exception
-            Throw ex
+            MsgBox("画面処理に失敗しました" + vbCrLf + ex.Message + vbCrLf + ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
         End Try
     End Sub
 
@@ -716,11 +718,17 @@ Partial Public Class FrmV7PaymentList
 
                 '2016.08.18　追加　-------ここから
                 'Select結果をリストに投入
-                ds2 = ds.Clone
+                If ds.Tables.Count = 0 Then
+                    ds2 = New DataSet
+                    ds2.Tables.Add()
+                    strOrd = String.Empty
+                Else
+                    ds2 = ds.Clone
 
-                For Each row As DataRow In ds.Tables(0).Select(strSQL)
-                    ds2.Tables(0).ImportRow(row)
-                Next
+                    For Each row As DataRow In ds.Tables(0).Select(strSQL)
+                        ds2.Tables(0).ImportRow(row)
+                    Next
+                End If
                 '2016.08.18　追加　-------ここまで
 
             ElseIf flg = 1 Then

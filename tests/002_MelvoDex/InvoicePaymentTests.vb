@@ -275,6 +275,26 @@ Public Class InvoicePaymentTests
         Assert.Equal({"T1:0", "T2:1", "T3:2", "T4:3"}, printed.Select("", "IP_TRADE_NUMBER").Select(Function(r) r("IP_TRADE_NUMBER") & ":" & r("IP_STATUS")).ToArray)
     End Sub
 
+    ' 支払一覧：絞り込みに合う支払が無ければ、前の行を残さない
+    <Fact>
+    Public Sub V7PaymentListNarrowedToNothingKeepsNoLines()
+        Dim owned As New Date(2026, 11, 10)
+        ReceivePayments(V7, Pay("T1", owned, "1000", 100, "20261101", "20261130", "00"), Pay("T2", owned, "2000", 200, "20261101", "20261130", "00"))
+        Dim l As New FrmV7PaymentList(Info(V7))
+        l.Show()
+        Ctl(Of ComboBox)(l, "cmbRecvDateFrom").SelectedIndex = 1
+        Ctl(Of Button)(l, "btnSearch").PerformClick()
+        Dim list As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(l, "GcMRPayDataList")
+        Assert.Equal(2, list.RowCount)
+        For Each n As String() In {({"cmbToriCDFrom", "T2"}), ({"cmbToriCDTo", "T1"})}
+            Ctl(Of ComboBox)(l, n(0)).SelectedIndex = Ctl(Of ComboBox)(l, n(0)).FindString(n(1))
+        Next
+        Dim rows As Integer = list.RowCount
+        l.Close()
+        Assert.Contains("該当データがありません", ans.Said)
+        Assert.Equal(0, rows)
+    End Sub
+
     <Fact>
     Public Sub V7InvoiceListPrintTotalsSentInvoicesAndTaxes()
         For Each t As String() In {New String() {"T1", "10000", "1000"}, New String() {"T2", "5400", "432"}}
