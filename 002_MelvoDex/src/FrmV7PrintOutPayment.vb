@@ -519,9 +519,11 @@ Public Class FrmV7PrintOutPayment
 
             '取得した値をコンボボックスのアイテムに追加
             Me.cboWhere1.Items.Add("")
-            For i As Integer = 0 To DtSet.Tables("InvPay").Rows.Count - 1
-                Me.cboWhere1.Items.Add(DtSet.Tables("InvPay").Rows(i).Item("IL_END_DATE"))
-            Next
+            If Not IsNothing(DtSet) Then
+                For i As Integer = 0 To DtSet.Tables("InvPay").Rows.Count - 1
+                    Me.cboWhere1.Items.Add(DtSet.Tables("InvPay").Rows(i).Item("IL_END_DATE"))
+                Next
+            End If
 
             '納品先コード
 
@@ -555,13 +557,17 @@ Public Class FrmV7PrintOutPayment
 
             '取得した値をコンボボックスのアイテムに追加
             Me.cboWhere3.Items.Add("")
-            For i As Integer = 0 To DtSet2.Tables("InvPay_S").Rows.Count - 1
-                Me.cboWhere3.Items.Add(DtSet2.Tables("InvPay_S").Rows(i).Item("IL_SHIPLOC_CD") & ":" & DtSet2.Tables("InvPay_S").Rows(i).Item("IL_SHIPLOC_KANA"))
-            Next
+            If Not IsNothing(DtSet2) Then
+                For i As Integer = 0 To DtSet2.Tables("InvPay_S").Rows.Count - 1
+                    Me.cboWhere3.Items.Add(DtSet2.Tables("InvPay_S").Rows(i).Item("IL_SHIPLOC_CD") & ":" & DtSet2.Tables("InvPay_S").Rows(i).Item("IL_SHIPLOC_KANA"))
+                Next
+            End If
             Me.cboWhere4.Items.Add("")
-            For i As Integer = 0 To DtSet2.Tables("InvPay_S").Rows.Count - 1
-                Me.cboWhere4.Items.Add(DtSet2.Tables("InvPay_S").Rows(i).Item("IL_SHIPLOC_CD") & ":" & DtSet2.Tables("InvPay_S").Rows(i).Item("IL_SHIPLOC_KANA"))
-            Next
+            If Not IsNothing(DtSet2) Then
+                For i As Integer = 0 To DtSet2.Tables("InvPay_S").Rows.Count - 1
+                    Me.cboWhere4.Items.Add(DtSet2.Tables("InvPay_S").Rows(i).Item("IL_SHIPLOC_CD") & ":" & DtSet2.Tables("InvPay_S").Rows(i).Item("IL_SHIPLOC_KANA"))
+                Next
+            End If
 
             'コンボボックスのイベントを設定
             setcboWhereEvent(True)
