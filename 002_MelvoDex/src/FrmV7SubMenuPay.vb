@@ -9,6 +9,7 @@ Partial Public Class FrmV7SubMenuPay
     Private DISPLAY_NAME As String = "MelvoDex"
 
     Private engine As IT2DBEngine.clsBaseEngine
+    Private engineStartedHere As Boolean = False
 
     Sub New(ByRef prmInfo As IT2ShareInfo.clsShareInfo)
         '共有情報の制御
@@ -47,6 +48,7 @@ Partial Public Class FrmV7SubMenuPay
             ' never starts it twice.
             If Not IsNothing(engine) AndAlso Not engine.engineStatus Then
                 engine.engineStart()
+                engineStartedHere = True
             End If
 
         Catch ex As Exception
@@ -59,10 +61,11 @@ Partial Public Class FrmV7SubMenuPay
     Protected Overrides Sub OnClosing(ByVal e As System.ComponentModel.CancelEventArgs)
         Try
             Info.setProcHistory(Me.Text, "サブメニュー終了", HISTORY_SHORI_KBN.CLICK)
-            ' The engine is stopped whenever it is running at close, even when it was already
-            ' running before this menu started it.
-            If Not IsNothing(engine) AndAlso engine.engineStatus Then
+            ' The engine is stopped at close only when this menu started it and it is still
+            ' running.
+            If engineStartedHere AndAlso Not IsNothing(engine) AndAlso engine.engineStatus Then
                 engine.engineStop()
+                engineStartedHere = False
 
             End If
 
