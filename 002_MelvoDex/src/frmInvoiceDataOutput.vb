@@ -29,14 +29,15 @@ Public Class FrmInvoiceDataOutput
 
     Protected Overrides Sub OnLoad(ByVal e As System.EventArgs)
         Try
+            MyBase.OnLoad(e)
             Call Me.Display()
             ' Runs only after Display succeeds; a failure in either call goes to the handler.
             scr.setSimpleObjectProperty(grp)
         Catch oExcept As Exception
             MsgBox("画面の作成に失敗しました" & vbCrLf & oExcept.Message & vbCrLf & oExcept.StackTrace, MsgBoxStyle.Exclamation, Me.Text)
-            ' Disposing here closes the screen after a load failure, so a half-built screen never
+            ' Closing once the load completes shuts the screen after a load failure, so a half-built screen never
             ' stays open.
-            Me.Dispose()
+            Me.BeginInvoke(New System.Windows.Forms.MethodInvoker(AddressOf Me.Close))
         End Try
     End Sub
 
