@@ -91,7 +91,12 @@ Public Class FrmInvoiceFixDataInput
                     sql &= "AND " & scr.getExtraValue("WHERE5") & " = '" & EscapeSql(r.Item(scr.getExtraValue("WHERE5"))) & "' "
                     sql &= "AND " & scr.getExtraValue("WHERE6") & " = '" & EscapeSql(r.Item(scr.getExtraValue("WHERE6"))) & "' "
                     sql &= "AND " & scr.getExtraValue("WHERE7") & " = '" & EscapeSql(r.Item(scr.getExtraValue("WHERE7"))) & "' "
-                    sql &= "AND " & scr.getExtraValue("WHERE8") & " = " & NumericSql(r.Item(scr.getExtraValue("WHERE8")))
+                    Dim where8 As String = NumericSql(r.Item(scr.getExtraValue("WHERE8")))
+                    If where8.Length = 0 Then
+                        sql &= "AND " & scr.getExtraValue("WHERE8") & If(IsDBNull(r.Item(scr.getExtraValue("WHERE8"))), " IS NULL", " = ''")
+                    Else
+                        sql &= "AND " & scr.getExtraValue("WHERE8") & " = " & where8
+                    End If
 
                     If engine.executeSQL(sql) <> 0 Then
                         MsgBox("更新処理に失敗しました" & vbCrLf & engine.ERR_MSG, MsgBoxStyle.Critical, Me.Text)
