@@ -461,6 +461,8 @@ Public Class frmPrintOutPayment
                 engine = Me.Info.DBECTL.getEngine("INVOICEPAYMENT")
             Catch ex As Exception
                 MsgBox(ex.Message.ToString)
+                Call setcboWhereEvent(True)
+                Exit Sub
             End Try
             'エンジン接続確認
             If Not IsNothing(engine) Then
@@ -475,6 +477,8 @@ Public Class frmPrintOutPayment
                 engine.getDataDataSet(DataSet, "InvPay", sqlInv)
             Catch ex As Exception
                 MsgBox(ex.Message.ToString)
+                Call setcboWhereEvent(True)
+                Exit Sub
             End Try
 
             ' The leading blank item lets the user choose no closing-date filter, because blank
@@ -500,6 +504,8 @@ Public Class frmPrintOutPayment
                 engine = Me.Info.DBECTL.getEngine("INVOICEPAYMENT")
             Catch ex As Exception
                 MsgBox(ex.Message.ToString)
+                Call setcboWhereEvent(True)
+                Exit Sub
             End Try
             'エンジン接続確認
             If Not IsNothing(engine) Then
@@ -514,6 +520,8 @@ Public Class frmPrintOutPayment
                 engine.getDataDataSet(DataSet_S, "InvPay_S", sqlInv_S)
             Catch ex As Exception
                 MsgBox(ex.Message.ToString)
+                Call setcboWhereEvent(True)
+                Exit Sub
             End Try
 
             Me.cboWhere3.Items.Add("")
