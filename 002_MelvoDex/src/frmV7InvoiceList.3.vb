@@ -3,6 +3,7 @@ Partial Public Class frmV7InvoiceList
 
     Protected Overrides Sub OnLoad(e As System.EventArgs)
         Try
+            MyBase.OnLoad(e)
             MakeInitDisplay()
         Catch ex As Exception
             MsgBox("画面の作成に失敗しました" & vbCrLf & ex.Message & vbCrLf & ex.StackTrace, MsgBoxStyle.Critical, Text)
@@ -169,7 +170,8 @@ Partial Public Class frmV7InvoiceList
                         Return
                     End If
                     Dim frmStore As New CyveVex.FrmV7StoreMasterList(Info)
-                    frmStore.ShowDialog() : Me.Enabled = True
+                    frmStore.ShowDialog()
+                    frmStore.Dispose() : Me.Enabled = True
                     ' The master may have changed while the dialog was open, so its combo is
                     ' rebuilt.
                     MakeComboShipLoc()
@@ -178,7 +180,8 @@ Partial Public Class frmV7InvoiceList
                         Return
                     End If
                     Dim frmPayer As New CyveVex.FrmV7PayerMaster(Info)
-                    frmPayer.ShowDialog() : Me.Enabled = True
+                    frmPayer.ShowDialog()
+                    frmPayer.Dispose() : Me.Enabled = True
                     MakeComboPayerCd()
             End Select
             ' The list is rebound after either master dialog, even if nothing changed.
