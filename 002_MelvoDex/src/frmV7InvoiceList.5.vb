@@ -308,6 +308,8 @@ Partial Public Class frmV7InvoiceList
     Private Sub GcMRKeizyoList_CellContentClick(ByVal sender As System.Object, ByVal e As GrapeCity.Win.MultiRow.CellEventArgs) _
         Handles GcMRKeizyoList.CellContentClick
 
+        Dim handleOff As Boolean = False
+
         Try
 
             ' A pending input error blocks filtering before any state is changed.
@@ -329,6 +331,7 @@ Partial Public Class frmV7InvoiceList
             ' trigger a reload. They are attached again only after the list is rebuilt.
             SetWhereAddComboHandle(False)                                   'コンボイベントを切る
             SetCellLeaveHandle(False)
+            handleOff = True
 
             ' These fixed indexes need at least two items in the type combo and three in the
             ' content combo, or this line throws.
@@ -358,9 +361,14 @@ Partial Public Class frmV7InvoiceList
 
             Call SetWhereAddComboHandle(True)                               'コンボイベントを入れる
             Call SetCellLeaveHandle(True)
+            handleOff = False
 
 
         Catch ex As Exception
+            If handleOff Then
+                Call SetWhereAddComboHandle(True)                           'コンボイベントを入れる
+                Call SetCellLeaveHandle(True)
+            End If
             MsgBox("画面処理に失敗しました" & vbCrLf & ex.Message & vbCrLf & ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End Try
