@@ -294,6 +294,7 @@ Partial Public Class frmV7InvoiceList
             GcMRInvoiceList.Rows(i)("Cbo_Cell10").ReadOnly = False
             GcMRInvoiceList.Rows(i)("Cbo_Cell11").ReadOnly = False
             GcMRInvoiceList.Rows(i)("Txt_Cell21").ReadOnly = False
+            GcMRInvoiceList.Rows(i)("Txt_Cell7").ReadOnly = False
 
 
             If g_ViewMode = 1 Then
@@ -306,7 +307,6 @@ Partial Public Class frmV7InvoiceList
                 GcMRInvoiceList.Rows(i)("Txt_Cell14").ReadOnly = False
                 GcMRInvoiceList.Rows(i)("Cbo_Cell6").ReadOnly = False
                 GcMRInvoiceList.Rows(i)("Txt_Cell16").ReadOnly = False
-                GcMRInvoiceList.Rows(i)("Txt_Cell7").ReadOnly = False
                 GcMRInvoiceList.Rows(i)("Txt_Cell17").ReadOnly = False
 
             End If
@@ -377,6 +377,7 @@ Partial Public Class frmV7InvoiceList
 
         Catch ex As Exception
             MsgBox("画面の作成に失敗しました" & vbCrLf & ex.Message & vbCrLf & ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
+            SetWhereAddComboHandle(True)
         End Try
     End Sub
 
