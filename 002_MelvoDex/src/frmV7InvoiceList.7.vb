@@ -289,8 +289,9 @@ Partial Public Class frmV7InvoiceList
 
                 End If
 
-                SetCellLeaveHandle(True) 'Handlers On
                 SetInvoiceDataListShow(False) 'データの再表示
+                SetCellLeaveHandle(True) 'Handlers On
+                AddHandler GcMRInvoiceList.RowEnter, AddressOf GcMRInvoiceList_RowEnter
 
                 '＊＊＊20140602 追加 ST
                 '消費税過渡　列にアイコン　バリデーション解除
