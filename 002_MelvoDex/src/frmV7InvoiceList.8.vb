@@ -326,6 +326,7 @@ Partial Public Class frmV7InvoiceList
             If Not WhereComboChanged() Then
                 If MsgBox("現在設定されている検索条件をクリアし、行追加します。" + vbNewLine + _
                     "よろしいですか？", MsgBoxStyle.Information Or MsgBoxStyle.YesNo, "検索条件クリアの確認") = MsgBoxResult.No Then
+                    SetCellLeaveHandle(True)
                     Return
                 End If
                 WhereComboClear()
