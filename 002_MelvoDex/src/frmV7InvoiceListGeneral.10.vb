@@ -159,12 +159,13 @@ Partial Public Class frmV7InvoiceListGeneral
             'エラーチェック
             If Me.IsCheckInputError = True Then Exit Sub
             Me.SetCellLeaveHandle(False)
+            Try
+                Me.SetInvoiceDataListShow(True)
 
-            Me.SetInvoiceDataListShow(True)
-
-
-            'ハンドルセット
-            Me.SetCellLeaveHandle(True)
+            Finally
+                'ハンドルセット
+                Me.SetCellLeaveHandle(True)
+            End Try
 
         Catch ex As Exception
             '呼び元にスロー
