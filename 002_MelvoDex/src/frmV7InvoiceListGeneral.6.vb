@@ -81,6 +81,7 @@ Partial Public Class frmV7InvoiceListGeneral
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub GcMRKeizyoList_CellContentClick(sender As Object, e As GrapeCity.Win.MultiRow.CellEventArgs) Handles GcMRKeizyoList.CellContentClick
+        Dim blnHandleOff As Boolean = False
         Try
 
             If IsCheckInputError() Then
@@ -92,6 +93,7 @@ Partial Public Class frmV7InvoiceListGeneral
                 'グリッドのデータクリア
                 Me.g_DspDsInvoiceList.Clear()
                 'Where追加コンボボックスのイベントを退避
+                blnHandleOff = True
                 Me.SetWhereAddComboHandle(False)
                 'セルLeave処理を退避
                 Me.SetCellLeaveHandle(False)
@@ -115,6 +117,7 @@ Partial Public Class frmV7InvoiceListGeneral
                 If Me.chkManualWhere.Checked = False Then
                     SetInvoiceDataListShow(True)
                 End If
+                blnHandleOff = False
                 'Where追加コンボボックスのイベントを設定
                 Me.SetWhereAddComboHandle(True)
                 'セルLeave処理を設定
@@ -123,6 +126,13 @@ Partial Public Class frmV7InvoiceListGeneral
 
         Catch ex As Exception
             MsgBox("画面処理に失敗しました" & vbCrLf & ex.Message & vbCrLf & ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
+        Finally
+            If blnHandleOff Then
+                'Where追加コンボボックスのイベントを設定
+                Me.SetWhereAddComboHandle(True)
+                'セルLeave処理を設定
+                Me.SetCellLeaveHandle(True)
+            End If
         End Try
     End Sub
 
