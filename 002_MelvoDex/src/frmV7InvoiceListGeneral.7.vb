@@ -78,6 +78,7 @@ Partial Public Class frmV7InvoiceListGeneral
             TradeNoLIstFlag = True
 
         Catch ex As Exception
+            SetWhereAddComboHandle(True)
             MsgBox("画面の作成に失敗しました" & vbCrLf & ex.Message & vbCrLf & ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End Try
@@ -479,6 +480,7 @@ Partial Public Class frmV7InvoiceListGeneral
                         ' The list is rebuilt from the source table without the empty-data
                         ' message, so the deleted or flagged row disappears from view.
                         Call SetInvoiceDataListShow(False)
+                        AddHandler Me.GcMRInvoiceList.RowEnter, AddressOf Me.GcMRInvoiceList_RowEnter
 
                         ' Error marks belong to the rows just rebuilt, so they are cleared to keep
                         ' stale markers from showing on the new rows.
