@@ -168,7 +168,7 @@ Partial Public Class frmV7InvoiceListGeneral
             End If
 
             '明細行にデータが留まっている限り計算をくり返し（ただし、変化点がある場合）
-            calcMoney = GetIntegerItem(dr.Item(COL_NAME_MONEY))
+            calcMoney = GetDecimalItem(dr.Item(COL_NAME_MONEY))
             taxType = GetStringItem(dr.Item(COL_NAME_TAX_TYPE))
             taxRate = GetDecimalItem(dr.Item(COL_NAME_TAX_RATE))
 
