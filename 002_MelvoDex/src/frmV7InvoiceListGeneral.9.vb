@@ -29,6 +29,7 @@ Partial Public Class frmV7InvoiceListGeneral
             '検索条件の指定がされている場合、メッセージを表示
             If WhereComboChanged() = False Then
                 If MsgBox("現在設定されている検索条件をクリアし、行追加します。" & vbCrLf & "よろしいですか？", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "検索条件クリアの確認") = MsgBoxResult.No Then
+                    SetCellLeaveHandle(True)
                     Exit Sub
                 End If
                 WhereComboClear()
@@ -70,6 +71,7 @@ Partial Public Class frmV7InvoiceListGeneral
             g_IsEditFlg = True
 
         Catch ex As Exception
+            SetCellLeaveHandle(True)
             MsgBox("画面処理に失敗しました" & vbCrLf & ex.Message & vbCrLf & ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
         End Try
     End Sub
@@ -271,7 +273,7 @@ Partial Public Class frmV7InvoiceListGeneral
             If htListDataInfo.ContainsKey(g_ViewMode) Then
                 Dim htList As IT2EXHashTable = htListDataInfo(g_ViewMode)
                 If htList.Count > 0 AndAlso htList.ContainsKey(cellIdx) Then
-                    Call GetLinkInfo(cellIdx, colName, htList, e.RowIndex, dataRowIdx, editValue)
+                    Call GetLinkInfo(cellIdx, colName, htList, e.RowIndex, dataRowIdx, If(editValue Is Nothing, editValue, Split(CStr(editValue), ":")(0)))
 
                 End If
 
@@ -562,7 +564,7 @@ Partial Public Class frmV7InvoiceListGeneral
                     strEditdata = GcMRInvoiceList.CurrentCell.EditedFormattedValue
                 End If
                 '値が設定されていなかった場合
-                If strEditdata Is Nothing Then
+                If strEditdata Is Nothing OrElse strEditdata = String.Empty Then
                     If g_ViewMode = 0 Then
                         g_EdiDataSet.Tables(0).Rows(rowIndex).Item(colName) = DBNull.Value
                         g_EdiDataSet.Tables(0).Rows(rowIndex).AcceptChanges()
