@@ -22,6 +22,7 @@ Partial Public Class FrmV7SubMenu
     Dim DISPLAY_NAME As String = "MelvoDex"
 
     Dim engine As IT2DBEngine.clsBaseEngine
+    Dim engineStartedHere As Boolean = False
 
     ''' <summary>
     ''' コンストラクタ
@@ -103,11 +104,12 @@ Partial Public Class FrmV7SubMenu
             Info.setProcHistory(Me.Text, "サブメニュー表示", 0)
 
             ' The engine is started only if it is not already running. OnClosing stops it only if
-            ' it is running, so these two checks pair up.
+            ' this menu started it, since other screens share its connection.
             engine = Info.DBECTL.getEngine("INVOICEPAYMENT")
             If Not IsNothing(engine) Then
                 If engine.engineStatus() = False Then
                     Call engine.engineStart(True)
+                    engineStartedHere = True
                 End If
             End If
 
@@ -130,6 +132,15 @@ Partial Public Class FrmV7SubMenu
             ' the screen XML.
             Info.setProcHistory("請求・支払業務メニュー", "画面表示処理エラー", 9)
             ' Disposing inside Load means the menu never appears after a setup error.
+            Try
+                If engineStartedHere AndAlso Not IsNothing(engine) Then
+                    If engine.engineStatus() = True Then
+                        Call engine.engineStop()
+                    End If
+                End If
+            Catch ex As Exception
+                MsgBox(ex.Message & vbCrLf & ex.StackTrace, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, Me.Text)
+            End Try
             Dispose()
         End Try
     End Sub
@@ -145,7 +156,7 @@ Partial Public Class FrmV7SubMenu
             ' The close is logged before the engine check, so it is recorded even when no engine
             ' was obtained.
             Info.setProcHistory(Me.Text, "サブメニュー終了", 0)
-            If Not IsNothing(engine) Then
+            If engineStartedHere AndAlso Not IsNothing(engine) Then
                 If engine.engineStatus() = True Then
                     Call engine.engineStop()
                 End If
