@@ -93,7 +93,7 @@ Public Class mrTmpl_HojinList
         CellStyle15.BackColor = System.Drawing.Color.LightSteelBlue
         Me.HeaderCell4.Style = CellStyle15
         Me.HeaderCell4.TabIndex = 3
-        Me.Txt_Cell1.DataField = "Column2"
+        Me.Txt_Cell1.DataField = "Column1"
         Me.Txt_Cell1.Location = New System.Drawing.Point(0, 0)
         Me.Txt_Cell1.Name = "Txt_Cell1"
         Me.Txt_Cell1.Size = New System.Drawing.Size(100, 21)
@@ -109,7 +109,7 @@ Public Class mrTmpl_HojinList
         CellStyle22.UseCompatibleTextRendering = GrapeCity.Win.MultiRow.MultiRowTriState.[True]
         Me.Txt_Cell2.Style = CellStyle22
         Me.Txt_Cell2.TabIndex = 2
-        Me.Txt_Cell3.DataField = "Column2"
+        Me.Txt_Cell3.DataField = "Column3"
         Me.Txt_Cell3.Location = New System.Drawing.Point(200, 0)
         Me.Txt_Cell3.Name = "Txt_Cell3"
         Me.Txt_Cell3.Size = New System.Drawing.Size(100, 21)
