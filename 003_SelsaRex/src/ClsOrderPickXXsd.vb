@@ -845,6 +845,9 @@ Public Class clsOrderPickXXsd
                         strGroupKeyString = strGroupKeyString & clsDataSet.DB2String(OrderHistoryDr("OD_SHIP_ORDER_UNIT"))
                         strGroupKeyString = strGroupKeyString & clsDataSet.DB2String(OrderHistoryDr("OD_SHIP_ORIGNL_PRICE"))
                         strGroupKeyString = strGroupKeyString & clsDataSet.DB2String(OrderHistoryDr("OD_SHIP_SELL_PRICE"))
+                        If clsDataSet.DB2String(OrderHistoryDr("OD_SHIP_SELL_PRICE")) = "" Then
+                            strGroupKeyString = strGroupKeyString & "0"
+                        End If
 
                     Case 19001
                         strGroupKeyString = strGroupKeyString & clsDataSet.DB2String(OrderHistoryDr("OD_ITEM_KANA"))
