@@ -243,16 +243,18 @@ Public Class clsOrderPickXXsdForObvino
                 curintPageWhat = curintPageWhat + 1
             End If
 
-            clsFuncDS.setObj2DrNoNull(drZS, "RA044_MSE_CD" & curintPageWhat.ToString, curstrRA044_MSE_CD)
-            clsFuncDS.setObj2DrNoNull(drZS, "RA044_MSE_NM" & curintPageWhat.ToString, curstrRA044_MSE_NM)
-            clsFuncDS.setObj2DrNoNull(drZS, "RA044_SU" & curintPageWhat.ToString, curdcimRA044_SU)
+            If curintPageJp > 0 Then
+                clsFuncDS.setObj2DrNoNull(drZS, "RA044_MSE_CD" & curintPageWhat.ToString, curstrRA044_MSE_CD)
+                clsFuncDS.setObj2DrNoNull(drZS, "RA044_MSE_NM" & curintPageWhat.ToString, curstrRA044_MSE_NM)
+                clsFuncDS.setObj2DrNoNull(drZS, "RA044_SU" & curintPageWhat.ToString, curdcimRA044_SU)
 
-            ' The last group is never closed inside the loop, so its row and totals are stored
-            ' here.
-            PrintDataSet.Tables(0).Rows.Add(drZS)
-            hashtableA.Add(strBeforeAll & strBeforeWhat, curdcimRA044_SUM_SU)
-            hashtableB.Add(strBeforeAll & strBeforeWhat, curdcimOD_SHIP_AMOUNT_ORIGNL_PRICE)
-            hashtableC.Add(strBeforeAll & strBeforeWhat, curdcimOD_SHIP_AMOUNT_SELL_PRICE)
+                ' The last group is never closed inside the loop, so its row and totals are stored
+                ' here.
+                PrintDataSet.Tables(0).Rows.Add(drZS)
+                hashtableA.Add(strBeforeAll & strBeforeWhat, curdcimRA044_SUM_SU)
+                hashtableB.Add(strBeforeAll & strBeforeWhat, curdcimOD_SHIP_AMOUNT_ORIGNL_PRICE)
+                hashtableC.Add(strBeforeAll & strBeforeWhat, curdcimOD_SHIP_AMOUNT_SELL_PRICE)
+            End If
 
             For Each dataRow As DataRow In PrintDataSet.Tables(0).Rows
                 ' This key must match the one the totals were stored under. The report map
