@@ -182,9 +182,9 @@ Public Class clsALVOFEN_22LineXsd
                 PrintDataSet.AcceptChanges()
 
                 ' Input is sorted by delivery code within a slip, so rows with the same code
-                ' follow each other and merge into one print row. Only a change of code uses up a
-                ' new line.
-                If StrDeliCode <> strNextDeliCode Then
+                ' follow each other and merge into one print row. Only a change of code, or the
+                ' first row of a slip, uses up a new line.
+                If CreateFlg = True OrElse StrDeliCode <> strNextDeliCode Then
                     iLineCount = iLineCount + 1
                 End If
 
