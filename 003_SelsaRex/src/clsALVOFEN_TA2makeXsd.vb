@@ -138,7 +138,7 @@ Public Class clsALVOFEN_TA2makeXsd
                 cA.setObj2DrNoNull(drData, "SU_" & Ac1.ToString, dr("POD_DELV_ORDER_QUANT"))
                 cA.setObj2DrNoNull(drData, "TEI_SU_" & Ac1.ToString, dr("POD_DELV_SHIP_QUANT"))
                 cA.setObj2DrNoNull(drData, "GEN_TAN_" & Ac1.ToString, dr("POD_SHIP_ORIGNL_PRICE"))
-                cA.setObj2DrNoNull(drData, "BAI_TAN_" & Ac1.ToString, dr("POD_SHIP_AMOUNT_ORIGNL_PRICE"))
+                cA.setObj2DrNoNull(drData, "BAI_TAN_" & Ac1.ToString, dr("POD_SHIP_SELL_PRICE"))
 
             Next
 
