@@ -92,15 +92,16 @@ Public Class clsBarCodeList
                     bc = New AdvanceSoftware.VBBarCode4.BarCodeControl
 
                     ' アドバンスで設定されているプロパティ。PrintTextのプロパティではない
-                    Call CreateBarCodeFile(bc, itemCode)
-
-                    ''JANコード配置
-                    bImage = bc.GetBarCodeImage(System.Drawing.Imaging.ImageFormat.Bmp)
-                    ms.SetLength(0)
-                    bImage.Save(ms, System.Drawing.Imaging.ImageFormat.Bmp)
-                    Buffer = ms.ToArray
-                    ' The column receives the full BMP bytes of this row's barcode.
-                    cf.setObj2DrNoNull(prdr, "BARCODE_IMAGE", Buffer)
+                    If CreateBarCodeFile(bc, itemCode) Then
+                        ''JANコード配置
+                        bImage = bc.GetBarCodeImage(System.Drawing.Imaging.ImageFormat.Bmp)
+                        ms.SetLength(0)
+                        bImage.Save(ms, System.Drawing.Imaging.ImageFormat.Bmp)
+                        Buffer = ms.ToArray
+                        bImage.Dispose()
+                        ' The column receives the full BMP bytes of this row's barcode.
+                        cf.setObj2DrNoNull(prdr, "BARCODE_IMAGE", Buffer)
+                    End If
 
                     dt.Rows.Add(prdr)
                     dt = Nothing
@@ -123,10 +124,10 @@ Public Class clsBarCodeList
     ' 機能  :　バーコードコントロールの設定
     ' 引数  : barCtrl - バーコードコントロール
     '       : itemCode - 出力文字列
-    ' 戻り値: なし
-    Private Sub CreateBarCodeFile(ByRef barCtrl As AdvanceSoftware.VBBarCode4.BarCodeControl, ByVal itemCode As String)
+    ' 戻り値: 値を設定できたとき True
+    Private Function CreateBarCodeFile(ByRef barCtrl As AdvanceSoftware.VBBarCode4.BarCodeControl, ByVal itemCode As String) As Boolean
         ' Sets the fixed EAN-13 layout between RePaint False and True, and assigns Value last.
-        ' Errors show a message box and do not reach the caller.
+        ' Errors show a message box and return False, so the row gets no barcode image.
         Try
             ''アドバンスで設定されているプロパティ。PrintTextのプロパティではない
             barCtrl.RePaint = False
@@ -153,10 +154,12 @@ Public Class clsBarCodeList
             barCtrl.RePaint = True
             ''出力文字列をセット
             barCtrl.Value = itemCode
+            Return True
         Catch ex As Exception
             MsgBox("バーコード読取り表出力エラー:" & ex.Message & vbCrLf & ex.StackTrace)
+            Return False
         End Try
-    End Sub
+    End Function
 
     '******************************************************************************
     '   機能：入力DataRowに対象DataRowの指定したカラムデータを設定
