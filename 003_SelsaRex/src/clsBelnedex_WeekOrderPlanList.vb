@@ -112,9 +112,8 @@ Public Class clsBelnedex_WeekOrderPlanList
 
                 OutputKey_OrderItem = comFunc.DB2String(DR("OPD_ORDER_ITEM_CD"))
 
-                ' A print row is started only when the item code changes, and the group key is
-                ' checked only at that point.
-                If OutputKey_OrderItem <> Old_OutputKey_OrderItem Then
+                ' A print row is started when the item code or the group key changes.
+                If OutputKey_OrderItem <> Old_OutputKey_OrderItem OrElse OutputKey_BaseInfo <> Old_OutputKey_BaseInfo Then
                     ' The previous row is added only now, once setOrderQuant has added all of
                     ' its quantities.
                     If Old_OutputKey_OrderItem <> String.Empty Then
