@@ -358,7 +358,7 @@ Public Class clsBelreVik_TA_makeXSD
                     '訂正後の発注総数量に加算
                     decTotalVaryOrderQuant = decTotalVaryOrderQuant + decVaryOrderQuant
                     '訂正ありの行数に加算
-                    intTotalLineCount = intTotalLineCount + j
+                    intTotalLineCount = intTotalLineCount + 1
                     bHasDiff = True
                 End If
 
