@@ -312,7 +312,7 @@ Public Class clsCOOP_TAmakeXsd
                     clsFDS.setObj2DrNoNull(drData, "COL_TEI_SU_INT_" & intItemCount.ToString, diNum)
                     If fraNum > 0 Then clsFDS.setObj2DrNoNull(drData, "COL_TEI_SU_DEC_" & intItemCount.ToString, fraNum)
                     wkOd_Forr_Alloc_AmoTei += wkAmountTotalTei2
-                    wkAmountTotalTei2Cnt += intItemCount
+                    wkAmountTotalTei2Cnt += 1
                 End If
 
                 ''' 1ケース表示名を正規化する
