@@ -82,7 +82,7 @@ Public Class clsNonPackingSendProofXSD
 
             ' The group key is compared only with the previous row, so rows that share it must
             ' be adjacent. This sort order is what puts them together.
-            ca = paraDs.Tables(0).Select("", "OL_SHIPTRANS_DATE, OL_CLAIM_CD, OL_SELLER_CD, OL_DIRCT_DELV_CD, OL_SELLER_BRANCH, OL_DISP_SPACE_CD, OL_DELV_SERVICE_CD, OL_FINL_DELV_CD, OL_TRADE_NUMBER, OD_LINE_NO")
+            ca = paraDs.Tables(0).Select("", "OL_SHIPTRANS_DATE, OL_DIRCT_DELV_CD, OL_SELLER_BRANCH, OL_DISP_SPACE_CD, OL_DELV_SERVICE_CD, OL_FINL_DELV_CD, OL_CLAIM_CD, OL_SELLER_CD, OL_TRADE_NUMBER, OD_LINE_NO")
 
             For Each dr As DataRow In ca
                 NewTradeNumber = String.Empty
@@ -116,8 +116,8 @@ Public Class clsNonPackingSendProofXSD
                             objClsFuncDataSet.setObj2DrNoNull(drPrint, "OD_SHIP_UNIT_QUANT", System.DBNull.Value)
                             objClsFuncDataSet.setObj2DrNoNull(drPrint, "OD_EXTRA_TEXT1", System.DBNull.Value)
                             objClsFuncDataSet.setObj2DrNoNull(drPrint, "PI_PACKAGE_NUMBER", "")
-                            ' drPacking is Nothing until some group has found packing rows, so
-                            ' the contact fields stay unset until then.
+                            ' drPacking is Nothing when the group found no packing rows, so
+                            ' the contact fields stay unset then.
                             If Not drPacking Is Nothing Then
                                 objClsFuncDataSet.setObj2DrNoNull(drPrint, "PI_SHIP_DATE", drPacking("PI_SHIP_DATE"))
                                 objClsFuncDataSet.setObj2DrNoNull(drPrint, "PI_PERSON_KANA", drPacking("PI_PERSON_KANA"))
@@ -138,6 +138,7 @@ Public Class clsNonPackingSendProofXSD
                     strWhere = strWhere & "WHERE PACKING_DETAIL_RELATION.PR_OL_INDEX = '" & Replace(OL_INDEX, "'", "''") & "' "
                     strWhere += "ORDER BY PI_PACKAGE_NUMBER"
                     dsPacking = New DataSet
+                    drPacking = Nothing
 
                     If Not objEngine.getDataDataSet(dsPacking, "PACKING_INFO", strWhere) Then
                         Return False
