@@ -532,7 +532,7 @@ Public Class clsPickingOrderPickXXsd
                                         & clsDS2DB.DB2String(dr2.Item("POD_ORDER_ITEM_CD")) _
                                         & clsDS2DB.DB2String(dr2.Item("POD_GTIN")) _
                                         & clsDS2DB.DB2String(dr2.Item("POD_ITEM_KANA")) _
-                                        & clsDS2DB.DB2String(dr2.Item("POD_ITEM_SPEC_KANA")) _
+                                        & clsDS2DB.DB2String(dr2.Item("POD_ITEM_SPEC_KANA")).Split(":"c)(0) _
                                         & clsDS2DB.DB2String(dr2.Item("POD_ORDER_UNIT"))
 
                     Case Else
