@@ -277,6 +277,7 @@ Public Class clsPrintXml
             ERR_MSG = CLASS_ID & SUB_CLASS & ex.Message & ex.StackTrace
             Return False
         End Try
+        Return True
     End Function
     Public Function getCodeList(ByRef Dr As DataRow) As String
         Try
