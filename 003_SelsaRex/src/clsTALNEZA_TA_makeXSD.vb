@@ -348,16 +348,15 @@ Public Class clsTALNEZA_TA_makeXSD
                 End If
 
                 ''売価金額(訂正)取得
-                If SURYOU_TOTAL.Equals(SURYOU_TEI_TOTAL) = False Then
+                If SURYOU_TOTAL.Equals(SURYOU_TEI_TOTAL) = False AndAlso BUYER_CD = "0001" Then
                     ''数量と出荷数が異なる場合
-                    If BUYER_CD = "0001" Then
-                        ' Only buyer 0001 gets a corrected sell amount, and it is truncated.
-                        KEIBAI = RoundingProc(SURYOU_TEI_TOTAL * BTANKA, 0)
-                        KEIBAI = CheckMaxValue(KEIBAI, 999999999)
-                        cf.setObj2DrNoNull(prdr, "BAIKA_KINGAKU_UPPER_" & koume.ToString, KEIBAI)
-                    End If
+                    ' Only buyer 0001 gets a corrected sell amount, and it is truncated.
+                    KEIBAI = RoundingProc(SURYOU_TEI_TOTAL * BTANKA, 0)
+                    KEIBAI = CheckMaxValue(KEIBAI, 999999999)
+                    cf.setObj2DrNoNull(prdr, "BAIKA_KINGAKU_UPPER_" & koume.ToString, KEIBAI)
                 Else
                     ''数量と出荷数が同じ場合、売価金額を取得
+                    ' Other buyers take the stored amount also when the quantities differ.
                     KEIBAI = GetDecimalItem(fds("OD_AMOUNT_SELL_PRICE"))
                     KEIBAI = CheckMaxValue(KEIBAI, 999999999)
                 End If
