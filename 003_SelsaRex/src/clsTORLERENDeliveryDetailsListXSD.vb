@@ -53,8 +53,10 @@ Public Class clsTORLERENDeliveryDetailsListXSD
 
             ' Grouping depends on this sort: its leading fields follow the group key order, so
             ' rows with the same key sit next to each other. A key split across the sort would
-            ' give two separate groups.
-            dr = paraDs.Tables(0).Select("", "OL_FINL_DELV_DATE, OL_DELV_SERVICE_CD, OL_BUYER_CD, OL_SELLER_CD, OL_DIRCT_DELV_CD, OL_FINL_DELV_CD, OL_DELV_SHIP_NUMBER, OD_ITEM_NAME, OL_SUB_MAJOR_CATEG, OD_DETAIL_CATEG, OL_TRADE_NUMBER, OD_LINE_NO")
+            ' give two separate groups. The key holds only the first 4 characters of the final code.
+            Dim srcTable As DataTable = paraDs.Tables(0).Copy
+            srcTable.Columns.Add("FINL_DELV_CD_4", GetType(String), "SUBSTRING(ISNULL(OL_FINL_DELV_CD, ''), 1, 4)")
+            dr = srcTable.Select("", "OL_FINL_DELV_DATE, OL_DELV_SERVICE_CD, OL_BUYER_CD, OL_SELLER_CD, OL_DIRCT_DELV_CD, FINL_DELV_CD_4, OL_DELV_SHIP_NUMBER, OL_FINL_DELV_CD, OD_ITEM_NAME, OL_SUB_MAJOR_CATEG, OD_DETAIL_CATEG, OL_TRADE_NUMBER, OD_LINE_NO")
 
             ' 取得行数分ループ
             For Each r As DataRow In dr
@@ -147,6 +149,7 @@ Public Class clsTORLERENDeliveryDetailsListXSD
                 ' bytes out of this row's array.
                 ms.SetLength(0)
                 bcImage.Save(ms, ImageFormat.Bmp)
+                bcImage.Dispose()
 
                 ' 出力結果をbyteバッファに取り込み
                 barcodeByte = ms.ToArray()
