@@ -91,16 +91,21 @@ Public Class clsTORLERENDeliveryListXSD
 
             ' An unknown report ID leaves rows as Nothing. The loop then throws, and the Catch
             ' returns False.
+            Dim srcTable As DataTable = Nothing
             Select Case strRptID
                 Case REPORTID_1
                     '納品番号管理単位+出荷日付順
-                    rows = paraDs.Tables(0).Select("", "OL_DELV_SHIP_NUMBER, OL_DIRCT_DELV_DATE, OL_DIRCT_DELV_CD, OL_DELV_SERVICE_CD, OL_SELLER_CD, OL_FINL_DELV_CD")
+                    srcTable = paraDs.Tables(0).Copy
+                    srcTable.Columns.Add("DIRCT_DELV_CD_4", GetType(String), "SUBSTRING(ISNULL(OL_DIRCT_DELV_CD, ''), 1, 4)")
+                    rows = srcTable.Select("", "OL_DELV_SHIP_NUMBER, OL_DIRCT_DELV_DATE, DIRCT_DELV_CD_4, OL_DELV_SERVICE_CD, OL_SELLER_CD, OL_FINL_DELV_CD")
                 Case REPORTID_3
                     '納品先コード単位（通常）
                     rows = paraDs.Tables(0).Select("", "OL_DELV_CD, OL_DIRCT_DELV_CD, OL_FINL_DELV_DATE, OL_DELV_SERVICE_CD, OL_DELV_SHIP_NUMBER, OL_SELLER_CD, OL_CATEG_NAME1, OL_FINL_DELV_CD")
                 Case REPORTID_2
                     '個口別納品管理単位、 出荷日付順
-                    rows = paraDs.Tables(0).Select("", "OL_DELV_SHIP_NUMBER, PI_SHIP_DATE, OL_DIRCT_DELV_DATE, OL_DIRCT_DELV_CD, OL_DELV_SERVICE_CD, OL_SELLER_CD, OL_FINL_DELV_CD")
+                    srcTable = paraDs.Tables(0).Copy
+                    srcTable.Columns.Add("DIRCT_DELV_CD_4", GetType(String), "SUBSTRING(ISNULL(OL_DIRCT_DELV_CD, ''), 1, 4)")
+                    rows = srcTable.Select("", "OL_DELV_SHIP_NUMBER, PI_SHIP_DATE, OL_DIRCT_DELV_DATE, DIRCT_DELV_CD_4, OL_DELV_SERVICE_CD, OL_SELLER_CD, OL_FINL_DELV_CD")
             End Select
 
 
@@ -211,21 +216,25 @@ Public Class clsTORLERENDeliveryListXSD
                         strBarCode1 = strBarCode1 & CheckDidit_Calculation(strBarCode1)
 
 
-                        CreateBarCodeFile(Bar, strBarCode2)
-                        imgBarCode = Bar.GetBarCodeImage(Imaging.ImageFormat.Bmp)
-                        ' The stream is reused for both images. Truncating it first makes
-                        ' ToArray return only the current bitmap.
-                        bmp.SetLength(0)
-                        imgBarCode.Save(bmp, Imaging.ImageFormat.Bmp)
-                        bytBarCode = bmp.ToArray
-                        fnc.setObj2DrNoNull(row, "BARCODE_IMAGE_1", bytBarCode)
+                        If CreateBarCodeFile(Bar, strBarCode2) Then
+                            imgBarCode = Bar.GetBarCodeImage(Imaging.ImageFormat.Bmp)
+                            ' The stream is reused for both images. Truncating it first makes
+                            ' ToArray return only the current bitmap.
+                            bmp.SetLength(0)
+                            imgBarCode.Save(bmp, Imaging.ImageFormat.Bmp)
+                            imgBarCode.Dispose()
+                            bytBarCode = bmp.ToArray
+                            fnc.setObj2DrNoNull(row, "BARCODE_IMAGE_1", bytBarCode)
+                        End If
 
-                        CreateBarCodeFile(Bar, strBarCode1)
-                        imgBarCode = Bar.GetBarCodeImage(Imaging.ImageFormat.Bmp)
-                        bmp.SetLength(0)
-                        imgBarCode.Save(bmp, Imaging.ImageFormat.Bmp)
-                        bytBarCode = bmp.ToArray
-                        fnc.setObj2DrNoNull(row, "BARCODE_IMAGE_2", bytBarCode)
+                        If CreateBarCodeFile(Bar, strBarCode1) Then
+                            imgBarCode = Bar.GetBarCodeImage(Imaging.ImageFormat.Bmp)
+                            bmp.SetLength(0)
+                            imgBarCode.Save(bmp, Imaging.ImageFormat.Bmp)
+                            imgBarCode.Dispose()
+                            bytBarCode = bmp.ToArray
+                            fnc.setObj2DrNoNull(row, "BARCODE_IMAGE_2", bytBarCode)
+                        End If
 
                     End If
 
@@ -385,10 +394,10 @@ Public Class clsTORLERENDeliveryListXSD
 
     ''' <summary>
     ''' Sets every control property before Value, with repainting turned off until the last
-    ''' setting. An exception only shows a message, so the caller still reads whatever image the
-    ''' control holds.
+    ''' setting. An exception shows a message and returns False, so the caller stores no image
+    ''' for that value.
     ''' </summary>
-    Private Sub CreateBarCodeFile(ByRef barCtrl As AdvanceSoftware.VBBarCode4.BarCodeControl, ByVal itemCode As String)
+    Private Function CreateBarCodeFile(ByRef barCtrl As AdvanceSoftware.VBBarCode4.BarCodeControl, ByVal itemCode As String) As Boolean
         Try
 
             barCtrl.RePaint = False                     '再描画
@@ -412,10 +421,12 @@ Public Class clsTORLERENDeliveryListXSD
             barCtrl.Quiet = 0                           '左端スペース幅(Single)
             barCtrl.RePaint = True                      '再描画
             barCtrl.Value = itemCode                    'バーコード値を設定
+            Return True
         Catch ex As Exception
             MsgBox("納品明細書 バーコード取得エラー:" & ex.Message & vbNewLine & ex.StackTrace)
+            Return False
         End Try
-    End Sub
+    End Function
 
     ''' <summary>
     ''' Sums digits by position from the left, starting at 1, and weights even positions by 3.
