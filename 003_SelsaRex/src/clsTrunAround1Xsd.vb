@@ -473,7 +473,9 @@ Public Class clsTrunAround1Xsd
                     Dr.Item("OD_AMOUNT_SELL_PRICE"))
             Next
             '最後の行を追加
-            PrintDataSet.Tables(0).Rows.Add(prow)
+            If i > 0 Then
+                PrintDataSet.Tables(0).Rows.Add(prow)
+            End If
 
             ' Marks every added row as unchanged, so the returned dataset reports no pending
             ' changes.
