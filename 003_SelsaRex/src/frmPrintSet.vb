@@ -229,16 +229,16 @@ Public Class frmPrintSet
             scr.setSimpleObjectProperty(Me.Button1)
 
             info.setProcHistory("プリンタ設定", "画面開始", 0)
-            ' setList reports its own errors, so only the dispose is needed here.
+            ' setList reports its own errors, so only the close is needed here.
             If Not setList() Then
-                MyBase.Dispose()
+                Me.BeginInvoke(New System.Windows.Forms.MethodInvoker(AddressOf Me.Close))
                 Exit Sub
             End If
 
         Catch ex As Exception
             MsgBox("画面の作成に失敗しました" & vbNewLine & ex.Message & vbNewLine & ex.StackTrace, MsgBoxStyle.Exclamation, DISPLAY_NAME)
             info.setProcHistory("プリンタ設定画面", ex.Message & ex.StackTrace, 9)
-            MyBase.Dispose()
+            Me.BeginInvoke(New System.Windows.Forms.MethodInvoker(AddressOf Me.Close))
             Exit Sub
         End Try
     End Sub
