@@ -465,8 +465,8 @@ Partial Public Class quateRenGM
 
             '+++++ バージョンの取得 +++++
             If .GetConfInfo("VERSION", .p_dsSysConf.Tables(0), retDrow) Then
-                strWork = retDrow(0).Item("VALUE")
-                If Not IsDBNull(strWork) Then
+                If Not IsDBNull(retDrow(0).Item("VALUE")) Then
+                    strWork = retDrow(0).Item("VALUE")
                     quateRen.ITZ99Z.p_strVersion = strWork
                 Else
                     quateRen.ITZ99Z.p_strVersion = "STD"
@@ -530,13 +530,16 @@ Partial Public Class quateRenGM
             strHttpsPath = System.IO.Path.Combine(strHttpsPath, "CFHTTPS.xml")
 
             retDrow = Nothing
-            quateRen.ITZ99Z.p_ITZ09E.GetConfInfo("CONIP", quateRen.ITZ99Z.p_ITZ09E.p_dsSysConf.Tables(0), retDrow)
-            strConIP = retDrow(0).Item("VALUE")
+            If quateRen.ITZ99Z.p_ITZ09E.GetConfInfo("CONIP", quateRen.ITZ99Z.p_ITZ09E.p_dsSysConf.Tables(0), retDrow) Then
+                strConIP = retDrow(0).Item("VALUE")
+            End If
 
-            dsHttps.ReadXml(strHttpsPath)
-            ' Null IPs are filtered here. Empty and "DUMMY" values are skipped in the loop.
-            drHttps = dsHttps.Tables("CFHTTPSConf").Select("CF011_CON_IP IS NOT NULL")
-            If drHttps.Length <> 0 Then
+            If System.IO.File.Exists(strHttpsPath) Then
+                dsHttps.ReadXml(strHttpsPath)
+                ' Null IPs are filtered here. Empty and "DUMMY" values are skipped in the loop.
+                drHttps = dsHttps.Tables("CFHTTPSConf").Select("CF011_CON_IP IS NOT NULL")
+            End If
+            If drHttps IsNot Nothing AndAlso drHttps.Length <> 0 Then
                 For Each drRow As DataRow In drHttps
                     If Not drRow("CF011_CON_IP") = String.Empty _
                         AndAlso Not drRow("CF011_CON_IP") = "DUMMY" _
@@ -645,6 +648,8 @@ Partial Public Class quateRenGM
                 ' The settings dialog may create chains, so the chain combo is rebuilt afterwards
                 ' whether or not anything changed.
                 fsSettingObjS.ShowDialog()
+                fsSettingObjS.Dispose()
+                fsObjS.Dispose()
 
                 '新規チェーン作成がなかった場合でも、必ず、コンボボックスの再構築を行う
 
