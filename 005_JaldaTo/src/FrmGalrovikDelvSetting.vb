@@ -111,12 +111,14 @@ Public Class FrmGalrovikDelvSetting
     '更新処理
     Private Function DelvUpdate() As Boolean
         ' scr is created only in OnLoad, so this must not run before the form has loaded.
+        Dim dbe As IT2DBEngine.clsBaseEngine = Nothing
+        Dim inTrans As Boolean = False
         Try
             Dim dbName As String = scr.getExtraValue("ENGINE_NAME")
             Dim dataTbl As String = scr.getExtraValue("DATA_OUT_TABLE")
             Dim sqlName As String = scr.getExtraValue("UPDATE_SQL_ID")
             Dim sqlEdit As New IT2DBEngine.clsSQLEdit
-            Dim dbe As IT2DBEngine.clsBaseEngine = info.DBECTL.getEngine(dbName)
+            dbe = info.DBECTL.getEngine(dbName)
             If Not dbe.engineStatus Then dbe.engineStart(True)
             Dim DRow As DataRow
 
@@ -153,6 +155,7 @@ Public Class FrmGalrovikDelvSetting
             ' The transaction opens only after the SQL has been built, so a failure while building
             ' it leaves no transaction open.
             dbe.engineTransStart()
+            inTrans = True
 
             Dim dr As Integer
             dr = dbe.executeSQL(SQL)
@@ -168,6 +171,7 @@ Public Class FrmGalrovikDelvSetting
 
             Return True
         Catch ex As Exception
+            If inTrans Then dbe.engineTransRollBack()
             ' Exceptions are passed to the click handler, which displays them.
             Throw ex
         End Try
