@@ -23,6 +23,9 @@ Partial Public Class FrmNonPackFixation
 
         '画面項目ＩＮＩＴ
         MakeInitDisplay()
+        If Me.IsDisposed Then
+            Exit Sub
+        End If
 
         '梱包確定リストなしの場合
         If NonPack.intSelectMode = 0 Then
@@ -278,7 +281,7 @@ Partial Public Class FrmNonPackFixation
     ''' <remarks></remarks>
     '''=========================================================================
     Private Sub procRead_NewInsMode()
-        ListDataRowAry = dtFixList.Select
+        ListDataRowAry = dtFixList.Select("", dtFixList.DefaultView.Sort)
         scr.setGroupObjectDataBind(Me.grpShipmentTarget.Name, ListDataRowAry, 0)
         scr.setGroupObjectVisibleFlase(Me.grpShipmentTarget.Name, ListDataRowAry.Length)
     End Sub
@@ -551,6 +554,12 @@ Partial Public Class FrmNonPackFixation
         ' コミット(DB)
         MyEngine.engineTransCommit()
 
+        For Each fixRow As DataRow In NonPack.dsNonPackInfo.Tables(0).Select(scr.getExtraValue("EDIT_FLG") & " = '" & c_NEW & "' or " & _
+                                                                             scr.getExtraValue("EDIT_FLG") & " = '" & c_UPDATE & "'")
+            fixRow.Item(scr.getExtraValue("EDIT_FLG")) = DBNull.Value
+            fixRow.Item(scr.getExtraValue("OLD_PACKAGE_NO")) = DBNull.Value
+        Next
+
         MsgBox("確定しました", MsgBoxStyle.Information Or MsgBoxStyle.OkOnly, Me.Text)
         ' Mode 9 with bEditDataFlg False lets OnClosing close without a prompt.
         NonPack.bEditDataFlg = False
@@ -635,8 +644,6 @@ Partial Public Class FrmNonPackFixation
 
                     ' These assignments change the row in NonPack.dsNonPackInfo itself, because
                     ' Select returns the table's own rows.
-                    editRows(r).Item(scr.getExtraValue("EDIT_FLG")) = DBNull.Value
-                    editRows(r).Item(scr.getExtraValue("OLD_PACKAGE_NO")) = DBNull.Value
                     editRows(r).Item(scr.getExtraValue("SHIPFIX_DATE")) = paraStrNow
 
                     ' dsIns holds one row at a time and is cleared after the SQL is built, so each
