@@ -302,6 +302,8 @@ Public Class FrmNonPackNoCreate
 
             ''編集モードの場合一目した表示で重複OＫ
             If NonPack.sPacking_Index = String.Empty Then
+                dsWK.Tables.Add(tbl)
+                dgdPackageList.SetDataBinding(dsWK, GRID_NAME)
                 Return True
             End If
 
@@ -796,6 +798,7 @@ Public Class FrmNonPackNoCreate
             Me.cboDispSpaceCD.Text = columnname(2)
             Me.txtDispSpaceName.Text = columnname(3)
             Me.txtDispSpaceKana.Text = columnname(4)
+            Dim oldPackageNo As String = CStr(dgdPackageList(rowIndex, 5))
 
             If MsgBox("下記対象データを梱包No.一覧リストから削除します。" & vbCrLf _
                               & "よろしいですか", MsgBoxStyle.Information + MsgBoxStyle.YesNo, Me.Text) = MsgBoxResult.Yes Then
@@ -816,18 +819,19 @@ Public Class FrmNonPackNoCreate
 
                     blnEditFlg = True
 
+                    ' Finds the shared row by the hidden original package number of the selected
+                    ' grid row, as the confirm button does, within this packing index. Only the first
+                    ' match is flagged DEL.
+                    Dim rowfind As DataRow() = NonPack.dsNonPackInfo.Tables(0).Select("(" & scr.getExtraValue("PACKAGE_NO") & " = '" & oldPackageNo & "' or " & scr.getExtraValue("OLDPACKAGE_NO") & " = '" & oldPackageNo & "') and " & scr.getExtraValue("NPPACKING_INDEX") & " = '" & NonPack.sPacking_Index & "'")
+                    '商品一覧ヘのデータセットは行なわない
+                    If rowfind.Length > 0 Then
+                        rowfind(0)(scr.getExtraValue("EDIT_FLG")) = c_DEL
+                    End If
+
                 Catch ex As Exception
                     MsgBox("一覧からの削除に失敗しました:" & vbCrLf & ex.Message.ToString, MsgBoxStyle.Critical, Me.Text)
                 End Try
 
-            End If
-
-            ' Finds the shared row by the package number copied into columnname(0) from the
-            ' selected grid row, within this packing index. Only the first match is flagged DEL.
-            Dim rowfind As DataRow() = NonPack.dsNonPackInfo.Tables(0).Select(scr.getExtraValue("PACKAGE_NO") & " = '" & columnname(0) & "' and " & scr.getExtraValue("NPPACKING_INDEX") & " = '" & NonPack.sPacking_Index & "'")
-            '商品一覧ヘのデータセットは行なわない
-            If rowfind.Length > 0 Then
-                rowfind(0)(scr.getExtraValue("EDIT_FLG")) = c_DEL
             End If
 
             'Grid・ボタンの機能制限の制限解除
