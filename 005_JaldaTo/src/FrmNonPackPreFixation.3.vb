@@ -7,6 +7,9 @@ Partial Public Class FrmNonPackPreFixation
 
         '初期化処理
         Me.MakeInitDisplay()
+        If Me.IsDisposed Then
+            Return
+        End If
 
 
         'マルチ行初期化------------------------
@@ -257,7 +260,9 @@ Partial Public Class FrmNonPackPreFixation
                 If dr(0).Item(Me.scr.getSingleBindDBColumnName("txtCagotena")) IsNot DBNull.Value Then
                     txtCagotena.Text = dr(0).Item(Me.scr.getSingleBindDBColumnName("txtCagotena")) 'OK
                 End If
-                txtShipDate.Text = dr(0).Item(Me.scr.getSingleBindDBColumnName("txtShipDate")) 'OK
+                If dr(0).Item(Me.scr.getSingleBindDBColumnName("txtShipDate")) IsNot DBNull.Value Then
+                    txtShipDate.Text = dr(0).Item(Me.scr.getSingleBindDBColumnName("txtShipDate")) 'OK
+                End If
 
                 '梱包識別子に紐付く全てのパッケージ№をリストボックスに登録
                 For i = 0 To dr.Length - 1
@@ -286,6 +291,10 @@ Partial Public Class FrmNonPackPreFixation
 
         Catch ex As Exception
             MsgBox("画面の作成に失敗しました" & vbNewLine & ex.Message & vbNewLine & ex.StackTrace, MsgBoxStyle.Exclamation, Me.Text)
+            setHandleOff()
+            setHandleOn()
+            setHandleOnOff(False)
+            setHandleOnOff(True)
         End Try
     End Sub
 
