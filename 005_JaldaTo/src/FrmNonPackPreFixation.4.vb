@@ -17,6 +17,7 @@ Partial Public Class FrmNonPackPreFixation
     ''' area for the next selection.
     ''' </summary>
     Private Sub procTmpFix()
+        Dim bHandleOff As Boolean = False
         Try
             '-----------------------------------
             ' 必須チェック前に梱包No.の件数チェック
@@ -60,6 +61,7 @@ Partial Public Class FrmNonPackPreFixation
             ' the fields are reset below.
             setHandleOnOff(False)
             setHandleOff()
+            bHandleOff = True
 
             Dim arrDir() As DataRow
             For i As Integer = 0 To TempListDataRowAry.Length - 1
@@ -194,6 +196,7 @@ Partial Public Class FrmNonPackPreFixation
 
             ' COBHandle設定       'ADD 2013/02/04
             setHandleOnOff(True)
+            bHandleOff = False
 
             ' Screen edits are now held in the fix tables. Closing still prompts through
             ' bEditDataFlg.
@@ -210,6 +213,13 @@ Partial Public Class FrmNonPackPreFixation
 
         Catch ex As Exception
             MsgBox("仮確定処理に失敗しました" & vbNewLine & ex.Message & vbNewLine & ex.StackTrace, MsgBoxStyle.Exclamation, Me.Text)
+            If bHandleOff Then
+                NonPack.dtFixListSQL.RejectChanges()
+                NonPack.dsNonPackInfo.RejectChanges()
+                setWhereAddComboHandle(True)
+                setHandleOn()
+                setHandleOnOff(True)
+            End If
         End Try
     End Sub
 
