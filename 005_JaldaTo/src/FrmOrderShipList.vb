@@ -47,7 +47,19 @@ Public Class FrmOrderShipList
             GC.Collect()
 
             '再表示後の件数表示がおかしいのを対応
-            AddWHash = New IT2CommonLib.IT2EXHashTable
+            AddWHash = scr.getComboSQLWhere(GrpWhereAdd.Name)
+            Dim WhereVal As String = Nothing
+            CodeListValue(cboWhere5, WhereVal)
+            Select Case WhereVal
+                Case "0"
+                    AddWHash.Add(scr.getExtraValue("fixed_column"), DBNull.Value)
+                Case "1"
+                    AddWHash.Add(scr.getExtraValue("fixed_column"), DBNull.Value, "NOT")
+                    AddWHash.Add(scr.getExtraValue("send_column"), DBNull.Value)
+                Case "2"
+                    AddWHash.Add(scr.getExtraValue("fixed_column"), DBNull.Value, "NOT")
+                    AddWHash.Add(scr.getExtraValue("send_column"), DBNull.Value, "NOT")
+            End Select
             scr.setDBWhereHashWithTextBoxFromTo(txtDateFrom, txtDateTo, AddWHash)
             scr.getGroupDBDataRowArray(ListDataDataRowAry, grpList.Name, AddWHash)
 
@@ -67,7 +79,7 @@ Public Class FrmOrderShipList
                 picBefore.Visible = True
             End If
             ' The next-page arrow is hidden on the last page or when paging is hidden.
-            If txtPageNow.ValueText >= txtPageMax.ValueText Or Me.txtPageNow.Visible = False Then
+            If Val(txtPageNow.ValueText) >= Val(txtPageMax.ValueText) Or Me.txtPageNow.Visible = False Then
                 picNext.Visible = False
             Else
                 picNext.Visible = True
@@ -263,7 +275,6 @@ Public Class FrmOrderShipList
                 Case "0"
                     '一括対象物外のみ
                     AddWHash.Add(scr.getExtraValue("fixed_column"), DBNull.Value)
-                    AddWHash.Add(scr.getExtraValue("send_column"), DBNull.Value)
                 Case "1"
                     AddWHash.Add(scr.getExtraValue("fixed_column"), DBNull.Value, "NOT")
                     AddWHash.Add(scr.getExtraValue("send_column"), DBNull.Value)

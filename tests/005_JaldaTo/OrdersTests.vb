@@ -1503,6 +1503,28 @@ Public Class OrdersTests
         Assert.Equal("10", Scalar(root, "SELECT OL_SHIP_QUANT_TOTAL FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OV4'"))
     End Sub
 
+    ' 状態で絞った一覧は、詳細を閉じて読み直しても同じ絞り込みのまま
+    <Fact>
+    Public Sub V6OrderListKeepsItsStatusFilterAfterTheDetailCloses()
+        Order(V6, "OF1", "0000000621", 1) : Order(V6, "OF2", "0000000622", 1)
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW() WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OF2'")
+        Dim f As New FrmOrderShipList(New clsShareInfo(root, V6, USR))
+        f.Show()
+        Ctl(Of TextBox)(f, "txtDateFrom").Text = "20261218"
+        Ctl(Of Button)(f, "btnSearch").PerformClick()
+        Dim status As ComboBox = Ctl(Of ComboBox)(f, "cboWhere5")
+        status.SelectedIndex = status.FindString("1")
+        Dim rows As Func(Of String) = Function() String.Join(",", Enumerable.Range(1, 15).Where(Function(i) Ctl(Of TextBox)(f, "txtColA" & i).Visible).Select(Function(i) Ctl(Of TextBox)(f, "txtColA" & i).Text & ":" & Ctl(Of TextBox)(f, "txtColB" & i).Text))
+        Dim before As String = rows()
+        answer.Steps("FrmTradeCorrect") = Sub(d) d.Close()
+        Ctl(Of Button)(f, "btnColA1").PerformClick()
+        Dim after As String = rows()
+        f.Close()
+        Assert.Contains("0000000622:確定済", before)
+        Assert.DoesNotContain("未確定", before)
+        Assert.Equal(before, after)
+    End Sub
+
     ' CHAIN_MODE 15001 の伝票（移送数 OD_EXTRA_NUM1 は作られたときの出荷数量）と次回採番番号 900 の自動採番マスタ
     Private Sub Split15001(ByVal idx As String, ByVal no As String, ByVal ParamArray quants() As Integer)
         UserSetting(root, USR, V6, "<CHAIN_MODE>15001</CHAIN_MODE>")
