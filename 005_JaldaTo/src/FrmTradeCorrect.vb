@@ -1801,6 +1801,8 @@ Public Class FrmTradeCorrect
 
         Dim TradeNumberMin As String
         Dim TradeNumberMax As String
+        Dim MyEngine As clsBaseEngine = Nothing
+        Dim blnTrans As Boolean = False
 
         Try
             Dim pUtil As New clsSQLEdit
@@ -1819,7 +1821,7 @@ Public Class FrmTradeCorrect
             End If
 
 
-            Dim MyEngine As clsBaseEngine = Info.DBECTL.getEngine(scr.getMainDBEngineName_S("grpAutoNum"))
+            MyEngine = Info.DBECTL.getEngine(scr.getMainDBEngineName_S("grpAutoNum"))
             If Information.IsNothing(MyEngine) Then
                 MsgBox("更新処理にてDBエラーが発生しました", MsgBoxStyle.Exclamation, Me.Text)
                 Return False
@@ -1833,6 +1835,7 @@ Public Class FrmTradeCorrect
             ' -- トランザクション　開始
 
             MyEngine.engineTransStart()
+            blnTrans = True
 
             TradeNumberMin = AutoNumDr.Item(scr.getSingleBindDBColumnName("MIN_NUM"))
             TradeNumberMax = AutoNumDr.Item(scr.getSingleBindDBColumnName("MAX_NUM"))
@@ -1856,6 +1859,7 @@ Public Class FrmTradeCorrect
             Return True
 
         Catch ex As Exception
+            If blnTrans Then MyEngine.engineTransRollBack()
             MsgBox("List更新処理に失敗しました" & ControlChars.CrLf & ex.Message & ControlChars.CrLf & ex.StackTrace, MsgBoxStyle.Exclamation, Me.Text)
             Return False
         End Try
@@ -1917,6 +1921,8 @@ Public Class FrmTradeCorrect
         Dim KQty As Double
         Dim drD2 As DataRow
         Dim dateNOW As String
+        Dim MyEngine As clsBaseEngine = Nothing
+        Dim blnTrans As Boolean = False
 
         Try
 
@@ -1941,13 +1947,14 @@ Public Class FrmTradeCorrect
             End If
 
             'ヘッダ、明細をそれぞれのINSERT文にて実行する。
-            Dim MyEngine As clsBaseEngine = Info.DBECTL.getEngine(scr.getMainDBEngineName_S(grpList.Name))
+            MyEngine = Info.DBECTL.getEngine(scr.getMainDBEngineName_S(grpList.Name))
             If Information.IsNothing(MyEngine) Then
                 MsgBox("更新処理にてDBエラーが発生しました", MsgBoxStyle.Exclamation, Me.Text)
                 Return -1
             End If
 
             MyEngine.engineTransStart()
+            blnTrans = True
 
             dateNOW = Now
 
@@ -1961,6 +1968,12 @@ Public Class FrmTradeCorrect
             ' The copied detail table is emptied. Its rows are then added in the same order as the
             ' inserts, so row i-1 is the line just built.
             dsTmpDetailGarvitra.Tables(0).Rows.Clear()
+
+            CKculTotal1 = 0
+            CKculTotal2 = 0
+            CKculTotal3 = 0
+            CKculTotal4 = 0
+            CKculTotal5 = 0
 
             '止まり伝票作成
             For k As Integer = 0 To DetailDrAry.Length - 1
@@ -1988,9 +2001,8 @@ Public Class FrmTradeCorrect
                     drD2.Item("OD_SHIP_ITEM_TAX") = getTaxCal(drD2.Item(scr.getGroupBindDBColumnName("txtDetailO")), 0)
                     ''ヘッダに加算
                     CKculTotal1 += drD2.Item("OD_SHIP_QUANT")
-                    ' The CKculTotal values only accumulate here. They must be zero on entry for
-                    ' the new header totals to cover this slip alone. The caller clears them after
-                    ' a completed save.
+                    ' The CKculTotal values are cleared before this loop, so the new header totals
+                    ' cover this slip alone.
                     CKculTotal2 += drD2.Item("OD_SHIP_AMOUNT_ORIGNL_PRICE")
                     CKculTotal3 += drD2.Item("OD_SHIP_AMOUNT_SELL_PRICE")
                     CKculTotal4 += drD2.Item("OD_SHIP_UNIT_QUANT")
@@ -2029,6 +2041,7 @@ Public Class FrmTradeCorrect
             MyEngine.engineTransCommit()
 
         Catch ex As Exception
+            If blnTrans Then MyEngine.engineTransRollBack()
             MsgBox(ex.Message + ex.StackTrace)
             Throw ex
         End Try
