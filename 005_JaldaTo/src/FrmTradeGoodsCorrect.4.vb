@@ -289,8 +289,8 @@ Partial Public Class FrmTradeGoodsCorrect
             blnNoMsg = True
 
             ' When DataNextEditCheck returns False, the filter change is not applied. The key
-            ' list, the rows and the stored filter texts stay as they were, and only the focus
-            ' moves on.
+            ' list, the rows and the stored filter texts stay as they were, the changed filter
+            ' goes back to its stored text and the focus moves on.
             If DataNextEditCheck() = False Then
 
 
@@ -303,14 +303,19 @@ Partial Public Class FrmTradeGoodsCorrect
                 ' 5 wraps round to cboWhere1.
                 intNextFocus = sender.name.substring(8, 1)
                 If intNextFocus = 1 Then
+                    cboWhere1.Text = strCboWhere1
                     cboWhere2.Focus()
                 ElseIf intNextFocus = 2 Then
+                    cboWhere2.Text = strCboWhere2
                     cboWhere3.Focus()
                 ElseIf intNextFocus = 3 Then
+                    cboWhere3.Text = strCboWhere3
                     cboWhere4.Focus()
                 ElseIf intNextFocus = 4 Then
+                    cboWhere4.Text = strCboWhere4
                     cboWhere5.Focus()
                 ElseIf intNextFocus = 5 Then
+                    cboWhere5.Text = strCboWhere5
                     cboWhere1.Focus()
                 End If
 
