@@ -74,6 +74,7 @@ Partial Public Class FrmTradeGoodsCorrect
         ' Closing is cancelled when the user declines to discard the edits.
         If (Not DataNextEditCheck()) Then
             e.Cancel = True
+            Exit Sub
         End If
         Info.setProcHistory(Me.Text, "画面終了", 0)
         cboKeyNo.setLeaveEvent(False)
@@ -365,6 +366,7 @@ End Function
             ' asks for confirmation again.
             blnDataFixation = 0
         Catch ex As Exception
+            Call setTextBoxChangeEvent(True)   'TextBoxイベント再度つける
             MsgBox("更新処理に失敗しました" & ControlChars.CrLf _
                    & ex.Message + ControlChars.CrLf + ex.StackTrace, MsgBoxStyle.Exclamation, Me.Text)
 
