@@ -16,13 +16,14 @@ Partial Public Class FrmTradeGoodsCorrect
 
 #Region "オートナンバーから取得した悩む数"
 	Private Function updateAutoTradeNo() As Boolean
+		Dim engine As IT2DBEngine.clsBaseEngine = Nothing
+		Dim blnTransStart As Boolean = False
 		Try
 			Dim strUpdateMinNum As String
 			Dim strUpdateMaxNum As String
 			Dim rowAuto As DataRow
 			Dim rowUpdate As DataRow
 			Dim strSQL As String
-			Dim engine As IT2DBEngine.clsBaseEngine
 			Dim utl As New IT2DBEngine.clsSQLEdit
 			Dim EListAutoNum As New IT2CommonLib.IT2EXHashTable
 			Dim cditionAuto As New IT2CommonLib.IT2EXHashTable
@@ -42,6 +43,7 @@ Partial Public Class FrmTradeGoodsCorrect
 			' The transaction starts only after the auto number row is found, so the earlier
 			' returns leave no transaction open.
 			engine.engineTransStart()
+			blnTransStart = True
 			'取引NO
 			strUpdateMinNum = rowAuto(scr.getSingleBindDBColumnName("MIN_NUM"))
 			strUpdateMaxNum = rowAuto(scr.getSingleBindDBColumnName("MAX_NUM"))
@@ -67,6 +69,7 @@ Partial Public Class FrmTradeGoodsCorrect
 			Return True
 
 		Catch ex As Exception
+			If blnTransStart Then engine.engineTransRollBack()
 			MsgBox("List更新処理に失敗しました" & vbCrLf & ex.Message & vbCrLf & ex.StackTrace, MsgBoxStyle.Exclamation, Text)
 			Return False
 		End Try
