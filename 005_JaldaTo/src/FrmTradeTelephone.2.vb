@@ -168,6 +168,7 @@ Partial Public Class FrmTradeTelephone
                     End If
             End Select
 
+            blnDataFixation = 0
             TradeNoMultiData = checkTradeNo("FIX")
             If Me.PROC_MODE = 1 And TradeNoMultiData > 0 Then
                 blnDataFixation = 1
@@ -231,8 +232,7 @@ Partial Public Class FrmTradeTelephone
                        "削除処理を行うには、当該データの出荷確定解除を行って下さい", MsgBoxStyle.Exclamation, Me.Text)
                 End If
                 ' blnDataFixation is a member and is only ever set to 1, at the FIX check above,
-                ' so it must be reset here or the next button click would still be treated as
-                ' confirmed data.
+                ' so it is also reset here before this exit.
                 blnDataFixation = 0    '確定フラグ初期化 
                 cboKeyNo.Enabled = True
                 Exit Sub
