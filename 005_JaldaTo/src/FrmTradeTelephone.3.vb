@@ -198,7 +198,7 @@ Partial Public Class FrmTradeTelephone
 
         Try
             '更新日時格納
-            strIndex = Format(Date.Now, "yyMMddhhmmssfff")
+            strIndex = Format(Date.Now, "yyMMddHHmmssfff")
             ' 24-hour display form, written to TEL_DATE, UP_DATE and as the detail add date in add
             ' mode.
             strDateNow = Format(Date.Now, "yyyy/MM/dd HH:mm:ss")
