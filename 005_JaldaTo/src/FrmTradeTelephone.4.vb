@@ -317,6 +317,8 @@ Partial Public Class FrmTradeTelephone
             If Not sender.text.trim = String.Empty Then
                 If setItem2DetailRow(sender, intRowNo, cntStr) = False Then
                     MsgBox("商品マスタデータセット失敗", MsgBoxStyle.Exclamation, Me.Text)
+                    setHandleOn()
+                    setDetailHandleOn()
                     Exit Sub
                 End If
             Else
