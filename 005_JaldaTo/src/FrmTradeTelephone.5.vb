@@ -155,7 +155,7 @@ Partial Public Class FrmTradeTelephone
                     If LocalDs.Tables(0).Rows(dataRowNo + i - 1).Item(scr.getGroupBindDBColumnName("cboDetailS")) Is System.DBNull.Value Then
                         CType(Me.cllDetail("cboDetailS" & i.ToString), IT2EXCcmbBox).SelectedIndex = 0
                     Else
-                        CType(Me.cllDetail("cboDetailS" & i.ToString), IT2EXCcmbBox).SelectedText = CType(LocalDs.Tables(0).Rows(dataRowNo + i - 1).Item(scr.getGroupBindDBColumnName("cboDetailS")), String)
+                        CType(Me.cllDetail("cboDetailS" & i.ToString), IT2EXCcmbBox).Text = CType(LocalDs.Tables(0).Rows(dataRowNo + i - 1).Item(scr.getGroupBindDBColumnName("cboDetailS")), String)
                     End If
                     If i >= 6 Then Exit For
                 Next
