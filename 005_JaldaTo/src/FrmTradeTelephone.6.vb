@@ -152,7 +152,7 @@ Partial Public Class FrmTradeTelephone
 
     ''' <summary>
     ''' An empty condition table fetches every item row into ItemDrAry. On failure a message is
-    ''' shown and ItemDrAry keeps whatever it held before.
+    ''' shown and the exception is passed on to the caller.
     ''' </summary>
     Private Sub getItemDataAry()
         '（全件取得）
@@ -168,6 +168,7 @@ Partial Public Class FrmTradeTelephone
 
         Catch ex As Exception
             MsgBox(ex.Message & vbNewLine & ex.StackTrace, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, Me.Text)
+            Throw
         End Try
 
     End Sub
