@@ -164,6 +164,11 @@ Partial Public Class FrmTradeTelephone
 			Call TotalCalculation()
 
 		Catch ex As Exception
+			' Detached computed fields get their handler back, exactly once each.
+			For Each lstrCol As String In New String() {"J", "L", "O", "P", "Q", "R"}
+				RemoveHandler CType(cllDetail("txtDetail" & lstrCol & lintRowNo.ToString), IT2EXCtextBox).TextChanged, AddressOf txtDetail_TextChanged
+				AddHandler CType(cllDetail("txtDetail" & lstrCol & lintRowNo.ToString), IT2EXCtextBox).TextChanged, AddressOf txtDetail_TextChanged
+			Next
 			MsgBox(ex.Message & vbCrLf & ex.StackTrace, MsgBoxStyle.Exclamation, Me.Text)
 			Exit Sub
 		End Try
