@@ -295,7 +295,7 @@ Partial Public Class FrmTradeTelephone
             ' Pages hold 9 rows. Once 11 pages exist, the page count is not recomputed and the
             ' user is told no more rows can be added.
             If txtPageMax.ValueText >= 11 Then
-                MsgBox("明細数が" & txtPageNow.ValueText * 9 & "行になりました" & vbCrLf & _
+                MsgBox("明細数が" & LocalDs.Tables(0).Rows.Count & "行になりました" & vbCrLf & _
                        "これ以上明細を追加することはできません", MsgBoxStyle.Exclamation, Me.Text)
                 Exit Sub
             End If
@@ -420,13 +420,13 @@ Partial Public Class FrmTradeTelephone
             If 6 < LocalDs.Tables(0).Rows.Count - ((txtPageNow.ValueText - 1) * 9) Then
                 ScrollBar.Visible = True
 
-                ' Maximum is the smaller of 6 and total rows minus 3, counted over all rows rather
-                ' than this page. For example, 8 rows give Maximum 5. Both change sizes move 3
+                ' Maximum is the smaller of 6 and the rows from this page's first row minus 3.
+                ' For example, 8 rows give Maximum 5. Both change sizes move 3
                 ' rows.
-                If LocalDs.Tables(0).Rows.Count - 3 > 6 Then
+                If LocalDs.Tables(0).Rows.Count - ((txtPageNow.ValueText - 1) * 9) - 3 > 6 Then
                     ScrollBar.Maximum = 6
                 Else
-                    ScrollBar.Maximum = LocalDs.Tables(0).Rows.Count - 3
+                    ScrollBar.Maximum = LocalDs.Tables(0).Rows.Count - ((txtPageNow.ValueText - 1) * 9) - 3
                 End If
                 ScrollBar.Minimum = 1
                 ScrollBar.LargeChange = 3
