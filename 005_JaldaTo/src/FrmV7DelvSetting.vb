@@ -181,8 +181,16 @@ Public Class FrmV7DelvSetting
             htItemValue.Add(scr.getExtraValue("UPDATE_COLUMN3"), Now)
             ' The master lookup runs once per column, both keyed by getSplitStringBf of the chosen
             ' destination. Target 0 reads R_DELV_GLN and target 1 reads R_DELV_KANA.
-            htItemValue.Add(scr.getExtraValue("UPDATE_COLUMN4"), getRecieverData(Me.cboDelvSet.getSplitStringBf, 0))
-            htItemValue.Add(scr.getExtraValue("UPDATE_COLUMN5"), getRecieverData(Me.cboDelvSet.getSplitStringBf, 1))
+            Dim strDelvGln As String = getRecieverData(Me.cboDelvSet.getSplitStringBf, 0)
+            If strDelvGln Is Nothing Then
+                Return False
+            End If
+            Dim strDelvKana As String = getRecieverData(Me.cboDelvSet.getSplitStringBf, 1)
+            If strDelvKana Is Nothing Then
+                Return False
+            End If
+            htItemValue.Add(scr.getExtraValue("UPDATE_COLUMN4"), strDelvGln)
+            htItemValue.Add(scr.getExtraValue("UPDATE_COLUMN5"), strDelvKana)
             '更新用テーブルクラスの取得
             dbEngine.makeDataRowUpdate(tblDelvSet, strSQLID)
 
@@ -209,8 +217,7 @@ Public Class FrmV7DelvSetting
 
     ''' <summary>
     ''' Returns an empty string for a blank key, a missing dataset or a DBNull column. Errors are
-    ''' shown here rather than rethrown, so the caller receives Nothing and the update still
-    ''' proceeds.
+    ''' shown here rather than rethrown, so the caller receives Nothing and stops the update.
     ''' </summary>
     Private Function getRecieverData(ByVal Key As String, ByVal target As Integer) As String
 
