@@ -336,6 +336,7 @@ Partial Public Class FrmV7NonPackShipTrans
     Private Sub btnTrans_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnTrans.Click
         Try
             Dim formerFlag As Boolean = False
+            Dim formerCtrls As New ArrayList
             If IsCheckInputError() Then
                 Exit Sub
             End If
@@ -356,6 +357,7 @@ Partial Public Class FrmV7NonPackShipTrans
                 If [cObj].Visible AndAlso TypeOf [cObj] Is IT2EXCcmbBox AndAlso Not [cObj].Enabled Then
                     CType([cObj], IT2EXCcmbBox).Enabled = True
                     formerFlag = True
+                    formerCtrls.Add([cObj])
                 End If
             Next
             'エリア情報を退避
@@ -394,10 +396,8 @@ Partial Public Class FrmV7NonPackShipTrans
             info.setProcHistory(Me.Text, "出荷梱包紐付無送信処理開始", 0)
             If Not SendProc() Then
                 If formerFlag Then
-                    For Each [cObj] As Control In grpInput.Controls
-                        If [cObj].Visible AndAlso TypeOf [cObj] Is IT2EXCcmbBox Then
-                            CType([cObj], IT2EXCcmbBox).Enabled = False
-                        End If
+                    For Each [cObj] As Control In formerCtrls
+                        CType([cObj], IT2EXCcmbBox).Enabled = False
                     Next
                 End If
                 Exit Sub
