@@ -200,7 +200,7 @@ Partial Public Class FrmV7NonPackShipTrans
                 buff = buff & makeCSVColumn("005", 0)
                 buff = buff & makeCSVColumn(comFunc.DB2String(_item.Item("OL_MAJOR_CATEG")), 0)
                 buff = buff & makeCSVColumn(comFunc.DB2String(_item.Item("OL_SUB_MAJOR_CATEG")), 0)
-                buff = buff & makeCSVColumn(comFunc.DB2String(dr.Item("OL_DISP_SPACE_CD")), 0)
+                buff = buff & makeCSVColumn(comFunc.DB2String(_item.Item("OL_DISP_SPACE_CD")), 0)
                 buff = buff & makeCSVColumn(comFunc.DB2String(_item.Item("OD_DETAIL_CATEG")), 0)
                 buff = buff & makeCSVColumn(comFunc.DB2String(_item.Item("OD_EXTRA_TEXT1")), 0)
                 buff = buff & makeCSVColumn("", 0)
