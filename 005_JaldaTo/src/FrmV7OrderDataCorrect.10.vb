@@ -61,10 +61,9 @@ Partial Public Class FrmV7OrderDataCorrect
             If Info.CHAIN_MODE = 22001 Then
                 Dim LabelStr As String = String.Empty
                 Dim CheckStr1 As String = GetStringItem(ListDr.Item("OL_EXTRA_TEXT1"))
-                ' This text goes into the label untrimmed but is trimmed when saved to
-                ' OL_EXTRA_TEXT2, so leading or trailing spaces count toward the 20-character
-                ' width.
-                Dim CheckStr2 As String = cboListCol29.Text
+                ' This text is trimmed both in the label and when saved to OL_EXTRA_TEXT2, so
+                ' leading or trailing spaces do not count toward the 20-character width.
+                Dim CheckStr2 As String = cboListCol29.Text.Trim
                 Dim CheckStr3 As String = GetStringItem(ListDr.Item("OL_EXTRA_TEXT3")).Trim
 
                 ' The first block is taken as stored, neither trimmed nor padded, so its length
