@@ -210,8 +210,8 @@ Partial Public Class FrmV7OrderDataCorrect
             End If
 
             ' The rounded entry goes into the data-source row and is committed before any derived
-            ' value is worked out. If a later over-shipment check returns False, this write has
-            ' already happened.
+            ' value is worked out. A refused over-shipment puts the previous value back.
+            Dim prevValue As Object = dadr.Item(dbCol)
             dadr.Item(dbCol) = Quant
             dadr.AcceptChanges()
 
@@ -303,6 +303,8 @@ Partial Public Class FrmV7OrderDataCorrect
                                               MsgBoxStyle.YesNo + MsgBoxStyle.Question, Me.Text) _
                                               = MsgBoxResult.No Then
                                         GcMultiRow1.CancelEdit()
+                                        dadr.Item(dbCol) = prevValue
+                                        dadr.AcceptChanges()
                                         Return False
                                     Else
                                         overFlag = True
@@ -312,6 +314,8 @@ Partial Public Class FrmV7OrderDataCorrect
                                 MsgBox("出荷数量が発注数量を超過しました" & vbCrLf & "数量の超過は禁止されています", _
                                        MsgBoxStyle.Exclamation, Me.Text)
                                 GcMultiRow1.CancelEdit()
+                                dadr.Item(dbCol) = prevValue
+                                dadr.AcceptChanges()
                                 Return False
                         End Select
                         quantRemainder = 0
@@ -451,6 +455,8 @@ Partial Public Class FrmV7OrderDataCorrect
                                               MsgBoxStyle.YesNo + MsgBoxStyle.Question, Me.Text) _
                                               = MsgBoxResult.No Then
                                         GcMultiRow1.CancelEdit()
+                                        dadr.Item(dbCol) = prevValue
+                                        dadr.AcceptChanges()
                                         Return False
                                     Else
                                         overFlag = True
@@ -460,6 +466,8 @@ Partial Public Class FrmV7OrderDataCorrect
                                 MsgBox("出荷重量が発注重量を超過しました" & vbCrLf & "重量の超過は禁止されています", _
                                        MsgBoxStyle.Exclamation, Me.Text)
                                 GcMultiRow1.CancelEdit()
+                                dadr.Item(dbCol) = prevValue
+                                dadr.AcceptChanges()
                                 Return False
                         End Select
                         ' After an accepted overrun, the shortfall comes from the quantity derived
@@ -669,6 +677,8 @@ Partial Public Class FrmV7OrderDataCorrect
                                               MsgBoxStyle.YesNo + MsgBoxStyle.Question, Me.Text) _
                                               = MsgBoxResult.No Then
                                         GcMultiRow1.CancelEdit()
+                                        dadr.Item(dbCol) = prevValue
+                                        dadr.AcceptChanges()
                                         Return False
                                     Else
                                         overFlag = True
@@ -678,6 +688,8 @@ Partial Public Class FrmV7OrderDataCorrect
                                 MsgBox("出荷数量が発注数量を超過しました" & vbCrLf & "数量の超過は禁止されています", _
                                        MsgBoxStyle.Exclamation, Me.Text)
                                 GcMultiRow1.CancelEdit()
+                                dadr.Item(dbCol) = prevValue
+                                dadr.AcceptChanges()
                                 Return False
                         End Select
                         quantRemainder = 0
@@ -695,9 +707,9 @@ Partial Public Class FrmV7OrderDataCorrect
                     dadr.Item(wStockOutQuantExtraName) = quantRemainder
 
                     ' The case shortfall here is the order cases minus the entered ship cases. For
-                    ' example, 5 ordered and 3 shipped leaves 2. A ship case count of 0 leaves no
-                    ' case shortfall at all.
-                    If Quant <> 0 AndAlso CaseQuantOfTarget > Quant Then
+                    ' example, 5 ordered and 3 shipped leaves 2. A ship case count of 0 leaves the
+                    ' full order case count as the shortfall.
+                    If CaseQuantOfTarget <> 0 AndAlso CaseQuantOfTarget > Quant Then
                         shipQuantRemainder = CaseQuantOfTarget - Quant
                     Else
                         shipQuantRemainder = 0
@@ -711,10 +723,9 @@ Partial Public Class FrmV7OrderDataCorrect
                     Call DataSetUpdate(dsdr, wShipAoPriceExtraName, wAS)             '参考原価単価
                     dadr.Item(wShipAoPriceExtraName) = wAS                      '参考原価単価
 
-                    ' For ship cases, only chain mode 22001 prices through the pack-quantity
-                    ' calculation. Chain mode 26001 falls to the general sale price here, unlike
-                    ' the ship-quantity branch.
-                    If Info.CHAIN_MODE = 22001 Then
+                    ' For ship cases, chain modes 22001 and 26001 price through the pack-quantity
+                    ' calculation, as in the ship-quantity branch.
+                    If Info.CHAIN_MODE = 22001 OrElse Info.CHAIN_MODE = 26001 Then
                         wAC = GetMoneyOfSalePriceForCoopBMS(ShipQuantOfTarget, ShipSellPriceOfTarget, QuantBp, wUnitQuantRoundExtraValue, Info.MAX_AMOUNT_SELL_PRICE)
                     Else
                         wAC = calc.GetMoneyOfSalePrice(ShipQuantOfTarget, ShipSellPriceOfTarget, wUnitQuantRoundExtraValue, Info.MAX_AMOUNT_SELL_PRICE)        '売価(変動計量なし)
