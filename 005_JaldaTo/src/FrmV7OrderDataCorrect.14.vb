@@ -510,6 +510,7 @@ Partial Public Class FrmV7OrderDataCorrect
                     End If
                 End If
             End If
+            frmstInfo.Dispose()
 
         Catch ex As Exception
             Throw New Exception("店舗情報入力処理にて例外エラー発生(InputStoreInfo)" & vbCrLf & ex.Message)
