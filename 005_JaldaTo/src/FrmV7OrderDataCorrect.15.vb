@@ -113,7 +113,7 @@ Partial Public Class FrmV7OrderDataCorrect
                 targetFlowFlgVal = Me.procMode
             End If
             ' 荷姿情報検索
-            Dim frmPackStyle As New FrmV7ShipPackStyleInfoInput(Me.Info, ListDr, orgDr, dsPackStyle, scrMode, targetFlowFlgVal)
+            Using frmPackStyle As New FrmV7ShipPackStyleInfoInput(Me.Info, ListDr, orgDr, dsPackStyle, scrMode, targetFlowFlgVal)
             sRes = frmPackStyle.ShowDialog()
             ' The pack data is taken back from the dialog whatever the result, including Cancel
             ' and Abort.
@@ -214,6 +214,7 @@ Partial Public Class FrmV7OrderDataCorrect
                 '異常終了
                 Throw New Exception("荷姿情報入力画面にて例外エラー発生")
             End If
+            End Using
         Catch ex As Exception
             Throw New Exception("出荷荷姿情報入力処理にて例外エラー発生(InputPackageInfo)" + Chr(13) + Chr(10) + ex.Message)
         End Try
