@@ -265,6 +265,7 @@ Partial Public Class FrmV7OrderDataCorrect
             End If
             'トランザクション開始
             MyEngine.engineTransStart()
+            Try
             ' procMode picks the write: 0 create, 1 edit, 2 delete. Each branch rolls back and
             ' leaves on a False result, so blnDataChange stays True and no list is rebuilt.
             Select Case procMode
@@ -284,6 +285,10 @@ Partial Public Class FrmV7OrderDataCorrect
                         Exit Sub
                     End If
             End Select
+            Catch
+                MyEngine.engineTransRollBack()
+                Throw
+            End Try
             'コミット処理
             MyEngine.engineTransCommit()
             ' Auto numbers are committed only after the database commit. Any step that returns
