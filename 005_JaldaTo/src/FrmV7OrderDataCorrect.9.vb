@@ -893,7 +893,7 @@ Partial Public Class FrmV7OrderDataCorrect
                 For Each drStoreInfo As DataRow In drStoreInfoAry
 
                     ' 集計表と取引明細の対応を更新キーで判定する
-                    If hStoreEdit.Contains(drStoreInfo(UpKey1)) Then
+                    If If(UpKey1.Equals(String.Empty), hStoreEdit.Count > 0, hStoreEdit.Contains(drStoreInfo(UpKey1))) Then
 
                         '****************************************************
                         '集計表の情報内容取得処理
