@@ -274,6 +274,9 @@ Public Class FrmV7PackQuantInput
 
                 If IsNothing(GcMultiRow1.CurrentCell.EditedFormattedValue) = False Then
                     strValue = CType(GcMultiRow1.CurrentCell.EditedFormattedValue, String)
+                End If
+
+                If strValue <> String.Empty Then
 
                     '小数点チェック
                     If Mid(strValue, Len(strValue), 1) = "." Then
@@ -289,7 +292,7 @@ Public Class FrmV7PackQuantInput
                         Exit Sub
                     End If
 
-                    If Not IsNumeric(strValue) Then
+                    If Not Integer.TryParse(strValue, intValue) Then
                         MsgBox("許可されていない文字列が入力されました" & vbCrLf & _
                                "この項目は数値のみ入力できます", MsgBoxStyle.Exclamation, Text)
                         Call GcMultiRow1.CancelEdit()
@@ -482,7 +485,7 @@ Public Class FrmV7PackQuantInput
             Me.KeyPreview = False
             Select Case keyData
                 Case Keys.F4
-                    KEY_F4_Press()
+                    If viewMode <> 1 Then KEY_F4_Press()
                     Return True
                 Case Keys.F9
                     KEY_F9_Press()
