@@ -454,9 +454,9 @@ Partial Public Class FrmV7PackingDataInput
             End If
             'Memory dataset dispose
             ParentDs.Dispose()
-            ChildDs.Dispose()
+            If Not ChildDs Is Nothing Then ChildDs.Dispose()
             ParentErrDs.Dispose()
-            ChildErrDs.Dispose()
+            If Not ChildErrDs Is Nothing Then ChildErrDs.Dispose()
             ParentDs = Nothing
             ParentErrDs = Nothing
             ChildDs = Nothing
@@ -498,8 +498,8 @@ Partial Public Class FrmV7PackingDataInput
             XmlUserFixedFile = IOxml.getDataUsrFixFile(InOutFileDr)
 
             XmlDefaultFile = IO.Path.Combine(strXmlDir, XmlDefaultFile)
-            XmlUserFile = IO.Path.Combine(strXmlDir, XmlUserFile)
-            XmlUserFixedFile = IO.Path.Combine(strXmlDir, XmlUserFixedFile)
+            If XmlUserFile <> String.Empty Then XmlUserFile = IO.Path.Combine(strXmlDir, XmlUserFile)
+            If XmlUserFixedFile <> String.Empty Then XmlUserFixedFile = IO.Path.Combine(strXmlDir, XmlUserFixedFile)
 
             '入力定義情報のセット      
 
@@ -819,7 +819,7 @@ Partial Public Class FrmV7PackingDataInput
         Catch ex As Exception
             Throw ex
         Finally
-            sf.Close()
+            If Not sf Is Nothing Then sf.Close()
         End Try
     End Function
 
@@ -848,11 +848,11 @@ Partial Public Class FrmV7PackingDataInput
                 ' closes the field.
                 If Flg Then
                     If Strings.Right(strSrc, 1) = """" Then
-                        str &= Mid$(strSrc, 1, strSrc.Length - 1)
+                        str &= "," & Mid$(strSrc, 1, strSrc.Length - 1)
                         Flg = False
                         cList.Add(str)
                     Else
-                        str &= strSrc
+                        str &= "," & strSrc
                     End If
                 Else
                     '最初の "の場合
