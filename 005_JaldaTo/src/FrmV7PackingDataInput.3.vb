@@ -350,9 +350,11 @@ Partial Public Class FrmV7PackingDataInput
             ItemLimitDBDsHash = New Hashtable
 
             'DBグループ情報が存在しなければ処理完了
-            If ixml.getLimitDBGroupAry(aryDr) = False Then Return False
+            If ixml.getLimitDBGroupAry(aryDr) = False Then Return True
 
             For i As Integer = 0 To aryDr.Length - 1
+
+                colDB = New IT2EXHashTable
 
                 MyEngine = DBEctl.getEngine(ixml.getLimitDBEngine(aryDr(i)))
 
@@ -385,10 +387,16 @@ Partial Public Class FrmV7PackingDataInput
                 drSql = Nothing
 
                 If MyEngine.makeDataRowSelect(drSql, ixml.getLimitDBSQLID(aryDr(i))) = False Then
+                    If bolBeginFlg = True Then
+                        MyEngine.engineStop()
+                    End If
                     Throw New IT2InOutCtl.IT2InOutException(MyEngine.ERR_MSG)
                 End If
 
                 If IsNothing(drSql) Then
+                    If bolBeginFlg = True Then
+                        MyEngine.engineStop()
+                    End If
                     Throw New IT2InOutCtl.IT2InOutException(MyEngine.ERR_MSG)
                 End If
 
@@ -503,7 +511,7 @@ Partial Public Class FrmV7PackingDataInput
                             ' row adds one allowed value.
                             Dim DatRow() As DataRow = CType(ItemLimitDBDsHash(strDBGroupName), DataSet).Tables(0).Select("")
                             For iCount As Integer = 0 To DatRow.Length - 1
-                                aryItemLimit.Add(DatRow(iCount).Item(strDBGroupColumn))
+                                aryItemLimit.Add(Convert.ToString(DatRow(iCount).Item(strDBGroupColumn)))
                             Next
                         Else
                             Throw New IT2InOutCtl.IT2InOutException("ItemLimitに使用していないDBグループ名が使用されています")
@@ -554,8 +562,8 @@ Partial Public Class FrmV7PackingDataInput
     Private Function setItemLimitData() As Boolean
 
         ' The DB groups must be loaded first, because type-1 limits read their values from
-        ' ItemLimitDBDsHash. With no DB group defined, the limit keys are not built either and
-        ' False is returned.
+        ' ItemLimitDBDsHash. With no DB group defined, the limit keys are still built from the
+        ' other limit types.
         Try
             'DBグループデータセット作成
             If setGroupDBDataset() = False Then Return False
@@ -598,8 +606,8 @@ Partial Public Class FrmV7PackingDataInput
                     Dim aryLimitkey As New ArrayList
                     aryLimitkey = DirectCast(ItemLimitHash(strLimitKey), ArrayList)
                     ' ArrayList.Contains compares with Equals, so a value matches only an entry of
-                    ' type String with exactly the same text. Case and surrounding spaces count,
-                    ' and a DB value stored as a number never equals the input string.
+                    ' type String with exactly the same text. Case and surrounding spaces count;
+                    ' DB values are stored as their string form.
                     If aryLimitkey.Contains(strValue) = True Then
                         Return True
                     Else
