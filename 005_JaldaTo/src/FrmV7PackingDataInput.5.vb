@@ -443,10 +443,10 @@ Partial Public Class FrmV7PackingDataInput
                 For Each drMust As DataRow In drRead
                     Dim MustColName As String = Me.GetStringItem(drMust.Item(c_MUST_COL_NAME))
                     ''入力項目なしの場合エラー
-                    If Me.GetStringItem(dr(MustColName)).Trim = String.Empty Then
-                        ' Unlike the detection loops, this check trims the value and does not test
-                        ' Columns.Contains. A whitespace-only value counts as present above but
-                        ' missing here, and a required column absent from the file throws.
+                    If InputFileDt.Columns.Contains(MustColName) = False OrElse Me.GetStringItem(dr(MustColName)).Trim = String.Empty Then
+                        ' Unlike the detection loops, this check trims the value and treats a
+                        ' column absent from the file as not entered. A whitespace-only value
+                        ' counts as present above but missing here.
                         Me.ERR_MSG = "必須項目が入力されていません。" + ControlChars.CrLf + _
                             "行：" + CStr(RowIndex) + ControlChars.CrLf + _
                             "項目名：" + MustColName
@@ -499,7 +499,7 @@ Partial Public Class FrmV7PackingDataInput
                 Dim stLoopKeyteValue As String = Me.GetStringItem(dr(strItemName))
 
                 ''全ループキー条件
-                strFixKeyWhere += strColName + "='" + stLoopKeyteValue + "' AND "
+                strFixKeyWhere += strColName + "='" + Replace(stLoopKeyteValue, "'", "''") + "' AND "
 
                 ''メモリテーブルに1行追加
                 drCalc(strColName) = stLoopKeyteValue
@@ -564,7 +564,7 @@ Partial Public Class FrmV7PackingDataInput
                 Dim stLoopKeyteValue As String = Me.GetStringItem(dr(strItemName))
 
                 ''全ループキー条件
-                strFixKeyWhere += strColName + "='" + stLoopKeyteValue + "' AND "
+                strFixKeyWhere += strColName + "='" + Replace(stLoopKeyteValue, "'", "''") + "' AND "
                 ''メモリテーブルに1行追加
                 drCalc(strColName) = stLoopKeyteValue
             Next
@@ -624,8 +624,8 @@ Partial Public Class FrmV7PackingDataInput
 
                 ''値を取得
                 Dim stLoopKeyteValue As String = Me.GetStringItem(dr(strItemName))
-                ' The values are placed in the filter as they are, without doubling quotes.
-                strFixKeyWhere += strColName + "='" + stLoopKeyteValue + "' AND "
+                ' The values are placed in the filter with their quotes doubled.
+                strFixKeyWhere += strColName + "='" + Replace(stLoopKeyteValue, "'", "''") + "' AND "
                 drCalc(strColName) = stLoopKeyteValue
             Next
 
@@ -708,7 +708,7 @@ Partial Public Class FrmV7PackingDataInput
                 Dim stLoopKeyteValue As String = CStr(ixml.ZeroFill(strItemName, Me.GetStringItem(dr(strItemName))))
 
                 ''商品コード条件文
-                strFixKeyWhere += strColName + "='" + stLoopKeyteValue + "' AND "
+                strFixKeyWhere += strColName + "='" + Replace(stLoopKeyteValue, "'", "''") + "' AND "
                 drCalc(strColName) = stLoopKeyteValue
             Next
 
