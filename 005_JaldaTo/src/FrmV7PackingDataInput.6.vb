@@ -288,7 +288,7 @@ Partial Public Class FrmV7PackingDataInput
 
                     ' The header tax total is worked out from the summed cost and summed line tax
                     ' of the previous header.
-                    dmShipmentAmountOfTaxTotal = calc.GetShipmentAmountOfTaxTotal(dmSaOrgPrice, dmShipTax, sTaxType, dmTaxRate, CDec(info.CHAIN_TAX_RATE), info.CHAIN_DECIMAL_TAXSUM_CALC, info.MAX_TAX_TOTAL)
+                    dmShipmentAmountOfTaxTotal = calc.GetShipmentAmountOfTaxTotal(dmSaOrgPrice, dmShipTax, Me.GetStringItem(drL(Me.scr.getExtraValue(Me.ex_HEADER_TAXTYPE))), Me.GetDecimalItem(drL(Me.scr.getExtraValue(Me.ex_HEADER_TAX_RATE))), CDec(info.CHAIN_TAX_RATE), info.CHAIN_DECIMAL_TAXSUM_CALC, info.MAX_TAX_TOTAL)
 
                     sSetSql = String.Empty
                     arUpdateCol = New ArrayList
@@ -488,9 +488,9 @@ Partial Public Class FrmV7PackingDataInput
                 sUpdateSql &= sSetSql & sWhereSql
 
                 ' Only the first statement per header and detail key is kept.
-                If Not Me.htUpdOrderShipDetailSQL.Contains(sHIndex & sDIndex) Then
+                If Not Me.htUpdOrderShipDetailSQL.Contains(sHIndex & vbTab & sDIndex) Then
 
-                    Me.htUpdOrderShipDetailSQL.Add(sHIndex & sDIndex, sUpdateSql)
+                    Me.htUpdOrderShipDetailSQL.Add(sHIndex & vbTab & sDIndex, sUpdateSql)
 
                 End If
 

@@ -755,6 +755,20 @@ Public Class ShipTests
         Assert.Equal("18/1620/2520", Scalar(root, "SELECT CONCAT_WS('/', OL_SHIP_QUANT_TOTAL, OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL, OL_SHIP_AMOUNT_SELL_PRICE_TOTAL) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_INDEX = 'I1' AND OL_FIX_DATE IS NOT NULL"))
     End Sub
 
+    ' 梱包ファイル入力は伝票ごとに、その伝票の税率で出荷消費税合計を出す（I1 は 8%、次の伝票 I2 は 10%）
+    <Fact>
+    Public Sub PackingFileInputTaxesEachSlipAtItsOwnRate()
+        TestRoot.Sql(root, "DELETE FROM ORDERSHIP_DETAILS WHERE OD_INDEX IN ('I1', 'I2') AND COALESCE(OD_USER_CD, '') <> 'SHPTEST'")
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_TAXTYPE_CD = '02', OL_TAX_RATE = IF(OL_INDEX = 'I1', 8, 10) WHERE OL_USER_CD = 'SHPTEST'; UPDATE ORDERSHIP_DETAILS SET OD_SHIP_ORIGNL_PRICE = 100 WHERE OD_USER_CD = 'SHPTEST'")
+        Dim f As New FrmV7PackingDataInput(New clsShareInfo(root, V7, USR))
+        f.Show()
+        Ctl(Of TextBox)(f, "txtInFile").Text = Csv("20261217,PK01,T000000001,1,12,", "20261217,PK01,T000000001,2,6,", "20261217,PK02,T000000002,1,3,")
+        answer.Button = 1
+        Ctl(Of Button)(f, "Button1").PerformClick()
+        f.Close()
+        Assert.Equal("I1:1800/144,I2:300/30", Scalar(root, "SELECT GROUP_CONCAT(CONCAT(OL_INDEX, ':', CAST(OL_SHIP_AMOUNT_ORIGNL_PRICE_TOTAL AS SIGNED), '/', CAST(OL_SHIP_TAX_TOTAL AS SIGNED)) ORDER BY OL_INDEX) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST'"))
+    End Sub
+
     <Theory>
     <InlineData(False)>
     <InlineData(True)>
