@@ -82,7 +82,7 @@ Partial Public Class FrmV7PackingDataInput
                 InputType = 2
             ElseIf Me.RdoXml.Checked = True Then
                 MsgBox("ＸＭＬファイルは処理できません", MsgBoxStyle.Exclamation, Me.Text)
-                Return True
+                Return False
             End If
             '存在チェック
             If Me.txtInFile.Text = String.Empty Then
@@ -255,6 +255,7 @@ Partial Public Class FrmV7PackingDataInput
             strDataID = DataID
             intInputType = InputType
             strInputFile = strFile
+            ERR_MSG = String.Empty
             '全体に必要な変数などの初期処理
             Call initProc()
 
