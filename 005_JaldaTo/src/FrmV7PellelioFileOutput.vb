@@ -290,7 +290,7 @@ Public Class FrmV7PellelioFileOutput
 
                 MsgBox("ファイル出力処理にてエラーが発生しました", MsgBoxStyle.Exclamation, Me.Text)
                 result = False
-
+                Return False
             End If
 
             ' This clean-up also runs in the catch blocks and in Finally, so it can run twice.
