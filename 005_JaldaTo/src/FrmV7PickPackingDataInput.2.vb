@@ -360,8 +360,8 @@ Partial Public Class FrmV7PickPackingDataInput
             XmlUserFixedFile = IOxml.getDataUsrFixFile(ixmlDr) '2014/02/26 追加
 
             XmlDefaultFile = IO.Path.Combine(strXmlDir, XmlDefaultFile)
-            XmlUserFile = IO.Path.Combine(strXmlDir, XmlUserFile)
-            XmlUserFixedFile = IO.Path.Combine(strXmlDir, XmlUserFixedFile) '2014/02/26 追加
+            XmlUserFile = If(XmlUserFile = String.Empty, String.Empty, IO.Path.Combine(strXmlDir, XmlUserFile))
+            XmlUserFixedFile = If(XmlUserFixedFile = String.Empty, String.Empty, IO.Path.Combine(strXmlDir, XmlUserFixedFile)) '2014/02/26 追加
 
             ' For PAC, a missing user definition file is created as a copy of the default, and an
             ' existing one is never overwritten. FileType 1 loads XmlUserFile, 2 loads
@@ -719,7 +719,7 @@ Partial Public Class FrmV7PickPackingDataInput
                     '文字整形中の時
                     If Microsoft.VisualBasic.Right(cnma, 1) = """" Then
                         '[のデータ]" の場合 -> 終端文字の"を削る
-                        data = data & Mid(cnma, 1, cnma.Length - 1)
+                        data = data & "," & Mid(cnma, 1, cnma.Length - 1)
                         seikei = False
                         '整形データを配列に移し変える
                         retData.Add(data)
@@ -727,7 +727,7 @@ Partial Public Class FrmV7PickPackingDataInput
                         '文字整形中の場合、[cnma]がセットされているので
                         '改めて[data]へセットすることは出来ない（データが飛ぶ！）
                         '[cnma]を[data]に加算していく
-                        data = data & cnma
+                        data = data & "," & cnma
                     End If
                 Else
                     '文字整形中でない時
