@@ -265,10 +265,11 @@ Partial Public Class FrmV7PickPackingDataInput
             ItemLimitDBDsHash = New Hashtable
 
             If Not Me.ixml.getLimitDBGroupAry(LimitDBGroupKeyDrAry) Then
-                Return False
+                Return True
             End If
 
             For i As Integer = 0 To LimitDBGroupKeyDrAry.Length - 1
+                Where = New IT2EXHashTable
 
                 engine = DBEctl.getEngine(Me.ixml.getLimitDBEngine(LimitDBGroupKeyDrAry(i)))
                 If IsNothing(engine) Then
@@ -293,10 +294,18 @@ Partial Public Class FrmV7PickPackingDataInput
 
                 Dim tableDr As DataRow = Nothing
                 If Not engine.makeDataRowSelect(tableDr, Me.ixml.getLimitDBSQLID(LimitDBGroupKeyDrAry(i))) Then
+                    If EngStared Then
+                        engine.engineStop()
+                    End If
+
                     Throw New IT2InOutException(engine.ERR_MSG)
                 End If
 
                 If IsNothing(tableDr) Then
+                    If EngStared Then
+                        engine.engineStop()
+                    End If
+
                     Throw New IT2InOutException(engine.ERR_MSG)
                 End If
 
@@ -337,16 +346,16 @@ Partial Public Class FrmV7PickPackingDataInput
                     Throw New IT2InOutException(engine.ERR_MSG)
                 End If
 
+                If EngStared Then
+                    engine.engineStop()
+                End If
+
                 ' Hashtable.Add throws on a repeated group name, so limit group names must be
                 ' unique.
                 Me.ItemLimitDBDsHash.Add(Me.ixml.getLimitGroupName(LimitDBGroupKeyDrAry(i)), tmpDs)
                 ' Dropping the reference keeps the stored DataSet from being handed to the next
                 ' group's fill.
                 tmpDs = Nothing
-
-                If EngStared Then
-                    engine.engineStop()
-                End If
 
             Next
 
@@ -407,7 +416,7 @@ Partial Public Class FrmV7PickPackingDataInput
                             Dim drAry() As DataRow = CType(Me.ItemLimitDBDsHash(strDBGroupName), DataSet).Tables(0).Select("")
 
                             For j As Integer = 0 To drAry.Length - 1
-                                arLst.Add(drAry(j)(strDBColmName))
+                                arLst.Add(Convert.ToString(drAry(j)(strDBColmName)))
                             Next
 
                         Else
