@@ -293,6 +293,7 @@ Partial Public Class FrmV7PickPackingDataInput
                 DtMemPackingInfo.Rows.Add(sRow)
             Next
 
+            Return True
         Catch ex As Exception
             Throw New Exception(ex.Message & pBRKT & ex.StackTrace)
         End Try
