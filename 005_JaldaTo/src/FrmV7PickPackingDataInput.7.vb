@@ -224,7 +224,7 @@ Partial Public Class FrmV7PickPackingDataInput
                     ' where
                     tmpwhere = " WHERE " & scr.getExtraValue(ex_HEADER_INDEX) & " = " & QuoteSqlText(PreviousHeader)
 
-                    shipTaxtotal = calc.GetShipmentAmountOfTaxTotal(TotalOrignlPrice, TotalShipTax, StrTaxtype, DecTaxrate, info.CHAIN_TAX_RATE, info.CHAIN_DECIMAL_TAXSUM_CALC, info.MAX_TAX_TOTAL)
+                    shipTaxtotal = calc.GetShipmentAmountOfTaxTotal(TotalOrignlPrice, TotalShipTax, GetStringItem(PreviousDataRow(scr.getExtraValue(ex_HEADER_TAXTYPE))), GetDecimalItem(PreviousDataRow(scr.getExtraValue(ex_HEADER_TAX_RATE))), info.CHAIN_TAX_RATE, info.CHAIN_DECIMAL_TAXSUM_CALC, info.MAX_TAX_TOTAL)
 
                     tmpSet = String.Empty
 
@@ -364,10 +364,10 @@ Partial Public Class FrmV7PickPackingDataInput
 
                 tmpSQL += tmpSet + tmpwhere
 
-                ' The key is header index and detail index joined as text. Only the first
-                ' statement for a key is kept.
-                If Not htUpdOrderShipDetailSQL.Contains(CurrentHeader + CurrentDetail) Then
-                    htUpdOrderShipDetailSQL.Add(CurrentHeader + CurrentDetail, tmpSQL)
+                ' The key is header index and detail index joined as text with a tab between
+                ' them. Only the first statement for a key is kept.
+                If Not htUpdOrderShipDetailSQL.Contains(CurrentHeader & vbTab & CurrentDetail) Then
+                    htUpdOrderShipDetailSQL.Add(CurrentHeader & vbTab & CurrentDetail, tmpSQL)
                 End If
 
                 ' Totals are added after the flush check above, so this row counts toward its own
