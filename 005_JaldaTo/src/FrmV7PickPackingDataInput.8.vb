@@ -539,8 +539,8 @@ Partial Public Class FrmV7PickPackingDataInput
 
                     '取得行分更新SQLを作成。htUpdOrderShipListSQLに追加する。
                     '同じハッシュキーが既にある場合は追加しない
-                    If Not htUpdOrderShipListSQL.Contains(strHeaderIndex & strDetailIndex) Then
-                        htUpdOrderShipListSQL.Add(strHeaderIndex & strDetailIndex, strSql)
+                    If Not htUpdOrderShipListSQL.Contains(strHeaderIndex & vbTab & strDetailIndex) Then
+                        htUpdOrderShipListSQL.Add(strHeaderIndex & vbTab & strDetailIndex, strSql)
                     End If
 
                 End If
@@ -561,6 +561,7 @@ Partial Public Class FrmV7PickPackingDataInput
                 'SQL実行
                 If ParentDBE.executeSQL(strPackInfoDeleteSQL) > 0 Then
                     ERR_MSG = "明細行計計算処理時の発注出荷明細ＤＢ更新処理に失敗しました。" & Chr(13) & Chr(10) & ParentDBE.ERR_MSG
+                    ParentDBE.engineTransRollBack()
                     Return False
                 End If
             Next
@@ -629,6 +630,7 @@ Partial Public Class FrmV7PickPackingDataInput
 
             'SQL実行
             If ParentDBE.executeSQL(strSql) > 0 Then
+                ParentDBE.engineTransRollBack()
                 Return False
 
             End If
