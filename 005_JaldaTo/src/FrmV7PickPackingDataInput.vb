@@ -390,7 +390,7 @@ Partial Public Class FrmV7PickPackingDataInput : Inherits IT2InOutCtl.FrmV7Input
                     '出荷確定済に戻す
                     Call ReturnNoSipFix()
 
-                    If ERR_MSG <> String.Empty Then
+                    If ERR_MSG = String.Empty Then
                         ERR_MSG = "集計表マージ処理に失敗しました"
                     End If
 
