@@ -94,7 +94,9 @@ Public Class FrmV7PickPellelioDataInput
             InputType = 1
 
             'ファイル名の引き渡し
-            getInputFile()
+            If Not getInputFile() Then
+                Return False
+            End If
 
             If CDbl(Label2.Text) = 0 Then
                 MsgBox("取込対象ファイルはありません", MsgBoxStyle.Information, Me.Text)
