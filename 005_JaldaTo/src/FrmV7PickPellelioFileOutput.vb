@@ -255,8 +255,7 @@ Public Class FrmV7PickPellelioFileOutput
                 Return True
             End If
 
-            ' A write failure sets result to False but does not return. The trigger below is still
-            ' written only if the data file exists.
+            ' A write failure sets result to False and returns, so no trigger is written.
             If Me.Out.OutputDS2CSV(Me.OutDs, oddFile, False) = False Then
 
                 Try
@@ -280,6 +279,7 @@ Public Class FrmV7PickPellelioFileOutput
 
                 MsgBox("ファイル出力処理にてエラーが発生しました", MsgBoxStyle.Exclamation, Me.Text)
                 result = False
+                Return False
 
             End If
 
@@ -303,15 +303,15 @@ Public Class FrmV7PickPellelioFileOutput
             Me.Activate()
             Application.DoEvents()
 
+            ' The trigger is created empty, and only when the data file exists. It must come
+            ' after the data file so the external system never sees a trigger without its data.
+            If File.Exists(oddFile) Then
+                File.Create(trgFile).Close()
+            End If
+
             ' 正常終了の場合にメッセージの表示
             If blnResultDisp Then
                 MsgBox("ファイル出力が完了しました", MsgBoxStyle.Information, Me.Text)
-                ' The trigger is created empty, and only when the data file exists and the
-                ' completion message is enabled. It must come after the data file so the external
-                ' system never sees a trigger without its data.
-                If File.Exists(oddFile) Then
-                    File.Create(trgFile).Close()
-                End If
             End If
 
             If Me.OverLoopCnt Then
