@@ -2022,7 +2022,7 @@ Public Class FrmV7PickTradeCorrect
                 ' Non-numeric text in a quantity cell cancels the edit before any stored value
                 ' changes.
                 If ColType = 1 OrElse ColType = 2 Then  '数量項目
-                    If Not IsNumeric(ObjectData) Then
+                    If ObjectData <> String.Empty AndAlso Not IsNumeric(ObjectData) Then
                         MsgBox("許可されていない文字列が入力されました" & vbCrLf & "この項目は数値のみ入力できます", MsgBoxStyle.Exclamation, Me.Text)
                         GcMultiRow1.CancelEdit()
                         Exit Sub
@@ -2325,7 +2325,7 @@ Public Class FrmV7PickTradeCorrect
                     If OrderWeight < InputData Then
                         Select Case overCheck
                             Case 1
-                                If Me.overFlag = False Then
+                                If Me.overFlag = False AndAlso Me.cancelFlag = False Then
                                     If MsgBox("出荷重量が発注重量を超過しました" & vbCrLf & "重量の超過を許可しますか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, Me.Text) = MsgBoxResult.No Then
                                         GcMultiRow1.CancelEdit()
                                         Return False
@@ -2652,7 +2652,7 @@ Public Class FrmV7PickTradeCorrect
             MyEngine.engineTransStart()
 
             'Listの更新をかける
-            If FlagListChange = True Then
+            If FlagListChange = True OrElse Me.blnDataFixation = 1 Then
                 If UpdateList(MyEngine) = False Then
                     MyEngine.engineTransRollBack()
                     MsgBox("ヘッダ更新失敗" & vbCrLf & MyEngine.ERR_MSG, MsgBoxStyle.Exclamation, Me.Text)
@@ -2926,11 +2926,11 @@ Public Class FrmV7PickTradeCorrect
                 Me.InputViewID = GetIntegerItem(GnXml.getValue(Info.USER_CODE, Me.DISPLAY_ID, "1"))
             End If
 
-            ' A stored view ID outside the current type's range falls back to its first view at
-            ' page 1. Example: first view 3, two types and 3 pages accept 3 to 9.
+            ' A stored view ID outside the current type's range falls back to the first type's
+            ' first view at page 1. Example: first view 3, two types and 3 pages accept 3 to 9.
             If viewID < Integer.Parse(HashInputTypeList(InputViewID)) OrElse viewID > Integer.Parse(HashInputTypeList(InputViewID)) + (HashInputTypeList.Count - 1) * MaxPage Then
-                viewID = Integer.Parse(HashInputTypeList(InputViewID))
                 Me.InputViewID = 0
+                viewID = Integer.Parse(HashInputTypeList(InputViewID))
                 Me.page = 1
             Else
                 If InputViewID < 0 OrElse InputViewID > 2 Then
@@ -3143,6 +3143,7 @@ Public Class FrmV7PickTradeCorrect
     '*******************************************************************************
     Public Overrides Sub KEY_F4_Press()
         Try
+            GcMultiRow1.EndEdit()
             ' F4 also runs the list date check, which the toolbar button does not.
             If Me.grpListTextBoxDateCheck() = False Then Exit Sub              '日付項目チェック
 

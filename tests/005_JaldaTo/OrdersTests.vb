@@ -346,6 +346,25 @@ Public Class OrdersTests
         Assert.Equal("12.000/10.000/1000", Scalar(root, "SELECT DISTINCT CONCAT(POD_ORDER_QUANT, '/', POD_SHIP_QUANT, '/', CAST(POD_SHIP_AMOUNT_ORIGNL_PRICE AS SIGNED)) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST' AND POD_INDEX = 'OP2'"))
     End Sub
 
+    <Fact>
+    Public Sub PickTradeCorrectionSavesAClearedStoreCellAsZeroOnF4()
+        ' 店の出荷数量を消して（空は 0）、セルを出ないまま F4 で保存する：誤りの知らせは無く、その店は 0 で保存される
+        TestRoot.Sql(root, "DELETE FROM RECEIVER_MASTER WHERE RM_CHAIN_CD = '" & V7 & "'")
+        TestRoot.Sql(root, "INSERT INTO PICKING_ORDERSHIP_LIST (POL_CHAIN_CD, POL_USER_CD, POL_INDEX, POL_TRADE_NUMBER, POL_DIRCT_DELV_DATE) VALUES ('" & V7 & "', 'ORDTEST', 'OP3', '0000000903', '2026-12-18')")
+        TestRoot.Sql(root, "INSERT INTO PICKING_ORDERSHIP_DETAILS (POD_CHAIN_CD, POD_USER_CD, POD_INDEX, POD_INDEX_CHILD, POD_TRADE_NUMBER, POD_LINE_NO, POD_DELV_LINE_NO, POD_ORDER_UNIT, POD_ORDER_QUANT, POD_SHIP_QUANT, POD_ORIGNL_PRICE, POD_SELL_PRICE, POD_FINL_DELV_CD, POD_DELV_ORDER_QUANT, POD_DELV_SHIP_QUANT) VALUES ('" & V7 & "', 'ORDTEST', 'OP3', '1', '0000000903', '1', '1', 1, 7, 7, 100, 150, '201', 7, 7)")
+        Dim f As New FrmV7PickTradeCorrect(New clsShareInfo(root, V7, USR), "0000000903")
+        f.Show()
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance, gt As Type = GetType(GrapeCity.Win.MultiRow.GcMultiRow)
+        grid.CurrentCellPosition = New GrapeCity.Win.MultiRow.CellPosition(0, grid.Rows(0).Cells("Txt_Cell17").CellIndex)
+        gt.GetMethod("BeginEdit", fl).Invoke(grid, New Object() {True})
+        CType(gt.GetField("_tb", fl).GetValue(grid), Control).Text = ""
+        f.KEY_F4_Press()
+        f.Close()
+        Assert.Equal({"保存が完了しました"}, said.ToArray)
+        Assert.Equal("201:0.000", Scalar(root, "SELECT CONCAT(POD_FINL_DELV_CD, ':', POD_DELV_SHIP_QUANT) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST' AND POD_INDEX = 'OP3'"))
+    End Sub
+
     ' 利用者が書ける箱（見えて、使えて、読み取り専用でない）に書く
     Private Sub Edit(ByVal box As TextBoxBase, ByVal text As String)
         Assert.True(box.Visible AndAlso box.Enabled AndAlso Not box.ReadOnly, box.Name & " は入力できない")
