@@ -243,7 +243,7 @@ Public Class FrmV7PrintOutDelvList
             printProc.setXsdDsFromXsdDs(oGFootDeliveryListDS)
             gFootfcls = Nothing
         ElseIf SelectReportID.ToUpper = "NEW_TORLEREN_DELIVERY_LIST" Then
-            MyBase.makeXsdDs(printProc)
+            If MyBase.makeXsdDs(printProc) = False Then Return False
             Dim strCheckNumber As String = String.Empty
             ' The base builder fills printDs first, then every row is checked. The first row with
             ' an empty or null OL_DELV_SHIP_NUMBER aborts the whole print and names that row's
@@ -258,7 +258,7 @@ Public Class FrmV7PrintOutDelvList
             Next
         Else
             ' 汎用帳票対応
-            MyBase.makeXsdDs(printProc)
+            If MyBase.makeXsdDs(printProc) = False Then Return False
         End If
 
 
