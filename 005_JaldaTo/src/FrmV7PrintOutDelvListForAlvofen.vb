@@ -54,9 +54,8 @@ Public Class FrmV7PrintOutDelvListForAlvofen
         printProc.setXsdDsFromXsdDs(nds)
         Return True
       Else
-        ' The base result is ignored, so this branch always reports success.
-        MyBase.makeXsdDs(printProc)
-        Return True
+        ' The base result is returned, so a failure here stops the print.
+        Return MyBase.makeXsdDs(printProc)
       End If
     Catch ex As Exception
       ' Any failure while building the dataset shows the message and stack trace, and returns
