@@ -249,6 +249,7 @@ Public Class FrmV7SetDeliverySlipNumber
     ''' <remarks></remarks>
     Private Function updateDeliverySlipNumber(ByVal tmpEngine As IT2DBEngine.clsBaseEngine, _
                                               ByRef targetDataDs As DataSet) As Boolean
+        Dim inTrans As Boolean = False                                               'トランザクション中
         Try
             Dim sql = String.Empty                                                   'SQL文
             Dim centerCode = String.Empty                                            'センターコード
@@ -275,6 +276,7 @@ Public Class FrmV7SetDeliverySlipNumber
 
             'トランザンションスタート
             tmpEngine.engineTransStart()
+            inTrans = True
 
             ' Every update runs in one transaction. The first statement that returns non-zero is
             ' rolled back and thrown, so nothing is committed until all rows succeed.
@@ -319,8 +321,9 @@ Public Class FrmV7SetDeliverySlipNumber
 
                 'SQL実行
                 If tmpEngine.executeSQL(sql) <> 0 Then
-                    ' Roll back before throwing, because the catch below only logs and rethrows.
+                    ' Roll back before throwing, and mark the transaction closed for the catch below.
                     tmpEngine.engineTransRollBack()
+                    inTrans = False
 
                     info.setProcHistory("センター納品書番号一括設定処理", _
                                         "異常終了：" & tmpEngine.ERR_MSG, 0)
@@ -331,9 +334,11 @@ Public Class FrmV7SetDeliverySlipNumber
 
             'コミット
             tmpEngine.engineTransCommit()
+            inTrans = False
 
             Return True
         Catch ex As Exception
+            If inTrans Then tmpEngine.engineTransRollBack()
             info.setProcHistory("センター納品書番号一括設定処理", _
                                 "異常終了：" & ex.Message, 0)
 
