@@ -226,6 +226,7 @@ Public Class FrmV7SetDeliverySlipNumberForNewTorleren
     ''' センター納品書番号更新
     ''' </summary>
     Private Function updateDeliverySlipNumber(ByVal tmpEngine As IT2DBEngine.clsBaseEngine, ByRef targetDataDs As DataSet) As Boolean
+        Dim inTrans As Boolean = False
         Try
 
             Dim msg As String = String.Empty
@@ -266,7 +267,7 @@ Public Class FrmV7SetDeliverySlipNumberForNewTorleren
             sql += " WHERE " & chainCdCol & " = '" & info.CHAIN_CODE & "'"
             sql += " AND " & userCdCol & " = '" & info.USER_CODE & "'"
             'チェックＮｏが空でない、納品元からの直出荷でない、処理種別が「00」(通常)、「01」(訂正)、「71」(検品等)、「73」(発注解除)のデータを抽出
-            sql += " AND " & selectWhereKey1 & " IS NOT NULL "
+            sql += " AND " & selectWhereKey1 & " IS NOT NULL AND TRIM(" & selectWhereKey1 & ") <> '' "
             sql += " AND " & selectWhereKey2 & " IS NULL"
             sql += " AND (" & selectWhereKey3 & " = '" & selectWhereKey3Value1 & "'"
             sql += " OR " & selectWhereKey3 & " = '" & selectWhereKey3Value2 & "'"
@@ -303,6 +304,7 @@ Public Class FrmV7SetDeliverySlipNumberForNewTorleren
             ' All updates run in one transaction. Any failure in the loop rolls back every number
             ' assigned in this run.
             tmpEngine.engineTransStart()
+            inTrans = True
 
             'チェックNo採番
             For Each tempRow As DataRow In targetDataDs.Tables(0).Rows
@@ -323,6 +325,7 @@ Public Class FrmV7SetDeliverySlipNumberForNewTorleren
                     ' rolled back, so no order keeps a partial numbering.
                     If currentCheckNoInt > 9999 Then
                         tmpEngine.engineTransRollBack()
+                        inTrans = False
                         '画面処理履歴を「エラー発生」処理とする
                         info.setProcHistory("センター納品書番号一括設定処理", "異常終了：チェックNo（センター納品書番号）の設定値が9999を超えました。", 0)
                         Throw New Exception("チェックNo（センター納品書番号）の設定値が9999を超えました。" & vbCrLf &
@@ -349,6 +352,7 @@ Public Class FrmV7SetDeliverySlipNumberForNewTorleren
                 ' rolled back before the history is written.
                 If tmpEngine.executeSQL(sql) <> 0 Then
                     tmpEngine.engineTransRollBack()
+                    inTrans = False
                     '画面処理履歴を「エラー発生」処理とする
                     info.setProcHistory("センター納品書番号一括設定処理", "異常終了：" + tmpEngine.ERR_MSG, 0)
                     Throw New Exception("データベース更新処理に失敗しました。" & vbCrLf &
@@ -359,11 +363,13 @@ Public Class FrmV7SetDeliverySlipNumberForNewTorleren
             Next
 
             tmpEngine.engineTransCommit()
+            inTrans = False
 
             Return True
 
         Catch ex As Exception
             '画面処理履歴を「エラー発生」処理とする
+            If inTrans Then tmpEngine.engineTransRollBack()
             info.setProcHistory("センター納品書番号一括設定処理", "異常終了：" + ex.Message, 0)
             Throw New Exception("センター納品書番号一括設定処理エラー[updateDeliverySlipNumber]" & vbCrLf _
                                & ex.Message)
