@@ -246,8 +246,7 @@ Public Class FrmV7ShipPackageStyle
             ListObjCollection.Add(Me.txtTotalQuant)
 
         Catch ex As Exception
-            MsgBox("画面の作成に失敗しました" & vbCrLf & ex.Message & vbCrLf & ex.StackTrace, vbCritical, Me.Text)
-            Me.Dispose()
+            Throw New Exception(ex.Message & vbCrLf & ex.StackTrace)
         End Try
 
     End Sub
