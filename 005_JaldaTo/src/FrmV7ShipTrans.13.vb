@@ -89,7 +89,7 @@ Partial Public Class FrmV7ShipTrans
             Next
 
             'インスタンス識別子にCHAIN_SBDH_ID-USER_SBDH_ID-送信日時をセット
-            Dim strDrFirst As DataRow = outDs.Tables(0).Rows(0)
+            Dim strDrFirst As DataRow = If(outDs.Tables(0).Rows.Count > 0, outDs.Tables(0).Rows(0), Nothing)
             csvChainSbdhId = info.CHAIN_SBDH_ID & "-"
             csvChainSbdhId = csvChainSbdhId & info.USER_SBDH_ID & "-"
             csvChainSbdhId = csvChainSbdhId & Format(strSendDate, "yyyyMMddHHmmssfff")
@@ -395,7 +395,7 @@ Partial Public Class FrmV7ShipTrans
             ' The error is shown to the user and then thrown again, so the caller gets an
             ' exception rather than False for a write failure.
             MsgBox(ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
-            Throw ex
+            Throw
         Finally
 
             ' Closing the writer on both paths releases the file handle. Records already flushed
