@@ -26,9 +26,7 @@ Partial Public Class FrmV7ShipTrans
         ' Return below is never reached with False from a failure.
         Dim ret As Boolean
 
-        ' A Nothing dataset returns False before any file is created. A dataset whose first table
-        ' has no rows still creates the file, then throws at Rows(0) below. That leaves an empty
-        ' file, and the exception is shown and rethrown.
+        ' A Nothing dataset returns False before any file is created.
         Try
             If IsNothing(outDs) Then
                 Return False
@@ -98,7 +96,7 @@ Partial Public Class FrmV7ShipTrans
             Next
 
             ' 行単位のインデックス取得
-            Dim fstRow As DataRow = outDs.Tables(0).Rows(0)
+            Dim fstRow As DataRow = If(outDs.Tables(0).Rows.Count > 0, outDs.Tables(0).Rows(0), Nothing)
 
             ' The same message ID goes into the header twice: as is, and again with the MSG-
             ' prefix below.
@@ -698,7 +696,7 @@ Partial Public Class FrmV7ShipTrans
             ' The stack trace is shown to the user, then the exception is rethrown, so the caller
             ' never gets a False result for a failed write.
             MsgBox(exSQL.StackTrace, MsgBoxStyle.Critical, Me.Text)
-            Throw exSQL
+            Throw
         Finally
             ' Closes the file on every path, including after a failed write. Any partial file
             ' stays on disk for the caller to deal with.
