@@ -190,6 +190,40 @@ Partial Public Class FrmV7ShipTrans
                     strLastStr2 = strTemp2
                 End If
 
+                '出荷先が一致した場合
+                If strTemp <> strLastStr Then
+                    blnSection00 = True
+                    blnSection = True
+                    strLastStr = strTemp
+                End If
+
+                '納品先が一致した場合
+                If strTemp2 <> strLastStr2 Then
+                    blnSection = True
+                    strLastStr2 = strTemp2
+                End If
+
+                ' blnSection06 stays False until the first B/C group has been written, so nothing
+                ' is flushed before the first A and B lines. After that, each new group first
+                ' flushes the buffered D lines, then the F lines.
+                If blnSection06 Then
+                    '納品先が一致した場合
+                    If blnSection Then
+                        'Detailデータ出力
+                        For j As Integer = 0 To bufListDetail.Count - 1
+                            sw1.WriteLine(bufListDetail(j))
+                            SendRecordCount += 1
+                        Next
+                        bufListDetail = New ArrayList
+                        For j As Integer = 0 To ArrJ.Count - 1
+                            sw1.WriteLine(ArrJ(j))
+                            SendRecordCount += 1
+                        Next
+                        ArrJ = New ArrayList
+                    End If
+
+                End If
+
                 'JANコードがゼロの場合（JANなし)
                 If IsDBNull(drTemp(i).Item("OD_SHIP_QUANT")) = False Then
                     If Not drTemp(i).Item("OD_SHIP_QUANT") <= 0 Then
@@ -266,38 +300,6 @@ Partial Public Class FrmV7ShipTrans
                         ArrJ.Add(removeC(strF))
 
                     End If
-                End If
-
-                '出荷先が一致した場合
-                If strTemp <> strLastStr Then
-                    blnSection00 = True
-                    blnSection = True
-                    strLastStr = strTemp
-                End If
-
-                '納品先が一致した場合
-                If strTemp2 <> strLastStr2 Then
-                    blnSection = True
-                    strLastStr2 = strTemp2
-                End If
-
-                ' blnSection06 stays False until the first B/C group has been written, so nothing
-                ' is flushed before the first A and B lines. After that, each new group first
-                ' flushes the buffered D lines, then the F lines.
-                If blnSection06 Then
-                    '納品先が一致した場合
-                    If blnSection Then
-                        'Detailデータ出力
-                        For j As Integer = 0 To bufListDetail.Count - 1
-                            sw1.WriteLine(bufListDetail(j))
-                        Next
-                        bufListDetail = New ArrayList
-                        For j As Integer = 0 To ArrJ.Count - 1
-                            sw1.WriteLine(ArrJ(j))
-                        Next
-                        ArrJ = New ArrayList
-                    End If
-
                 End If
 
 
@@ -445,7 +447,7 @@ Partial Public Class FrmV7ShipTrans
             ' The stack trace is shown to the user and the exception is rethrown, so the caller
             ' also sees the failure. Finally still closes the file.
             MsgBox(ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
-            Throw ex
+            Throw
         Finally
             ' Closing the writer also flushes the buffered text to disk, on both the success and
             ' the failure paths.
