@@ -414,7 +414,7 @@ Partial Public Class FrmV7ShipTrans
         Catch ex As Exception
             ' Errors go to the caller, which shows them; the Finally block logs the end either
             ' way.
-            Throw ex
+            Throw
         Finally
             log.DEBUG("***** 送信処理(送信処理)を終了します *******")
         End Try
