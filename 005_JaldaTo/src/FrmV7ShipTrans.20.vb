@@ -360,7 +360,7 @@ Partial Public Class FrmV7ShipTrans
 
                     wfile.WriteLine(removeC(strHead))
                     SendRecordCount += 1
-                    isOutputDetail = False
+                    isOutputOrder = False
                 End If
 
             Next
@@ -371,7 +371,7 @@ Partial Public Class FrmV7ShipTrans
             ' The stack trace is shown to the user, and then the exception still goes back to the
             ' caller.
             MsgBox(oExcept.StackTrace, MsgBoxStyle.Critical, Me.Text)
-            Throw oExcept
+            Throw
 
         Finally
             ' wfile is still Nothing if the dataset was Nothing or the StreamWriter constructor
