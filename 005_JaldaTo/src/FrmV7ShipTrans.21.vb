@@ -87,7 +87,7 @@ Partial Public Class FrmV7ShipTrans
                 strCHILDKEY = clsFDS.DB2String(drRowTarget("OL_BUYER_CD")) & ","
                 strCHILDKEY += clsFDS.DB2String(drRowTarget("OL_BUYER_GLN")) & ","
                 strCHILDKEY += clsFDS.DB2String(drRowTarget("OL_FINL_DELV_CD")) & ","
-                strCHILDKEY += clsFDS.DB2String(drRowTarget("OL_FINL_DELV_CD")) & ","
+                strCHILDKEY += clsFDS.DB2String(drRowTarget("OL_FINL_DELV_GLN")) & ","
                 strITF_OUT_KEY = clsFDS.DB2String(drRowTarget("OL_INDEX")) & ","
                 'ヘッダー変更単位ブレんく時の判断。'伝票キーブレイク（大）
                 If strKEY <> strSVR_KEY Then
@@ -218,6 +218,7 @@ Partial Public Class FrmV7ShipTrans
 
                     '納品書発行単位で包装データを取得
                     Call GetPackingInfo(rowPackingInfo, outPackingDs, strOUT_KEY)
+                    If rowPackingInfo Is Nothing Then Continue For
 
                     '混在可能性のあるKEY情報部
                     strKEY = clsFDS.DB2String(drRowTarget("OL_CLAIM_CD")) & ","
@@ -316,7 +317,7 @@ Partial Public Class FrmV7ShipTrans
             Return True
 
         Catch ex As Exception
-            Throw ex
+            Throw
 
         Finally
             ' The writer is closed on success and failure alike.
@@ -367,6 +368,7 @@ Partial Public Class FrmV7ShipTrans
                     For Each strPackNo In ArrayPackManageNo
 
                         If Me.AryPackManageNo.Contains(strPackNo) = False Then
+                            strPackSeq_KEY = String.Empty
 
                             ' Only rows with a package number are taken, in package number order,
                             ' so rows of one package are consecutive.
@@ -386,10 +388,9 @@ Partial Public Class FrmV7ShipTrans
                                 drOutDs = Me.OutDs.Tables(0). _
                                 Select("OL_INDEX = '" & strIndOutIndex & "' AND OD_INDEX_CHILD = '" & strChildIndOutIndex & "'")(0)
 
-                                ' strPackSeq_KEY carries over across package management numbers
-                                ' and index pairs. A C line is written only when the package
-                                ' number differs from the last one written, while each packing row
-                                ' still gets a D line.
+                                ' strPackSeq_KEY starts empty for each package management number.
+                                ' A C line is written only when the package number differs from
+                                ' the last one written, while each packing row still gets a D line.
                                 If strPackSeq <> strPackSeq_KEY Then
                                     strOutBuff = SetPackingRecord("C", drOutDs, rowP2)
                                     outf.WriteLine(removeC(strOutBuff))
@@ -420,7 +421,7 @@ Partial Public Class FrmV7ShipTrans
 
 
         Catch ex As Exception
-            Throw ex
+            Throw
 
         End Try
 
@@ -487,7 +488,7 @@ Partial Public Class FrmV7ShipTrans
             Next
 
         Catch ex As Exception
-            Throw ex
+            Throw
 
         End Try
 
