@@ -29,7 +29,7 @@ Partial Public Class FrmV7ShipTrans
 			End If
 
 		Catch ex As Exception
-			Throw ex
+			Throw
 		End Try
 	End Sub
 #End Region
@@ -78,7 +78,7 @@ Partial Public Class FrmV7ShipTrans
 			End If
 
 		Catch ex As Exception
-			Throw ex
+			Throw
 		End Try
 	End Function
 
@@ -140,10 +140,10 @@ Partial Public Class FrmV7ShipTrans
 				' Only order lines whose first packing row has the same ship date and packing sum
 				' as packDr join the group, so one order group can be split across several packing
 				' groups.
-				If DataFnc.DB2String(packDr("PI_SHIP_DATE")) = DataFnc.DB2String(packingDr("PI_SHIP_DATE")) Then
+				If packingDr IsNot Nothing AndAlso DataFnc.DB2String(packDr("PI_SHIP_DATE")) = DataFnc.DB2String(packingDr("PI_SHIP_DATE")) Then
 					If DataFnc.DB2String(packDr("PI_PACKING_SUM")) = DataFnc.DB2String(packingDr("PI_PACKING_SUM")) Then
-						If HashIndex.ContainsKey(strOljindex & strOdJindex) = False Then
-							HashIndex.Add(strOljindex & strOdJindex, strOljindex, strOdJindex)
+						If HashIndex.ContainsKey(strOljindex & vbTab & strOdJindex) = False Then
+							HashIndex.Add(strOljindex & vbTab & strOdJindex, strOljindex, strOdJindex)
 						End If
 					End If
 				End If
@@ -158,7 +158,7 @@ Partial Public Class FrmV7ShipTrans
 
 
 		Catch ex As Exception
-			Throw ex
+			Throw
 		End Try
 	End Function
 #End Region
@@ -366,6 +366,7 @@ Partial Public Class FrmV7ShipTrans
 				If AryCreateIndex.Contains(strHeaderIndex) = False Then
 					'梱包情報存在確認処理
 					Call GetPackingInfo(drK, outPackingDs, strHeaderIndex)
+					If drK Is Nothing Then Continue For
 
 					syokika = DFClass.DB2String(dr("OL_CLAIM_CD")) & ","
 					'請求先GLNコード  0固定
@@ -475,7 +476,7 @@ Partial Public Class FrmV7ShipTrans
 			Return True
 
 		Catch ex As Exception
-			Throw ex
+			Throw
 		Finally
 			'Termination - 終了処理
 			If writer IsNot Nothing Then
@@ -562,7 +563,7 @@ Partial Public Class FrmV7ShipTrans
 			Next
 
 		Catch ex As Exception
-			Throw ex
+			Throw
 		End Try
 
 	End Sub
