@@ -82,7 +82,7 @@ Partial Public Class FrmV7ShipTrans
                         End If
                         cell += makeCSVColumn(work)
                     Else
-                        cell += work
+                        cell += makeCSVColumn(work)
                     End If
 
                     cell += makeCSVColumn("")                                     '11:所在 市区町村
@@ -235,7 +235,7 @@ Partial Public Class FrmV7ShipTrans
             Return cell
 
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
 
     End Function
