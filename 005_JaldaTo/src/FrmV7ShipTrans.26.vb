@@ -70,20 +70,20 @@ Partial Public Class FrmV7ShipTrans
                 GetPackingInfo(packingDr, OutPackingDs, strOlIdx)
 
                 '出荷日付けが異なっていたら出力対象としない
-                If clsFDs.DB2String(packDr.Item("PI_SHIP_DATE")) = clsFDs.DB2String(packingDr.Item("PI_SHIP_DATE")) Then
+                If packingDr IsNot Nothing AndAlso clsFDs.DB2String(packDr.Item("PI_SHIP_DATE")) = clsFDs.DB2String(packingDr.Item("PI_SHIP_DATE")) Then
 
                     '梱包数が異なっていたら出力対象としない
                     If clsFDs.DB2String(packDr.Item("PI_PACKING_SUM")) = clsFDs.DB2String(packingDr.Item("PI_PACKING_SUM")) Then
 
-                        ' The key is the OL index joined to the child index, so each order line is
+                        ' The key is the OL index, a tab and the child index, so each order line is
                         ' collected only once.
-                        If Not HashIndex.ContainsKey(strOlIdx & strOdIdxChild) Then
+                        If Not HashIndex.ContainsKey(strOlIdx & vbTab & strOdIdxChild) Then
 
 
                             ' The OL index goes in as the item and the child index as the extra
                             ' info. CreateEFRecord_Galrovik reads getItem as OL_INDEX and getAddInfo
                             ' as OD_INDEX_CHILD, so these two must not be swapped.
-                            HashIndex.Add(strOlIdx & strOdIdxChild, strOlIdx, strOdIdxChild)
+                            HashIndex.Add(strOlIdx & vbTab & strOdIdxChild, strOlIdx, strOdIdxChild)
 
                         End If
                     End If
@@ -97,7 +97,7 @@ Partial Public Class FrmV7ShipTrans
             Return HashIndex
 
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
     End Function
 
@@ -214,6 +214,7 @@ Partial Public Class FrmV7ShipTrans
                 If AryCreateIndex.Contains(strOlIndex) = False Then
 
                     GetPackingInfo(packingDr, outPackingDataSet, strOlIndex)
+                    If packingDr Is Nothing Then Continue For
 
 
                     strClmCd = cFDt.DB2String(selDataRow.Item("OL_CLAIM_CD")) & ","
@@ -314,7 +315,7 @@ Partial Public Class FrmV7ShipTrans
 
 
         Catch ex As Exception
-            Throw ex
+            Throw
         Finally
 
             ' The writer is closed on both success and failure, which releases the file.
@@ -364,6 +365,7 @@ Partial Public Class FrmV7ShipTrans
                         If AryPackManageNo.Contains(strPackManageNo) = False Then
 
                             Dim SelPackingDr As DataRow()
+                            strPrevPackingNumber = String.Empty
 
                             'C,Dレコード(荷姿管理番号ごと) 出力部分
                             SelPackingDr = OutPackingDs.Tables(0).Select("PI_PACKING_MGR_NO = '" & strPackManageNo & "'" _
@@ -411,7 +413,7 @@ Partial Public Class FrmV7ShipTrans
             Next
 
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
 
 
@@ -489,7 +491,7 @@ Partial Public Class FrmV7ShipTrans
             Next
 
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
 
 
