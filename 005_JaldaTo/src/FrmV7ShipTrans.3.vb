@@ -203,7 +203,7 @@ Partial Public Class FrmV7ShipTrans
                                 End If
                         End Select
                 End Select
-                history.registInOutHistoryNotDBE(0, 1, DATA_TYPE_SHIP, SendRecordCount, info.DIR_WK & OutFilePackingName, "正常：送信ファイル出力", 0)
+                history.registInOutHistoryNotDBE(0, 1, DATA_TYPE_PACK, SendRecordCount, info.DIR_WK & OutFilePackingName, "正常：送信ファイル出力", 0)
 
             ElseIf usePickPack Then
                 ' Pick-pack mode reads c_PICK_DATA_OUT_TABLE, not the c_DATA_OUT_TABLE used by the
@@ -248,7 +248,7 @@ Partial Public Class FrmV7ShipTrans
                             Exit Function
                         End If
                 End Select
-                history.registInOutHistoryNotDBE(0, 1, DATA_TYPE_SHIP, SendRecordCount, info.DIR_WK & OutFilePackingName, "正常：送信ファイル出力", 0)
+                history.registInOutHistoryNotDBE(0, 1, DATA_TYPE_PACK, SendRecordCount, info.DIR_WK & OutFilePackingName, "正常：送信ファイル出力", 0)
 
             Else
                 ' Only this branch runs the per-partner checks below. The first failing row stops
@@ -917,7 +917,7 @@ Partial Public Class FrmV7ShipTrans
         Catch ex As System.Exception
 
             '   //＜エラー処理＞***************************************
-            Throw ex
+            Throw
         End Try
     End Function
 
