@@ -80,7 +80,7 @@ Partial Public Class FrmV7ShipTrans
                     Dim OL_FINL_DELV_KANA As String = WF_FUNCDATASET.DB2String(dr("OL_FINL_DELV_KANA"))
                     Select Case OL_FINL_DELV_KANA
                         Case String.Empty
-                            workStr = workStr & OL_FINL_DELV_KANA
+                            workStr = workStr & makeCSVColumn(OL_FINL_DELV_KANA, 0)
                         Case Else
                             ' Only an 8-character numeric value is split into 4-2-2 groups with
                             ' hyphens, so "12345678" becomes "1234-56-78". Any other non-empty
@@ -284,7 +284,7 @@ Partial Public Class FrmV7ShipTrans
             ' Any failure while reading a column or building the line goes to the caller, so no
             ' partial line is ever returned. A column name missing from dr or packDr fails here
             ' through the DataRow indexer.
-            Throw ex
+            Throw
         End Try
 
     End Function
