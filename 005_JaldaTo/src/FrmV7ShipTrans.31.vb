@@ -91,13 +91,13 @@ Partial Public Class FrmV7ShipTrans
 
                 ''とりあえず一致するコードを使用
                 ''同じ出荷日の梱包上代数が同じならばコード取得
-                If Ds.DB2String(packDr.Item("PI_SHIP_DATE")) = Ds.DB2String(RtnDr.Item("PI_SHIP_DATE")) _
+                If RtnDr IsNot Nothing AndAlso Ds.DB2String(packDr.Item("PI_SHIP_DATE")) = Ds.DB2String(RtnDr.Item("PI_SHIP_DATE")) _
                 AndAlso Ds.DB2String(packDr.Item("PI_PACKING_SUM")) = Ds.DB2String(RtnDr.Item("PI_PACKING_SUM")) Then
 
-                    ' The key is OL_INDEX followed directly by OD_INDEX_CHILD. A key that is
+                    ' The key is OL_INDEX, a tab and OD_INDEX_CHILD. A key that is
                     ' already present is skipped, so each shipment line is listed once.
-                    If HashIndex.ContainsKey(strOl_Index & strOd_Index_Child) = False Then
-                        HashIndex.Add(strOl_Index & strOd_Index_Child, strOl_Index, strOd_Index_Child)
+                    If HashIndex.ContainsKey(strOl_Index & vbTab & strOd_Index_Child) = False Then
+                        HashIndex.Add(strOl_Index & vbTab & strOd_Index_Child, strOl_Index, strOd_Index_Child)
                     End If
                 End If
 
@@ -109,7 +109,7 @@ Partial Public Class FrmV7ShipTrans
             GC.Collect()
             Return HashIndex
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
 
     End Function
@@ -183,9 +183,9 @@ Partial Public Class FrmV7ShipTrans
             Dim dsOrderByOL As DataRow() = targetDs.Tables(0).Select("", "OL_CLAIM_CD,OL_SELLER_CD,OL_SELLER_BRANCH,OL_SHIP_CD,OL_DIRCT_DELV_CD,OL_DIRCT_DELV_DATE,OL_DELV_SHIP_NUMBER," & _
                                                                        "OL_DELV_SERVICE_CD,OL_BUYER_CD,OL_FINL_DELV_CD,OL_FINL_DELV_DATE")
 
-            ' Throws when the shipment table has no rows. By then the file has already been
-            ' created with nothing in it.
-            Dim outDr As DataRow = targetDs.Tables(0).Rows(0)
+            ' Not read below. It starts as Nothing, so a shipment table with no rows still
+            ' gets the header record.
+            Dim outDr As DataRow = Nothing
 
             ' **** 電文開始レコード ****
             ' &006
@@ -260,6 +260,7 @@ Partial Public Class FrmV7ShipTrans
                 ' Shipment lines already written as part of an earlier group are skipped.
                 If AryCreateIndex.Contains(Olindex) = False Then
                     GetPackingInfo(outPackingDr, targetPackingDs, Olindex)
+                    If outPackingDr Is Nothing Then Continue For
 
                     ' The key also takes the ship date and packing sum from this OL_INDEX's
                     ' packing row. Rows with equal shipment codes but a different ship date or
@@ -361,7 +362,7 @@ Partial Public Class FrmV7ShipTrans
             GC.Collect()
             Return True
         Catch ex As Exception
-            Throw ex
+            Throw
         Finally
             If outf IsNot Nothing Then
                 ' Closes the file whether the run succeeds or throws.
@@ -405,6 +406,7 @@ Partial Public Class FrmV7ShipTrans
                     For Each strPackingMngNoSub As String In wkPackingMngNoSet
                         '重複出力を避ける
                         If Not AryPackManageNo.Contains(strPackingMngNoSub) Then
+                            lastKey = String.Empty
                             '但し梱包管理番号が対象の出荷行にだけ含まれているとは限らないが
                             '補完するためにはこのやり方しかない
                             For Each PackDr As DataRow In OutPackingDs.Tables(0).Select("PI_PACKING_MGR_NO = '" & strPackingMngNoSub & "'" & _
@@ -422,9 +424,9 @@ Partial Public Class FrmV7ShipTrans
 
                                 '梱包単位
                                 If wkKey <> lastKey Then
-                                    ' lastKey carries over across management numbers and lines
-                                    ' within one call, so a C record is written only when the
-                                    ' package number differs from the row just written. For
+                                    ' lastKey starts empty for each management number, so a C
+                                    ' record is written for its first package and then only when
+                                    ' the package number differs from the row just written. For
                                     ' example, package numbers 1, 1, 2 give C, D, D, C, D.
                                     CDRecord = SetPackingRecord_Torleren("C", outDr, PackDr)
                                     outf.WriteLine(removeC(CDRecord))
@@ -452,7 +454,7 @@ Partial Public Class FrmV7ShipTrans
             Next
 
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
 
     End Sub
@@ -518,7 +520,7 @@ Partial Public Class FrmV7ShipTrans
             Next
 
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
 
     End Sub
