@@ -75,12 +75,12 @@ Partial Public Class FrmV7ShipTrans
                 GetPackingInfo(packingDr, OutPackingDs, key)
                 ' A line is kept only when its packing record has the same ship date and package
                 ' count as packDr.
-                If txFc.DB2String(packDr("PI_SHIP_DATE")) = txFc.DB2String(packingDr("PI_SHIP_DATE")) Then
+                If packingDr IsNot Nothing AndAlso txFc.DB2String(packDr("PI_SHIP_DATE")) = txFc.DB2String(packingDr("PI_SHIP_DATE")) Then
                     If txFc.DB2String(packDr("PI_PACKING_SUM")) = txFc.DB2String(packingDr("PI_PACKING_SUM")) Then
-                        ' The key joins OL_INDEX and OD_INDEX_CHILD, so "10" and "3" give "103". A
+                        ' The key joins OL_INDEX and OD_INDEX_CHILD with a tab between them. A
                         ' repeated pair is added only once.
-                        If indexlist.ContainsKey(key & key_OD_INDEX_CHILD) = False Then
-                            indexlist.Add(key & key_OD_INDEX_CHILD, key, key_OD_INDEX_CHILD)
+                        If indexlist.ContainsKey(key & vbTab & key_OD_INDEX_CHILD) = False Then
+                            indexlist.Add(key & vbTab & key_OD_INDEX_CHILD, key, key_OD_INDEX_CHILD)
                         End If
                     End If
                 End If
@@ -96,7 +96,7 @@ Partial Public Class FrmV7ShipTrans
             Return indexlist
 
         Catch e As Exception
-            Throw e
+            Throw
         End Try
     End Function
 
@@ -126,7 +126,7 @@ Partial Public Class FrmV7ShipTrans
                     End If
             End Select
         Catch e As Exception
-            Throw e
+            Throw
         End Try
     End Function
 
@@ -155,13 +155,13 @@ Partial Public Class FrmV7ShipTrans
     '再帰ではなく一つ消してreturnしているので注意！
     Private Function removeC(ByVal strValue As String) As String
         Try
-            Dim retString As String = ""
+            Dim retString As String = strValue
             If strValue.Length > 0 AndAlso strValue.Substring(strValue.Length - 1, 1) = "," Then
                 retString = strValue.Substring(0, strValue.Length - 1)
             End If
             Return retString
         Catch e As Exception
-            Throw e
+            Throw
         End Try
 
 
@@ -200,7 +200,7 @@ Partial Public Class FrmV7ShipTrans
             Return strColumn2
 
         Catch e As Exception
-            Throw e
+            Throw
         End Try
 
     End Function
@@ -221,7 +221,7 @@ Partial Public Class FrmV7ShipTrans
                 Return CInt(Math.Round(CDec(dbDataUnit), 1) * 10)
             End If
         Catch e As Exception
-            Throw e
+            Throw
         End Try
 
     End Function
