@@ -136,7 +136,10 @@ Partial Public Class FrmV7ShipTrans
             scr.setDBWhereHashUserCode(fieldHash, WHash)
 
 
-            sqlengine.getDataDataSet(tmpDs, SQLID, WHash, RangeWhash)
+            If Not sqlengine.getDataDataSet(tmpDs, SQLID, WHash, RangeWhash) Then
+
+                Return False
+            End If
 
             Return True
 
