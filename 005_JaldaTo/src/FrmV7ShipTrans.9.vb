@@ -367,7 +367,7 @@ Partial Public Class FrmV7ShipTrans
             ' The stack trace is shown before the exception is passed on, so the user sees it even
             ' when the caller handles the error.
             MsgBox(ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
-            Throw ex
+            Throw
         Finally
             ' Runs on success and on failure and releases the file. sw stays Nothing when the
             ' StreamWriter constructor itself failed, so nothing is closed then.
