@@ -1074,7 +1074,7 @@ Public Class FrmV7ShipmentDataCreate
             If strEditDataWhere = String.Empty Then
                 dRow = dsList.Tables(0).Select("CHECK_FLAG IS NOT NULL")
             Else
-                dRow = dsList.Tables(0).Select(strEditDataWhere & " AND (CHECK_FLAG IS NOT NULL)")
+                dRow = dsList.Tables(0).Select("(" & strEditDataWhere & ") AND (CHECK_FLAG IS NOT NULL)")
             End If
 
             ' データ件数チェック
@@ -1207,6 +1207,7 @@ Public Class FrmV7ShipmentDataCreate
             ' has gone through.
             dbEngine.engineTransStart()
 
+            Try
             For Each row As DataRow In drs
                 '新しいKEYを作成
                 KeyHash = New IT2CommonLib.IT2EXHashTable
@@ -1244,10 +1245,15 @@ Public Class FrmV7ShipmentDataCreate
 
                 ' SQL実行・確認
                 If (dbEngine.executeSQL(sStr) > 0) Then
+                    dbEngine.engineTransRollback()
                     MsgBox("出荷データ新規作成保存処理にてDBエラーが発生しました", MsgBoxStyle.Exclamation, Me.Text)
                     Exit Sub
                 End If
             Next
+            Catch
+                dbEngine.engineTransRollback()
+                Throw
+            End Try
 
             dbEngine.engineTransCommit()
 
@@ -1308,6 +1314,7 @@ Public Class FrmV7ShipmentDataCreate
 
             dbEngine.engineTransStart()
 
+            Try
             ' Each row falls into one of three cases. A row fixed before and now unticked is
             ' cleared back to unfixed. A ticked row is fixed with this save's timestamp and a
             ' fresh center number. A row never fixed and still unticked is skipped.
@@ -1374,11 +1381,16 @@ Public Class FrmV7ShipmentDataCreate
 
                 If (dbEngine.executeSQL(sStr) > 0) Then
                     ' 納品データの更新処理がエラー
+                    dbEngine.engineTransRollback()
                     MsgBox("出荷データ変更保存処理にてDBエラーが発生しました", MsgBoxStyle.Exclamation, Me.Text)
                     Exit Sub
                 End If
 
             Next
+            Catch
+                dbEngine.engineTransRollback()
+                Throw
+            End Try
 
             dbEngine.engineTransCommit()
 
@@ -1432,6 +1444,7 @@ Public Class FrmV7ShipmentDataCreate
 
             dbEngine.engineTransStart()
 
+            Try
             ' In delete mode strEditDataWhere is empty, so every row loaded for the chosen
             ' creation datetime is reset. When reached from ProcUpdate, the edit filter applies,
             ' and the unfixed rows inside it receive the same nulls.
@@ -1451,10 +1464,15 @@ Public Class FrmV7ShipmentDataCreate
 
                 ' SQL実行・確認
                 If (dbEngine.executeSQL(sStr) > 0) Then
+                    dbEngine.engineTransRollback()
                     MsgBox("出荷データ削除保存処理にてDBエラーが発生しました", MsgBoxStyle.Exclamation, Me.Text)
                     Exit Sub
                 End If
             Next
+            Catch
+                dbEngine.engineTransRollback()
+                Throw
+            End Try
 
             dbEngine.engineTransCommit()
 
