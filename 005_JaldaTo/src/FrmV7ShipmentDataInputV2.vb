@@ -445,8 +445,8 @@ Public Class FrmV7ShipmentDataInputV2
             XmlUserFile = IOxml.getDataUsrFile(drINOUT)
             XmlUserFixedFile = IOxml.getDataUsrFixFile(drINOUT)
             XmlDefaultFile = IO.Path.Combine(strXmlDir, XmlDefaultFile)
-            XmlUserFile = IO.Path.Combine(strXmlDir, XmlUserFile)
-            XmlUserFixedFile = IO.Path.Combine(strXmlDir, XmlUserFixedFile)
+            If XmlUserFile <> String.Empty Then XmlUserFile = IO.Path.Combine(strXmlDir, XmlUserFile)
+            If XmlUserFixedFile <> String.Empty Then XmlUserFixedFile = IO.Path.Combine(strXmlDir, XmlUserFixedFile)
             '取込処理要求の場合、ユーザXMLが存在しない場合は標準XMLから作成する
             If ProcType > 0 Then
                 If XmlUserFile <> String.Empty Then
@@ -620,6 +620,7 @@ Public Class FrmV7ShipmentDataInputV2
                 strTmpKey = strSqlEd.getTableName(DR)
 
                 'チェーンをセット
+                htChainWhere = New IT2EXHashTable()
                 If ixml.getLimitChainWhere(DrAry(i)) = True Then htChainWhere.Add(DBEngine.getChainCodeDBColumn(strTmpKey), strChainCode)
 
                 'SQL文生成
@@ -2299,7 +2300,8 @@ NextLine:
             End If
             ' With line breaks, a file that ends in a break splits into one empty element after
             ' the last record. The minus one leaves that element out of the count.
-            InputRecordCount = FixDataAryLst.Count - 1
+            InputRecordCount = FixDataAryLst.Count
+            If Not strRecAry Is Nothing Then InputRecordCount -= 1
 
             If CreateConvertDt() = False Then
                 Return False
