@@ -228,6 +228,8 @@ Public Class FrmV7ShipmentFixation
         ' One timestamp, with fractions of a second dropped by the format, is written to every row
         ' of the batch as both confirmation and update date.
         Dim nowTime As Date = Format(DateTime.Now, "yyyy/MM/dd HH:mm:ss")
+        Dim Engine As clsBaseEngine = Nothing
+        Dim inTrans As Boolean = False
         Try
             CheckFlag = False
             oSetHash = New IT2EXHashTable
@@ -266,7 +268,7 @@ Public Class FrmV7ShipmentFixation
                 Exit Sub
             End If
 
-            Dim Engine As clsBaseEngine = Info.DBECTL.getEngine(scr.getMainDBEngineName_G(grpList.Name))
+            Engine = Info.DBECTL.getEngine(scr.getMainDBEngineName_G(grpList.Name))
             If IsNothing(Engine) Then
                 MsgBox("確定処理・確定解除処理にてDBエラーが発生しました", MsgBoxStyle.Exclamation, Me.Text)
                 Exit Sub
@@ -291,6 +293,7 @@ Public Class FrmV7ShipmentFixation
                 whereHash.Remove(scr.getExtraValue(ex_SHIP_FIX))
             End If
             Engine.engineTransStart()
+            inTrans = True
 
             Dim Line As Integer = 0
             ' Row Line of the grid is read as the tick for drItem, so the grid must show
@@ -348,6 +351,7 @@ Public Class FrmV7ShipmentFixation
 
                     If Engine.executeSQL(sqlME) > 0 Then
                         MsgBox("確定処理・確定解除処理にてDBエラーが発生しました", MsgBoxStyle.Exclamation, Me.Text)
+                        Engine.engineTransRollBack()
                         Exit Sub
                     End If
 
@@ -355,6 +359,7 @@ Public Class FrmV7ShipmentFixation
                 Line = Line + 1
             Next
             Engine.engineTransCommit()
+            inTrans = False
 
             Select Case proc_mode
                 Case eDispMode.NEW_ENTRY
@@ -366,6 +371,9 @@ Public Class FrmV7ShipmentFixation
             ' state.
             NoDataShow()
         Catch ex As Exception
+            If inTrans Then
+                Engine.engineTransRollBack()
+            End If
             Throw New Exception("確定処理・確定解除処理に失敗しました" & ControlChars.CrLf & ex.Message & ControlChars.CrLf & ex.StackTrace)
         End Try
     End Sub
