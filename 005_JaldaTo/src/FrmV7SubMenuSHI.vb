@@ -131,11 +131,11 @@ Public Class FrmV7SubMenuSHI
             '----------------------------------------------
 
         Catch ex As Exception
-            ' After this failure the form is disposed, and the history entry is written with level
+            ' After this failure the form is closed, and the history entry is written with level
             ' 9 instead of 0.
             MsgBox("画面の作成に失敗しました" & vbCrLf & ex.Message & vbCrLf & ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
             Info.setProcHistory("受注・出荷業務メニュー", "画面表示処理エラー", 9)
-            MyBase.Dispose()
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
         End Try
     End Sub
 
@@ -446,7 +446,7 @@ Public Class FrmV7SubMenuSHI
             '**** 20140204 部品登録作業 upd end*******************************************************
         Catch ex As Exception
             ' The message and stack text are rethrown to the Load handler, which reports them and
-            ' disposes the menu.
+            ' closes the menu.
             Throw New Exception(ex.Message & ControlChars.CrLf & ex.StackTrace)
         End Try
 
