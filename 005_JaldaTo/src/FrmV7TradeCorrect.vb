@@ -1092,7 +1092,7 @@ Public Class FrmV7TradeCorrect
                     'データが数値場合
                     '2011/12/12 検収入力のデータコンバート件
                     '■0が正しく設定されない場合の取り消し
-                    If txtData Is Nothing Then
+                    If String.IsNullOrEmpty(txtData) Then
                         Dim sColName As String = Me.GcMultiRow1.CurrentCell.DataField
                         Me.DataSet1.Tables(0).Rows(RowIndex).Item(sColName) = 0
                         Me.DataSet1.Tables(0).AcceptChanges()
@@ -1124,9 +1124,6 @@ Public Class FrmV7TradeCorrect
                         End If
                     End If
 
-                    ' IsNumeric("") is False, so clearing a numeric cell is rejected and
-                    ' cancelled. Only an edited value of Nothing becomes 0, through the branch
-                    ' above.
                     If Not (IsNumeric(txtData)) Then
                         '数値ではない
                         MsgBox("許可されていない文字列が入力されました" & vbCrLf & "この項目は数値のみ入力できます", MsgBoxStyle.Exclamation, Me.Text)
@@ -1558,9 +1555,9 @@ Public Class FrmV7TradeCorrect
             MyEngine.engineTransStart()
 
             'List グリッド 更新
-            If FlagListChange = True Then
-                ' The header is written only when FlagListChange is set. Detail numeric edits set
-                ' it so the new totals are saved.
+            If FlagListChange = True OrElse blnDataFixation = 1 Then
+                ' The header is written when FlagListChange is set or the trade is fixed. Detail
+                ' numeric edits set it so the new totals are saved.
                 If UpdateList(MyEngine) = False Then
                     'ロールバック処理
                     MyEngine.engineTransRollBack()

@@ -122,6 +122,19 @@ Public Class OrdersTests
         Assert.Equal("出荷数量が発注数量を超過しました" & vbCrLf & "数量の超過は禁止されています", said(0))
     End Sub
 
+    ' 出荷確定済の伝票で文字の明細（欠品区分）だけを変えて確定解除に「はい」と答えて保存すると、伝票の確定日も消える
+    <Fact>
+    Public Sub TradeCorrectionOfAFixedTradeWithOnlyATextCellEditedReleasesTheFix()
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = '2026-12-16 09:00:00' WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT1'")
+        Dim f As New FrmV7TradeCorrect(New clsShareInfo(root, V7, USR), "0000000101")
+        f.Show()
+        Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1"), "Txt_Cell15", "01")
+        TestRoot.Press(f, "toolbtnRec", 0)
+        f.Close()
+        Assert.Contains("保存が完了しました", said)
+        Assert.Equal("01/-", Scalar(root, "SELECT CONCAT(d.OD_STOCKOUT_CD, '/', COALESCE(l.OL_FIX_DATE, '-')) FROM ORDERSHIP_LIST l JOIN ORDERSHIP_DETAILS d ON d.OD_USER_CD = l.OL_USER_CD AND d.OD_INDEX = l.OL_INDEX WHERE l.OL_USER_CD = 'ORDTEST' AND l.OL_INDEX = 'OT1' AND d.OD_INDEX_CHILD = '1'"))
+    End Sub
+
     <Fact>
     Public Sub GoodsCorrectionBulkShortageClassZeroesTheItemAcrossSlips()
         Dim f As New FrmV7TradeGoodsCorrect(New clsShareInfo(root, V7, USR))
