@@ -378,7 +378,7 @@ Partial Public Class FrmV7TradeGoodsCorrect
                     ' Column kinds 1 and 2 are numeric and pass through the checks below.
                     Case 1, 2 '数値系の入力項目(Textboxの数値編集)
                         '空=nullだったら0を設定する
-                        If strData Is Nothing Then
+                        If String.IsNullOrEmpty(strData) Then
                             '↓フィールド名を取得する必要あり
                             Dim FieldName As String
                             FieldName = Me.GcMultiRow1.CurrentCell.DataField
