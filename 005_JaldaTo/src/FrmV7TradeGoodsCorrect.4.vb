@@ -95,12 +95,14 @@ Partial Public Class FrmV7TradeGoodsCorrect
             ' --- 各種値の取得  ここまで
 
             '--- 入荷
-            dadr.Item(dbCol) = shipQuant
-            SchDr.Item(dbCol) = shipQuant
-            ' AcceptChanges leaves both rows Unchanged, so DataRow change tracking never reports
-            ' these edits.
-            SchDr.AcceptChanges()
-            dadr.AcceptChanges()
+            If dbCol <> strShipQuant AndAlso dbCol <> strShipWeight Then
+                dadr.Item(dbCol) = shipQuant
+                SchDr.Item(dbCol) = shipQuant
+                ' AcceptChanges leaves both rows Unchanged, so DataRow change tracking never reports
+                ' these edits.
+                SchDr.AcceptChanges()
+                dadr.AcceptChanges()
+            End If
 
 
             '--- 原単価の自動計算（出荷数量　& 出荷単位数量　の いづれかが変更された場合）
@@ -163,6 +165,8 @@ Partial Public Class FrmV7TradeGoodsCorrect
                 ' ------------------------------------------------------
                 ' 出荷数量が発注数量を超える場合の処理が終了
                 ' ------------------------------------------------------
+                dadr.Item(dbCol) = shipQuant
+                SchDr.Item(dbCol) = shipQuant
 
                 ' 発注単位の切り上げ・切捨て
                 If shipQuant <> 0 AndAlso GetDecimalItem(dadr.Item(strOrderUnit), 0) <> 0 Then
@@ -330,6 +334,8 @@ Partial Public Class FrmV7TradeGoodsCorrect
                 ' ------------------------------------------------------
                 ' 出荷重量が発注重量を超える場合の処理が終了
                 ' ------------------------------------------------------
+                dadr.Item(dbCol) = shipQuant
+                SchDr.Item(dbCol) = shipQuant
 
                 ' グリッド・保存用テーブルの項目に設定
                 dadr.Item(strShipQuant) = stockQuant
