@@ -288,6 +288,7 @@ Partial Public Class FrmV7TradeGoodsCorrect
             End If
 
         Catch ex As Exception
+            If Not IsNothing(tmpDBEngine) Then tmpDBEngine.engineTransRollBack()
             Throw New Exception(ex.Message)
         End Try
 
@@ -374,10 +375,10 @@ Partial Public Class FrmV7TradeGoodsCorrect
                         ht.Add(scr.getExtraValue(ex_ORIGNL_PRICE), GetDecimalItem(DlvRow(scr.getExtraValue(ex_ORIGNL_PRICE)), Decimal.Zero))
                     End If
 
-                    ' If this chain code also runs in chain mode 19001, ORIGNL_PRICE is added a
-                    ' second time.
+                    ' If this chain code also runs in chain mode 19001, ORIGNL_PRICE is set again
+                    ' with the same value.
                     If info.CHAIN_CODE = "7000000000003" Then
-                        ht.Add(scr.getExtraValue(ex_ORIGNL_PRICE), GetDecimalItem(DlvRow(scr.getExtraValue(ex_ORIGNL_PRICE)), Decimal.Zero))
+                        setHashTable(ht, scr.getExtraValue(ex_ORIGNL_PRICE), GetDecimalItem(DlvRow(scr.getExtraValue(ex_ORIGNL_PRICE)), Decimal.Zero))
                         ht.Add(scr.getExtraValue(ex_SELL_PRICE), GetDecimalItem(DlvRow(scr.getExtraValue(ex_SELL_PRICE)), Decimal.Zero))
                     End If
 
