@@ -401,6 +401,7 @@ Partial Public Class FrmV7TradeGoodsCorrect
             ' The dialog's dataset is copied back before the result is checked, so dsPackStyle
             ' holds the dialog's data after OK, Cancel or any other result.
             dsPackStyle = frmPackStyleInput.dsPackInfo.Copy
+            frmPackStyleInput.Dispose()
 
             If rtn = System.Windows.Forms.DialogResult.OK Then
                 If frmPackStyleInput.blnDataChange = True Then
