@@ -335,6 +335,11 @@ Partial Public Class FrmV7TradeTelephone
             Dim DtlKey_Col As String = scr.getExtraValue("D_INDEX")
             Dim DtlChildKey_Col As String = scr.getExtraValue("D_INDEX_CHILD")
             Dim ADD_Date_Col As String = scr.getExtraValue("D_ADD_DATE")
+            '商品マスタデータ取得
+            Call getItemData(CodeListValue_String(txtValue), tmpDR)
+            If tmpDR Is Nothing Then
+                Return False
+            End If
             ' Every column except the key, child key, line number and add date is reset before
             ' copying. Int32 and Double columns get 0, and all other types, Decimal included, get
             ' DBNull.
@@ -358,9 +363,6 @@ Partial Public Class FrmV7TradeTelephone
                 ' Exit Function here returns False and leaves the row already cleared.
                 Exit Function
             End If
-            '商品マスタデータ取得
-            Call getItemData(CodeListValue_String(txtValue), tmpDR)
-
             Dim tmpDtlMstKey As String
             Dim tmpDtlTntKey As String
             '商品マスタ項目対応付け
