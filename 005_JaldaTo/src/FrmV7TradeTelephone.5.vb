@@ -227,10 +227,6 @@ Partial Public Class FrmV7TradeTelephone
                 escape = Info.CHAIN_OVER_ORDER_TEL
             End If
 
-            '対象項目だが今回の見直しで連動する項目が単品から複数に以降したので圧縮した分を戻す
-            dadr.Item(dbCol) = cellValue
-            dadr.AcceptChanges()
-
             Select Case dbCol
                 Case ORDER_QUANT '発注数量チェック
                     ' The backorder is the ordered quantity minus the shipped quantity and never
@@ -481,6 +477,8 @@ Partial Public Class FrmV7TradeTelephone
                         dadr.Item(AS_PRICE) = Me.GetDecimalItem(dsdr.Item(19), 0)
                     End If
             End Select
+            '対象項目だが今回の見直しで連動する項目が単品から複数に以降したので圧縮した分を戻す
+            dadr.Item(dbCol) = cellValue
             ' The grid shows its own copy of the line (DataSet1), so the ship tax is also put in
             ' its 税額 cell (column 17), and the weights and order units in columns 8 to 10, as the
             ' amounts are in columns 18 and 19.
