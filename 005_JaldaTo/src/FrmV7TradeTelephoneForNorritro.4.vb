@@ -59,8 +59,10 @@ Partial Public Class FrmV7TradeTelephoneForNorritro
                         End If
                     End If
                 Case 2 'int
-                    ' An empty Integer field is not numeric, so it is stored as the empty text.
-                    If IsNumeric(sender.text) Then
+                    ' An empty Integer field is stored as 0, like an empty Decimal field.
+                    If sender.text = Nothing Then
+                        set_value = 0
+                    ElseIf IsNumeric(sender.text) Then
                         set_value = CInt(sender.text)
                     Else
                         set_value = sender.text 'Integer型に変換できない場合はそのままセット
@@ -339,8 +341,10 @@ Partial Public Class FrmV7TradeTelephoneForNorritro
 
             'mod end   20130625
 
+            Return True
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
+            Return False
         End Try
     End Function
 
@@ -434,8 +438,10 @@ Partial Public Class FrmV7TradeTelephoneForNorritro
 
             'mod end   20130625
 
+            Return True
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
+            Return False
         End Try
     End Function
 
