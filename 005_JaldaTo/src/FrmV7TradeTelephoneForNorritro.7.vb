@@ -364,6 +364,12 @@ Partial Public Class FrmV7TradeTelephoneForNorritro
     Private Function setItem2DetailRow(ByRef dadr As DataRow, ByRef dsdr As DataRow, ByVal txtValue As String, ByVal RowIndex As Integer) As Boolean
         Dim itemDr As DataRow
         Try
+            '取引情報選択（コード管理）を取得
+            getItemData(CodeListValue_String(txtValue), itemDr)
+            If itemDr Is Nothing Then
+                MsgBox("商品マスタに該当する商品が存在しません" & vbCrLf & "[" & CodeListValue_String(txtValue) & "]", MsgBoxStyle.Exclamation, Me.Text)
+                Return False
+            End If
             ' 明細行データ行の商品項目を初期化
             Dim Indexhas As String = scr.getExtraValue("D_INDEX")
             Dim Indexchildhas As String = scr.getExtraValue("D_INDEX_CHILD")
@@ -393,8 +399,6 @@ Partial Public Class FrmV7TradeTelephoneForNorritro
             Dim keyName As String
             Dim addName As String
 
-            '取引情報選択（コード管理）を取得
-            getItemData(CodeListValue_String(txtValue), itemDr)
             '取得されたDB項目名をループ
             For i As Integer = 0 To itemDr.Table.Columns.Count - 1
                 'データ名を取得
