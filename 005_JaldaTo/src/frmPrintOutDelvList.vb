@@ -57,7 +57,7 @@ Public Class frmPrintOutDelvList
                 objTrunAround1Xsd.setXsd(ParentDs, printProc.strXsdFile, strXsdDs)
                 printProc.setXsdDsFromXsdDs(strXsdDs)
             Else
-                MyBase.makeXsdDs(printProc)
+                Return MyBase.makeXsdDs(printProc)
             End If
 
             Return True
