@@ -56,7 +56,7 @@ Public Class frmPrintOutOrderPick
                 objOdrPicXsd.setXsd(ParentDs, printProc.strXsdFile, strXsdDs)
                 printProc.setXsdDsFromXsdDs(strXsdDs)
             Else
-                MyBase.makeXsdDs(printProc)
+                Return MyBase.makeXsdDs(printProc)
             End If
 
             Return True
