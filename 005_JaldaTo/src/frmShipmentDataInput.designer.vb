@@ -46,11 +46,11 @@ Partial Class frmShipmentDataInput
 		Me.ToolBar1.Name = "ToolBar1"
 		'grpForm
 		Me.grpForm.Name = "grpForm"
-		'frmOrderDataInput
+		'frmShipmentDataInput
 		Me.AutoScaleBaseSize = New System.Drawing.Size(5, 12)
 		Me.ClientSize = New System.Drawing.Size(424, 358)
 		Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-		Me.Name = "frmOrderDataInput"
+		Me.Name = "frmShipmentDataInput"
 		Me.Panel1.ResumeLayout(False)
 		Me.grpForm.ResumeLayout(False)
 		Me.ResumeLayout(False)
