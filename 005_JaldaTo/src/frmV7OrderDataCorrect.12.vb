@@ -300,7 +300,7 @@ Partial Public Class FrmV7OrderDataCorrect
                         End If
                     End If
 
-                ElseIf Not itm = Nothing Then
+                ElseIf itm IsNot DBNull.Value AndAlso Not itm = Nothing Then
                     Dim delim As String = ":"
 
                     ' Only the part before the first ":" is stored, so "A1:Box" saves "A1".
@@ -337,7 +337,7 @@ Partial Public Class FrmV7OrderDataCorrect
                 If ColType = 1 OrElse ColType = 2 Then
 
                     ' An empty numeric cell is written back as 0 and then checked as "0".
-                    If TextVal Is Nothing Then
+                    If String.IsNullOrEmpty(TextVal) Then
                         Dim colNM As String = GcMultiRow1.CurrentCell.DataField
                         Me.DataSet1.Tables(0).Rows(RowIndex).Item(colNM) = 0
                         Me.DataSet1.Tables(0).AcceptChanges()

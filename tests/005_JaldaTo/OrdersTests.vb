@@ -521,6 +521,19 @@ Public Class OrdersTests
         Assert.Equal("13/-/-/" & If(chainMode = 0, "-", "2026-12-16 10:00:00"), Scalar(root, "SELECT CONCAT_WS('/', OL_SHIP_QUANT_TOTAL, COALESCE(OL_FIX_DATE, '-'), COALESCE(OL_SHIPTRANS_DATE, '-'), COALESCE(OL_EXTRA_DATE1, '-')) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT1'"))
     End Sub
 
+    ' 伝票訂正で消した出荷数量は 0 として計算し保存する
+    <Fact>
+    Public Sub SlipCorrectionTakesAClearedShipQuantityAsZero()
+        Dim f As New FrmV7OrderDataCorrect(New clsShareInfo(root, V7, USR), 0)
+        f.Show()
+        Ctl(Of ComboBox)(f, "cboKeyItem1").SelectedItem = "0000000101"
+        Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1"), "Txt_Cell12", "", 1)
+        TestRoot.Press(f, "ToolBar5", 0)
+        f.Close()
+        Assert.Equal({"保存が完了しました"}, said.ToArray)
+        Assert.Equal("10:0.000", Scalar(root, "SELECT CONCAT(OL_SHIP_QUANT_TOTAL, ':', OD_SHIP_QUANT) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_USER_CD = OL_USER_CD AND OD_INDEX = OL_INDEX AND OD_LINE_NO = '2' WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT1'"))
+    End Sub
+
     ' 電話受注入力で打った伝票が出荷確定済（集計表も確定済）のとき、変更して確定解除の問いに「はい」と答えると伝票も集計表も確定を解いて保存する
     <Fact>
     Public Sub PhoneOrderChangeOfAFixedSlipReleasesTheFixOnSave()
