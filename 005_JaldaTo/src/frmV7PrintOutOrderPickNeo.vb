@@ -49,7 +49,7 @@ Public Class FrmV7PrintOutOrderPickNeo
                 objODRPICXsd.setXsd(ParentDs, printProc.strXsdFile, XsdDs)
                 printProc.setXsdDsFromXsdDs(XsdDs)
             Else
-                MyBase.MakeXsdDs(printProc)
+                Return MyBase.MakeXsdDs(printProc)
             End If
 
             Return True
