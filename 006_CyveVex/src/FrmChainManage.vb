@@ -285,7 +285,7 @@ Public Class FrmChainManage
                         End If
 
                         '更新を自動的制御
-                        If blnSelectMode And intdtgCnt > 1 Then
+                        If blnSelectMode And intdtgCnt >= 1 Then
                             If MsgBox("発注者コード一覧データが修正中です" & vbCrLf & _
                                       "変更中のデータは反映されませんが、よろしいですか。", _
                                       MsgBoxStyle.YesNo Or MsgBoxStyle.Information, DISPLAY_NAME) = MsgBoxResult.No Then
@@ -964,6 +964,7 @@ Public Class FrmChainManage
                         LP_InitForm()
                         Return False
                     End If
+                    intBuyerCount = getDataGridCount()
                     LP_MutiUseDisplay()
                     Return True
                 End If
@@ -1097,9 +1098,13 @@ Public Class FrmChainManage
         ' writes the file on its own.
         Try
             'deleteもとより関連データをすべて削除
-            LP_DeleteProc()
+            If LP_DeleteProc() = False Then
+                Return False
+            End If
             ' insertデータの追加
-            LP_InsertProc()
+            If LP_InsertProc() = False Then
+                Return False
+            End If
 
             Return True
         Catch ex As Exception
