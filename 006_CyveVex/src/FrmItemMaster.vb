@@ -56,6 +56,8 @@ Public Class FrmItemMaster
     ''' <remarks></remarks>
     Protected Overrides Sub OnLoad(ByVal e As System.EventArgs)
 
+        MyBase.OnLoad(e)
+
         Try
 
             ' The form is painted once before the setup below runs.
@@ -378,6 +380,7 @@ Public Class FrmItemMaster
         Me.txtOrd_Itmcd.Text = ""
         Me.txtTrd_Itmcd.Text = ""
 
+        Me.cmbItemKind.Text = ""
         Me.txtItmKind.Text = ""
 
         Me.txtItemNM.Text = ""
