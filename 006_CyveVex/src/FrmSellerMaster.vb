@@ -694,13 +694,16 @@ QUIT_CONT:
                 ' the primary key. On a duplicate the sub exits with blnSelectMode still True, so
                 ' the user can correct the inputs and press again.
                 Try
+                    dt.Rows(intRow).BeginEdit()
                     dt.Rows(intRow).Item("SM_TRD_CD") = txtTrdCd.Text
                     dt.Rows(intRow).Item("SM_TRD_GLN") = txtTrdGln.Text
                     dt.Rows(intRow).Item("SM_TRD_NAME") = txtTrdNAME.Text
                     dt.Rows(intRow).Item("SM_TRD_KANA") = txtTrdKANA.Text
                     dt.Rows(intRow).Item("SM_BRANCHE") = txtTrdBranch.Text
                     dt.Rows(intRow).Item("SM_SHIP_CD") = txtShipCd.Text
+                    dt.Rows(intRow).EndEdit()
                 Catch ex As ConstraintException
+                    dt.Rows(intRow).CancelEdit()
                     MsgBox("更新データの取引先コード、枝番、出荷先コードが、取引先コード一覧に既に存在します。" + ControlChars.CrLf + _
                        "更新データを確認して下さい", MsgBoxStyle.Exclamation)
                     Exit Sub
@@ -863,7 +866,7 @@ QUIT_CONT:
             scr.getSingleDBDataRowAry(DR1, "GRP1")
 
             scr.setComboBoxItemFromDataRow(DR1, cmbClaimCd, False)
-            If cmbClaimCd.Items.Count > 0 Then
+            If cmbClaimCd.Items.Count > 1 Then
                 cmbClaimCd.SelectedIndex = 1
             End If
 
@@ -974,7 +977,7 @@ QUIT_CONT:
             scr.initInputMustBe(ctlDataPanel.Controls)
             scr.initInputMustBe(grpTargetData.Controls)
 
-            If cmbClaimCd.Items.Count > 0 Then
+            If cmbClaimCd.Items.Count > 1 Then
                 cmbClaimCd.SelectedIndex = 1
             End If
             cmbChain_Issue.SelectedIndex = -1
@@ -1341,9 +1344,10 @@ QUIT_CONT:
 
             dtSellerMaster = CType(dgdTrdCd.DataSource, DataSet).Tables(GRID_NAME)
 
-            ' With more than one grid row, every grid row is inserted in one transaction. With one
-            ' row or none, the values come from the input controls and the grid row is not read.
-            If dtSellerMaster.Rows.Count > 1 Then
+            ' With more than one grid row, or one grid row and blank inputs, every grid row is
+            ' inserted in one transaction. Otherwise the values come from the input controls and
+            ' the grid row is not read.
+            If dtSellerMaster.Rows.Count > 1 Or (dtSellerMaster.Rows.Count = 1 And LP_SpaceCheck() = False) Then
                 eg1.engineTransStart()
 
                 ' The insert template is built once and reused for every row. Only the value

@@ -414,6 +414,23 @@ Public Class MasterTests
     End Sub
 
     <Fact>
+    Public Sub V6SellerMasterSavesItsOnlyPartnerRowAsChangedInTheList()
+        Dim f As Form = MenuV6("FrmSellerMaster")
+        Type(f, "cmbClaimCd", "100001")
+        Press(f, "tbbNew")
+        Type(f, "txtClaimGln", "4910000000001", "txtClaimNAME", "卸A", "txtTrdCd", "200001", "txtTrdGln", "4920000000001")
+        CType(C(f, "chbMultiFlg"), CheckBox).Checked = True
+        CType(C(f, "btnInsert"), Button).PerformClick()
+        '一覧の1行だけを 変更データを選択 で名前を変えると、入力欄は空になり、保存されるのは一覧の行
+        ClickRow(f, "dgdTrdCd", 0)
+        CType(C(f, "btnUpdate"), Button).PerformClick()
+        Type(f, "txtTrdNAME", "卸A支店")
+        CType(C(f, "btnUpdate"), Button).PerformClick()
+        Press(f, "tbbCommit")
+        Assert.Equal("200001,4920000000001,卸A支店", Scalar("SELECT SM_SELLER_CD, SM_SELLER_GLN, SM_SELLER_NAME FROM SELLER_MASTER WHERE SM_CHAIN_CD = '" & V6 & "'"))
+    End Sub
+
+    <Fact>
     Public Sub V6SimpleSellerMasterCreatesChangesAndDeletesUsingCompanies()
         Dim f As Form = MenuV6("FrmSimpleSellerMaster")
         For Each cd As String In {"100003", "100004"}
