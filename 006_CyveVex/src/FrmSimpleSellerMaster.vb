@@ -292,7 +292,7 @@ Public Class FrmSimpleSellerMaster
             Call scr.setComboBoxItemFromDataRow(drList, cmbClaimCd, False)
 
             If cmbClaimCd.Items.Count > 0 Then
-                cmbClaimCd.SelectedIndex = 1
+                cmbClaimCd.SelectedIndex = Math.Min(1, cmbClaimCd.Items.Count - 1)
             End If
         Else
             where = New IT2CommonLib.IT2EXHashTable
@@ -373,7 +373,7 @@ Public Class FrmSimpleSellerMaster
             scr.initInputMustBe(ctlKeyPanel.Controls)
             scr.initInputMustBe(ctlDataPanel.Controls)
             If cmbClaimCd.Items.Count > 0 Then
-                cmbClaimCd.SelectedIndex = 1
+                cmbClaimCd.SelectedIndex = Math.Min(1, cmbClaimCd.Items.Count - 1)
             End If
         Else
             'キー
