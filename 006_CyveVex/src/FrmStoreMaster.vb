@@ -465,6 +465,7 @@ Partial Public Class FrmStoreMaster
         Dim WhereTags As New IT2CommonLib.IT2EXHashTable
         Dim EditDatas As New IT2CommonLib.IT2EXHashTable
         Dim WheretagsUnv As New IT2CommonLib.IT2EXHashTable
+        Dim blnTrans As Boolean = False
 
         Try
 
@@ -493,6 +494,7 @@ Partial Public Class FrmStoreMaster
 
             ' The transaction starts only after all values are gathered.
             cDB.engineTransStart()
+            blnTrans = True
             cDB.makeDataRowUpdate(dr, "UPDATE_STORE")
             strSQL = cSQL.makeSQLUpdate(dr, EditDatas, WhereTags, WheretagsUnv)
             ' A result above zero from executeSQL is handled as an error: the engine's message is
@@ -507,6 +509,7 @@ Partial Public Class FrmStoreMaster
 
             Return True
         Catch oExcept As Exception
+            If blnTrans Then cDB.engineTransRollBack()
             MsgBox(oExcept.Message.ToString + oExcept.StackTrace.ToString)
             Return False
         End Try
@@ -525,6 +528,7 @@ Partial Public Class FrmStoreMaster
 
         Dim cDB As IT2DBEngine.clsBaseEngine
         Dim EditDatas As New IT2CommonLib.IT2EXHashTable
+        Dim blnTrans As Boolean = False
 
         Try
 
@@ -549,6 +553,7 @@ Partial Public Class FrmStoreMaster
             EditDatas.Add(scr.getSingleBindDBColumnName(Me.txtUpdate_DT.Name), strNow)
 
             cDB.engineTransStart()
+            blnTrans = True
             cDB.makeDataRowInsert(dr, "INSERT_STORE")
             strSQL = cSQL.makeSQLInsert(dr, EditDatas)
             If cDB.executeSQL(strSQL) > 0 Then
@@ -561,6 +566,7 @@ Partial Public Class FrmStoreMaster
             Return True
 
         Catch oExcept As Exception
+            If blnTrans Then cDB.engineTransRollBack()
             MsgBox(oExcept.Message.ToString + oExcept.StackTrace.ToString)
             Return False
         End Try
