@@ -14,6 +14,7 @@ Public Class FrmV7CoopItemMasterList
     Private dbeCtl As IT2DBEngine.clsDBEngineCtl
     Private MyEngine_Del As IT2DBEngine.clsBaseEngine
     Private ListDataDataRowAry() As DataRow
+    Private MyDeleteFailed As Boolean
 
     Private Const DISPLAY_ID As String = "DISP_FrmV7CoopItemMasterList"
     ''' <summary>
@@ -142,6 +143,7 @@ Public Class FrmV7CoopItemMasterList
             outPrint(Me.ctl_ToolBar_Print.Buttons.IndexOf(e.Button))
             Me.Enabled = True
         Catch ex As Exception
+            Me.Enabled = True
             MsgBox("印刷処理に失敗しました" & vbCrLf & ex.Message & vbCrLf & ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
         End Try
     End Sub
@@ -179,6 +181,7 @@ Public Class FrmV7CoopItemMasterList
             ' result, so any changes appear.
             ItemMaster = New FrmV7CoopItemMaster(info)
             ItemMaster.ShowDialog() : Me.Enabled = True
+            ItemMaster.Dispose()
 
             'データバインド
             DataReadProc()
@@ -220,6 +223,7 @@ Public Class FrmV7CoopItemMasterList
             ' committed only after every checked row has been sent.
             MyEngine_Del = info.DBECTL.getEngine("MASTER")
             MyEngine_Del.engineTransStart()
+            MyDeleteFailed = False
 
             Dim item_Code As String
             For i As Integer = 0 To GcMultiRow1.RowCount - 1
@@ -231,6 +235,7 @@ Public Class FrmV7CoopItemMasterList
 
                     '削除処理
                     DeleteItemMaster(item_Code)
+                    If MyDeleteFailed Then Exit Sub
                 End If
             Next
 
@@ -245,6 +250,7 @@ Public Class FrmV7CoopItemMasterList
             setListShow(0)
 
         Catch ex As Exception
+            If MyEngine_Del IsNot Nothing Then MyEngine_Del.engineTransRollBack()
             Throw ex
         End Try
 
@@ -270,6 +276,7 @@ Public Class FrmV7CoopItemMasterList
             If MyEngine_Del.executeSQL(strSQL) <> 0 Then
                 MyEngine_Del.engineTransRollBack()
                 MsgBox("更新処理に失敗しました" & vbCrLf & MyEngine_Del.ERR_MSG, MsgBoxStyle.Exclamation, Me.Text)
+                MyDeleteFailed = True
                 Exit Sub
             End If
 
@@ -460,6 +467,7 @@ Public Class FrmV7CoopItemMasterList
             outPrint(0)
             Me.Enabled = True
         Catch ex As Exception
+            Me.Enabled = True
             Throw ex
         End Try
     End Sub
@@ -471,6 +479,7 @@ Public Class FrmV7CoopItemMasterList
             outPrint(1)
             Me.Enabled = True
         Catch ex As Exception
+            Me.Enabled = True
             Throw ex
         End Try
     End Sub
