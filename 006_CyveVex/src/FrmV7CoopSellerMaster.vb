@@ -548,20 +548,21 @@ Public Class FrmV7CoopSellerMaster
                             Case "NEW"
                                 If Not LP_InsertProc() Then '追加処理
                                     MsgBox("データの追加に失敗しました", MsgBoxStyle.Exclamation, Me.Text)
-                                End If
+                                Else
 
-                                ' blnEnter and strSelCd are public results, set here before the
-                                ' mode 1 close below.
-                                Me.blnEnter = True
-                                strSelCd = cmbUserCode.Text
+                                    ' blnEnter and strSelCd are public results, set here before the
+                                    ' mode 1 close below.
+                                    Me.blnEnter = True
+                                    strSelCd = cmbUserCode.Text
 
-                                If intInMode = 1 Then
-                                    ' OnClosing asks for confirmation while ctlKeyPanel is
-                                    ' disabled. Enabling it first lets the form close after a mode
-                                    ' 1 save without that prompt.
-                                    ctlKeyPanel.Enabled = True
-                                    Me.Close()
-                                    Exit Sub
+                                    If intInMode = 1 Then
+                                        ' OnClosing asks for confirmation while ctlKeyPanel is
+                                        ' disabled. Enabling it first lets the form close after a mode
+                                        ' 1 save without that prompt.
+                                        ctlKeyPanel.Enabled = True
+                                        Me.Close()
+                                        Exit Sub
+                                    End If
                                 End If
 
 
@@ -931,10 +932,14 @@ Public Class FrmV7CoopSellerMaster
         ' opens its own transaction. The two steps do not share one transaction.
         Try
             '既存データを削除
-            LP_DeleteProc()
+            If Not LP_DeleteProc() Then
+                Return False
+            End If
 
             'テーブルに追加
-            LP_InsertProc()
+            If Not LP_InsertProc() Then
+                Return False
+            End If
 
 
             Return True
