@@ -13,6 +13,7 @@ Public Class FrmV7CoopStoreMasterList
 
     '納品マスタ定義用
     Dim MyEngine_Del As IT2DBEngine.clsBaseEngine    '納品マスタのエンジン
+    Dim blnDelFailed As Boolean    '削除処理失敗フラグ
     ''' <summary>
     ''' Passed to getGridDBDataRowAry and then bound by setListShow. Both reload paths use it in
     ''' that order.
@@ -190,6 +191,7 @@ Public Class FrmV7CoopStoreMasterList
             Me.Enabled = True
 
         Catch ex As Exception
+            Me.Enabled = True
             MsgBox("印刷処理に失敗しました" + vbCrLf + ex.Message + vbCrLf + ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
         End Try
 
@@ -251,6 +253,7 @@ Public Class FrmV7CoopStoreMasterList
             ' result.
             StoreMaster = New FrmV7StoreMaster(info)
             StoreMaster.ShowDialog() : Me.Enabled = True
+            StoreMaster.Dispose()
             '一覧再表示
             DataReadProc()
         Catch ex As Exception
@@ -266,6 +269,7 @@ Public Class FrmV7CoopStoreMasterList
     '-------------------------------------------------------------------------------
     Private Sub DeleteStoreData()
 
+        Dim blnTransStarted As Boolean = False
         Try
             Dim intChkFlg As Integer = 0
 
@@ -301,6 +305,8 @@ Public Class FrmV7CoopStoreMasterList
 
             '納品・納品詳細ｴﾝｼﾞﾝを作成する
             MyEngine_Del.engineTransStart()
+            blnTransStarted = True
+            blnDelFailed = False
 
             'チェック付きの行のデータのDB削除処理実施
             For intRowNo As Integer = 0 To GcMultiRow1.RowCount - 1
@@ -313,11 +319,15 @@ Public Class FrmV7CoopStoreMasterList
                     ' row to delete.
                     strDELV_GLN = CType(GcMultiRow1.Rows(intRowNo).Cells("Txt_Cell3"), GrapeCity.Win.MultiRow.TextBoxCell).Value
                     Call DelStoreMaster(strDELV_CD, strDELV_GLN)
+                    If blnDelFailed Then
+                        Exit Sub
+                    End If
                 End If
             Next intRowNo
 
             '納品・納品詳細エンジンのDBの処理をcommit
             Call MyEngine_Del.engineTransCommit()
+            blnTransStarted = False
 
             ' Same clear, fetch and rebind sequence as DataReadProc, so the grid reflects the
             ' database after the commit.
@@ -327,6 +337,9 @@ Public Class FrmV7CoopStoreMasterList
             setListShow()
 
         Catch ex As Exception
+            If blnTransStarted Then
+                MyEngine_Del.engineTransRollBack()
+            End If
             Throw ex
         End Try
 
@@ -362,6 +375,7 @@ Public Class FrmV7CoopStoreMasterList
                 MyEngine_Del.engineTransRollBack()
                 MsgBox("削除処理に失敗しました" + vbCrLf + MyEngine_Del.ERR_MSG, _
                         MsgBoxStyle.Exclamation, Me.Text)
+                blnDelFailed = True
                 Exit Sub
             End If
 
