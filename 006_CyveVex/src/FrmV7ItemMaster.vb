@@ -859,7 +859,7 @@ Public Class FrmV7ItemMaster
                 If R.Length = 0 Then
                     '登録されていない状態
 
-                    If strOrdCD = 0 AndAlso strGTIN = 0 Then
+                    If IsNumeric(strOrdCD) AndAlso strOrdCD = 0 AndAlso IsNumeric(strGTIN) AndAlso strGTIN = 0 Then
 
                         w_Where = COL_ORDER_ITEM_CODE & " = " & "'" & strOrdCD & "' AND "
                         w_Where &= COL_GTIN & " = " & "'" & strGTIN & "'"
@@ -884,7 +884,7 @@ Public Class FrmV7ItemMaster
                             Return True
                         End If
 
-                    ElseIf strOrdCD = 0 Then
+                    ElseIf IsNumeric(strOrdCD) AndAlso strOrdCD = 0 Then
                         '商品発注者コードを入力していない
 
                         For i As Int32 = 0 To cmbGtin.Items.Count - 1
@@ -901,7 +901,7 @@ Public Class FrmV7ItemMaster
                         Next
                         Return True
 
-                    ElseIf strGTIN = 0 Then
+                    ElseIf IsNumeric(strGTIN) AndAlso strGTIN = 0 Then
                         'GTINを入力していない場合
 
                         For i As Int32 = 0 To cmbOrd_Itmcd.Items.Count - 1
@@ -1025,6 +1025,7 @@ Public Class FrmV7ItemMaster
                     If Not cmbGtin.Visible Then
                         Call setComboHandle(False)
                         cmbGtin.Text = "0"
+                        Call setComboHandle(True)
                     End If
                     If LP_DataCheckProc() = False Then Exit Sub
                     If LP_DataReadProc(strErrMsg) Then
@@ -1038,6 +1039,7 @@ Public Class FrmV7ItemMaster
                     If Not cmbGtin.Visible Then
                         Call setComboHandle(False)
                         cmbGtin.Text = "0"
+                        Call setComboHandle(True)
                     End If
                     If LP_DataCheckProc() = False Then Exit Sub
                     If LP_DataReadProc(strErrMsg) Then

@@ -172,6 +172,17 @@ Public Class MasterTests
         Assert.Equal("1001", Scalar("SELECT IM_ITEM_CD FROM ITEM_MASTER WHERE IM_CHAIN_CD = '" & V7 & "'"))
     End Sub
 
+    <Fact>
+    Public Sub ItemMasterSavesAnItemCodeWithLetters()
+        Dim f As Form = Open(New FrmV7ItemMaster(Info))
+        Type(f, "cmbOrd_Itmcd", "A1001", "cmbGtin", "4901234567894")
+        Press(f, "tbbNew")
+        Type(f, "txtItemNM", "りんご", "txtOrgnlPrice", "120")
+        CType(C(f, "cmbItem_Cdtype"), ComboBox).SelectedIndex = 0 : CType(C(f, "cmbUnitCD"), ComboBox).SelectedIndex = 0
+        Press(f, "tbbCommit")
+        Assert.Equal("A1001,りんご", Scalar("SELECT IM_ITEM_CD, IM_ITEM_NAME FROM ITEM_MASTER WHERE IM_CHAIN_CD = '" & V7 & "'"))
+    End Sub
+
     ''' 複数取引先コード設定の表の、行 row の列 col (Column2 ...) のセル
     Private Function Cell(ByVal d As Form, ByVal row As Integer, ByVal col As String) As GrapeCity.Win.MultiRow.Cell
         Return CType(C(d, "GcMultiRow1"), GrapeCity.Win.MultiRow.GcMultiRow).Rows(row).Cells.Cast(Of GrapeCity.Win.MultiRow.Cell).First(Function(x) x.DataField = col)
