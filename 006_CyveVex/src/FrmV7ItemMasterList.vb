@@ -20,6 +20,7 @@ Public Class FrmV7ItemMasterList
     Private MyDefaultTemplate As Template   '一覧データのデフォルトTemplate
     Private ItemMaster As FrmV7ItemMaster
     Private MyEngine_Del As clsBaseEngine   '新規エンジン宣言(削除用)
+    Private MyTransFlg As Boolean           '削除用トランザクション開始中
 
     Private Info As clsShareInfo
     Private scr As clsScreenCtl
@@ -256,6 +257,7 @@ Public Class FrmV7ItemMasterList
 
             '更新ＳＱＬ実行
             If MyEngine_Del.executeSQL(SQLStr) <> 0 Then
+                MyTransFlg = False
                 MyEngine_Del.engineTransRollBack()
                 MsgBox("更新処理に失敗しました" & vbCrLf & MyEngine_Del.ERR_MSG, _
                          MsgBoxStyle.Exclamation, Me.Text)
@@ -280,6 +282,7 @@ Public Class FrmV7ItemMasterList
             ItemMaster = New FrmV7ItemMaster(Info)
 
             ItemMaster.ShowDialog() : Me.Enabled = True
+            ItemMaster.Dispose()
             '再表示
             DataReadProc()
         Catch ex As Exception
@@ -322,6 +325,7 @@ Public Class FrmV7ItemMasterList
 
                 'トランザクション開始
                 MyEngine_Del.engineTransStart()
+                MyTransFlg = True
 
                 'チェーンコード取得
                 Dim ChainCd As String = Info.CHAIN_CODE
@@ -332,12 +336,16 @@ Public Class FrmV7ItemMasterList
                     ' per grid row, in grid order, from the last load.
                     If DirectCast(DirectCast(GcMultiRow1.Rows(GridRowCount), Section).Item("Chk_Cell1"), CheckBoxCell).EditedFormattedValue = True Then
                         DelItemMaster(ListDataDataRowAry(GridRowCount))
+                        If Not MyTransFlg Then
+                            Exit Sub
+                        End If
                     End If
                 Next GridRowCount
 
                 ' All rows deleted in the loop above are committed together here, once, after the
                 ' loop has finished.
                 MyEngine_Del.engineTransCommit() '事前に行う必要がある
+                MyTransFlg = False
 
                 ' Reloads without MakeInitDisplay, so the current scr and template are kept.
                 scr.setGridDBData(MRDataGridName)
@@ -347,6 +355,10 @@ Public Class FrmV7ItemMasterList
 
 
         Catch ex As Exception
+            If MyTransFlg Then
+                MyTransFlg = False
+                MyEngine_Del.engineTransRollBack()
+            End If
             Throw ex
 
         End Try
@@ -390,6 +402,7 @@ Public Class FrmV7ItemMasterList
             Call outPrint(ctl_ToolBar_Print.Buttons.IndexOf(e.Button))
             Me.Enabled = True
         Catch ex As Exception
+            Me.Enabled = True
             MsgBox("印刷処理に失敗しました" & vbCrLf & ex.Message & vbCrLf & ex.StackTrace, _
                      MsgBoxStyle.Critical, MyBase.Text)
         End Try
@@ -635,6 +648,7 @@ Public Class FrmV7ItemMasterList
             outPrint(0)
             Me.Enabled = True
         Catch ex As Exception
+            Me.Enabled = True
             Throw ex
         End Try
     End Sub
@@ -645,6 +659,7 @@ Public Class FrmV7ItemMasterList
             outPrint(1)
             Me.Enabled = True
         Catch ex As Exception
+            Me.Enabled = True
             Throw ex
         End Try
     End Sub
