@@ -1048,12 +1048,13 @@ Public Class FrmV7PackAutoNumberingMaster
     ''' <remarks></remarks>
     Public Function CommitAutoNumber() As Boolean
 
+        Dim MyEngine As clsBaseEngine = Nothing
+        Dim blnTransStarted As Boolean = False
         Try
 
             ' Formatting and reparsing drops the milliseconds, so every row in this commit gets
             ' the same second-precision timestamp.
             Dim CheckDate As DateTime = CDate(Format(DateTime.Now, "yyyy/MM/dd HH:mm:ss"))
-            Dim MyEngine As clsBaseEngine = Nothing
 
             ' scr is Nothing when neither GetNextTradeNumber nor GetAutoNumSetting has run, or
             ' after OnClosed. There is nothing to write then.
@@ -1084,6 +1085,7 @@ Public Class FrmV7PackAutoNumberingMaster
 
             ''トランザクション処理開始
             MyEngine.engineTransStart()
+            blnTransStarted = True
 
             ''採番時一時オリジナル残数管理マスタの各行別にUPDATE
             For Each MyDataRow As DataRow In DBDTAutoNum.Rows
@@ -1092,6 +1094,7 @@ Public Class FrmV7PackAutoNumberingMaster
                 If UpdateAutoNumber(MyEngine, MyDataRow, CheckDate) = False Then
                     ''UPDATE処理に失敗している場合はロールバック
                     MyEngine.engineTransRollBack()
+                    blnTransStarted = False
 
                     ' The first failed row rolls back all earlier updates. This exception is
                     ' caught below and rewrapped, so callers see a single exception. Every row in
@@ -1110,6 +1113,8 @@ Public Class FrmV7PackAutoNumberingMaster
             Return True
 
         Catch ex As Exception
+
+            If blnTransStarted Then MyEngine.engineTransRollBack()
 
             Throw New Exception("梱包情報自動採番保存処理にて予期せぬエラーが発生しました[CommitAutoNumber]" & vbCrLf & ex.Message)
 
