@@ -318,10 +318,10 @@ Public Class FrmV7PayerMaster : Inherits Form
     End Sub
 
     ''' <summary>
-    ''' Only a mouse click reseeds the baseline. Entering a box by keyboard keeps the value last
-    ''' accepted in whichever box was checked before.
+    ''' Entering a box, by mouse or keyboard, or clicking it reseeds the baseline from that box's
+    ''' own value.
     ''' </summary>
-    Private Sub SetValueForCheck(ByVal sender As Object, ByVal e As EventArgs) Handles txtClaimDay1.Click, txtClaimDay2.Click, txtClaimDay3.Click, txtClaimDay4.Click, txtClaimDay5.Click, txtClaimDay6.Click
+    Private Sub SetValueForCheck(ByVal sender As Object, ByVal e As EventArgs) Handles txtClaimDay1.Click, txtClaimDay2.Click, txtClaimDay3.Click, txtClaimDay4.Click, txtClaimDay5.Click, txtClaimDay6.Click, txtClaimDay1.Enter, txtClaimDay2.Enter, txtClaimDay3.Enter, txtClaimDay4.Enter, txtClaimDay5.Enter, txtClaimDay6.Enter
 
         Try
             'あらかじめチェック用の変数に値を入れておく
