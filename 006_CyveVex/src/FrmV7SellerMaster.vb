@@ -832,6 +832,10 @@ Public Class FrmV7SellerMaster
 
             If FLG_MODE = "NEW" Then
                 If dr Is Nothing Then
+                    If Not IsNumeric(seCD) OrElse Not IsNumeric(gln) Then
+                        errMsg = "請求取引先コード・請求取引先GLNは数値を入力してください"
+                        Return False
+                    End If
                     'キーが0・0の場合、validationで登録済みをはじく
                     If CDbl(seCD) = 0 AndAlso CDbl(gln) = 0 Then
                         Dim wk As String = String.Empty
@@ -1042,8 +1046,8 @@ Public Class FrmV7SellerMaster
                     ' open and LP_InsertProc reuses it. The delete and every insert then commit
                     ' together at the end of the insert loop, or roll back together on the first
                     ' row that fails.
-                    Call LP_DeleteProc()
-                    Call LP_InsertProc()
+                    If LP_DeleteProc() = False Then Return False
+                    If LP_InsertProc() = False Then Return False
                 End If
             End With
 
@@ -1321,7 +1325,7 @@ Public Class FrmV7SellerMaster
         Dim drSub() As DataRow = Nothing
 
         Try
-            strSubSelect = COL_GLN & " = '" & strGLN & "'"
+            strSubSelect = COL_GLN & " = '" & Replace(strGLN, "'", "''") & "'"
 
             drSub = DtSellerList.Select(strSubSelect)
 
@@ -1344,7 +1348,7 @@ Public Class FrmV7SellerMaster
         Dim drSub() As DataRow = Nothing
 
         Try
-            strSubSelect = COL_CODE & " = '" & strCode & "'"
+            strSubSelect = COL_CODE & " = '" & Replace(strCode, "'", "''") & "'"
 
             drSub = DtSellerList.Select(strSubSelect)
 
