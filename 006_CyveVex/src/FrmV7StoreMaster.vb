@@ -284,10 +284,12 @@ Public Class FrmV7StoreMaster
                             Case "NEW"
                                 If Not LP_InsertProc() Then
                                     MsgBox("データの追加に失敗しました", MsgBoxStyle.Exclamation, Me.Text)
+                                    Exit Sub
                                 End If
                             Case "UPDATE"
                                 If Not LP_UpdateProc() Then
                                     MsgBox("データ更新に失敗しました", MsgBoxStyle.Exclamation, Me.Text)
+                                    Exit Sub
                                 End If
                         End Select
 
@@ -706,7 +708,7 @@ Public Class FrmV7StoreMaster
                 If IsNothing(dtrMaster) Then
                     ' This comparison is numeric, so the text is converted first. For example,
                     ' "000" counts as 0.
-                    If strStoreCDValue = 0 AndAlso strGLNValue = 0 Then
+                    If IsNumeric(strStoreCDValue) AndAlso strStoreCDValue = 0 AndAlso IsNumeric(strGLNValue) AndAlso strGLNValue = 0 Then
                         ' When both values are 0, only the exact pair "0"/"0" is a duplicate.
                         strFilter = COL_CODE & " = '" & strStoreCDValue & "' AND " & COL_GLN & " = '" & strGLNValue & "'"
                         ' 一致するレコードを取得する
@@ -717,7 +719,7 @@ Public Class FrmV7StoreMaster
                             Return True
                         End If
 
-                    ElseIf strStoreCDValue = 0 Then
+                    ElseIf IsNumeric(strStoreCDValue) AndAlso strStoreCDValue = 0 Then
                         ' 店舗／センターコード = 0の場合、店舗／センターGLNの重複チェックを行う
                         For i As Integer = 0 To cmbGLNCd.Items.Count - 1
                             If strGLNValue = cmbGLNCd.Items(i) Then
@@ -726,7 +728,7 @@ Public Class FrmV7StoreMaster
                             End If
                         Next
                         Return True
-                    ElseIf strGLNValue = 0 Then
+                    ElseIf IsNumeric(strGLNValue) AndAlso strGLNValue = 0 Then
                         ' 店舗／センターGLN = 0の場合、店舗／センターコードの重複チェックを行う
                         For i As Integer = 0 To cmbStoreCd.Items.Count - 1
                             If strStoreCDValue = cmbStoreCd.Items(i) Then
@@ -934,7 +936,7 @@ Public Class FrmV7StoreMaster
     Private Function getStoreCode(ByVal strGLN As String) As String
 
         Try
-            Dim strFilter As String = COL_GLN & " = '" & strGLN & "'"
+            Dim strFilter As String = COL_GLN & " = '" & strGLN.Replace("'", "''") & "'"
             Dim aryRow() As DataRow = Nothing
 
             aryRow = Me.DtStoreList.Select(strFilter)
@@ -962,7 +964,7 @@ Public Class FrmV7StoreMaster
     Private Function getStoreGLN(ByVal strCode As String) As String
 
         Try
-            Dim strFilter As String = COL_CODE & " = '" & strCode & "'"
+            Dim strFilter As String = COL_CODE & " = '" & strCode.Replace("'", "''") & "'"
             Dim aryRow() As DataRow = Nothing
 
             aryRow = Me.DtStoreList.Select(strFilter)

@@ -135,6 +135,12 @@ Public Class MasterTests
     End Sub
 
     <Fact>
+    Public Sub StoreMasterSavesAStoreCodeWithLetters()
+        NewStore("A101", "4500000000011", "東センター")
+        Assert.Equal("A101,東センター", Scalar("SELECT RM_DELV_CD, RM_DELV_NAME FROM RECEIVER_MASTER WHERE RM_CHAIN_CD = '" & V7 & "'"))
+    End Sub
+
+    <Fact>
     Public Sub ItemMasterSavesAnItemForAllBuyersAndItsListDeletes()
         Dim f As Form = Open(New FrmV7ItemMaster(Info))
         Dim measure As ComboBox = CType(C(f, "cmbMeasureCd"), ComboBox)
