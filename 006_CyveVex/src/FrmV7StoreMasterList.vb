@@ -16,6 +16,7 @@ Public Class FrmV7StoreMasterList
     Private scr As IT2ScreenCtl.clsScreenCtl
     Private dbeCtl As IT2DBEngine.clsDBEngineCtl
     Private MyEngine_Del As IT2DBEngine.clsBaseEngine
+    Private DelTransFlg As Boolean = False
 
     Private ListDataDataRowAry() As DataRow
     Private ListWHash As IT2CommonLib.IT2EXHashTable
@@ -188,9 +189,9 @@ Public Class FrmV7StoreMasterList
             If MyEngine_Del.executeSQL(SQLStrage) <> 0 Then
                 'エラーなら終了
                 Call MyEngine_Del.engineTransRollBack()
+                DelTransFlg = False
 
-                ' This message does not stop goDel's loop, and it still reaches the commit
-                ' afterwards.
+                ' After this message goDel stops its loop and does not reach the commit.
                 MsgBox("更新処理に失敗しました" & vbCrLf & _
                         MyEngine_Del.ERR_MSG, MsgBoxStyle.Exclamation, Me.Text)
             End If
@@ -205,6 +206,7 @@ Public Class FrmV7StoreMasterList
         Try
             StoreMaster = New FrmV7StoreMaster(Info)
             StoreMaster.ShowDialog() : Me.Enabled = True
+            StoreMaster.Dispose()
             ' The list is reloaded after the entry dialog closes, whatever the dialog's result.
             Call DataReadProc()
         Catch ex As Exception
@@ -242,6 +244,7 @@ Public Class FrmV7StoreMasterList
                 ' The transaction is started once, so every DELETE issued by DelStoreMaster in the
                 ' loop below runs in it and is committed together at the end.
                 Call MyEngine_Del.engineTransStart()
+                DelTransFlg = True
 
                 Dim tmpCHAIN_CD As String
                 Dim tmpDELV_CD As String
@@ -261,10 +264,12 @@ Public Class FrmV7StoreMasterList
                         tmpDELV_GLN = CType(CType(GcMultiRow1.Rows(upmi), GrapeCity.Win.MultiRow.Section)("Txt_Cell3"), GrapeCity.Win.MultiRow.TextBoxCell).Value
 
                         Call DelStoreMaster(tmpCHAIN_CD, tmpDELV_CD, tmpDELV_GLN)
+                        If Not DelTransFlg Then Exit Sub
                     End If
                 Next
 
                 MyEngine_Del.engineTransCommit()
+                DelTransFlg = False
 
                 ' マスター検索時には、Select系プロシージャでマスターデータをグリッドに設定する
                 Call scr.setGridDBData(MRDataGridName)
@@ -275,6 +280,10 @@ Public Class FrmV7StoreMasterList
 
             End If
         Catch ex As Exception
+            If DelTransFlg Then
+                DelTransFlg = False
+                Call MyEngine_Del.engineTransRollBack()
+            End If
             Throw (ex)
         End Try
 
@@ -288,6 +297,7 @@ Public Class FrmV7StoreMasterList
             Call outPrint(ctl_ToolBar_Print.Buttons.IndexOf(e.Button))
             Me.Enabled = True
         Catch ex As Exception
+            Me.Enabled = True
             MsgBox("印刷処理に失敗しました" & vbCrLf & ex.Message & vbCrLf & ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
         End Try
     End Sub
@@ -476,6 +486,7 @@ Public Class FrmV7StoreMasterList
             Call outPrint(0)
             Me.Enabled = True
         Catch ex As Exception
+            Me.Enabled = True
             Throw (ex)
         End Try
     End Sub
@@ -486,6 +497,7 @@ Public Class FrmV7StoreMasterList
             Call outPrint(1)
             Me.Enabled = True
         Catch ex As Exception
+            Me.Enabled = True
             Throw (ex)
         End Try
     End Sub
