@@ -107,7 +107,7 @@ Public Class FrmV7CoopOrderOfficeMaster
 
         Catch ex As Exception
             MsgBox("画面の作成に失敗しました" & vbCrLf & ex.Message & vbCrLf & ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
-            info.setProcHistory("発注生協マスタ", "画面作成エラー", 9)
+            info.setProcHistory("発注事業所マスタ", "画面作成エラー", 9)
             ' Any failure while building the screen shows the message and disposes the form, so it
             ' is not left open half-initialised.
             Me.Dispose()
