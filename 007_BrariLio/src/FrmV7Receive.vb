@@ -558,13 +558,14 @@ Public Class FrmV7Receive
                     Dim strCol As String = scr.getExtraValue(reportIDAry(i) & c_INSERT_DATE)
                     htIns.Add(strCol, recv.commInfo.R_PROC_START_DATE)
 
-                    ' A failed initPrint only marks result False. The loop still goes on to fetch
-                    ' data for the same report.
+                    ' A failed initPrint marks result False and skips this report. The loop goes
+                    ' on with the next report.
                     If prt.initPrint(reportIDAry(i)) = False Then
 
                         MsgBox("帳票出力に失敗しました" & vbCrLf & prt.ERR_MSG, MsgBoxStyle.Exclamation, Me.Text)
 
                         result = False
+                        Continue For
 
                     End If
 
@@ -575,6 +576,7 @@ Public Class FrmV7Receive
                         MsgBox("帳票出力に失敗しました" & vbCrLf & prt.ERR_MSG, MsgBoxStyle.Exclamation, Me.Text)
 
                         result = False
+                        Continue For
 
                     End If
 
