@@ -251,6 +251,7 @@ Public Class FrmV7Result
     End Function
 
     Protected Overrides Sub OnLoad(ByVal e As System.EventArgs)
+        MyBase.OnLoad(e)
         Try
 
             FileIOxml = New IT2InOutCtl.clsInOutXml
