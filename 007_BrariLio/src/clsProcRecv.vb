@@ -483,7 +483,17 @@ Public Class clsProcRecv
 
         Catch ex As Exception
 
-            MsgBox("予期せぬエラーが発生しました" & vbCrLf & ex.Message & vbCrLf & ex.StackTrace)
+            Try
+                If ProcDisp IsNot Nothing Then
+                    ProcDisp.DisplayEndProc()
+                    ProcDisp = Nothing
+                End If
+                IO.File.Delete(Info.DIR_WK & RunInOut)
+            Catch
+            End Try
+
+            commInfo.R_PROC_ERR_MSG = "予期せぬエラーが発生しました" & vbCrLf & ex.Message & vbCrLf & ex.StackTrace
+            Return -1
 
         Finally
             ChkInsertFile.deleteXml()
