@@ -406,11 +406,12 @@ Public Class frmReceive
                     ' stored under that key.
                     Dim InsertDate As String = scr.getExtraValue(reportIDAry(i) & c_INSERT_DATE)
                     HashEx.Add(InsertDate, com.commInfo.R_PROC_START_DATE)
-                    ' A failure here or in getDBdata only clears result and shows a message.
-                    ' The loop still continues to the following steps for the same report.
+                    ' A failure here or in getDBdata clears result and shows a message.
+                    ' The loop then moves on to the next report.
                     If prt.initPrint(reportIDAry(i)) = False Then
                         MsgBox("帳票出力に失敗しました" & vbCrLf & prt.ERR_MSG, MsgBoxStyle.Exclamation, Me.Text)
                         result = False
+                        Continue For
                     End If
 
                     Dim ds As New DataSet
@@ -419,6 +420,7 @@ Public Class frmReceive
                     If prt.getDBdata(ds, False, False, HashEx) = False Then
                         MsgBox("帳票出力に失敗しました" & vbCrLf & prt.ERR_MSG, MsgBoxStyle.Exclamation, Me.Text)
                         result = False
+                        Continue For
                     End If
 
                     ' Reports whose query returns no rows are neither laid out nor printed.
