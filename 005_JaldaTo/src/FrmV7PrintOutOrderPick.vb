@@ -39,7 +39,7 @@ Public Class FrmV7PrintOutOrderPick
 #Region " 各プロセスクラスをオーバーライドする関数 "
     'データセット作成
     Public Overrides Function makeXsdDs(ByRef printProc As SelsaRex.clsPrintOutProc) As Boolean
-        ' Returns False only when an exception is thrown here. The message and stack trace go to a
+        ' Returns False when the base build fails or an exception is thrown here. The message and stack trace go to a
         ' message box and are not rethrown.
         Try
 
@@ -67,7 +67,7 @@ Public Class FrmV7PrintOutOrderPick
                 printProc.setXsdDsFromXsdDs(workDs)
             Else
                 ' Every other report ID uses the base dataset build.
-                Call MyBase.makeXsdDs(printProc)
+                Return MyBase.makeXsdDs(printProc)
             End If
 
             makeXsdDs = True

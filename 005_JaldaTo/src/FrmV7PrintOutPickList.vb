@@ -38,7 +38,7 @@ Public Class FrmV7PrintOutPickList
 #Region " 各プロセスクラスをオーバーライドする関数 "
     'データセット作成
     Public Overrides Function makeXsdDs(ByRef printProc As SelsaRex.clsPrintOutProc) As Boolean
-        ' Returns False only when an exception is thrown here. The message and stack trace are
+        ' Returns False when the base build fails or an exception is thrown here. The message and stack trace are
         ' shown in a message box.
         Try
 
@@ -55,7 +55,7 @@ Public Class FrmV7PrintOutPickList
                 End With
                 printProc.setXsdDsFromXsdDs(workDs)
             Else
-                Call MyBase.makeXsdDs(printProc)
+                Return MyBase.makeXsdDs(printProc)
             End If
 
             makeXsdDs = True

@@ -38,7 +38,7 @@ Public Class FrmV7PrintOutPickProof
 #Region " 各プロセスクラスをオーバーライドする関数 "
     'データセット作成
     Public Overrides Function makeXsdDs(ByRef printProc As SelsaRex.clsPrintOutProc) As Boolean
-        ' Returns False only when an exception is thrown here. The message and stack trace are
+        ' Returns False when the base build fails or an exception is thrown here. The message and stack trace are
         ' shown in a message box.
         Try
 
@@ -56,7 +56,7 @@ Public Class FrmV7PrintOutPickProof
                 End With
                 printProc.setXsdDsFromXsdDs(workDs)
             Else
-                Call MyBase.makeXsdDs(printProc)
+                Return MyBase.makeXsdDs(printProc)
             End If
 
             makeXsdDs = True

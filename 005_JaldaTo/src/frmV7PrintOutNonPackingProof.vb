@@ -49,7 +49,7 @@ Public Class FrmV7PrintOutNonPackingProof
                 objNonPackingsendProofXsd.setXsd(ParentDs, printProc.strXsdFile, XsdDs)
                 printProc.setXsdDsFromXsdDs(XsdDs)
             Else
-                MyBase.makeXsdDs(printProc)
+                Return MyBase.makeXsdDs(printProc)
             End If
 
             Return True
