@@ -116,10 +116,10 @@ Public Class FrmV7SubMenuNPA
 
         Catch ex As Exception
             ' Any failure during setup reports the error, logs it with level 9 under a fixed
-            ' title, and then disposes the form.
+            ' title, and then closes the form.
             MsgBox("画面の作成に失敗しました" & vbCrLf & ex.Message & vbCrLf & ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
             Info.setProcHistory("受注・出荷業務メニュー", "画面表示処理エラー", 9)
-            Me.Dispose()
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
         End Try
     End Sub
 

@@ -77,10 +77,10 @@ Public Class FrmV7SubMenuSHO
 
         Catch ex As Exception
             ' After a load error, history is written at level 9 under a fixed menu name rather
-            ' than Me.Text, and the form is disposed.
+            ' than Me.Text, and the form is closed.
             MsgBox("画面の作成に失敗しました" & vbCrLf & ex.Message & vbCrLf & ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
             Info.setProcHistory("受注・出荷業務メニュー", "画面表示処理エラー", 9)
-            Me.Dispose()
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
         End Try
     End Sub
 

@@ -98,12 +98,12 @@ Partial Public Class FrmV7SubMenuSHP
             End If
 
         Catch ee As Exception
-            ' On failure the form is disposed, and the history is written with level 9 under a
+            ' On failure the form is closed, and the history is written with level 9 under a
             ' fixed name instead of the normal level 0.
             MsgBox("画面の作成に失敗しました" & vbCrLf & ee.Message & vbCrLf & ee.StackTrace, _
                      MsgBoxStyle.Critical, Me.Text)
             Info.setProcHistory("受注・出荷業務メニュー", "画面表示処理エラー", 9)
-            Me.Dispose()
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
         End Try
     End Sub
 
