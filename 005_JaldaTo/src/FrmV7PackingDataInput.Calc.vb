@@ -690,9 +690,9 @@ Partial Public Class FrmV7PackingDataInput
 
                     ' The key joins header and detail index, so a repeated pair registers its
                     ' DELETE once.
-                    If htDelPackDetailSQL.Contains(GetStringItem(dr(scr.getExtraValue(ex_HEADER_INDEX))) & _
+                    If htDelPackDetailSQL.Contains(GetStringItem(dr(scr.getExtraValue(ex_HEADER_INDEX))) & vbTab & _
                                 GetStringItem(dr(scr.getExtraValue(ex_DETAIL_INDEX)))) = False Then
-                        htDelPackDetailSQL.Add(GetStringItem(dr(scr.getExtraValue(ex_HEADER_INDEX))) & GetStringItem(dr(scr.getExtraValue(ex_DETAIL_INDEX))), SqlStr)
+                        htDelPackDetailSQL.Add(GetStringItem(dr(scr.getExtraValue(ex_HEADER_INDEX))) & vbTab & GetStringItem(dr(scr.getExtraValue(ex_DETAIL_INDEX))), SqlStr)
                     End If
 
                     For i As Integer = 0 To packNmList.Count - 1
