@@ -76,7 +76,9 @@ Public Class FrmV7PellelioDataInput : Inherits FrmV7PackingDataInput
             DataOutFlg = True
             InputType = 1
 
-            Call getInputFile()
+            If Not getInputFile() Then
+                Return False
+            End If
 
             ' Reads back the count that getInputFile just wrote to the label.
             If CDbl(Label2.Text) = 0 Then
