@@ -87,7 +87,7 @@ Partial Public Class FrmV7ShipTrans
                 ' Only lines whose packing has the same ship date and packing sum as packDr join
                 ' the key set, so lines with matching order keys but a different shipment stay
                 ' out.
-                If db.DB2String(packDr.Item("PI_SHIP_DATE")) = db.DB2String(drp.Item("PI_SHIP_DATE")) Then
+                If drp IsNot Nothing AndAlso db.DB2String(packDr.Item("PI_SHIP_DATE")) = db.DB2String(drp.Item("PI_SHIP_DATE")) Then
                     ' Each OL_INDEX and OD_INDEX_CHILD pair is added once, even if several rows
                     ' carry it.
                     If db.DB2String(packDr.Item("PI_PACKING_SUM")) = db.DB2String(drp.Item("PI_PACKING_SUM")) AndAlso Not key.ContainsKey(strOL_INDEX & strOD_INDEX_CHILD) Then
@@ -267,6 +267,7 @@ Partial Public Class FrmV7ShipTrans
                 If Not AryCreateIndex.Contains(key) Then
 
                     Call GetPackingInfo(drp, outPackingDs, key)
+                    If drp Is Nothing Then Continue For
 
 
                     'LOG 2015/01/22 修正 始

@@ -77,7 +77,7 @@ Partial Public Class FrmV7ShipTrans
 
                 '一致している場合はMassageに親明細データを表示するため条件をクリアしたINDEXを
                 'ArrayListに格納・
-                If cf.DB2String(packDr("PI_SHIP_DATE")) = cf.DB2String(packingselectDr("PI_SHIP_DATE")) Then
+                If packingselectDr IsNot Nothing AndAlso cf.DB2String(packDr("PI_SHIP_DATE")) = cf.DB2String(packingselectDr("PI_SHIP_DATE")) Then
                     If cf.DB2String(packDr("PI_PACKING_SUM")) = cf.DB2String(packingselectDr("PI_PACKING_SUM")) Then
                         ' The same detail may come back more than once. It is added only once.
                         If Not hashIndex.ContainsKey(strOL_INDEX & strOD_INDEX_CHILD) Then
@@ -245,6 +245,7 @@ Partial Public Class FrmV7ShipTrans
                 '「作成済みパッキングIDX判定」
                 If Not AryCreateIndex.Contains(strKey) Then
                     GetPackingInfo(packDr, dsOutPacking, strKey)
+                    If packDr Is Nothing Then Continue For
                     'A/B レコード作成ための変数初期化
                     '  レコードイデンティファイア 
                     strCol_AHI = cf.DB2String(itemDr("OL_CLAIM_CD")) & ","
