@@ -90,10 +90,10 @@ Partial Public Class FrmV7ShipTrans
                 If drp IsNot Nothing AndAlso db.DB2String(packDr.Item("PI_SHIP_DATE")) = db.DB2String(drp.Item("PI_SHIP_DATE")) Then
                     ' Each OL_INDEX and OD_INDEX_CHILD pair is added once, even if several rows
                     ' carry it.
-                    If db.DB2String(packDr.Item("PI_PACKING_SUM")) = db.DB2String(drp.Item("PI_PACKING_SUM")) AndAlso Not key.ContainsKey(strOL_INDEX & strOD_INDEX_CHILD) Then
+                    If db.DB2String(packDr.Item("PI_PACKING_SUM")) = db.DB2String(drp.Item("PI_PACKING_SUM")) AndAlso Not key.ContainsKey(strOL_INDEX & vbTab & strOD_INDEX_CHILD) Then
 
                         '値が存在しない場合新規に追加する
-                        key.Add(strOL_INDEX & strOD_INDEX_CHILD, strOL_INDEX, strOD_INDEX_CHILD)
+                        key.Add(strOL_INDEX & vbTab & strOD_INDEX_CHILD, strOL_INDEX, strOD_INDEX_CHILD)
 
                     End If
                 End If

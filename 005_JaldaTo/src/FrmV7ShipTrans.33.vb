@@ -16,7 +16,7 @@ Partial Public Class FrmV7ShipTrans
 #Region "出荷ファイルアウトプット(大栄)"
     ''' <summary>
     ''' Collects the details in dr's shipping group whose packing has the same ship date and
-    ''' packing count as packDr. The key is OL_INDEX joined with OD_INDEX_CHILD, the item is
+    ''' packing count as packDr. The key is OL_INDEX, a tab and OD_INDEX_CHILD, the item is
     ''' OL_INDEX and the added info is OD_INDEX_CHILD.
     ''' </summary>
     Private Function GetIndexList_Torleren(ByVal dr As DataRow, ByVal packDr As DataRow) As IT2CommonLib.IT2EXHashTable
@@ -80,8 +80,8 @@ Partial Public Class FrmV7ShipTrans
                 If packingselectDr IsNot Nothing AndAlso cf.DB2String(packDr("PI_SHIP_DATE")) = cf.DB2String(packingselectDr("PI_SHIP_DATE")) Then
                     If cf.DB2String(packDr("PI_PACKING_SUM")) = cf.DB2String(packingselectDr("PI_PACKING_SUM")) Then
                         ' The same detail may come back more than once. It is added only once.
-                        If Not hashIndex.ContainsKey(strOL_INDEX & strOD_INDEX_CHILD) Then
-                            hashIndex.Add(strOL_INDEX & strOD_INDEX_CHILD, strOL_INDEX, strOD_INDEX_CHILD)
+                        If Not hashIndex.ContainsKey(strOL_INDEX & vbTab & strOD_INDEX_CHILD) Then
+                            hashIndex.Add(strOL_INDEX & vbTab & strOD_INDEX_CHILD, strOL_INDEX, strOD_INDEX_CHILD)
                         End If
                     End If
                 End If

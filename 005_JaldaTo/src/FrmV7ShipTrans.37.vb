@@ -147,9 +147,9 @@ Partial Public Class FrmV7ShipTrans
 
                 FinlDelvCD = fnc.DB2String(drDelivery.Item("POD_FINL_DELV_CD"))
 
-                ' The key joins order index, child index and final delivery code. Lines already
-                ' written through another row's index list (recorded below) are skipped.
-                If Not AryCreateIndex.Contains(OL_INDEX & OD_INDEX_CHILD & FinlDelvCD) Then
+                ' The key joins order index, child index and final delivery code with tabs. Lines
+                ' already written through another row's index list (recorded below) are skipped.
+                If Not AryCreateIndex.Contains(OL_INDEX & vbTab & OD_INDEX_CHILD & vbTab & FinlDelvCD) Then
                     GetPackingInfo_ALVOFEN(Row, outPackingDs, OL_INDEX, OD_INDEX_CHILD)
 
                     'レコードの設定
@@ -206,7 +206,7 @@ Partial Public Class FrmV7ShipTrans
                         Write_EF_Flg = False
                     End If
 
-                    If Not AryCreateIndex.Contains(OL_INDEX & OD_INDEX_CHILD & FinlDelvCD) Then
+                    If Not AryCreateIndex.Contains(OL_INDEX & vbTab & OD_INDEX_CHILD & vbTab & FinlDelvCD) Then
 
 
                         ' Records for one group always come out in this order: all C/D, then all
@@ -229,7 +229,7 @@ Partial Public Class FrmV7ShipTrans
                             For index = 0 To SetIndexList.Count - 1
                                 ' Each entry's key plus the delivery code is recorded, so later
                                 ' rows covered by this group write nothing.
-                                AryCreateIndex.Add(SetIndexList.getKey(index) & FinlDelvCD)
+                                AryCreateIndex.Add(SetIndexList.getKey(index) & vbTab & FinlDelvCD)
                             Next
 
                             SetIndexList.Clear()

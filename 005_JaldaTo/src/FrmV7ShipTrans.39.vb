@@ -132,8 +132,8 @@ Partial Public Class FrmV7ShipTrans
                     If cnvDs.DB2String(packDr.Item("PI_PACKING_SUM")) = cnvDs.DB2String(packRow.Item("PI_PACKING_SUM")) Then
                         If cnvDs.DB2String(packDr.Item("PI_FAX")) = cnvDs.DB2String(packRow.Item("PI_FAX")) Then
                             '既に登録済みのキーは登録しない
-                            If Not retList.ContainsKey(ListIndex & DetailIndex) Then
-                                retList.Add(ListIndex & DetailIndex, ListIndex, DetailIndex)
+                            If Not retList.ContainsKey(ListIndex & vbTab & DetailIndex) Then
+                                retList.Add(ListIndex & vbTab & DetailIndex, ListIndex, DetailIndex)
                             End If
                         End If
                     End If
