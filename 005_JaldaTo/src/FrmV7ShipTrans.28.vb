@@ -405,6 +405,7 @@ Partial Public Class FrmV7ShipTrans
                         ' list. A management number listed under several index pairs is written
                         ' only once per file.
                         If Not AryPackManageNo.Contains(strPackageNumber) Then
+                            varOL_INDEX_OLD = String.Empty
 
                             For Each ditem As DataRow In OutPackingDs.Tables(0).Select("PI_PACKING_MGR_NO = '" & strPackageNumber & "' AND PI_PACKAGE_NUMBER IS NOT NULL", "PI_PACKAGE_NUMBER,PR_OL_INDEX,PR_OD_INDEX_CHILD")
 

@@ -376,6 +376,7 @@ Partial Public Class FrmV7ShipTrans
                         ' It is only non-Nothing while OutputDS2CSV_Packing_YB is running, so
                         ' this Sub must only be called from there.
                         If Not AryPackManageNo.Contains(itemPackManageNo) Then
+                            strSavePackingNo = String.Empty
 
                             '***Staffの商品コードをキーにしないパッキング管理番号のデータ件数分レコード作成
                             For Each packDr As DataRow In OutPackingDs.Tables(0).Select("PI_PACKING_MGR_NO = '" & itemPackManageNo & "' AND PI_PACKAGE_NUMBER IS NOT NULL", "PI_PACKAGE_NUMBER,PR_OL_INDEX,PR_OD_INDEX_CHILD")
