@@ -448,7 +448,7 @@ pass_SizeCode:
         Catch ex As Exception
             ' The stack trace is shown on screen, and the exception still goes on to the caller.
             MsgBox(ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
-            Throw ex
+            Throw
         Finally
             ' Runs on every exit, including the refusal returns and exceptions, so the file handle
             ' is always released.

@@ -386,7 +386,7 @@ Partial Public Class FrmV7ShipTrans
         Catch ex As Exception
             ' The caller still receives the exception after the message box is closed.
             MsgBox(ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
-            Throw ex
+            Throw
         Finally
             ' The writer is closed on success and on failure. The file is not deleted on failure.
             If csvStreamWriter IsNot Nothing Then

@@ -387,7 +387,7 @@ Partial Public Class FrmV7ShipTrans
             MsgBox(ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
             ' The caller receives the exception after the message box, so callers must handle
             ' it, since only a missing dataset yields False.
-            Throw ex
+            Throw
         Finally
             ' This runs on every path. sw is still Nothing when the dataset was missing,
             ' because the file is opened only after that check.

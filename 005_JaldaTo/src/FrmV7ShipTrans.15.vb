@@ -447,7 +447,7 @@ Partial Public Class FrmV7ShipTrans
             ' gets False only when the DataSet is Nothing; any other failure reaches it as an
             ' exception.
             MsgBox(ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
-            Throw ex
+            Throw
         Finally
             ' The writer is closed on both success and failure, which releases the file.
             If csvStreamWriter IsNot Nothing Then

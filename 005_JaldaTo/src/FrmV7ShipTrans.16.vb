@@ -373,7 +373,7 @@ Partial Public Class FrmV7ShipTrans
             ' The stack trace is shown and the exception is rethrown, so a failure reaches the
             ' caller as an exception instead of a False result.
             MsgBox(ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
-            Throw ex
+            Throw
         Finally
             '-----------------------------------
             'ファイルのクローズ

@@ -369,7 +369,7 @@ Partial Public Class FrmV7ShipTrans
             ' failure. False is returned only when outDs is Nothing. The Finally block still
             ' closes the writer before the exception leaves.
             MsgBox(ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
-            Throw ex
+            Throw
         Finally
             If CsvFile IsNot Nothing Then CsvFile.Close()
         End Try

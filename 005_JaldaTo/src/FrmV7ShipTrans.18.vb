@@ -402,7 +402,7 @@ Partial Public Class FrmV7ShipTrans
             ' The stack trace is shown to the user before the exception is rethrown, so the caller
             ' still sees the failure.
             MsgBox(ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
-            Throw ex
+            Throw
 
         Finally
             ' The writer is closed on every path. Lines already written stay in the file, so a

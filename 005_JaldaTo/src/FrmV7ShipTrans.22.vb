@@ -585,7 +585,7 @@ Partial Public Class FrmV7ShipTrans
         Catch ex As Exception
             ' The exception is passed on to the caller, so a bad record stops the calling process
             ' instead of producing a row.
-            Throw ex
+            Throw
 
         End Try
 

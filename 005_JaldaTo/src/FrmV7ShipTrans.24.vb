@@ -74,7 +74,7 @@ Partial Public Class FrmV7ShipTrans
 
         Catch ex As Exception
 
-            Throw ex
+            Throw
 
         End Try
 

@@ -369,7 +369,7 @@ Partial Public Class FrmV7ShipTrans
         Catch ex As Exception
             ' Any failure is passed to the caller, including a column name that the row's table
             ' does not have, which the DataRow indexer rejects. No partial line is returned.
-            Throw ex
+            Throw
 
         End Try
 

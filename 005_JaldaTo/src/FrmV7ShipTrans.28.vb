@@ -110,7 +110,7 @@ Partial Public Class FrmV7ShipTrans
             Return key
 
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
 
     End Function
@@ -354,7 +354,7 @@ Partial Public Class FrmV7ShipTrans
             Return True
 
         Catch ex As Exception
-            Throw ex
+            Throw
         Finally
             ' The writer is closed even when an exception is rethrown, so a partly written file
             ' can be left behind.
@@ -454,7 +454,7 @@ Partial Public Class FrmV7ShipTrans
             Next
 
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
 
     End Sub

@@ -239,7 +239,7 @@ Partial Public Class FrmV7ShipTrans
         Catch ex As Exception
             ' Any failure, such as a column name missing from dr or packDr, which makes the
             ' DataRow indexer throw, reaches the caller, and no partial record is returned.
-            Throw ex
+            Throw
         End Try
 
     End Function

@@ -91,7 +91,7 @@ Partial Public Class FrmV7ShipTrans
             GC.Collect()
             Return hashIndex
         Catch ex As Exception
-            Throw (ex)
+            Throw
         End Try
     End Function
 #End Region
@@ -334,7 +334,7 @@ Partial Public Class FrmV7ShipTrans
             GC.Collect()
             Return True
         Catch ex As Exception
-            Throw (ex)
+            Throw
         Finally
             'ファイルクローズ
             If outf IsNot Nothing Then
@@ -417,7 +417,7 @@ Partial Public Class FrmV7ShipTrans
             Next
 
         Catch ex As Exception
-            Throw (ex)
+            Throw
         End Try
     End Sub
 #End Region

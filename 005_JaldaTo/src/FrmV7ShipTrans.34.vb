@@ -55,7 +55,7 @@ Partial Public Class FrmV7ShipTrans
                 GC.Collect()
             Next
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
     End Sub
 

@@ -228,7 +228,7 @@ Partial Public Class FrmV7ShipTrans
 
             Return strRecord
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
     End Function
 

@@ -246,7 +246,7 @@ Partial Public Class FrmV7ShipTrans
 
             Return True
         Catch ex As Exception
-            Throw ex
+            Throw
         Finally
             If outf IsNot Nothing Then
                 outf.Close()
@@ -332,7 +332,7 @@ Partial Public Class FrmV7ShipTrans
                 Next
             Next
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
     End Sub
 
@@ -387,7 +387,7 @@ Partial Public Class FrmV7ShipTrans
 
             Next
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
     End Sub
 

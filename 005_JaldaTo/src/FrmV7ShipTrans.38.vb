@@ -258,7 +258,7 @@ Partial Public Class FrmV7ShipTrans
 
         Catch ex As Exception
 
-            Throw ex
+            Throw
 
         End Try
 

@@ -29,7 +29,7 @@ Partial Public Class FrmV7ShipTrans
             ' Only the first matching row is returned, and any further matches are ignored.
             dr = foundRow(0)
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
 
     End Sub
@@ -67,7 +67,7 @@ Partial Public Class FrmV7ShipTrans
             Next
             Return list
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
     End Function
 
@@ -145,7 +145,7 @@ Partial Public Class FrmV7ShipTrans
 
             Return retList
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
     End Function
 #End Region

@@ -72,7 +72,7 @@ Partial Public Class FrmV7ShipTrans
             Return True
 
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
     End Function
 
@@ -114,7 +114,7 @@ Partial Public Class FrmV7ShipTrans
             Return True
 
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
     End Function
 
@@ -324,7 +324,7 @@ Partial Public Class FrmV7ShipTrans
             updateEngine.engineTransCommit()
             Return True
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
     End Function
 
@@ -407,7 +407,7 @@ Partial Public Class FrmV7ShipTrans
 
             Return True
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
     End Function
 
@@ -636,7 +636,7 @@ Partial Public Class FrmV7ShipTrans
 
             Return True
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
     End Function
 #End Region '送信処理

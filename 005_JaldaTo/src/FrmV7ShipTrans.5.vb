@@ -344,7 +344,7 @@ Partial Public Class FrmV7ShipTrans
             Return True
 
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
 
     End Function
@@ -643,7 +643,7 @@ Partial Public Class FrmV7ShipTrans
             Return True
 
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
 
     End Function

@@ -244,7 +244,7 @@ Partial Public Class FrmV7ShipTrans
             engine.engineTransCommit()
             Return True
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
     End Function
     ''' <summary>
@@ -334,7 +334,7 @@ Partial Public Class FrmV7ShipTrans
             engine.engineTransCommit()
             Return True
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
     End Function
     ''' <summary>
@@ -412,7 +412,7 @@ Partial Public Class FrmV7ShipTrans
             engine.engineTransCommit()
             Return True
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
     End Function
     ''' <summary>
@@ -491,7 +491,7 @@ Partial Public Class FrmV7ShipTrans
             engine.engineTransCommit()
             Return True
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
     End Function
 
@@ -572,7 +572,7 @@ Partial Public Class FrmV7ShipTrans
             engine.engineTransCommit()
             Return True
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
     End Function
     ''' <summary>
@@ -655,7 +655,7 @@ Partial Public Class FrmV7ShipTrans
             engine.engineTransCommit()
             Return True
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
     End Function
     ''' <summary>
@@ -735,7 +735,7 @@ Partial Public Class FrmV7ShipTrans
             engine.engineTransCommit()
             Return True
         Catch ex As Exception
-            Throw ex
+            Throw
         End Try
     End Function
     ''' <summary>

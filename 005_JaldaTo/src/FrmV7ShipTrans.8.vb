@@ -613,7 +613,7 @@ Partial Public Class FrmV7ShipTrans
             ' The stack trace is shown to the user, then the exception is rethrown to the
             ' caller. Finally still runs.
             MsgBox(ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
-            Throw ex
+            Throw
         Finally
 
             'ファイルCLOSE

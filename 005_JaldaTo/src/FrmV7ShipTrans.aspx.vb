@@ -364,7 +364,7 @@ Partial Public Class FrmV7ShipTrans
             ' The box shows before the rethrow, so the caller gets the exception only after it
             ' is dismissed; Finally then closes the file.
             MsgBox(ex.StackTrace, MsgBoxStyle.Critical, Me.Text)
-            Throw ex
+            Throw
         Finally
             If wsvFile IsNot Nothing Then
                 wsvFile.Close()
