@@ -940,7 +940,7 @@ Public Class FrmInvoiceCorrect
             Dim num As Integer
             Dim tmp As String = String.Empty
             '入ってきた文字列からコードの値Indexを探す
-            num = strText.ToString.IndexOf(":")
+            num = strText.IndexOf(":")
             'あったらそのあとの文字列を取り出す
             If num <> -1 Then
                 ColumnCodeVal = strText.Substring(num + 1)

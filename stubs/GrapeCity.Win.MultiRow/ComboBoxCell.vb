@@ -8,7 +8,7 @@ Namespace GrapeCity.Win.MultiRow
 
         Friend Function ItemsToShow() As Object()
             Dim a = Items.ToArray()
-            If Sorted Then Array.Sort(a, Function(x, y) String.CompareOrdinal(CStr(x.ToString()), CStr(y.ToString())))
+            If Sorted Then Array.Sort(a, Function(x, y) String.CompareOrdinal(x.ToString(), y.ToString()))
             Return a
         End Function
 
