@@ -838,8 +838,8 @@ Public Class FrmV7ShipPackStyleInfoInput
                     ' on as "0". An empty string instead fails IsNumeric below and shows the
                     ' numbers-only message.
                     If CellItem Is Nothing Then
-                        Dim intColumn As String = Me.GcMultiRow1.CurrentCell.DataField
-                        Me.DataSet1.Tables(0).Rows(RowIndex).Item(intColumn) = 0
+                        Dim strColumn As String = Me.GcMultiRow1.CurrentCell.DataField
+                        Me.DataSet1.Tables(0).Rows(RowIndex).Item(strColumn) = 0
                         Me.DataSet1.Tables(0).AcceptChanges()
                         setMRDataGridStyle()
                         CellItem = "0"
@@ -923,7 +923,7 @@ Public Class FrmV7ShipPackStyleInfoInput
     ''' </summary>
     Private Function AutoCalcQuant(ByVal dadr As DataRow, ByVal dsdr As DataRow, ByVal dbCol As String, ByVal objValue As Object) As Boolean
         Try
-            Dim strValue As Decimal = 0     '入力値
+            Dim decValue As Decimal = 0     '入力値
             Dim packQuantCol As String = scr.getExtraValueNonErr("PACK_QUANT_COL")    '出荷荷姿数
             Dim pshipQuantCol As String = scr.getExtraValueNonErr("SHIP_QUANT_COL")   '出荷数量
             Dim unitCol As String = scr.getExtraValueNonErr("UNIT_COL")               '発注単位
@@ -938,17 +938,17 @@ Public Class FrmV7ShipPackStyleInfoInput
             Dim decCALC_TYPE As Decimal = _
                 GetIntegerItem(scr.getExtraValueNonErr("CASE_CALC_FRACTION"))   '端数処理種別読込
 
-            strValue = GetDecimalItem(objValue, 0)                      '入力値出し
+            decValue = GetDecimalItem(objValue, 0)                      '入力値出し
             Select Case dbCol                                           '端数処理
                 Case pshipQuantCol                                      '出荷数量時
                     ' Quantities are rounded half away from zero to QUANT_ROUND_VALUE decimals;
                     ' package counts are rounded to whole numbers.
-                    strValue = GetDecRound(strValue, GetIntegerItem(scr.getExtraValue("QUANT_ROUND_VALUE")))    '設定桁数で四捨五入
+                    decValue = GetDecRound(decValue, GetIntegerItem(scr.getExtraValue("QUANT_ROUND_VALUE")))    '設定桁数で四捨五入
                 Case packQuantCol                                       '出荷荷姿数時
-                    strValue = GetDecRound(strValue, 0)                 '整数四捨五入
+                    decValue = GetDecRound(decValue, 0)                 '整数四捨五入
             End Select
 
-            dadr(dbCol) = strValue                                      'データセット変更
+            dadr(dbCol) = decValue                                      'データセット変更
             dadr.AcceptChanges()                                        'データセットコミット
 
             '-----------------------------------------自動計算処理
@@ -958,8 +958,8 @@ Public Class FrmV7ShipPackStyleInfoInput
                     ' column, so nothing is converted.
                     If Not pshipQuantCol.Equals(String.Empty) Then      '出荷数量項目が有ればquantPack計算
                         quantPack = 0
-                        If Not strValue = 0 AndAlso Not intUNIT = 0 Then    '０以上なら数量計算　（０減し、０の場合）
-                            quantPack = strValue * intUNIT
+                        If Not decValue = 0 AndAlso Not intUNIT = 0 Then    '０以上なら数量計算　（０減し、０の場合）
+                            quantPack = decValue * intUNIT
                             quantPack = calc.VerificationMaxValue(quantPack, info.MAX_QUANT)
                         Else
                             quantPack = 0
@@ -973,8 +973,8 @@ Public Class FrmV7ShipPackStyleInfoInput
                 Case pshipQuantCol                                      '出荷数量
                     If Not packQuantCol.Equals(String.Empty) Then       '出荷荷姿数項目が有ればunitPack計算
                         unitPack = 0
-                        If Not strValue = 0 AndAlso Not intUNIT = 0 Then    '０以上なら数量計算　（０減し、０の場合）
-                            unitPack = calcCase(decCALC_TYPE, strValue, intUNIT)
+                        If Not decValue = 0 AndAlso Not intUNIT = 0 Then    '０以上なら数量計算　（０減し、０の場合）
+                            unitPack = calcCase(decCALC_TYPE, decValue, intUNIT)
                             unitPack = calc.VerificationMaxValue(unitPack, info.MAX_UNIT_QUANT)
                         Else
                             unitPack = 0

@@ -1454,11 +1454,11 @@ Public Class FrmV7StoreInfoInput
             dsStoreInfo.AcceptChanges()
             Call getTargetStoreInfo()
             Dim LineNoLength As Integer = GetIntegerItem(SRC.getExtraValue("LINE_NO_LENGTH"))
-            Dim strLineNO As Integer = 1
+            Dim intLineNo As Integer = 1
             Dim dr As DataRow
             For Each dr In drStoreInfo
-                dr(colLineNo) = strLineNO.ToString.PadLeft(LineNoLength, "0"c)
-                strLineNO += 1
+                dr(colLineNo) = intLineNo.ToString.PadLeft(LineNoLength, "0"c)
+                intLineNo += 1
             Next
             GcMultiRow1.ValidateErrorCells.Clear()
             Call setStoreInfoShow()
