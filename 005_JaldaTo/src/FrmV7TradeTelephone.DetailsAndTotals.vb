@@ -515,7 +515,7 @@ Partial Public Class FrmV7TradeTelephone
             If btnInputChange.Text = c_BTN_HEADER AndAlso IsCheckInputError(1) Then Exit Sub
 
             '発注者は必須とする
-            If Info.CHAIN_MODE = 18001 Then
+            If Info.CHAIN_MODE = ConstSys.DiChainMode.TOBE Then
                 If txtListColL.Text.Trim = String.Empty Then
                     MsgBox("発注者をリストから選択してください", MsgBoxStyle.Exclamation, Me.Text)
                     Exit Sub

@@ -352,13 +352,13 @@ Partial Public Class FrmV7TradeTelephone
                 showData()
 
             End If
-            If Info.CHAIN_MODE = 18001 Then
+            If Info.CHAIN_MODE = ConstSys.DiChainMode.TOBE Then
                 txtListCol2.Text = ListDr("OL_TAX_RATE").ToString
             End If
-            If Info.CHAIN_MODE = 21001 Then
+            If Info.CHAIN_MODE = ConstSys.DiChainMode.METRO Then
                 txtListCol2.Text = ListDr("OL_TAX_RATE").ToString
             End If
-            If Info.CHAIN_MODE = 14003 Then
+            If Info.CHAIN_MODE = ConstSys.DiChainMode.BELNERIX Then
                 txtListColR.Text = ListDr("OL_TAX_RATE").ToString
             End If
 
@@ -397,13 +397,13 @@ Partial Public Class FrmV7TradeTelephone
                 showData()
 
             End If
-            If Info.CHAIN_MODE = 18001 Then
+            If Info.CHAIN_MODE = ConstSys.DiChainMode.TOBE Then
                 txtListCol2.Text = ListDr("OL_TAX_RATE").ToString
             End If
-            If Info.CHAIN_MODE = 21001 Then
+            If Info.CHAIN_MODE = ConstSys.DiChainMode.METRO Then
                 txtListCol2.Text = ListDr("OL_TAX_RATE").ToString
             End If
-            If Info.CHAIN_MODE = 14003 Then
+            If Info.CHAIN_MODE = ConstSys.DiChainMode.BELNERIX Then
                 txtListColR.Text = ListDr("OL_TAX_RATE").ToString
             End If
 

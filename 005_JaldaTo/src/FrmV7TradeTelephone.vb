@@ -50,7 +50,7 @@ Partial Public Class FrmV7TradeTelephone
         '表示IDの設定
         DISPLAY_ID = "DISP_FrmV7TradeTelephone"
         ' 18001 の伝票のキーは出荷管理番号（取引番号は伝票種類 22 の 0）なので、キーをその列に結ぶ画面定義
-        If info.CHAIN_MODE = 18001 Then DISPLAY_ID = "DISP_FrmV7TradeTelephone18001"
+        If info.CHAIN_MODE = ConstSys.DiChainMode.TOBE Then DISPLAY_ID = "DISP_FrmV7TradeTelephone18001"
         DISPLAY_NAME = "TradeTelephone"
 
         AddHandler ToolBar1.ButtonClick, AddressOf ToolBar1_ButtonClick
@@ -238,7 +238,7 @@ Partial Public Class FrmV7TradeTelephone
 
     ''' 14003 は税率を txtListColR で表示・入力チェック・保存するので、画面定義が隠していても税率（項目2）の所に出し、同じ列の項目2 を隠す
     Private Sub ShowTaxRateBoxOf14003()
-        If Info.CHAIN_MODE = 14003 Then txtListColR.Bounds = txtListCol2.Bounds : txtListColR.Visible = True : txtListCol2.Visible = False
+        If Info.CHAIN_MODE = ConstSys.DiChainMode.BELNERIX Then txtListColR.Bounds = txtListCol2.Bounds : txtListColR.Visible = True : txtListCol2.Visible = False
     End Sub
 
     ''------------------------------------------------------------------------------
@@ -459,7 +459,7 @@ Partial Public Class FrmV7TradeTelephone
                 If checkShipFix() > 0 Then
                     ' Both branches still show the shipped message below. Only the lock level
                     ' differs.
-                    If Info.CHAIN_MODE = 18001 OrElse Info.USER_SHIPTYPE = 2 Then
+                    If Info.CHAIN_MODE = ConstSys.DiChainMode.TOBE OrElse Info.USER_SHIPTYPE = 2 Then
                         ' 本部運用（出荷確定）の場合 または ユーザー設定が出荷確定の場合、出荷確定済みデータは修正不可
                         blnDataFixation = 2
                     Else
