@@ -243,7 +243,7 @@ Partial Public Class FrmV7TradeTelephone
                     If cellValue = 0 OrElse GetDecimalItem(dadr.Item(SHIP_ORDER_UNIT), 0) = 0 Then
                         orderUnitQuant = 0
                     Else
-                        If Info.CHAIN_MODE = 14003 Then
+                        If Info.CHAIN_MODE = ConstSys.DiChainMode.BELNERIX Then
                             ' Mode 14003 drops the fractions of both the quantity and the pack
                             ' size and rounds the unit count down; every other mode rounds up.
                             ' Example: 25.5 with a pack of 12 gives 2 units under 14003 (25 / 12 =
@@ -309,7 +309,7 @@ Partial Public Class FrmV7TradeTelephone
                     If cellValue = 0 OrElse GetDecimalItem(dadr.Item(SHIP_ORDER_UNIT), 0) = 0 Then
                         shipUnitQuant = 0
                     Else
-                        If Info.CHAIN_MODE = 14003 Then
+                        If Info.CHAIN_MODE = ConstSys.DiChainMode.BELNERIX Then
                             shipUnitQuant = Math.Floor(Math.Floor(cellValue) / Math.Floor(GetDecimalItem(dadr.Item(SHIP_ORDER_UNIT), 0)))
                         Else
                             shipUnitQuant = Math.Ceiling(cellValue / GetDecimalItem(dadr.Item(SHIP_ORDER_UNIT), 0))
@@ -357,7 +357,7 @@ Partial Public Class FrmV7TradeTelephone
                     If Rec_quant = 0 OrElse GetDecimalItem(dadr.Item(SHIP_ORDER_UNIT), 0) = 0 Then
                         orderUnitQuant = 0
                     Else
-                        If Info.CHAIN_MODE = 14003 Then
+                        If Info.CHAIN_MODE = ConstSys.DiChainMode.BELNERIX Then
                             orderUnitQuant = Math.Floor(Math.Floor(Rec_quant) / Math.Floor(GetDecimalItem(dadr.Item(SHIP_ORDER_UNIT), 0)))
                         Else
                             orderUnitQuant = Math.Ceiling(Rec_quant / GetDecimalItem(dadr.Item(SHIP_ORDER_UNIT), 0))
@@ -420,7 +420,7 @@ Partial Public Class FrmV7TradeTelephone
                     dadr.Item(SHIP_QUANT) = shipQuant
                     '入数、発注数量の設定
                     If shipQuant <> 0 AndAlso GetDecimalItem(dadr.Item(SHIP_ORDER_UNIT), 0) <> 0 Then
-                        If Info.CHAIN_MODE = 14003 Then
+                        If Info.CHAIN_MODE = ConstSys.DiChainMode.BELNERIX Then
                             shipUnitQuant = Math.Floor(Math.Floor(shipQuant) / Math.Floor(GetDecimalItem(dadr.Item(SHIP_ORDER_UNIT), 0)))
                         Else
                             shipUnitQuant = Math.Ceiling(shipQuant / GetDecimalItem(dadr.Item(SHIP_ORDER_UNIT), 0))
