@@ -158,7 +158,7 @@ Partial Public Class frmV7InvoiceListGeneral
                     End If
                 Else
                     If strWork IsNot Nothing Then
-                        dr(col_db_name) = GetDecimalItem(CStr(strWork))
+                        dr(col_db_name) = GetDecimalItem(strWork)
                         dr.AcceptChanges()
                     Else
                         dr(col_db_name) = System.DBNull.Value

@@ -384,7 +384,7 @@ Public Class FrmTradeCorrect
             Dim strGinomi As String
             Dim strRet As String = String.Empty
 
-            pInt = strText.ToString().IndexOf(":")
+            pInt = strText.IndexOf(":")
             If pInt <> -1 Then
                 '｢:｣が見つかった場合
                 str2 = strText.Substring(pInt + 1)
