@@ -344,9 +344,9 @@ Partial Public Class FrmTradeTelephone
             ' error, so then no rows are added.
             If getCountItem() >= LocalDs.Tables(0).Rows.Count Then
                 ' With 9 rows per page, the last index is (txtPageMax + 1) * 9 - 1; for txtPageMax
-                ' = 2 that is 26, so the table grows to 27 rows unless strDetailMaxCount is lower.
+                ' = 2 that is 26, so the table grows to 27 rows unless intDetailMaxCount is lower.
                 For i As Integer = LocalDs.Tables(0).Rows.Count To ((txtPageMax.ValueText + 1) * 9 - 1)
-                    If strDetailMaxCount <= i Then
+                    If intDetailMaxCount <= i Then
                         Exit For
                     End If
                     addLocalDetailsDs()

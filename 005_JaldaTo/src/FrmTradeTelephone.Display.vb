@@ -16,7 +16,7 @@ Partial Public Class FrmTradeTelephone
 
             Call setKeyNoComboHandle(False) 'キーコンボボックス
 
-            If strHeadShowFlg Then
+            If blnHeadShowFlg Then
                 scr.initInputMustBe(grpList.Controls)       'ヘッド部必須項目制御
             End If
             scr.initInputMustBe(grpDetails.Controls)       '明細部必須項目制御
@@ -61,7 +61,7 @@ Partial Public Class FrmTradeTelephone
 
                     ' In new mode the detail slots are hidden or shown before the rows are
                     ' bound. In the other modes this happens after the handlers are attached.
-                    scr.setGroupObjectVisibleFlase(grpDetails.Name, strDetailMaxCount)
+                    scr.setGroupObjectVisibleFlase(grpDetails.Name, intDetailMaxCount)
 
                     Call setDetailShow(0)
 
@@ -106,7 +106,7 @@ Partial Public Class FrmTradeTelephone
 
                     ' For an existing record, setDetailShow warns when no detail rows were
                     ' found. New mode never sets this flag.
-                    strDispErrFlg = True
+                    blnDispErrFlg = True
                     Call setDetailShow(0)
                     Call setScrollBar()
                     ' The detail row count is shown only for existing records.
@@ -116,7 +116,7 @@ Partial Public Class FrmTradeTelephone
 
                     Call setDetailHandleOn()
 
-                    scr.setGroupObjectVisibleFlase(grpDetails.Name, strDetailMaxCount)
+                    scr.setGroupObjectVisibleFlase(grpDetails.Name, intDetailMaxCount)
 
                     cboListCol1.Focus()
 
@@ -149,7 +149,7 @@ Partial Public Class FrmTradeTelephone
             If LocalDs.Tables(0).Rows.Count <> 0 Then
                 ' At most six slots are set here because of the exit below. Row dataRowNo + i
                 ' - 1 must exist in LocalDs, or the catch closes the form.
-                For i As Integer = 1 To CInt(strDetailMaxCount - ((txtPageNow.ValueText - 1) * 9))
+                For i As Integer = 1 To CInt(intDetailMaxCount - ((txtPageNow.ValueText - 1) * 9))
                     ' A null code falls back to the first item. Otherwise the stored text is
                     ' put back into the combo.
                     If LocalDs.Tables(0).Rows(dataRowNo + i - 1).Item(scr.getGroupBindDBColumnName("cboDetailS")) Is System.DBNull.Value Then
@@ -161,7 +161,7 @@ Partial Public Class FrmTradeTelephone
                 Next
             End If
 
-            If strDispErrFlg Then
+            If blnDispErrFlg Then
                 If scr.getGroupDBDataCount(grpDetails.Name) <= 0 Then MsgBox("予期せぬエラーが発生しました。該当する明細情報が存在しません", MsgBoxStyle.Exclamation, Me.Text)
 
             End If
@@ -233,7 +233,7 @@ Partial Public Class FrmTradeTelephone
                     Call scr.getGroupDBDataSet(Me.tmpDetailDs, grpDetails.Name)    '一行目を取得(CLONE作成用)
                     Me.LocalDs = Me.tmpDetailDs.Clone
 
-                    For i = 0 To Me.strDetailMaxCount - 1    '行インデックスが1起算のため
+                    For i = 0 To Me.intDetailMaxCount - 1    '行インデックスが1起算のため
 
                         Call Me.addLocalDetailsDs()
 
@@ -272,9 +272,9 @@ Partial Public Class FrmTradeTelephone
 
                     For i = Me.LocalDs.Tables(0).Rows.Count To Amari '行インデックスが1起算のため
 
-                        ' The padding never goes past strDetailMaxCount rows, even when the
+                        ' The padding never goes past intDetailMaxCount rows, even when the
                         ' page end computed above is higher.
-                        If Me.strDetailMaxCount <= i Then Exit For
+                        If Me.intDetailMaxCount <= i Then Exit For
 
                         Call Me.addLocalDetailsDs()
 

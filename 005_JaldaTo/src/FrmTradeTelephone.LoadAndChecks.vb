@@ -257,11 +257,11 @@ Partial Public Class FrmTradeTelephone
                 MsgBox("該当データは出荷確定済データです", MsgBoxStyle.Information, Me.Text)
             End If
             '明細数がMaxDetailCount設定以上だったら警告を表示する
-            If LocalDs.Tables(0).Rows.Count > strDetailMaxCount Then
+            If LocalDs.Tables(0).Rows.Count > intDetailMaxCount Then
                 MsgBox("該当データはチェーン指定最大明細数を超過しています" & vbCrLf & _
                    "該当データを確認してください" & vbCrLf & _
                    vbCrLf & _
-                   "チェーン指定明細数：" & strDetailMaxCount.ToString & "行" & vbCrLf & _
+                   "チェーン指定明細数：" & intDetailMaxCount.ToString & "行" & vbCrLf & _
                    "該当データ明細数　：" & LocalDs.Tables(0).Rows.Count.ToString & "行" _
                    , MsgBoxStyle.Exclamation, Me.Text)
             End If

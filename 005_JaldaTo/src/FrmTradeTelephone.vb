@@ -21,14 +21,14 @@ Partial Public Class FrmTradeTelephone
     ''' Holds the string "0"; the integer literal is converted on assignment.
     ''' </summary>
     Private strFlg_AutoNum As String = 0
-    Private strHeadShowFlg As Boolean = True
-    Private strDispErrFlg As Boolean = False
+    Private blnHeadShowFlg As Boolean = True
+    Private blnDispErrFlg As Boolean = False
     Private AutoNumWHash As New IT2CommonLib.IT2EXHashTable
 
     Private strXmlFile As String = "CODE_EDIBasicMessage.xml"
     Private strGNXmlFile As String = "DISP_FrmTradeTelephoneSubGN.xml"
 
-    Private strDetailMaxCount As Integer = Info.DETAIL_MAX_COUNT
+    Private intDetailMaxCount As Integer = Info.DETAIL_MAX_COUNT
 
     Private sellerInfo As New Hashtable
     Private storeInfo As New Hashtable
