@@ -122,6 +122,19 @@ Public Class OrdersTests
         Assert.Equal("出荷数量が発注数量を超過しました" & vbCrLf & "数量の超過は禁止されています", said(0))
     End Sub
 
+    ' 出荷確定済の伝票で文字の明細（欠品区分）だけを変えて確定解除に「はい」と答えて保存すると、伝票の確定日も消える
+    <Fact>
+    Public Sub TradeCorrectionOfAFixedTradeWithOnlyATextCellEditedReleasesTheFix()
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = '2026-12-16 09:00:00' WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT1'")
+        Dim f As New FrmV7TradeCorrect(New clsShareInfo(root, V7, USR), "0000000101")
+        f.Show()
+        Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1"), "Txt_Cell15", "01")
+        TestRoot.Press(f, "toolbtnRec", 0)
+        f.Close()
+        Assert.Contains("保存が完了しました", said)
+        Assert.Equal("01/-", Scalar(root, "SELECT CONCAT(d.OD_STOCKOUT_CD, '/', COALESCE(l.OL_FIX_DATE, '-')) FROM ORDERSHIP_LIST l JOIN ORDERSHIP_DETAILS d ON d.OD_USER_CD = l.OL_USER_CD AND d.OD_INDEX = l.OL_INDEX WHERE l.OL_USER_CD = 'ORDTEST' AND l.OL_INDEX = 'OT1' AND d.OD_INDEX_CHILD = '1'"))
+    End Sub
+
     <Fact>
     Public Sub GoodsCorrectionBulkShortageClassZeroesTheItemAcrossSlips()
         Dim f As New FrmV7TradeGoodsCorrect(New clsShareInfo(root, V7, USR))
@@ -346,6 +359,25 @@ Public Class OrdersTests
         Assert.Equal("12.000/10.000/1000", Scalar(root, "SELECT DISTINCT CONCAT(POD_ORDER_QUANT, '/', POD_SHIP_QUANT, '/', CAST(POD_SHIP_AMOUNT_ORIGNL_PRICE AS SIGNED)) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST' AND POD_INDEX = 'OP2'"))
     End Sub
 
+    <Fact>
+    Public Sub PickTradeCorrectionSavesAClearedStoreCellAsZeroOnF4()
+        ' 店の出荷数量を消して（空は 0）、セルを出ないまま F4 で保存する：誤りの知らせは無く、その店は 0 で保存される
+        TestRoot.Sql(root, "DELETE FROM RECEIVER_MASTER WHERE RM_CHAIN_CD = '" & V7 & "'")
+        TestRoot.Sql(root, "INSERT INTO PICKING_ORDERSHIP_LIST (POL_CHAIN_CD, POL_USER_CD, POL_INDEX, POL_TRADE_NUMBER, POL_DIRCT_DELV_DATE) VALUES ('" & V7 & "', 'ORDTEST', 'OP3', '0000000903', '2026-12-18')")
+        TestRoot.Sql(root, "INSERT INTO PICKING_ORDERSHIP_DETAILS (POD_CHAIN_CD, POD_USER_CD, POD_INDEX, POD_INDEX_CHILD, POD_TRADE_NUMBER, POD_LINE_NO, POD_DELV_LINE_NO, POD_ORDER_UNIT, POD_ORDER_QUANT, POD_SHIP_QUANT, POD_ORIGNL_PRICE, POD_SELL_PRICE, POD_FINL_DELV_CD, POD_DELV_ORDER_QUANT, POD_DELV_SHIP_QUANT) VALUES ('" & V7 & "', 'ORDTEST', 'OP3', '1', '0000000903', '1', '1', 1, 7, 7, 100, 150, '201', 7, 7)")
+        Dim f As New FrmV7PickTradeCorrect(New clsShareInfo(root, V7, USR), "0000000903")
+        f.Show()
+        Dim grid As GrapeCity.Win.MultiRow.GcMultiRow = Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1")
+        Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance, gt As Type = GetType(GrapeCity.Win.MultiRow.GcMultiRow)
+        grid.CurrentCellPosition = New GrapeCity.Win.MultiRow.CellPosition(0, grid.Rows(0).Cells("Txt_Cell17").CellIndex)
+        gt.GetMethod("BeginEdit", fl).Invoke(grid, New Object() {True})
+        CType(gt.GetField("_tb", fl).GetValue(grid), Control).Text = ""
+        f.KEY_F4_Press()
+        f.Close()
+        Assert.Equal({"保存が完了しました"}, said.ToArray)
+        Assert.Equal("201:0.000", Scalar(root, "SELECT CONCAT(POD_FINL_DELV_CD, ':', POD_DELV_SHIP_QUANT) FROM PICKING_ORDERSHIP_DETAILS WHERE POD_USER_CD = 'ORDTEST' AND POD_INDEX = 'OP3'"))
+    End Sub
+
     ' 利用者が書ける箱（見えて、使えて、読み取り専用でない）に書く
     Private Sub Edit(ByVal box As TextBoxBase, ByVal text As String)
         Assert.True(box.Visible AndAlso box.Enabled AndAlso Not box.ReadOnly, box.Name & " は入力できない")
@@ -487,6 +519,19 @@ Public Class OrdersTests
         Assert.Contains(said, Function(m) m.Contains(asked))
         Assert.Contains("保存が完了しました", said)
         Assert.Equal("13/-/-/" & If(chainMode = 0, "-", "2026-12-16 10:00:00"), Scalar(root, "SELECT CONCAT_WS('/', OL_SHIP_QUANT_TOTAL, COALESCE(OL_FIX_DATE, '-'), COALESCE(OL_SHIPTRANS_DATE, '-'), COALESCE(OL_EXTRA_DATE1, '-')) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT1'"))
+    End Sub
+
+    ' 伝票訂正で消した出荷数量は 0 として計算し保存する
+    <Fact>
+    Public Sub SlipCorrectionTakesAClearedShipQuantityAsZero()
+        Dim f As New FrmV7OrderDataCorrect(New clsShareInfo(root, V7, USR), 0)
+        f.Show()
+        Ctl(Of ComboBox)(f, "cboKeyItem1").SelectedItem = "0000000101"
+        Type_(Ctl(Of GrapeCity.Win.MultiRow.GcMultiRow)(f, "GcMultiRow1"), "Txt_Cell12", "", 1)
+        TestRoot.Press(f, "ToolBar5", 0)
+        f.Close()
+        Assert.Equal({"保存が完了しました"}, said.ToArray)
+        Assert.Equal("10:0.000", Scalar(root, "SELECT CONCAT(OL_SHIP_QUANT_TOTAL, ':', OD_SHIP_QUANT) FROM ORDERSHIP_LIST INNER JOIN ORDERSHIP_DETAILS ON OD_USER_CD = OL_USER_CD AND OD_INDEX = OL_INDEX AND OD_LINE_NO = '2' WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OT1'"))
     End Sub
 
     ' 電話受注入力で打った伝票が出荷確定済（集計表も確定済）のとき、変更して確定解除の問いに「はい」と答えると伝票も集計表も確定を解いて保存する
@@ -1501,6 +1546,28 @@ Public Class OrdersTests
         Assert.Equal({"保存が完了しました", "保存が完了しました"}, said.ToArray)
         Assert.Equal("5.000/3.000/500", Scalar(root, "SELECT CONCAT(OD_SHIP_QUANT, '/', OD_STOCKOUT_QUANT, '/', OD_SHIP_AMOUNT_ORIGNL_PRICE) FROM ORDERSHIP_DETAILS WHERE OD_USER_CD = 'ORDTEST' AND OD_INDEX = 'OV1'"))
         Assert.Equal("10", Scalar(root, "SELECT OL_SHIP_QUANT_TOTAL FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OV4'"))
+    End Sub
+
+    ' 状態で絞った一覧は、詳細を閉じて読み直しても同じ絞り込みのまま
+    <Fact>
+    Public Sub V6OrderListKeepsItsStatusFilterAfterTheDetailCloses()
+        Order(V6, "OF1", "0000000621", 1) : Order(V6, "OF2", "0000000622", 1)
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW() WHERE OL_USER_CD = 'ORDTEST' AND OL_INDEX = 'OF2'")
+        Dim f As New FrmOrderShipList(New clsShareInfo(root, V6, USR))
+        f.Show()
+        Ctl(Of TextBox)(f, "txtDateFrom").Text = "20261218"
+        Ctl(Of Button)(f, "btnSearch").PerformClick()
+        Dim status As ComboBox = Ctl(Of ComboBox)(f, "cboWhere5")
+        status.SelectedIndex = status.FindString("1")
+        Dim rows As Func(Of String) = Function() String.Join(",", Enumerable.Range(1, 15).Where(Function(i) Ctl(Of TextBox)(f, "txtColA" & i).Visible).Select(Function(i) Ctl(Of TextBox)(f, "txtColA" & i).Text & ":" & Ctl(Of TextBox)(f, "txtColB" & i).Text))
+        Dim before As String = rows()
+        answer.Steps("FrmTradeCorrect") = Sub(d) d.Close()
+        Ctl(Of Button)(f, "btnColA1").PerformClick()
+        Dim after As String = rows()
+        f.Close()
+        Assert.Contains("0000000622:確定済", before)
+        Assert.DoesNotContain("未確定", before)
+        Assert.Equal(before, after)
     End Sub
 
     ' CHAIN_MODE 15001 の伝票（移送数 OD_EXTRA_NUM1 は作られたときの出荷数量）と次回採番番号 900 の自動採番マスタ

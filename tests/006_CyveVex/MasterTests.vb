@@ -135,6 +135,12 @@ Public Class MasterTests
     End Sub
 
     <Fact>
+    Public Sub StoreMasterSavesAStoreCodeWithLetters()
+        NewStore("A101", "4500000000011", "東センター")
+        Assert.Equal("A101,東センター", Scalar("SELECT RM_DELV_CD, RM_DELV_NAME FROM RECEIVER_MASTER WHERE RM_CHAIN_CD = '" & V7 & "'"))
+    End Sub
+
+    <Fact>
     Public Sub ItemMasterSavesAnItemForAllBuyersAndItsListDeletes()
         Dim f As Form = Open(New FrmV7ItemMaster(Info))
         Dim measure As ComboBox = CType(C(f, "cmbMeasureCd"), ComboBox)
@@ -170,6 +176,17 @@ Public Class MasterTests
         Tick(f, 1)
         TestRoot.Press(f, "ctl_ToolBar_InsDel", 1)
         Assert.Equal("1001", Scalar("SELECT IM_ITEM_CD FROM ITEM_MASTER WHERE IM_CHAIN_CD = '" & V7 & "'"))
+    End Sub
+
+    <Fact>
+    Public Sub ItemMasterSavesAnItemCodeWithLetters()
+        Dim f As Form = Open(New FrmV7ItemMaster(Info))
+        Type(f, "cmbOrd_Itmcd", "A1001", "cmbGtin", "4901234567894")
+        Press(f, "tbbNew")
+        Type(f, "txtItemNM", "りんご", "txtOrgnlPrice", "120")
+        CType(C(f, "cmbItem_Cdtype"), ComboBox).SelectedIndex = 0 : CType(C(f, "cmbUnitCD"), ComboBox).SelectedIndex = 0
+        Press(f, "tbbCommit")
+        Assert.Equal("A1001,りんご", Scalar("SELECT IM_ITEM_CD, IM_ITEM_NAME FROM ITEM_MASTER WHERE IM_CHAIN_CD = '" & V7 & "'"))
     End Sub
 
     ''' 複数取引先コード設定の表の、行 row の列 col (Column2 ...) のセル
@@ -411,6 +428,23 @@ Public Class MasterTests
         Press(f, "tbbDelete")
         Press(f, "tbbCommit")
         Assert.Equal(USR & ",100001,卸A2,200001|" & USR & ",100001,卸A2,200002", Sellers())
+    End Sub
+
+    <Fact>
+    Public Sub V6SellerMasterSavesItsOnlyPartnerRowAsChangedInTheList()
+        Dim f As Form = MenuV6("FrmSellerMaster")
+        Type(f, "cmbClaimCd", "100001")
+        Press(f, "tbbNew")
+        Type(f, "txtClaimGln", "4910000000001", "txtClaimNAME", "卸A", "txtTrdCd", "200001", "txtTrdGln", "4920000000001")
+        CType(C(f, "chbMultiFlg"), CheckBox).Checked = True
+        CType(C(f, "btnInsert"), Button).PerformClick()
+        '一覧の1行だけを 変更データを選択 で名前を変えると、入力欄は空になり、保存されるのは一覧の行
+        ClickRow(f, "dgdTrdCd", 0)
+        CType(C(f, "btnUpdate"), Button).PerformClick()
+        Type(f, "txtTrdNAME", "卸A支店")
+        CType(C(f, "btnUpdate"), Button).PerformClick()
+        Press(f, "tbbCommit")
+        Assert.Equal("200001,4920000000001,卸A支店", Scalar("SELECT SM_SELLER_CD, SM_SELLER_GLN, SM_SELLER_NAME FROM SELLER_MASTER WHERE SM_CHAIN_CD = '" & V6 & "'"))
     End Sub
 
     <Fact>
