@@ -547,7 +547,6 @@ Public Class FrmV7InvoiceDataOutputForNorritro
                 ' transaction.
                 If baseEng.executeSQL(sql) > 0 Then
 
-                    tranEng = Nothing
                     baseEng.engineTransRollBack()
                     Throw New Exception("請求元データ更新処理にてエラー" & ControlChars.CrLf & "SQLの実行にてエラー" & ControlChars.CrLf & "SQL:" & sql)
 
@@ -559,18 +558,12 @@ Public Class FrmV7InvoiceDataOutputForNorritro
 
             Next
 
-            tranEng = Nothing
             baseEng.engineTransCommit()
 
             Return True
 
         Catch ex As Exception
-            If tranEng IsNot Nothing Then
-                Try
-                    tranEng.engineTransRollBack()
-                Catch
-                End Try
-            End If
+            If tranEng IsNot Nothing Then tranEng.engineTransRollBack()
             Throw New Exception("請求元データ更新処理にてエラー" & ControlChars.CrLf & ex.Message)
         End Try
 
