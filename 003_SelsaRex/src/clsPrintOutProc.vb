@@ -448,7 +448,7 @@ Public Class clsPrintOutProc
         Try
 
             printDs = paraDs
-
+            Return True
 
         Catch ex As Exception
             ERR_MSG = "スキーマへのデータ変換失敗" & vbCrLf & ex.Message & vbCrLf & ex.StackTrace

@@ -896,15 +896,15 @@ Public Class FrmTradeCorrect
 
                             '新伝票作成
                             If coopGarvitraNewOrder() = -1 Then
-                                ' The new slip and, below, the numbering update each commit in
-                                ' their own transaction before the header and detail update
-                                ' starts. A rollback of that later transaction does not remove
-                                ' them.
+                                ' The new slip is left in an open transaction of the slip engine,
+                                ' which the header and detail update below joins: it is committed
+                                ' or rolled back with them. The numbering update commits on its own.
                                 MsgBox("新伝票作成エラー。伝票分かれ伝票を作成できませんでした。", MsgBoxStyle.Critical, scr.getMyTitle)
                                 Exit Sub
                             End If
                             '採番更新
                             If updateAutoTradeNo() = False Then
+                                Info.DBECTL.getEngine(scr.getMainDBEngineName_S(grpList.Name)).engineTransRollBack()
                                 MsgBox("採番更新エラー", MsgBoxStyle.Critical, scr.getMyTitle)
                                 Exit Sub
                             End If
@@ -1908,7 +1908,7 @@ Public Class FrmTradeCorrect
     Private Function coopGarvitraNewOrder() As Integer
         ' Builds one new slip holding only the remaining quantities. If EXTRA_NUM1 is 10 and the
         ' ship quantity was changed to 7, the new line ships 3. Header and lines are inserted in
-        ' one transaction and committed here.
+        ' one transaction, which the caller commits together with its header and detail update.
         Dim i As Integer = 0
         Dim sql_ins_header As String
         Dim sql_ins_detail As String
@@ -2037,8 +2037,6 @@ Public Class FrmTradeCorrect
                 MyEngine.engineTransRollBack()
                 Return -1
             End If
-
-            MyEngine.engineTransCommit()
 
         Catch ex As Exception
             If blnTrans Then MyEngine.engineTransRollBack()

@@ -13,6 +13,7 @@ Partial Public Class FrmTradeGoodsCorrect
     Private Sub UpdateList()
         ' Finally runs on every exit, including each Exit Sub and the two database checks that
         ' come before the context menu is disabled, so setKinkiEnabled(True) always ends the call.
+        Dim eg As IT2DBEngine.clsBaseEngine = Nothing
         Try
             Dim dpColval As IT2CommonLib.IT2EXHashTable
             Dim dpWhere As IT2CommonLib.IT2EXHashTable
@@ -21,7 +22,6 @@ Partial Public Class FrmTradeGoodsCorrect
             Dim StrSQL As String
             Dim strColumn As String
             Dim Err As Boolean
-            Dim eg As IT2DBEngine.clsBaseEngine = Nothing
             Dim DataRow As System.Data.DataRow
             Dim sngStockOutSuryo As Double
             Dim sngStockOutTanka As Double
@@ -476,6 +476,7 @@ Partial Public Class FrmTradeGoodsCorrect
             End If
 
         Catch oExcept As Exception
+            If Not IsNothing(eg) Then eg.engineTransRollBack()
             Throw oExcept
         Finally
             '日付管理の変更になった場合にcontextmenuを使用可能にする為

@@ -200,9 +200,9 @@ Partial Public Class FrmV7PackingDataInput
 
                 '固定値設定なら終了
                 If intInputType = 1 Then
-                    ' The first item with input type 1 ends the check for the whole row with True,
-                    ' so items after it in ItemInfoDrAry are not checked.
-                    Return True
+                    ' A fixed-value item has no CSV column to check; the items after it are still
+                    ' checked.
+                    Continue For
                 End If
 
                 If intUserUsed = 0 Then

@@ -317,11 +317,10 @@ Public Class FrmV7PellelioFileOutput
 
             If blnResultDisp = True Then
                 MsgBox("ファイル出力が完了しました", MsgBoxStyle.Information, Me.Text)
-                ' The trigger is created only after the data file exists, so it never appears
-                ' before its data. It is empty and its handle is closed at once. It is not created
-                ' when blnResultDisp is False.
-                If File.Exists(strInputDemonPath) Then File.Create(trgPath).Dispose()
             End If
+            ' The trigger is created only after the data file exists, so it never appears
+            ' before its data. It is empty and its handle is closed at once.
+            If File.Exists(strInputDemonPath) Then File.Create(trgPath).Dispose()
             If Me.OverLoopCnt Then
                 MsgBox("繰返し回数を超えるデータが存在しました", MsgBoxStyle.Exclamation, Me.Text)
             End If

@@ -117,11 +117,10 @@ Partial Public Class FrmV7PickPackingDataInput
                 'Use入力か否か判定
                 Select Case inputType
 
-                    ' An item whose input type is 1 ends the check for the whole row and reports
-                    ' success. Items after it in ItemInfoDrAry are never checked, so their order
-                    ' matters.
+                    ' An item whose input type is 1 (a fixed value) has no CSV column to check; the
+                    ' items after it are still checked.
                     Case 1
-                        Return True
+                        Continue For
                 End Select
 
                 If Usercheck = 0 Then

@@ -271,8 +271,8 @@ Partial Public Class FrmV7ShipTrans
                     ' This pads the label with trailing spaces to 48 characters. For example,
                     ' "ABC" gets 45 spaces. Length is counted in characters, not Shift_JIS bytes,
                     ' so a full-width character counts as 1 but is written as 2 bytes. A label
-                    ' longer than 48 gives a negative count, PadLeft throws, and the export stops.
-                    strLabel = strLabel & String.Empty.PadLeft(48 - strLabel.Length, " "c)
+                    ' longer than 48 is written as it is.
+                    strLabel = strLabel.PadRight(48, " "c)
                     outString = outString & makeCSVColumn(strLabel, 0)      ' ラベル情報
                     outString = outString & makeCSVColumn("", 0)      ' アパレル固有（取引種別コード）
 

@@ -134,6 +134,10 @@ Public Class PrintTests
         Assert.Equal("りんご", r("OD_ITEM_NAME"))
         Assert.True(IsDBNull(r("OD_SHIP_QUANT")))
         Assert.False(p.printDs.Tables(0).Columns.Contains("OL_INDEX"))
+        ' 組み立て済みのスキーマのデータはそのまま印刷データになる
+        Dim built As DataSet = p.printDs.Copy
+        Assert.True(p.setXsdDsFromXsdDs(built))
+        Assert.Same(built, p.printDs)
     End Sub
 
     <Fact>

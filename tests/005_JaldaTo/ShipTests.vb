@@ -232,16 +232,17 @@ Public Class ShipTests
 
     <Fact>
     Public Sub CoopShipmentSendWritesTheTraceRecordsOfTheLinesWithPackages()
-        ' 22001：荷姿（SHIP_PACKAGE_STYLE）のある明細だけが、その C の後に荷姿の行ごとの D（荷姿・荷姿数・賞味期限・生産日・ロット）を持つ
+        ' 22001：荷姿（SHIP_PACKAGE_STYLE）のある明細だけが、その C の後に荷姿の行ごとの D（荷姿・荷姿数・賞味期限・生産日・ロット）を持つ。B のラベル情報は 48 文字に空白で埋め、それより長いものはそのまま
         StartServer()
         UserSetting(root, USR, V7, "<CHAIN_MODE>22001</CHAIN_MODE>")
-        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW(), OL_DIRCT_DELV_CD = '00000001', OL_FINL_DELV_CD = '00000101', OL_FINL_DELV_GLN = '0', OL_SHIP_NOTIFI_REQ_CD = '01' WHERE OL_USER_CD = 'SHPTEST'")
+        TestRoot.Sql(root, "UPDATE ORDERSHIP_LIST SET OL_FIX_DATE = NOW(), OL_DIRCT_DELV_CD = '00000001', OL_FINL_DELV_CD = '00000101', OL_FINL_DELV_GLN = '0', OL_SHIP_NOTIFI_REQ_CD = '01', OL_LABEL_FREE_KANA = IF(OL_INDEX = 'I1', REPEAT('ｱ', 50), 'ｲ') WHERE OL_USER_CD = 'SHPTEST'")
         TestRoot.Sql(root, "UPDATE ORDERSHIP_DETAILS SET OD_GTIN = '0' WHERE OD_USER_CD = 'SHPTEST'")
         TestRoot.Sql(root, "INSERT INTO SHIP_PACKAGE_STYLE (SP_CHAIN_CD, SP_USER_CD, SP_INDEX, SP_INDEX_CHILD, SP_LINE_NO, SP_SHIP_UNIT_PACKAGE, SP_SHIP_PACK_QUANT, SP_DELICIOUS_LIMIT, SP_PRODUCTION_DATE, SP_LOT_NUMBER) VALUES ('" & V7 & "', 'SHPTEST', 'I1', '2', '1', 'ｹｰｽ', 2, '20270110', '2026-12-10', 'L1'), ('" & V7 & "', 'SHPTEST', 'I1', '2', '2', 'ﾊﾞﾗ', 1, '20270111', '2026-12-11', 'L2')")
         SendWithoutProofList()
         Dim l()() As String = Sent("SHI", "ShipTrans.dat").Select(Function(s) s.Replace("""", "").Split(","c)).ToArray
         Assert.Equal("H,A,B:T000000001,C:01,C:02,D,D,B:T000000002,C:01", String.Join(",", l.Select(Function(v) If(v(0) = "B" Or v(0) = "C", v(0) & ":" & v(1), v(0)))))
         Assert.Equal({"0:ｹｰｽ:2.000:20270110:20261210:L1", "0:ﾊﾞﾗ:1.000:20270111:20261211:L2"}, l.Where(Function(v) v(0) = "D").Select(Function(v) String.Join(":", v.Skip(1))))
+        Assert.Equal({New String("ｱ"c, 50), "ｲ".PadRight(48)}, l.Where(Function(v) v(0) = "B").Select(Function(v) v.First(Function(x) x.StartsWith("ｱ") Or x.StartsWith("ｲ"))))
         Assert.Equal("2", Scalar(root, "SELECT COUNT(*) FROM ORDERSHIP_LIST WHERE OL_USER_CD = 'SHPTEST' AND OL_SHIPTRANS_DATE IS NOT NULL"))
     End Sub
 
@@ -484,9 +485,13 @@ Public Class ShipTests
         Assert.Equal("H,A,B,C,D,D,F,A,B,C,D", String.Join(",", lines.Select(Function(l) l.Split(","c)(0).Trim(""""c))))
     End Sub
 
-    <Fact>
-    Public Sub InspectionFileOutputWritesOddAndTrgInTheChainFolder()
+    <Theory>
+    <InlineData(True)>
+    <InlineData(False)>
+    Public Sub InspectionFileOutputWritesOddAndTrgInTheChainFolder(ByVal resultShown As Boolean)
+        ' 完了の表示の有無（blnResultDisp）にかかわらず、ODD の後に TRG を作る
         Dim f As New FrmV7PellelioFileOutput(New clsShareInfo(root, V7, USR))
+        GetType(IT2InOutCtl.frmOutputBase).GetField("blnResultDisp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(f, resultShown)
         f.Show()
         Ctl(Of Button)(f, "Button1").PerformClick()
         f.Close()
